@@ -1,0 +1,440 @@
+Partial Public Class dsGlobal
+    Inherits Global.System.Data.DataSet
+    
+    Partial Public Class REL_FATURA_PRITAVEX_GRUPO_B_ADataTable
+        Inherits Global.System.Data.TypedTableBase(Of REL_FATURA_PRITAVEX_GRUPO_B_ARow)
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Overloads Sub AddREL_FATURA_PRITAVEX_GRUPO_B_ARow(ByVal row As REL_FATURA_PRITAVEX_GRUPO_B_ARow)
+            Me.Rows.Add(row)
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Overloads Function AddREL_FATURA_PRITAVEX_GRUPO_B_ARow( _
+                    NUMNF As Double,  _
+                    CFOP As Double,  _
+                    ZONA As String,  _
+                    LIVRO As String,  _
+                    CONTA As String,  _
+                    CONS_ID As Integer,  _
+                    UNID_ID As Integer,  _
+                    ROTA As String,  _
+                    AGENC As String,  _
+                    CC As String,  _
+                    VALORTOT As Decimal,  _
+                    VLRCONSUTRIB As Decimal,  _
+                    CODCLAS As String,  _
+                    DATAVENC As Date,  _
+                    BANCO_FATUR As String,  _
+                    MESANO As String,  _
+                    NOMECONS As String,  _
+                    REFCONS As String,  _
+                    CGC As String,  _
+                    INSC As String,  _
+                    DATAAPR As Date,  _
+                    DATAEMISSAO As Date,  _
+                    DATAPROXLEIT As Date,  _
+                    DATALEIT As Date,  _
+                    DATALEITANT As Date,  _
+                    NUM_MED As String,  _
+                    CONST_MED As Double,  _
+                    FASE As String,  _
+                    CODHASH As String,  _
+                    LEIT As Double,  _
+                    DESCCLASSE As String,  _
+                    CONSFATURADO As Double,  _
+                    CONSLIDO As Double,  _
+                    CONSRESIDUO As Double,  _
+                    LEITURAANT As Double,  _
+                    FP As Double,  _
+                    BASEICMS As Double,  _
+                    ALIQICMS As Double,  _
+                    VLRICMS As Double,  _
+                    BASEICMS1 As Double,  _
+                    ALIQICMS1 As Double,  _
+                    VLRICMS1 As Double,  _
+                    BASEICMSTOTAL As Double,  _
+                    VLRICMSTOTAL As Double,  _
+                    BASEPIS As Double,  _
+                    ALIQPIS As Double,  _
+                    VLRPIS As Double,  _
+                    BASECOFINS As Double,  _
+                    ALIQCOFINS As Double,  _
+                    VLRCOFINS As Double,  _
+                    DIASCONSUMO As Integer,  _
+                    VLRDIARIO As Double,  _
+                    MEDIACONSUMODIARIO As String,  _
+                    MAIORCONSUMO As Double,  _
+                    MEDIACONSUMO3MESES As Double,  _
+                    OCORRENCIA As String,  _
+                    CODBARRA As String,  _
+                    DVCODBARRA As String,  _
+                    LINHADIGITAVEL As String,  _
+                    MENSAGEM As String,  _
+                    VALORPEND As Double,  _
+                    TOTALPEND As Integer,  _
+                    DEC_META As Double,  _
+                    DEC_REA As Double,  _
+                    FEC_META As Double,  _
+                    FEC_REA As Double,  _
+                    DIC_META As Double,  _
+                    DIC_REA As Double,  _
+                    FIC_META As Double,  _
+                    FIC_REA As Double,  _
+                    DMIC As Double,  _
+                    DMICM As Double,  _
+                    DMIC_REA As Double,  _
+                    REFINDICADOR As String,  _
+                    CIDADE As String,  _
+                    DISTRITO As String,  _
+                    BAIRRO As String,  _
+                    RUA As String,  _
+                    NUMERO As String,  _
+                    COMPLEMENT As String,  _
+                    CEP As String,  _
+                    UF As String,  _
+                    QUADRA As String,  _
+                    LOTE As String,  _
+                    ENTREGA As Integer,  _
+                    CID_ENTREGA As String,  _
+                    DIS_ENTREGA As String,  _
+                    BAI_ENTREGA As String,  _
+                    END_ENTREGA As String,  _
+                    NUM_ENTREGA As String,  _
+                    COMPL_ENTREGA As String,  _
+                    CEP_ENTREGA As String,  _
+                    UF_ENTREGA As String,  _
+                    QUA_ENTREGA As String,  _
+                    LOT_ENTREGA As String,  _
+                    CPF_CNPJ As String,  _
+                    RG_IE As String,  _
+                    TENSAO As String,  _
+                    GRUPO As String,  _
+                    TA As String,  _
+                    MESMAIORCONSUMO As String,  _
+                    MENORCONSUMO As String,  _
+                    MESMENORCONSUMO As String,  _
+                    ORDIMP As Integer,  _
+                    AUXIMP As Integer,  _
+                    LEITURA_KVARH_ANTERIOR As Double,  _
+                    LEITURA_KVARH_ATUAL As Double,  _
+                    CONSUMO_KVARH As Double,  _
+                    CONJUNTO As String,  _
+                    BANIDENT As String,  _
+                    RET_IRPJ As Double,  _
+                    RET_PIS As Double,  _
+                    RET_CSLL As Double,  _
+                    RET_COFINS As Double,  _
+                    VALORLIQ As Decimal,  _
+                    SEGVIA As Integer,  _
+                    NOMEMAQUINA As String,  _
+                    COMP_ENERGIA As Double,  _
+                    COMP_TRANSMISSAO As Double,  _
+                    COMP_DISTRIBUICAO As Double,  _
+                    COMP_ENCARGOS_SETORIAIS As Double,  _
+                    COMP_PERDAS As Double,  _
+                    COMP_TRIBUTOS As Double,  _
+                    COMP_OUTROS As Double,  _
+                    VALORCONSUMO As Double,  _
+                    ITENSIMP As String,  _
+                    MESANOREF As Integer,  _
+                    BANDEIRA As Integer,  _
+                    LEIT_IRRIGANTE_ATUAL As Double,  _
+                    LEIT_REVERSO_ATUAL As Double,  _
+                    LEIT_REVERSO_ANTER As Double,  _
+                    KWH_REVERSO_RES As Double,  _
+                    KWH_REVERSO_LID As Double,  _
+                    KWH_REVERSO_FAT As Double,  _
+                    KWH_REVERSO_REC As Double,  _
+                    KWH_ENVIADO As Double,  _
+                    KWH_SALDO As Double,  _
+                    MENSAGEM_BANDEIRA As String,  _
+                    LEIT_IRRIGANTE_ANTERIOR As Double,  _
+                    KWH_IRRIGANTE_LIDO As Double,  _
+                    KWH_IRRIGANTE_FATURADO As Double,  _
+                    FRENTEVERSO As Boolean,  _
+                    REAVISO_VECTO As Date,  _
+                    REAVISO_NUMNF As Double,  _
+                    REAVISO_VALOR As Double,  _
+                    REAVISO_MESANO As String,  _
+                    REAVISO_IDENTIFICADOR As String,  _
+                    REAVISO_MENSAGEM As String,  _
+                    IRRIGACAO_AQUICULTURA As Boolean,  _
+                    LIVRE_VERDE As Integer,  _
+                    MICRO_GERACAO As Integer,  _
+                    KWH_IRRIGANTE_RES As Double,  _
+                    NOME_CONJUGE As String,  _
+                    LEITURA_ANTER_PONTA As Double,  _
+                    LEITURA_ATUAL_PONTA As Double,  _
+                    LEITURA_ANTER_INTER As Double,  _
+                    LEITURA_ATUAL_INTER As Double,  _
+                    LEITURA_ANTER_FORAP As Double,  _
+                    LEITURA_ATUAL_FORAP As Double,  _
+                    RESIDUO_PONTA As Double,  _
+                    RESIDUO_INTER As Double,  _
+                    RESIDUO_FORAP As Double,  _
+                    TARIFA_BRANCA As Integer,  _
+                    CONSUMO_PONTA As Double,  _
+                    CONSUMO_INTER As Double,  _
+                    CONSUMO_FORAP As Double,  _
+                    CONSUMORESERVADO As Double,  _
+                    IDTIPO_BANDEIRA As Integer,  _
+                    LEITRESERVADOANT As Double,  _
+                    LEITRESERVADOATU As Double,  _
+                    PAGTO_GOVERNO As String,  _
+                    PERDAS As Double,  _
+                    SALDO_ARRED As Double,  _
+                    VLRCONSUMORESERVADO As Double,  _
+                    SALDOACUMULADO As Double,  _
+                    FLGST As String,  _
+                    CANCELADA_MESANO As String,  _
+                    CANCELADA_NUMNF As Double,  _
+                    IMAGE_BARCODE() As Byte,  _
+                    IMAGE_PIX() As Byte,  _
+                    IMAGEEMPRESA() As Byte,  _
+                    ENVIAEMAIL As String,  _
+                    EMPRESANOME As String,  _
+                    EMPRESASIGLA As String,  _
+                    EMPRESACNPJ As String,  _
+                    EMPRESAENDERECO As String,  _
+                    EMPRESAMUNICIPIO As String,  _
+                    EMPRESAUF As String,  _
+                    EMPRESACEP As String,  _
+                    EMPRESA0800 As String,  _
+                    EMPRESAFAX As String,  _
+                    EMPRESAFONE As String,  _
+                    EMPRESAEMAIL As String,  _
+                    EMPRESASITE As String,  _
+                    TIPOGD As String,  _
+                    SEQUENCIA As String,  _
+                    MATRICULA As Integer,  _
+                    DECURSOPRAZO As String) As REL_FATURA_PRITAVEX_GRUPO_B_ARow
+            Dim rowREL_FATURA_PRITAVEX_GRUPO_B_ARow As REL_FATURA_PRITAVEX_GRUPO_B_ARow = CType(Me.NewRow,REL_FATURA_PRITAVEX_GRUPO_B_ARow)
+            Dim columnValuesArray() As Object = New Object() {NUMNF, CFOP, ZONA, LIVRO, CONTA, CONS_ID, UNID_ID, ROTA, AGENC, CC, VALORTOT, VLRCONSUTRIB, CODCLAS, DATAVENC, BANCO_FATUR, MESANO, NOMECONS, REFCONS, CGC, INSC, DATAAPR, DATAEMISSAO, DATAPROXLEIT, DATALEIT, DATALEITANT, NUM_MED, CONST_MED, FASE, CODHASH, LEIT, DESCCLASSE, CONSFATURADO, CONSLIDO, CONSRESIDUO, LEITURAANT, FP, BASEICMS, ALIQICMS, VLRICMS, BASEICMS1, ALIQICMS1, VLRICMS1, BASEICMSTOTAL, VLRICMSTOTAL, BASEPIS, ALIQPIS, VLRPIS, BASECOFINS, ALIQCOFINS, VLRCOFINS, DIASCONSUMO, VLRDIARIO, MEDIACONSUMODIARIO, MAIORCONSUMO, MEDIACONSUMO3MESES, OCORRENCIA, CODBARRA, DVCODBARRA, LINHADIGITAVEL, MENSAGEM, VALORPEND, TOTALPEND, DEC_META, DEC_REA, FEC_META, FEC_REA, DIC_META, DIC_REA, FIC_META, FIC_REA, DMIC, DMICM, DMIC_REA, REFINDICADOR, CIDADE, DISTRITO, BAIRRO, RUA, NUMERO, COMPLEMENT, CEP, UF, QUADRA, LOTE, ENTREGA, CID_ENTREGA, DIS_ENTREGA, BAI_ENTREGA, END_ENTREGA, NUM_ENTREGA, COMPL_ENTREGA, CEP_ENTREGA, UF_ENTREGA, QUA_ENTREGA, LOT_ENTREGA, CPF_CNPJ, RG_IE, TENSAO, GRUPO, TA, MESMAIORCONSUMO, MENORCONSUMO, MESMENORCONSUMO, ORDIMP, AUXIMP, LEITURA_KVARH_ANTERIOR, LEITURA_KVARH_ATUAL, CONSUMO_KVARH, CONJUNTO, BANIDENT, RET_IRPJ, RET_PIS, RET_CSLL, RET_COFINS, VALORLIQ, SEGVIA, NOMEMAQUINA, COMP_ENERGIA, COMP_TRANSMISSAO, COMP_DISTRIBUICAO, COMP_ENCARGOS_SETORIAIS, COMP_PERDAS, COMP_TRIBUTOS, COMP_OUTROS, VALORCONSUMO, ITENSIMP, MESANOREF, BANDEIRA, LEIT_IRRIGANTE_ATUAL, LEIT_REVERSO_ATUAL, LEIT_REVERSO_ANTER, KWH_REVERSO_RES, KWH_REVERSO_LID, KWH_REVERSO_FAT, KWH_REVERSO_REC, KWH_ENVIADO, KWH_SALDO, MENSAGEM_BANDEIRA, LEIT_IRRIGANTE_ANTERIOR, KWH_IRRIGANTE_LIDO, KWH_IRRIGANTE_FATURADO, FRENTEVERSO, REAVISO_VECTO, REAVISO_NUMNF, REAVISO_VALOR, REAVISO_MESANO, REAVISO_IDENTIFICADOR, REAVISO_MENSAGEM, IRRIGACAO_AQUICULTURA, LIVRE_VERDE, MICRO_GERACAO, KWH_IRRIGANTE_RES, NOME_CONJUGE, LEITURA_ANTER_PONTA, LEITURA_ATUAL_PONTA, LEITURA_ANTER_INTER, LEITURA_ATUAL_INTER, LEITURA_ANTER_FORAP, LEITURA_ATUAL_FORAP, RESIDUO_PONTA, RESIDUO_INTER, RESIDUO_FORAP, TARIFA_BRANCA, CONSUMO_PONTA, CONSUMO_INTER, CONSUMO_FORAP, CONSUMORESERVADO, IDTIPO_BANDEIRA, LEITRESERVADOANT, LEITRESERVADOATU, PAGTO_GOVERNO, PERDAS, SALDO_ARRED, VLRCONSUMORESERVADO, SALDOACUMULADO, FLGST, CANCELADA_MESANO, CANCELADA_NUMNF, IMAGE_BARCODE, IMAGE_PIX, IMAGEEMPRESA, ENVIAEMAIL, EMPRESANOME, EMPRESASIGLA, EMPRESACNPJ, EMPRESAENDERECO, EMPRESAMUNICIPIO, EMPRESAUF, EMPRESACEP, EMPRESA0800, EMPRESAFAX, EMPRESAFONE, EMPRESAEMAIL, EMPRESASITE, TIPOGD, SEQUENCIA, MATRICULA, DECURSOPRAZO}
+            rowREL_FATURA_PRITAVEX_GRUPO_B_ARow.ItemArray = columnValuesArray
+            Me.Rows.Add(rowREL_FATURA_PRITAVEX_GRUPO_B_ARow)
+            Return rowREL_FATURA_PRITAVEX_GRUPO_B_ARow
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Overrides Function Clone() As Global.System.Data.DataTable
+            Dim cln As REL_FATURA_PRITAVEX_GRUPO_B_ADataTable = CType(MyBase.Clone,REL_FATURA_PRITAVEX_GRUPO_B_ADataTable)
+            cln.InitVars
+            Return cln
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Protected Overrides Function CreateInstance() As Global.System.Data.DataTable
+            Return New REL_FATURA_PRITAVEX_GRUPO_B_ADataTable()
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Friend Sub InitVars()
+            Me.columnNUMNF = MyBase.Columns("NUMNF")
+            Me.columnCFOP = MyBase.Columns("CFOP")
+            Me.columnZONA = MyBase.Columns("ZONA")
+            Me.columnLIVRO = MyBase.Columns("LIVRO")
+            Me.columnCONTA = MyBase.Columns("CONTA")
+            Me.columnCONS_ID = MyBase.Columns("CONS_ID")
+            Me.columnUNID_ID = MyBase.Columns("UNID_ID")
+            Me.columnROTA = MyBase.Columns("ROTA")
+            Me.columnAGENC = MyBase.Columns("AGENC")
+            Me.columnCC = MyBase.Columns("CC")
+            Me.columnVALORTOT = MyBase.Columns("VALORTOT")
+            Me.columnVLRCONSUTRIB = MyBase.Columns("VLRCONSUTRIB")
+            Me.columnCODCLAS = MyBase.Columns("CODCLAS")
+            Me.columnDATAVENC = MyBase.Columns("DATAVENC")
+            Me.columnBANCO_FATUR = MyBase.Columns("BANCO_FATUR")
+            Me.columnMESANO = MyBase.Columns("MESANO")
+            Me.columnNOMECONS = MyBase.Columns("NOMECONS")
+            Me.columnREFCONS = MyBase.Columns("REFCONS")
+            Me.columnCGC = MyBase.Columns("CGC")
+            Me.columnINSC = MyBase.Columns("INSC")
+            Me.columnDATAAPR = MyBase.Columns("DATAAPR")
+            Me.columnDATAEMISSAO = MyBase.Columns("DATAEMISSAO")
+            Me.columnDATAPROXLEIT = MyBase.Columns("DATAPROXLEIT")
+            Me.columnDATALEIT = MyBase.Columns("DATALEIT")
+            Me.columnDATALEITANT = MyBase.Columns("DATALEITANT")
+            Me.columnNUM_MED = MyBase.Columns("NUM_MED")
+            Me.columnCONST_MED = MyBase.Columns("CONST_MED")
+            Me.columnFASE = MyBase.Columns("FASE")
+            Me.columnCODHASH = MyBase.Columns("CODHASH")
+            Me.columnLEIT = MyBase.Columns("LEIT")
+            Me.columnDESCCLASSE = MyBase.Columns("DESCCLASSE")
+            Me.columnCONSFATURADO = MyBase.Columns("CONSFATURADO")
+            Me.columnCONSLIDO = MyBase.Columns("CONSLIDO")
+            Me.columnCONSRESIDUO = MyBase.Columns("CONSRESIDUO")
+            Me.columnLEITURAANT = MyBase.Columns("LEITURAANT")
+            Me.columnFP = MyBase.Columns("FP")
+            Me.columnBASEICMS = MyBase.Columns("BASEICMS")
+            Me.columnALIQICMS = MyBase.Columns("ALIQICMS")
+            Me.columnVLRICMS = MyBase.Columns("VLRICMS")
+            Me.columnBASEICMS1 = MyBase.Columns("BASEICMS1")
+            Me.columnALIQICMS1 = MyBase.Columns("ALIQICMS1")
+            Me.columnVLRICMS1 = MyBase.Columns("VLRICMS1")
+            Me.columnBASEICMSTOTAL = MyBase.Columns("BASEICMSTOTAL")
+            Me.columnVLRICMSTOTAL = MyBase.Columns("VLRICMSTOTAL")
+            Me.columnBASEPIS = MyBase.Columns("BASEPIS")
+            Me.columnALIQPIS = MyBase.Columns("ALIQPIS")
+            Me.columnVLRPIS = MyBase.Columns("VLRPIS")
+            Me.columnBASECOFINS = MyBase.Columns("BASECOFINS")
+            Me.columnALIQCOFINS = MyBase.Columns("ALIQCOFINS")
+            Me.columnVLRCOFINS = MyBase.Columns("VLRCOFINS")
+            Me.columnDIASCONSUMO = MyBase.Columns("DIASCONSUMO")
+            Me.columnVLRDIARIO = MyBase.Columns("VLRDIARIO")
+            Me.columnMEDIACONSUMODIARIO = MyBase.Columns("MEDIACONSUMODIARIO")
+            Me.columnMAIORCONSUMO = MyBase.Columns("MAIORCONSUMO")
+            Me.columnMEDIACONSUMO3MESES = MyBase.Columns("MEDIACONSUMO3MESES")
+            Me.columnOCORRENCIA = MyBase.Columns("OCORRENCIA")
+            Me.columnCODBARRA = MyBase.Columns("CODBARRA")
+            Me.columnDVCODBARRA = MyBase.Columns("DVCODBARRA")
+            Me.columnLINHADIGITAVEL = MyBase.Columns("LINHADIGITAVEL")
+            Me.columnMENSAGEM = MyBase.Columns("MENSAGEM")
+            Me.columnVALORPEND = MyBase.Columns("VALORPEND")
+            Me.columnTOTALPEND = MyBase.Columns("TOTALPEND")
+            Me.columnDEC_META = MyBase.Columns("DEC_META")
+            Me.columnDEC_REA = MyBase.Columns("DEC_REA")
+            Me.columnFEC_META = MyBase.Columns("FEC_META")
+            Me.columnFEC_REA = MyBase.Columns("FEC_REA")
+            Me.columnDIC_META = MyBase.Columns("DIC_META")
+            Me.columnDIC_REA = MyBase.Columns("DIC_REA")
+            Me.columnFIC_META = MyBase.Columns("FIC_META")
+            Me.columnFIC_REA = MyBase.Columns("FIC_REA")
+            Me.columnDMIC = MyBase.Columns("DMIC")
+            Me.columnDMICM = MyBase.Columns("DMICM")
+            Me.columnDMIC_REA = MyBase.Columns("DMIC_REA")
+            Me.columnREFINDICADOR = MyBase.Columns("REFINDICADOR")
+            Me.columnCIDADE = MyBase.Columns("CIDADE")
+            Me.columnDISTRITO = MyBase.Columns("DISTRITO")
+            Me.columnBAIRRO = MyBase.Columns("BAIRRO")
+            Me.columnRUA = MyBase.Columns("RUA")
+            Me.columnNUMERO = MyBase.Columns("NUMERO")
+            Me.columnCOMPLEMENT = MyBase.Columns("COMPLEMENT")
+            Me.columnCEP = MyBase.Columns("CEP")
+            Me.columnUF = MyBase.Columns("UF")
+            Me.columnQUADRA = MyBase.Columns("QUADRA")
+            Me.columnLOTE = MyBase.Columns("LOTE")
+            Me.columnENTREGA = MyBase.Columns("ENTREGA")
+            Me.columnCID_ENTREGA = MyBase.Columns("CID_ENTREGA")
+            Me.columnDIS_ENTREGA = MyBase.Columns("DIS_ENTREGA")
+            Me.columnBAI_ENTREGA = MyBase.Columns("BAI_ENTREGA")
+            Me.columnEND_ENTREGA = MyBase.Columns("END_ENTREGA")
+            Me.columnNUM_ENTREGA = MyBase.Columns("NUM_ENTREGA")
+            Me.columnCOMPL_ENTREGA = MyBase.Columns("COMPL_ENTREGA")
+            Me.columnCEP_ENTREGA = MyBase.Columns("CEP_ENTREGA")
+            Me.columnUF_ENTREGA = MyBase.Columns("UF_ENTREGA")
+            Me.columnQUA_ENTREGA = MyBase.Columns("QUA_ENTREGA")
+            Me.columnLOT_ENTREGA = MyBase.Columns("LOT_ENTREGA")
+            Me.columnCPF_CNPJ = MyBase.Columns("CPF_CNPJ")
+            Me.columnRG_IE = MyBase.Columns("RG_IE")
+            Me.columnTENSAO = MyBase.Columns("TENSAO")
+            Me.columnGRUPO = MyBase.Columns("GRUPO")
+            Me.columnTA = MyBase.Columns("TA")
+            Me.columnMESMAIORCONSUMO = MyBase.Columns("MESMAIORCONSUMO")
+            Me.columnMENORCONSUMO = MyBase.Columns("MENORCONSUMO")
+            Me.columnMESMENORCONSUMO = MyBase.Columns("MESMENORCONSUMO")
+            Me.columnORDIMP = MyBase.Columns("ORDIMP")
+            Me.columnAUXIMP = MyBase.Columns("AUXIMP")
+            Me.columnLEITURA_KVARH_ANTERIOR = MyBase.Columns("LEITURA_KVARH_ANTERIOR")
+            Me.columnLEITURA_KVARH_ATUAL = MyBase.Columns("LEITURA_KVARH_ATUAL")
+            Me.columnCONSUMO_KVARH = MyBase.Columns("CONSUMO_KVARH")
+            Me.columnCONJUNTO = MyBase.Columns("CONJUNTO")
+            Me.columnBANIDENT = MyBase.Columns("BANIDENT")
+            Me.columnRET_IRPJ = MyBase.Columns("RET_IRPJ")
+            Me.columnRET_PIS = MyBase.Columns("RET_PIS")
+            Me.columnRET_CSLL = MyBase.Columns("RET_CSLL")
+            Me.columnRET_COFINS = MyBase.Columns("RET_COFINS")
+            Me.columnVALORLIQ = MyBase.Columns("VALORLIQ")
+            Me.columnSEGVIA = MyBase.Columns("SEGVIA")
+            Me.columnNOMEMAQUINA = MyBase.Columns("NOMEMAQUINA")
+            Me.columnCOMP_ENERGIA = MyBase.Columns("COMP_ENERGIA")
+            Me.columnCOMP_TRANSMISSAO = MyBase.Columns("COMP_TRANSMISSAO")
+            Me.columnCOMP_DISTRIBUICAO = MyBase.Columns("COMP_DISTRIBUICAO")
+            Me.columnCOMP_ENCARGOS_SETORIAIS = MyBase.Columns("COMP_ENCARGOS_SETORIAIS")
+            Me.columnCOMP_PERDAS = MyBase.Columns("COMP_PERDAS")
+            Me.columnCOMP_TRIBUTOS = MyBase.Columns("COMP_TRIBUTOS")
+            Me.columnCOMP_OUTROS = MyBase.Columns("COMP_OUTROS")
+            Me.columnVALORCONSUMO = MyBase.Columns("VALORCONSUMO")
+            Me.columnITENSIMP = MyBase.Columns("ITENSIMP")
+            Me.columnMESANOREF = MyBase.Columns("MESANOREF")
+            Me.columnBANDEIRA = MyBase.Columns("BANDEIRA")
+            Me.columnLEIT_IRRIGANTE_ATUAL = MyBase.Columns("LEIT_IRRIGANTE_ATUAL")
+            Me.columnLEIT_REVERSO_ATUAL = MyBase.Columns("LEIT_REVERSO_ATUAL")
+            Me.columnLEIT_REVERSO_ANTER = MyBase.Columns("LEIT_REVERSO_ANTER")
+            Me.columnKWH_REVERSO_RES = MyBase.Columns("KWH_REVERSO_RES")
+            Me.columnKWH_REVERSO_LID = MyBase.Columns("KWH_REVERSO_LID")
+            Me.columnKWH_REVERSO_FAT = MyBase.Columns("KWH_REVERSO_FAT")
+            Me.columnKWH_REVERSO_REC = MyBase.Columns("KWH_REVERSO_REC")
+            Me.columnKWH_ENVIADO = MyBase.Columns("KWH_ENVIADO")
+            Me.columnKWH_SALDO = MyBase.Columns("KWH_SALDO")
+            Me.columnMENSAGEM_BANDEIRA = MyBase.Columns("MENSAGEM_BANDEIRA")
+            Me.columnLEIT_IRRIGANTE_ANTERIOR = MyBase.Columns("LEIT_IRRIGANTE_ANTERIOR")
+            Me.columnKWH_IRRIGANTE_LIDO = MyBase.Columns("KWH_IRRIGANTE_LIDO")
+            Me.columnKWH_IRRIGANTE_FATURADO = MyBase.Columns("KWH_IRRIGANTE_FATURADO")
+            Me.columnFRENTEVERSO = MyBase.Columns("FRENTEVERSO")
+            Me.columnREAVISO_VECTO = MyBase.Columns("REAVISO_VECTO")
+            Me.columnREAVISO_NUMNF = MyBase.Columns("REAVISO_NUMNF")
+            Me.columnREAVISO_VALOR = MyBase.Columns("REAVISO_VALOR")
+            Me.columnREAVISO_MESANO = MyBase.Columns("REAVISO_MESANO")
+            Me.columnREAVISO_IDENTIFICADOR = MyBase.Columns("REAVISO_IDENTIFICADOR")
+            Me.columnREAVISO_MENSAGEM = MyBase.Columns("REAVISO_MENSAGEM")
+            Me.columnIRRIGACAO_AQUICULTURA = MyBase.Columns("IRRIGACAO_AQUICULTURA")
+            Me.columnLIVRE_VERDE = MyBase.Columns("LIVRE_VERDE")
+            Me.columnMICRO_GERACAO = MyBase.Columns("MICRO_GERACAO")
+            Me.columnKWH_IRRIGANTE_RES = MyBase.Columns("KWH_IRRIGANTE_RES")
+            Me.columnNOME_CONJUGE = MyBase.Columns("NOME_CONJUGE")
+            Me.columnLEITURA_ANTER_PONTA = MyBase.Columns("LEITURA_ANTER_PONTA")
+            Me.columnLEITURA_ATUAL_PONTA = MyBase.Columns("LEITURA_ATUAL_PONTA")
+            Me.columnLEITURA_ANTER_INTER = MyBase.Columns("LEITURA_ANTER_INTER")
+            Me.columnLEITURA_ATUAL_INTER = MyBase.Columns("LEITURA_ATUAL_INTER")
+            Me.columnLEITURA_ANTER_FORAP = MyBase.Columns("LEITURA_ANTER_FORAP")
+            Me.columnLEITURA_ATUAL_FORAP = MyBase.Columns("LEITURA_ATUAL_FORAP")
+            Me.columnRESIDUO_PONTA = MyBase.Columns("RESIDUO_PONTA")
+            Me.columnRESIDUO_INTER = MyBase.Columns("RESIDUO_INTER")
+            Me.columnRESIDUO_FORAP = MyBase.Columns("RESIDUO_FORAP")
+            Me.columnTARIFA_BRANCA = MyBase.Columns("TARIFA_BRANCA")
+            Me.columnCONSUMO_PONTA = MyBase.Columns("CONSUMO_PONTA")
+            Me.columnCONSUMO_INTER = MyBase.Columns("CONSUMO_INTER")
+            Me.columnCONSUMO_FORAP = MyBase.Columns("CONSUMO_FORAP")
+            Me.columnCONSUMORESERVADO = MyBase.Columns("CONSUMORESERVADO")
+            Me.columnIDTIPO_BANDEIRA = MyBase.Columns("IDTIPO_BANDEIRA")
+            Me.columnLEITRESERVADOANT = MyBase.Columns("LEITRESERVADOANT")
+            Me.columnLEITRESERVADOATU = MyBase.Columns("LEITRESERVADOATU")
+            Me.columnPAGTO_GOVERNO = MyBase.Columns("PAGTO_GOVERNO")
+            Me.columnPERDAS = MyBase.Columns("PERDAS")
+            Me.columnSALDO_ARRED = MyBase.Columns("SALDO_ARRED")
+            Me.columnVLRCONSUMORESERVADO = MyBase.Columns("VLRCONSUMORESERVADO")
+            Me.columnSALDOACUMULADO = MyBase.Columns("SALDOACUMULADO")
+            Me.columnFLGST = MyBase.Columns("FLGST")
+            Me.columnCANCELADA_MESANO = MyBase.Columns("CANCELADA_MESANO")
+            Me.columnCANCELADA_NUMNF = MyBase.Columns("CANCELADA_NUMNF")
+            Me.columnIMAGE_BARCODE = MyBase.Columns("IMAGE_BARCODE")
+            Me.columnIMAGE_PIX = MyBase.Columns("IMAGE_PIX")
+            Me.columnIMAGEEMPRESA = MyBase.Columns("IMAGEEMPRESA")
+            Me.columnENVIAEMAIL = MyBase.Columns("ENVIAEMAIL")
+            Me.columnEMPRESANOME = MyBase.Columns("EMPRESANOME")
+            Me.columnEMPRESASIGLA = MyBase.Columns("EMPRESASIGLA")
+            Me.columnEMPRESACNPJ = MyBase.Columns("EMPRESACNPJ")
+            Me.columnEMPRESAENDERECO = MyBase.Columns("EMPRESAENDERECO")
+            Me.columnEMPRESAMUNICIPIO = MyBase.Columns("EMPRESAMUNICIPIO")
+            Me.columnEMPRESAUF = MyBase.Columns("EMPRESAUF")
+            Me.columnEMPRESACEP = MyBase.Columns("EMPRESACEP")
+            Me.columnEMPRESA0800 = MyBase.Columns("EMPRESA0800")
+            Me.columnEMPRESAFAX = MyBase.Columns("EMPRESAFAX")
+            Me.columnEMPRESAFONE = MyBase.Columns("EMPRESAFONE")
+            Me.columnEMPRESAEMAIL = MyBase.Columns("EMPRESAEMAIL")
+            Me.columnEMPRESASITE = MyBase.Columns("EMPRESASITE")
+            Me.columnTIPOGD = MyBase.Columns("TIPOGD")
+            Me.columnSEQUENCIA = MyBase.Columns("SEQUENCIA")
+            Me.columnMATRICULA = MyBase.Columns("MATRICULA")
+            Me.columnDECURSOPRAZO = MyBase.Columns("DECURSOPRAZO")
+        End Sub
+        
+    End Class
+    
+End Class

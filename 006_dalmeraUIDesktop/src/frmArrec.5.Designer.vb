@@ -1,0 +1,52 @@
+Partial Class frmArrec
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents SSTab1 As System.Windows.Forms.TabControl
+    Public WithEvents mfgAbertas As AxMSFlexGridLib.AxMSFlexGrid
+    Public WithEvents txtQtdeAberto As System.Windows.Forms.TextBox
+    Public WithEvents txtValorAberto As System.Windows.Forms.TextBox
+    Public WithEvents _lblAuxi_26 As System.Windows.Forms.Label
+    Public WithEvents _lblAuxi_27 As System.Windows.Forms.Label
+    Public WithEvents _fmeAux_8 As System.Windows.Forms.GroupBox
+    Public WithEvents txtValorReserva As System.Windows.Forms.TextBox
+    Public WithEvents txtQtdeReserva As System.Windows.Forms.TextBox
+    Public WithEvents _lblAuxi_29 As System.Windows.Forms.Label
+    Public WithEvents _lblAuxi_28 As System.Windows.Forms.Label
+    Public WithEvents _fmeAux_9 As System.Windows.Forms.GroupBox
+    Public WithEvents _SSTab2_TabPage0 As System.Windows.Forms.TabPage
+    Public WithEvents mfgPagas As AxMSFlexGridLib.AxMSFlexGrid
+    Public WithEvents _SSTab2_TabPage1 As System.Windows.Forms.TabPage
+    Public WithEvents mfgReserva As AxMSFlexGridLib.AxMSFlexGrid
+    Public WithEvents _SSTab2_TabPage2 As System.Windows.Forms.TabPage
+    Public WithEvents lblOcorrencia As System.Windows.Forms.Label
+    Public WithEvents mfgConsumos As AxMSFlexGridLib.AxMSFlexGrid
+    Public WithEvents cmdExpRet As System.Windows.Forms.Button
+    Public WithEvents txtMenor As System.Windows.Forms.TextBox
+    Public WithEvents txtMaior As System.Windows.Forms.TextBox
+    Public WithEvents cmbMeses As System.Windows.Forms.ComboBox
+    Public WithEvents txtMedia As System.Windows.Forms.TextBox
+    Public WithEvents _lblAuxi_33 As System.Windows.Forms.Label
+    Public WithEvents _lblAuxi_32 As System.Windows.Forms.Label
+    Public WithEvents _lblAuxi_30 As System.Windows.Forms.Label
+    Public WithEvents _lblAuxi_31 As System.Windows.Forms.Label
+    Public WithEvents _fmeAux_10 As System.Windows.Forms.GroupBox
+    Public WithEvents _SSTab2_TabPage3 As System.Windows.Forms.TabPage
+    Public WithEvents _SSTab2_TabPage4 As System.Windows.Forms.TabPage
+    Public WithEvents msfgSolServ As AxMSFlexGridLib.AxMSFlexGrid
+    Public WithEvents _SSTab2_TabPage5 As System.Windows.Forms.TabPage
+    Public WithEvents msfgReclam As AxMSFlexGridLib.AxMSFlexGrid
+    Public WithEvents _SSTab2_TabPage6 As System.Windows.Forms.TabPage
+    Public WithEvents mfgAbertasConsumidor As AxMSFlexGridLib.AxMSFlexGrid
+    Public WithEvents cmdBuscasFaturasAbertasConsumidor As System.Windows.Forms.Button
+    Public WithEvents txtValorAbertoConsumidor As System.Windows.Forms.TextBox
+    Public WithEvents txtQtdeAbertoConsumidor As System.Windows.Forms.TextBox
+    Public WithEvents _lblAuxi_117 As System.Windows.Forms.Label
+    Public WithEvents _lblAuxi_116 As System.Windows.Forms.Label
+    Public WithEvents _fmeAux_23 As System.Windows.Forms.GroupBox
+    Public WithEvents _SSTab2_TabPage7 As System.Windows.Forms.TabPage
+    Public WithEvents SSTab2 As System.Windows.Forms.TabControl
+    Public WithEvents labelStatus As System.Windows.Forms.Label
+    Public WithEvents fmeAux As Microsoft.VisualBasic.Compatibility.VB6.GroupBoxArray
+    Public WithEvents lblAux As Microsoft.VisualBasic.Compatibility.VB6.LabelArray
+    Public WithEvents lblAuxi As Microsoft.VisualBasic.Compatibility.VB6.LabelArray
+End Class

@@ -1,0 +1,54 @@
+Partial Class frmCadCobDevGrupoA
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents txtNQtd_Con_P As System.Windows.Forms.TextBox
+    Public WithEvents txtNQtd_Dem_P As System.Windows.Forms.TextBox
+    Public WithEvents txtNQtd_Rea_P As System.Windows.Forms.TextBox
+    Public WithEvents txtNQtd_Con_F As System.Windows.Forms.TextBox
+    Public WithEvents txtNQtd_Dem_F As System.Windows.Forms.TextBox
+    Public WithEvents txtNQtd_Rea_F As System.Windows.Forms.TextBox
+    Public WithEvents _lblAux_36 As System.Windows.Forms.Label
+    Public WithEvents _lblAux_35 As System.Windows.Forms.Label
+    Public WithEvents _lblAux_34 As System.Windows.Forms.Label
+    Public WithEvents _lblAux_13 As System.Windows.Forms.Label
+    Public WithEvents _lblAux_12 As System.Windows.Forms.Label
+    Public WithEvents _fmeAux_5 As System.Windows.Forms.GroupBox
+    Public WithEvents txtNVlr_Rea_F As System.Windows.Forms.TextBox
+    Public WithEvents txtNVlr_Dem_F As System.Windows.Forms.TextBox
+    Public WithEvents txtNVlr_Ban_F As System.Windows.Forms.TextBox
+    Public WithEvents txtNVlr_Con_F As System.Windows.Forms.TextBox
+    Public WithEvents txtNVlr_Rea_P As System.Windows.Forms.TextBox
+    Public WithEvents txtNVlr_Dem_P As System.Windows.Forms.TextBox
+    Public WithEvents txtNVlr_Ban_P As System.Windows.Forms.TextBox
+    Public WithEvents txtNVlr_Con_P As System.Windows.Forms.TextBox
+    Public WithEvents _lblAux_27 As System.Windows.Forms.Label
+    Public WithEvents _lblAux_26 As System.Windows.Forms.Label
+    Public WithEvents _lblAux_25 As System.Windows.Forms.Label
+    Public WithEvents _lblAux_24 As System.Windows.Forms.Label
+    Public WithEvents _lblAux_23 As System.Windows.Forms.Label
+    Public WithEvents _lblAux_22 As System.Windows.Forms.Label
+    Public WithEvents _fmeAux_3 As System.Windows.Forms.GroupBox
+    Public WithEvents txtDVlr_Con_P As System.Windows.Forms.TextBox
+    Public WithEvents txtDVlr_Ban_P As System.Windows.Forms.TextBox
+    Public WithEvents txtDVlr_Dem_P As System.Windows.Forms.TextBox
+    Public WithEvents txtDVlr_Rea_P As System.Windows.Forms.TextBox
+    Public WithEvents txtDVlr_Con_F As System.Windows.Forms.TextBox
+    Public WithEvents txtDVlr_Ban_F As System.Windows.Forms.TextBox
+    Public WithEvents txtDVlr_Dem_F As System.Windows.Forms.TextBox
+    Public WithEvents txtDVlr_Rea_F As System.Windows.Forms.TextBox
+    Public WithEvents _lblAux_33 As System.Windows.Forms.Label
+    Public WithEvents _lblAux_32 As System.Windows.Forms.Label
+    Public WithEvents _lblAux_31 As System.Windows.Forms.Label
+    Public WithEvents _lblAux_30 As System.Windows.Forms.Label
+    Public WithEvents _lblAux_29 As System.Windows.Forms.Label
+    Public WithEvents _lblAux_28 As System.Windows.Forms.Label
+    Public WithEvents _fmeAux_4 As System.Windows.Forms.GroupBox
+    Public WithEvents _lblAux_39 As System.Windows.Forms.Label
+    Public WithEvents _lblAux_38 As System.Windows.Forms.Label
+    Public WithEvents _lblAux_37 As System.Windows.Forms.Label
+    Public WithEvents _lblAux_0 As System.Windows.Forms.Label
+    Public WithEvents _lblAux_4 As System.Windows.Forms.Label
+    Public WithEvents _lblAux_3 As System.Windows.Forms.Label
+    Public WithEvents fmeAux As Microsoft.VisualBasic.Compatibility.VB6.GroupBoxArray
+    Public WithEvents lblAux As Microsoft.VisualBasic.Compatibility.VB6.LabelArray
+End Class

@@ -1,0 +1,60 @@
+Imports Microsoft.VisualBasic.Compatibility
+
+Partial Friend Class frmEmissaoTseeDmr
+    Inherits System.Windows.Forms.Form
+
+    Private Sub chkJun_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkJun.CheckStateChanged
+        Try
+            If chkJun.CheckState = CheckState.Checked Then
+                chkMar.CheckState = CheckState.Unchecked
+                chkSet.CheckState = CheckState.Unchecked
+                chkDez.CheckState = CheckState.Unchecked
+
+                ' The text is converted to Date using the current culture, so this day-first
+                ' string expects a dd/MM culture.
+                idteBase = "01/06/" & VB6.Format(dtpMesAno.Value, "YYYY")
+            Else
+                ' Unchecking June sets the base to December of the picker's year.
+                idteBase = "01/12/" & VB6.Format(dtpMesAno.Value, "YYYY")
+            End If
+
+            ' June 2024 gives 30/06/2024.
+            idteBase = UltimoDiaMes(Month(idteBase), Year(idteBase)) & "/" & VB6.Format(idteBase, "MM/yyyy")
+            dtpMesAno.Value = idteBase
+
+            NomeArquivo()
+
+        Catch excpErro As Exception
+
+            MessageBox.Show("Ocorreu o Erro: " + Err.Description & " - Rotina: chkJun_CheckStateChanged", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+
+        End Try
+    End Sub
+
+    Private Sub cmdArquivo_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdArquivo.Click
+        Try
+
+            NomeArquivo()
+
+            ' Mostra o controle de selecao de diretorios
+            fbdTsee.ShowDialog()
+
+            ' Trata o nome selecionado
+            Dim lstrNome As String = StrReverse(fbdTsee.SelectedPath)
+
+            ' Keeps everything up to and including the last backslash of the selected path, so
+            ' "C:\Dados\Tsee" gives "C:\Dados\" and "C:\" stays "C:\". An empty or backslash-free
+            ' path makes Mid$ get start 0, which throws and ends in the error message.
+            txtArquivo.Text = StrReverse(Mid$(lstrNome, InStr(lstrNome, "\"))) _
+                & istrNmArq _
+                & "." _
+                & IIf(opbXml.Checked = True, "XML", "CSV")
+
+        Catch excpErro As Exception
+
+            MessageBox.Show("Ocorreu o Erro: " + Err.Description & " - Rotina: cmdArquivo_Click", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+
+        End Try
+    End Sub
+
+End Class

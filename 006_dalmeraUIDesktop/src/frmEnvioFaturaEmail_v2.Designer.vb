@@ -1,0 +1,52 @@
+Partial Class frmEnvioFaturaEmail_v2
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents panelHeader As FlowLayoutPanel
+    Friend WithEvents pbxHeader As PictureBox
+    Friend WithEvents lblHeader As Label
+    Friend WithEvents RoundRectGroupBox1 As RoundRectGroupBox
+    Friend WithEvents TableLayoutPanel1 As TableLayoutPanel
+    Friend WithEvents tlp_Parametros As TableLayoutPanel
+    Friend WithEvents grpFiltros As GroupBox
+    Friend WithEvents rdbFiltrosConsumidor As RadioButton
+    Friend WithEvents chkFiltrar As CheckBox
+    Friend WithEvents rdbFiltrosIdentificador As RadioButton
+    Friend WithEvents grpStatusEnvio As GroupBox
+    Friend WithEvents rdbStatusEnviados As RadioButton
+    Friend WithEvents rdbStatusPendentes As RadioButton
+    Friend WithEvents rdbStatusTodos As RadioButton
+    Friend WithEvents grpAgrupamentos As GroupBox
+    Friend WithEvents cmbAgrupamento As ComboBox
+    Friend WithEvents grpRota As GroupBox
+    Friend WithEvents cmbRotas As ComboBox
+    Friend WithEvents grpMesAno As GroupBox
+    Friend WithEvents dtpMesAnoDe As dtpAnoMes
+    Friend WithEvents btnConsultar As Button
+    Friend WithEvents Panel1 As Panel
+    Friend WithEvents txtNomeConsumidor As TextBox
+    Friend WithEvents tlpIdentificacao As TableLayoutPanel
+    Friend WithEvents txtConta As TextBox
+    Friend WithEvents txtLivro As TextBox
+    Friend WithEvents lblSeparador1 As Label
+    Friend WithEvents lblSeparador2 As Label
+    Friend WithEvents txtZona As TextBox
+    Friend WithEvents dgvFaturas As DataGridView
+    Friend WithEvents TableLayoutPanel3 As TableLayoutPanel
+    Friend WithEvents Label1 As Label
+    Friend WithEvents dtpMesAnoAte As dtpAnoMes
+    Friend WithEvents Label2 As Label
+    Friend WithEvents chkEmailTeste As CheckBox
+    Friend WithEvents Panel2 As Panel
+    Friend WithEvents btnEnviarSelecionados As Button
+    Friend WithEvents btnLogNaoEnviados As Button
+    Friend WithEvents TableLayoutPanel2 As TableLayoutPanel
+    Friend WithEvents lblSeparador4 As Label
+    Friend WithEvents lblTotalEnviadosQtd As Label
+    Friend WithEvents lblTotalEnviadosTexto As Label
+    Friend WithEvents lblSeparador3 As Label
+    Friend WithEvents lblTotalRegistrosQtd As Label
+    Friend WithEvents lblTotalRegistrosTexto As Label
+    Friend WithEvents lblTotalPendentesTexto As Label
+    Friend WithEvents lblTotalPendentesQtd As Label
+    Friend WithEvents chkQuitacaoDebito As CheckBox
+End Class

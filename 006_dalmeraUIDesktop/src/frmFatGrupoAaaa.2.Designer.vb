@@ -1,0 +1,53 @@
+Partial Class frmFatGrupoAaaa
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents txtReverso_Residuo_fp As TextBox
+    Public WithEvents txtReverso_fp As TextBox
+    Public WithEvents txtReverso_p As TextBox
+    Public WithEvents txtDemContr_p As TextBox
+    Public WithEvents txtDemContr_fp As TextBox
+    Public WithEvents txtKvarh_P As TextBox
+    Public WithEvents txtKvarh_FP As TextBox
+    Public WithEvents txtDem_Exc_Ponta As TextBox
+    Public WithEvents txtDem_Exc_FP As TextBox
+    Public WithEvents txtAjusteDemandaP As TextBox
+    Public WithEvents txtAjusteDemandaFP As TextBox
+    Public WithEvents txtDemanda_FP As TextBox
+    Public WithEvents txtDemanda_p As TextBox
+    Public WithEvents txtConsumo_FP As TextBox
+    Public WithEvents txtConsumo_p As TextBox
+    Public WithEvents txtParCatMWhMedio As TextBox
+    Public WithEvents txtParCatHoras As TextBox
+    Public WithEvents _lblAux_47 As Label
+    Public WithEvents _lblAux_46 As Label
+    Public WithEvents _lblAux_45 As Label
+    Public WithEvents _lblAux_26 As Label
+    Public WithEvents _lblAux_25 As Label
+    Public WithEvents _lblAux_21 As Label
+    Public WithEvents _lblAux_19 As Label
+    Public WithEvents _lblAux_20 As Label
+    Public WithEvents _lblAux_18 As Label
+    Public WithEvents _lblAux_16 As Label
+    Public WithEvents _lblAux_15 As Label
+    Public WithEvents _lblAux_17 As Label
+    Public WithEvents _lblAux_24 As Label
+    Public WithEvents _fmeAux_5 As GroupBox
+    Public WithEvents _sstLeituras_TabPage2 As TabPage
+    Public WithEvents txtCCEEIcmsIntermediario As TextBox
+    Public WithEvents txtCCEEBaseIntermediaria As TextBox
+    Public WithEvents txtCCEEEnergiaComprada As TextBox
+    Public WithEvents txtCCEEBasePisCof As TextBox
+    Public WithEvents txtCCEEValorPis As TextBox
+    Public WithEvents txtCCEEValorIcms As TextBox
+    Public WithEvents txtCCEEBaseIcms As TextBox
+    Public WithEvents txtCCEEConsumoTotal As TextBox
+    Public WithEvents txtCCEEPrecoMedio As TextBox
+    Public WithEvents txtCCEEValorCofins As TextBox
+    Public WithEvents txtCCEEAliquotaIcms As TextBox
+    Public WithEvents txtCCEEAliquotaPis As TextBox
+    Public WithEvents txtCCEEAliquotaCofins As TextBox
+    Public WithEvents dtpMesAnoConsumo As DateTimePicker
+    Public WithEvents _lblAux_32 As Label
+    Public WithEvents _lblAux_31 As Label
+    Public WithEvents _lblAux_29 As Label
+End Class

@@ -1,0 +1,53 @@
+Partial Class frmFaturamentoGrupoA
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tlpImpostos As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents grpImpostos As System.Windows.Forms.GroupBox
+    Friend WithEvents lblValorImpostos As System.Windows.Forms.Label
+    Friend WithEvents lblBaseImpostos As System.Windows.Forms.Label
+    Friend WithEvents lblAliquotaImpostos As System.Windows.Forms.Label
+    Friend WithEvents lblValorPISST As System.Windows.Forms.Label
+    Friend WithEvents lblValorCOFINSST As System.Windows.Forms.Label
+    Friend WithEvents lblTotalCOFINSST As System.Windows.Forms.Label
+    Friend WithEvents lblTotalPISST As System.Windows.Forms.Label
+    Friend WithEvents tlpLinhaIII As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents grpLeituras As System.Windows.Forms.GroupBox
+    Friend WithEvents tlpItensConsumidoresBotoes As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents panelButtons As System.Windows.Forms.Panel
+    Public WithEvents txtkWContratadaGeracao As System.Windows.Forms.TextBox
+    Public WithEvents lblkWContratadaGeracao As System.Windows.Forms.Label
+    Friend WithEvents btnRecalcularTodas As System.Windows.Forms.Button
+    Friend WithEvents panelConsumos As System.Windows.Forms.Panel
+    Friend WithEvents grpAutoProdutor As System.Windows.Forms.GroupBox
+    Friend WithEvents tlpAutoProdutor As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents lblReferenciaAutoProducao As System.Windows.Forms.Label
+    Friend WithEvents txtQtdGeracao As System.Windows.Forms.TextBox
+    Friend WithEvents lblAutoprodutorGeracao As System.Windows.Forms.Label
+    Friend WithEvents txtReferenciaAutoprodutor As dtpAnoMes
+    Friend WithEvents lblConsumoPontaReferenciaAnteriorAP As System.Windows.Forms.Label
+    Friend WithEvents lblConsumoForaPontaReferenciaAnteriorAP As System.Windows.Forms.Label
+    Friend WithEvents txtConsumoPontaReferenciaAnteriorAP As System.Windows.Forms.TextBox
+    Friend WithEvents txtConsumoForaPontaReferenciaAnteriorAP As System.Windows.Forms.TextBox
+    Friend WithEvents grpAlocacaoAutoProdutor As System.Windows.Forms.GroupBox
+    Friend WithEvents btnAddGeracao As System.Windows.Forms.Button
+    Private WithEvents dgvGeracao As System.Windows.Forms.DataGridView
+    Friend WithEvents chkAlocarMesesAnteriores As System.Windows.Forms.CheckBox
+    Friend WithEvents grpHorosazonalParcialmenteCativo As System.Windows.Forms.GroupBox
+    Friend WithEvents tlpParcialmenteCativo As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents lblMWhMedio As System.Windows.Forms.Label
+    Friend WithEvents txtMWhMedio As System.Windows.Forms.TextBox
+    Friend WithEvents txtMWhHoras As System.Windows.Forms.TextBox
+    Friend WithEvents lblMWhHoras As Label
+    Friend WithEvents grpHorosazonalKVAr As GroupBox
+    Friend WithEvents lblResiduoAux4 As Label
+    Friend WithEvents tlpDemandaReativa As TableLayoutPanel
+    Friend WithEvents txtResiduoDemandaReativaFP As TextBox
+    Friend WithEvents lblDemandaReativoP As Label
+    Friend WithEvents txtResiduoDemandaReativaP As TextBox
+    Friend WithEvents txtDemandaReativaAnteriorP As TextBox
+    Friend WithEvents txtDemandaReativaAtualP As TextBox
+    Friend WithEvents lblDemandaReativoFP As Label
+    Friend WithEvents txtDemandaReativaAtualFP As TextBox
+    Friend WithEvents txtDemandaReativaAnteriorFP As TextBox
+    Friend WithEvents txtDemandaReativaP As TextBox
+End Class

@@ -1,0 +1,39 @@
+Partial Class frmRelEFechamento
+	Inherits System.Windows.Forms.Form
+	Public WithEvents lvsCidades As System.Windows.Forms.ListView
+    Public WithEvents _fmeAux_9 As System.Windows.Forms.GroupBox
+	Public WithEvents MSFGridTarifa As AxMSFlexGridLib.AxMSFlexGrid
+    Public WithEvents _fmeAux_2 As System.Windows.Forms.GroupBox
+    Public WithEvents ProgressBar As System.Windows.Forms.ProgressBar
+    Public WithEvents MSFGridRes As AxMSFlexGridLib.AxMSFlexGrid
+    Public WithEvents _fmeAux_3 As System.Windows.Forms.GroupBox
+    Public WithEvents chkTrans As System.Windows.Forms.CheckBox
+    Public WithEvents cmbSocios As System.Windows.Forms.ComboBox
+    Public WithEvents _fmeAux_6 As System.Windows.Forms.GroupBox
+    Public WithEvents chkRen863_2019 As System.Windows.Forms.CheckBox
+    Public WithEvents cmbMesIni As System.Windows.Forms.ComboBox
+    Public WithEvents cmbMesFim As System.Windows.Forms.ComboBox
+    Public WithEvents txtAno As System.Windows.Forms.TextBox
+    Public WithEvents _lblAux_6 As System.Windows.Forms.Label
+    Public WithEvents _lblAux_8 As System.Windows.Forms.Label
+    Public WithEvents _lblAux_5 As System.Windows.Forms.Label
+    Public WithEvents _fmeAux_7 As System.Windows.Forms.GroupBox
+    Public WithEvents chkGrupoA As System.Windows.Forms.CheckBox
+    Public WithEvents chkGrupoB As System.Windows.Forms.CheckBox
+    Public WithEvents _fmeAux_0 As System.Windows.Forms.GroupBox
+    Public WithEvents cmbRotaIni As System.Windows.Forms.ComboBox
+    Public WithEvents cmbRotaFim As System.Windows.Forms.ComboBox
+    Public WithEvents _lblGenerico_11 As System.Windows.Forms.Label
+    Public WithEvents _lblGenerico_12 As System.Windows.Forms.Label
+    Public WithEvents _fmeAux_1 As System.Windows.Forms.GroupBox
+    Public WithEvents cmbModelo As System.Windows.Forms.ComboBox
+    Public WithEvents _fmeAux_8 As System.Windows.Forms.GroupBox
+    Public WithEvents cmdPasta As System.Windows.Forms.Button
+    Public WithEvents txtArq As System.Windows.Forms.TextBox
+    Public WithEvents _fmeAux_5 As System.Windows.Forms.GroupBox
+    Public WithEvents lblInfo As System.Windows.Forms.Label
+    Public WithEvents lblPerc As System.Windows.Forms.Label
+    Public WithEvents fmeAux As Microsoft.VisualBasic.Compatibility.VB6.GroupBoxArray
+    Public WithEvents lblAux As Microsoft.VisualBasic.Compatibility.VB6.LabelArray
+    Public WithEvents lblGenerico As Microsoft.VisualBasic.Compatibility.VB6.LabelArray
+End Class

@@ -1,0 +1,52 @@
+Partial Class frmSolServ
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents label53 As System.Windows.Forms.Label
+    Public WithEvents FrameZLC As System.Windows.Forms.GroupBox
+    Public WithEvents gridDivida As AxMSFlexGridLib.AxMSFlexGrid
+    Public WithEvents txtDivTot As System.Windows.Forms.TextBox
+    Public WithEvents LblTotal As System.Windows.Forms.Label
+    Public WithEvents FrameDivida As System.Windows.Forms.GroupBox
+    Public WithEvents txtDDDCel As System.Windows.Forms.TextBox
+    Public WithEvents txtCelular As System.Windows.Forms.TextBox
+    Public WithEvents txtDDDTel As System.Windows.Forms.TextBox
+    Public WithEvents txtRg As System.Windows.Forms.TextBox
+    Public WithEvents txtNomeSol As System.Windows.Forms.TextBox
+    Public WithEvents txtCpfCgc As System.Windows.Forms.TextBox
+    Public WithEvents txtTel As System.Windows.Forms.TextBox
+    Public WithEvents lblCel As System.Windows.Forms.Label
+    Public WithEvents lblRg As System.Windows.Forms.Label
+    Public WithEvents LblNome As System.Windows.Forms.Label
+    Public WithEvents lblCpf As System.Windows.Forms.Label
+    Public WithEvents LblTEL As System.Windows.Forms.Label
+    Public WithEvents FrameSol As System.Windows.Forms.GroupBox
+    Public WithEvents chkSolucionados As System.Windows.Forms.CheckBox
+    Public WithEvents gridAndamento As AxMSFlexGridLib.AxMSFlexGrid
+    Public WithEvents FrameConsulta As System.Windows.Forms.GroupBox
+    Public WithEvents cbtReg As System.Windows.Forms.Button
+    Public WithEvents cmbTpLigacao As System.Windows.Forms.ComboBox
+    Public WithEvents cmbPadrao As System.Windows.Forms.ComboBox
+    Public WithEvents txtValor As System.Windows.Forms.TextBox
+    Public WithEvents cmbExecutor As System.Windows.Forms.ComboBox
+    Public WithEvents cmbServDescri As System.Windows.Forms.ComboBox
+    Public WithEvents txtDataSol As System.Windows.Forms.TextBox
+    Public WithEvents txtHoraSol As System.Windows.Forms.TextBox
+    Public WithEvents cmbRegiao As System.Windows.Forms.ComboBox
+    Public WithEvents cmbSolicit As System.Windows.Forms.ComboBox
+    Public WithEvents cmbPriori As System.Windows.Forms.ComboBox
+    Public WithEvents txtDescrServ As System.Windows.Forms.TextBox
+    Public WithEvents txtPontoRefer As System.Windows.Forms.TextBox
+    Public WithEvents lblTipoLigacao As System.Windows.Forms.Label
+    Public WithEvents lblPadrao As System.Windows.Forms.Label
+    Public WithEvents Label1 As System.Windows.Forms.Label
+    Public WithEvents LblExecutor As System.Windows.Forms.Label
+    Public WithEvents LblHora As System.Windows.Forms.Label
+    Public WithEvents LblDataSolicitacao As System.Windows.Forms.Label
+    Public WithEvents LblRegiao As System.Windows.Forms.Label
+    Public WithEvents LblFeitoPor As System.Windows.Forms.Label
+    Public WithEvents LblPrioridade As System.Windows.Forms.Label
+    Public WithEvents LblDescServico As System.Windows.Forms.Label
+    Public WithEvents LblPontoReferencia As System.Windows.Forms.Label
+    Public WithEvents LblServico As System.Windows.Forms.Label
+    Public WithEvents FrameServico As System.Windows.Forms.GroupBox
+End Class
