@@ -1,0 +1,14 @@
+#!/usr/bin/env bash
+# Installs what the build, the tests and the programs need on a clean Debian machine.
+set -e
+need=""
+command -v mono >/dev/null 2>&1 || need="$need mono-complete"
+command -v xvfb-run >/dev/null 2>&1 || need="$need xvfb xauth"
+command -v mariadbd >/dev/null 2>&1 || [ -x /usr/sbin/mariadbd ] || need="$need mariadb-server"
+command -v openssl >/dev/null 2>&1 || need="$need openssl"
+if [ -n "$need" ]; then
+  apt-get update -qq
+  DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $need >/dev/null
+fi
+# PixSicoob asks for the Windows name of the Brazilian time zone.
+[ -e "/usr/share/zoneinfo/E. South America Standard Time" ] || ln -s America/Sao_Paulo "/usr/share/zoneinfo/E. South America Standard Time"

@@ -1,0 +1,28 @@
+Imports System.Windows.Forms
+
+' Answers the message boxes that the code under test shows (MsgBox is modal): a timer on the test's thread
+' ticks inside the modal loop, keeps the box's text and closes it.
+Public Class Caixas
+    Implements IDisposable
+    Private WithEvents relogio As New Timer() With {.Interval = 100}
+    Public ReadOnly Textos As New List(Of String)
+
+    Public Sub New()
+        relogio.Start()
+    End Sub
+
+    Private Sub relogio_Tick(sender As Object, e As EventArgs) Handles relogio.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If f.GetType().Name = "MessageBoxForm" Then
+                ' Mono keeps the message in a private field of its MessageBoxForm.
+                Dim campo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Textos.Add(If(campo Is Nothing, f.Text, CStr(campo.GetValue(f))))
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        relogio.Stop()
+    End Sub
+End Class

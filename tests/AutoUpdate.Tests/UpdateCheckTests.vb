@@ -1,0 +1,121 @@
+Imports System.IO
+Imports System.Net
+Imports AutoUpdate
+Imports System.Windows.Forms
+Imports Xunit
+
+' The update check as frmPrincipal starts it: modUpdate.IniciaVerificacao against a folder or an HTTP source.
+Public Class UpdateCheckTests
+    Implements IDisposable
+
+    Private ReadOnly pastaLocal As String = My.Application.Info.DirectoryPath
+    Private ReadOnly origem As String = Path.Combine(Path.GetTempPath(), "upd-" & Guid.NewGuid().ToString("N"))
+
+    Public Sub New()
+        modPrincipal.strAssemblyName = "sistema"
+        modPrincipal.intIdUsuario = 0
+        Directory.CreateDirectory(Path.Combine(origem, "sistema"))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Directory.Delete(origem, True)
+    End Sub
+
+    ' update.dat lists one file with version 0.0.0.0 and the given date (UTC), as MontaUpdateDat writes it.
+    Private Sub EscreverUpdateDat(arquivo As String, data As Date)
+        File.WriteAllText(Path.Combine(origem, "sistema", "update.dat"), arquivo & ";0.0.0.0;" & data & vbCrLf & vbCrLf & "DD" & vbCrLf)
+        File.WriteAllText(Path.Combine(origem, "sistema", arquivo), "conteudo novo")
+    End Sub
+
+    Private Function Verificar(tipo As modPrincipal.TipoUpdate) As String
+        modUpdate.strAtualizacaoDisponivel = ""
+        modUpdate.IniciaVerificacao("N", tipo)
+        modUpdate.threadAutoUpdate.Join(30000)
+        Return modUpdate.strAtualizacaoDisponivel
+    End Function
+
+    <Fact>
+    Public Sub PastaDeRedeComArquivoNovo_IndicaAtualizacao()
+        modPrincipal.strRemotePath = origem & "/"
+        EscreverUpdateDat("novo_" & Guid.NewGuid().ToString("N") & ".dll", Date.UtcNow)
+        Assert.Equal("S", Verificar(modPrincipal.TipoUpdate.RedeLocal))
+    End Sub
+
+    <Fact>
+    Public Sub HttpSemArquivoMaisNovo_NaoIndicaAtualizacao()
+        Dim nome As String = "local_" & Guid.NewGuid().ToString("N") & ".txt"
+        File.WriteAllText(Path.Combine(pastaLocal, nome), "atual")
+        Try
+            EscreverUpdateDat(nome, Date.UtcNow.AddDays(-10))
+            Using servidor As New ServidorArquivos(origem)
+                modPrincipal.strRemotePath = servidor.Url
+                Assert.Equal("N", Verificar(modPrincipal.TipoUpdate.Internet))
+            End Using
+        Finally
+            File.Delete(Path.Combine(pastaLocal, nome))
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FonteInacessivel_IndicaErro()
+        modPrincipal.strRemotePath = Path.Combine(origem, "nao_existe") & "/"
+        Assert.Equal("E", Verificar(modPrincipal.TipoUpdate.RedeLocal))
+        Assert.Contains("update.dat", modUpdate.strMensagemErro)
+    End Sub
+
+    <Fact>
+    Public Sub ExecutarAtualizacao_RecusaArquivoForaDaPastaUpdate()
+        ' The apply step downloads update.dat, then refuses a listed name that leaves UPDATE\ before any download.
+        File.WriteAllText(Path.Combine(origem, "sistema", "update.dat"), "..\fora.dll;0.0.0.0;" & Date.UtcNow & vbCrLf & vbCrLf)
+        Using servidor As New ServidorArquivos(origem)
+            modPrincipal.strRemotePath = servidor.Url
+            modPrincipal.mTipoUpdate = modPrincipal.TipoUpdate.Internet
+            Using caixas As New Caixas(), dono As New Form(), frm As New frmAtualizacaoAutomatica()
+                frm.Owner = dono
+                Assert.False(frm.ExecutarAtualizacao())
+                Assert.Contains("Nome de arquivo inválido no arquivo `update.dat`: ..\fora.dll", String.Join("|", caixas.Textos))
+            End Using
+        End Using
+        Assert.True(Directory.Exists(Path.Combine(pastaLocal, "UPDATE")))
+        Assert.False(File.Exists(Path.Combine(pastaLocal, "fora.dll")))
+    End Sub
+End Class
+
+' A folder served over loopback HTTP, as the update server serves update.dat and the files.
+Public Class ServidorArquivos
+    Implements IDisposable
+    Private ReadOnly listener As New HttpListener()
+    Private ReadOnly pasta As String
+    Public ReadOnly Url As String
+
+    Public Sub New(pasta As String)
+        Me.pasta = pasta
+        Dim porta As Integer = New Random().Next(20000, 40000)
+        Url = "http://127.0.0.1:" & porta & "/"
+        listener.Prefixes.Add(Url)
+        listener.Start()
+        Task.Run(AddressOf Atender)
+    End Sub
+
+    Private Sub Atender()
+        While listener.IsListening
+            Try
+                Dim ctx = listener.GetContext()
+                Dim arquivo = Path.Combine(pasta, ctx.Request.Url.AbsolutePath.TrimStart("/"c))
+                If File.Exists(arquivo) Then
+                    Dim bytes = File.ReadAllBytes(arquivo)
+                    ctx.Response.ContentLength64 = bytes.Length
+                    ctx.Response.OutputStream.Write(bytes, 0, bytes.Length)
+                Else
+                    ctx.Response.StatusCode = 404
+                End If
+                ctx.Response.Close()
+            Catch
+            End Try
+        End While
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        listener.Stop()
+    End Sub
+End Class
