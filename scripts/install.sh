@@ -10,5 +10,7 @@ if [ -n "$need" ]; then
   apt-get update -qq
   DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $need >/dev/null
 fi
+# Table and database names without case (database/mariadb.cnf).
+[ -d /etc/mysql/mariadb.conf.d ] && cp "$(dirname "$0")/../database/mariadb.cnf" /etc/mysql/mariadb.conf.d/60-dalmera.cnf
 # PixSicoob asks for the Windows name of the Brazilian time zone.
 [ -e "/usr/share/zoneinfo/E. South America Standard Time" ] || ln -s America/Sao_Paulo "/usr/share/zoneinfo/E. South America Standard Time"
