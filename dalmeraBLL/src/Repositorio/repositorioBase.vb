@@ -23,7 +23,8 @@
 '   property are dropped; NULL leaves Nothing (an Object property gets DBNull.Value); values are converted
 '   to the property's type. ConsultarTabela returns the DataTable itself where callers read columns.
 ' - Tables of another database: NomeTabela("selteza", "usuario") gives `selteza`.`usuario`, the database
-'   named by the setting table_selteza (table_fat, table_lc, table_ctb, ... likewise).
+'   named by the setting table_selteza (table_fat, table_lc, table_ctb, ... likewise). A test project's
+'   App.config carries cnndalmera and these settings: copy tests/dalmeraBLL.Tests/App.config.
 ' - Everything runs on the shared connection (repositorioGlobal); errors are not caught, so the caller
 '   sees the connector's MySqlException (Err.Source "MySql.Data"), as with repositorioAtualizaBancoDados.
 Imports System.Reflection
