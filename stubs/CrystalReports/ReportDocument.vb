@@ -112,9 +112,10 @@ Namespace CrystalDecisions.CrystalReports.Engine
             End Get
         End Property
 
-        ''' <summary>A value as the export and the viewer write it: empty for Nothing and DBNull.</summary>
+        ''' <summary>A value as the export and the viewer write it: empty for Nothing and DBNull, the size of an image.</summary>
         Friend Shared Function Texto(ByVal valor As Object) As String
             If valor Is Nothing OrElse IsDBNull(valor) Then Return ""
+            If TypeOf valor Is Byte() Then Return "(" & DirectCast(valor, Byte()).Length & " bytes)"
             Return Convert.ToString(valor, Globalization.CultureInfo.CurrentCulture)
         End Function
 

@@ -1,0 +1,35 @@
+Option Strict On
+Option Explicit On
+
+Imports CrystalDecisions.CrystalReports.Engine
+
+Public Class rptFatura_Identificacao_Cliente
+    Inherits ReportClass
+    
+    Public Overrides Property ResourceName() As String
+        Get
+            Return "rptFatura_Identificacao_Cliente.rpt"
+        End Get
+        Set
+            'Do nothing
+        End Set
+    End Property
+    
+    Public Overrides Property NewGenerator() As Boolean
+        Get
+            Return true
+        End Get
+        Set
+            'Do nothing
+        End Set
+    End Property
+    
+    Public Overrides Property FullResourceName() As String
+        Get
+            Return "dalmera.UI.Desktop.rptFatura_Identificacao_Cliente.rpt"
+        End Get
+        Set
+            'Do nothing
+        End Set
+    End Property
+End Class

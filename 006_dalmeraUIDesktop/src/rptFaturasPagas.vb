@@ -1,0 +1,35 @@
+Option Strict On
+Option Explicit On
+
+Imports CrystalDecisions.CrystalReports.Engine
+
+Public Class rptFaturasPagas
+    Inherits ReportClass
+    
+    Public Overrides Property ResourceName() As String
+        Get
+            Return "rptFaturasPagas.rpt"
+        End Get
+        Set
+            'Do nothing
+        End Set
+    End Property
+    
+    Public Overrides Property NewGenerator() As Boolean
+        Get
+            Return true
+        End Get
+        Set
+            'Do nothing
+        End Set
+    End Property
+    
+    Public Overrides Property FullResourceName() As String
+        Get
+            Return "dalmera.UI.Desktop.rptFaturasPagas.rpt"
+        End Get
+        Set
+            'Do nothing
+        End Set
+    End Property
+End Class
