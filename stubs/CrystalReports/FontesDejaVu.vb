@@ -1,6 +1,6 @@
 ' Part of the Crystal Reports stand-in: the font resolver that PDFsharp needs where it finds no system fonts
-' of its own (Mono on Linux). It serves "DejaVu Sans" and its bold face from the machine's font folders
-' (Debian's fonts-dejavu-core, installed by scripts/install.sh).
+' of its own (Mono on Linux). It serves DejaVu Sans, regular or bold, for every family name, from the machine's
+' font folders (Debian's fonts-dejavu-core, installed by scripts/install.sh).
 Imports System.IO
 Imports PdfSharp.Fonts
 
@@ -11,13 +11,17 @@ Namespace CrystalDecisions.CrystalReports.Engine
 
         Friend Const Familia As String = "DejaVu Sans"
 
-        ''' <summary>Set as PDFsharp's fallback, so that a resolver another part of the program sets keeps first place.</summary>
+        ''' <summary>
+        ''' Set as PDFsharp's fallback where no other part of the program has set a resolver. PDFsharp takes no
+        ''' resolver once a font was used, so whichever PDF comes first in the process sets the one that serves all.
+        ''' </summary>
         Friend Shared Sub Registrar()
-            If GlobalFontSettings.FallbackFontResolver Is Nothing Then GlobalFontSettings.FallbackFontResolver = New FontesDejaVu()
+            If GlobalFontSettings.FontResolver Is Nothing AndAlso GlobalFontSettings.FallbackFontResolver Is Nothing Then
+                GlobalFontSettings.FallbackFontResolver = New FontesDejaVu()
+            End If
         End Sub
 
         Public Function ResolveTypeface(ByVal familyName As String, ByVal isBold As Boolean, ByVal isItalic As Boolean) As FontResolverInfo Implements IFontResolver.ResolveTypeface
-            If Not String.Equals(familyName, Familia, StringComparison.OrdinalIgnoreCase) Then Return Nothing
             Return New FontResolverInfo(If(isBold, "DejaVuSans-Bold", "DejaVuSans"))
         End Function
 
