@@ -1,8 +1,11 @@
 Imports System.IO
 Imports System.Text.RegularExpressions
+Imports PdfSharp
 Imports PdfSharp.Drawing
 Imports PdfSharp.Drawing.Layout
 Imports PdfSharp.Pdf
+' PDFsharp 6 (the version served) names the font style enum XFontStyleEx.
+Imports XFontStyle = PdfSharp.Drawing.XFontStyleEx
 
 Public Class PdfNF3eGenerator
 
@@ -265,7 +268,7 @@ Public Class PdfNF3eGenerator
         ' lines. If it still does not fit, the second line is cut and ends with "...".
         Do While linhasClass.Count > 2 AndAlso tamanhoClass > 4
             tamanhoClass = Math.Max(4.0, tamanhoClass - 0.2)
-            fontClass = New XFont(FNorm.Name, tamanhoClass, FNorm.Style)
+            fontClass = New XFont(FNorm.FontFamily.Name, tamanhoClass, FNorm.Style)
             linhasClass = Quebrar(classificacao, fontClass, larguraMaxClass)
         Loop
 
@@ -2265,7 +2268,7 @@ Public Class PdfNF3eGenerator
         Dim wd As Double = _gfx.MeasureString(s, fnt).Width
         Do While wd > w AndAlso sz > 3.8
             sz -= 0.4
-            fnt = New XFont(f.Name, sz, f.Style)
+            fnt = New XFont(f.FontFamily.Name, sz, f.Style)
             wd = _gfx.MeasureString(s, fnt).Width
         Loop
 
