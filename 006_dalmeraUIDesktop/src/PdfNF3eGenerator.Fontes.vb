@@ -8,8 +8,14 @@ Imports PdfSharp.Fonts
 ''' </summary>
 Partial Public Class PdfNF3eGenerator
 
+    ''' <summary>
+    ''' PDFsharp takes no resolver once a font was used: where another part of the program has already
+    ''' set one (the report stand-in's fallback), that one serves.
+    ''' </summary>
     Shared Sub New()
-        If GlobalFontSettings.FontResolver Is Nothing Then GlobalFontSettings.FontResolver = New ResolvedorFontes()
+        If GlobalFontSettings.FontResolver Is Nothing AndAlso GlobalFontSettings.FallbackFontResolver Is Nothing Then
+            GlobalFontSettings.FontResolver = New ResolvedorFontes()
+        End If
     End Sub
 
     Private Class ResolvedorFontes
