@@ -333,17 +333,17 @@ Partial Public Class frmMovtoVeiculo
     End Sub
 
     Private Sub btPesqOS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPesqOS.Click
-        Dim form As New Apoio.UI.frmPesquisaSimples
-        form.p1FormOrigem = Me
-        form.p2MetodoOrigem = "LocalizarOSMelreLia"
-        form.p3Tabela = "os"
-        form.p4CriterioOpcional = "isnull(data_conclusao) and isnull(data_cancelamento)"
-        form.p5OrdemListagem = "data desc"
-        form.p6Colunas = p6OS_lc
-        form.p7ColunasLista = p7OS_lc
-        form.p8ColunasFiltro = p8OS_lc
-        form.p9RetornarResultado = True
-        form.p11QtdeColunasRetorno = 2
+        Dim form As New DorvoLia.Frm_Pesquisa_Simples
+        form.pFrm_Owner = Me
+        form.pstr_Method_Owner = "LocalizarOSMelreLia"
+        form.pstr_Table_Name = "os"
+        form.pstr_Criterion_Optional = "isnull(data_conclusao) and isnull(data_cancelamento)"
+        form.pstr_Order_By = "data desc"
+        form.pstr_Columns_Friends = p6OS_lc
+        form.pstr_Columns_Names = p7OS_lc
+        form.pstr_Column_Filters = p8OS_lc
+        form.pbln_Result_Return = True
+        form.pint_Quantity_Of_Return = 2
         form.Show(Me)
 
     End Sub

@@ -139,16 +139,16 @@ Module modPesquisa
     ''' </summary>
     Public Sub PesquisarMovtoHora(ByRef pFormOrigem As Form, ByVal pMetodoOrigem As String, ByVal pStrBD_Veiculos As String, Optional ByVal pCriterioOpcional As String = "")
 
-        Dim frm As New Apoio.UI.frmPesquisaSimples
-        frm.p1FormOrigem = pFormOrigem
-        frm.p2MetodoOrigem = pMetodoOrigem
-        frm.p3Tabela = pStrBD_Veiculos & ".movto_hora"
-        frm.p4CriterioOpcional = pCriterioOpcional
-        frm.p5OrdemListagem = "id"
-        frm.p6Colunas = modPesquisa.p6MovHora
-        frm.p7ColunasLista = modPesquisa.p7MovHora
-        frm.p8ColunasFiltro = modPesquisa.p8MovHora
-        frm.p9RetornarResultado = True
+        Dim frm As New DorvoLia.Frm_Pesquisa_Simples
+        frm.pFrm_Owner = pFormOrigem
+        frm.pstr_Method_Owner = pMetodoOrigem
+        frm.pstr_Table_Name = pStrBD_Veiculos & ".movto_hora"
+        frm.pstr_Criterion_Optional = pCriterioOpcional
+        frm.pstr_Order_By = "id"
+        frm.pstr_Columns_Friends = modPesquisa.p6MovHora
+        frm.pstr_Columns_Names = modPesquisa.p7MovHora
+        frm.pstr_Column_Filters = modPesquisa.p8MovHora
+        frm.pbln_Result_Return = True
         frm.Show(pFormOrigem)
 
     End Sub
@@ -159,16 +159,16 @@ Module modPesquisa
     ''' </summary>
     Public Sub PesquisarColaborador(ByRef pFormOrigem As Form, ByVal pMetodoOrigem As String, Optional ByVal pCriterioOpcional As String = "")
 
-        Dim frm As New Apoio.UI.frmPesquisaSimples
-        frm.p1FormOrigem = pFormOrigem
-        frm.p2MetodoOrigem = pMetodoOrigem
-        frm.p3Tabela = classPrincipal.strBD_Veiculos & ".colaborador"
-        frm.p4CriterioOpcional = pCriterioOpcional
-        frm.p5OrdemListagem = "id"
-        frm.p6Colunas = modPesquisa.p6Colaborador
-        frm.p7ColunasLista = modPesquisa.p7Colaborador
-        frm.p8ColunasFiltro = modPesquisa.p8Colaborador
-        frm.p9RetornarResultado = True
+        Dim frm As New DorvoLia.Frm_Pesquisa_Simples
+        frm.pFrm_Owner = pFormOrigem
+        frm.pstr_Method_Owner = pMetodoOrigem
+        frm.pstr_Table_Name = classPrincipal.strBD_Veiculos & ".colaborador"
+        frm.pstr_Criterion_Optional = pCriterioOpcional
+        frm.pstr_Order_By = "id"
+        frm.pstr_Columns_Friends = modPesquisa.p6Colaborador
+        frm.pstr_Columns_Names = modPesquisa.p7Colaborador
+        frm.pstr_Column_Filters = modPesquisa.p8Colaborador
+        frm.pbln_Result_Return = True
         frm.Show(pFormOrigem)
 
     End Sub
@@ -180,16 +180,16 @@ Module modPesquisa
     ''' </summary>
     Public Sub PesquisarCusto(ByRef pFormOrigem As Form, ByVal pMetodoOrigem As String, ByVal pStrBD_Veiculos As String, Optional ByVal pCriterioOpcional As String = "")
 
-        Dim frm As New Apoio.UI.frmPesquisaSimples
-        frm.p1FormOrigem = pFormOrigem
-        frm.p2MetodoOrigem = pMetodoOrigem
-        frm.p3Tabela = pStrBD_Veiculos & ".custo_outros"
-        frm.p4CriterioOpcional = pCriterioOpcional
-        frm.p5OrdemListagem = "id"
-        frm.p6Colunas = modPesquisa.p6CustosOutros
-        frm.p7ColunasLista = modPesquisa.p7CustosOutros
-        frm.p8ColunasFiltro = modPesquisa.p8CustosOutros
-        frm.p9RetornarResultado = True
+        Dim frm As New DorvoLia.Frm_Pesquisa_Simples
+        frm.pFrm_Owner = pFormOrigem
+        frm.pstr_Method_Owner = pMetodoOrigem
+        frm.pstr_Table_Name = pStrBD_Veiculos & ".custo_outros"
+        frm.pstr_Criterion_Optional = pCriterioOpcional
+        frm.pstr_Order_By = "id"
+        frm.pstr_Columns_Friends = modPesquisa.p6CustosOutros
+        frm.pstr_Columns_Names = modPesquisa.p7CustosOutros
+        frm.pstr_Column_Filters = modPesquisa.p8CustosOutros
+        frm.pbln_Result_Return = True
         frm.Show(pFormOrigem)
 
     End Sub
@@ -198,16 +198,16 @@ Module modPesquisa
     ''' </summary>
     Public Sub PesquisarMotivoSaida(ByRef pFormOrigem As Form, ByVal pMetodoOrigem As String, ByVal pStrBD_Veiculos As String, Optional ByVal pCriterioOpcional As String = "")
 
-        Dim frm As New Apoio.UI.frmPesquisaSimples
-        frm.p1FormOrigem = pFormOrigem
-        frm.p2MetodoOrigem = pMetodoOrigem
-        frm.p3Tabela = pStrBD_Veiculos & ".motivo_saida"
-        frm.p4CriterioOpcional = pCriterioOpcional
-        frm.p5OrdemListagem = "descricao"
-        frm.p6Colunas = modPesquisa.p6motivo_saida
-        frm.p7ColunasLista = modPesquisa.p7motivo_saida
-        frm.p8ColunasFiltro = modPesquisa.p8motivo_saida
-        frm.p9RetornarResultado = True
+        Dim frm As New DorvoLia.Frm_Pesquisa_Simples
+        frm.pFrm_Owner = pFormOrigem
+        frm.pstr_Method_Owner = pMetodoOrigem
+        frm.pstr_Table_Name = pStrBD_Veiculos & ".motivo_saida"
+        frm.pstr_Criterion_Optional = pCriterioOpcional
+        frm.pstr_Order_By = "descricao"
+        frm.pstr_Columns_Friends = modPesquisa.p6motivo_saida
+        frm.pstr_Columns_Names = modPesquisa.p7motivo_saida
+        frm.pstr_Column_Filters = modPesquisa.p8motivo_saida
+        frm.pbln_Result_Return = True
         frm.Show(pFormOrigem)
 
     End Sub
@@ -216,16 +216,16 @@ Module modPesquisa
     ''' </summary>
     Public Sub PesquisarMovtoColaborador(ByRef pFormOrigem As Form, ByVal pMetodoOrigem As String, ByVal pStrBD_Veiculos As String, Optional ByVal pCriterioOpcional As String = "")
 
-        Dim frm As New Apoio.UI.frmPesquisaSimples
-        frm.p1FormOrigem = pFormOrigem
-        frm.p2MetodoOrigem = pMetodoOrigem
-        frm.p3Tabela = pStrBD_Veiculos & ".movto_colaborador"
-        frm.p4CriterioOpcional = pCriterioOpcional
-        frm.p5OrdemListagem = "data, id_colaborador"
-        frm.p6Colunas = modPesquisa.p6MovtoColaborador
-        frm.p7ColunasLista = modPesquisa.p7MovtoColaborador
-        frm.p8ColunasFiltro = modPesquisa.p8MovtoColaborador
-        frm.p9RetornarResultado = True
+        Dim frm As New DorvoLia.Frm_Pesquisa_Simples
+        frm.pFrm_Owner = pFormOrigem
+        frm.pstr_Method_Owner = pMetodoOrigem
+        frm.pstr_Table_Name = pStrBD_Veiculos & ".movto_colaborador"
+        frm.pstr_Criterion_Optional = pCriterioOpcional
+        frm.pstr_Order_By = "data, id_colaborador"
+        frm.pstr_Columns_Friends = modPesquisa.p6MovtoColaborador
+        frm.pstr_Columns_Names = modPesquisa.p7MovtoColaborador
+        frm.pstr_Column_Filters = modPesquisa.p8MovtoColaborador
+        frm.pbln_Result_Return = True
         frm.Show(pFormOrigem)
 
     End Sub
@@ -236,16 +236,16 @@ Module modPesquisa
     ''' </summary>
     Public Sub PesquisarOrdem(ByRef pFormOrigem As Form, ByVal pMetodoOrigem As String, ByVal pBdVida As String, Optional ByVal pCriterioOpcional As String = "")
 
-        Dim frm As New Apoio.UI.frmPesquisaSimples
-        frm.p1FormOrigem = pFormOrigem
-        frm.p2MetodoOrigem = pMetodoOrigem
-        frm.p3Tabela = pBdVida & ".cad_ordem"
-        frm.p4CriterioOpcional = pCriterioOpcional
-        frm.p5OrdemListagem = "id_ordem"
-        frm.p6Colunas = modPesquisa.p6OrdemVida
-        frm.p7ColunasLista = modPesquisa.p7OrdemVida
-        frm.p8ColunasFiltro = modPesquisa.p8OrdemVida
-        frm.p9RetornarResultado = True
+        Dim frm As New DorvoLia.Frm_Pesquisa_Simples
+        frm.pFrm_Owner = pFormOrigem
+        frm.pstr_Method_Owner = pMetodoOrigem
+        frm.pstr_Table_Name = pBdVida & ".cad_ordem"
+        frm.pstr_Criterion_Optional = pCriterioOpcional
+        frm.pstr_Order_By = "id_ordem"
+        frm.pstr_Columns_Friends = modPesquisa.p6OrdemVida
+        frm.pstr_Columns_Names = modPesquisa.p7OrdemVida
+        frm.pstr_Column_Filters = modPesquisa.p8OrdemVida
+        frm.pbln_Result_Return = True
         frm.Show(pFormOrigem)
 
     End Sub
@@ -256,31 +256,31 @@ Module modPesquisa
     ''' </summary>
     Public Sub PesquisarVeiculo(ByRef pFormOrigem As Form, ByVal pMetodoOrigem As String, Optional ByVal pCriterioOpcional As String = "")
 
-        Dim frm As New Apoio.UI.frmPesquisaSimples
-        frm.p1FormOrigem = pFormOrigem
-        frm.p2MetodoOrigem = pMetodoOrigem
-        frm.p3Tabela = classPrincipal.strBD_Veiculos & ".veiculo"
-        frm.p4CriterioOpcional = pCriterioOpcional
-        frm.p5OrdemListagem = "id"
-        frm.p6Colunas = modPesquisa.p6Veiculo
-        frm.p7ColunasLista = modPesquisa.p7Veiculo
-        frm.p8ColunasFiltro = modPesquisa.p8Veiculo
-        frm.p9RetornarResultado = True
+        Dim frm As New DorvoLia.Frm_Pesquisa_Simples
+        frm.pFrm_Owner = pFormOrigem
+        frm.pstr_Method_Owner = pMetodoOrigem
+        frm.pstr_Table_Name = classPrincipal.strBD_Veiculos & ".veiculo"
+        frm.pstr_Criterion_Optional = pCriterioOpcional
+        frm.pstr_Order_By = "id"
+        frm.pstr_Columns_Friends = modPesquisa.p6Veiculo
+        frm.pstr_Columns_Names = modPesquisa.p7Veiculo
+        frm.pstr_Column_Filters = modPesquisa.p8Veiculo
+        frm.pbln_Result_Return = True
         frm.Show(pFormOrigem)
 
     End Sub
     Public Sub PesquisarMovtoVeiculo(ByRef pFormOrigem As Form, ByVal pMetodoOrigem As String, Optional ByVal pCriterioOpcional As String = "")
 
-        Dim frm As New Apoio.UI.frmPesquisaSimples
-        frm.p1FormOrigem = pFormOrigem
-        frm.p2MetodoOrigem = pMetodoOrigem
-        frm.p3Tabela = classPrincipal.strBD_Veiculos & ".movto_veiculo"
-        frm.p4CriterioOpcional = pCriterioOpcional
-        frm.p5OrdemListagem = "id"
-        frm.p6Colunas = modPesquisa.p6MovVeiculo
-        frm.p7ColunasLista = modPesquisa.p7MovVeiculo
-        frm.p8ColunasFiltro = modPesquisa.p8MovVeiculo
-        frm.p9RetornarResultado = True
+        Dim frm As New DorvoLia.Frm_Pesquisa_Simples
+        frm.pFrm_Owner = pFormOrigem
+        frm.pstr_Method_Owner = pMetodoOrigem
+        frm.pstr_Table_Name = classPrincipal.strBD_Veiculos & ".movto_veiculo"
+        frm.pstr_Criterion_Optional = pCriterioOpcional
+        frm.pstr_Order_By = "id"
+        frm.pstr_Columns_Friends = modPesquisa.p6MovVeiculo
+        frm.pstr_Columns_Names = modPesquisa.p7MovVeiculo
+        frm.pstr_Column_Filters = modPesquisa.p8MovVeiculo
+        frm.pbln_Result_Return = True
         frm.Show(pFormOrigem)
 
     End Sub
@@ -291,16 +291,16 @@ Module modPesquisa
     ''' </summary>
     Public Sub PesquisarProduto(ByRef pFormOrigem As Form, ByVal pMetodoOrigem As String, Optional ByVal pCriterioOpcional As String = "")
 
-        Dim frm As New Apoio.UI.frmPesquisaSimples
-        frm.p1FormOrigem = pFormOrigem
-        frm.p2MetodoOrigem = pMetodoOrigem
-        frm.p3Tabela = "produto"
-        frm.p4CriterioOpcional = pCriterioOpcional
-        frm.p5OrdemListagem = "id"
-        frm.p6Colunas = modPesquisa.p6Produto
-        frm.p7ColunasLista = modPesquisa.p7Produto
-        frm.p8ColunasFiltro = modPesquisa.p8Produto
-        frm.p9RetornarResultado = True
+        Dim frm As New DorvoLia.Frm_Pesquisa_Simples
+        frm.pFrm_Owner = pFormOrigem
+        frm.pstr_Method_Owner = pMetodoOrigem
+        frm.pstr_Table_Name = "produto"
+        frm.pstr_Criterion_Optional = pCriterioOpcional
+        frm.pstr_Order_By = "id"
+        frm.pstr_Columns_Friends = modPesquisa.p6Produto
+        frm.pstr_Columns_Names = modPesquisa.p7Produto
+        frm.pstr_Column_Filters = modPesquisa.p8Produto
+        frm.pbln_Result_Return = True
         frm.Show(pFormOrigem)
 
     End Sub
@@ -311,31 +311,31 @@ Module modPesquisa
     ''' </summary>
     Public Sub PesquisarFornecedor(ByRef pFormOrigem As Form, ByVal pMetodoOrigem As String, ByVal pBdAlmox As String, Optional ByVal pCriterioOpcional As String = "")
 
-        Dim frm As New Apoio.UI.frmPesquisaSimples
-        frm.p1FormOrigem = pFormOrigem
-        frm.p2MetodoOrigem = pMetodoOrigem
-        frm.p3Tabela = pBdAlmox & ".fornecedor"
-        frm.p4CriterioOpcional = pCriterioOpcional
-        frm.p5OrdemListagem = "id"
-        frm.p6Colunas = modPesquisa.p6Fornecedor
-        frm.p7ColunasLista = modPesquisa.p7Fornecedor
-        frm.p8ColunasFiltro = modPesquisa.p8Fornecedor
-        frm.p9RetornarResultado = True
+        Dim frm As New DorvoLia.Frm_Pesquisa_Simples
+        frm.pFrm_Owner = pFormOrigem
+        frm.pstr_Method_Owner = pMetodoOrigem
+        frm.pstr_Table_Name = pBdAlmox & ".fornecedor"
+        frm.pstr_Criterion_Optional = pCriterioOpcional
+        frm.pstr_Order_By = "id"
+        frm.pstr_Columns_Friends = modPesquisa.p6Fornecedor
+        frm.pstr_Columns_Names = modPesquisa.p7Fornecedor
+        frm.pstr_Column_Filters = modPesquisa.p8Fornecedor
+        frm.pbln_Result_Return = True
         frm.Show(pFormOrigem)
 
     End Sub
     Public Sub PesquisarContato(ByRef pFormOrigem As Form, ByVal pMetodoOrigem As String, ByVal pBdAlmox As String, Optional ByVal pCriterioOpcional As String = "")
 
-        Dim frm As New Apoio.UI.frmPesquisaSimples
-        frm.p1FormOrigem = pFormOrigem
-        frm.p2MetodoOrigem = pMetodoOrigem
-        frm.p3Tabela = pBdAlmox & ".fornecedor_contato"
-        frm.p4CriterioOpcional = pCriterioOpcional
-        frm.p5OrdemListagem = "id"
-        frm.p6Colunas = modPesquisa.p6Contato
-        frm.p7ColunasLista = modPesquisa.p7Contato
-        frm.p8ColunasFiltro = modPesquisa.p8Contato
-        frm.p9RetornarResultado = True
+        Dim frm As New DorvoLia.Frm_Pesquisa_Simples
+        frm.pFrm_Owner = pFormOrigem
+        frm.pstr_Method_Owner = pMetodoOrigem
+        frm.pstr_Table_Name = pBdAlmox & ".fornecedor_contato"
+        frm.pstr_Criterion_Optional = pCriterioOpcional
+        frm.pstr_Order_By = "id"
+        frm.pstr_Columns_Friends = modPesquisa.p6Contato
+        frm.pstr_Columns_Names = modPesquisa.p7Contato
+        frm.pstr_Column_Filters = modPesquisa.p8Contato
+        frm.pbln_Result_Return = True
         frm.Show(pFormOrigem)
 
     End Sub
@@ -346,20 +346,20 @@ Module modPesquisa
     ''' </summary>
     Public Sub PesquisaImob(ByVal pFormOrigem As Form, ByVal pMetodoOrigem As String, Optional ByVal pCriterioOpcional As String = "")
 
-        Dim frm As New Apoio.UI.frmPesquisaSimples
-        frm.p1FormOrigem = pFormOrigem
-        frm.p2MetodoOrigem = pMetodoOrigem
+        Dim frm As New DorvoLia.Frm_Pesquisa_Simples
+        frm.pFrm_Owner = pFormOrigem
+        frm.pstr_Method_Owner = pMetodoOrigem
         ' The database name is read from the "bd.integracao.imob" setting and wrapped in backticks
         ' together with the table name. The result is a backtick-quoted `database`.`imob`
         ' reference.
-        frm.p3Tabela = "`" & classPrincipal.GetConfig("bd.integracao.imob", Nothing, "", "") & "`.`imob`"
-        frm.p4CriterioOpcional = pCriterioOpcional
+        frm.pstr_Table_Name = "`" & classPrincipal.GetConfig("bd.integracao.imob", Nothing, "", "") & "`.`imob`"
+        frm.pstr_Criterion_Optional = pCriterioOpcional
         ' The sort column is backtick-quoted to match the quoted table reference.
-        frm.p5OrdemListagem = "`id`"
-        frm.p6Colunas = modPesquisa.p6Imob
-        frm.p7ColunasLista = modPesquisa.p7Imob
-        frm.p8ColunasFiltro = modPesquisa.p8Imob
-        frm.p9RetornarResultado = True
+        frm.pstr_Order_By = "`id`"
+        frm.pstr_Columns_Friends = modPesquisa.p6Imob
+        frm.pstr_Columns_Names = modPesquisa.p7Imob
+        frm.pstr_Column_Filters = modPesquisa.p8Imob
+        frm.pbln_Result_Return = True
         frm.Show(pFormOrigem)
 
     End Sub
