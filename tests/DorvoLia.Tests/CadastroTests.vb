@@ -1,0 +1,114 @@
+Imports Xunit
+
+' The register screens as a user drives them, against the MariaDB of database/200_dorvolia.sql.
+Public Class CadastroTests
+
+    <Fact>
+    Public Sub Uf_novo_salvo_alterado_navegado_e_excluido()
+        Using caixas As New Caixas, uf = Abrir(New DorvoLia.Frm_Cadastro_Uf())
+            Clicar(uf, "Tsp_Barra_Opcoes_Tsb_Novo")
+            Assert.Equal("&Cancelar", Ctl(Of ToolStripButton)(uf, "Tsp_Barra_Opcoes_Tsb_Novo").Text)
+            Texto(uf, "Txt_Sigla", "TO")
+            Texto(uf, "Txt_Descricao", "TOCANTINS")
+            Texto(uf, "Txt_Ibge", "17")
+            ' Ctrl+S saves.
+            Tecla(uf, "Frm_Cadastro_Uf_KeyDown", uf, Keys.Control Or Keys.S)
+            Assert.Contains("Registro salvo com sucesso.", caixas.Textos)
+            Dim id As Integer = CInt(Texto(uf, "Txt_Id"))
+            Assert.True(id > 2)
+            Assert.Equal("TOCANTINS", Banco.Valor("SELECT `descricao` FROM `dorvolia`.`uf` WHERE `id` = " & id))
+            Assert.True(Ctl(Of ToolStripButton)(uf, "Tsp_Barra_Opcoes_Tsb_Excluir").Enabled)
+
+            Texto(uf, "Txt_Descricao", "TOCANTINS (TO)")
+            Clicar(uf, "Tsp_Barra_Opcoes_Tsb_Salvar")
+            Assert.Equal("TOCANTINS (TO)", Banco.Valor("SELECT `descricao` FROM `dorvolia`.`uf` WHERE `id` = " & id))
+            Assert.Equal(1, CInt(Banco.Valor("SELECT COUNT(*) FROM `dorvolia`.`uf` WHERE `sigla` = 'TO' AND `id` = " & id)))
+
+            Clicar(uf, "Tsp_Barra_Opcoes_Tsb_Primeiro")
+            Assert.Equal("1", Texto(uf, "Txt_Id"))
+            Assert.Equal("SP", Texto(uf, "Txt_Sigla"))
+            Clicar(uf, "Tsp_Barra_Opcoes_Tsb_Proximo")
+            Assert.Equal("MG", Texto(uf, "Txt_Sigla"))
+            Clicar(uf, "Tsp_Barra_Opcoes_Tsb_Ultimo")
+            Dim ultimo As Integer = CInt(Banco.Valor("SELECT MAX(`id`) FROM `dorvolia`.`uf`"))
+            Assert.Equal(ultimo.ToString(), Texto(uf, "Txt_Id"))
+            Clicar(uf, "Tsp_Barra_Opcoes_Tsb_Anterior")
+            Assert.Equal(CInt(Banco.Valor("SELECT MAX(`id`) FROM `dorvolia`.`uf` WHERE `id` < " & ultimo)).ToString(), Texto(uf, "Txt_Id"))
+
+            uf.Localizar(id)
+            Assert.Equal("TOCANTINS (TO)", Texto(uf, "Txt_Descricao"))
+            Clicar(uf, "Tsp_Barra_Opcoes_Tsb_Excluir")
+            Assert.Equal(0, CInt(Banco.Valor("SELECT `ativo` FROM `dorvolia`.`uf` WHERE `id` = " & id)))
+            Assert.Equal("0", Texto(uf, "Txt_Id"))
+            Assert.Equal("", Texto(uf, "Txt_Sigla"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Cidade_salva_com_a_uf_padrao_e_recusa_sem_uf()
+        Using caixas As New Caixas, cidade = Abrir(New DorvoLia.Frm_Cadastro_Cidade())
+            ' Novo fills the U.F. marked as default (SP).
+            Clicar(cidade, "Tsp_Barra_Opcoes_Tsb_Novo")
+            Assert.Equal("1", Texto(cidade, "Txt_Id_Uf"))
+            Assert.Equal("SP", Texto(cidade, "Txt_Sg_Uf"))
+            Texto(cidade, "Txt_Descricao", "JUNDIAÍ")
+            Texto(cidade, "Txt_Ibge", "3525904")
+            Clicar(cidade, "Tsp_Barra_Opcoes_Tsb_Salvar")
+            Dim id As Integer = CInt(Texto(cidade, "Txt_Id"))
+            Assert.True(id > 1)
+            Assert.Equal("JUNDIAÍ|1|SP|3525904|1", Banco.Valor("SELECT CONCAT_WS('|', `descricao`, `id_uf`, `sg_uf`, `ibge`, `ativo`) FROM `dorvolia`.`cidade` WHERE `id` = " & id))
+
+            ' Edited: another U.F.
+            Texto(cidade, "Txt_Id_Uf", "2")
+            Texto(cidade, "Txt_Sg_Uf", "MG")
+            Texto(cidade, "Txt_Descricao", "JUIZ DE FORA")
+            Clicar(cidade, "Tsp_Barra_Opcoes_Tsb_Salvar")
+            Assert.Equal("JUIZ DE FORA|2|MG", Banco.Valor("SELECT CONCAT_WS('|', `descricao`, `id_uf`, `sg_uf`) FROM `dorvolia`.`cidade` WHERE `id` = " & id))
+
+            Clicar(cidade, "Tsp_Barra_Opcoes_Tsb_Primeiro")
+            Assert.Equal("CAMPINAS", Texto(cidade, "Txt_Descricao"))
+            Clicar(cidade, "Tsp_Barra_Opcoes_Tsb_Proximo")
+            Assert.Equal(CInt(Banco.Valor("SELECT MIN(`id`) FROM `dorvolia`.`cidade` WHERE `id` > 1")).ToString(), Texto(cidade, "Txt_Id"))
+
+            cidade.Localizar(id)
+            Clicar(cidade, "Tsp_Barra_Opcoes_Tsb_Excluir")
+            Assert.Equal(0, CInt(Banco.Valor("SELECT `ativo` FROM `dorvolia`.`cidade` WHERE `id` = " & id)))
+
+            ' A city with no U.F. is refused by the database and rolled back.
+            Dim antes As Integer = CInt(Banco.Valor("SELECT COUNT(*) FROM `dorvolia`.`cidade`"))
+            Clicar(cidade, "Tsp_Barra_Opcoes_Tsb_Novo")
+            Clicar(cidade, "Tsp_Barra_Opcoes_Tsb_Novo")
+            Texto(cidade, "Txt_Id_Uf", "")
+            Texto(cidade, "Txt_Descricao", "SEM UF")
+            caixas.Textos.Clear()
+            Clicar(cidade, "Tsp_Barra_Opcoes_Tsb_Salvar")
+            Assert.Contains(caixas.Textos, Function(t) t.StartsWith("Erro:") And t.Contains("id_uf"))
+            Assert.Equal(antes, CInt(Banco.Valor("SELECT COUNT(*) FROM `dorvolia`.`cidade`")))
+            Assert.Equal("0", Texto(cidade, "Txt_Id"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Pesquisa_devolve_a_cidade_escolhida_a_tela()
+        Using caixas As New Caixas, cidade = Abrir(New DorvoLia.Frm_Cadastro_Cidade())
+            ' F3 in the code field opens the search.
+            Tecla(cidade, "Txt_Id_KeyDown", Ctl(Of TextBox)(cidade, "Txt_Id"), Keys.F3)
+            Dim pesquisa = Aberta(Of DorvoLia.Frm_Pesquisa_Simples)()
+            Assert.NotNull(pesquisa)
+            Assert.False(cidade.Enabled)
+            Texto(pesquisa, "Txt_Criterios", "campinas sp")
+            Clicar(pesquisa, "Btn_Pesquisar")
+            Dim grade = Ctl(Of DataGridView)(pesquisa, "Dwg_Dados")
+            Assert.Equal(1, grade.RowCount)
+            Assert.Equal("Descrição", grade.Columns(1).HeaderText)
+            grade.Rows(0).Selected = True
+            Tecla(pesquisa, "Dwg_Dados_KeyDown", grade, Keys.Enter)
+            Assert.Null(Aberta(Of DorvoLia.Frm_Pesquisa_Simples)())
+            Assert.True(cidade.Enabled)
+            Assert.Equal("1", Texto(cidade, "Txt_Id"))
+            Assert.Equal("CAMPINAS", Texto(cidade, "Txt_Descricao"))
+            Assert.Equal("SÃO PAULO", Texto(cidade, "Txt_Ds_Uf"))
+        End Using
+    End Sub
+
+End Class
