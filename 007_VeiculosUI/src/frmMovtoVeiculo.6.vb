@@ -376,7 +376,7 @@ Partial Public Class frmMovtoVeiculo
         Dim sql As String = "SELECT `nome`, `data_atend_chegada`, `data_atend_desalocacao`, `sequencia_os` FROM `os` WHERE `id`= " & id & IIf(id_sub > 0, " AND id_sub = " & id_sub, "")
         Dim dt As New Recordset
         txtProtocoloOS.Text = ""
-        txtDescricao.Text = ""
+        txtDescricaoOS.Text = ""
         txtSubProtocoloOS.Text = ""
         txtSequenciaOS.Text = ""
         If Consultar(sql, dt, True, True) Then

@@ -38,3 +38,28 @@ Public Module Tela
         Return Application.OpenForms.OfType(Of T)().LastOrDefault()
     End Function
 End Module
+
+' Runs an action on a modal screen (ShowDialog blocks the test) once it is open: a timer on the test's thread
+' ticks inside its modal loop.
+Public Class Quando(Of T As Form)
+    Implements IDisposable
+    Private WithEvents relogio As New Timer() With {.Interval = 100}
+    Private ReadOnly acao As Action(Of T)
+
+    Public Sub New(ByVal acaoNaTela As Action(Of T))
+        acao = acaoNaTela
+        relogio.Start()
+    End Sub
+
+    Private Sub relogio_Tick(sender As Object, e As EventArgs) Handles relogio.Tick
+        Dim tela As T = Aberta(Of T)()
+        If tela IsNot Nothing AndAlso tela.Visible Then
+            relogio.Stop()
+            acao(tela)
+        End If
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        relogio.Stop()
+    End Sub
+End Class

@@ -6,6 +6,8 @@ Public Class Caixas
     Implements IDisposable
     Private WithEvents relogio As New Timer() With {.Interval = 100}
     Public ReadOnly Textos As New List(Of String)
+    ' The button a Yes/No box is answered with; None closes the box as before.
+    Public Resposta As DialogResult = DialogResult.None
 
     Public Sub New()
         relogio.Start()
@@ -17,7 +19,7 @@ Public Class Caixas
                 ' Mono keeps the message in a private field of its MessageBoxForm.
                 Dim campo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                 Textos.Add(If(campo Is Nothing, f.Text, CStr(campo.GetValue(f))))
-                f.Close()
+                If Resposta = DialogResult.None Then f.Close() Else f.DialogResult = Resposta
             End If
         Next
     End Sub

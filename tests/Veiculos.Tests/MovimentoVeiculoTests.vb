@@ -1,0 +1,117 @@
+Imports Xunit
+Imports Modulos
+
+' The vehicle trip screen as a user drives it, against the MariaDB of database/210_veiculos.sql.
+Public Class MovimentoVeiculoTests
+
+    Public Sub New()
+        classPrincipal.usuario.id = 7
+        classPrincipal.usuario.nome = "OPERADOR"
+        classPrincipal.usuario.login = "admin"
+    End Sub
+
+    ' A new trip of vehicle 1 (with a crane) leaving on pSaida, back two hours later with 40 km more.
+    Private Function NovaViagem(ByVal pSaida As Date) As Veiculos.UI.frmMovtoVeiculo
+        Dim frm = Abrir(New Veiculos.UI.frmMovtoVeiculo(0, 0))
+        Clicar(frm, "btNovo")
+        Texto(frm, "txtCodigoVeiculo", "1")
+        Tecla(frm, "txtCodigo_KeyDown", Ctl(Of TextBox)(frm, "txtCodigoVeiculo"), Keys.Enter)
+        Ctl(Of ComboBox)(frm, "cmbMotivoSaida").SelectedIndex = 0
+        Ctl(Of DateTimePicker)(frm, "txtData").Value = pSaida
+        Ctl(Of DateTimePicker)(frm, "dtpDataChegada").Value = pSaida
+        Texto(frm, "txtHoraSaida", "08:00")
+        Texto(frm, "txtHoraChegada", "10:00")
+        Texto(frm, "txtKmChegada", "15040")
+        Texto(frm, "txtDescricao", "REDE CAÍDA NA RUA")
+        Return frm
+    End Function
+
+    <Fact>
+    Public Sub Viagem_salva_com_equipe_e_OS_reaberta_e_inutilizada()
+        Using caixas As New Caixas
+            Dim id As Integer
+            Using frm = NovaViagem(Today)
+                Assert.Equal("CAMINHÃO MUNCK", Texto(frm, "txtDescricaoVeiculo"))
+                Assert.True(Ctl(Of MaskedTextBox)(frm, "txtMunckInicio").Enabled)
+                Clicar(frm, "btSalvar")
+                Assert.Contains("Registro salvo com sucesso.", caixas.Textos)
+                id = CInt(Texto(frm, "txtCodigoPrincipal"))
+                Assert.Equal(15040D, CDec(Banco.Valor("SELECT `km` FROM `bd_veiculos`.`veiculo` WHERE `id` = 1")))
+
+                ' Crew (second tab): code + Enter, then add.
+                Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                Texto(frm, "txtCodigoColaborador", "2")
+                Tecla(frm, "txtCodigoColaborador_KeyDown", Ctl(Of TextBox)(frm, "txtCodigoColaborador"), Keys.Enter)
+                Assert.Equal("MARIA SOUZA", Texto(frm, "txtNomeColaborador"))
+                Clicar(frm, "btAdd")
+                Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 0
+
+                ' OS: F3 opens the search of open OS, which hands protocol and sub back.
+                Tecla(frm, "txtCodigoOS_KeyDown", Ctl(Of TextBox)(frm, "txtProtocoloOS"), Keys.F3)
+                Dim pesquisa = Aberta(Of DorvoLia.Frm_Pesquisa_Simples)()
+                Texto(pesquisa, "Txt_Criterios", "9001")
+                Clicar(pesquisa, "Btn_Pesquisar")
+                Dim grade = Ctl(Of DataGridView)(pesquisa, "Dwg_Dados")
+                Assert.Equal(1, grade.RowCount)
+                grade.Rows(0).Selected = True
+                Tecla(pesquisa, "Dwg_Dados_KeyDown", grade, Keys.Enter)
+                Assert.Equal("5001", Texto(frm, "txtProtocoloOS"))
+                Assert.Equal("CONSUMIDOR SEM ENERGIA", Texto(frm, "txtDescricaoOS"))
+                Assert.Equal("REDE CAÍDA NA RUA", Texto(frm, "txtDescricao"))
+                Clicar(frm, "Button5")
+            End Using
+            Assert.Equal("2|MARIA SOUZA", Banco.Valor("SELECT CONCAT_WS('|', `id_colaborador`, `nome_colaborador`) FROM `bd_veiculos`.`movto_veiculo_det` WHERE `id_movto_veiculo` = " & id))
+            Assert.Equal("5001|1", Banco.Valor("SELECT CONCAT_WS('|', `protocolo`, `sub_protocolo`) FROM `bd_veiculos`.`movto_veiculo_os` WHERE `id_movto_veiculo` = " & id))
+
+            ' Reopened by its code.
+            Using frm = Abrir(New Veiculos.UI.frmMovtoVeiculo(0, 0))
+                Texto(frm, "txtCodigo", id.ToString())
+                Tecla(frm, "txtCodigo_KeyDown1", Ctl(Of TextBox)(frm, "txtCodigo"), Keys.Enter)
+                Assert.Equal(Format(id, "00000"), Texto(frm, "txtCodigoPrincipal"))
+                Assert.Equal("MK-01", Texto(frm, "txtIndicativo"))
+                Assert.Equal("08:00", Texto(frm, "txtHoraSaida"))
+                Assert.Equal("REDE CAÍDA NA RUA", Texto(frm, "txtDescricao"))
+                Assert.Equal("MARIA SOUZA", Ctl(Of ListView)(frm, "lvColaboradores").Items(0).SubItems(1).Text)
+                Assert.Equal("5001", Ctl(Of ListView)(frm, "lvOS").Items(0).SubItems(1).Text)
+                Assert.Equal(2, Ctl(Of ListView)(frm, "lvHistorico").Items.Count)
+                Assert.Equal("Editável", Ctl(Of ToolStripStatusLabel)(frm, "lblStatus").Text)
+
+                ' Voided: confirmed, then frmInutilizacao (modal) asks the reason.
+                caixas.Resposta = DialogResult.Yes
+                Using New Quando(Of Veiculos.UI.frmInutilizacao)(Sub(inut)
+                                                                    Texto(inut, "txtMotivo", "LANÇADO EM DUPLICIDADE")
+                                                                    Clicar(inut, "btExcluir")
+                                                                End Sub)
+                    Clicar(frm, "btInutilizar")
+                End Using
+                caixas.Resposta = DialogResult.None
+                Assert.Equal("", Texto(frm, "txtCodigoPrincipal"))
+            End Using
+            Assert.Equal(1, CInt(Banco.Valor("SELECT COUNT(*) FROM `bd_veiculos`.`movto_veiculo` WHERE `data_cancelamento` IS NOT NULL AND `id` = " & id)))
+            Assert.Equal("LANÇADO EM DUPLICIDADE|OPERADOR", Banco.Valor("SELECT CONCAT_WS('|', `motivo`, `responsavel`) FROM `bd_veiculos`.`cancelamento` WHERE `id` = " & id))
+            Assert.Equal(1, CInt(Banco.Valor("SELECT COUNT(*) FROM `bd_veiculos`.`movto_veiculo_historico` WHERE `historico` = 'INUTILIZADO/CANCELADO' AND `id_movto_veiculo` = " & id)))
+
+            ' A voided trip opens locked.
+            Using frm = Abrir(New Veiculos.UI.frmMovtoVeiculo(0, 0))
+                frm.Localizar(id)
+                Assert.Equal("Inutilizado", Ctl(Of ToolStripStatusLabel)(frm, "lblStatus").Text)
+                Assert.False(Ctl(Of GroupBox)(frm, "grpLancto").Enabled)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Viagem_de_mes_fechado_e_recusada()
+        Using caixas As New Caixas
+            Dim antes As Integer = CInt(Banco.Valor("SELECT COUNT(*) FROM `bd_veiculos`.`movto_veiculo`"))
+            Dim mesPassado As Date = Today.AddMonths(-1)
+            Using frm = NovaViagem(mesPassado)
+                Clicar(frm, "btSalvar")
+                Assert.Contains("A data de saída do veículo pertence ao mês " & Format(mesPassado, "MM/yyyy") & ", o qual está fechado!", caixas.Textos)
+                Assert.Equal("", Texto(frm, "txtCodigoPrincipal"))
+            End Using
+            Assert.Equal(antes, CInt(Banco.Valor("SELECT COUNT(*) FROM `bd_veiculos`.`movto_veiculo`")))
+        End Using
+    End Sub
+
+End Class
