@@ -76,6 +76,16 @@ Public Class MovimentoVeiculoTests
                 Assert.Equal(2, Ctl(Of ListView)(frm, "lvHistorico").Items.Count)
                 Assert.Equal("Editável", Ctl(Of ToolStripStatusLabel)(frm, "lblStatus").Text)
 
+                ' Printed: the movement with its crew and OS, in the report viewer.
+                Clicar(frm, "btImprimir")
+                Dim visualizador = Application.OpenForms.Cast(Of Form)().Last(Function(f) f.Text = "Movimentação de Veículos")
+                Dim abas = visualizador.Controls(0).Controls(0)
+                Dim tripulantes = CType(CType(abas.Controls.Cast(Of TabPage)().Single(Function(p) p.Text = "movto_veiculo_det").Controls(0), DataGridView).DataSource, DataTable)
+                Assert.Equal("MARIA SOUZA", tripulantes.Rows.Cast(Of DataRow)().Single()("nome_colaborador"))
+                Dim movimento = CType(CType(abas.Controls.Cast(Of TabPage)().Single(Function(p) p.Text = "movto_veiculo").Controls(0), DataGridView).DataSource, DataTable)
+                Assert.Equal(id.ToString(), movimento.Rows.Cast(Of DataRow)().Single()("id"))
+                visualizador.Close()
+
                 ' Voided: confirmed, then frmInutilizacao (modal) asks the reason.
                 caixas.Resposta = DialogResult.Yes
                 Using New Quando(Of Veiculos.UI.frmInutilizacao)(Sub(inut)
