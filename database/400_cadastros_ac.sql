@@ -1,0 +1,121 @@
+-- Lookup and register tables of the billing database read and written by the A-C repositories
+-- (repositorioAgrupa, Alimentador, AlimentadorLigacao, Condutor, Conjunto, Corrente, Classes, Cnae, Ceg*,
+-- BobinaCorrente, BobinaTensao, AtendComClaGru, AtendComClaDet): columns as the SQL text and the entities name them.
+USE `fatf_pritavex`;
+
+DROP TABLE IF EXISTS `agrupa`;
+CREATE TABLE `agrupa` (
+  `codigo`    INT          NOT NULL,
+  `descricao` VARCHAR(100) NOT NULL DEFAULT '',
+  PRIMARY KEY (`codigo`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+DROP TABLE IF EXISTS `alimentador`;
+CREATE TABLE `alimentador` (
+  `id`        INT          NOT NULL AUTO_INCREMENT,
+  `descricao` VARCHAR(100) NOT NULL DEFAULT '',
+  PRIMARY KEY (`id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+DROP TABLE IF EXISTS `alimentador_ligacao`;
+CREATE TABLE `alimentador_ligacao` (
+  `idrota`        VARCHAR(4) NOT NULL,
+  `idalimentador` INT        NULL,
+  PRIMARY KEY (`idrota`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+DROP TABLE IF EXISTS `condutor`;
+CREATE TABLE `condutor` (
+  `id`        INT          NOT NULL AUTO_INCREMENT,
+  `descricao` VARCHAR(100) NOT NULL DEFAULT '',
+  PRIMARY KEY (`id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+DROP TABLE IF EXISTS `corrente`;
+CREATE TABLE `corrente` (
+  `id`        INT          NOT NULL AUTO_INCREMENT,
+  `descricao` VARCHAR(100) NOT NULL DEFAULT '',
+  PRIMARY KEY (`id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+DROP TABLE IF EXISTS `conjunto`;
+CREATE TABLE `conjunto` (
+  `id_conjunto` INT          NOT NULL AUTO_INCREMENT,
+  `nome`        VARCHAR(100) NOT NULL DEFAULT '',
+  `codigo`      VARCHAR(20)  NULL,
+  `descricao`   VARCHAR(100) NULL,
+  PRIMARY KEY (`id_conjunto`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+DROP TABLE IF EXISTS `classes`;
+CREATE TABLE `classes` (
+  `id`        INT          NOT NULL,
+  `descri`    VARCHAR(100) NULL,
+  `descricao` VARCHAR(100) NULL,
+  `situacao`  VARCHAR(20)  NULL,
+  PRIMARY KEY (`id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+DROP TABLE IF EXISTS `cnae`;
+CREATE TABLE `cnae` (
+  `id`        INT          NOT NULL AUTO_INCREMENT,
+  `codigo`    VARCHAR(20)  NOT NULL DEFAULT '',
+  `descricao` VARCHAR(255) NULL,
+  `controle`  VARCHAR(20)  NULL,
+  `secao`     VARCHAR(2)   NULL,
+  `divisao`   VARCHAR(2)   NULL,
+  `grupo`     VARCHAR(3)   NULL,
+  `classe`    VARCHAR(5)   NULL,
+  `subclasse` VARCHAR(7)   NULL,
+  PRIMARY KEY (`id`),
+  KEY (`codigo`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+DROP TABLE IF EXISTS `ceg_modalidade`;
+CREATE TABLE `ceg_modalidade` (
+  `id`        INT          NOT NULL AUTO_INCREMENT,
+  `sigla`     VARCHAR(10)  NULL,
+  `descricao` VARCHAR(100) NULL,
+  PRIMARY KEY (`id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+DROP TABLE IF EXISTS `ceg_situacao`;
+CREATE TABLE `ceg_situacao` LIKE `ceg_modalidade`;
+DROP TABLE IF EXISTS `ceg_tipos`;
+CREATE TABLE `ceg_tipos` LIKE `ceg_modalidade`;
+
+DROP TABLE IF EXISTS `bobina_corrente`;
+CREATE TABLE `bobina_corrente` (
+  `id`         INT          NOT NULL AUTO_INCREMENT,
+  `descricao`  VARCHAR(100) NOT NULL DEFAULT '',
+  `situacao`   VARCHAR(20)  NULL DEFAULT 'Ativo',
+  `idusuarios` INT          NULL,
+  PRIMARY KEY (`id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+DROP TABLE IF EXISTS `bobina_tensao`;
+CREATE TABLE `bobina_tensao` LIKE `bobina_corrente`;
+DROP TABLE IF EXISTS `atend_com_cla_gru`;
+CREATE TABLE `atend_com_cla_gru` LIKE `bobina_corrente`;
+
+DROP TABLE IF EXISTS `atend_com_cla_det`;
+CREATE TABLE `atend_com_cla_det` (
+  `id`                             INT          NOT NULL AUTO_INCREMENT,
+  `idatend_com_cla_gru`            INT          NOT NULL,
+  `descricao`                      VARCHAR(100) NOT NULL DEFAULT '',
+  `prazo_horas_urbano`             DOUBLE       NULL,
+  `prazo_horas_nao_urbano`         DOUBLE       NULL,
+  `prazo_horas_urgente_urbano`     DOUBLE       NULL,
+  `prazo_horas_urgente_nao_urbano` DOUBLE       NULL,
+  `dias_horas_uteis`               INT          NULL,
+  `nivel_gravidade`                INT          NULL,
+  `regra_situacao`                 VARCHAR(10)  NULL,
+  `regra_croqui`                   INT          NULL,
+  `regra_medidor`                  INT          NULL,
+  `regra_ramal`                    INT          NULL,
+  `regra_verificamedidor`          INT          NULL,
+  `situacao`                       VARCHAR(20)  NULL DEFAULT 'Ativo',
+  `idusuarios`                     INT          NULL,
+  PRIMARY KEY (`id`),
+  KEY (`idatend_com_cla_gru`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;

@@ -1,0 +1,112 @@
+-- Billing rule tables read by the A-C repositories (repositorioCip, Composicao, ConsfatIlumPublica,
+-- CadrevDados, CadrevMensagens, CaduniDados, CaduniCronograma, CaduniGruposMensagens).
+USE `fatf_pritavex`;
+
+DROP TABLE IF EXISTS `cip`;
+CREATE TABLE `cip` (
+  `id`                               INT           NOT NULL AUTO_INCREMENT,
+  `cidade`                           INT           NOT NULL,
+  `classe`                           INT           NOT NULL,
+  `grupo`                            VARCHAR(5)    NULL,
+  `data`                             DATE          NOT NULL,
+  `faixa_ini`                        DECIMAL(15,4) NOT NULL DEFAULT 0,
+  `faixa_fim`                        DECIMAL(15,4) NOT NULL DEFAULT 0,
+  `tipo`                             VARCHAR(1)    NULL,
+  `valor`                            DECIMAL(15,6) NULL,
+  `valor_consumo`                    DECIMAL(15,6) NULL,
+  `valor_teto_fixo`                  DECIMAL(15,6) NULL,
+  `regra_consumo_maior_limite`       INT           NULL,
+  `regra_consumo_menor_igual_limite` INT           NULL,
+  `tarifa_residencial`               DECIMAL(15,6) NULL,
+  `base_tarifa_b4`                   DECIMAL(15,6) NULL,
+  `baixa_renda`                      VARCHAR(1)    NULL,
+  `tpcons`                           VARCHAR(5)    NULL,
+  `tpfaixa`                          VARCHAR(5)    NULL,
+  PRIMARY KEY (`id`),
+  KEY (`cidade`, `classe`, `data`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+DROP TABLE IF EXISTS `composicao`;
+CREATE TABLE `composicao` (
+  `ta`            VARCHAR(10)   NOT NULL,
+  `referencia`    INT           NOT NULL,
+  `mesano`        VARCHAR(7)    NULL,
+  `codigo`        VARCHAR(10)   NOT NULL,
+  `energia`       DECIMAL(15,6) NULL,
+  `transmissao`   DECIMAL(15,6) NULL,
+  `distribuicao`  DECIMAL(15,6) NULL,
+  `enc_setoriais` DECIMAL(15,6) NULL,
+  PRIMARY KEY (`ta`, `referencia`, `codigo`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+DROP TABLE IF EXISTS `consfat_ilum_publica`;
+CREATE TABLE `consfat_ilum_publica` (
+  `zona`            VARCHAR(10)  NOT NULL,
+  `livro`           VARCHAR(10)  NOT NULL,
+  `conta`           VARCHAR(10)  NOT NULL,
+  `vinte_oito_dias` VARCHAR(20) NULL,
+  `vinte_nove_dias` VARCHAR(20) NULL,
+  `trinta_dias`     VARCHAR(20) NULL,
+  `trinta_um_dias`  VARCHAR(20) NULL,
+  PRIMARY KEY (`zona`, `livro`, `conta`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+DROP TABLE IF EXISTS `cadrev_dados`;
+CREATE TABLE `cadrev_dados` (
+  `id`         INT        NOT NULL AUTO_INCREMENT,
+  `zona`       VARCHAR(10) NOT NULL,
+  `livro`      VARCHAR(10) NOT NULL,
+  `conta`      VARCHAR(10) NOT NULL,
+  `data_final` DATE       NULL,
+  `revisado`   VARCHAR(1) NOT NULL DEFAULT 'N',
+  `cancelado`  VARCHAR(1) NULL,
+  PRIMARY KEY (`id`),
+  KEY (`zona`, `livro`, `conta`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+DROP TABLE IF EXISTS `cadrev_mensagens`;
+CREATE TABLE `cadrev_mensagens` (
+  `id`                        INT          NOT NULL AUTO_INCREMENT,
+  `descricao_tipos_mensagens` VARCHAR(50)  NOT NULL,
+  `descricao`                 TEXT         NULL,
+  PRIMARY KEY (`id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+DROP TABLE IF EXISTS `caduni_dados`;
+CREATE TABLE `caduni_dados` (
+  `id`                                  INT          NOT NULL AUTO_INCREMENT,
+  `ano_mes`                             INT          NOT NULL,
+  `zona`                                VARCHAR(10)   NOT NULL,
+  `livro`                               VARCHAR(10)   NOT NULL,
+  `conta`                               VARCHAR(10)   NOT NULL,
+  `id_caduni_grupos`                    INT          NULL,
+  `descricao_caduni_motivos_validacoes` VARCHAR(255) NULL,
+  `descricao_caduni_estados_cadastrais` VARCHAR(255) NULL,
+  `data_inicio_mensagem`                DATE         NULL,
+  `data_limite_atualizacao`             DATE         NULL,
+  PRIMARY KEY (`id`),
+  KEY (`zona`, `livro`, `conta`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+DROP TABLE IF EXISTS `caduni_cronograma`;
+CREATE TABLE `caduni_cronograma` (
+  `id`                        INT  NOT NULL AUTO_INCREMENT,
+  `ano`                       INT  NOT NULL,
+  `id_caduni_grupos`          INT  NOT NULL,
+  `id_caduni_processos`       INT  NULL,
+  `dt_anomes_inicio_mensagem` DATE NULL,
+  `dt_limite_atualizacao`     DATE NULL,
+  `dt_anomes_cancelamento`    DATE NULL,
+  PRIMARY KEY (`id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+DROP TABLE IF EXISTS `caduni_grupos_mensagens`;
+CREATE TABLE `caduni_grupos_mensagens` (
+  `id`                         INT  NOT NULL AUTO_INCREMENT,
+  `ano`                        INT  NOT NULL,
+  `id_caduni_grupos`           INT  NOT NULL,
+  `id_caduni_processos`        INT  NULL,
+  `id_caduni_tipos_mensagens`  INT  NULL,
+  `descricao_caduni_mensagens` TEXT NULL,
+  PRIMARY KEY (`id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
