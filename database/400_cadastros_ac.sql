@@ -119,3 +119,32 @@ CREATE TABLE `atend_com_cla_det` (
   PRIMARY KEY (`id`),
   KEY (`idatend_com_cla_gru`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+DROP TABLE IF EXISTS `classe`;
+CREATE TABLE `classe` (
+  `id`                     INT          NOT NULL AUTO_INCREMENT,
+  `codigo`                 VARCHAR(10)  NOT NULL,
+  `descricao`              VARCHAR(100) NULL,
+  `conta_faturamento`      VARCHAR(30)  NULL,
+  `conta_faturamento_parc` VARCHAR(30)  NULL,
+  `id_banco`               INT          NULL,
+  PRIMARY KEY (`id`),
+  UNIQUE KEY (`codigo`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+DROP TABLE IF EXISTS `cargaequip`;
+CREATE TABLE `cargaequip` (
+  `cod_equipamento` INT          NOT NULL AUTO_INCREMENT,
+  `equipamento`     VARCHAR(100) NOT NULL DEFAULT '',
+  `carga`           DOUBLE       NULL,
+  PRIMARY KEY (`cod_equipamento`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+DROP TABLE IF EXISTS `cargaunid`;
+CREATE TABLE `cargaunid` (
+  `unid_id`         INT         NOT NULL,
+  `grupo`           VARCHAR(5)  NOT NULL DEFAULT '',
+  `cod_equipamento` INT         NOT NULL,
+  `qtd`             INT         NULL,
+  KEY (`unid_id`, `grupo`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;

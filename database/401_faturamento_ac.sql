@@ -110,3 +110,62 @@ CREATE TABLE `caduni_grupos_mensagens` (
   `descricao_caduni_mensagens` TEXT NULL,
   PRIMARY KEY (`id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+DROP TABLE IF EXISTS `bxrenda_faturamento`;
+CREATE TABLE `bxrenda_faturamento` (
+  `cpf`    VARCHAR(20) NOT NULL,
+  `zona`   VARCHAR(10) NOT NULL,
+  `livro`  VARCHAR(10) NOT NULL,
+  `conta`  VARCHAR(10) NOT NULL,
+  `classe` VARCHAR(10) NULL,
+  PRIMARY KEY (`cpf`, `zona`, `livro`, `conta`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+DROP TABLE IF EXISTS `auto_leitura`;
+CREATE TABLE `auto_leitura` (
+  `id`         INT         NOT NULL AUTO_INCREMENT,
+  `zona`       VARCHAR(10) NOT NULL,
+  `livro`      VARCHAR(10) NOT NULL,
+  `conta`      VARCHAR(10) NOT NULL,
+  `cons_id`    INT         NULL,
+  `unid_id`    INT         NULL,
+  `dt_leitura` DATETIME    NULL,
+  `vl_leitura` DOUBLE      NULL,
+  PRIMARY KEY (`id`),
+  KEY (`zona`, `livro`, `conta`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+DROP TABLE IF EXISTS `contrato`;
+CREATE TABLE `contrato` (
+  `cons_id`    INT          NOT NULL,
+  `unid_id`    INT          NOT NULL,
+  `referencia` DATE         NOT NULL,
+  `codigo`     VARCHAR(10)  NOT NULL,
+  `descri`     VARCHAR(100) NULL,
+  `valor`      DOUBLE       NULL,
+  `ta`         VARCHAR(10)  NULL,
+  PRIMARY KEY (`cons_id`, `unid_id`, `referencia`, `codigo`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+-- Payments and cancellations that the bank return and write-off jobs record (repositorioArrecadacaoAutomatica,
+-- 003's classGlobalArrecadacaoAutomatica): tipo L settled, D duplicate, B written off.
+DROP TABLE IF EXISTS `arrecadacao_automatica`;
+CREATE TABLE `arrecadacao_automatica` (
+  `id`                BIGINT        NOT NULL AUTO_INCREMENT,
+  `numnf`             DOUBLE        NOT NULL,
+  `mesano`            VARCHAR(7)    NOT NULL,
+  `zona`              VARCHAR(10)   NULL,
+  `livro`             VARCHAR(10)   NULL,
+  `conta`             VARCHAR(10)   NULL,
+  `valor`             DECIMAL(15,2) NULL,
+  `data`              DATETIME      NULL,
+  `tipo`              VARCHAR(1)    NOT NULL,
+  `banarrec`          INT           NULL,
+  `banident`          VARCHAR(100)  NULL,
+  `uf`                VARCHAR(2)    NULL,
+  `executado_sistema` VARCHAR(10)   NULL,
+  `id_servico`        BIGINT        NULL,
+  `ref`               VARCHAR(255)  NULL,
+  PRIMARY KEY (`id`),
+  KEY (`numnf`, `mesano`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
