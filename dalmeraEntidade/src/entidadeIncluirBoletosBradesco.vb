@@ -1,0 +1,9 @@
+''' <summary>
+''' What the Bradesco slip registration returned; MENSAGEM is empty on success.
+''' </summary>
+Public Class entidadeIncluirBoletosBradesco
+    Public Property MENSAGEM As String
+    Public Property CODIGOBARRANUMERICO As String
+    Public Property LINHADIGITAVEL As String
+    Public Property QRCODEURL As String
+End Class
