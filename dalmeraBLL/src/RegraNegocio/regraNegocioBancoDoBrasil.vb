@@ -41,7 +41,7 @@ Namespace RegraNegocio
         Public Function ListarBoletos(url As String, token As String, gwDevAppKey As String, indicadorSituacao As String,
                                       agenciaBeneficiario As Integer, contaBeneficiario As Integer, caminho As String) As String
             Dim json As String = New BoletoBancoDoBrasil().ListarBoletos(url, token, gwDevAppKey, indicadorSituacao, agenciaBeneficiario, contaBeneficiario)
-            Return arquivoRetornoBanco.Gravar(json, "boletos", caminho, $"JSON_BOLETO_BB_{indicadorSituacao}")
+            Return respostaBanco.Gravar(json, "boletos", caminho, $"JSON_BOLETO_BB_{indicadorSituacao}")
         End Function
 
         ''' <summary>One slip: MENSAGEM "OK" and the date it was received (dd.MM.yyyy) when the bank has it.</summary>
@@ -60,7 +60,7 @@ Namespace RegraNegocio
 
         Public Function BaixarBoleto(url As String, token As String, gwDevAppKey As String, numeroTituloCliente As String, numeroConvenio As Integer) As entidadeBaixarBoletosBancoDoBrasil
             Dim json As String = New BoletoBancoDoBrasil().BaixarBoleto(url, token, gwDevAppKey, numeroTituloCliente, numeroConvenio)
-            Return New entidadeBaixarBoletosBancoDoBrasil With {.MENSAGEM = If(String.IsNullOrWhiteSpace(json), regraNegocioSicoob.SemRetorno, "OK - boleto baixado com sucesso")}
+            Return New entidadeBaixarBoletosBancoDoBrasil With {.MENSAGEM = If(String.IsNullOrWhiteSpace(json), regraNegocioSicoob.SemRetorno, regraNegocioSicoob.BaixadoComSucesso)}
         End Function
     End Class
 End Namespace

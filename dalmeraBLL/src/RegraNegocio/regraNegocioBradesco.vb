@@ -108,7 +108,7 @@ Namespace RegraNegocio
                                                                   digitoVerificadorAgenciaParaDebito, numeroContaParaDebito,
                                                                   codigoBancoProtesto, numeroAgenciaProtesto,
                                                                   faseAtualizacaoQrCode, identificadorRegistroTituloQrCode)
-            Dim resultado As IncluirBoletosResult = If(String.IsNullOrWhiteSpace(json), Nothing, JsonConvert.DeserializeObject(Of IncluirBoletosResult)(json))
+            Dim resultado As IncluirBoletosResult = respostaBanco.Ler(Of IncluirBoletosResult)(json)
             If resultado Is Nothing Then
                 retorno.MENSAGEM = regraNegocioSicoob.SemRetorno
                 Return retorno

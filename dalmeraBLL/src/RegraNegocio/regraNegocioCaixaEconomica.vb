@@ -1,7 +1,6 @@
 Imports dalmera.Bancos.Caixa
 Imports dalmera.Bancos.Caixa.Entidade
 Imports dalmera.ENTIDADE
-Imports Newtonsoft.Json
 
 Namespace RegraNegocio
     ''' <summary>
@@ -20,7 +19,7 @@ Namespace RegraNegocio
                                       numeroDocumento As String, entidadeBoletoHibrido As entidadeBoletoHibrido) As entidadeIncluirBoletosCaixaEconomica
             Dim retorno As New entidadeIncluirBoletosCaixaEconomica
             Dim json As String = New BoletoCaixaEconomica().IncluirBoleto(url, token, apiKey, idBeneficiario, cpfCnpjBeneficiario, numeroDocumento, entidadeBoletoHibrido)
-            Dim resultado As IncluirBoletosResult = If(String.IsNullOrWhiteSpace(json), Nothing, JsonConvert.DeserializeObject(Of IncluirBoletosResult)(json))
+            Dim resultado As IncluirBoletosResult = respostaBanco.Ler(Of IncluirBoletosResult)(json)
             If resultado Is Nothing OrElse resultado.dados_complementares Is Nothing Then
                 retorno.MENSAGEM = regraNegocioSicoob.SemRetorno
                 Return retorno
@@ -38,12 +37,12 @@ Namespace RegraNegocio
         ''' </summary>
         Public Function ListarBoletos(url As String, token As String, apiKey As String, idBeneficiario As Integer, nossoNumero As Long, caminho As String) As String
             Dim json As String = New BoletoCaixaEconomica().ListarBoletos(url, token, apiKey, idBeneficiario, nossoNumero)
-            Return arquivoRetornoBanco.Gravar(json, "dados_cadastrais", caminho, $"JSON_BOLETO_CAIXA_{nossoNumero}")
+            Return respostaBanco.Gravar(json, "dados_cadastrais", caminho, $"JSON_BOLETO_CAIXA_{nossoNumero}")
         End Function
 
         Public Function BaixarBoleto(url As String, token As String, apiKey As String, idBeneficiario As Integer, nossoNumero As Long) As entidadeBaixarBoletosCaixaEconomica
             Dim status As String = New BoletoCaixaEconomica().BaixarBoleto(url, token, apiKey, idBeneficiario, nossoNumero)
-            Return New entidadeBaixarBoletosCaixaEconomica With {.MENSAGEM = If(String.IsNullOrEmpty(status), regraNegocioSicoob.SemRetorno, "OK - boleto baixado com sucesso")}
+            Return New entidadeBaixarBoletosCaixaEconomica With {.MENSAGEM = If(String.IsNullOrEmpty(status), regraNegocioSicoob.SemRetorno, regraNegocioSicoob.BaixadoComSucesso)}
         End Function
     End Class
 End Namespace

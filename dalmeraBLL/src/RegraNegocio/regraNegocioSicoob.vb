@@ -1,7 +1,6 @@
 Imports dalmera.Bancos.Sicoob
 Imports dalmera.Bancos.Sicoob.Entidade
 Imports dalmera.ENTIDADE
-Imports Newtonsoft.Json
 
 Namespace RegraNegocio
     ''' <summary>
@@ -13,6 +12,7 @@ Namespace RegraNegocio
     Public Class regraNegocioSicoob
 
         Public Const SemRetorno As String = "Não foi possível realizar operação"
+        Public Const BaixadoComSucesso As String = "OK - boleto baixado com sucesso"
 
         Public Function GerarToken(url As String, clientId As String, path As String, certificadoSenha As String, trustedServerCertPath As String, typeScope As String) As String
             Return New TokenSicoob().GerarToken(url, clientId, path, certificadoSenha, trustedServerCertPath, typeScope)
@@ -28,7 +28,7 @@ Namespace RegraNegocio
             Dim json As String = New BoletoSicoob().IncluirBoleto(token, clientId, path, certificadoSenha, url, numeroContrato, modalidade, numeroContaCorrente,
                                                                     especieDocumento, tipoDesconto, tipoMulta, tipoJurosMora, numeroParcela,
                                                                     identificacaoEmissaoBoleto, identificacaoDistribuicaoBoleto, entidadeBoletoHibrido)
-            Dim resultado As IncluirBoletosResult = If(String.IsNullOrWhiteSpace(json), Nothing, JsonConvert.DeserializeObject(Of IncluirBoletosResult)(json))
+            Dim resultado As IncluirBoletosResult = respostaBanco.Ler(Of IncluirBoletosResult)(json)
             If resultado Is Nothing OrElse resultado.resultado Is Nothing Then
                 retorno.MENSAGEM = If(resultado?.mensagens?.FirstOrDefault()?.mensagem, SemRetorno)
                 Return retorno
@@ -46,7 +46,7 @@ Namespace RegraNegocio
                                         numeroContrato As Integer, modalidade As Integer, entidadeBoletoHibrido As entidadeBoletoHibrido) As entidadeConsultarBoletosSicoob
             Dim retorno As New entidadeConsultarBoletosSicoob
             Dim json As String = New BoletoSicoob().ConsultarBoleto(token, clientId, path, certificadoSenha, url, numeroContrato, modalidade, entidadeBoletoHibrido)
-            Dim resultado As ConsultarBoletosResult = If(String.IsNullOrWhiteSpace(json), Nothing, JsonConvert.DeserializeObject(Of ConsultarBoletosResult)(json))
+            Dim resultado As ConsultarBoletosResult = respostaBanco.Ler(Of ConsultarBoletosResult)(json)
             If resultado Is Nothing OrElse resultado.resultado Is Nothing Then
                 retorno.MENSAGEM = SemRetorno
             Else
@@ -58,14 +58,14 @@ Namespace RegraNegocio
         Public Function BaixarBoleto(token As String, clientId As String, path As String, certificadoSenha As String, url As String,
                                      numeroContrato As Integer, modalidade As Integer, entidadeBoletoHibrido As entidadeBoletoHibrido) As entidadeBaixarBoletosSicoob
             Dim status As String = New BoletoSicoob().BaixarBoleto(token, clientId, path, certificadoSenha, url, numeroContrato, modalidade, entidadeBoletoHibrido)
-            Return New entidadeBaixarBoletosSicoob With {.MENSAGEM = If(String.IsNullOrEmpty(status), SemRetorno, "OK - boleto baixado com sucesso")}
+            Return New entidadeBaixarBoletosSicoob With {.MENSAGEM = If(String.IsNullOrEmpty(status), SemRetorno, BaixadoComSucesso)}
         End Function
 
         ''' <summary>Creates the PIX charge; on success STATUS 200, the txid in NOSSONUMERO and the copy-and-paste code in QRCODE.</summary>
         Public Function IncluirPix(token As String, clientId As String, path As String, certificadoSenha As String, url As String, entidadePix As entidadePix) As entidadeIncluirPixSicoob
             Dim retorno As New entidadeIncluirPixSicoob
             Dim json As String = New PixSicoob().IncluirPix(token, clientId, path, certificadoSenha, url, entidadePix)
-            Dim resultado As IncluirPixResult = If(String.IsNullOrWhiteSpace(json), Nothing, JsonConvert.DeserializeObject(Of IncluirPixResult)(json))
+            Dim resultado As IncluirPixResult = respostaBanco.Ler(Of IncluirPixResult)(json)
             If resultado Is Nothing OrElse String.IsNullOrEmpty(resultado.txid) Then
                 retorno.MENSAGEM = SemRetorno
                 Return retorno
@@ -83,7 +83,7 @@ Namespace RegraNegocio
 
         Public Function BaixarPix(token As String, clientId As String, path As String, certificadoSenha As String, url As String, status As String, entidadePix As entidadePix) As entidadeBaixarPixSicoob
             Dim resposta As String = New PixSicoob().BaixarPix(token, clientId, path, certificadoSenha, url, status, entidadePix)
-            Return New entidadeBaixarPixSicoob With {.MENSAGEM = If(String.IsNullOrEmpty(resposta), SemRetorno, "OK - boleto baixado com sucesso")}
+            Return New entidadeBaixarPixSicoob With {.MENSAGEM = If(String.IsNullOrEmpty(resposta), SemRetorno, BaixadoComSucesso)}
         End Function
 
         ''' <summary>
@@ -93,7 +93,7 @@ Namespace RegraNegocio
         Public Function ConsultarPixPorData(token As String, clientId As String, path As String, certificadoSenha As String, url As String,
                                             dataInicio As Date, dataFim As Date, status As String, paginacao As Integer, caminho As String) As String
             Dim json As String = New PixSicoob().ConsultarPixPorData(token, clientId, path, certificadoSenha, url, dataInicio, dataFim, status, paginacao)
-            Return arquivoRetornoBanco.Gravar(json, "cobs", caminho, $"JSON_PIX_{status}_{dataInicio:yyyyMMdd}_{dataFim:yyyyMMdd}_{paginacao}")
+            Return respostaBanco.Gravar(json, "cobs", caminho, $"JSON_PIX_{status}_{dataInicio:yyyyMMdd}_{dataFim:yyyyMMdd}_{paginacao}")
         End Function
 
         ''' <summary>Asks for the movement file of one type (CODIGOSITUACAO) in the period; CODIGOSOLICITACAO stays 0 when refused.</summary>
@@ -101,10 +101,8 @@ Namespace RegraNegocio
                                                                                              numeroContrato As Integer, entidadeRetornoSicoob As entidadeRetornoSicoob) As entidadeSolicitarMovimentacaoCarteiraCobrancaRegistradaBeneficiarioInformadoSicoob
             Dim retorno As New entidadeSolicitarMovimentacaoCarteiraCobrancaRegistradaBeneficiarioInformadoSicoob
             Dim json As String = New MovimentacaoSicoob().SolicitarMovimentacaoCarteiraCobrancaRegistradaBeneficiarioInformado(token, clientId, path, certificadoSenha, url, numeroContrato, entidadeRetornoSicoob)
-            If Not String.IsNullOrWhiteSpace(json) Then
-                Dim resultado = JsonConvert.DeserializeObject(Of SolicitarMovimentacaoCarteiraCobrancaRegistradaBeneficiarioInformadoResult)(json)
-                If resultado?.resultado IsNot Nothing Then retorno.CODIGOSOLICITACAO = resultado.resultado.codigoSolicitacao
-            End If
+            Dim resultado = respostaBanco.Ler(Of SolicitarMovimentacaoCarteiraCobrancaRegistradaBeneficiarioInformadoResult)(json)
+            If resultado?.resultado IsNot Nothing Then retorno.CODIGOSOLICITACAO = resultado.resultado.codigoSolicitacao
             Return retorno
         End Function
 
@@ -113,7 +111,7 @@ Namespace RegraNegocio
                                                                  numeroContrato As Integer, codigoSolicitacao As Integer) As entidadeConsultarSituacaoSolicitacaoMovimentacaoSicoob
             Dim retorno As New entidadeConsultarSituacaoSolicitacaoMovimentacaoSicoob
             Dim json As String = New MovimentacaoSicoob().ConsultarSituacaoSolicitacaoMovimentacao(token, clientId, path, certificadoSenha, url, numeroContrato, codigoSolicitacao)
-            Dim resultado As ConsultarSituacaoSolicitacaoMovimentacaoResult = If(String.IsNullOrWhiteSpace(json), Nothing, JsonConvert.DeserializeObject(Of ConsultarSituacaoSolicitacaoMovimentacaoResult)(json))
+            Dim resultado As ConsultarSituacaoSolicitacaoMovimentacaoResult = respostaBanco.Ler(Of ConsultarSituacaoSolicitacaoMovimentacaoResult)(json)
             If resultado Is Nothing OrElse resultado.resultado Is Nothing Then
                 retorno.MENSAGEM = If(resultado?.mensagens?.FirstOrDefault()?.mensagem, SemRetorno)
             ElseIf resultado.resultado.idArquivos IsNot Nothing Then
@@ -127,7 +125,7 @@ Namespace RegraNegocio
                                                     numeroContrato As Integer, codigoSolicitacao As Integer, idArquivo As Integer) As entidadeDownloadArquivoMovimentacaoSicoob
             Dim retorno As New entidadeDownloadArquivoMovimentacaoSicoob
             Dim json As String = New MovimentacaoSicoob().DownloadArquivoMovimentacao(token, clientId, path, certificadoSenha, url, numeroContrato, codigoSolicitacao, idArquivo)
-            Dim resultado As DownloadArquivoMovimentacaoResult = If(String.IsNullOrWhiteSpace(json), Nothing, JsonConvert.DeserializeObject(Of DownloadArquivoMovimentacaoResult)(json))
+            Dim resultado As DownloadArquivoMovimentacaoResult = respostaBanco.Ler(Of DownloadArquivoMovimentacaoResult)(json)
             If resultado Is Nothing OrElse resultado.resultado Is Nothing OrElse String.IsNullOrEmpty(resultado.resultado.arquivo) Then
                 retorno.MENSAGEM = SemRetorno
             Else
