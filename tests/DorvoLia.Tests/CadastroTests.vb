@@ -89,6 +89,19 @@ Public Class CadastroTests
     End Sub
 
     <Fact>
+    Public Sub Padrao_fica_unico_na_uf()
+        Using caixas As New Caixas, cidade = Abrir(New DorvoLia.Frm_Cadastro_Cidade())
+            Clicar(cidade, "Tsp_Barra_Opcoes_Tsb_Novo")
+            Texto(cidade, "Txt_Descricao", "SOROCABA")
+            Clicar(cidade, "Tsp_Barra_Opcoes_Tsb_Salvar")
+            Dim id As Integer = CInt(Texto(cidade, "Txt_Id"))
+            ' Ctrl+P marks it as the default city of SP.
+            Tecla(cidade, "Frm_Cadastro_Cidade_KeyDown", cidade, Keys.Control Or Keys.P)
+            Assert.Equal(id.ToString(), Banco.Valor("SELECT GROUP_CONCAT(`id`) FROM `dorvolia`.`cidade` WHERE `padrao` = 1 AND `id_uf` = 1"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Pesquisa_devolve_a_cidade_escolhida_a_tela()
         Using caixas As New Caixas, cidade = Abrir(New DorvoLia.Frm_Cadastro_Cidade())
             ' F3 in the code field opens the search.

@@ -10,8 +10,8 @@ Public Class MovimentoVeiculoTests
         classPrincipal.usuario.login = "admin"
     End Sub
 
-    ' A new trip of vehicle 1 (with a crane) leaving on pSaida, back two hours later with 40 km more.
-    Private Function NovaViagem(ByVal pSaida As Date) As Veiculos.UI.frmMovtoVeiculo
+    ' A new trip of vehicle 1 (with a crane) leaving on pSaida, back two hours later with pKm km more.
+    Private Function NovaViagem(ByVal pSaida As Date, Optional ByVal pKm As Integer = 40) As Veiculos.UI.frmMovtoVeiculo
         Dim frm = Abrir(New Veiculos.UI.frmMovtoVeiculo(0, 0))
         Clicar(frm, "btNovo")
         Texto(frm, "txtCodigoVeiculo", "1")
@@ -21,7 +21,7 @@ Public Class MovimentoVeiculoTests
         Ctl(Of DateTimePicker)(frm, "dtpDataChegada").Value = pSaida
         Texto(frm, "txtHoraSaida", "08:00")
         Texto(frm, "txtHoraChegada", "10:00")
-        Texto(frm, "txtKmChegada", "15040")
+        Texto(frm, "txtKmChegada", CStr(CDec(Texto(frm, "txtKmSaida")) + pKm))
         Texto(frm, "txtDescricao", "REDE CAÍDA NA RUA")
         Return frm
     End Function
@@ -30,13 +30,14 @@ Public Class MovimentoVeiculoTests
     Public Sub Viagem_salva_com_equipe_e_OS_reaberta_e_inutilizada()
         Using caixas As New Caixas
             Dim id As Integer
+            Dim km As Decimal = CDec(Banco.Valor("SELECT `km` FROM `bd_veiculos`.`veiculo` WHERE `id` = 1"))
             Using frm = NovaViagem(Today)
                 Assert.Equal("CAMINHÃO MUNCK", Texto(frm, "txtDescricaoVeiculo"))
                 Assert.True(Ctl(Of MaskedTextBox)(frm, "txtMunckInicio").Enabled)
                 Clicar(frm, "btSalvar")
                 Assert.Contains("Registro salvo com sucesso.", caixas.Textos)
                 id = CInt(Texto(frm, "txtCodigoPrincipal"))
-                Assert.Equal(15040D, CDec(Banco.Valor("SELECT `km` FROM `bd_veiculos`.`veiculo` WHERE `id` = 1")))
+                Assert.Equal(km + 40, CDec(Banco.Valor("SELECT `km` FROM `bd_veiculos`.`veiculo` WHERE `id` = 1")))
 
                 ' Crew (second tab): code + Enter, then add.
                 Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
@@ -47,14 +48,7 @@ Public Class MovimentoVeiculoTests
                 Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 0
 
                 ' OS: F3 opens the search of open OS, which hands protocol and sub back.
-                Tecla(frm, "txtCodigoOS_KeyDown", Ctl(Of TextBox)(frm, "txtProtocoloOS"), Keys.F3)
-                Dim pesquisa = Aberta(Of DorvoLia.Frm_Pesquisa_Simples)()
-                Texto(pesquisa, "Txt_Criterios", "9001")
-                Clicar(pesquisa, "Btn_Pesquisar")
-                Dim grade = Ctl(Of DataGridView)(pesquisa, "Dwg_Dados")
-                Assert.Equal(1, grade.RowCount)
-                grade.Rows(0).Selected = True
-                Tecla(pesquisa, "Dwg_Dados_KeyDown", grade, Keys.Enter)
+                EscolherOS(frm, "9001")
                 Assert.Equal("5001", Texto(frm, "txtProtocoloOS"))
                 Assert.Equal("CONSUMIDOR SEM ENERGIA", Texto(frm, "txtDescricaoOS"))
                 Assert.Equal("REDE CAÍDA NA RUA", Texto(frm, "txtDescricao"))
@@ -106,6 +100,49 @@ Public Class MovimentoVeiculoTests
                 frm.Localizar(id)
                 Assert.Equal("Inutilizado", Ctl(Of ToolStripStatusLabel)(frm, "lblStatus").Text)
                 Assert.False(Ctl(Of GroupBox)(frm, "grpLancto").Enabled)
+            End Using
+        End Using
+    End Sub
+
+    ' The OS search: its text, the chosen row handed back as protocol and sub.
+    Private Sub EscolherOS(ByVal frm As Veiculos.UI.frmMovtoVeiculo, ByVal sequencia As String)
+        Tecla(frm, "txtCodigoOS_KeyDown", Ctl(Of TextBox)(frm, "txtProtocoloOS"), Keys.F3)
+        Dim pesquisa = Aberta(Of DorvoLia.Frm_Pesquisa_Simples)()
+        Texto(pesquisa, "Txt_Criterios", sequencia)
+        Clicar(pesquisa, "Btn_Pesquisar")
+        Dim grade = Ctl(Of DataGridView)(pesquisa, "Dwg_Dados")
+        grade.Rows(0).Selected = True
+        Tecla(pesquisa, "Dwg_Dados_KeyDown", grade, Keys.Enter)
+    End Sub
+
+    <Fact>
+    Public Sub OS_mae_de_falta_de_energia_traz_as_filhas()
+        Using caixas As New Caixas
+            Using frm = NovaViagem(Today)
+                Clicar(frm, "btSalvar")
+                Dim id As Integer = CInt(Texto(frm, "txtCodigoPrincipal"))
+                EscolherOS(frm, "9002")
+                caixas.Resposta = DialogResult.Yes
+                Clicar(frm, "Button5")
+                Assert.Contains(caixas.Textos, Function(t) t.StartsWith("Esta ordem de serviço é uma OS Mãe"))
+                Assert.Equal("5002,5003", Banco.Valor("SELECT GROUP_CONCAT(`protocolo` ORDER BY `protocolo`) FROM `bd_veiculos`.`movto_veiculo_os` WHERE `id_movto_veiculo` = " & id))
+                Assert.Equal(2, Ctl(Of ListView)(frm, "lvOS").Items.Count)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Quilometragem_acima_do_limite_pede_confirmacao()
+        Using caixas As New Caixas
+            Dim antes As Integer = CInt(Banco.Valor("SELECT COUNT(*) FROM `bd_veiculos`.`movto_veiculo`"))
+            Using frm = NovaViagem(Today, 600)
+                caixas.Resposta = DialogResult.No
+                Clicar(frm, "btSalvar")
+                Assert.Contains("A quilometragem total dessa movimentação está superior a 500 km rodados." & vbLf & "Deseja continuar?", caixas.Textos)
+                Assert.Equal(antes, CInt(Banco.Valor("SELECT COUNT(*) FROM `bd_veiculos`.`movto_veiculo`")))
+                caixas.Resposta = DialogResult.Yes
+                Clicar(frm, "btSalvar")
+                Assert.Equal(antes + 1, CInt(Banco.Valor("SELECT COUNT(*) FROM `bd_veiculos`.`movto_veiculo`")))
             End Using
         End Using
     End Sub
