@@ -4,7 +4,7 @@ Imports Modulos
 ''' Each search has three parallel arrays: p6 holds the column captions, p7 the SQL expressions
 ''' listed, and p8 the expressions used for filtering. Entry i of each array describes the same
 ''' column, so adding, removing or reordering a column means changing all three at the same
-''' position. Each Pesquisar method hands one set to frmPesquisaSimples.
+''' position. Each Pesquisar method hands one set to DorvoLia.Frm_Pesquisa_Simples.
 ''' </summary>
 Module modPesquisa
 
