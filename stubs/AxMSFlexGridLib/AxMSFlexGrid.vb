@@ -87,10 +87,10 @@ Namespace AxMSFlexGridLib
             TabStop = True
             TextMatrix = New MatrizTexto(Me)
             ColWidth = New PropriedadeIndexada(Of Integer)(AddressOf get_ColWidth, AddressOf set_ColWidth)
-            RowHeight = New PropriedadeIndexada(Of Integer)(AddressOf get_RowHeight, AddressOf set_RowHeight)
-            ColAlignment = New PropriedadeIndexada(Of Short)(AddressOf get_ColAlignment, AddressOf set_ColAlignment)
-            MergeRow = New PropriedadeIndexada(Of Boolean)(AddressOf get_MergeRow, AddressOf set_MergeRow)
-            MergeCol = New PropriedadeIndexada(Of Boolean)(AddressOf get_MergeCol, AddressOf set_MergeCol)
+            RowHeight = New PropriedadeIndexada(Of Integer)(AddressOf AlturaTwips, AddressOf set_RowHeight)
+            ColAlignment = New PropriedadeIndexada(Of Short)(Function(c) colunas(c).Alinhamento, AddressOf set_ColAlignment)
+            MergeRow = New PropriedadeIndexada(Of Boolean)(Function(r) linhas(r).Mesclar, AddressOf set_MergeRow)
+            MergeCol = New PropriedadeIndexada(Of Boolean)(Function(c) colunas(c).Mesclar, AddressOf set_MergeCol)
             AddHandler barraV.Scroll, Sub(s, e) TopRow = e.NewValue
             AddHandler barraH.Scroll, Sub(s, e) DefinirColunaEsquerda(e.NewValue)
             barraV.Visible = False
@@ -207,7 +207,7 @@ Namespace AxMSFlexGridLib
         End Sub
 
         ''' <summary>Height of a row in twips; -1 gives the default height (from the font) back.</summary>
-        Public Function get_RowHeight(ByVal index As Integer) As Integer
+        Private Function AlturaTwips(ByVal index As Integer) As Integer
             Dim a = linhas(index).Altura
             Return If(a < 0, (Font.Height + 4) * TwipsPorPixel, a)
         End Function
@@ -217,27 +217,15 @@ Namespace AxMSFlexGridLib
             Atualizar()
         End Sub
 
-        Public Function get_ColAlignment(ByVal index As Integer) As Short
-            Return colunas(index).Alinhamento
-        End Function
-
         Public Sub set_ColAlignment(ByVal index As Integer, ByVal value As Short)
             colunas(index).Alinhamento = value
             Atualizar()
         End Sub
 
-        Public Function get_MergeRow(ByVal index As Integer) As Boolean
-            Return linhas(index).Mesclar
-        End Function
-
         Public Sub set_MergeRow(ByVal index As Integer, ByVal value As Boolean)
             linhas(index).Mesclar = value
             Atualizar()
         End Sub
-
-        Public Function get_MergeCol(ByVal index As Integer) As Boolean
-            Return colunas(index).Mesclar
-        End Function
 
         Public Sub set_MergeCol(ByVal index As Integer, ByVal value As Boolean)
             colunas(index).Mesclar = value
@@ -463,49 +451,31 @@ Namespace AxMSFlexGridLib
             End Set
         End Property
 
-        Public Property CellForeColor As Color
-            Get
-                Dim cor = Atual().CorTexto
-                Return If(cor.IsEmpty, ForeColor, cor)
-            End Get
+        Public WriteOnly Property CellForeColor As Color
             Set(ByVal value As Color)
                 Aplicar(Sub(cel) cel.CorTexto = value)
             End Set
         End Property
 
-        Public Property CellFontBold As Boolean
-            Get
-                Return If(Atual().Negrito, Font.Bold)
-            End Get
+        Public WriteOnly Property CellFontBold As Boolean
             Set(ByVal value As Boolean)
                 Aplicar(Sub(cel) cel.Negrito = value)
             End Set
         End Property
 
-        Public Property CellFontName As String
-            Get
-                Return If(Atual().NomeFonte, Font.Name)
-            End Get
+        Public WriteOnly Property CellFontName As String
             Set(ByVal value As String)
                 Aplicar(Sub(cel) cel.NomeFonte = value)
             End Set
         End Property
 
-        Public Property CellFontSize As Single
-            Get
-                Dim t = Atual().TamanhoFonte
-                Return If(t > 0, t, Font.SizeInPoints)
-            End Get
+        Public WriteOnly Property CellFontSize As Single
             Set(ByVal value As Single)
                 Aplicar(Sub(cel) cel.TamanhoFonte = value)
             End Set
         End Property
 
-        Public Property CellAlignment As Short
-            Get
-                Dim a = Atual().Alinhamento
-                Return If(a < 0, colunas(_col).Alinhamento, a)
-            End Get
+        Public WriteOnly Property CellAlignment As Short
             Set(ByVal value As Short)
                 Aplicar(Sub(cel) cel.Alinhamento = value)
             End Set
@@ -545,38 +515,32 @@ Namespace AxMSFlexGridLib
         End Function
 
         Private Function AlturaPx(ByVal r As Integer) As Integer
-            Return CInt(get_RowHeight(r) / TwipsPorPixel)
+            Return CInt(AlturaTwips(r) / TwipsPorPixel)
         End Function
 
-        ' Left of a column in pixels: fixed columns from 0, the others after them from the first shown one.
+        ' Left of a column (top of a row) in pixels: the fixed ones from 0, the others after them counted
+        ' from the first one shown.
+        Private Shared Function Posicao(ByVal indice As Integer, ByVal fixas As Integer, ByVal primeira As Integer, ByVal tamanho As Func(Of Integer, Integer)) As Integer
+            Dim p = 0
+            For i = 0 To Math.Min(indice, fixas) - 1
+                p += tamanho(i)
+            Next
+            If indice < fixas Then Return p
+            For i = primeira To indice - 1
+                p += tamanho(i)
+            Next
+            For i = indice To primeira - 1
+                p -= tamanho(i)
+            Next
+            Return p
+        End Function
+
         Private Function XDaColuna(ByVal c As Integer) As Integer
-            Dim x = 0
-            For i = 0 To Math.Min(c, _fixedCols) - 1
-                x += LarguraPx(i)
-            Next
-            If c < _fixedCols Then Return x
-            For i = _leftCol To c - 1
-                x += LarguraPx(i)
-            Next
-            For i = c To _leftCol - 1
-                x -= LarguraPx(i)
-            Next
-            Return x
+            Return Posicao(c, _fixedCols, _leftCol, AddressOf LarguraPx)
         End Function
 
         Private Function YDaLinha(ByVal r As Integer) As Integer
-            Dim y = 0
-            For i = 0 To Math.Min(r, _fixedRows) - 1
-                y += AlturaPx(i)
-            Next
-            If r < _fixedRows Then Return y
-            For i = _topRow To r - 1
-                y += AlturaPx(i)
-            Next
-            For i = r To _topRow - 1
-                y -= AlturaPx(i)
-            Next
-            Return y
+            Return Posicao(r, _fixedRows, _topRow, AddressOf AlturaPx)
         End Function
 
         Private Function AreaCelulas() As Rectangle

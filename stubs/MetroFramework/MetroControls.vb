@@ -3,6 +3,13 @@
 ' size (Medium 12 pixels, Small 9); the theme, style, scrollbar and watermark settings are kept.
 Namespace MetroFramework.Controls
 
+    Friend Module Tamanhos
+        ''' <summary>The font for the library's FontSize: Medium 12 pixels, Small 9.</summary>
+        Friend Function FonteMetro(ByVal atual As Font, ByVal medio As Boolean) As Font
+            Return New Font(atual.FontFamily, If(medio, 12.0F, 9.0F), atual.Style, GraphicsUnit.Pixel)
+        End Function
+    End Module
+
     Public Class MetroCheckBox
         Inherits CheckBox
 
@@ -16,7 +23,7 @@ Namespace MetroFramework.Controls
             End Get
             Set(ByVal value As MetroCheckBoxSize)
                 _fontSize = value
-                Font = New Font(Font.FontFamily, If(value = MetroCheckBoxSize.Medium, 12.0F, 9.0F), Font.Style, GraphicsUnit.Pixel)
+                Font = FonteMetro(Font, value = MetroCheckBoxSize.Medium)
             End Set
         End Property
     End Class
@@ -43,7 +50,7 @@ Namespace MetroFramework.Controls
             End Get
             Set(ByVal value As MetroTextBoxSize)
                 _fontSize = value
-                Font = New Font(Font.FontFamily, If(value = MetroTextBoxSize.Medium, 12.0F, 9.0F), Font.Style, GraphicsUnit.Pixel)
+                Font = FonteMetro(Font, value = MetroTextBoxSize.Medium)
             End Set
         End Property
 

@@ -19,9 +19,6 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
         Public Event KeyPress As KeyPressEventHandler
         Public Event KeyDown As KeyEventHandler
 
-        Protected Sub New()
-        End Sub
-
         Protected Sub New(ByVal Container As IContainer)
             Container.Add(Me)
         End Sub

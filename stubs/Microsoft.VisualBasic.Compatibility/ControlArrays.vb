@@ -7,8 +7,6 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 
     Public Class LabelArray
         Inherits BaseControlArray(Of Label)
-        Public Sub New()
-        End Sub
         Public Sub New(ByVal Container As IContainer)
             MyBase.New(Container)
         End Sub
@@ -16,8 +14,6 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 
     Public Class GroupBoxArray
         Inherits BaseControlArray(Of GroupBox)
-        Public Sub New()
-        End Sub
         Public Sub New(ByVal Container As IContainer)
             MyBase.New(Container)
         End Sub
@@ -25,8 +21,6 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 
     Public Class TextBoxArray
         Inherits BaseControlArray(Of TextBox)
-        Public Sub New()
-        End Sub
         Public Sub New(ByVal Container As IContainer)
             MyBase.New(Container)
         End Sub
@@ -34,8 +28,6 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 
     Public Class PanelArray
         Inherits BaseControlArray(Of Panel)
-        Public Sub New()
-        End Sub
         Public Sub New(ByVal Container As IContainer)
             MyBase.New(Container)
         End Sub
@@ -43,8 +35,6 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 
     Public Class ProgressBarArray
         Inherits BaseControlArray(Of ProgressBar)
-        Public Sub New()
-        End Sub
         Public Sub New(ByVal Container As IContainer)
             MyBase.New(Container)
         End Sub
@@ -52,8 +42,6 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 
     Public Class ComboBoxArray
         Inherits BaseControlArray(Of ComboBox)
-        Public Sub New()
-        End Sub
         Public Sub New(ByVal Container As IContainer)
             MyBase.New(Container)
         End Sub
@@ -61,8 +49,6 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 
     Public Class ButtonArray
         Inherits BaseControlArray(Of Button)
-        Public Sub New()
-        End Sub
         Public Sub New(ByVal Container As IContainer)
             MyBase.New(Container)
         End Sub
@@ -71,8 +57,6 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
     Public Class RadioButtonArray
         Inherits BaseControlArray(Of RadioButton)
         Public Event CheckedChanged As EventHandler
-        Public Sub New()
-        End Sub
         Public Sub New(ByVal Container As IContainer)
             MyBase.New(Container)
         End Sub
@@ -85,8 +69,6 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
         Inherits BaseControlArray(Of CheckBox)
         Public Event CheckedChanged As EventHandler
         Public Event CheckStateChanged As EventHandler
-        Public Sub New()
-        End Sub
         Public Sub New(ByVal Container As IContainer)
             MyBase.New(Container)
         End Sub

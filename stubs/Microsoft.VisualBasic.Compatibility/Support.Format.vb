@@ -17,7 +17,7 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             If Style Is Nothing Then Style = ""
             Dim valor As Object = ValorDe(Expression, Style)
 
-            If Style.Length = 0 Then Return FormatoGeral(valor)
+            If Style.Length = 0 Then Return If(TypeOf Expression Is Boolean, CStr(Expression), FormatoGeral(valor))
             Dim nomeado As String = Nothing
             If FormatoNomeado(valor, Style, nomeado) Then Return nomeado
 
@@ -61,13 +61,9 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             Dim numero As Func(Of Double) = Function() If(TypeOf valor Is Date, CDate(valor).ToOADate(), CDbl(valor))
             Dim data As Func(Of Date) = Function() If(TypeOf valor Is Date, CDate(valor), Date.FromOADate(CDbl(valor)))
             If TypeOf valor Is String Then
-                Select Case estilo.ToLowerInvariant()
-                    Case "general number", "currency", "fixed", "standard", "percent", "scientific", "yes/no", "true/false", "on/off",
-                         "general date", "long date", "medium date", "short date", "long time", "medium time", "short time"
-                        resultado = CStr(valor)
-                        Return True
-                End Select
-                Return False
+                If Not NomeadosDeData.Contains(estilo.ToLowerInvariant()) AndAlso Not NomeadosNumericos.Contains(estilo.ToLowerInvariant()) Then Return False
+                resultado = CStr(valor)
+                Return True
             End If
             Select Case estilo.ToLowerInvariant()
                 Case "general number" : resultado = numero().ToString(cultura)
@@ -93,14 +89,13 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 
         ' Whether a string is read as a date first: for the named date formats and the date styles.
         Private Function EhEstiloDeData(ByVal estilo As String) As Boolean
-            Select Case estilo.ToLowerInvariant()
-                Case "general date", "long date", "medium date", "short date", "long time", "medium time", "short time"
-                    Return True
-                Case "general number", "currency", "fixed", "standard", "percent", "scientific", "yes/no", "true/false", "on/off"
-                    Return False
-            End Select
+            If NomeadosDeData.Contains(estilo.ToLowerInvariant()) Then Return True
+            If NomeadosNumericos.Contains(estilo.ToLowerInvariant()) Then Return False
             Return EhFormatoData(estilo)
         End Function
+
+        Private ReadOnly NomeadosDeData As String() = {"general date", "long date", "medium date", "short date", "long time", "medium time", "short time"}
+        Private ReadOnly NomeadosNumericos As String() = {"general number", "currency", "fixed", "standard", "percent", "scientific", "yes/no", "true/false", "on/off"}
 
         ' A style is a date style when, outside quotes and escapes, it has a date/time letter and no
         ' digit placeholder.
