@@ -42,10 +42,10 @@ Namespace AxMSFlexGridLib
         Private ReadOnly colunas As New List(Of Coluna)
         Private _fixedRows As Integer = 1
         Private _fixedCols As Integer = 1
-        Private _row As Integer = 1
-        Private _col As Integer = 1
-        Private _rowSel As Integer = 1
-        Private _colSel As Integer = 1
+        Private _row As Integer
+        Private _col As Integer
+        Private _rowSel As Integer
+        Private _colSel As Integer
         Private _topRow As Integer = 1
         Private _leftCol As Integer = 1
         Private _redraw As Boolean = True
@@ -99,6 +99,7 @@ Namespace AxMSFlexGridLib
             Controls.Add(barraH)
             Rows = 2
             Cols = 2
+            MudarCelula(1, 1)
         End Sub
 
 #Region "Matriz"

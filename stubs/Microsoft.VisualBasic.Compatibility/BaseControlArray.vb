@@ -1,6 +1,7 @@
 ' Stand-in for Microsoft.VisualBasic.Compatibility.VB6.BaseControlArray (Windows-only library): the base of
 ' VB6's control arrays. Each control gets an index (SetIndex); the array hands back the control by index
-' and the index of a control, and raises the controls' events with the control as sender.
+' and the index of a control, and raises the controls' events with the control as sender: from EndInit on
+' when the designer sets the array up, so that setting the controls' properties there raises nothing.
 Imports System.ComponentModel
 
 Namespace Microsoft.VisualBasic.Compatibility.VB6
@@ -11,6 +12,7 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 
         Private ReadOnly controles As New SortedDictionary(Of Short, T)
         Private ReadOnly indices As New Dictionary(Of T, Short)
+        Private iniciando As Boolean
 
         Public Event Click As EventHandler
         Public Event Enter As EventHandler
@@ -37,17 +39,21 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             Dim anterior As Short
             If indices.TryGetValue(o, anterior) Then
                 controles.Remove(anterior)
-            Else
-                AddHandler o.Click, Sub(s, e) RaiseEvent Click(s, e)
-                AddHandler o.Enter, Sub(s, e) RaiseEvent Enter(s, e)
-                AddHandler o.Leave, Sub(s, e) RaiseEvent Leave(s, e)
-                AddHandler o.TextChanged, Sub(s, e) RaiseEvent TextChanged(s, e)
-                AddHandler o.KeyPress, Sub(s, e) RaiseEvent KeyPress(s, e)
-                AddHandler o.KeyDown, Sub(s, e) RaiseEvent KeyDown(s, e)
-                LigarEventos(o)
+            ElseIf Not iniciando Then
+                Ligar(o)
             End If
             controles(Index) = o
             indices(o) = Index
+        End Sub
+
+        Private Sub Ligar(ByVal o As T)
+            AddHandler o.Click, Sub(s, e) RaiseEvent Click(s, e)
+            AddHandler o.Enter, Sub(s, e) RaiseEvent Enter(s, e)
+            AddHandler o.Leave, Sub(s, e) RaiseEvent Leave(s, e)
+            AddHandler o.TextChanged, Sub(s, e) RaiseEvent TextChanged(s, e)
+            AddHandler o.KeyPress, Sub(s, e) RaiseEvent KeyPress(s, e)
+            AddHandler o.KeyDown, Sub(s, e) RaiseEvent KeyDown(s, e)
+            LigarEventos(o)
         End Sub
 
         ''' <summary>Hooks the events that only this kind of control has.</summary>
@@ -67,9 +73,15 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
         End Function
 
         Private Sub BeginInit() Implements ISupportInitialize.BeginInit
+            iniciando = True
         End Sub
 
         Private Sub EndInit() Implements ISupportInitialize.EndInit
+            If Not iniciando Then Return
+            iniciando = False
+            For Each o In indices.Keys
+                Ligar(o)
+            Next
         End Sub
 
     End Class
