@@ -6,9 +6,15 @@ command -v mono >/dev/null 2>&1 || need="$need mono-complete"
 command -v xvfb-run >/dev/null 2>&1 || need="$need xvfb xauth"
 command -v mariadbd >/dev/null 2>&1 || [ -x /usr/sbin/mariadbd ] || need="$need mariadb-server"
 command -v openssl >/dev/null 2>&1 || need="$need openssl"
+# The report stand-in (stubs/CrystalReports) writes its PDFs in DejaVu Sans.
+[ -e /usr/share/fonts/truetype/dejavu/DejaVuSans.ttf ] || need="$need fonts-dejavu-core"
+# PDFsharp draws the NF3e PDF in Liberation Sans (Arial's metrics).
+[ -e /usr/share/fonts/truetype/liberation/LiberationSans-Regular.ttf ] || need="$need fonts-liberation"
 if [ -n "$need" ]; then
   apt-get update -qq
   DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $need >/dev/null
 fi
+# Table and database names without case (database/mariadb.cnf).
+[ -d /etc/mysql/mariadb.conf.d ] && cp "$(dirname "$0")/../database/mariadb.cnf" /etc/mysql/mariadb.conf.d/60-dalmera.cnf
 # PixSicoob asks for the Windows name of the Brazilian time zone.
 [ -e "/usr/share/zoneinfo/E. South America Standard Time" ] || ln -s America/Sao_Paulo "/usr/share/zoneinfo/E. South America Standard Time"
