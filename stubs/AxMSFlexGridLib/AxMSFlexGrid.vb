@@ -54,6 +54,10 @@ Namespace AxMSFlexGridLib
         Private _mouseCol As Integer
         Private _selecionando As Boolean
         Private _colunaRedimensionada As Integer = -1
+        Private _alturaPadrao As Integer
+        Private _barrasSujas As Boolean = True
+        Private _comBarraV As Boolean
+        Private _comBarraH As Boolean
         Private ReadOnly fontes As New Dictionary(Of String, Font)
         Private ReadOnly barraV As New VScrollBar()
         Private ReadOnly barraH As New HScrollBar()
@@ -85,6 +89,7 @@ Namespace AxMSFlexGridLib
                      ControlStyles.ResizeRedraw Or ControlStyles.Selectable, True)
             BackColor = SystemColors.Window
             TabStop = True
+            _alturaPadrao = Font.Height + 4
             TextMatrix = New MatrizTexto(Me)
             ColWidth = New PropriedadeIndexada(Of Integer)(AddressOf get_ColWidth, AddressOf set_ColWidth)
             RowHeight = New PropriedadeIndexada(Of Integer)(AddressOf AlturaTwips, AddressOf set_RowHeight)
@@ -210,7 +215,7 @@ Namespace AxMSFlexGridLib
         ''' <summary>Height of a row in twips; -1 gives the default height (from the font) back.</summary>
         Private Function AlturaTwips(ByVal index As Integer) As Integer
             Dim a = linhas(index).Altura
-            Return If(a < 0, (Font.Height + 4) * TwipsPorPixel, a)
+            Return If(a < 0, _alturaPadrao * TwipsPorPixel, a)
         End Function
 
         Public Sub set_RowHeight(ByVal index As Integer, ByVal value As Integer)
@@ -545,9 +550,10 @@ Namespace AxMSFlexGridLib
         End Function
 
         Private Function AreaCelulas() As Rectangle
+            If _barrasSujas Then AtualizarBarras()
             Dim area = ClientRectangle
-            If barraV.Visible Then area.Width -= barraV.Width
-            If barraH.Visible Then area.Height -= barraH.Height
+            If _comBarraV Then area.Width -= barraV.Width
+            If _comBarraH Then area.Height -= barraH.Height
             Return area
         End Function
 
@@ -597,7 +603,10 @@ Namespace AxMSFlexGridLib
             Return Math.Max(1, n)
         End Function
 
+        ' Shows the scrollbars that the cells need and sets their range; run before the next use of the
+        ' cells' area after a change, so that filling a grid cell by cell doesn't repeat it.
         Private Sub AtualizarBarras()
+            _barrasSujas = False
             Dim alturaFixa = 0, alturaTotal = 0, larguraFixa = 0, larguraTotal = 0
             For i = 0 To linhas.Count - 1
                 If i < _fixedRows Then alturaFixa += AlturaPx(i) Else alturaTotal += AlturaPx(i)
@@ -612,6 +621,8 @@ Namespace AxMSFlexGridLib
                 precisaV = permiteV AndAlso alturaTotal > ClientSize.Height - alturaFixa - If(precisaH, barraH.Height, 0)
                 precisaH = permiteH AndAlso larguraTotal > ClientSize.Width - larguraFixa - If(precisaV, barraV.Width, 0)
             Next
+            _comBarraV = precisaV
+            _comBarraH = precisaH
             barraV.Visible = precisaV
             barraH.Visible = precisaH
             Dim area = AreaCelulas()
@@ -651,8 +662,14 @@ Namespace AxMSFlexGridLib
 
         Private Sub Atualizar()
             If Not _redraw OrElse _iniciando Then Return
-            AtualizarBarras()
+            _barrasSujas = True
             Invalidate()
+        End Sub
+
+        Protected Overrides Sub OnFontChanged(ByVal e As EventArgs)
+            MyBase.OnFontChanged(e)
+            _alturaPadrao = Font.Height + 4
+            Atualizar()
         End Sub
 
         Protected Overrides Sub OnResize(ByVal e As EventArgs)
