@@ -35,14 +35,14 @@ namespace BancoStandIn
                     Pagador = corpo["pagador"],
                 };
                 if (string.IsNullOrEmpty(boleto.NossoNumero) || lista.ContainsKey(boleto.NossoNumero)) return Erro(400, "numeroTituloCliente inválido ou já registrado");
-                boleto.Codificar("001", "127.0.0.1:18081/bb/pix/qr/");
+                boleto.Codificar("001", local + "/bb/pix/qr/");
                 lista[boleto.NossoNumero] = boleto;
                 return new Resposta(201, new JObject
                 {
                     ["numero"] = boleto.NossoNumero, ["numeroCarteira"] = corpo["numeroCarteira"], ["numeroVariacaoCarteira"] = corpo["numeroVariacaoCarteira"],
                     ["codigoCliente"] = corpo["numeroConvenio"], ["linhaDigitavel"] = boleto.LinhaDigitavel, ["codigoBarraNumerico"] = boleto.CodigoBarras,
                     ["numeroContratoCobranca"] = corpo["numeroConvenio"],
-                    ["qrCode"] = new JObject { ["url"] = "127.0.0.1:18081/bb/pix/qr/" + boleto.TxId, ["txId"] = boleto.TxId, ["emv"] = boleto.QrCode },
+                    ["qrCode"] = new JObject { ["url"] = local + "/bb/pix/qr/" + boleto.TxId, ["txId"] = boleto.TxId, ["emv"] = boleto.QrCode },
                 });
             }
             if (rota == "cobrancas/v2/boletos" && p.Metodo == "GET")

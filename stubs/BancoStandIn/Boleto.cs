@@ -90,12 +90,13 @@ namespace BancoStandIn
         public DateTime Criacao;
         public JObject Pagamento;
         public string BrCode;
+        public string Location;
 
         public JObject Json() => new JObject
         {
             ["calendario"] = new JObject { ["criacao"] = Criacao.ToString("yyyy-MM-ddTHH:mm:ss.fffZ"), ["expiracao"] = Expiracao },
             ["txid"] = TxId, ["revisao"] = Revisao, ["status"] = Status,
-            ["location"] = "127.0.0.1:18081/sicoob/pix/qr/" + TxId,
+            ["location"] = Location,
             ["devedor"] = Devedor, ["valor"] = new JObject { ["original"] = Valor, ["modalidadeAlteracao"] = 0 },
             ["chave"] = Chave, ["brcode"] = BrCode,
             ["pix"] = Pagamento == null ? new JArray() : new JArray(Pagamento),

@@ -69,7 +69,7 @@ namespace BancoStandIn
                     Pagador = corpo,
                 };
                 if (string.IsNullOrEmpty(boleto.NossoNumero) || lista.ContainsKey(boleto.NossoNumero)) return new Resposta(400, new JObject { ["statusHttp"] = 400, ["mensagem"] = "Título já registrado" });
-                boleto.Codificar("237", "127.0.0.1:18081/bradesco/pix/qr/");
+                boleto.Codificar("237", local + "/bradesco/pix/qr/");
                 lista[boleto.NossoNumero] = boleto;
                 return new Resposta(200, new JObject
                 {

@@ -38,16 +38,15 @@ namespace BancoStandIn
                     DataVencimento = DateTime.ParseExact((string)dados["data_vencimento"], "yyyy-MM-dd", CultureInfo.InvariantCulture),
                     Pagador = dados,
                 };
-                boleto.Codificar("104", "127.0.0.1:18081/caixa/pix/qr/");
+                boleto.Codificar("104", local + "/caixa/pix/qr/");
                 lista[boleto.NossoNumero] = boleto;
                 return new Resposta(200, new JObject
                 {
                     ["dados_complementares"] = new JObject
                     {
                         ["codigo_barras"] = boleto.CodigoBarras, ["linha_digitavel"] = boleto.LinhaDigitavel,
-                        ["url"] = "http://127.0.0.1:18081/caixa/boletos/" + boleto.NossoNumero + ".pdf",
                         ["nosso_numero"] = Convert.ToInt64(boleto.NossoNumero), ["qrcode"] = boleto.QrCode,
-                        ["url_qrcode"] = "127.0.0.1:18081/caixa/pix/qr/" + boleto.TxId,
+                        ["url_qrcode"] = local + "/caixa/pix/qr/" + boleto.TxId,
                     }
                 });
             }

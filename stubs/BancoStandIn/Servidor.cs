@@ -36,9 +36,13 @@ namespace BancoStandIn
         private Thread thread;
         private int sequencia = 1000;
 
+        /// <summary>host:port, the start of the PIX locations it hands out.</summary>
+        private readonly string local;
+
         public Servidor(int porta = 18081)
         {
-            listener.Prefixes.Add($"http://127.0.0.1:{porta}/");
+            local = $"127.0.0.1:{porta}";
+            listener.Prefixes.Add($"http://{local}/");
         }
 
         public static void Main(string[] args)

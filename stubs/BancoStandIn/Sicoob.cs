@@ -54,7 +54,7 @@ namespace BancoStandIn
                     DataVencimento = DateTime.ParseExact((string)corpo["dataVencimento"], "yyyy-MM-dd", CultureInfo.InvariantCulture),
                     Pagador = corpo["pagador"],
                 };
-                boleto.Codificar("756", "127.0.0.1:18081/sicoob/pix/qr/");
+                boleto.Codificar("756", local + "/sicoob/pix/qr/");
                 boletosSicoob[boleto.NossoNumero] = boleto;
                 JObject resultado = BoletoSicoobJson(boleto, corpo);
                 return new Resposta(200, new JObject { ["resultado"] = resultado });
@@ -113,7 +113,8 @@ namespace BancoStandIn
                     Criacao = DateTime.UtcNow, Expiracao = (int)corpo["calendario"]["expiracao"],
                     Devedor = corpo["devedor"], Valor = (string)corpo["valor"]["original"], Chave = (string)corpo["chave"],
                 };
-                cob.BrCode = Pix.CopiaECola("127.0.0.1:18081/sicoob/pix/qr/" + cob.TxId, decimal.Parse(cob.Valor, CultureInfo.InvariantCulture), "DALMERA", "CUIABA", cob.TxId);
+                cob.Location = local + "/sicoob/pix/qr/" + cob.TxId;
+                cob.BrCode = Pix.CopiaECola(cob.Location, decimal.Parse(cob.Valor, CultureInfo.InvariantCulture), "DALMERA", "CUIABA", cob.TxId);
                 cobrancas[cob.TxId] = cob;
                 return new Resposta(201, cob.Json());
             }
