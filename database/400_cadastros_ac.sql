@@ -148,3 +148,51 @@ CREATE TABLE `cargaunid` (
   `qtd`             INT         NULL,
   KEY (`unid_id`, `grupo`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+-- Neighbourhoods: cod is UF (2) city (4) district (2) neighbourhood (3).
+DROP TABLE IF EXISTS `bairro`;
+CREATE TABLE `bairro` (
+  `cod`      VARCHAR(11)  NOT NULL,
+  `codnum`   INT          NOT NULL,
+  `nome`     VARCHAR(100) NOT NULL DEFAULT '',
+  `coddist`  VARCHAR(10)  NULL,
+  PRIMARY KEY (`cod`),
+  KEY (`coddist`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+DROP TABLE IF EXISTS `bancos`;
+CREATE TABLE `bancos` (
+  `ban_id`                      INT          NOT NULL AUTO_INCREMENT,
+  `nrbco`                       VARCHAR(3)   NOT NULL,
+  `nmbco`                       VARCHAR(100) NULL,
+  `tpmovto`                     VARCHAR(1)   NULL,
+  `nrag`                        VARCHAR(20)  NULL,
+  `ender`                       VARCHAR(100) NULL,
+  `bairro`                      VARCHAR(60)  NULL,
+  `cidade`                      VARCHAR(60)  NULL,
+  `uf`                          VARCHAR(2)   NULL,
+  `cep`                         VARCHAR(10)  NULL,
+  `dddtel`                      VARCHAR(4)   NULL,
+  `tel`                         VARCHAR(12)  NULL,
+  `tipo`                        VARCHAR(20)  NULL,
+  `convenio`                    VARCHAR(30)  NULL,
+  `sequencial`                  BIGINT       NULL,
+  `sequencialboleto`            BIGINT       NULL,
+  `nmarquivo`                   VARCHAR(60)  NULL,
+  `nmarqextesao`                VARCHAR(10)  NULL,
+  `grupo`                       VARCHAR(1)   NULL,
+  `masc_conta`                  VARCHAR(30)  NULL,
+  `conta_debito`                VARCHAR(30)  NULL,
+  `conta_credito`               VARCHAR(30)  NULL,
+  `id_conta_debito`             BIGINT       NULL,
+  `id_conta_credito`            BIGINT       NULL,
+  `ativo`                       VARCHAR(1)   NULL DEFAULT 'S',
+  `comercio`                    VARCHAR(1)   NULL,
+  `contabiliza`                 VARCHAR(1)   NULL,
+  `carteira`                    VARCHAR(10)  NULL,
+  `agencia_codigo_beneficiario` VARCHAR(30)  NULL,
+  `descricao`                   VARCHAR(100) NULL,
+  `logotipo`                    LONGBLOB     NULL,
+  PRIMARY KEY (`ban_id`),
+  KEY (`nrbco`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;

@@ -169,3 +169,17 @@ CREATE TABLE `arrecadacao_automatica` (
   PRIMARY KEY (`id`),
   KEY (`numnf`, `mesano`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+-- Tariff flags in force from `vigencia` (repositorioBandeira).
+DROP TABLE IF EXISTS `bandeiras`;
+CREATE TABLE `bandeiras` (
+  `id`              INT         NOT NULL AUTO_INCREMENT,
+  `idtipo_bandeira` INT         NOT NULL,
+  `vigencia`        DATE        NOT NULL,
+  `valor`           DOUBLE      NULL,
+  `aprovacao`       TINYINT(1)  NOT NULL DEFAULT 1,
+  `situacao`        VARCHAR(20) NULL DEFAULT 'Ativo',
+  `idusuarios`      INT         NULL,
+  PRIMARY KEY (`id`),
+  KEY (`vigencia`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;

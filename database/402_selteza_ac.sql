@@ -16,3 +16,18 @@ CREATE TABLE `configuracao_empresa_sistema` (
   PRIMARY KEY (`id`),
   KEY (`sigla_empresa`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+-- The central (online) tariff flags that ValidaBandeira compares the billing database's with (repositorioBandeira.Select_4):
+-- one row a date, with the normal and the low-income (bx) flag.
+DROP TABLE IF EXISTS `bandeiras`;
+CREATE TABLE `bandeiras` (
+  `id`                 INT        NOT NULL AUTO_INCREMENT,
+  `idtipo_bandeira`    INT        NOT NULL,
+  `valor`              DOUBLE     NULL,
+  `idtipo_bandeira_bx` INT        NULL,
+  `valor_bx`           DOUBLE     NULL,
+  `vigencia`           DATE       NOT NULL,
+  `aprovacao`          TINYINT(1) NOT NULL DEFAULT 1,
+  PRIMARY KEY (`id`),
+  KEY (`vigencia`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
