@@ -183,3 +183,49 @@ CREATE TABLE `bandeiras` (
   PRIMARY KEY (`id`),
   KEY (`vigencia`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+-- Billing item codes (repositorioCodigo): agreements 9030..., fees 9040..., sundries 9080..., refunds 9070...,
+-- occurrences 9041..., taxes 40... (one row per date). valor keeps the text as typed.
+DROP TABLE IF EXISTS `codigos`;
+CREATE TABLE `codigos` (
+  `id`                   INT          NOT NULL AUTO_INCREMENT,
+  `num`                  VARCHAR(20)  NOT NULL,
+  `descri`               VARCHAR(150) NULL,
+  `valor`                VARCHAR(30)  NULL,
+  `un`                   VARCHAR(10)  NULL,
+  `datanova`             DATE         NULL,
+  `situacao`             VARCHAR(20)  NULL,
+  `flgcasc`              VARCHAR(1)   NULL,
+  `flgconv115`           VARCHAR(1)   NULL,
+  `flgmedidor`           VARCHAR(1)   NULL,
+  `flgpiscof`            VARCHAR(1)   NULL,
+  `flgproc`              VARCHAR(1)   NULL,
+  `flgsituc`             VARCHAR(1)   NULL,
+  `codclass`             VARCHAR(10)  NULL,
+  `limitkwh`             DOUBLE       NULL,
+  `regra_especial`       VARCHAR(10)  NULL,
+  `cancelada`            VARCHAR(1)   NULL,
+  `cta_cred_rec_ass`     VARCHAR(30)  NULL,
+  `cta_cred_rec_nass`    VARCHAR(30)  NULL,
+  `cta_cre_arre`         VARCHAR(30)  NULL,
+  `cta_deb_arre`         VARCHAR(30)  NULL,
+  `cta_deb_fat`          VARCHAR(30)  NULL,
+  `id_cta_cred_rec_ass`  VARCHAR(30)  NULL,
+  `id_cta_cred_rec_nass` VARCHAR(30)  NULL,
+  `id_cta_cre_arre`      VARCHAR(30)  NULL,
+  `id_cta_deb_arre`      VARCHAR(30)  NULL,
+  `id_cta_deb_fat`       VARCHAR(30)  NULL,
+  PRIMARY KEY (`id`),
+  KEY (`num`, `datanova`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+DROP TABLE IF EXISTS `controle_utrp_devol`;
+CREATE TABLE `controle_utrp_devol` (
+  `cons_id`    INT         NOT NULL,
+  `unid_id`    INT         NOT NULL,
+  `referencia` DATE        NOT NULL,
+  `codigo`     VARCHAR(20) NOT NULL,
+  `valor`      DOUBLE      NULL,
+  `ta`         VARCHAR(10) NULL,
+  PRIMARY KEY (`cons_id`, `unid_id`, `referencia`, `codigo`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
