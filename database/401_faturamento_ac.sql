@@ -229,3 +229,48 @@ CREATE TABLE `controle_utrp_devol` (
   `ta`         VARCHAR(10) NULL,
   PRIMARY KEY (`cons_id`, `unid_id`, `referencia`, `codigo`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+-- Overdue-invoice notices and cuts (repositorioConcorte): the overdue invoice (numnf, mesano) of an account and
+-- the invoice that carries the notice (fat_numnf, fat_anomes_fat).
+DROP TABLE IF EXISTS `concorte`;
+CREATE TABLE `concorte` (
+  `id`             INT           NOT NULL AUTO_INCREMENT,
+  `cons_id`        INT           NULL,
+  `unid_id`        INT           NULL,
+  `zona`           VARCHAR(10)   NOT NULL,
+  `livro`          VARCHAR(10)   NOT NULL,
+  `conta`          VARCHAR(10)   NOT NULL,
+  `numnf`          DOUBLE        NOT NULL,
+  `mesano`         VARCHAR(7)    NOT NULL,
+  `valor`          DOUBLE        NULL,
+  `datavenc`       DATE          NULL,
+  `datapag`        DATE          NULL,
+  `dataprazo`      DATE          NULL,
+  `datareav`       DATE          NULL,
+  `datacorte`      DATE          NULL,
+  `dataentrega`    DATE          NULL,
+  `prazoreav`      DATE          NULL,
+  `sit`            VARCHAR(1)    NULL,
+  `situacao`       VARCHAR(20)   NULL,
+  `impressao`      INT           NULL,
+  `fat_numnf`      DOUBLE        NULL,
+  `fat_anomes_fat` INT           NULL,
+  `nome`           VARCHAR(100)  NULL,
+  `endereco`       VARCHAR(150)  NULL,
+  `codclas`        VARCHAR(10)   NULL,
+  `ta`             VARCHAR(10)   NULL,
+  `rota`           VARCHAR(10)   NULL,
+  `rotagrupo`      VARCHAR(10)   NULL,
+  `medidor`        VARCHAR(30)   NULL,
+  `leitura`        VARCHAR(20)   NULL,
+  `codbarra`       VARCHAR(60)   NULL,
+  `dvcodbarra`     VARCHAR(10)   NULL,
+  `regnum`         VARCHAR(20)   NULL,
+  `ordimp`         INT           NULL,
+  `grafica`        VARCHAR(1)    NULL,
+  `ap_saude`       VARCHAR(1)    NULL,
+  `concorte`       VARCHAR(1)    NULL,
+  PRIMARY KEY (`id`),
+  KEY (`zona`, `livro`, `conta`, `numnf`),
+  KEY (`fat_numnf`, `fat_anomes_fat`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
