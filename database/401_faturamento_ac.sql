@@ -543,3 +543,38 @@ CREATE TABLE `consumos_historico` (
   `datapag11`    DATE        NULL,
   KEY (`anomes_fechamento`, `unid_id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+-- Amounts billed or credited to the accounts over a period (repositorioConvenios): convenio is the item code
+-- (codigos.num), sit Novo, Alterado, Pago, Cancelado or Removido; numnf_gerou/anomes_fat_gerou the invoice it came from.
+DROP TABLE IF EXISTS `convenios`;
+CREATE TABLE `convenios` (
+  `id`                INT           NOT NULL AUTO_INCREMENT,
+  `id_antigo`         INT           NULL,
+  `zona`              VARCHAR(10)   NOT NULL,
+  `livro`             VARCHAR(10)   NOT NULL,
+  `conta`             VARCHAR(10)   NOT NULL,
+  `cons_id`           INT           NULL,
+  `unid_id`           INT           NULL,
+  `convenio`          VARCHAR(20)   NOT NULL,
+  `valor`             DOUBLE        NULL,
+  `ref`               VARCHAR(255)  NULL,
+  `sit`               VARCHAR(20)   NULL,
+  `dt_ini`            DATE          NULL,
+  `dt_fim`            DATE          NULL,
+  `dt_cadastro`       DATETIME      NULL,
+  `dt_alteracao`      DATETIME      NULL,
+  `dt_cancelado`      DATETIME      NULL,
+  `dt_removido`       DATETIME      NULL,
+  `usuario_cadastro`  VARCHAR(50)   NULL,
+  `usuario_alteracao` VARCHAR(50)   NULL,
+  `usuario_cancelado` VARCHAR(50)   NULL,
+  `usuario_removido`  VARCHAR(50)   NULL,
+  `motivo`            VARCHAR(255)  NULL,
+  `numnf_gerou`       DOUBLE        NULL,
+  `anomes_fat_gerou`  VARCHAR(7)    NULL,
+  `banarrec`          INT           NULL,
+  `banident`          VARCHAR(100)  NULL,
+  PRIMARY KEY (`id`),
+  KEY (`zona`, `livro`, `conta`),
+  KEY (`unid_id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
