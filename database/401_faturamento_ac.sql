@@ -578,3 +578,33 @@ CREATE TABLE `convenios` (
   KEY (`zona`, `livro`, `conta`),
   KEY (`unid_id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+-- Readings staged for and returned by the handheld readers (repositorioConsumiPalm).
+DROP TABLE IF EXISTS `consumipalm`;
+CREATE TABLE `consumipalm` (
+  `uniqueid`   INT          NULL,
+  `category`   INT          NULL,
+  `dirty`      INT          NULL,
+  `secret`     INT          NULL,
+  `status`     INT          NULL,
+  `rota`       VARCHAR(10)  NULL,
+  `seq`        VARCHAR(10)  NULL,
+  `setor`      VARCHAR(10)  NULL,
+  `zona`       VARCHAR(10)  NULL,
+  `livro`      VARCHAR(10)  NULL,
+  `conta`      VARCHAR(10)  NULL,
+  `medidor`    VARCHAR(30)  NULL,
+  `leit_ant`   VARCHAR(20)  NULL,
+  `leit_atual` VARCHAR(20)  NULL,
+  `ocorrenc`   VARCHAR(10)  NULL,
+  `medkvarh`   VARCHAR(20)  NULL,
+  `kvarh`      VARCHAR(20)  NULL,
+  `kvarhatual` VARCHAR(20)  NULL,
+  `endereco`   VARCHAR(100) NULL,
+  `municip`    VARCHAR(30)  NULL,
+  `data`       DATE         NULL,
+  `nome`       VARCHAR(60)  NULL,
+  `media`      VARCHAR(20)  NULL,
+  `situacao`   VARCHAR(1)   NULL,
+  KEY (`rota`, `seq`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
