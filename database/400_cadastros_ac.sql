@@ -25,18 +25,10 @@ CREATE TABLE `alimentador_ligacao` (
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 DROP TABLE IF EXISTS `condutor`;
-CREATE TABLE `condutor` (
-  `id`        INT          NOT NULL AUTO_INCREMENT,
-  `descricao` VARCHAR(100) NOT NULL DEFAULT '',
-  PRIMARY KEY (`id`)
-) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+CREATE TABLE `condutor` LIKE `alimentador`;
 
 DROP TABLE IF EXISTS `corrente`;
-CREATE TABLE `corrente` (
-  `id`        INT          NOT NULL AUTO_INCREMENT,
-  `descricao` VARCHAR(100) NOT NULL DEFAULT '',
-  PRIMARY KEY (`id`)
-) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+CREATE TABLE `corrente` LIKE `alimentador`;
 
 DROP TABLE IF EXISTS `conjunto`;
 CREATE TABLE `conjunto` (
