@@ -77,6 +77,9 @@ CREATE TABLE `nf` (
   `pag_gov` VARCHAR(255) NULL,
   `sgdenvio` VARCHAR(255) NULL,
   `nome` VARCHAR(255) NULL,
+  `matricula` VARCHAR(255) NULL,
+  `mobile` INT NULL,
+  `mobile_retorno` INT NULL,
   `dias` VARCHAR(255) NULL,
   KEY `ix_nf_numnf` (`numnf`, `mesano_ref`), KEY `ix_nf_conta` (`zona`, `livro`, `conta`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;

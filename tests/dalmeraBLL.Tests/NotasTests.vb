@@ -7,7 +7,8 @@ Imports Xunit
 Public Class NotasTests
 
     Private Shared Sub Limpar()
-        repositorioBase.Executar("DELETE FROM `nf` WHERE `numnf` = 990001")
+        repositorioBase.Executar("DELETE FROM `nf` WHERE `numnf` BETWEEN 990001 AND 990003")
+        repositorioBase.Executar("DELETE FROM `nftransicao` WHERE `numnf` BETWEEN 990001 AND 990003")
         repositorioBase.Executar("DELETE FROM `nfpix` WHERE `numnf` = 990001")
         repositorioBase.Executar("DELETE FROM `uc_faturamento` WHERE `zona` = '099'")
         repositorioBase.Executar("DELETE FROM `consum` WHERE `consreg` = 990001")
@@ -39,6 +40,38 @@ Public Class NotasTests
             Assert.Equal("P", paga.FLGST)
             Assert.Equal(756, paga.BANARREC.Value)
             Assert.Equal(#11/20/2026#, paga.DATAPAG.Value)
+        Finally
+            Limpar()
+        End Try
+    End Sub
+
+    ' Closing routes (frmFinalizarRota): the chosen routes' invoices of the month are moved from the transition
+    ' table into nf, the zero-value ones marked paid; another route stays where it is.
+    <Fact>
+    Public Sub FinalizarRotaMoveAsNotasDasRotasEscolhidas()
+        Limpar()
+        Try
+            Dim repTrans As New repositorioNfTransicao
+            For Each n In {New With {.NUM = 990001, .ROTA = "0101", .VALOR = 0.0}, New With {.NUM = 990002, .ROTA = "0101", .VALOR = 80.0},
+                           New With {.NUM = 990003, .ROTA = "0102", .VALOR = 0.0}}
+                repTrans.Insert(New entidadeNfTransicao With {.NUMNF = n.NUM, .MESANO = "11/2026", .MESANO_REF = 202611, .ROTA = n.ROTA, .GRUPO = "B",
+                                                              .ZONA = "099", .LIVRO = "01", .CONTA = CStr(n.NUM), .VALORLIQ = n.VALOR, .FLGST = "''"})
+            Next
+            Dim filtro As New entidadeNfTransicao With {.MESANO_REF = 202611, .ROTA = "'0101'", .ZONA = "", .LIVRO = "", .CONTA = "", .GRUPO = "B", .MICRO_GERACAO = 2}
+            Assert.Equal(2, repTrans.Select_13(filtro).Count)
+
+            filtro.FLGST = "P" : filtro.DATAPAG = #11/30/2026# : filtro.BANARREC = 952 : filtro.BANIDENT = "BAIXA AUTOMATICA - VALOR ZERO" : filtro.VALORLIQ = 0
+            repTrans.Update(filtro)
+            Call New repositorioNf().Insert_2(New entidadeNf With {.MESANO_REF = 202611, .ROTA = "'0101'", .ZONA = "", .GRUPO = "B", .MICRO_GERACAO = 2})
+            repTrans.Delete(filtro)
+
+            Dim notas = New repositorioNf().Select(New entidadeNf With {.MESANO_REF = 202611, .ZONA = "099"})
+            Assert.Equal({990001.0, 990002.0}, notas.Select(Function(n) n.NUMNF.Value).ToArray())
+            Assert.Equal("P", notas(0).FLGST)
+            Assert.Equal("", notas(1).FLGST)
+            Dim rotas = repTrans.Select_2(New entidadeNfTransicao With {.MESANO = "11/2026"})
+            Assert.Equal("0102", Assert.Single(rotas).ROTA)
+            Assert.Equal(1, rotas(0).Qtde.Value)
         Finally
             Limpar()
         End Try

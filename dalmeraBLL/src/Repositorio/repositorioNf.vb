@@ -12,18 +12,37 @@ Namespace Repositorio
     Public Class repositorioNf
         Inherits repositorioBase
 
-        ''' <summary>The invoice joined with its unit, consumer, class and PIX.</summary>
-        Friend Const JuncaoNotas As String =
-            " FROM `nf` FATURAS" &
-            " LEFT JOIN `uc_faturamento` UC_FATURAMENTO ON UC_FATURAMENTO.`zona` = FATURAS.`zona` AND UC_FATURAMENTO.`livro` = FATURAS.`livro` AND UC_FATURAMENTO.`conta` = FATURAS.`conta`" &
-            " LEFT JOIN `consum` CONSUM ON CONSUM.`consreg` = FATURAS.`cons_id`" &
-            " LEFT JOIN `classe` CLASSE ON CLASSE.`codigo` = FATURAS.`codclas`" &
-            " LEFT JOIN `nfpix` NFPIX ON NFPIX.`numnf` = FATURAS.`numnf` AND NFPIX.`mesano` = FATURAS.`mesano`"
+        ''' <summary>The invoices of tabela (`nf` or `nftransicao`, alias FATURAS) joined with their unit, consumer, class and PIX (tabelaPix).</summary>
+        Friend Shared Function Juncao(tabela As String, tabelaPix As String) As String
+            Return " FROM `" & tabela & "` FATURAS" &
+                " LEFT JOIN `uc_faturamento` UC_FATURAMENTO ON UC_FATURAMENTO.`zona` = FATURAS.`zona` AND UC_FATURAMENTO.`livro` = FATURAS.`livro` AND UC_FATURAMENTO.`conta` = FATURAS.`conta`" &
+                " LEFT JOIN `consum` CONSUM ON CONSUM.`consreg` = FATURAS.`cons_id`" &
+                " LEFT JOIN `classe` CLASSE ON CLASSE.`codigo` = FATURAS.`codclas`" &
+                " LEFT JOIN `" & tabelaPix & "` NFPIX ON NFPIX.`numnf` = FATURAS.`numnf` AND NFPIX.`mesano` = FATURAS.`mesano`"
+        End Function
 
-        Private Const ColunasNotas As String = "SELECT FATURAS.*, UC_FATURAMENTO.*, CONSUM.*, CLASSE.*, NFPIX.*"
+        Friend Const OrdemNotas As String = " ORDER BY FATURAS.`rota`, UC_FATURAMENTO.`sequencia`, FATURAS.`numnf`"
 
-        Private Shared Function Notas(onde As String, Optional ordem As String = " ORDER BY FATURAS.`rota`, UC_FATURAMENTO.`sequencia`, FATURAS.`numnf`", Optional parametros As Object = Nothing) As List(Of entidadeNf)
-            Return SelecionarJuncao(Of entidadeNf)(ColunasNotas & JuncaoNotas & " WHERE 1 = 1 " & onde & ordem, parametros)
+        ''' <summary>The invoices of tabela with their unit, consumer, class and PIX that meet onde (SQL text over FATURAS and UC_FATURAMENTO).</summary>
+        Friend Shared Function Notas(Of T As New)(tabela As String, tabelaPix As String, onde As String, Optional ordem As String = OrdemNotas, Optional parametros As Object = Nothing) As List(Of T)
+            Return SelecionarJuncao(Of T)("SELECT FATURAS.*, UC_FATURAMENTO.*, CONSUM.*, CLASSE.*, NFPIX.*" & Juncao(tabela, tabelaPix) & " WHERE 1 = 1 " & onde & ordem, parametros)
+        End Function
+
+        Private Shared Function Notas(onde As String, Optional ordem As String = OrdemNotas, Optional parametros As Object = Nothing) As List(Of entidadeNf)
+            Return Notas(Of entidadeNf)("nf", "nfpix", onde, ordem, parametros)
+        End Function
+
+        '''<summary>
+        ''' The invoices that closing a route moves (frmFinalizarRota): the reference month MESANO_REF, the routes in ROTA
+        ''' (SQL text "'0101','0102'"), the account ZONA, LIVRO, CONTA and GRUPO when not blank, MICRO_GERACAO 0 or 1 (2: all).
+        ''' </summary>
+        Friend Shared Function FiltroRota(rota As String, zona As String, grupo As String, microGeracao As Integer?) As String
+            Dim onde As String = " WHERE `mesano_ref` = @MESANO_REF"
+            If Not String.IsNullOrWhiteSpace(rota) Then onde &= " AND `rota` IN (" & rota & ")"
+            If Not String.IsNullOrWhiteSpace(zona) Then onde &= " AND `zona` = @ZONA AND `livro` = @LIVRO AND `conta` = @CONTA"
+            If Not String.IsNullOrWhiteSpace(grupo) Then onde &= " AND `grupo` = @GRUPO"
+            If microGeracao.HasValue AndAlso microGeracao.Value <> 2 Then onde &= " AND IFNULL(`micro_geracao`, 0) = @MICRO_GERACAO"
+            Return onde
         End Function
 
         ''' <summary>
@@ -382,7 +401,7 @@ Namespace Repositorio
             Return ConsultarTabela("SELECT FATURAS.`numnf` AS `NUMNF`, FATURAS.`mesano` AS `MESANO`, FATURAS.`zona` AS `ZONA`, FATURAS.`livro` AS `LIVRO`," &
                 " FATURAS.`conta` AS `CONTA`, UC_FATURAMENTO.`nome` AS `NOME`, FATURAS.`datavenc` AS `DATAVENC`, FATURAS.`datapag` AS `DATAPAG`," &
                 " FATURAS.`valortot` AS `VALORTOT`, FATURAS.`valorliq` AS `VALORLIQ`, FATURAS.`banarrec` AS `BANARREC`, FATURAS.`banident` AS `BANIDENT`" &
-                JuncaoNotas & " WHERE FATURAS.`flgst` = @FLGST AND FATURAS.`banarrec` = @BANARREC AND FATURAS.`datapag` BETWEEN @DATAINICIAL AND @DATAFINAL " &
+                Juncao("nf", "nfpix") & " WHERE FATURAS.`flgst` = @FLGST AND FATURAS.`banarrec` = @BANARREC AND FATURAS.`datapag` BETWEEN @DATAINICIAL AND @DATAFINAL " &
                 condicao & " ORDER BY FATURAS.`datapag`, FATURAS.`numnf`", New With {obj.FLGST, obj.BANARREC, obj.DATAINICIAL, obj.DATAFINAL})
         End Function
 
@@ -422,14 +441,15 @@ Namespace Repositorio
             Inserir("nf", obj)
         End Sub
 
-        ''' <summary>A route's invoice, closed from the transition table.</summary>
+        ''' <summary>Closing routes: the transition invoices of the filter (FiltroRota) copied into `nf`.</summary>
         Public Sub Insert_2(obj As entidadeNf)
-            Inserir("nf", obj)
+            Executar("INSERT INTO `nf` SELECT * FROM `nftransicao`" & FiltroRota(obj.ROTA, obj.ZONA, obj.GRUPO, obj.MICRO_GERACAO), obj)
         End Sub
 
-        ''' <summary>A rebilled invoice (it carries CANCELADA_NUMNF, CANCELADA_MESANO).</summary>
+        ''' <summary>Closing routes: the rebilled transition invoices (CANCELADA_NUMNF set) of the filter copied into `nf`.</summary>
         Public Sub Insert_Refaturadas(obj As entidadeNf)
-            Inserir("nf", obj)
+            Executar("INSERT INTO `nf` SELECT * FROM `nftransicao`" & FiltroRota(obj.ROTA, obj.ZONA, obj.GRUPO, obj.MICRO_GERACAO) &
+                     " AND IFNULL(`cancelada_numnf`, 0) > 0", obj)
         End Sub
 
         ''' <summary>A group B invoice header (the billing analysis).</summary>
