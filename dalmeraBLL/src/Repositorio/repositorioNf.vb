@@ -48,8 +48,8 @@ Namespace Repositorio
         ''' <summary>
         ''' Own SQL whose columns come from several tables: the columns of each table named in the entity's nested
         ''' properties (entidadeUCFATURAMENTO: uc_faturamento, entidadeCONSUM: consum, entidadeCLASSE: classe,
-        ''' entidadeNFPIX: nfpix or nftransicaopix, entidadeRESSARCIMENTONIVELTENSAO: ressarcimento_nivel_tensao)
-        ''' fill that nested entity; the other columns fill the entity itself.
+        ''' entidadeNFPIX: nfpix or nftransicaopix, entidadeRESSARCIMENTONIVELTENSAO: ressarcimento_nivel_tensao, and the
+        ''' service-line lookups, TabelaDe) fill that nested entity; the other columns fill the entity itself.
         ''' </summary>
         Public Shared Function SelecionarJuncao(Of T As New)(texto As String, Optional parametros As Object = Nothing) As List(Of T)
             Dim aninhadas As New Dictionary(Of String, PropertyInfo)(StringComparer.OrdinalIgnoreCase)
@@ -111,6 +111,14 @@ Namespace Repositorio
                 Case "entidadeClasse" : Return "classe"
                 Case "entidadeNfPix" : Return "nfpix|nftransicaopix"
                 Case "entidadeRessarcimentoNivelTensao" : Return "ressarcimento_nivel_tensao"
+                Case "entidadeUnidadeConsumidora" : Return "unidade_consumidora"
+                Case "entidadeSituacao" : Return "situacao"
+                Case "entidadeTipoPadraoMedicao" : Return "tipo_padrao_medicao"
+                Case "entidadeProprietario" : Return "proprietario"
+                Case "entidadeRamalFormacao" : Return "ramal_formacao"
+                Case "entidadeRamalIsolacao" : Return "ramal_isolacao"
+                Case "entidadeRamalMaterial" : Return "ramal_material"
+                Case "entidadeRamalTensaoIsolacao" : Return "ramal_tensao_isolacao"
             End Select
             Return Nothing
         End Function
