@@ -119,6 +119,8 @@ Namespace Repositorio
                 Case "entidadeRamalIsolacao" : Return "ramal_isolacao"
                 Case "entidadeRamalMaterial" : Return "ramal_material"
                 Case "entidadeRamalTensaoIsolacao" : Return "ramal_tensao_isolacao"
+                Case "entidadeUC" : Return "uc"
+                Case "entidadeLaudoTensao" : Return "laudo_tensao"
             End Select
             Return Nothing
         End Function
