@@ -239,6 +239,7 @@ CREATE TABLE `uc_faturamento` (
   `tc_relacao_secundaria` DECIMAL(18,4) NULL,
   `tensao` VARCHAR(100) NULL,
   `tipo_medicao` VARCHAR(100) NULL,
+  `ordem_judicial` VARCHAR(100) NULL,
   `tipo_medidor` VARCHAR(100) NULL,
   `tipouc` VARCHAR(100) NULL,
   `tp_ligacao` VARCHAR(100) NULL,

@@ -233,4 +233,5 @@ Public Class entidadeUCFaturamento
     Public Property Numero_Caixa As String
     Public Property PESSOA As String
     Public Property TIPO_MEDICAO As String
+    Public Property ORDEM_JUDICIAL As String
 End Class
