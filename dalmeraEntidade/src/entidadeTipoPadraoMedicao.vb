@@ -1,7 +1,10 @@
 ''' <summary>
-''' A metering standard: a row of `tipo_padrao_medicao`. Only the fields that the service-line queries read. A field left Nothing is no filter.
+''' A metering standard: a row of `tipo_padrao_medicao` (its register and the service-line queries): SITUACAO "Ativo" or
+''' "Inativo", IDUSUARIOS the last user. A field left Nothing is no filter.
 ''' </summary>
 Public Class entidadeTipoPadraoMedicao
     Public Property ID As Integer?
     Public Property DESCRICAO As String
+    Public Property SITUACAO As String
+    Public Property IDUSUARIOS As Integer?
 End Class

@@ -1,0 +1,9 @@
+''' <summary>
+''' A row of `tipo_fases` (phase types of the meters' register): SITUACAO "Ativo" or "Inativo", IDUSUARIOS the last user.
+''' </summary>
+Public Class entidadeTipoFase
+    Public Property ID As Integer?
+    Public Property DESCRICAO As String
+    Public Property SITUACAO As String
+    Public Property IDUSUARIOS As Integer?
+End Class
