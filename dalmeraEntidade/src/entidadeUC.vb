@@ -1,5 +1,6 @@
 ''' <summary>
-''' A unit of the service-order register (`uc`). Only the fields that frmCalcNivelTensao reads through entidadeOs.entidadeUC.
+''' A unit of the service-order register (`uc` of the database table_lc). The fields that frmCalcNivelTensao reads through entidadeOs.entidadeUC,
+''' and REGIAO and GRUPO that the continuity screens write for the billing unit UNID_ID_FATWIN.
 ''' A field left Nothing is no filter.
 ''' </summary>
 Public Class entidadeUC
@@ -11,4 +12,7 @@ Public Class entidadeUC
     Public Property DATA_CORTE As Date?
     Public Property DATA_DESLIGAMENTO As Date?
     Public Property DATA_HORA_USUARIO As Date?
+    Public Property GRUPO As String
+    Public Property REGIAO As String
+    Public Property UNID_ID_FATWIN As Integer?
 End Class
