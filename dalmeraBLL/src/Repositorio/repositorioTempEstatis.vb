@@ -1,0 +1,47 @@
+Imports dalmera.ENTIDADE
+
+Namespace Repositorio
+    ''' <summary>
+    ''' The work table of the billing statistics reports (its name in TABLE, see repositorioTabelaTrabalho): one row a
+    ''' group and class with quantities and values.
+    ''' </summary>
+    Public Class repositorioTempEstatis
+        Inherits repositorioTabelaTrabalho(Of entidadeTempEstatis)
+
+        Private Shared ReadOnly Colunas As String() = {"basecofins", "baseicms", "basepis", "classe", "cofins", "cofins_st", "conta", "convenios", "descontos", "descontos_1", _
+                                                           "devolucoes", "dif_eltrbr", "diferido", "diversos", "enc_finan", "encargo", "fase", "fatura_final", "flgst", "grupot", _
+                                                           "icms", "icms_st", "icmspiscof", "irrigacao_aquicultura", "isentoicms", "juros", "livro", "mesano", "micro_geracao", _
+                                                           "micro_geracao_convenio_sefaz", "micro_geracao_distribuida", "multa", "must", "nome", "pis", "pis_st", "qkw_contr", _
+                                                           "qkw_contr_fp", "qkw_contr_p", "qkw_dif_fat_fp", "qkw_dif_fat_p", "qkw_fat", "qkw_fat_fp", "qkw_fat_p", "qkw_fatu_fp", _
+                                                           "qkw_fatu_p", "qkwh_dev_fp", "qkwh_dev_p", "qkwh_fat", "qkwh_fat_ban", "qkwh_fat_fp", "qkwh_fat_fp_ban", _
+                                                           "qkwh_fat_fp_liv", "qkwh_fat_i", "qkwh_fat_i_ban", "qkwh_fat_p_ban", "qkwh_fat_p_liv", "qkwh_reversofp", _
+                                                           "qkwh_reversofp_sefaz", "qkwh_reversoi", "qkwh_reversoi_sefaz", "qkwh_reversop", "qkwh_utr_fp", "qkwh_utr_p", _
+                                                           "retencao", "sequencia", "sld_arred", "tarifa_branca", "taxados", "tip", "total", "vconreat", "vconreat_fp", "vdemreat", _
+                                                           "vdemreat_fp", "vdemreat_p", "vkw_cob_ccee", "vkw_dev_ccee", "vkw_dif_fat_fp", "vkw_dif_fat_p", "vkw_dsc_prov", _
+                                                           "vkw_dsc_real", "vkw_fat", "vkw_fat_fp", "vkw_fat_p", "vkw_fatu_fp", "vkwh_cob_ccee", "vkwh_dev_ccee", "vkwh_dev_fp", _
+                                                           "vkwh_dev_p", "vkwh_dsc_prov", "vkwh_dsc_real", "vkwh_fat", "vkwh_fat_ban", "vkwh_fat_fp", "vkwh_fat_fp_ban", _
+                                                           "vkwh_fat_fp_liv", "vkwh_fat_i", "vkwh_fat_i_ban", "vkwh_fat_p_ban", "vkwh_fat_p_liv", "vkwh_reverso_importe", _
+                                                           "vkwh_reversofp", "vkwh_reversofp_sefaz", "vkwh_reversoi", "vkwh_reversoi_sefaz", "vkwh_reversop", _
+                                                           "vkwh_reversop_sefaz", "vkwh_utr_fp", "vkwh_utr_p", "zona", "grupo", "qkwh_cons", "qkwh_fat_p", "vconreat_p", _
+                                                           "vkw_fatu_p", "vkwh_cons", "vkwh_fat_p", "flgmedfat"}
+        Private Shared ReadOnly ColunasTexto As String() = {"classe", "conta", "grupo", "grupot", "livro", "mesano", "nome", "zona", "fase", "flgst", "sequencia", "tipo"}
+
+        ''' <summary>Creates the table named in TABLE.</summary>
+        Public Sub Execute(obj As entidadeTempEstatis)
+            Criar(obj, Colunas, ColunasTexto)
+        End Sub
+
+        ''' <summary>The rows of the table named in TABLE of the set fields (GRUPO, CLASSE).</summary>
+        Public Function [Select](obj As entidadeTempEstatis) As List(Of entidadeTempEstatis)
+            Return Linhas(Of entidadeTempEstatis)(obj)
+        End Function
+
+        Public Function Select_1(obj As entidadeTempEstatis) As List(Of entidadeTempEstatis)
+            Return Linhas(Of entidadeTempEstatis)(obj)
+        End Function
+
+        Public Function Select_2(obj As entidadeTempEstatis) As List(Of entidadeTempEstatis)
+            Return Linhas(Of entidadeTempEstatis)(obj)
+        End Function
+    End Class
+End Namespace

@@ -1,0 +1,35 @@
+Namespace Repositorio
+    ''' <summary>
+    ''' The NF3e of the invoices of one group (temp_fatura_nf3e_a, temp_fatura_nf3e_b): the selects filter by the set fields,
+    ''' LISTNUMNF (a list of invoice numbers, "1,2,3") goes into an IN as given; the updates write the set fields over the
+    ''' invoice NUMNF (of ANOMES_FAT when set).
+    ''' </summary>
+    Public MustInherit Class repositorioTempFaturaNF3eBase(Of T As New)
+        Inherits repositorioBase
+
+        Private ReadOnly tabela As String
+
+        Protected Sub New(tabela As String)
+            Me.tabela = tabela
+        End Sub
+
+        ''' <summary>The rows that match the set fields, of the invoices in LISTNUMNF when it is set.</summary>
+        Protected Function Filtrar(obj As T) As List(Of T)
+            Dim campos = CamposDefinidos(obj).Where(Function(c) Not c.Key.Equals("LISTNUMNF", StringComparison.OrdinalIgnoreCase)).ToList()
+            Dim lista As String = CStr(CallByName(obj, "LISTNUMNF", CallType.Get))
+            Dim partes = campos.Select(Function(c) "`" & c.Key & "` = @" & c.Key).ToList()
+            If Not String.IsNullOrEmpty(lista) Then partes.Add("`numnf` IN (" & lista & ")")
+            Return Consultar(Of T)("SELECT * FROM `" & tabela & "`" & If(partes.Count = 0, "", " WHERE " & String.Join(" AND ", partes)) & " ORDER BY `numnf`", campos)
+        End Function
+
+        ''' <summary>Writes the set fields over the invoice NUMNF (of ANOMES_FAT when set).</summary>
+        Protected Sub Atualiza(obj As T)
+            Dim campos = CamposDefinidos(obj).Where(Function(c) Not c.Key.Equals("LISTNUMNF", StringComparison.OrdinalIgnoreCase)).ToDictionary(Function(c) c.Key, Function(c) c.Value)
+            If campos.ContainsKey("ANOMES_FAT") Then
+                Atualizar(tabela, campos, "NUMNF", "ANOMES_FAT")
+            Else
+                Atualizar(tabela, campos, "NUMNF")
+            End If
+        End Sub
+    End Class
+End Namespace

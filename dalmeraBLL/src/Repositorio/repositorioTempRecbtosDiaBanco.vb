@@ -1,0 +1,10 @@
+Imports dalmera.ENTIDADE
+
+Namespace Repositorio
+    ''' <summary>
+    ''' A work table of the collection reports (its name, or a statement, in TABLE; see repositorioTabelaTrabalho).
+    ''' </summary>
+    Public Class repositorioTempRecbtosDiaBanco
+        Inherits repositorioTabelaTrabalho(Of entidadeTempRecbtosDiaBanco)
+    End Class
+End Namespace

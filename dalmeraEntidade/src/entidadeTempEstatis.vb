@@ -1,0 +1,76 @@
+''' <summary>
+''' A row of the work table of the billing statistics reports (TABLE holds its name, or a statement that the screen
+''' built): group, class and account with the billed quantities and values.
+''' </summary>
+Public Class entidadeTempEstatis
+    Public Property TABLE As String
+    Public Property GRUPO As String
+    Public Property BASECOFINS As Decimal?
+    Public Property BASEICMS As Decimal?
+    Public Property BASEPIS As Decimal?
+    Public Property CLASSE As String
+    Public Property COFINS As Decimal?
+    Public Property CONTA As String
+    Public Property CONVENIOS As String
+    Public Property DESCONTOS As String
+    Public Property DIF_ELTRBR As String
+    Public Property DIVERSOS As String
+    Public Property ENC_FINAN As String
+    Public Property ENCARGO As String
+    Public Property ICMS As Decimal?
+    Public Property ICMSPISCOF As Decimal?
+    Public Property JUROS As String
+    Public Property LIVRO As String
+    Public Property MUST As String
+    Public Property NOME As String
+    Public Property PIS As Decimal?
+    Public Property QKW_CONTR As Decimal?
+    Public Property QKW_CONTR_FP As Decimal?
+    Public Property QKW_CONTR_P As Decimal?
+    Public Property QKW_FAT As Decimal?
+    Public Property QKW_FAT_FP As Decimal?
+    Public Property QKW_FAT_P As Decimal?
+    Public Property QKW_FATU_FP As Decimal?
+    Public Property QKW_FATU_P As Decimal?
+    Public Property QKWH_CONS As Decimal?
+    Public Property QKWH_DEV_FP As Decimal?
+    Public Property QKWH_DEV_P As Decimal?
+    Public Property QKWH_FAT As Decimal?
+    Public Property QKWH_FAT_FP As Decimal?
+    Public Property QKWH_FAT_P As Decimal?
+    Public Property QKWH_UTR_FP As Decimal?
+    Public Property QKWH_UTR_P As Decimal?
+    Public Property RETENCAO As String
+    Public Property SLD_ARRED As String
+    Public Property TAXADOS As String
+    Public Property TIP As String
+    Public Property TOTAL As Decimal?
+    Public Property VCONREAT As String
+    Public Property VCONREAT_FP As String
+    Public Property VCONREAT_P As String
+    Public Property VDEMREAT As String
+    Public Property VDEMREAT_FP As String
+    Public Property VDEMREAT_P As String
+    Public Property VKW_COB_CCEE As Decimal?
+    Public Property VKW_DEV_CCEE As Decimal?
+    Public Property VKW_DSC_PROV As Decimal?
+    Public Property VKW_DSC_REAL As Decimal?
+    Public Property VKW_FAT As Decimal?
+    Public Property VKW_FAT_FP As Decimal?
+    Public Property VKW_FAT_P As Decimal?
+    Public Property VKW_FATU_FP As Decimal?
+    Public Property VKW_FATU_P As Decimal?
+    Public Property VKWH_CONS As Decimal?
+    Public Property VKWH_DEV_FP As Decimal?
+    Public Property VKWH_DEV_P As Decimal?
+    Public Property VKWH_FAT As Decimal?
+    Public Property VKWH_FAT_FP As Decimal?
+    Public Property VKWH_FAT_P As Decimal?
+    Public Property VKWH_UTR_FP As Decimal?
+    Public Property VKWH_UTR_P As Decimal?
+    Public Property ZONA As String
+    Public Property FATURA_FINAL As String
+    Public Property FLGMEDFAT As String
+    Public Property FLGST As String
+    Public Property TARIFA_BRANCA As String
+End Class
