@@ -6,8 +6,8 @@ Public Class entidadeTempFaturaAImagePixBarras
     Public Property NOMEMAQUINA As String
     Public Property PIX As String
     Public Property BARRAS As String
-    Public Property IMAGEPIX As Object
+    Public Property IMAGEPIX As Byte()
     Public Property GRUPO As String
-    Public Property IMAGEBARRAS As Object
+    Public Property IMAGEBARRAS As Byte()
     Public Property NUMNF As Object
 End Class

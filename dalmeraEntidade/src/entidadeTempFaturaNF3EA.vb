@@ -4,7 +4,7 @@
 ''' </summary>
 Public Class entidadeTempFaturaNF3EA
     Public Property NUMNF As Object
-    Public Property ENVIADONF3E As Integer?
+    Public Property ENVIADONF3E As Boolean?
     Public Property REENVIADONF3E As Boolean?
     Public Property MESANO As Object
     Public Property LISTNUMNF As Object

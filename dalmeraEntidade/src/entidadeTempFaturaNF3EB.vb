@@ -4,10 +4,10 @@
 ''' </summary>
 Public Class entidadeTempFaturaNF3EB
     Public Property NUMNF As Object
-    Public Property ENVIADONF3E As Integer?
+    Public Property ENVIADONF3E As Boolean?
     Public Property ANOMES_FAT As Object
     Public Property REENVIADONF3E As Boolean?
-    Public Property MESANOREF As Object
+    Public Property MESANOREF As String
     Public Property MESANO As Object
     Public Property VALORTOT As Object
     Public Property UF As String

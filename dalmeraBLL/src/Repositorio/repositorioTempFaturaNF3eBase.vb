@@ -2,7 +2,7 @@ Namespace Repositorio
     ''' <summary>
     ''' The NF3e of the invoices of one group (temp_fatura_nf3e_a, temp_fatura_nf3e_b): the selects filter by the set fields,
     ''' LISTNUMNF (a list of invoice numbers, "1,2,3") goes into an IN as given; the updates write the set fields over the
-    ''' invoice NUMNF (of ANOMES_FAT when set).
+    ''' invoice NUMNF (of ANOMES_FAT when set), or over the invoices listed in LISTENVIADONF3E.
     ''' </summary>
     Public MustInherit Class repositorioTempFaturaNF3eBase(Of T As New)
         Inherits repositorioBase
@@ -13,9 +13,14 @@ Namespace Repositorio
             Me.tabela = tabela
         End Sub
 
+        ''' <summary>The set fields that are columns (the LIST* fields are lists of invoices, not columns).</summary>
+        Private Shared Function Colunas(obj As T) As List(Of KeyValuePair(Of String, Object))
+            Return CamposDefinidos(obj).Where(Function(c) Not c.Key.StartsWith("LIST", StringComparison.OrdinalIgnoreCase)).ToList()
+        End Function
+
         ''' <summary>The rows that match the set fields, of the invoices in LISTNUMNF when it is set.</summary>
         Protected Function Filtrar(obj As T) As List(Of T)
-            Dim campos = CamposDefinidos(obj).Where(Function(c) Not c.Key.Equals("LISTNUMNF", StringComparison.OrdinalIgnoreCase)).ToList()
+            Dim campos = Colunas(obj)
             Dim lista As String = CStr(CallByName(obj, "LISTNUMNF", CallType.Get))
             Dim partes = campos.Select(Function(c) "`" & c.Key & "` = @" & c.Key).ToList()
             If Not String.IsNullOrEmpty(lista) Then partes.Add("`numnf` IN (" & lista & ")")
@@ -24,8 +29,11 @@ Namespace Repositorio
 
         ''' <summary>Writes the set fields over the invoice NUMNF (of ANOMES_FAT when set).</summary>
         Protected Sub Atualiza(obj As T)
-            Dim campos = CamposDefinidos(obj).Where(Function(c) Not c.Key.Equals("LISTNUMNF", StringComparison.OrdinalIgnoreCase)).ToDictionary(Function(c) c.Key, Function(c) c.Value)
-            If campos.ContainsKey("ANOMES_FAT") Then
+            Dim campos = Colunas(obj).ToDictionary(Function(c) c.Key, Function(c) c.Value)
+            Dim lista As String = CStr(CallByName(obj, "LISTENVIADONF3E", CallType.Get))
+            If Not String.IsNullOrEmpty(lista) Then
+                Executar("UPDATE `" & tabela & "` SET " & String.Join(", ", campos.Select(Function(c) "`" & c.Key & "` = @" & c.Key)) & " WHERE `numnf` IN (" & lista & ")", campos)
+            ElseIf campos.ContainsKey("ANOMES_FAT") Then
                 Atualizar(tabela, campos, "NUMNF", "ANOMES_FAT")
             Else
                 Atualizar(tabela, campos, "NUMNF")

@@ -1,0 +1,15 @@
+Imports dalmera.ENTIDADE
+
+Namespace Repositorio
+    ''' <summary>
+    ''' The table `temp_item_fatura_b_nf3e`: the items of the group B invoices laid out for their NF3e.
+    ''' </summary>
+    Public Class repositorioTempItemFaturaB_NF3e
+        Inherits repositorioBase
+
+        ''' <summary>One row, one column: how many items the invoice NUMNF of MESANO (ANOMES_FAT) has.</summary>
+        Public Function SelectCount(obj As entidadeTempItemFaturaB_NF3e) As DataTable
+            Return Contar("temp_item_fatura_b_nf3e", obj)
+        End Function
+    End Class
+End Namespace
