@@ -1,0 +1,104 @@
+''' <summary>
+''' A row of `leitmensal` (the month's readings, one a unit, keyed by zone, book and account) and the
+''' filters the billing passes in the same object: ROTA_INICIAL/ROTA_FINAL (a route range), ROTA (one
+''' route or a list), INT_MICRO_GERACAO and MICRO_GERACAO_DISTRIBUIDA (1: only such units) and SIT (a
+''' quoted list of unit situations, 'L','D'). Numbers and dates are Object: the callers write them as
+''' numbers or as text with a decimal point, and test them with IsDBNull.
+''' </summary>
+Public Class entidadeLeitmensal
+    Public Property ZONA As String
+    Public Property LIVRO As String
+    Public Property CONTA As String
+    Public Property ROTA As String
+    Public Property LEIT_ATUAL As Object
+    Public Property DT_LEIT As Object
+    Public Property LEIT_ANT As Object
+    Public Property LEITURA_ATUAL_INTERMEDIARIO As Object
+    Public Property LEITURA_ATUAL_PONTA As Object
+    Public Property DT_LEITANT As Object
+    Public Property LEITURA_ATUAL_FORA_PONTA As Object
+    Public Property KWH_REVERSO_RES As Object
+    Public Property LEIT_REVERSO_ANT As Object
+    Public Property LEIT_IRRIGANTE_ATUAL As Object
+    Public Property LEIT_REVERSO_ATUAL As Object
+    Public Property KWH_IRRIGANTE_RES As Object
+    Public Property RESIDUO As Object
+    Public Property LEITURA_ANT_FORA_PONTA As Object
+    Public Property LEIT_IRRIGANTE_ANT As Object
+    Public Property RESIDUO_FORA_PONTA As Object
+    Public Property RESIDUO_INTERMEDIARIO As Object
+    Public Property LEITURA_ANT_INTERMEDIARIO As Object
+    Public Property RESIDUO_PONTA As Object
+    Public Property LEITURA_ANT_PONTA As Object
+    Public Property KWH_PONTA As Object
+    Public Property KWH_INTERMEDIARIO As Object
+    Public Property KWH_FORA_PONTA As Object
+    Public Property INT_MICRO_GERACAO As Integer?
+    Public Property KVARH As Object
+    Public Property KVARHATUAL As Object
+    Public Property OCORRENC As String
+    Public Property KWH_IRRIGANTE As Object
+    Public Property MEDIA As Object
+    Public Property STATUS As Integer?
+    Public Property CONSUMO As Object
+    Public Property UNID_ID As Integer?
+    Public Property DT_APREST As Object
+    Public Property MEDIDOR As String
+    Public Property DT_PROXIMA_LEIT As Object
+    Public Property DT_FATURAMENTO As Object
+    Public Property DT_VCTO As Object
+    Public Property KWH_REVERSO As Object
+    Public Property DIAVENC As String
+    Public Property SIT As String
+    Public Property [CONST] As Object
+    Public Property DT_VECTOPP As Object
+    Public Property LEIT_ATUAL_REVERSO_FORA_PONTA As Object
+    Public Property KWH_REVERSO_MES_ANT As Object
+    Public Property LEIT_ATUAL_REVERSO_PONTA As Object
+    Public Property LEIT_ATUAL_REVERSO_INTERMEDIARIO As Object
+    Public Property CONS_ID As Integer?
+    Public Property KWH_IRRIGANTE_FAT As Object
+    Public Property KWH_RECEBIDO_FORA_PONTA As Object
+    Public Property CPOF As String
+    Public Property KWH_REVERSO_PONTA As Object
+    Public Property FASE As String
+    Public Property RESIDUO_REVERSO_FORA_PONTA As Object
+    Public Property RESIDUO_REVERSO_PONTA As Object
+    Public Property LEIT_ANTERIOR_REVERSO_INTERMEDIARIO As Object
+    Public Property CLASSE As String
+    Public Property MICRO_GERACAO_DISTRIBUIDA As Object
+    Public Property LEIT_ANTERIOR_REVERSO_PONTA As Object
+    Public Property RESIDUO_REVERSO_INTERMEDIARIO As Object
+    Public Property TA As String
+    Public Property LEIT_ANTERIOR_REVERSO_FORA_PONTA As Object
+    Public Property TENSAO As String
+    Public Property KWH_REVERSO_FORA_PONTA As Object
+    Public Property KWH_REVERSO_INTERMEDIARIO As Object
+    Public Property CONSUMOFAT As Object
+    Public Property VERIFICADO As Object
+    Public Property MEDIA_CRITICA As Object
+    Public Property ENDERECO As String
+    Public Property FP As Object
+    Public Property KWH_REVERSO_FAT As Object
+    Public Property MEDKVARH As String
+    Public Property CUSTO_CONEXAO As Object
+    Public Property NOME As String
+    Public Property CONSUMOKVARH As Object
+    Public Property SEQ As String
+    Public Property MUNICIP As String
+    Public Property ULT_LEIT_CORTE As Object
+    Public Property CONSTFP As Object
+    Public Property LEIT_AJUST As Object
+    Public Property CONSTI As Object
+    Public Property INSC As String
+    Public Property BANCO As String
+    Public Property CONTACORRENTE As String
+    Public Property MICRO_GERACAO As Object
+    Public Property RGIE As String
+    Public Property AGENCIA As String
+    Public Property FOTO_EVIDENCIA As String
+    Public Property BANARREC As Object
+    Public Property CPFCNPJ As String
+    Public Property ROTA_INICIAL As String
+    Public Property ROTA_FINAL As String
+End Class
