@@ -16,13 +16,7 @@ CREATE TABLE `situacao` (
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 DROP TABLE IF EXISTS `setores_gru`;
-CREATE TABLE `setores_gru` (
-  `id` INT NOT NULL AUTO_INCREMENT,
-  `descricao` VARCHAR(100) NULL,
-  `situacao` VARCHAR(100) NULL,
-  `idusuarios` INT NULL,
-  PRIMARY KEY (`id`)
-) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+CREATE TABLE `setores_gru` LIKE `situacao`;
 
 DROP TABLE IF EXISTS `setores_det`;
 CREATE TABLE `setores_det` (
@@ -48,49 +42,19 @@ CREATE TABLE `setores_usu` (
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 DROP TABLE IF EXISTS `proprietario`;
-CREATE TABLE `proprietario` (
-  `id` INT NOT NULL AUTO_INCREMENT,
-  `descricao` VARCHAR(100) NULL,
-  `situacao` VARCHAR(100) NULL,
-  `idusuarios` INT NULL,
-  PRIMARY KEY (`id`)
-) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+CREATE TABLE `proprietario` LIKE `situacao`;
 
 DROP TABLE IF EXISTS `ramal_formacao`;
-CREATE TABLE `ramal_formacao` (
-  `id` INT NOT NULL AUTO_INCREMENT,
-  `descricao` VARCHAR(100) NULL,
-  `situacao` VARCHAR(100) NULL,
-  `idusuarios` INT NULL,
-  PRIMARY KEY (`id`)
-) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+CREATE TABLE `ramal_formacao` LIKE `situacao`;
 
 DROP TABLE IF EXISTS `ramal_isolacao`;
-CREATE TABLE `ramal_isolacao` (
-  `id` INT NOT NULL AUTO_INCREMENT,
-  `descricao` VARCHAR(100) NULL,
-  `situacao` VARCHAR(100) NULL,
-  `idusuarios` INT NULL,
-  PRIMARY KEY (`id`)
-) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+CREATE TABLE `ramal_isolacao` LIKE `situacao`;
 
 DROP TABLE IF EXISTS `ramal_material`;
-CREATE TABLE `ramal_material` (
-  `id` INT NOT NULL AUTO_INCREMENT,
-  `descricao` VARCHAR(100) NULL,
-  `situacao` VARCHAR(100) NULL,
-  `idusuarios` INT NULL,
-  PRIMARY KEY (`id`)
-) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+CREATE TABLE `ramal_material` LIKE `situacao`;
 
 DROP TABLE IF EXISTS `ramal_tensao_isolacao`;
-CREATE TABLE `ramal_tensao_isolacao` (
-  `id` INT NOT NULL AUTO_INCREMENT,
-  `descricao` VARCHAR(100) NULL,
-  `situacao` VARCHAR(100) NULL,
-  `idusuarios` INT NULL,
-  PRIMARY KEY (`id`)
-) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+CREATE TABLE `ramal_tensao_isolacao` LIKE `situacao`;
 
 DROP TABLE IF EXISTS `ramal`;
 CREATE TABLE `ramal` (

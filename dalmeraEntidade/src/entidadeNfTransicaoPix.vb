@@ -1,15 +1,7 @@
 ''' <summary>
-''' The PIX charge or hybrid slip of an invoice not yet closed: a row of `nftransicaopix`, the same fields as entidadeNfPix.
+''' The PIX charge or hybrid slip of an invoice not yet closed: a row of `nftransicaopix`, the fields of entidadeNfPix.
 ''' A field left Nothing is no filter.
 ''' </summary>
 Public Class entidadeNfTransicaoPix
-    Public Property NUMNF As Double?
-    Public Property MESANO As String
-    Public Property GRUPO As String
-    Public Property NOSSONUMERO As String
-    Public Property BANIDENT As String
-    Public Property BANARREC As Integer?
-    Public Property PIXLEITURA As String
-    Public Property ROTA As String
-    Public Property TYPESCOPE As String
+    Inherits entidadeNfPix
 End Class

@@ -36,12 +36,12 @@ Namespace Repositorio
         ''' The invoices that closing a route moves (frmFinalizarRota): the reference month MESANO_REF, the routes in ROTA
         ''' (SQL text "'0101','0102'"), the account ZONA, LIVRO, CONTA and GRUPO when not blank, MICRO_GERACAO 0 or 1 (2: all).
         ''' </summary>
-        Friend Shared Function FiltroRota(rota As String, zona As String, grupo As String, microGeracao As Integer?) As String
+        Friend Shared Function FiltroRota(obj As entidadeNf) As String
             Dim onde As String = " WHERE `mesano_ref` = @MESANO_REF"
-            If Not String.IsNullOrWhiteSpace(rota) Then onde &= " AND `rota` IN (" & rota & ")"
-            If Not String.IsNullOrWhiteSpace(zona) Then onde &= " AND `zona` = @ZONA AND `livro` = @LIVRO AND `conta` = @CONTA"
-            If Not String.IsNullOrWhiteSpace(grupo) Then onde &= " AND `grupo` = @GRUPO"
-            If microGeracao.HasValue AndAlso microGeracao.Value <> 2 Then onde &= " AND IFNULL(`micro_geracao`, 0) = @MICRO_GERACAO"
+            If Not String.IsNullOrWhiteSpace(obj.ROTA) Then onde &= " AND `rota` IN (" & obj.ROTA & ")"
+            If Not String.IsNullOrWhiteSpace(obj.ZONA) Then onde &= " AND `zona` = @ZONA AND `livro` = @LIVRO AND `conta` = @CONTA"
+            If Not String.IsNullOrWhiteSpace(obj.GRUPO) Then onde &= " AND `grupo` = @GRUPO"
+            If obj.MICRO_GERACAO.HasValue AndAlso obj.MICRO_GERACAO.Value <> 2 Then onde &= " AND IFNULL(`micro_geracao`, 0) = @MICRO_GERACAO"
             Return onde
         End Function
 
@@ -154,7 +154,11 @@ Namespace Repositorio
 
         ''' <summary>The invoices numbered NUMNF in the reference month MESANO_REF (no row: the number is free).</summary>
         Public Function SelectCount_4(obj As entidadeNf) As DataTable
-            Return ConsultarTabela("SELECT `numnf` FROM `nf` WHERE `numnf` = @NUMNF AND `mesano_ref` = @MESANO_REF", obj)
+            Return Numero("nf", obj)
+        End Function
+
+        Friend Shared Function Numero(tabela As String, obj As entidadeNf) As DataTable
+            Return ConsultarTabela("SELECT `numnf` FROM `" & tabela & "` WHERE `numnf` = @NUMNF AND `mesano_ref` = @MESANO_REF", New With {obj.NUMNF, obj.MESANO_REF})
         End Function
 
         ''' <summary>Group A invoices of the reference month (TA: more conditions), with their unit.</summary>
@@ -198,19 +202,20 @@ Namespace Repositorio
 
         ''' <summary>The due dates of the month's invoices of the group; FATURA_COMPLEMENTAR is compared with the operator in AGENCIA (" = ", " > ").</summary>
         Public Function Select_8(obj As entidadeNf) As List(Of entidadeNf)
-            Return Consultar(Of entidadeNf)("SELECT DISTINCT `datavenc`, `ta` FROM `nf` WHERE `mesano` = @MESANO AND `grupo` = @GRUPO AND `fatura_complementar`" &
-                                            Operador(obj.AGENCIA) & "@FATURA_COMPLEMENTAR ORDER BY `datavenc`, `ta`", New With {obj.MESANO, obj.GRUPO, obj.FATURA_COMPLEMENTAR})
+            Return DoMes(Of entidadeNf)("nf", "`datavenc`, `ta`", obj)
         End Function
 
         ''' <summary>The routes of the month's invoices of the group (AGENCIA: the operator for FATURA_COMPLEMENTAR).</summary>
         Public Function Select_23(obj As entidadeNf) As List(Of entidadeNf)
-            Return Consultar(Of entidadeNf)("SELECT DISTINCT `rota` FROM `nf` WHERE `mesano` = @MESANO AND `grupo` = @GRUPO AND `fatura_complementar`" &
-                                            Operador(obj.AGENCIA) & "@FATURA_COMPLEMENTAR ORDER BY `rota`", New With {obj.MESANO, obj.GRUPO, obj.FATURA_COMPLEMENTAR})
+            Return DoMes(Of entidadeNf)("nf", "`rota`", obj)
         End Function
 
-        Private Shared Function Operador(texto As String) As String
-            Dim op = If(texto, "=").Trim()
-            Return If({"=", ">", "<", ">=", "<=", "<>"}.Contains(op), " " & op & " ", " = ")
+        ''' <summary>The distinct colunas of the month MESANO's invoices of the group whose FATURA_COMPLEMENTAR compares by the operator in AGENCIA.</summary>
+        Friend Shared Function DoMes(Of T As New)(tabela As String, colunas As String, obj As entidadeNf) As List(Of T)
+            Dim op = If(obj.AGENCIA, "=").Trim()
+            If Not {"=", ">", "<", ">=", "<=", "<>"}.Contains(op) Then op = "="
+            Return Consultar(Of T)("SELECT DISTINCT " & colunas & " FROM `" & tabela & "` WHERE `mesano` = @MESANO AND `grupo` = @GRUPO AND `fatura_complementar` " & op &
+                                   " @FATURA_COMPLEMENTAR ORDER BY " & colunas, New With {obj.MESANO, obj.GRUPO, obj.FATURA_COMPLEMENTAR})
         End Function
 
         ''' <summary>The account's MESANO_REF last invoices billed before the billing month ANOMES_FAT, newest first (averages).</summary>
@@ -273,7 +278,11 @@ Namespace Repositorio
 
         ''' <summary>The unit's invoice of the group for the billing month (its reverse reading); a DataTable of nf's columns.</summary>
         Public Function Select_17(obj As entidadeNf) As DataTable
-            Return ConsultarTabela("SELECT * FROM `nf` WHERE `fatura_complementar` = @FATURA_COMPLEMENTAR AND `grupo` = @GRUPO AND `cons_id` = @CONS_ID" &
+            Return FaturaDoMes("nf", obj)
+        End Function
+
+        Friend Shared Function FaturaDoMes(tabela As String, obj As entidadeNf) As DataTable
+            Return ConsultarTabela("SELECT * FROM `" & tabela & "` WHERE `fatura_complementar` = @FATURA_COMPLEMENTAR AND `grupo` = @GRUPO AND `cons_id` = @CONS_ID" &
                                    " AND `unid_id` = @UNID_ID AND `anomes_fat` = @ANOMES_FAT",
                                    New With {obj.FATURA_COMPLEMENTAR, obj.GRUPO, obj.CONS_ID, obj.UNID_ID, obj.ANOMES_FAT})
         End Function
@@ -331,7 +340,11 @@ Namespace Repositorio
 
         ''' <summary>Column `difdias`: the days between the invoice's previous and current readings.</summary>
         Public Function Select_26(obj As entidadeNf) As DataTable
-            Return ConsultarTabela("SELECT DATEDIFF(`dataleit`, `dataleitant`) AS `difdias` FROM `nf` WHERE `numnf` = @NUMNF AND `mesano_ref` = @MESANO_REF",
+            Return DiferencaDias("nf", obj)
+        End Function
+
+        Friend Shared Function DiferencaDias(tabela As String, obj As entidadeNf) As DataTable
+            Return ConsultarTabela("SELECT DATEDIFF(`dataleit`, `dataleitant`) AS `difdias` FROM `" & tabela & "` WHERE `numnf` = @NUMNF AND `mesano_ref` = @MESANO_REF",
                                    New With {obj.NUMNF, obj.MESANO_REF})
         End Function
 
@@ -353,6 +366,10 @@ Namespace Repositorio
         ''' REGIAO ("" all), FATURA_COMPLEMENTAR, the micro-generation flags when set, and FLGMEDFAT as SQL text (a reading-date condition).
         ''' </summary>
         Public Function SelectOthersTables_2(obj As entidadeNf) As List(Of entidadeNf)
+            Return Fechamento(Of entidadeNf)("nf", "nfpix", obj)
+        End Function
+
+        Friend Shared Function Fechamento(Of T As New)(tabela As String, tabelaPix As String, obj As entidadeNf) As List(Of T)
             Dim onde As String = " AND FATURAS.`mesano_ref` BETWEEN @MESANOINI AND @MESANOFIM AND FATURAS.`fatura_complementar` = @FATURA_COMPLEMENTAR"
             If Not String.IsNullOrEmpty(obj.GRUPO) Then onde &= " AND FATURAS.`grupo` = @GRUPO"
             If obj.ROTAINI.HasValue AndAlso obj.ROTAFIM.HasValue Then onde &= " AND CAST(FATURAS.`rota` AS UNSIGNED) BETWEEN @ROTAINI AND @ROTAFIM"
@@ -360,7 +377,7 @@ Namespace Repositorio
             If obj.MICRO_GERACAO.HasValue Then onde &= " AND IFNULL(FATURAS.`micro_geracao`, 0) = @MICRO_GERACAO"
             If obj.MICRO_GERACAO_DISTRIBUIDA.HasValue Then onde &= " AND IFNULL(FATURAS.`micro_geracao_distribuida`, 0) = @MICRO_GERACAO_DISTRIBUIDA"
             If obj.MICRO_GERACAO_CONVENIO_SEFAZ.HasValue Then onde &= " AND IFNULL(FATURAS.`micro_geracao_convenio_sefaz`, 0) = @MICRO_GERACAO_CONVENIO_SEFAZ"
-            Return Notas(onde & " " & obj.FLGMEDFAT, " ORDER BY FATURAS.`mesano_ref`, FATURAS.`rota`, FATURAS.`numnf`", obj)
+            Return Notas(Of T)(tabela, tabelaPix, onde & " " & obj.FLGMEDFAT, " ORDER BY FATURAS.`mesano_ref`, FATURAS.`rota`, FATURAS.`numnf`", obj)
         End Function
 
         ''' <summary>The route books (the first four digits of the routes) of the invoices, in CADERNO.</summary>
@@ -377,8 +394,12 @@ Namespace Repositorio
 
         ''' <summary>The reading dates of the invoices of the months MESANOINI..MESANOFIM.</summary>
         Public Function SelectOthersTables_6(obj As entidadeNf) As List(Of entidadeNf)
-            Return Consultar(Of entidadeNf)("SELECT DISTINCT `dataleit` FROM `nf` WHERE `mesano_ref` BETWEEN @MESANOINI AND @MESANOFIM AND `dataleit` IS NOT NULL ORDER BY `dataleit`",
-                                            New With {obj.MESANOINI, obj.MESANOFIM})
+            Return DatasLeitura(Of entidadeNf)("nf", obj)
+        End Function
+
+        Friend Shared Function DatasLeitura(Of T As New)(tabela As String, obj As entidadeNf) As List(Of T)
+            Return Consultar(Of T)("SELECT DISTINCT `dataleit` FROM `" & tabela & "` WHERE `mesano_ref` BETWEEN @MESANOINI AND @MESANOFIM AND `dataleit` IS NOT NULL ORDER BY `dataleit`",
+                                   New With {obj.MESANOINI, obj.MESANOFIM})
         End Function
 
         ''' <summary>Invoices (group A callers) with unit, consumer, class and PIX; TA holds the conditions.</summary>
@@ -402,8 +423,12 @@ Namespace Repositorio
 
         ''' <summary>Columns CONSUMIDOR_EMAIL, CONSUMIDOR_NOME, FATURAS_MESANO, FATURAS_ROTA of the invoice NUMNF of MESANO.</summary>
         Public Function SelectOthersTables_12(obj As entidadeNf) As DataTable
+            Return Contribuinte("nf", obj)
+        End Function
+
+        Friend Shared Function Contribuinte(tabela As String, obj As entidadeNf) As DataTable
             Return ConsultarTabela("SELECT CONSUM.`email` AS `CONSUMIDOR_EMAIL`, CONSUM.`nome` AS `CONSUMIDOR_NOME`, FATURAS.`mesano` AS `FATURAS_MESANO`," &
-                                   " FATURAS.`rota` AS `FATURAS_ROTA` FROM `nf` FATURAS LEFT JOIN `consum` CONSUM ON CONSUM.`consreg` = FATURAS.`cons_id`" &
+                                   " FATURAS.`rota` AS `FATURAS_ROTA` FROM `" & tabela & "` FATURAS LEFT JOIN `consum` CONSUM ON CONSUM.`consreg` = FATURAS.`cons_id`" &
                                    " WHERE FATURAS.`numnf` = @NUMNF AND FATURAS.`mesano` = @MESANO", New With {obj.NUMNF, obj.MESANO})
         End Function
 
@@ -453,12 +478,12 @@ Namespace Repositorio
 
         ''' <summary>Closing routes: the transition invoices of the filter (FiltroRota) copied into `nf`.</summary>
         Public Sub Insert_2(obj As entidadeNf)
-            Executar("INSERT INTO `nf` SELECT * FROM `nftransicao`" & FiltroRota(obj.ROTA, obj.ZONA, obj.GRUPO, obj.MICRO_GERACAO), obj)
+            Executar("INSERT INTO `nf` SELECT * FROM `nftransicao`" & FiltroRota(obj), obj)
         End Sub
 
         ''' <summary>Closing routes: the rebilled transition invoices (CANCELADA_NUMNF set) of the filter copied into `nf`.</summary>
         Public Sub Insert_Refaturadas(obj As entidadeNf)
-            Executar("INSERT INTO `nf` SELECT * FROM `nftransicao`" & FiltroRota(obj.ROTA, obj.ZONA, obj.GRUPO, obj.MICRO_GERACAO) &
+            Executar("INSERT INTO `nf` SELECT * FROM `nftransicao`" & FiltroRota(obj) &
                      " AND IFNULL(`cancelada_numnf`, 0) > 0", obj)
         End Sub
 
@@ -481,7 +506,11 @@ Namespace Repositorio
 
         ''' <summary>The billed values: items, amounts, status, days and barcode of the invoice NUMNF of MESANO_REF.</summary>
         Public Sub Update_2(obj As entidadeNf)
-            Executar("UPDATE `nf` SET `itensserv` = @ITENSSERV, `itensimp` = @ITENSIMP, `valortot` = @VALORTOT, `valorliq` = @VALORLIQ, `flgst` = @FLGST," &
+            GravarFaturados("nf", obj)
+        End Sub
+
+        Friend Shared Sub GravarFaturados(tabela As String, obj As entidadeNf)
+            Executar("UPDATE `" & tabela & "` SET `itensserv` = @ITENSSERV, `itensimp` = @ITENSIMP, `valortot` = @VALORTOT, `valorliq` = @VALORLIQ, `flgst` = @FLGST," &
                      " `dias` = @DIAS, `codbarra` = @CODBARRA, `dvcodbarra` = @DVCODBARRA, `codhash` = @CODHASH, `codbarra_imagem` = @CODBARRA_IMAGEM" &
                      " WHERE `numnf` = @NUMNF AND `mesano_ref` = @MESANO_REF",
                      New With {obj.ITENSSERV, obj.ITENSIMP, obj.VALORTOT, obj.VALORLIQ, obj.FLGST, obj.DIAS, obj.CODBARRA, obj.DVCODBARRA, obj.CODHASH,
@@ -499,7 +528,11 @@ Namespace Repositorio
         End Sub
 
         Public Sub Update_CodBarras(obj As entidadeNf)
-            Executar("UPDATE `nf` SET `codbarra` = @CODBARRA, `dvcodbarra` = @DVCODBARRA, `codbarra_imagem` = @CODBARRA_IMAGEM WHERE `numnf` = @NUMNF AND `mesano_ref` = @MESANO_REF",
+            GravarCodBarras("nf", obj)
+        End Sub
+
+        Friend Shared Sub GravarCodBarras(tabela As String, obj As entidadeNf)
+            Executar("UPDATE `" & tabela & "` SET `codbarra` = @CODBARRA, `dvcodbarra` = @DVCODBARRA, `codbarra_imagem` = @CODBARRA_IMAGEM WHERE `numnf` = @NUMNF AND `mesano_ref` = @MESANO_REF",
                      New With {obj.CODBARRA, obj.DVCODBARRA, obj.CODBARRA_IMAGEM, obj.NUMNF, obj.MESANO_REF})
         End Sub
 

@@ -14,10 +14,6 @@ Namespace Repositorio
             Return repositorioNf.Notas(Of entidadeNfTransicao)("nftransicao", "nftransicaopix", onde, ordem, parametros)
         End Function
 
-        Private Shared Function FiltroRota(obj As entidadeNfTransicao) As String
-            Return repositorioNf.FiltroRota(obj.ROTA, obj.ZONA, obj.GRUPO, obj.MICRO_GERACAO)
-        End Function
-
         ''' <summary>The values of the set fields, FLGST given as SQL text ("''") written as its value.</summary>
         Private Shared Function Campos(obj As entidadeNfTransicao) As IDictionary(Of String, Object)
             Dim valores = CamposDefinidos(obj).ToDictionary(Function(c) c.Key, Function(c) c.Value)
@@ -39,7 +35,7 @@ Namespace Repositorio
 
         ''' <summary>The invoices numbered NUMNF in the reference month MESANO_REF.</summary>
         Public Function SelectCount_2(obj As entidadeNfTransicao) As DataTable
-            Return ConsultarTabela("SELECT `numnf` FROM `nftransicao` WHERE `numnf` = @NUMNF AND `mesano_ref` = @MESANO_REF", New With {obj.NUMNF, obj.MESANO_REF})
+            Return repositorioNf.Numero("nftransicao", obj)
         End Function
 
         ''' <summary>The routes of the month MESANO: ROTA, its group in TA and its invoice count in Qtde.</summary>
@@ -50,7 +46,7 @@ Namespace Repositorio
 
         ''' <summary>The invoices that closing the routes of the filter moves (the summary's count).</summary>
         Public Function Select_3(obj As entidadeNfTransicao) As List(Of entidadeNfTransicao)
-            Return Consultar(Of entidadeNfTransicao)("SELECT * FROM `nftransicao`" & FiltroRota(obj) & " ORDER BY `rota`, `numnf`", obj)
+            Return Consultar(Of entidadeNfTransicao)("SELECT * FROM `nftransicao`" & repositorioNf.FiltroRota(obj) & " ORDER BY `rota`, `numnf`", obj)
         End Function
 
         ''' <summary>The invoices of the filter, one by one (their cut-off notices and e-mails).</summary>
@@ -60,21 +56,12 @@ Namespace Repositorio
 
         ''' <summary>The due dates and tariffs of the month's invoices of the group (AGENCIA: the operator for FATURA_COMPLEMENTAR).</summary>
         Public Function Select_4(obj As entidadeNfTransicao) As List(Of entidadeNfTransicao)
-            Return Consultar(Of entidadeNfTransicao)("SELECT DISTINCT `datavenc`, `ta` FROM `nftransicao` WHERE `mesano` = @MESANO AND `grupo` = @GRUPO" &
-                                                     " AND `fatura_complementar`" & Operador(obj.AGENCIA) & "@FATURA_COMPLEMENTAR ORDER BY `datavenc`, `ta`",
-                                                     New With {obj.MESANO, obj.GRUPO, obj.FATURA_COMPLEMENTAR})
+            Return repositorioNf.DoMes(Of entidadeNfTransicao)("nftransicao", "`datavenc`, `ta`", obj)
         End Function
 
         ''' <summary>The routes of the month's invoices of the group (AGENCIA: the operator for FATURA_COMPLEMENTAR).</summary>
         Public Function Select_12(obj As entidadeNfTransicao) As List(Of entidadeNfTransicao)
-            Return Consultar(Of entidadeNfTransicao)("SELECT DISTINCT `rota` FROM `nftransicao` WHERE `mesano` = @MESANO AND `grupo` = @GRUPO" &
-                                                     " AND `fatura_complementar`" & Operador(obj.AGENCIA) & "@FATURA_COMPLEMENTAR ORDER BY `rota`",
-                                                     New With {obj.MESANO, obj.GRUPO, obj.FATURA_COMPLEMENTAR})
-        End Function
-
-        Private Shared Function Operador(texto As String) As String
-            Dim op = If(texto, "=").Trim()
-            Return If({"=", ">", "<", ">=", "<=", "<>"}.Contains(op), " " & op & " ", " = ")
+            Return repositorioNf.DoMes(Of entidadeNfTransicao)("nftransicao", "`rota`", obj)
         End Function
 
         ''' <summary>The unit's invoices of the month MESANO (their tariff, class and items).</summary>
@@ -89,9 +76,7 @@ Namespace Repositorio
 
         ''' <summary>The unit's invoice of the group for the billing month, a DataTable of nftransicao's columns.</summary>
         Public Function Select_7(obj As entidadeNfTransicao) As DataTable
-            Return ConsultarTabela("SELECT * FROM `nftransicao` WHERE `fatura_complementar` = @FATURA_COMPLEMENTAR AND `grupo` = @GRUPO AND `cons_id` = @CONS_ID" &
-                                   " AND `unid_id` = @UNID_ID AND `anomes_fat` = @ANOMES_FAT",
-                                   New With {obj.FATURA_COMPLEMENTAR, obj.GRUPO, obj.CONS_ID, obj.UNID_ID, obj.ANOMES_FAT})
+            Return repositorioNf.FaturaDoMes("nftransicao", obj)
         End Function
 
         ''' <summary>The unit's group B invoice header of the month (FATURA_FINAL), to reuse its number.</summary>
@@ -106,20 +91,12 @@ Namespace Repositorio
 
         ''' <summary>Column `difdias`: the days between the invoice's previous and current readings.</summary>
         Public Function Select_10(obj As entidadeNfTransicao) As DataTable
-            Return ConsultarTabela("SELECT DATEDIFF(`dataleit`, `dataleitant`) AS `difdias` FROM `nftransicao` WHERE `numnf` = @NUMNF AND `mesano_ref` = @MESANO_REF",
-                                   New With {obj.NUMNF, obj.MESANO_REF})
+            Return repositorioNf.DiferencaDias("nftransicao", obj)
         End Function
 
         ''' <summary>The closing report's invoices (see repositorioNf.SelectOthersTables_2).</summary>
         Public Function SelectOthersTables(obj As entidadeNfTransicao) As List(Of entidadeNfTransicao)
-            Dim onde As String = " AND FATURAS.`mesano_ref` BETWEEN @MESANOINI AND @MESANOFIM AND FATURAS.`fatura_complementar` = @FATURA_COMPLEMENTAR"
-            If Not String.IsNullOrEmpty(obj.GRUPO) Then onde &= " AND FATURAS.`grupo` = @GRUPO"
-            If obj.ROTAINI.HasValue AndAlso obj.ROTAFIM.HasValue Then onde &= " AND CAST(FATURAS.`rota` AS UNSIGNED) BETWEEN @ROTAINI AND @ROTAFIM"
-            If Not String.IsNullOrWhiteSpace(obj.REGIAO) Then onde &= " AND UC_FATURAMENTO.`regiao` = @REGIAO"
-            If obj.MICRO_GERACAO.HasValue Then onde &= " AND IFNULL(FATURAS.`micro_geracao`, 0) = @MICRO_GERACAO"
-            If obj.MICRO_GERACAO_DISTRIBUIDA.HasValue Then onde &= " AND IFNULL(FATURAS.`micro_geracao_distribuida`, 0) = @MICRO_GERACAO_DISTRIBUIDA"
-            If obj.MICRO_GERACAO_CONVENIO_SEFAZ.HasValue Then onde &= " AND IFNULL(FATURAS.`micro_geracao_convenio_sefaz`, 0) = @MICRO_GERACAO_CONVENIO_SEFAZ"
-            Return Notas(onde & " " & obj.FLGMEDFAT, " ORDER BY FATURAS.`mesano_ref`, FATURAS.`rota`, FATURAS.`numnf`", obj)
+            Return repositorioNf.Fechamento(Of entidadeNfTransicao)("nftransicao", "nftransicaopix", obj)
         End Function
 
         ''' <summary>Invoices (group A callers) with unit, consumer, class and PIX; TA holds the conditions.</summary>
@@ -134,15 +111,12 @@ Namespace Repositorio
 
         ''' <summary>The reading dates of the invoices of the months MESANOINI..MESANOFIM.</summary>
         Public Function SelectOthersTables_4(obj As entidadeNfTransicao) As List(Of entidadeNfTransicao)
-            Return Consultar(Of entidadeNfTransicao)("SELECT DISTINCT `dataleit` FROM `nftransicao` WHERE `mesano_ref` BETWEEN @MESANOINI AND @MESANOFIM" &
-                                                     " AND `dataleit` IS NOT NULL ORDER BY `dataleit`", New With {obj.MESANOINI, obj.MESANOFIM})
+            Return repositorioNf.DatasLeitura(Of entidadeNfTransicao)("nftransicao", obj)
         End Function
 
         ''' <summary>Columns CONSUMIDOR_EMAIL, CONSUMIDOR_NOME, FATURAS_MESANO, FATURAS_ROTA of the invoice NUMNF of MESANO.</summary>
         Public Function SelectOthersTables_5(obj As entidadeNfTransicao) As DataTable
-            Return ConsultarTabela("SELECT CONSUM.`email` AS `CONSUMIDOR_EMAIL`, CONSUM.`nome` AS `CONSUMIDOR_NOME`, FATURAS.`mesano` AS `FATURAS_MESANO`," &
-                                   " FATURAS.`rota` AS `FATURAS_ROTA` FROM `nftransicao` FATURAS LEFT JOIN `consum` CONSUM ON CONSUM.`consreg` = FATURAS.`cons_id`" &
-                                   " WHERE FATURAS.`numnf` = @NUMNF AND FATURAS.`mesano` = @MESANO", New With {obj.NUMNF, obj.MESANO})
+            Return repositorioNf.Contribuinte("nftransicao", obj)
         End Function
 
         ' ---------------------------------------------------------------- writes
@@ -159,7 +133,7 @@ Namespace Repositorio
         ''' <summary>Closing routes: the zero-value invoices of the filter marked paid (FLGST, DATAPAG, BANARREC, BANIDENT).</summary>
         Public Sub Update(obj As entidadeNfTransicao)
             Executar("UPDATE `nftransicao` SET `flgst` = @FLGST, `datapag` = @DATAPAG, `banarrec` = @BANARREC, `banident` = @BANIDENT" &
-                     FiltroRota(obj) & " AND IFNULL(`valorliq`, 0) = 0", obj)
+                     repositorioNf.FiltroRota(obj) & " AND IFNULL(`valorliq`, 0) = 0", obj)
         End Sub
 
         ''' <summary>The unit's invoice of the month MESANO gains the items in ITENSSERV (the tariff composition).</summary>
@@ -190,16 +164,11 @@ Namespace Repositorio
 
         ''' <summary>The billed values: items, amounts, status, days and barcode of the invoice NUMNF of MESANO_REF.</summary>
         Public Sub Update_7(obj As entidadeNfTransicao)
-            Executar("UPDATE `nftransicao` SET `itensserv` = @ITENSSERV, `itensimp` = @ITENSIMP, `valortot` = @VALORTOT, `valorliq` = @VALORLIQ, `flgst` = @FLGST," &
-                     " `dias` = @DIAS, `codbarra` = @CODBARRA, `dvcodbarra` = @DVCODBARRA, `codhash` = @CODHASH, `codbarra_imagem` = @CODBARRA_IMAGEM" &
-                     " WHERE `numnf` = @NUMNF AND `mesano_ref` = @MESANO_REF",
-                     New With {obj.ITENSSERV, obj.ITENSIMP, obj.VALORTOT, obj.VALORLIQ, obj.FLGST, obj.DIAS, obj.CODBARRA, obj.DVCODBARRA, obj.CODHASH,
-                               obj.CODBARRA_IMAGEM, obj.NUMNF, obj.MESANO_REF})
+            repositorioNf.GravarFaturados("nftransicao", obj)
         End Sub
 
         Public Sub Update_CodBarras(obj As entidadeNfTransicao)
-            Executar("UPDATE `nftransicao` SET `codbarra` = @CODBARRA, `dvcodbarra` = @DVCODBARRA, `codbarra_imagem` = @CODBARRA_IMAGEM WHERE `numnf` = @NUMNF AND `mesano_ref` = @MESANO_REF",
-                     New With {obj.CODBARRA, obj.DVCODBARRA, obj.CODBARRA_IMAGEM, obj.NUMNF, obj.MESANO_REF})
+            repositorioNf.GravarCodBarras("nftransicao", obj)
         End Sub
 
         ''' <summary>The invoice NUMNF of MESANO and ANOMES_FAT was issued on the reading app (mobile).</summary>
@@ -210,7 +179,7 @@ Namespace Repositorio
 
         ''' <summary>Closing routes: the invoices of the filter, already copied into `nf`, leave the transition table.</summary>
         Public Sub Delete(obj As entidadeNfTransicao)
-            Executar("DELETE FROM `nftransicao`" & FiltroRota(obj), obj)
+            Executar("DELETE FROM `nftransicao`" & repositorioNf.FiltroRota(obj), obj)
         End Sub
     End Class
 End Namespace
