@@ -1,5 +1,4 @@
--- The billing units (uc_faturamento) that the invoice queries of issue 14 join, with the columns of entidadeUCFaturamento,
--- and the consumers (consum) they join, created here only when no other file made them.
+-- The billing units (uc_faturamento) that the invoice queries of issue 14 join, with the columns of entidadeUCFaturamento.
 USE `fatf_pritavex`;
 
 DROP TABLE IF EXISTS `uc_faturamento`;
@@ -231,19 +230,4 @@ CREATE TABLE `uc_faturamento` (
   `tipo_medicao` VARCHAR(80) NULL,
   `ordem_judicial` VARCHAR(80) NULL,
   KEY `ix_uc_conta` (`zona`, `livro`, `conta`), KEY `ix_uc_id` (`id`, `cons_id`)
-) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
-
-CREATE TABLE IF NOT EXISTS `consum` (
-  `consreg`      INT          NOT NULL,
-  `nome`         VARCHAR(100) NULL,
-  `cgc`          VARCHAR(20)  NULL,
-  `cpf_cnpj`     VARCHAR(20)  NULL,
-  `insc`         VARCHAR(20)  NULL,
-  `rg`           VARCHAR(20)  NULL,
-  `uf`           VARCHAR(2)   NULL,
-  `cep`          VARCHAR(10)  NULL,
-  `nome_conjuge` VARCHAR(100) NULL,
-  `matricula`    VARCHAR(20)  NULL,
-  `email`        VARCHAR(100) NULL,
-  PRIMARY KEY (`consreg`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
