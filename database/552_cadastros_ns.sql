@@ -279,12 +279,15 @@ CREATE TABLE IF NOT EXISTS `unidade_consumidora` (
   `grupo` VARCHAR(100) NULL,
   `nome` VARCHAR(100) NULL,
   `situacao` VARCHAR(100) NULL,
+  `idmedidor` INT NULL,
   PRIMARY KEY (`id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 CREATE TABLE IF NOT EXISTS `tipo_padrao_medicao` (
   `id` INT NOT NULL AUTO_INCREMENT,
   `descricao` VARCHAR(100) NULL,
+  `situacao` VARCHAR(100) NULL,
+  `idusuarios` INT NULL,
   PRIMARY KEY (`id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -297,6 +300,9 @@ CREATE TABLE IF NOT EXISTS `uc` (
   `data_corte` DATETIME NULL,
   `data_desligamento` DATETIME NULL,
   `data_hora_usuario` DATETIME NULL,
+  `unid_id_fatwin` INT NULL,
+  `regiao` VARCHAR(100) NULL,
+  `grupo` VARCHAR(100) NULL,
   PRIMARY KEY (`id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 

@@ -1,6 +1,6 @@
 ''' <summary>
-''' A consumer unit of the metering register: a row of `unidade_consumidora`. Only the fields that the service-line
-''' queries (repositorioRamalUnidadeConsumidora) read through entidadeRamalUnidadeConsumidora.entidadeUNIDADECONSUMIDORA. A field left Nothing is no filter.
+''' A consumer unit of the metering register: a row of `unidade_consumidora`. The fields that the service-line
+''' queries (repositorioRamalUnidadeConsumidora) read through entidadeRamalUnidadeConsumidora.entidadeUNIDADECONSUMIDORA, and IDMEDIDOR that the line register reads. A field left Nothing is no filter.
 ''' </summary>
 Public Class entidadeUnidadeConsumidora
     Public Property ID As Integer?
@@ -12,4 +12,5 @@ Public Class entidadeUnidadeConsumidora
     Public Property GRUPO As String
     Public Property NOME As String
     Public Property SITUACAO As String
+    Public Property IDMEDIDOR As Integer?
 End Class

@@ -16,6 +16,17 @@ Namespace Repositorio
             Return ConsultarTabela("SELECT `id` FROM `servicos` WHERE `idservico` = @IDSERVICO AND `nome` = @NOME ORDER BY `id` DESC LIMIT 1", New With {obj.IDSERVICO, obj.NOME})
         End Function
 
+        ''' <summary>The runs that match the set fields (the list sets none: all), newest first.</summary>
+        Public Function Select_2(obj As entidadeServicos) As List(Of entidadeServicos)
+            Return Selecionar(Of entidadeServicos)("servicos", obj, "ORDER BY `data` DESC, `id` DESC")
+        End Function
+
+        ''' <summary>The runs of the days inicial to final, newest first.</summary>
+        Public Function Select_3(inicial As Date, final As Date) As List(Of entidadeServicos)
+            Return Consultar(Of entidadeServicos)("SELECT * FROM `servicos` WHERE DATE(`data`) BETWEEN DATE(@INICIAL) AND DATE(@FINAL) ORDER BY `data` DESC, `id` DESC",
+                                                  New With {.INICIAL = inicial, .FINAL = final})
+        End Function
+
         ''' <summary>The runs of the job IDSERVICO on the day of DATA that ended in error.</summary>
         Public Function Select_Verifica_Erro(obj As entidadeServicos) As List(Of entidadeServicos)
             Return Consultar(Of entidadeServicos)("SELECT * FROM `servicos` WHERE `idservico` = @IDSERVICO AND DATE(`data`) = DATE(@DATA) AND `erro` = 1", New With {obj.IDSERVICO, obj.DATA})
