@@ -1,5 +1,6 @@
 ''' <summary>
-''' An invoice: a row of `nf` (and of `nftransicao`, its copy before it is closed). A field left Nothing is no filter.
+''' An invoice: a row of `nf` (and of `nftransicao`, its copy before it is closed). A field left Nothing is no filter;
+''' DATAVENC is a Date (011 hands it on as one), unset while it holds Date.MinValue.
 ''' Some methods take SQL text in TA (a WHERE fragment), FLGMEDFAT or AGENCIA (an operator); DATAINICIAL and DATAFINAL
 ''' carry a period, MESANOINI and MESANOFIM a yyyyMM range. The nested entities hold the joined rows of the unit,
 ''' the consumer, the class, the PIX of the invoice and its voltage-level refund, where a method joins them.
@@ -25,7 +26,7 @@ Public Class entidadeNf
     Public Property CODCLAS As String
     Public Property DATALEIT As Object
     Public Property DATALEITANT As Object
-    Public Property DATAVENC As Date?
+    Public Property DATAVENC As Date
     Public Property DATAEM As Date?
     Public Property DATAAPR As Date?
     Public Property DATAPROXLEIT As Date?

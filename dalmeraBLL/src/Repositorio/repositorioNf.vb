@@ -125,6 +125,14 @@ Namespace Repositorio
             Return Nothing
         End Function
 
+        ''' <summary>The set fields of obj: an unset DATAVENC (Date.MinValue) left out, FLGST given as SQL text ("''") written as its value.</summary>
+        Friend Shared Function Campos(obj As entidadeNf) As IDictionary(Of String, Object)
+            Dim valores = CamposDefinidos(obj).ToDictionary(Function(c) c.Key, Function(c) c.Value)
+            If obj.DATAVENC = Date.MinValue Then valores.Remove("DATAVENC")
+            If valores.ContainsKey("FLGST") Then valores("FLGST") = Convert.ToString(valores("FLGST")).Trim("'"c)
+            Return valores
+        End Function
+
         ''' <summary>FLGST as callers give it: SQL text ("'P','C'", "''") or a plain value (" ").</summary>
         Private Shared Function Situacoes(flgst As String) As String
             If flgst IsNot Nothing AndAlso flgst.Contains("'") Then Return " IN (" & flgst & ")"
@@ -134,12 +142,12 @@ Namespace Repositorio
         ' ---------------------------------------------------------------- rows of nf by the set fields
 
         Public Function [Select](obj As entidadeNf) As List(Of entidadeNf)
-            Return Selecionar(Of entidadeNf)("nf", obj, "ORDER BY `mesano_ref`, `numnf`")
+            Return Selecionar(Of entidadeNf)("nf", Campos(obj), "ORDER BY `mesano_ref`, `numnf`")
         End Function
 
         ''' <summary>One row, one column: how many invoices match the set fields.</summary>
         Public Function SelectCount(obj As entidadeNf) As DataTable
-            Return Contar("nf", obj)
+            Return Contar("nf", Campos(obj))
         End Function
 
         ''' <summary>How many invoices of the account are of the groups in GRUPO (SQL text: "'C'").</summary>
@@ -473,7 +481,7 @@ Namespace Repositorio
         ' ---------------------------------------------------------------- writes
 
         Public Sub Insert(obj As entidadeNf)
-            Inserir("nf", obj)
+            Inserir("nf", Campos(obj))
         End Sub
 
         ''' <summary>Closing routes: the transition invoices of the filter (FiltroRota) copied into `nf`.</summary>
@@ -489,7 +497,7 @@ Namespace Repositorio
 
         ''' <summary>A group B invoice header (the billing analysis).</summary>
         Public Sub Insert_3(obj As entidadeNf)
-            Inserir("nf", obj)
+            Inserir("nf", Campos(obj))
         End Sub
 
         ''' <summary>The cancel: FLGST, DATAST, MOTIVOCANC, ANOMES_CANCELAMENTO of the invoice NUMNF of MESANO_REF.</summary>
@@ -501,7 +509,7 @@ Namespace Repositorio
 
         ''' <summary>The header found by Select_25, rewritten: every field set, for the invoice NUMNF of MESANO_REF.</summary>
         Public Sub Update_1(obj As entidadeNf)
-            Atualizar("nf", obj, "NUMNF", "MESANO_REF")
+            Atualizar("nf", Campos(obj), "NUMNF", "MESANO_REF")
         End Sub
 
         ''' <summary>The billed values: items, amounts, status, days and barcode of the invoice NUMNF of MESANO_REF.</summary>

@@ -14,18 +14,11 @@ Namespace Repositorio
             Return repositorioNf.Notas(Of entidadeNfTransicao)("nftransicao", "nftransicaopix", onde, ordem, parametros)
         End Function
 
-        ''' <summary>The values of the set fields, FLGST given as SQL text ("''") written as its value.</summary>
-        Private Shared Function Campos(obj As entidadeNfTransicao) As IDictionary(Of String, Object)
-            Dim valores = CamposDefinidos(obj).ToDictionary(Function(c) c.Key, Function(c) c.Value)
-            If valores.ContainsKey("FLGST") Then valores("FLGST") = Convert.ToString(valores("FLGST")).Trim("'"c)
-            Return valores
-        End Function
-
         ' ---------------------------------------------------------------- reads
 
         ''' <summary>One row, one column: how many invoices match the set fields (closing the month sets MESANO).</summary>
         Public Function SelectCount(obj As entidadeNfTransicao) As DataTable
-            Return Contar("nftransicao", obj)
+            Return Contar("nftransicao", repositorioNf.Campos(obj))
         End Function
 
         ''' <summary>How many invoices are numbered NUMNF in the month MESANO (a free number has none).</summary>
@@ -122,12 +115,12 @@ Namespace Repositorio
         ' ---------------------------------------------------------------- writes
 
         Public Sub Insert(obj As entidadeNfTransicao)
-            Inserir("nftransicao", Campos(obj))
+            Inserir("nftransicao", repositorioNf.Campos(obj))
         End Sub
 
         ''' <summary>A group B invoice header (the billing analysis on the form).</summary>
         Public Sub Insert_1(obj As entidadeNfTransicao)
-            Inserir("nftransicao", Campos(obj))
+            Inserir("nftransicao", repositorioNf.Campos(obj))
         End Sub
 
         ''' <summary>Closing routes: the zero-value invoices of the filter marked paid (FLGST, DATAPAG, BANARREC, BANIDENT).</summary>
@@ -144,7 +137,7 @@ Namespace Repositorio
 
         ''' <summary>Every set field of the invoice NUMNF of MESANO.</summary>
         Public Sub Update_2(obj As entidadeNfTransicao)
-            Atualizar("nftransicao", Campos(obj), "NUMNF", "MESANO")
+            Atualizar("nftransicao", repositorioNf.Campos(obj), "NUMNF", "MESANO")
         End Sub
 
         ''' <summary>The class CODCLAS of the invoice NUMNF of MESANO.</summary>
@@ -154,12 +147,12 @@ Namespace Repositorio
 
         ''' <summary>Every set field of the invoice NUMNF of MESANO.</summary>
         Public Sub Update_4(obj As entidadeNfTransicao)
-            Atualizar("nftransicao", Campos(obj), "NUMNF", "MESANO")
+            Atualizar("nftransicao", repositorioNf.Campos(obj), "NUMNF", "MESANO")
         End Sub
 
         ''' <summary>The header found by Select_8, rewritten: every set field of the invoice NUMNF of MESANO_REF.</summary>
         Public Sub Update_5(obj As entidadeNfTransicao)
-            Atualizar("nftransicao", Campos(obj), "NUMNF", "MESANO_REF")
+            Atualizar("nftransicao", repositorioNf.Campos(obj), "NUMNF", "MESANO_REF")
         End Sub
 
         ''' <summary>The billed values: items, amounts, status, days and barcode of the invoice NUMNF of MESANO_REF.</summary>
