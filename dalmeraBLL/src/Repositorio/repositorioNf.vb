@@ -133,6 +133,11 @@ Namespace Repositorio
             Return valores
         End Function
 
+        ''' <summary>The filter of the selects by set fields: Campos less the fields left empty (callers clear ZONA, LIVRO, CONTA so as not to narrow the search).</summary>
+        Friend Shared Function Filtro(obj As entidadeNf) As IDictionary(Of String, Object)
+            Return Campos(obj).Where(Function(c) Not (TypeOf c.Value Is String AndAlso CStr(c.Value) = "")).ToDictionary(Function(c) c.Key, Function(c) c.Value)
+        End Function
+
         ''' <summary>FLGST as callers give it: SQL text ("'P','C'", "''") or a plain value (" ").</summary>
         Private Shared Function Situacoes(flgst As String) As String
             If flgst IsNot Nothing AndAlso flgst.Contains("'") Then Return " IN (" & flgst & ")"
@@ -142,12 +147,12 @@ Namespace Repositorio
         ' ---------------------------------------------------------------- rows of nf by the set fields
 
         Public Function [Select](obj As entidadeNf) As List(Of entidadeNf)
-            Return Selecionar(Of entidadeNf)("nf", Campos(obj), "ORDER BY `mesano_ref`, `numnf`")
+            Return Selecionar(Of entidadeNf)("nf", Filtro(obj), "ORDER BY `mesano_ref`, `numnf`")
         End Function
 
         ''' <summary>One row, one column: how many invoices match the set fields.</summary>
         Public Function SelectCount(obj As entidadeNf) As DataTable
-            Return Contar("nf", Campos(obj))
+            Return Contar("nf", Filtro(obj))
         End Function
 
         ''' <summary>How many invoices of the account are of the groups in GRUPO (SQL text: "'C'").</summary>
@@ -570,21 +575,24 @@ Namespace Repositorio
             GravarItens(obj, "temp_item_fatura_b_nf3e")
         End Sub
 
-        ''' <summary>
-        ''' One row a service item ("code?value$reference;" in ITENSSERV) of the invoice NUMNF of the reference month
-        ''' MESANO_REF (yyyyMM, or MM/yyyy as some callers give it): numnf, mesano, anomes_fat, codigo_item, valor_item, referencia.
-        ''' </summary>
+        ''' <summary>The invoice NUMNF of the reference month MESANO_REF (yyyyMM, or MM/yyyy as some callers give it): its items into tabela.</summary>
         Private Shared Sub GravarItens(obj As entidadeNf, tabela As String)
-            Dim referencia As String = Convert.ToString(obj.MESANO_REF)
             Dim nota = Consultar(Of entidadeNf)("SELECT * FROM `nf` WHERE `numnf` = @NUMNF AND (`mesano_ref` = @REF OR `mesano` = @REF) ORDER BY `mesano_ref` DESC LIMIT 1",
-                                                New With {obj.NUMNF, .REF = referencia}).FirstOrDefault()
-            If nota Is Nothing Then Return
-            For Each item In If(nota.ITENSSERV, "").Split(";"c)
+                                                New With {obj.NUMNF, .REF = Convert.ToString(obj.MESANO_REF)}).FirstOrDefault()
+            If nota IsNot Nothing Then GravarItens(tabela, nota.NUMNF, nota.MESANO, If(obj.ANOMES_FAT, nota.ANOMES_FAT), nota.ITENSSERV)
+        End Sub
+
+        ''' <summary>
+        ''' One row of tabela a service item of itens ("code?value$reference;"): numnf, mesano, anomes_fat, codigo_item,
+        ''' valor_item, referencia.
+        ''' </summary>
+        Friend Shared Sub GravarItens(tabela As String, numnf As Double?, mesano As String, anomesFat As Integer?, itens As String)
+            For Each item In If(itens, "").Split(";"c)
                 Dim partes = item.Trim().Split("?"c)
                 If partes.Length < 2 OrElse partes(0).Trim() = "" Then Continue For
                 Dim valorRef = partes(1).Split("$"c)
                 Executar("INSERT INTO `" & tabela & "` SET `numnf` = @NUMNF, `mesano` = @MESANO, `anomes_fat` = @ANOMES_FAT, `codigo_item` = @CODIGO, `valor_item` = @VALOR, `referencia` = @REF",
-                         New With {nota.NUMNF, nota.MESANO, .ANOMES_FAT = If(obj.ANOMES_FAT, nota.ANOMES_FAT), .CODIGO = partes(0).Trim(),
+                         New With {.NUMNF = numnf, .MESANO = mesano, .ANOMES_FAT = anomesFat, .CODIGO = partes(0).Trim(),
                                    .VALOR = Val(valorRef(0).Trim().Replace(",", ".")), .REF = If(valorRef.Length > 1, valorRef(1).Trim(), "")})
             Next
         End Sub

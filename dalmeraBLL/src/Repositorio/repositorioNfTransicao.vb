@@ -18,7 +18,7 @@ Namespace Repositorio
 
         ''' <summary>One row, one column: how many invoices match the set fields (closing the month sets MESANO).</summary>
         Public Function SelectCount(obj As entidadeNfTransicao) As DataTable
-            Return Contar("nftransicao", repositorioNf.Campos(obj))
+            Return Contar("nftransicao", repositorioNf.Filtro(obj))
         End Function
 
         ''' <summary>How many invoices are numbered NUMNF in the month MESANO (a free number has none).</summary>
