@@ -13,4 +13,7 @@ Public Class entidadeArrecadacaoAutomatica
     Public Property BANARREC As Integer?
     Public Property BANIDENT As String
     Public Property UF As String
+    Public Property EXECUTADO_SISTEMA As String
+    Public Property ID_SERVICO As Long?
+    Public Property REF As String
 End Class

@@ -16,5 +16,15 @@ Namespace Repositorio
         Public Function SelectArrecadacaoAutomaticaNf(obj As entidadeArrecadacaoAutomatica) As List(Of entidadeArrecadacaoAutomatica)
             Return Selecionar(Of entidadeArrecadacaoAutomatica)("arrecadacao_automatica", New With {obj.NUMNF, obj.MESANO, obj.BANARREC})
         End Function
+
+        ''' <summary>Records the event (classGlobalArrecadacaoAutomatica), with the service run and the reference text.</summary>
+        Public Sub Insert(obj As entidadeArrecadacaoAutomatica)
+            Inserir("arrecadacao_automatica", obj)
+        End Sub
+
+        ''' <summary>Writes the other set fields over the record of the invoice (NUMNF, MESANO) of the kind TIPO at the bank BANARREC.</summary>
+        Public Sub Update(obj As entidadeArrecadacaoAutomatica)
+            Atualizar("arrecadacao_automatica", obj, "NUMNF", "MESANO", "TIPO", "BANARREC")
+        End Sub
     End Class
 End Namespace

@@ -1,0 +1,5 @@
+''' <summary>
+''' A record of Sicoob's movement file of open slips overdue (a JSON list in the ZIP the return service downloads); the service reads no field of it.
+''' </summary>
+Public Class entidadeArquivoRetornoSicoobVencido
+End Class
