@@ -18,6 +18,7 @@ CREATE TABLE `servicos` (
   `executado`    TINYINT(1)   NOT NULL DEFAULT 0,
   `qtdtotal`     INT          NOT NULL DEFAULT 0,
   `qtdexecutado` INT          NOT NULL DEFAULT 0,
+  `erro`         TINYINT(1)   NOT NULL DEFAULT 0,
   PRIMARY KEY (`id`),
   KEY (`idservico`, `data`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;

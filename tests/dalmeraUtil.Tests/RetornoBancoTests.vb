@@ -84,6 +84,16 @@ Public Class RetornoBancoTests
         Return boleto
     End Function
 
+    ''' <summary>An open invoice whose Sicoob slip was paid today in the stand-in; returns its number.</summary>
+    Private Function FaturaComBoletoPago(valor As Double) As Double
+        Dim numnf As Double = NovoNumero()
+        Dim vencimento As Date = Date.Today.AddDays(10)
+        NovaFatura(numnf, valor, vencimento)
+        Dim boleto = RegistrarBoleto(numnf, valor, vencimento)
+        Pagar($"{{""banco"": ""sicoob"", ""nossoNumero"": ""{boleto.NOSSONUMERO}""}}")
+        Return numnf
+    End Function
+
     Private Shared Sub Pagar(corpo As String)
         Using http As New HttpClient()
             Assert.True(http.PostAsync(BancoFixture.Url & "/teste/pagar", New StringContent(corpo, Encoding.UTF8, "application/json")).Result.IsSuccessStatusCode)
@@ -109,11 +119,7 @@ Public Class RetornoBancoTests
     ' automatic collection is recorded against the slip scope's service run, and the run's log is written.
     <Fact>
     Public Sub RetornoBancosLiquidaFaturaDoBoletoPagoEGravaServicoELog()
-        Dim numnf As Double = NovoNumero()
-        Dim vencimento As Date = Date.Today.AddDays(10)
-        NovaFatura(numnf, 150.75, vencimento)
-        Dim boleto = RegistrarBoleto(numnf, 150.75, vencimento)
-        Pagar($"{{""banco"": ""sicoob"", ""nossoNumero"": ""{boleto.NOSSONUMERO}""}}")
+        Dim numnf As Double = FaturaComBoletoPago(150.75)
         Dim inicio As Date = Date.Now
 
         Call New classWindowsServiceRetornoBanco().RetornoBancos()
@@ -189,11 +195,7 @@ Public Class RetornoBancoTests
     ' When Sicoob refuses the token, no movement file is requested: the run logs it and the paid invoice stays open.
     <Fact>
     Public Sub TokenRecusadoFicaNoLogEAFaturaEmAberto()
-        Dim numnf As Double = NovoNumero()
-        Dim vencimento As Date = Date.Today.AddDays(10)
-        NovaFatura(numnf, 60.0, vencimento)
-        Dim boleto = RegistrarBoleto(numnf, 60.0, vencimento)
-        Pagar($"{{""banco"": ""sicoob"", ""nossoNumero"": ""{boleto.NOSSONUMERO}""}}")
+        Dim numnf As Double = FaturaComBoletoPago(60.0)
         Dim clientId As String = BancoFixture.Config("CLIENTID.SICOOB")
         Dim inicio As Date = Date.Now
         repositorioBase.Executar("UPDATE `configuracoes` SET `valor` = 'cliente-recusado' WHERE `nome` = 'CLIENTID.SICOOB'")
