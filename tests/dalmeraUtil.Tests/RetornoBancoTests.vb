@@ -141,6 +141,37 @@ Public Class RetornoBancoTests
         Assert.Contains("Fim do serviço RetornoBancos", log)
     End Sub
 
+    ' A slip paid above its invoice, as the return screen runs the slip return: the invoice and its overdue notice are
+    ' paid, the difference becomes a refund agreement (9070000099) and a refund, and the collection row names it.
+    <Fact>
+    Public Sub BoletoPagoAMaiorGeraConvenioEDevolucaoDaDiferenca()
+        Dim numnf As Double = NovoNumero()
+        Dim vencimento As Date = Date.Today.AddDays(10)
+        NovaFatura(numnf, 100.0, vencimento)
+        repositorioBase.Executar("INSERT INTO `concorte` SET `numnf` = @numnf, `mesano` = @mesano, `zona` = '01', `livro` = '002', `conta` = '0003', `cons_id` = 7, `unid_id` = 8, `sit` = 'A'",
+                                 New With {numnf, .mesano = MesAno})
+        Dim boleto = RegistrarBoleto(numnf, 100.0, vencimento)
+        Pagar($"{{""banco"": ""sicoob"", ""nossoNumero"": ""{boleto.NOSSONUMERO}"", ""valor"": 120.50}}")
+
+        Dim retorno As New classGlobalRetornoBanco
+        Dim log As New classGlobalLogServico
+        Dim arquivos As String = retorno.RetornoSicoob(New entidadeRetornoSicoob With {.DATAINICIO = Date.Today.AddDays(-1), .DATAFIM = Date.Today}, 0, 0, "boletoHibrido", log)
+        retorno.ImportacaoArquivoRetornoSicoob(arquivos, 0, "boletoHibrido", log)
+
+        Assert.Equal("P", Fatura(numnf)("flgst"))
+        Assert.Equal("P", repositorioBase.ConsultarTabela("SELECT `sit` FROM `concorte` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)(0))
+        Dim convenio = repositorioBase.ConsultarTabela("SELECT * FROM `convenios` WHERE `numnf_gerou` = @numnf", New With {numnf})
+        Assert.Equal(1, convenio.Rows.Count)
+        Assert.Equal("9070000099", convenio.Rows(0)("convenio"))
+        Assert.Equal(20.5, CDbl(convenio.Rows(0)("valor")), 2)
+        Assert.Equal(New Date(Date.Today.AddMonths(1).Year, Date.Today.AddMonths(1).Month, 1), CDate(convenio.Rows(0)("dt_ini")))
+        Dim devolucao = repositorioBase.ConsultarTabela("SELECT `valor` FROM `devolucao` WHERE `nf` = @numnf", New With {numnf})
+        Assert.Equal(20.5, CDbl(devolucao.Rows(0)(0)), 2)
+        Dim arrecadacao = Arrecadacoes(numnf)
+        Assert.Equal(120.5D, CDec(arrecadacao.Rows(0)("valor")))
+        Assert.EndsWith("DEVOLUÇÃO DE PAGAMENTO A MAIOR", CStr(arrecadacao.Rows(0)("ref")))
+    End Sub
+
     ' The PIX return as the return screen runs it: the charge paid at Sicoob is listed by date and its invoice
     ' of the same month is paid.
     <Fact>
