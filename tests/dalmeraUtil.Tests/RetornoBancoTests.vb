@@ -74,9 +74,14 @@ Public Class RetornoBancoTests
                                  New With {numnf, .mesano = MesAno, valor, vencimento})
     End Sub
 
-    Private Function RegistrarBoleto(numnf As Double, valor As Double, vencimento As Date) As entidadeBoletoHibrido
-        Dim boleto As New entidadeBoletoHibrido With {.NUMNF = numnf, .MESANO = MesAno, .VALOR = valor, .DATAVENCIMENTO = vencimento, .CPFCNPJ = "12345678909",
+    Private Shared Function NovoBoleto(numnf As Double, valor As Double, vencimento As Date) As entidadeBoletoHibrido
+        Return New entidadeBoletoHibrido With {.NUMNF = numnf, .MESANO = MesAno, .VALOR = valor, .DATAVENCIMENTO = vencimento, .CPFCNPJ = "12345678909",
             .NOME = "JOSÉ DA SILVA", .ENDERECO = "RUA DAS FLORES", .NUMERO = "10", .BAIRRO = "CENTRO", .CIDADE = "CUIABÁ", .CEP = "78005000", .UF = "MT"}
+    End Function
+
+    ''' <summary>The invoice's slip registered at Sicoob (in the stand-in), with the bank's nosso número.</summary>
+    Private Function RegistrarBoleto(numnf As Double, valor As Double, vencimento As Date) As entidadeBoletoHibrido
+        Dim boleto = NovoBoleto(numnf, valor, vencimento)
         Dim incluido = sicoob.IncluirBoleto(Token("boletoHibrido"), BancoFixture.Config("CLIENTID.SICOOB"), BancoFixture.Config("PATH.CERTIFICADO.SICOOB"),
                                             BancoFixture.Config("PASSWORD.CERTIFICADO.SICOOB"), BancoFixture.Config("URL.GERARBOLETO.SICOOB"), 123456, 1, 98765, "DM", 0, 0, 3, 1, 2, 2, boleto)
         Assert.Equal(200, incluido.STATUS)
@@ -170,6 +175,35 @@ Public Class RetornoBancoTests
         Dim arrecadacao = Arrecadacoes(numnf)
         Assert.Equal(120.5D, CDec(arrecadacao.Rows(0)("valor")))
         Assert.EndsWith("DEVOLUÇÃO DE PAGAMENTO A MAIOR", CStr(arrecadacao.Rows(0)("ref")))
+    End Sub
+
+    ' Banco do Brasil's return as the return screen runs it: the closed slips are listed, the liquidated one is
+    ' looked up for its receipt date and its invoice is paid.
+    <Fact>
+    Public Sub BoletoBancoDoBrasilPagoLiquidaAFatura()
+        Dim numnf As Double = NovoNumero()
+        Dim vencimento As Date = Date.Today.AddDays(10)
+        NovaFatura(numnf, 80.25, vencimento)
+        Dim nossoNumero As String = "0003128557" & numnf.ToString("0000000000")
+        Dim bb As New regraNegocioBancoDoBrasil
+        Dim boleto = NovoBoleto(numnf, 80.25, vencimento)
+        Dim incluido = bb.IncluirBoleto(BancoFixture.Config("URL.COBRANCA.BANCODOBRASIL"), bb.GerarToken(BancoFixture.Config("URL.TOKEN.BANCODOBRASIL"), BancoFixture.Config("BASIC.BANCODOBRASIL")),
+                                        BancoFixture.Config("GWDEVAPPKEY.BANCODOBRASIL"), 3128557, 17, 35, 4, "N", 2, "N", CStr(numnf), nossoNumero, "S", boleto)
+        Assert.True(String.IsNullOrEmpty(incluido.MENSAGEM))
+        repositorioBase.Executar("INSERT INTO `nfpix` SET `numnf` = @numnf, `mesano` = @mesano, `nossonumero` = @nossoNumero, `banident` = 'BANCO DO BRASIL'",
+                                 New With {numnf, .mesano = MesAno, nossoNumero})
+        Pagar($"{{""banco"": ""bb"", ""nossoNumero"": ""{nossoNumero}""}}")
+
+        Dim retorno As New classGlobalRetornoBanco
+        Dim log As New classGlobalLogServico
+        Dim arquivos As String = retorno.RetornoBancoDoBrasil(0, log)
+        retorno.ImportacaoArquivoRetornoBancoDoBrasil(arquivos, 0, log)
+
+        Dim nf = Fatura(numnf)
+        Assert.Equal("P", nf("flgst"))
+        Assert.Equal(Date.Today, CDate(nf("datapag")))
+        Assert.Equal("BANCO DO BRASIL", nf("banident"))
+        Assert.Equal(80.25D, CDec(Arrecadacoes(numnf).Rows(0)("valor")))
     End Sub
 
     ' The PIX return as the return screen runs it: the charge paid at Sicoob is listed by date and its invoice
