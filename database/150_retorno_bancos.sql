@@ -1,5 +1,6 @@
 -- The bank return service and the bank write-offs (003_dalmeraUtil): the settings they read beside the bank
--- settings of 100_bancos.sql, the service runs (servicos) and their logs (log_servicos). Re-runnable.
+-- settings of 100_bancos.sql, the logs of the service runs (log_servicos; the runs are `servicos`, 552_cadastros_ns.sql)
+-- and the refunds (devolucao). Re-runnable.
 USE `fatf_pritavex`;
 REPLACE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `descricao`, `acesso`) VALUES
   ('BANCOS.PIX', 'String', 'SICOOB;BANCO DO BRASIL;CAIXA ECONOMICA', 'SICOOB;BANCO DO BRASIL;CAIXA ECONOMICA', 'Bancos do serviço de retorno, separados por ;', 1),
@@ -8,20 +9,6 @@ REPLACE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `descrica
   ('arrecadacao.automatico.sicoob', 'String', 'S', 'S', 'Baixa no Sicoob os títulos de fatura substituta liquidada', 1),
   ('arrecadacao.automatico.bancodobrasil', 'String', 'S', 'S', 'Baixa no Banco do Brasil os títulos de fatura substituta liquidada', 1),
   ('arrecadacao.automatico.caixaeconomica', 'String', 'S', 'S', 'Baixa na Caixa os títulos de fatura substituta liquidada', 1);
-
-DROP TABLE IF EXISTS `servicos`;
-CREATE TABLE `servicos` (
-  `id`           INT          NOT NULL AUTO_INCREMENT,
-  `idservico`    INT          NOT NULL,
-  `nome`         VARCHAR(255) NOT NULL,
-  `data`         DATETIME     NULL,
-  `executado`    TINYINT(1)   NOT NULL DEFAULT 0,
-  `qtdtotal`     INT          NOT NULL DEFAULT 0,
-  `qtdexecutado` INT          NOT NULL DEFAULT 0,
-  `erro`         TINYINT(1)   NOT NULL DEFAULT 0,
-  PRIMARY KEY (`id`),
-  KEY (`idservico`, `data`)
-) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 DROP TABLE IF EXISTS `log_servicos`;
 CREATE TABLE `log_servicos` (
