@@ -32,9 +32,9 @@ Namespace Repositorio
             Return Consultar(Of entidadeServicos)("SELECT * FROM `servicos` WHERE `idservico` = @IDSERVICO AND DATE(`data`) = DATE(@DATA) AND `erro` = 1", New With {obj.IDSERVICO, obj.DATA})
         End Function
 
-        ''' <summary>Every set field of the run ID (the end of a run sets EXECUTADO and DATA).</summary>
+        ''' <summary>The date of the run ID and whether it ended (its start and its end set DATA and EXECUTADO); the counts stay as Update_1 and Update_2 wrote them.</summary>
         Public Sub Update(obj As entidadeServicos)
-            Atualizar("servicos", obj, "ID")
+            Executar("UPDATE `servicos` SET `data` = @DATA, `executado` = @EXECUTADO WHERE `id` = @ID", New With {obj.DATA, obj.EXECUTADO, obj.ID})
         End Sub
 
         ''' <summary>How many items the run ID found.</summary>
