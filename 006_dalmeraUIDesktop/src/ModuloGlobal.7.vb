@@ -184,10 +184,6 @@ Partial Module ModuloGlobal
 
     End Function
 
-    Private Function EscapaTextoSQL(ByVal astrValor As String) As String
-        Return Replace(Replace(astrValor, "\", "\\"), "'", "\'")
-    End Function
-
     Public Function ctrl_form_GetChavesKeyTable(ByVal astrTabela As String, ByVal astrTipoKey As String) As String()
 
         Try

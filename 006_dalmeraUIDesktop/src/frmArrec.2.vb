@@ -11,11 +11,6 @@ Imports System.Windows.Forms.VisualStyles.VisualStyleElement
 Partial Friend Class frmArrec
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents optGrupoA As System.Windows.Forms.RadioButton
-    Friend WithEvents optGrupoB As System.Windows.Forms.RadioButton
-    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
-    Public WithEvents txtSGD As System.Windows.Forms.TextBox
-    Public WithEvents lblSGD As System.Windows.Forms.Label
 
     Sub SetaGrupo(ByRef astrGrupo As String)
         ' Each call appends the group to the title again. Two calls give, for example, "...AA".

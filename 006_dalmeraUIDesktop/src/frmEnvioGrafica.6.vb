@@ -2,7 +2,7 @@ Imports dalmera.ENTIDADE
 Imports dalmera.BLL.Repositorio
 Imports FncVB6 = Microsoft.VisualBasic.Compatibility.VB6.Support
 
-Partial Public Class frmEnvioGrafica
+Partial Friend Class frmEnvioGrafica
   Inherits System.Windows.Forms.Form
 
 #Region "Combobox"

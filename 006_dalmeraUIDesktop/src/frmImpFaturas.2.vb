@@ -54,8 +54,6 @@ Partial Public Class frmImpFaturas
         End Try
     End Sub
 
-    Dim entidade_bd As New ENTIDADE.entidadeAtualizaBancoDados
-    Dim repo_bd As New BLL.Repositorio.repositorioAtualizaBancoDados
 
     Private Sub frmImpFaturas_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 

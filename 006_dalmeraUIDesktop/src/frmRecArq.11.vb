@@ -21,11 +21,6 @@ Partial Friend Class frmRecArq
     ''' string literal. A backslash left alone would start an escape sequence. Nothing becomes an
     ''' empty string.
     ''' </summary>
-    Private Function SqlTexto(ByVal astrValor As String) As String
-        If astrValor Is Nothing Then Return ""
-        Return astrValor.Replace("\", "\\").Replace("'", "''")
-    End Function
-
     Private Sub InsereReserva(adblNumNf As Double,
                               astrMesAno As String)
         Try

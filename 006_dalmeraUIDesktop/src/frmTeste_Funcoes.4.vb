@@ -12,7 +12,6 @@ Imports dalmera.Util
 Partial Public Class frmTeste_Funcoes
     Inherits Form
 
-    Private repositorioAtualizaBancoDados As repositorioAtualizaBancoDados
 
     Public Sub GerarPix(objNf As entidadeNfTransicao, strBanco As String, objBanco As entidadeBanco, grupo As String)
         Dim objEntidade As New entidadePix
