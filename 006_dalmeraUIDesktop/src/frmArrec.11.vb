@@ -446,7 +446,7 @@ Partial Friend Class frmArrec
     ''' <summary>
     ''' Steps to the previous consumer unit in route order and reloads the form with it.
     ''' </summary>
-    Private Sub cmdAnterior_Click(sender As Object, e As EventArgs)
+    Private Sub cmdAnterior_Click(sender As Object, e As EventArgs) Handles cmdAnterior.Click
         ilngUnidId = Proximo_Anterior(ilngUnidId, -1)
         BuscaUnidadeConsumidora(ilngUnidId, 12, "")
     End Sub
@@ -454,7 +454,7 @@ Partial Friend Class frmArrec
     ''' <summary>
     ''' Steps to the next consumer unit in route order and reloads the form with it.
     ''' </summary>
-    Private Sub cmdProximo_Click(sender As Object, e As EventArgs)
+    Private Sub cmdProximo_Click(sender As Object, e As EventArgs) Handles cmdProximo.Click
         ilngUnidId = Proximo_Anterior(ilngUnidId, 1)
         BuscaUnidadeConsumidora(ilngUnidId, 12, "")
     End Sub

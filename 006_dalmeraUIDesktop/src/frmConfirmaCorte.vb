@@ -329,7 +329,7 @@ Partial Friend Class frmConfirmaCorte
             Windows.Forms.MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: frmConfirmaCorte_Load", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
-    Private Sub lblSitReaviso_Change()
+    Private Sub lblSitReaviso_Change() Handles lblSitReaviso.TextChanged
         Try
             Select Case lblSitReaviso.Text
                 Case "R"

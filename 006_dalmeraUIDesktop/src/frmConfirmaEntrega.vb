@@ -101,7 +101,7 @@ Friend Class frmConfirmaEntrega
     Private Sub frmConfirmaEntrega_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
     End Sub
 
-    Private Sub lblSitReaviso_Change()
+    Private Sub lblSitReaviso_Change() Handles lblSitReaviso.TextChanged
         Try
             Select Case lblSitReaviso.Text
                 Case "R"

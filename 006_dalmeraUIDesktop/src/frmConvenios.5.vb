@@ -335,7 +335,7 @@ Partial Friend Class frmConvenios
 		End Try
 	End Sub
 	
-	Private Sub cmdDel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub cmdDel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdDel.Click
 		Try
 			Dim iInd As Short
 			

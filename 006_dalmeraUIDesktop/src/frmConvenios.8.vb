@@ -69,7 +69,7 @@ Partial Friend Class frmConvenios
                                 ' removal through the delete handler instead.
                                 If MsgBox("Este registro ainda não foi gravado, por isso não pode ser cancelado! Deseja remover este Item?",
                                           vbInformation + vbYesNo, "Mensagem do Sistema") = vbYes Then
-                                    cmdDel_Click_1(cmdDel, New System.EventArgs())
+                                    cmdDel_Click(cmdDel, New System.EventArgs())
                                 End If
                                 Exit Sub
                             End If
@@ -118,7 +118,7 @@ Partial Friend Class frmConvenios
                             Else
                                 If MsgBox("Este registro ainda não foi gravado, por isso não pode ser cancelado! Deseja remover este Item?",
                                           vbInformation + vbYesNo, "Mensagem do Sistema") = vbYes Then
-                                    cmdDel_Click_1(cmdDel, New System.EventArgs())
+                                    cmdDel_Click(cmdDel, New System.EventArgs())
                                 End If
                                 Exit Sub
                             End If
@@ -165,7 +165,7 @@ Partial Friend Class frmConvenios
                             Else
                                 If MsgBox("Este registro ainda não foi gravado, por isso não pode ser cancelado! Deseja remover este Item?",
                                           vbInformation + vbYesNo, "Mensagem do Sistema") = vbYes Then
-                                    cmdDel_Click_1(cmdDel, New System.EventArgs())
+                                    cmdDel_Click(cmdDel, New System.EventArgs())
                                 End If
                                 Exit Sub
                             End If

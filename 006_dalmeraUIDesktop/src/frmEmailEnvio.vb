@@ -133,7 +133,7 @@ Public Class frmEmailEnvio
         End Try
     End Sub
 
-    Private Sub txtMesAno_Leave(sender As Object, e As EventArgs)
+    Private Sub txtMesAno_Leave(sender As Object, e As EventArgs) Handles txtMesAno.Leave
         Try
 
             If Trim(txtMesAno.Text) <> "" Then
@@ -149,7 +149,7 @@ Public Class frmEmailEnvio
             MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
-    Private Sub txtMesAno_Enter(sender As Object, e As EventArgs)
+    Private Sub txtMesAno_Enter(sender As Object, e As EventArgs) Handles txtMesAno.Enter
         Try
             With txtMesAno
                 .SelectionStart = 0

@@ -1096,7 +1096,7 @@ Friend Class frmEmissaoSubvencao
 		End Try
 	End Sub
 	
-	Private Sub dtpMesAno_Change(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub dtpMesAno_Change(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles dtpMesAno.ValueChanged
 		RedefineNomeArq()
 	End Sub
 	

@@ -71,7 +71,7 @@ Partial Public Class frmExportaNF3E
     Public WithEvents opbNormal As System.Windows.Forms.RadioButton
     Public WithEvents opbContingencia As System.Windows.Forms.RadioButton
 
-    Private Sub frmExportaNF3E_Load(sender As Object, e As EventArgs)
+    Private Sub frmExportaNF3E_Load(sender As Object, e As EventArgs) Handles Me.Load
 
         Try
 

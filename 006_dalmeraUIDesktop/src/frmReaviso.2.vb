@@ -70,7 +70,7 @@ Partial Friend Class frmReaviso
 
     End Sub
 
-    Private Sub opbIndividual_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub opbIndividual_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles opbIndividual.CheckedChanged
         Try
             ' Switching between the two option buttons fires CheckedChanged on both, so only the
             ' button that became checked applies the enabled states.
@@ -103,7 +103,7 @@ Partial Friend Class frmReaviso
     End Sub
 
 
-    Private Sub txtConta_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtConta_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtConta.Enter
         Try
             With txtConta
                 .SelectionStart = 0
@@ -115,12 +115,12 @@ Partial Friend Class frmReaviso
         End Try
     End Sub
 
-    Private Sub txtConta_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtConta_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtConta.Leave
         ' Pads the account to six digits, for example "42" becomes "000042".
         txtConta.Text = VB6.Format(txtConta.Text, "000000")
     End Sub
 
-    Private Sub txtLivro_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtLivro_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtLivro.Enter
         Try
             With txtLivro
                 .SelectionStart = 0
@@ -132,7 +132,7 @@ Partial Friend Class frmReaviso
         End Try
     End Sub
 
-    Private Sub txtLivro_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtLivro_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtLivro.Leave
         ' Pads the book number to two digits, for example "7" becomes "07".
         txtLivro.Text = VB6.Format(txtLivro.Text, "00")
     End Sub
@@ -179,7 +179,7 @@ Partial Friend Class frmReaviso
         End Try
     End Sub
 
-    Private Sub txtZona_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtZona_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtZona.Enter
         Try
             With txtZona
                 .SelectionStart = 0
@@ -191,7 +191,7 @@ Partial Friend Class frmReaviso
         End Try
     End Sub
 
-    Private Sub txtZona_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtZona_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtZona.Leave
         ' Pads the zone to three digits, for example "5" becomes "005".
         txtZona.Text = VB6.Format(txtZona.Text, "000")
     End Sub

@@ -37,7 +37,7 @@ Public Class frmRelConferenciaConsumo
 
     End Sub
 
-    Private Sub txtMesAno_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtMesAno_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtMesAno.Leave
         Try
 
             If (Trim(txtMesAno.Text) <> "") Then
@@ -56,7 +56,7 @@ Public Class frmRelConferenciaConsumo
         End Try
 
     End Sub
-    Private Sub txtMesAno_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtMesAno_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtMesAno.Enter
         Try
             txtMesAno.SelectionStart = 0
             txtMesAno.SelectionLength = Len(txtMesAno.Text)

@@ -38,7 +38,7 @@ Public Class frmRelConsumoMedia
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: frmFaturaporEmail_Load", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
-    Private Sub txtMesAno_Leave(sender As Object, e As EventArgs)
+    Private Sub txtMesAno_Leave(sender As Object, e As EventArgs) Handles txtMesAno.Leave
         Try
             Dim sAnomes As Date
 
@@ -57,7 +57,7 @@ Public Class frmRelConsumoMedia
             MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
-    Private Sub txtMesAno_Enter(sender As Object, e As EventArgs)
+    Private Sub txtMesAno_Enter(sender As Object, e As EventArgs) Handles txtMesAno.Enter
         Try
             txtMesAno.SelectionStart = 0
             txtMesAno.SelectionLength = Len(txtMesAno.Text)

@@ -196,7 +196,7 @@ Partial Public Class frmSubstituirNF3e
         ProximoCampo(e)
     End Sub
 
-    Private Sub btnLimpar_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub btnLimpar_KeyDown(sender As Object, e As KeyEventArgs) Handles btnLimpar.KeyDown
         ProximoCampo(e)
     End Sub
 #End Region

@@ -463,7 +463,7 @@ Partial Public Class frmVerifContaGBNovo
 
     End Sub
 
-    Private Sub txtResiduo_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtResiduo_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtResiduo.Leave
 
         Dim clas As New classAPIAnalizeProcessamentoFaturas
         clas.frmVerifContaGBNovo = Me

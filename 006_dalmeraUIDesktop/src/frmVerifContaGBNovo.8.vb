@@ -62,12 +62,12 @@ Partial Public Class frmVerifContaGBNovo
         End Try
     End Sub
 
-    Private Sub dtp_ReFaturamento_Fatura_Final_Data_Leitura_Atual_Leave(sender As Object, e As EventArgs)
+    Private Sub dtp_ReFaturamento_Fatura_Final_Data_Leitura_Atual_Leave(sender As Object, e As EventArgs) Handles dtp_ReFaturamento_Fatura_Final_Data_Leitura_Atual.Leave
         ' Readings on 10 Jan and 15 Jan give 5 days. The count is negative if the current reading
         ' is earlier than the previous one.
         txt_Refaturamento_Fatura_Final_Dias_Consumo.Text = DateDiff(DateInterval.Day, dtp_ReFaturamento_Fatura_Final_Data_Leitura_Anterior.Value, dtp_ReFaturamento_Fatura_Final_Data_Leitura_Atual.Value)
     End Sub
-    Private Sub dtp_ReFaturamento_Fatura_Final_Data_Leitura_Anterior_Leave(sender As Object, e As EventArgs)
+    Private Sub dtp_ReFaturamento_Fatura_Final_Data_Leitura_Anterior_Leave(sender As Object, e As EventArgs) Handles dtp_ReFaturamento_Fatura_Final_Data_Leitura_Anterior.Leave
         txt_Refaturamento_Fatura_Final_Dias_Consumo.Text = DateDiff(DateInterval.Day, dtp_ReFaturamento_Fatura_Final_Data_Leitura_Anterior.Value, dtp_ReFaturamento_Fatura_Final_Data_Leitura_Atual.Value)
     End Sub
 
@@ -96,7 +96,7 @@ Partial Public Class frmVerifContaGBNovo
 
     End Sub
 
-    Private Sub dtp_Faturamento_Normal_Data_Faturamento_Leave(sender As Object, e As EventArgs)
+    Private Sub dtp_Faturamento_Normal_Data_Faturamento_Leave(sender As Object, e As EventArgs) Handles dtp_Faturamento_Normal_Data_Faturamento.Leave
         ' Fixed-width yyyy-MM-dd strings sort ordinally in date order, and any time of day today
         ' still compares equal.
         Dim Ret As Integer = String.CompareOrdinal(Format(dtp_Faturamento_Normal_Data_Faturamento.Value, "yyyy-MM-dd"), Format(Now, "yyyy-MM-dd"))
