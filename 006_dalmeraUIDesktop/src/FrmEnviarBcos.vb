@@ -14,6 +14,17 @@ Partial Class FrmEnviarBcos
 
     End Sub
 
+    Private Sub chkRota_CheckStateChanged(eventSender As Object, eventArgs As EventArgs) Handles chkRota.CheckStateChanged
+        ' Por Rota: cbProcessar lists the routes to pick; unchecked, the list is emptied and every
+        ' route goes to the file.
+        cbProcessar.Enabled = chkRota.Checked
+        If Not chkRota.Checked Then
+            lvRota.Items.Clear()
+            lvRota.Enabled = False
+            chktodas.Enabled = False
+        End If
+    End Sub
+
 
     Private Sub FrmEnviarBcos_Load(eventSender As Object, eventArgs As EventArgs) Handles MyBase.Load
         Try

@@ -466,6 +466,28 @@ Partial Friend Class frmLocalizaUnidade
 
     End Sub
 
+    '*******************************************************************************
+    '** Função: cmdVoltar_Click()                                                 **
+    '*******************************************************************************
+    '** Objetivo: Devolve a unidade selecionada à tela que chamou (SetaCodigo)    **
+    '****************************** VERSÃO 1.0 *************************************
+    Private Sub cmdVoltar_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdVoltar.Click
+
+        Try
+            If lvwLocalizaUnidades.FocusedItem Is Nothing Then Exit Sub
+            lEdit(CStr(lvwLocalizaUnidades.FocusedItem.Name.Trim))
+
+            vfrmOld.Enabled = True
+            vfrmOld.SetaCodigo(vllngCodigo, vlstrZona, vlstrLivro, vlstrConta, vlstrGrupo)
+            Call lClose()
+            vfrmOld.BringToFront()
+
+        Catch ex As Exception
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+
+    End Sub
+
     Private Sub cmdLocalizar_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdLocalizar.Click
         Try
             ' lClear must run first. It keeps only the inputs the selected option reads and resets

@@ -108,4 +108,28 @@ Partial Public Class frmRelEFechamentoVw
         End If
     End Sub
 
+    ''' <summary>
+    ''' The other side of chkPlanilha: the file box and folder button serve whichever export is
+    ''' checked, and the two exports exclude each other.
+    ''' </summary>
+    Private Sub chk_exportacaoDiversos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk_exportacaoDiversos.CheckedChanged
+        txtArq.Enabled = chk_exportacaoDiversos.Checked
+        cmdPasta.Enabled = chk_exportacaoDiversos.Checked
+        chkPlanilha.Enabled = Not chk_exportacaoDiversos.Checked
+    End Sub
+
+    ''' <summary>Ticks or clears every reading date to match chktodas.</summary>
+    Private Sub chktodas_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chktodas.CheckedChanged
+        For Each item As ListViewItem In lsvDtLeit.Items
+            item.Checked = chktodas.Checked
+        Next
+    End Sub
+
+    ''' <summary>Ticks or clears every city to match chktodos.</summary>
+    Private Sub chktodos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chktodos.CheckedChanged
+        For Each item As ListViewItem In lvsCidades.Items
+            item.Checked = chktodos.Checked
+        Next
+    End Sub
+
 End Class
