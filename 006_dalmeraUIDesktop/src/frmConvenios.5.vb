@@ -22,6 +22,71 @@ Partial Friend Class frmConvenios
 			MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdFechar_Click", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
 		End Try
 	End Sub
+
+	''' <summary>
+	''' Writes the three grids of the unit: rows added on the screen (code 0) are inserted, stored
+	''' rows marked Alterado, Cancelado or Removido take that state with the date, user and reason
+	''' of their columns. Agreements and sundries go to convenios, fees to taxas; then the grids are
+	''' read back.
+	''' </summary>
+	Private Sub cmdSalvar_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSalvar.Click
+		Dim grades() As AxMSFlexGridLib.AxMSFlexGrid = {msfConv, msfDiv, msftax}
+		Try
+			If ilngConsId = 0 Or ilngUnidId = 0 Then Exit Sub
+			objExecAtualizaBancosDados.QUERY_NAME = "START TRANSACTION"
+			repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancosDados)
+			For intTab As Short = 0 To 2
+				Dim strTabela As String = IIf(intTab = 2, "taxas", "convenios")
+				With grades(intTab)
+					For lngLinha As Integer = 1 To .Rows - 1
+						Dim campos As New Dictionary(Of String, Object)
+						Dim strSit As String = .TextMatrix(lngLinha, 6)
+						Dim lngId As Integer = Val(.TextMatrix(lngLinha, 8))
+						campos("sit") = strSit
+						If lngId = 0 Or strSit = "Alterado" Then
+							campos(IIf(intTab = 2, "codigo", "convenio")) = Trim(.TextMatrix(lngLinha, 1))
+							campos("valor") = CDbl(.TextMatrix(lngLinha, 3))
+							campos("dt_ini") = CDate(.TextMatrix(lngLinha, 4))
+							campos("dt_fim") = CDate(.TextMatrix(lngLinha, 5))
+							campos("ref") = .TextMatrix(lngLinha, 7)
+						End If
+						If lngId = 0 Then
+							campos("zona") = txtZona.Text
+							campos("livro") = txtLivro.Text
+							campos("conta") = txtConta.Text
+							campos("cons_id") = ilngConsId
+							campos("unid_id") = ilngUnidId
+							campos("dt_cadastro") = Now
+							campos("usuario_cadastro") = vUsuario.LOGIN
+							BLL.Repositorio.repositorioBase.Inserir(strTabela, campos)
+							Continue For
+						End If
+						' Columns 10 to 12 hold the date of each state and 14 to 16 its user; 17 the reason.
+						Dim intCol As Integer = Array.IndexOf({"Alterado", "Cancelado", "Removido"}, strSit)
+						If intCol < 0 Then Continue For
+						Dim strEstado As String = {"alteracao", "cancelado", "removido"}(intCol)
+						campos("dt_" & strEstado) = CDate(.TextMatrix(lngLinha, 10 + intCol))
+						campos("usuario_" & strEstado) = IIf(Trim(.TextMatrix(lngLinha, 14 + intCol)) = "", vUsuario.LOGIN, .TextMatrix(lngLinha, 14 + intCol))
+						campos("motivo") = .TextMatrix(lngLinha, 17)
+						campos("id") = lngId
+						BLL.Repositorio.repositorioBase.Atualizar(strTabela, campos, "id")
+					Next
+				End With
+			Next
+			objExecAtualizaBancosDados.QUERY_NAME = "COMMIT"
+			repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancosDados)
+			MsgBox("Dados gravados com sucesso!", MsgBoxStyle.Information, "Mensagem do Sistema")
+			Call BuscaDados()
+		Catch ex As Exception
+			Dim strMensagem As String = "Ocorreu o Erro: " & Err.Description & " - Rotina: cmdSalvar_Click"
+			Try
+				objExecAtualizaBancosDados.QUERY_NAME = "ROLLBACK"
+				repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancosDados)
+			Catch
+			End Try
+			MessageBox.Show(strMensagem, "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+		End Try
+	End Sub
 	
 	''' <summary>
 	''' Edits the selected row of the current tab's grid in two clicks, switching on the button
