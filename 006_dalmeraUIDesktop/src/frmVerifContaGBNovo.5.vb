@@ -184,7 +184,7 @@ Partial Public Class frmVerifContaGBNovo
 
     End Sub
 
-    Private Sub dtpApresenta_Leave(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+    Private Sub dtpApresenta_Leave(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles dtp_Faturamento_Normal_Data_Apresenta.Leave
         Dim ObjFatCalc As New classAPIAnalizeProcessamentoFaturas
         ObjFatCalc.frmVerifContaGBNovo = Me
         If dtp_Faturamento_Normal_Data_Apresenta.Enabled = False Then
@@ -203,7 +203,7 @@ Partial Public Class frmVerifContaGBNovo
         dtp_Faturamento_Normal_Data_Vencimentoo_Poder_Publico.Value = ObjFatCalc.BuscaDtVcto(dtp_Faturamento_Normal_Data_Apresenta.Value, 6)
     End Sub
 
-    Private Sub dtpVectoPP_Leave(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+    Private Sub dtpVectoPP_Leave(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles dtp_Faturamento_Normal_Data_Vencimentoo_Poder_Publico.Leave
         Dim ObjFatCalc As New classAPIAnalizeProcessamentoFaturas
         ObjFatCalc.frmVerifContaGBNovo = Me
         If dtp_Faturamento_Normal_Data_Vencimentoo_Poder_Publico.Enabled = False Then
@@ -220,7 +220,7 @@ Partial Public Class frmVerifContaGBNovo
         End If
     End Sub
 
-    Private Sub dtpVencto_Leave(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+    Private Sub dtpVencto_Leave(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles dtp_Faturamento_Normal_Data_Vencimento.Leave
         Dim ObjFatCalc As New classAPIAnalizeProcessamentoFaturas
         ObjFatCalc.frmVerifContaGBNovo = Me
         If dtp_Faturamento_Normal_Data_Vencimento.Enabled = False Then
@@ -257,7 +257,7 @@ Partial Public Class frmVerifContaGBNovo
         End If
     End Sub
 
-    Private Sub cmdFechar_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+    Private Sub cmdFechar_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles btn_Faturamento_Normal_Fechar.Click
         ' The processamento.fatura setting is cleared before the form closes.
         Call SetConfig("processamento.fatura", "String", "", "", "Processamento de Faturas", 0)
         Me.Close()
@@ -272,7 +272,7 @@ Partial Public Class frmVerifContaGBNovo
         Application.DoEvents()
     End Function
 
-    Private Sub cmbRotaIni_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+    Private Sub cmbRotaIni_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles cbx_Faturamento_Normal_Por_Faixa_Rotas_Inicio.SelectedIndexChanged
         Dim nI As Short
         For nI = 0 To cbx_Faturamento_Normal_Por_Faixa_Rotas_Termino.Items.Count - 1
             If VB6.GetItemString(cbx_Faturamento_Normal_Por_Faixa_Rotas_Termino, nI) = VB6.GetItemString(cbx_Faturamento_Normal_Por_Faixa_Rotas_Inicio, cbx_Faturamento_Normal_Por_Faixa_Rotas_Inicio.SelectedIndex) Then

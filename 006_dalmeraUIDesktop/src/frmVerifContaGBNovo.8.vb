@@ -71,6 +71,56 @@ Partial Public Class frmVerifContaGBNovo
         txt_Refaturamento_Fatura_Final_Dias_Consumo.Text = DateDiff(DateInterval.Day, dtp_ReFaturamento_Fatura_Final_Data_Leitura_Anterior.Value, dtp_ReFaturamento_Fatura_Final_Data_Leitura_Atual.Value)
     End Sub
 
+    ''' <summary>
+    ''' Takes the billing month and this screen's own work table (as the API run takes them),
+    ''' makes the report tables and the route lists, and leaves the route choice and Buscar on.
+    ''' </summary>
+    Private Sub frmVerifContaGBNovo_Load(sender As Object, e As EventArgs) Handles Me.Load
+        Try
+            istrMesAnoFat = GetConfig("mes.ano.faturamento", Nothing, Nothing, "")
+            istrTabela = "temp_fatb33_" & DateTime.Now.ToString("yyyymmddHHMMSS")
+            sCriaTabelaAuxiliares()
+            PreencheRotas()
+            LigDesBotoes(False, False, False, False, True, True, False)
+            LigDesCampo(True, False)
+        Catch ex As Exception
+            MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: frmVerifContaGBNovo_Load", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Individual billing: the unit of zona, livro and conta of the Individual tab, which
+    ''' BuscaDados reads from there.
+    ''' </summary>
+    Private Sub btn_Faturamento_Normal_Individual_Buscar_Click(sender As Object, e As EventArgs) Handles btn_Faturamento_Normal_Individual_Buscar.Click
+        Dim ObjFatCalc As New classAPIAnalizeProcessamentoFaturas
+        ObjFatCalc.frmVerifContaGBNovo = Me
+
+        If Trim(txt_Faturamento_Normal_Individual_Zona.Text) <> "" And Trim(txt_Faturamento_Normal_Individual_Livro.Text) <> "" And Trim(txt_Faturamento_Normal_Individual_Conta.Text) <> "" Then
+            ObjFatCalc.BuscaDados("FORM", False, "", "", False, "", "", "", False, "")
+        Else
+            MsgBox("Favor informe a unidade consumidora!", vbExclamation)
+            txt_Faturamento_Normal_Individual_Zona.Focus()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Final bill: RefaturamentoFaturaFinal reads zona, livro and conta of the Fatura Final tab
+    ''' and fills the tab with the unit's invoice and readings of the month.
+    ''' </summary>
+    Private Sub btn_Fatura_Final_Busca_Nota_Fiscal_Click(sender As Object, e As EventArgs) Handles btn_Fatura_Final_Busca_Nota_Fiscal.Click
+        Dim cAPIAnalizeProcessamentoFaturas As New classAPIAnalizeProcessamentoFaturas
+
+        Try
+            cAPIAnalizeProcessamentoFaturas.frmVerifContaGBNovo = Me
+            If Not cAPIAnalizeProcessamentoFaturas.RefaturamentoFaturaFinal("FORM", Me.istrMesAnoFat, Me.istrTabela, Me.idblPercentual) Then
+                MessageBox.Show("Ocorreu um erro ao buscar os dados da Fatura Final.", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            End If
+        Catch ex As Exception
+            MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: btn_Fatura_Final_Busca_Nota_Fiscal_Click", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
     Private Sub frmVerifContaGBNovo_Shown(sender As Object, e As EventArgs) Handles Me.Shown
 
 
