@@ -266,15 +266,7 @@ Partial Public Class frmFaturamentoGrupoA
             ' Runs with the zone, book and account just placed in the boxes.
             BuscarDadosConsumidor(True)
 
-            Me.strMesAno = "09/2026"
-            Me.strMesAnoRef = "202609"
-            Me.strAnomesFat = "202609"
-            ' Looks up the number of the group A invoice for this consumer and unit that is not
-            ' complementary, matching the three reference fields set just above.
-            Me.strNumNF = GetValorTabela("nf", "numnf", String.Format(" `mesano` = '{0}' AND `mesano_ref` = '{1}' AND " &
-                                                                      "`anomes_fat` = '{2}' AND `cons_id` = '{3}' AND " &
-                                                                      "`unid_id` = '{4}' AND `grupo` = 'A' AND `fatura_complementar` = 0",
-                                                                      Me.strMesAno, Me.strMesAnoRef, Me.strAnomesFat, Me.lngConsId, Me.lngUnidId), 0, "", "")
+            DefineFaturaDoMes()
 
             ' PerformClick raises Click synchronously, but only when the button can be selected.
             ' If it is disabled or hidden, entidadeCalculada keeps whatever it held before.
