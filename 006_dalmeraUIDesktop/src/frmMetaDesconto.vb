@@ -36,7 +36,7 @@ Public Class frmMetaDesconto
         End Try
     End Sub
 
-    Private Sub Form_Load()
+    Private Sub Form_Load() Handles Me.Load
         Me.dtpFaturas.Value = Date.Now
     End Sub
 
