@@ -239,20 +239,17 @@ Partial Public Class frmFaturamentoGrupoA
         SalvarFatura()
     End Sub
 
-    ''' <summary>The free consumer's discount percentages, read again when the register closes.</summary>
-    Private Sub btnCadastroPercentualConsumidorLivres_Click(sender As Object, e As EventArgs) Handles btnCadastroPercentualConsumidorLivres.Click
-        Using frm As New frmCadastroPercentualDescontoLivre(txtZona.Text, txtLivro.Text, txtConta.Text)
+    ''' <summary>
+    ''' The free consumer's registers (discount percentages, average prices) for zona, livro and
+    ''' conta; what they hold is read again when they close.
+    ''' </summary>
+    Private Sub btnCadastrosLivre_Click(sender As Object, e As EventArgs) Handles btnCadastroPercentualConsumidorLivres.Click, btnPrecoMedio.Click
+        Dim blnPrecoMedio As Boolean = sender Is btnPrecoMedio
+        Using frm As Form = If(blnPrecoMedio, New frmCadastroPrecoMedioLivre(txtZona.Text, txtLivro.Text, txtConta.Text), CType(New frmCadastroPercentualDescontoLivre(txtZona.Text, txtLivro.Text, txtConta.Text), Form))
             frm.ShowDialog(Me)
         End Using
-        If lngUnidId <> 0 Then BuscaDadosDesconto(False)
-    End Sub
-
-    ''' <summary>The free consumer's average prices, read again when the register closes.</summary>
-    Private Sub btnPrecoMedio_Click(sender As Object, e As EventArgs) Handles btnPrecoMedio.Click
-        Using frm As New frmCadastroPrecoMedioLivre(txtZona.Text, txtLivro.Text, txtConta.Text)
-            frm.ShowDialog(Me)
-        End Using
-        If lngUnidId <> 0 Then BuscaDadosPrecoMedio(False)
+        If lngUnidId = 0 Then Exit Sub
+        If blnPrecoMedio Then BuscaDadosPrecoMedio(False) Else BuscaDadosDesconto(False)
     End Sub
 
 #End Region
