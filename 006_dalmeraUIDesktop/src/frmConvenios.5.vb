@@ -64,7 +64,7 @@ Partial Friend Class frmConvenios
 						' Columns 10 to 12 hold the date of each state and 14 to 16 its user; 17 the reason.
 						Dim intCol As Integer = Array.IndexOf({"Alterado", "Cancelado", "Removido"}, strSit)
 						If intCol < 0 Then Continue For
-						Dim strEstado As String = {"alteracao", "cancelado", "removido"}(intCol)
+						Dim strEstado As String = Split("alteracao cancelado removido")(intCol)
 						campos("dt_" & strEstado) = CDate(.TextMatrix(lngLinha, 10 + intCol))
 						campos("usuario_" & strEstado) = IIf(Trim(.TextMatrix(lngLinha, 14 + intCol)) = "", vUsuario.LOGIN, .TextMatrix(lngLinha, 14 + intCol))
 						campos("motivo") = .TextMatrix(lngLinha, 17)

@@ -23,7 +23,7 @@ Partial Public Class frmTeste_Funcoes
         Try
             Dim zlc As String = txtIdentificacaoConsumidor.Text.Trim()
             Dim dt As DataTable = repositorioBase.ConsultarTabela("SELECT `id`, `diavenc`, `clas` FROM `uc_faturamento` WHERE `zona` = @zona AND `livro` = @livro AND `conta` = @conta",
-                                                                 New With {.zona = Left(zlc, 3), .livro = Mid(zlc, 4, 2), .conta = Mid(zlc, 6)})
+                                                                 New With {.zona = Mid(zlc, 1, 3), .livro = Mid(zlc, 4, 2), .conta = Mid(zlc, 6)})
             If dt.Rows.Count = 0 Then
                 MessageBox.Show("Unidade Consumidora não localizada!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
