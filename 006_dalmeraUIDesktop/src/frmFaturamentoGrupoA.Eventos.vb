@@ -72,9 +72,13 @@ Partial Public Class frmFaturamentoGrupoA
     ''' <summary>The unit of zona, livro and conta, and the invoice of the month it already has.</summary>
     Private Sub CarregaConsumidor()
         BuscarDadosConsumidor(True)
-        faturamento_aberto = txtMesAno.Text
-        DefineFaturaDoMes()
-        If blnAutoProdutor Then BuscaConsumosOutras(True)
+        Try
+            faturamento_aberto = txtMesAno.Text
+            DefineFaturaDoMes()
+            If blnAutoProdutor Then BuscaConsumosOutras(True)
+        Catch ex As Exception
+            MessageBox.Show("Mês e Ano inválido!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
     End Sub
 
     ''' <summary>
@@ -196,16 +200,11 @@ Partial Public Class frmFaturamentoGrupoA
     ''' only in the billing month.
     ''' </summary>
     Private Sub txtMesAno_Leave(sender As Object, e As EventArgs) Handles txtMesAno.Leave
-        Try
-            If lngUnidId <> 0 And txtMesAno.Text <> strMesAno Then
-                CarregaConsumidor()
-            Else
-                HabilitaCampos()
-            End If
-        Catch ex As Exception
-            MessageBox.Show("Mês e Ano inválido!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            txtMesAno.Focus()
-        End Try
+        If lngUnidId <> 0 And txtMesAno.Text <> strMesAno Then
+            CarregaConsumidor()
+        Else
+            HabilitaCampos()
+        End If
     End Sub
 
     Private Sub txtReferenciaAutoprodutor_Leave(sender As Object, e As EventArgs) Handles txtReferenciaAutoprodutor.Leave
