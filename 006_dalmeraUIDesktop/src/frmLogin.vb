@@ -325,7 +325,7 @@ Public Class frmLogin
                 Dim vLabelPortentagem As Label = Nothing
                 Dim vLabelStatus As Label = Nothing
 
-                strArquivoDownload = "http://updates.example/setores/helpdesk/AutoUpdateBatch.dll"
+                strArquivoDownload = System.Configuration.ConfigurationManager.AppSettings("autoUpdate.url") & "AutoUpdateBatch.dll"
                 strArquivoLocal = My.Application.Info.DirectoryPath & "\" & "AutoUpdateBatch.dll"
 
                 Call DownloadFile(strArquivoDownload, strArquivoLocal, vProgress, vLabelPortentagem, vLabelStatus, GetProxyStatus(), GetProxyHost(), GetProxyUser(), GetProxyPass())

@@ -9,7 +9,7 @@ Public Class frmMySqlConfig
     ''' "&lt;name&gt;;Host", ";User", ";Pass" and ";Port". For a profile named Loja the host is
     ''' "Loja;Host". The trailing backslash lets the subkey names be appended directly.
     ''' </summary>
-    Dim keyValue As String = "Software\Contoso Informatica\" & vstrNomeSistema & "\"
+    Dim keyValue As String = "Software\CalvaBex\" & vstrNomeSistema & "\"
 
     Dim vHost_old As String = String.Empty
     Dim vUser_old As String = String.Empty

@@ -306,6 +306,7 @@ Partial Class frmPrincipal
         Me.TestesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuSair = New System.Windows.Forms.ToolStripMenuItem()
         Me.TimerCheckUpdate = New System.Windows.Forms.Timer(Me.components)
+        Me.TimerServico = New System.Windows.Forms.Timer(Me.components)
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
         Me.ToolStripSeparator7 = New System.Windows.Forms.ToolStripSeparator()
         Me.MenuBarra = New System.Windows.Forms.ToolStrip()

@@ -1,0 +1,196 @@
+-- The rows that the start of 006 (scripts/start-desktop.sh: frmLogin, frmPrincipal, frmSelecionarRegional, the
+-- menu) needs, all pointing at this machine: the company PRITAVEX (database fatf_pritavex) and its connection
+-- rows, the user `operador` (password `operador`) with its menu permissions, and the configuration keys read on
+-- the way in.
+-- The tables below that no data-layer file (database/4xx-6xx) defines yet are created here IF NOT EXISTS, in
+-- their plainest form (columns as the entities name them), so that a data-layer file that defines them wins.
+
+-- ---------------------------------------------------------------------------------------------------------
+-- Login database: users, systems, each user's companies and the menu profiles.
+USE `selteza`;
+
+-- repositorioUsuario (frmLogin.btEntrar): the password as Crypt stores it.
+CREATE TABLE IF NOT EXISTS `usuario` (
+  `id`            INT          NOT NULL AUTO_INCREMENT,
+  `login`         VARCHAR(50)  NOT NULL,
+  `senha`         VARCHAR(100) NULL,
+  `nome`          VARCHAR(100) NULL,
+  `administrador` TINYINT(1)   NOT NULL DEFAULT 0,
+  `perfil_menu`   INT          NULL,
+  `ultimo_acesso` DATETIME     NULL,
+  PRIMARY KEY (`id`),
+  KEY (`login`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+-- repositorioSistema (frmPrincipal_Load, frmSelecionarRegional): the system whose tables begin with
+-- prefixo_bd_principal & "_".
+CREATE TABLE IF NOT EXISTS `sistema` (
+  `id`              INT          NOT NULL AUTO_INCREMENT,
+  `nome`            VARCHAR(100) NULL,
+  `prefixo_tabelas` VARCHAR(50)  NOT NULL,
+  PRIMARY KEY (`id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+-- repositorioUsuarioEmpresa (frmSelecionarRegional): a nonzero permission lets the user into the company.
+CREATE TABLE IF NOT EXISTS `usuario_empresa` (
+  `id_usuario`   INT         NOT NULL,
+  `empresa`      VARCHAR(50) NOT NULL,
+  `id_sistema`   INT         NOT NULL,
+  `id_permissao` INT         NOT NULL DEFAULT 0,
+  PRIMARY KEY (`id_usuario`, `empresa`, `id_sistema`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+-- repositorioPermissaoMenu / repositorioPermissaoMenuDet (frmCadastroPermissaoMenu, frmPrincipal.configMenus):
+-- a menu profile and, per system, each menu item (name in upper case) enabled or not.
+CREATE TABLE IF NOT EXISTS `permissao_menu` (
+  `id_permissao` INT          NOT NULL,
+  `descricao`    VARCHAR(100) NULL,
+  PRIMARY KEY (`id_permissao`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE IF NOT EXISTS `permissao_menu_det` (
+  `id_permissao` INT          NOT NULL,
+  `id_sistema`   INT          NOT NULL,
+  `id_detalhe`   INT          NOT NULL,
+  `parent_id`    INT          NULL,
+  `name`         VARCHAR(150) NOT NULL,
+  `text`         VARCHAR(150) NULL,
+  `habilitado`   TINYINT(1)   NOT NULL DEFAULT 1,
+  PRIMARY KEY (`id_permissao`, `id_sistema`, `id_detalhe`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+REPLACE INTO `sistema` (`id`, `nome`, `prefixo_tabelas`) VALUES (1, 'Faturamento', 'fatf_');
+
+-- Password `operador` through Crypt (each character's code plus 128).
+REPLACE INTO `usuario` (`id`, `login`, `senha`, `nome`, `administrador`, `perfil_menu`) VALUES
+  (1, 'operador', 'ïðåòáäïò', 'Operador de Faturamento', 0, 1);
+
+REPLACE INTO `usuario_empresa` (`id_usuario`, `empresa`, `id_sistema`, `id_permissao`) VALUES (1, 'pritavex', 1, 1);
+
+REPLACE INTO `permissao_menu` (`id_permissao`, `descricao`) VALUES (1, 'Faturamento');
+DELETE FROM `permissao_menu_det` WHERE `id_permissao` = 1 AND `id_sistema` = 1;
+INSERT INTO `permissao_menu_det` (`id_permissao`, `id_sistema`, `id_detalhe`, `parent_id`, `name`, `text`, `habilitado`) VALUES
+  (1, 1, 1, 0, 'MNUCADASTROS',                      'Cadastros',              1),
+  (1, 1, 2, 1, 'MNUCADASTROS_UNIDADESCONSUMIDORAS', 'Unidades Consumidoras',  1),
+  (1, 1, 3, 1, 'MNUCADASTROS_ENDERECOS',            'Endereços',              1),
+  (1, 1, 4, 3, 'MNUCADASTROS_ENDERECOS_BAIRROS',    'Bairros',                0),
+  (1, 1, 5, 0, 'MNULEITURASFATURAMENTO',            'Leituras e Faturamento', 1),
+  (1, 1, 6, 0, 'TSMIARRECADACAO',                   'Arrecadação',            1),
+  (1, 1, 7, 0, 'MNURELATORIO',                      'Relatórios',             0),
+  (1, 1, 8, 0, 'MNUFERRAMENTAS',                    'Ferramentas',            0);
+
+-- The company's connection rows (table of database/402_selteza_ac.sql): one per system, on this machine.
+DELETE FROM `configuracao_empresa_sistema` WHERE `sigla_empresa` = 'PRITAVEX';
+INSERT INTO `configuracao_empresa_sistema` (`sigla_empresa`, `sigla_sistema`, `server`, `port`, `user`, `password`, `table`) VALUES
+  ('PRITAVEX', 'SELTEZA',     '127.0.0.1', '3306', 'dalmera', 'dalmera', 'selteza'),
+  ('PRITAVEX', 'LINK_CENTER', '127.0.0.1', '3306', 'dalmera', 'dalmera', 'solvilio_pritavex'),
+  ('PRITAVEX', 'CTB',         '127.0.0.1', '3306', 'dalmera', 'dalmera', 'ctb'),
+  ('PRITAVEX', 'CTB_EMPRESA', '127.0.0.1', '3306', 'dalmera', 'dalmera', 'ctb_pritavex'),
+  ('PRITAVEX', 'DORVOLIA',    '127.0.0.1', '3306', 'dalmera', 'dalmera', 'dorvolia'),
+  ('PRITAVEX', 'FAT',         '127.0.0.1', '3306', 'dalmera', 'dalmera', 'fatf_pritavex');
+
+-- ---------------------------------------------------------------------------------------------------------
+-- The company's billing database.
+USE `fatf_pritavex`;
+
+-- repositorioEmpresa (frmSelecionarRegional.carregaDadosEmpresa, getLogoEmpresa): the company and its logo.
+CREATE TABLE IF NOT EXISTS `empresa` (
+  `codigo`         INT          NOT NULL,
+  `nome`           VARCHAR(100) NULL,
+  `sigla`          VARCHAR(20)  NULL,
+  `cnpj`           VARCHAR(20)  NULL,
+  `insc`           VARCHAR(20)  NULL,
+  `endereco`       VARCHAR(150) NULL,
+  `numero`         VARCHAR(20)  NULL,
+  `bairro`         VARCHAR(100) NULL,
+  `municipio`      VARCHAR(100) NULL,
+  `municipio_ibge` VARCHAR(10)  NULL,
+  `uf`             VARCHAR(2)   NULL,
+  `uf_ibge`        VARCHAR(2)   NULL,
+  `cep`            VARCHAR(10)  NULL,
+  `fone`           VARCHAR(20)  NULL,
+  `fone2`          VARCHAR(20)  NULL,
+  `website`        VARCHAR(100) NULL,
+  `logotipo`       MEDIUMBLOB   NULL,
+  PRIMARY KEY (`codigo`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+-- The logo: a blank 8x8 PNG.
+REPLACE INTO `empresa` (`codigo`, `nome`, `sigla`, `cnpj`, `insc`, `endereco`, `numero`, `bairro`, `municipio`, `municipio_ibge`, `uf`, `uf_ibge`, `cep`, `fone`, `website`, `logotipo`) VALUES
+  (1, 'Cooperativa de Eletrificação Pritavex', 'PRITAVEX', '11222333000181', '123456789', 'Rua Principal', '100', 'Centro',
+   'Rio de Janeiro', '3304557', 'RJ', '33', '20000000', '2133334444', 'www.pritavex.example',
+   X'89504E470D0A1A0A0000000D49484452000000080000000808020000004B6D29DC0000000F4944415478DA63F88F03300C2D0900BA1EBF4189E8B6BB0000000049454E44AE426082');
+
+-- repositorioRastreamento (frmPrincipal_Load: "Entrou no sistema."): the users' trace.
+CREATE TABLE IF NOT EXISTS `rastreamento` (
+  `id`              INT          NOT NULL AUTO_INCREMENT,
+  `data`            DATETIME     NULL,
+  `descricao`       TEXT         NULL,
+  `cod_usuario`     INT          NULL,
+  `login_usuario`   VARCHAR(50)  NULL,
+  `nome_computador` VARCHAR(100) NULL,
+  `mac_address`     VARCHAR(255) NULL,
+  `versao`          VARCHAR(30)  NULL,
+  PRIMARY KEY (`id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+-- VerificarNF3eNaoGeradas (frmPrincipal_Load): the NF3e sent of group A and B invoices.
+CREATE TABLE IF NOT EXISTS `temp_fatura_nf3e_a` (
+  `numnf`       INT        NOT NULL,
+  `anomes_fat`  VARCHAR(6) NOT NULL,
+  `enviadonf3e` TINYINT(1) NULL,
+  PRIMARY KEY (`numnf`, `anomes_fat`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS `temp_fatura_nf3e_b` LIKE `temp_fatura_nf3e_a`;
+
+-- The configuration keys read on the way in (frmSelecionarRegional, frmPrincipal_Load, CarregaDadosVariavel,
+-- the update check, the certificate and service checks, VerificarNF3eNaoGeradas).
+REPLACE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `descricao`, `acesso`) VALUES
+  ('empresa.sigla',                   'String',         'PRITAVEX',                  'PRITAVEX', 'Sigla da empresa.', 1),
+  ('codigo.empresa',                  'Número Inteiro', '1',                         '1',        'Código da empresa.', 1),
+  ('empresa.nome',                    'String',         'Cooperativa de Eletrificação Pritavex', '', 'Nome da empresa.', 1),
+  ('empresa.0800',                    'String',         '08000000000',               '',         'Telefone 0800.', 1),
+  ('empresa.email',                   'String',         'atendimento@pritavex.example', '',      'E-mail da empresa.', 1),
+  ('empresa.municipio',               'String',         'Rio de Janeiro',            '',         'Município da empresa.', 1),
+  ('empresa.uf',                      'String',         'RJ',                        '',         'UF da empresa.', 1),
+  ('empresa.cnpj',                    'String',         '11222333000181',            '',         'CNPJ da empresa.', 1),
+  ('empresa.cod.res89',               'String',         '',                          '',         'Código da empresa (Res. 89).', 1),
+  ('empresa.devduplpgto.automatico',  'String',         'N',                         'N',        'Devolução automática de pagamento em duplicidade.', 1),
+  ('reaviso.na.fatura',               'String',         'N',                         'N',        'Reaviso impresso na fatura.', 1),
+  ('database.esquema',                'String',         'information_schema',        'information_schema', 'Esquema do banco de dados.', 1),
+  ('database.esquema.colunas',        'String',         'COLUMNS',                   'COLUMNS',  'Tabela de colunas do esquema.', 1),
+  ('database.esquema.view',           'String',         'VIEWS',                     'VIEWS',    'Tabela de visões do esquema.', 1),
+  ('banco.cep.selteza',               'String',         'dorvolia',                  'dorvolia', 'Banco de dados de CEP.', 1),
+  ('processa.desligado',              'String',         'N',                         'N',        'Processa unidades desligadas.', 1),
+  ('empresa.modelo2',                 'String',         'N',                         'N',        'Modelo 2 de fatura.', 1),
+  ('sistema.socios.novo',             'String',         'N',                         'N',        'Sistema de sócios novo.', 1),
+  ('database.socios.novo',            'String',         '',                          '',         'Banco de dados de sócios.', 1),
+  ('empresa.cap.social.automatico',   'String',         'N',                         'N',        'Capital social automático.', 1),
+  ('empresa.moditens',                'String',         'N',                         'N',        'Itens modificados na fatura.', 1),
+  ('sgd.uc.mask',                     'String',         '',                          '',         'Máscara da UC no SGD.', 1),
+  ('pesquisa.zona.999',               'String',         'N',                         'N',        'Pesquisa na zona 999.', 1),
+  ('empresa.usar.novo.calc.ilum',     'String',         'N',                         'N',        'Novo cálculo de iluminação pública.', 1),
+  ('empresa.conjunto',                'String',         '',                          '',         'Conjunto da empresa.', 1),
+  ('empresa.endereco',                'String',         'Rua Principal, 100 - Centro', '',       'Endereço da empresa.', 1),
+  ('empresa.fone',                    'String',         '2133334444',                '',         'Telefone da empresa.', 1),
+  ('empresa.site',                    'String',         'www.pritavex.example',      '',         'Site da empresa.', 1),
+  ('data.bandeira.inicio',            'String',         '01/01/2015',                '01/01/2015', 'Início das bandeiras tarifárias.', 1),
+  ('iluminacao.publica.ufita',        'Número Real',    '1',                         '1',        'UFITA da iluminação pública.', 1),
+  ('iluminacao.publica.ufir',         'Número Real',    '1',                         '1',        'UFIR da iluminação pública.', 1),
+  ('ren.863.2019.12.grupo.a',         'String',         'N',                         'N',        'REN 863/2019 no grupo A.', 1),
+  ('ren.863.2019.12.grupo.b.ip',      'String',         'N',                         'N',        'REN 863/2019 no grupo B (IP).', 1),
+  ('pis.cofins.sem.icms',             'String',         'N',                         'N',        'PIS/COFINS sem ICMS na base.', 1),
+  ('PORTARIA.SEF.344.2019',           'Número Inteiro', '0',                         '0',        'Portaria SEF 344/2019.', 1),
+  ('empresa.sistema.comercial',       'String',         '',                          '',         'Sistema comercial da empresa.', 1),
+  ('msg.fat.local.votacao',           'String',         'N',                         'N',        'Mensagem de local de votação na fatura.', 1),
+  ('msg.texto.local.votacao',         'String',         '',                          '',         'Texto do local de votação.', 1),
+  ('site.database',                   'String',         '',                          '',         'Banco de dados do site.', 1),
+  ('integracao.bd.veiculos',          'String',         'bd_veiculos',               'bd_veiculos', 'Banco de dados de veículos.', 1),
+  ('integracao.bd.vida',              'String',         'bd_vida',                   'bd_vida',  'Banco de dados de obras.', 1),
+  ('mes.ano.faturamento',             'String',         '11/2026',                   '',         'Mês/ano em faturamento.', 1),
+  ('PIX.ATIVO',                       'Boolean',        'False',                     'False',    'PIX ativo (certificado e serviço automático verificados no início).', 1),
+  -- The update check at the start (009): the update source folder that scripts/start-desktop.sh also serves on
+  -- http://127.0.0.1:18083/.
+  ('atualizacao.automatica',          'Boolean',        'True',                      'False',    'Verifica atualizações ao iniciar.', 1),
+  ('autoUpdate.redeLocal',            'Boolean',        'True',                      'False',    'Atualização pela rede local.', 1),
+  ('autoUpdate.caminhoRepositorio',   'String',         '/tmp/dalmera/update/',      '',         'Pasta das atualizações.', 1);
