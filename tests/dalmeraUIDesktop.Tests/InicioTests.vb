@@ -21,9 +21,10 @@ Public Class InicioTests
         vUsuario = New DadosUsuario()
     End Sub
 
-    ' Runs the program's entry point on a thread of its own until its last form closes. Each tick (no message box
-    ' open) hands passo the open forms and the texts of the boxes so far; when it returns True they are closed.
-    Private Function Executar(passo As Func(Of List(Of Form), List(Of String), Boolean)) As List(Of String)
+    ' Runs the program's entry point on a thread of its own until its last form closes. At the first tick that
+    ' finds frmLogin (and no message box open) it logs in as operador with the password given; each later tick hands
+    ' passo the open forms and the texts of the boxes so far; when it returns True they are closed.
+    Private Function Executar(senha As String, passo As Func(Of List(Of Form), List(Of String), Boolean)) As List(Of String)
         Dim textos As List(Of String) = Nothing
         Dim erro As Exception = Nothing
         Dim programa As New Thread(
@@ -31,12 +32,17 @@ Public Class InicioTests
                 Try
                     Using caixas As New Caixas(), relogio As New Windows.Forms.Timer() With {.Interval = 200}
                         textos = caixas.Textos
+                        Dim entrou As Boolean = False
                         Dim fim As Boolean = False
                         AddHandler relogio.Tick,
                             Sub()
                                 Dim abertos = Application.OpenForms.Cast(Of Form)().ToList()
                                 If fim OrElse abertos.Any(Function(f) f.GetType().Name = "MessageBoxForm") Then Return
-                                If passo(abertos, textos) Then
+                                Dim login = Aberto(abertos, "frmLogin")
+                                If Not entrou Then
+                                    If login IsNot Nothing Then Entrar(login, "operador", senha)
+                                    entrou = login IsNot Nothing
+                                ElseIf passo(abertos, textos) Then
                                     fim = True
                                     abertos.ForEach(Sub(f) f.Close())
                                 End If
@@ -69,19 +75,14 @@ Public Class InicioTests
 
     <Fact>
     Public Sub Entrar_EscolherEmpresa_MenuComAsPermissoesDoPerfil()
-        Dim entrou As Boolean = False
         Dim escolheu As Boolean = False
         Dim titulo As String = Nothing
         Dim habilitados As New Dictionary(Of String, Boolean)
-        Dim textos = Executar(
+        Dim textos = Executar("operador",
             Function(abertos, caixas)
-                Dim login = Aberto(abertos, "frmLogin")
                 Dim regional = Aberto(abertos, "frmSelecionarRegional")
                 Dim principal = Aberto(abertos, "frmPrincipal")
-                If Not entrou AndAlso login IsNot Nothing Then
-                    Entrar(login, "operador", "operador")
-                    entrou = True
-                ElseIf regional IsNot Nothing Then
+                If regional IsNot Nothing Then
                     ' More than one company listed: pick the seeded one.
                     Dim lista = CType(regional.Controls.Find("lvwEmpresas", True)(0), ListView)
                     Dim empresa = lista.Items.Cast(Of ListViewItem)().FirstOrDefault(Function(i) i.Text = "PRITAVEX")
@@ -115,17 +116,12 @@ Public Class InicioTests
 
     <Fact>
     Public Sub SenhaErrada_LoginContinuaAberto()
-        Dim entrou As Boolean = False
         Dim loginAberto As Boolean = False
         Dim principalAberto As Boolean = True
-        Dim textos = Executar(
+        Executar("errada",
             Function(abertos, caixas)
-                Dim login = Aberto(abertos, "frmLogin")
-                If Not entrou AndAlso login IsNot Nothing Then
-                    Entrar(login, "operador", "errada")
-                    entrou = True
-                ElseIf caixas.Contains("A senha digitada está incorreta!") Then
-                    loginAberto = login IsNot Nothing
+                If caixas.Contains("A senha digitada está incorreta!") Then
+                    loginAberto = Aberto(abertos, "frmLogin") IsNot Nothing
                     principalAberto = abertos.Any(Function(f) f.GetType().Name = "frmPrincipal")
                     Return True
                 End If
