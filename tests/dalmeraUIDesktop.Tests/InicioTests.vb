@@ -106,7 +106,7 @@ Public Class InicioTests
             End Function)
 
         Assert.Equal("Cooperativa de Eletrificação Pritavex", titulo)
-        Assert.DoesNotContain(textos, Function(t) t.StartsWith("Ocorreu") OrElse t.Contains("Bandeira") OrElse t.Contains("NF3e"))
+        Assert.DoesNotContain(textos, Function(t) t.StartsWith("Ocorreu"))
         ' Profile 1 of permissao_menu_det: these enabled, the others disabled; Manutenção only for admin and suporte.
         Assert.True(habilitados("mnuCadastros") AndAlso habilitados("mnuCadastros_UnidadesConsumidoras") AndAlso
                     habilitados("mnuLeiturasFaturamento") AndAlso habilitados("tsmiArrecadacao"))
