@@ -6,7 +6,7 @@
 -- their plainest form (columns as the entities name them), so that a data-layer file that defines them wins.
 
 -- ---------------------------------------------------------------------------------------------------------
--- Login database: users, systems, each user's companies and the menu profiles.
+-- Login database: users and each user's companies (the system `fatf_` is database/552_cadastros_ns.sql's).
 USE `selteza`;
 
 -- repositorioUsuario (frmLogin.btEntrar): the password as Crypt stores it.
@@ -22,15 +22,6 @@ CREATE TABLE IF NOT EXISTS `usuario` (
   KEY (`login`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- repositorioSistema (frmPrincipal_Load, frmSelecionarRegional): the system whose tables begin with
--- prefixo_bd_principal & "_".
-CREATE TABLE IF NOT EXISTS `sistema` (
-  `id`              INT          NOT NULL AUTO_INCREMENT,
-  `nome`            VARCHAR(100) NULL,
-  `prefixo_tabelas` VARCHAR(50)  NOT NULL,
-  PRIMARY KEY (`id`)
-) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
-
 -- repositorioUsuarioEmpresa (frmSelecionarRegional): a nonzero permission lets the user into the company.
 CREATE TABLE IF NOT EXISTS `usuario_empresa` (
   `id_usuario`   INT         NOT NULL,
@@ -40,44 +31,11 @@ CREATE TABLE IF NOT EXISTS `usuario_empresa` (
   PRIMARY KEY (`id_usuario`, `empresa`, `id_sistema`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- repositorioPermissaoMenu / repositorioPermissaoMenuDet (frmCadastroPermissaoMenu, frmPrincipal.configMenus):
--- a menu profile and, per system, each menu item (name in upper case) enabled or not.
-CREATE TABLE IF NOT EXISTS `permissao_menu` (
-  `id_permissao` INT          NOT NULL,
-  `descricao`    VARCHAR(100) NULL,
-  PRIMARY KEY (`id_permissao`)
-) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
-
-CREATE TABLE IF NOT EXISTS `permissao_menu_det` (
-  `id_permissao` INT          NOT NULL,
-  `id_sistema`   INT          NOT NULL,
-  `id_detalhe`   INT          NOT NULL,
-  `parent_id`    INT          NULL,
-  `name`         VARCHAR(150) NOT NULL,
-  `text`         VARCHAR(150) NULL,
-  `habilitado`   TINYINT(1)   NOT NULL DEFAULT 1,
-  PRIMARY KEY (`id_permissao`, `id_sistema`, `id_detalhe`)
-) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
-
-REPLACE INTO `sistema` (`id`, `nome`, `prefixo_tabelas`) VALUES (1, 'Faturamento', 'fatf_');
-
 -- Password `operador` through Crypt (each character's code plus 128).
 REPLACE INTO `usuario` (`id`, `login`, `senha`, `nome`, `administrador`, `perfil_menu`) VALUES
   (1, 'operador', 'ïðåòáäïò', 'Operador de Faturamento', 0, 1);
 
 REPLACE INTO `usuario_empresa` (`id_usuario`, `empresa`, `id_sistema`, `id_permissao`) VALUES (1, 'pritavex', 1, 1);
-
-REPLACE INTO `permissao_menu` (`id_permissao`, `descricao`) VALUES (1, 'Faturamento');
-DELETE FROM `permissao_menu_det` WHERE `id_permissao` = 1 AND `id_sistema` = 1;
-INSERT INTO `permissao_menu_det` (`id_permissao`, `id_sistema`, `id_detalhe`, `parent_id`, `name`, `text`, `habilitado`) VALUES
-  (1, 1, 1, 0, 'MNUCADASTROS',                      'Cadastros',              1),
-  (1, 1, 2, 1, 'MNUCADASTROS_UNIDADESCONSUMIDORAS', 'Unidades Consumidoras',  1),
-  (1, 1, 3, 1, 'MNUCADASTROS_ENDERECOS',            'Endereços',              1),
-  (1, 1, 4, 3, 'MNUCADASTROS_ENDERECOS_BAIRROS',    'Bairros',                0),
-  (1, 1, 5, 0, 'MNULEITURASFATURAMENTO',            'Leituras e Faturamento', 1),
-  (1, 1, 6, 0, 'TSMIARRECADACAO',                   'Arrecadação',            1),
-  (1, 1, 7, 0, 'MNURELATORIO',                      'Relatórios',             0),
-  (1, 1, 8, 0, 'MNUFERRAMENTAS',                    'Ferramentas',            0);
 
 -- The company's connection rows (table of database/402_selteza_ac.sql): one per system, on this machine.
 DELETE FROM `configuracao_empresa_sistema` WHERE `sigla_empresa` = 'PRITAVEX';
@@ -121,18 +79,18 @@ REPLACE INTO `empresa` (`codigo`, `nome`, `sigla`, `cnpj`, `insc`, `endereco`, `
    'Rio de Janeiro', '3304557', 'RJ', '33', '20000000', '2133334444', 'www.pritavex.example',
    X'89504E470D0A1A0A0000000D49484452000000080000000808020000004B6D29DC0000000F4944415478DA63F88F03300C2D0900BA1EBF4189E8B6BB0000000049454E44AE426082');
 
--- repositorioRastreamento (frmPrincipal_Load: "Entrou no sistema."): the users' trace.
-CREATE TABLE IF NOT EXISTS `rastreamento` (
-  `id`              INT          NOT NULL AUTO_INCREMENT,
-  `data`            DATETIME     NULL,
-  `descricao`       TEXT         NULL,
-  `cod_usuario`     INT          NULL,
-  `login_usuario`   VARCHAR(50)  NULL,
-  `nome_computador` VARCHAR(100) NULL,
-  `mac_address`     VARCHAR(255) NULL,
-  `versao`          VARCHAR(30)  NULL,
-  PRIMARY KEY (`id`)
-) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+-- Menu profile 1 of system 1 (frmPrincipal.configMenus): each menu item, its name in upper case, enabled or not.
+REPLACE INTO `permissao_menu` (`id_permissao`, `descricao`) VALUES (1, 'Faturamento');
+DELETE FROM `permissao_menu_det` WHERE `id_permissao` = 1 AND `id_sistema` = 1;
+REPLACE INTO `permissao_menu_det` (`id_detalhe`, `id_permissao`, `id_sistema`, `parent_id`, `name`, `text`, `habilitado`) VALUES
+  (1, 1, 1, 0, 'MNUCADASTROS',                      'Cadastros',              1),
+  (2, 1, 1, 1, 'MNUCADASTROS_UNIDADESCONSUMIDORAS', 'Unidades Consumidoras',  1),
+  (3, 1, 1, 1, 'MNUCADASTROS_ENDERECOS',            'Endereços',              1),
+  (4, 1, 1, 3, 'MNUCADASTROS_ENDERECOS_BAIRROS',    'Bairros',                0),
+  (5, 1, 1, 0, 'MNULEITURASFATURAMENTO',            'Leituras e Faturamento', 1),
+  (6, 1, 1, 0, 'TSMIARRECADACAO',                   'Arrecadação',            1),
+  (7, 1, 1, 0, 'MNURELATORIO',                      'Relatórios',             0),
+  (8, 1, 1, 0, 'MNUFERRAMENTAS',                    'Ferramentas',            0);
 
 -- VerificarNF3eNaoGeradas (frmPrincipal_Load): the NF3e sent of group A and B invoices.
 CREATE TABLE IF NOT EXISTS `temp_fatura_nf3e_a` (
