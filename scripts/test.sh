@@ -9,7 +9,8 @@ dotnet build dalmera.sln -nologo -v q -clp:ErrorsOnly
 bash scripts/db.sh
 runner="$(find "${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net472" -name xunit.console.exe | head -1)"
 passed=0; failed=0; status=0
-for proj in tests/*/*.*proj; do
+# Every test project that the solution builds.
+for proj in $(grep -oE '"tests\\[^"]+proj"' dalmera.sln | tr -d '"' | tr '\\' /); do
   name="$(basename "$proj" | sed 's/\.[a-z]*proj$//')"
   dll="$(dirname "$proj")/bin/Debug/$name.dll"
   out="$(mktemp)"
