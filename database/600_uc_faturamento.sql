@@ -294,6 +294,7 @@ CREATE TABLE `uc_faturamento` (
   `gdiii` TINYINT NULL,
   `microgerador_distribuido` VARCHAR(100) NULL,
   `recebe_microgeracao` VARCHAR(100) NULL,
+  `ordem_judicial` VARCHAR(80) NULL,
   PRIMARY KEY (`id`),
   KEY `zlc` (`zona`, `livro`, `conta`),
   KEY `cons_id` (`cons_id`),
