@@ -1,10 +1,5 @@
 ''' <summary>
-<<<<<<< HEAD
-''' A metering standard: a row of `tipo_padrao_medicao` (its register and the service-line queries): SITUACAO "Ativo" or
-''' "Inativo", IDUSUARIOS the last user. A field left Nothing is no filter.
-=======
 ''' A metering standard: a row of `tipo_padrao_medicao`. The fields that the service-line queries and their screens use. A field left Nothing is no filter.
->>>>>>> main
 ''' </summary>
 Public Class entidadeTipoPadraoMedicao
     Public Property ID As Integer?

@@ -1,11 +1,6 @@
 ''' <summary>
-<<<<<<< HEAD
-''' A consumer unit of the metering register: a row of `unidade_consumidora`. Only the fields that the service-line
-''' queries (repositorioRamalUnidadeConsumidora) read through entidadeRamalUnidadeConsumidora.entidadeUNIDADECONSUMIDORA. IDMEDIDOR is its meter (the service-line register). A field left Nothing is no filter.
-=======
 ''' A consumer unit of the metering register: a row of `unidade_consumidora`. The fields that the service-line
 ''' queries (repositorioRamalUnidadeConsumidora) read through entidadeRamalUnidadeConsumidora.entidadeUNIDADECONSUMIDORA, and IDMEDIDOR that the line register reads. A field left Nothing is no filter.
->>>>>>> main
 ''' </summary>
 Public Class entidadeUnidadeConsumidora
     Public Property ID As Integer?
