@@ -771,17 +771,7 @@ CREATE TABLE `temp_fatura_a_image_pix_barras` (
   PRIMARY KEY (`id`), KEY (`nomemaquina`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 DROP TABLE IF EXISTS `temp_fatura_b_image_pix_barras`;
-CREATE TABLE `temp_fatura_b_image_pix_barras` (
-  `id` INT NOT NULL AUTO_INCREMENT,
-  `nomemaquina` VARCHAR(100) NULL,
-  `pix` TEXT NULL,
-  `barras` TEXT NULL,
-  `imagepix` LONGBLOB NULL,
-  `grupo` TEXT NULL,
-  `imagebarras` LONGBLOB NULL,
-  `numnf` DECIMAL(18,6) NULL,
-  PRIMARY KEY (`id`), KEY (`nomemaquina`)
-) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+CREATE TABLE `temp_fatura_b_image_pix_barras` LIKE `temp_fatura_a_image_pix_barras`;
 DROP TABLE IF EXISTS `temp_item_fatura`;
 CREATE TABLE `temp_item_fatura` (
   `id` INT NOT NULL AUTO_INCREMENT,
@@ -798,50 +788,11 @@ CREATE TABLE `temp_item_fatura` (
   PRIMARY KEY (`id`), KEY (`numnf`, `mesano`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 DROP TABLE IF EXISTS `temp_item_fatura_b`;
-CREATE TABLE `temp_item_fatura_b` (
-  `id` INT NOT NULL AUTO_INCREMENT,
-  `numnf` BIGINT NULL,
-  `mesano` VARCHAR(10) NULL,
-  `anomes_fat` INT NULL,
-  `cod` VARCHAR(20) NULL,
-  `coditem` VARCHAR(20) NULL,
-  `descr` VARCHAR(255) NULL,
-  `classe` VARCHAR(20) NULL,
-  `ref` VARCHAR(50) NULL,
-  `ta` VARCHAR(20) NULL,
-  `valor_item` DECIMAL(18,6) NULL,
-  PRIMARY KEY (`id`), KEY (`numnf`, `mesano`)
-) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+CREATE TABLE `temp_item_fatura_b` LIKE `temp_item_fatura`;
 DROP TABLE IF EXISTS `temp_item_fatura_a_nf3e`;
-CREATE TABLE `temp_item_fatura_a_nf3e` (
-  `id` INT NOT NULL AUTO_INCREMENT,
-  `numnf` BIGINT NULL,
-  `mesano` VARCHAR(10) NULL,
-  `anomes_fat` INT NULL,
-  `cod` VARCHAR(20) NULL,
-  `coditem` VARCHAR(20) NULL,
-  `descr` VARCHAR(255) NULL,
-  `classe` VARCHAR(20) NULL,
-  `ref` VARCHAR(50) NULL,
-  `ta` VARCHAR(20) NULL,
-  `valor_item` DECIMAL(18,6) NULL,
-  PRIMARY KEY (`id`), KEY (`numnf`, `mesano`)
-) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+CREATE TABLE `temp_item_fatura_a_nf3e` LIKE `temp_item_fatura`;
 DROP TABLE IF EXISTS `temp_item_fatura_b_nf3e`;
-CREATE TABLE `temp_item_fatura_b_nf3e` (
-  `id` INT NOT NULL AUTO_INCREMENT,
-  `numnf` BIGINT NULL,
-  `mesano` VARCHAR(10) NULL,
-  `anomes_fat` INT NULL,
-  `cod` VARCHAR(20) NULL,
-  `coditem` VARCHAR(20) NULL,
-  `descr` VARCHAR(255) NULL,
-  `classe` VARCHAR(20) NULL,
-  `ref` VARCHAR(50) NULL,
-  `ta` VARCHAR(20) NULL,
-  `valor_item` DECIMAL(18,6) NULL,
-  PRIMARY KEY (`id`), KEY (`numnf`, `mesano`)
-) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+CREATE TABLE `temp_item_fatura_b_nf3e` LIKE `temp_item_fatura`;
 DROP TABLE IF EXISTS `temp_hist_fatura_a`;
 CREATE TABLE `temp_hist_fatura_a` (
   `id` INT NOT NULL AUTO_INCREMENT,

@@ -11,9 +11,9 @@ Namespace Repositorio
             MyBase.New("tipo_medidor")
         End Sub
 
-        ''' <summary>The active rows, by description, for a list (the placeholder that the caller passes is no filter).</summary>
+        ''' <summary>Every row by description; the caller's placeholder (ID 0, " Selecione") is no filter.</summary>
         Public Function SelectOthersTables(obj As entidadeTipoMedidor) As List(Of entidadeTipoMedidor)
-            Return Selecionar(Of entidadeTipoMedidor)("tipo_medidor", New With {.SITUACAO = "Ativo"}, "ORDER BY `descricao`")
+            Return Selecionar(Of entidadeTipoMedidor)("tipo_medidor", Nothing, "ORDER BY `descricao`")
         End Function
     End Class
 End Namespace
