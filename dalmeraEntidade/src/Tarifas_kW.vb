@@ -1,0 +1,11 @@
+''' <summary>
+''' The tariffs of the demand of a group A invoice (contracted and exceeded), now and before, with their codes (values per kWh or kW, as TarifaProporcional gives them).
+''' </summary>
+Public Class Tarifas_kW
+    Public Property contratadaaa As Double
+    Public Property contratadaaa_antiga As Double
+    Public Property ultrapassada As Double
+    Public Property ultrapassada_antiga As Double
+    Public Property codigo_contratada As String
+    Public Property codigo_ultrapassada As String
+End Class
