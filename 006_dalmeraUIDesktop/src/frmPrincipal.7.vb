@@ -268,7 +268,7 @@ Partial Public Class frmPrincipal
             ' The repository path comes from configuration and defaults to "" when the key is
             ' absent.
             strRemotePath = GetConfig("autoUpdate.caminhoRepositorio", "", Nothing, "")
-            IniciaVerificacao("N", TipoUpdate.Sistema)
+            AutoUpdate.modUpdate.IniciaVerificacao("N", AutoUpdate.modPrincipal.TipoUpdate.Sistema)
         Catch ex As Exception
             MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

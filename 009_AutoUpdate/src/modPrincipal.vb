@@ -9,6 +9,10 @@ Public Class modPrincipal
 	Public Enum TipoUpdate
 		Internet
 		RedeLocal
+		' The names 006 gives the two sources: Sistema is the menu's check, read from the configured folder.
+		Http = Internet
+		Local = RedeLocal
+		Sistema = RedeLocal
 	End Enum
 
 	Public Declare Unicode Function GetShortPathName Lib "kernel32.dll" _
