@@ -8,6 +8,8 @@ command -v mariadbd >/dev/null 2>&1 || [ -x /usr/sbin/mariadbd ] || need="$need 
 command -v openssl >/dev/null 2>&1 || need="$need openssl"
 # The report stand-in (stubs/CrystalReports) writes its PDFs in DejaVu Sans.
 [ -e /usr/share/fonts/truetype/dejavu/DejaVuSans.ttf ] || need="$need fonts-dejavu-core"
+# PDFsharp draws the NF3e PDF in Liberation Sans (Arial's metrics).
+[ -e /usr/share/fonts/truetype/liberation/LiberationSans-Regular.ttf ] || need="$need fonts-liberation"
 if [ -n "$need" ]; then
   apt-get update -qq
   DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $need >/dev/null
