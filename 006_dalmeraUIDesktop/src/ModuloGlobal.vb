@@ -11,7 +11,6 @@ Imports dalmera.DNA.Suite
 Imports dalmera.UI.Desktop.Enums
 Imports System.Linq
 Imports System.Data.OleDb
-Imports Interop.MSFlexGridLib
 Imports System.Data
 Imports CrystalDecisions.CrystalReports.Engine
 

@@ -4,7 +4,6 @@ Imports CrystalDecisions.Shared
 Imports dalmera.BLL
 Imports dalmera.BLL.Repositorio
 Imports dalmera.ENTIDADE
-Imports Interop
 Imports Microsoft.SqlServer.Server
 Imports MimeKit.Cryptography
 Imports dalmera.Facade
