@@ -72,7 +72,7 @@ Partial Friend Class FrmPDD
                         sLivro = .TextMatrix(i, 6)
                         sConta = .TextMatrix(i, 7)
                         ' The consumer name is cut to its first 40 characters.
-                        sNomeCliente = Left(.TextMatrix(i, 8), 40)
+                        sNomeCliente = Strings.Left(.TextMatrix(i, 8), 40)
                         dtVencimento = CDate(.TextMatrix(i, 9))
                         iDias = CInt(.TextMatrix(i, 10))
                         dValor = CDbl(.TextMatrix(i, 11))

@@ -879,7 +879,7 @@ Friend Class FrmRelRecebDiaBancoClasse
 
                         ' For AL classes, the value from BuscaLivreEspecial is appended to TA. The
                         ' result must fit the VARCHAR(20) TA column.
-                        If Left(strTA, 2) = "AL" Then
+                        If Strings.Left(strTA, 2) = "AL" Then
                             vlivre = BuscaLivreEspecial(intUnid_Id)
                         Else
                             vlivre = ""
@@ -893,7 +893,7 @@ Friend Class FrmRelRecebDiaBancoClasse
                         strComando = strComando & "'" & Replace(vNmBanarrec, "'", "''") & "',"
 
                         dblvlrkWh = 0
-                        If Left(strTA, 1) = "A" Then
+                        If Strings.Left(strTA, 1) = "A" Then
 
                             'Letra A = '0302010010', '0302010011' e '0302010060', '0302010061'
                             dblvlrkWh = BuscaVlrItem(strItensServ, "0302010009")
@@ -920,7 +920,7 @@ Friend Class FrmRelRecebDiaBancoClasse
                         dblvlrICMS = 0
                         dblvlrICMS_ECE = 0
 
-                        If Left(strTA, 1) = "A" Then
+                        If Strings.Left(strTA, 1) = "A" Then
 
                             vl1 = 0
                             vl2 = 0
@@ -1020,7 +1020,7 @@ Friend Class FrmRelRecebDiaBancoClasse
                             dblvlrkWh = dblvlrkWh + vl4
                         End If
 
-                        If Left(strTA, 2) = "AL" Then
+                        If Strings.Left(strTA, 2) = "AL" Then
                             dblvlrkWh = dblvlrkWh + BuscaVlrItem(strItensServ, "0302060021") ' sso - loc inferior beneficiada
                             dblvlrkWh = dblvlrkWh + BuscaVlrItem(strItensServ, "0302060025") ' sso - loc inferior beneficiada
                             dblvlrkWh = dblvlrkWh - BuscaVlrItem(strItensServ, "0302020051") ' ene injetada
@@ -1033,7 +1033,7 @@ Friend Class FrmRelRecebDiaBancoClasse
                             dblvlrkWh = dblvlrkWh + BuscaVlrItem(strItensServ, "0302020058") ' ene injetada
                         End If
 
-                        If Left(strTA, 2) = "AV" Then
+                        If Strings.Left(strTA, 2) = "AV" Then
                             dblvlrkWh = dblvlrkWh + BuscaVlrItem(strItensServ, "0302060023") ' ene injetada
                         End If
 
@@ -1050,7 +1050,7 @@ Friend Class FrmRelRecebDiaBancoClasse
 
 
                         dblvlrkWh = 0
-                        If Left(strTA, 1) = "A" Then
+                        If Strings.Left(strTA, 1) = "A" Then
                             dblvlrkWh = BuscaVlrItem(strItensServ, "0302020012")
                         End If
                         dblvlrkWh = dblvlrkWh + BuscaVlrItem(strItensServ, "0302020031") ' icms/reserva
@@ -1060,7 +1060,7 @@ Friend Class FrmRelRecebDiaBancoClasse
                         dblvlrkWh = dblvlrkWh + BuscaVlrItem(strItensServ, "0302020027") ' alibnfb 02
                         dblvlrkWh = dblvlrkWh + BuscaVlrItem(strItensServ, "0302020028") ' alibnfb 02
                         dblvlrkWh = dblvlrkWh + BuscaVlrItem(strItensServ, "0302990044") ' alibnfb 99
-                        If Left(strTA, 1) = "B" Then
+                        If Strings.Left(strTA, 1) = "B" Then
                             dblvlrkWh = dblvlrkWh + BuscaVlrItem(strItensServ, "0302020012") ' alerj
                         End If
                         strComando = strComando & " " & Replace(CStr(dblvlrkWh), ",", ".") & ","
@@ -1157,7 +1157,7 @@ Friend Class FrmRelRecebDiaBancoClasse
                             ' other six codes are subtracted. Here those six are forced negative
                             ' so the value written to the _itens table carries the same sign.
                             If CodServ = "0302020051" Or CodServ = "0302020052" Or CodServ = "0302020053" Or CodServ = "0302020054" Or CodServ = "0302020055" Or CodServ = "0302020056" Or CodServ = "0302020057" Or CodServ = "0302020058" Then
-                                If Not CDbl(Right(CodServ, 1)) = 4 And Not CDbl(Right(CodServ, 1)) = 8 Then
+                                If Not CDbl(Strings.Right(CodServ, 1)) = 4 And Not CDbl(Strings.Right(CodServ, 1)) = 8 Then
                                     If dblvlrTOTAL > 0 Then dblvlrTOTAL = dblvlrTOTAL * (-1)
                                 End If
                                 bytFlgLidoItens = True

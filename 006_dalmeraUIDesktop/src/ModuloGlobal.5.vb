@@ -15,14 +15,14 @@ Partial Module ModuloGlobal
 
 
         ' Busca em parâmetros o tipo de Indice a ser usado....
-        strIndice = Trim(GetConfig(strConfiguracao:="indice.correcao.monetaria"))
+        strIndice = Trim(GetConfig(pParametro:="indice.correcao.monetaria"))
         ' When the setting is blank, IPCA is stored as the default, so later calls find a value.
         If strIndice = "" Then
-            SetConfig(strConfiguracao:="indice.correcao.monetaria",
-                        strTipo:="String",
-                        strValor:="IPCA",
-                        strValorPadrao:="IPCA",
-                        strDescricao:="Indice a ser usado no calculo de Correção Monetária (IPCA/IGP-M/INPC)")
+            SetConfig(pParametro:="indice.correcao.monetaria",
+                        pTipo:="String",
+                        pValor:="IPCA",
+                        pValorPadrao:="IPCA",
+                        pDescricao:="Indice a ser usado no calculo de Correção Monetária (IPCA/IGP-M/INPC)")
               strIndice = "IPCA"
         End If
 
@@ -48,7 +48,7 @@ Partial Module ModuloGlobal
                         ' Turns the monthly percentage into a daily fraction, then passes it to
                         ' Arredondar with 12 places. Example: 0.62 with day 31 gives 0.62 / 100 /
                         ' 31 = 0.0002.
-                        lngIndiceCMDia = Arredondar(lngIndiceCMDia / 100 / Day(datUltimoDiaMes), 12)
+                        lngIndiceCMDia = Arredondar(lngIndiceCMDia / 100 / DateAndTime.Day(datUltimoDiaMes), 12)
                     End If
                 Next
             End If

@@ -291,7 +291,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                         System.Windows.Forms.Application.DoEvents()
                     End If
                     ' Agreements starting with "9030" are billed but never updated here.
-                    If (strConvenio <> String.Empty And Left(strConvenio, 4) <> "9030") Then
+                    If (strConvenio <> String.Empty And Strings.Left(strConvenio, 4) <> "9030") Then
                         entidadeConvenios.REF = "Pago"
                         entidadeConvenios.ZONA = astrZona
                         entidadeConvenios.LIVRO = astrLivro
@@ -340,10 +340,10 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
             If gstrEmpresaUsarNovoCalIlum = "N" Then
                 ' The class key is the first digit, or two digits for classes starting with
                 ' "6". "6201" gives 62 and "1010" gives 1.
-                Dim strClasseCodigo = Left(astrClas, 2)
+                Dim strClasseCodigo = Strings.Left(astrClas, 2)
 
-                If Left(strClasseCodigo, 1) <> "6" Then
-                    shtClasse = Left(strClasseCodigo, 1)
+                If Strings.Left(strClasseCodigo, 1) <> "6" Then
+                    shtClasse = Strings.Left(strClasseCodigo, 1)
                 Else
                     shtClasse = strClasseCodigo
                 End If
@@ -401,7 +401,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                                     ' And binds tighter than Or, so class "61" gets zero
                                     ' whatever the consumption. Class "9" gets zero only below
                                     ' 50.
-                                    If adblConsumo < 50 And Left(astrClas, 1) = "9" Or Left(astrClas, 2) = "61" Then
+                                    If adblConsumo < 50 And Strings.Left(astrClas, 1) = "9" Or Strings.Left(astrClas, 2) = "61" Then
                                         dblTotalIlum = 0
                                     Else
                                         dblTotalIlum = Truncate((doubleTotalValorBaseCip * (dblValorTot / 100)), 2)
@@ -450,7 +450,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
         Try
 
             ' The integer class is compared through its first two digits as text.
-            If Left(aintClasse, 2) = "63" Then
+            If Strings.Left(aintClasse, 2) = "63" Then
                 If gstrEmpresa_UF = "SC" Then
                     If doubleTotalBICMS > 0 Then
                         dblBasePisCofins = Arredondar(doubleTotalBICMS + doubleTotalBICMS1, 2)
@@ -506,7 +506,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                     AdicionaGridItem("9090000004", dblValor_Cod0, "( " & 1.2 & "%)", "N", "N")
                     doubleTotalRetencao = doubleTotalRetencao + dblValor_Cod0
                 End If
-            ElseIf Left(aintClasse, 2) = "61" Or Left(aintClasse, 2) = "62" Or Left(aintClasse, 2) = "64" Or Left(aintClasse, 2) = "72" Then
+            ElseIf Strings.Left(aintClasse, 2) = "61" Or Strings.Left(aintClasse, 2) = "62" Or Strings.Left(aintClasse, 2) = "64" Or Strings.Left(aintClasse, 2) = "72" Then
                 ' In SC, class 6201 gets no withholding at all.
                 If gstrEmpresa_UF = "SC" And aintClasse = "6201" Then
                     Exit Sub

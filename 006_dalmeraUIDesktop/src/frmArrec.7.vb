@@ -45,12 +45,12 @@ Partial Friend Class frmArrec
             ' Only a tariff starting with B uses the group B constant. A4 and AS use a single kWh
             ' constant, and AA, AV and AL list both the peak and off-peak constants. Any other
             ' tariff leaves strConst as Nothing, which is saved as an empty string.
-            If Left(txtTarifa.Text, 1) = "B" Then
+            If Strings.Left(txtTarifa.Text, 1) = "B" Then
                 strConst = txtGBConstante.Text
             Else
-                If Left(txtTarifa.Text, 2) = "A4" Or Left(txtTarifa.Text, 2) = "AS" Then
+                If Strings.Left(txtTarifa.Text, 2) = "A4" Or Strings.Left(txtTarifa.Text, 2) = "AS" Then
                     strConst = txtGACConstkWh.Text
-                ElseIf Left(txtTarifa.Text, 2) = "AA" Or Left(txtTarifa.Text, 2) = "AV" Or Left(txtTarifa.Text, 2) = "AL" Then
+                ElseIf Strings.Left(txtTarifa.Text, 2) = "AA" Or Strings.Left(txtTarifa.Text, 2) = "AV" Or Strings.Left(txtTarifa.Text, 2) = "AL" Then
                     strConst = " ponta: " & txtGAHConstkWhP.Text & " - fora ponta: " & txtGAHConstkWhFP.Text
                 End If
             End If
@@ -65,7 +65,7 @@ Partial Friend Class frmArrec
             strSql = strSql & "CIDADE          = """ & EscapaSql(Trim(txtCidadeU.Text)) & """, "
             strSql = strSql & "DISTRITO        = """ & EscapaSql(Trim(txtDistritoU.Text)) & """, "
             ' The class code and description are cut to 38 characters in total.
-            strSql = strSql & "CLASSE          = """ & EscapaSql(Left(txtClasse.Text & " - " & txtDescrClasse.Text, 38)) & """, "
+            strSql = strSql & "CLASSE          = """ & EscapaSql(Strings.Left(txtClasse.Text & " - " & txtDescrClasse.Text, 38)) & """, "
             strSql = strSql & "MEDIDOR         = """ & EscapaSql(txtMedkWh.Text) & """, "
             strSql = strSql & "CONSTANTE       = """ & EscapaSql(strConst) & """, "
             ' Character 5 of the route is skipped, so "0012-0345" becomes "0012/0345".
@@ -351,7 +351,7 @@ Partial Friend Class frmArrec
                 For intX = 0 To .Items.Count - 1
                     ' Items are matched by their first two characters against the day padded to
                     ' two digits, so "5" matches an item starting with "05".
-                    If Left(VB6.GetItemString(cmbDiaVenc, intX), 2) = VB6.Format(astrDiaVenc, "00") Then
+                    If Strings.Left(VB6.GetItemString(cmbDiaVenc, intX), 2) = VB6.Format(astrDiaVenc, "00") Then
                         .SelectedIndex = intX
                         ' Moving intX past the end stops the loop at the first match. With no
                         ' match the current selection is kept.

@@ -24,7 +24,7 @@ Partial Friend Class frmCalcNivelTensao
             ' Adds one day through the OLE Automation serial so the result rolls over into the
             ' next month. Month 12 rolls into January of the following year. idteBase then holds
             ' day 1 of the month after the billing month.
-            idteBase = System.Date.FromOADate(DateSerial(Year(idteBase), Month(idteBase), Day(idteBase)).ToOADate() + 1)
+            idteBase = System.Date.FromOADate(DateSerial(Year(idteBase), Month(idteBase), DateAndTime.Day(idteBase)).ToOADate() + 1)
 
             dtpIni.Value = idteBase
             ' Ends the default period on the last day of the month that dtpIni starts. The default

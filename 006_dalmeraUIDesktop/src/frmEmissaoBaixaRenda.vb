@@ -1174,7 +1174,7 @@ Friend Class frmEmissaoBaixaRenda
                     End If
                     ' Switch returns Nothing for a phase other than M, B or T, which leaves the
                     ' cell empty.
-                    memCampos = memCampos & Switch(strFase = "M", "Monfásico", strFase = "B", "Bifásico", strFase = "T", "Trifásico") & ";" & intResTotal & ";"
+                    memCampos = memCampos & Interaction.Switch(strFase = "M", "Monfásico", strFase = "B", "Bifásico", strFase = "T", "Trifásico") & ";" & intResTotal & ";"
                     memCampos = memCampos & FormatNumber(intT1Qtde, 0) & ";" & FormatNumber(intTotBxQtde, 0) & ";" & FormatNumber(intT2Qtde, 0) & ";" & FormatNumber(intT3Qtde, 0) & ";" & FormatNumber(intT4Qtde, 0) & ";"
                     memCampos = memCampos & FormatNumber(dblT1kWh, 3) & ";" & FormatNumber(dblTotBxkWh, 3) & ";" & FormatNumber(dblT2kWh, 3) & ";" & FormatNumber(dblT3kWh, 3) & ";" & FormatNumber(dblT4kWh, 3) & ";"
                     memCampos = memCampos & FormatNumber(dblT1Valr, 2) & ";" & FormatNumber(dblTotBxValr, 2) & ";" & FormatNumber(dblT2BxValr, 2) & ";" & FormatNumber(dblT3BxValr, 2) & ";" & FormatNumber(dblT4BxValr, 2) & ";"

@@ -1229,7 +1229,7 @@ Friend Class frmEmissaoBaixaRendaVI
 
                     ' Switch returns Nothing for a letter other than M, B or T, which leaves that
                     ' cell empty.
-                    strAux = strAux & Switch(strFase = "M", "Monfásico", _
+                    strAux = strAux & Interaction.Switch(strFase = "M", "Monfásico", _
                                              strFase = "B", "Bifásico", _
                                              strFase = "T", "Trifásico") & ";"
                     strAux = strAux & FormatNumber(intTotResidencial, 0) & ";"

@@ -790,7 +790,7 @@ proximo:
                     ' vrAux is set to 0 just above, so inta is always 1 here.
                     inta = IIf(vrAux > 0, 2, 1)
                     BanAux = Trim(IIf(IsDBNull(row("BANARREC")), "000", row("BANARREC")))
-                    DescrAux = ModuloGlobal.BuscaNMBanco(BanAux)
+                    DescrAux = moduleGlobal.BuscaNMBanco(BanAux)
                     aboolCriarTabela = True
                     '** COTA DE CONSERVAÇÃO OU USO DE ILUMINAÇÃO PÚBLICA***
                     If Tpauxst = "C" Then

@@ -220,7 +220,7 @@ Partial Public Class frmFaturamentoGrupoA
                     convenio.NUMNF = strNumNF
                     convenio.ANOMES_FAT = strAnomesFat
                     convenio.SIT = "Pago"
-                    If convenio.CONVENIO <> String.Empty And Left(convenio.CONVENIO, 4) <> "9030" Then
+                    If convenio.CONVENIO <> String.Empty And Strings.Left(convenio.CONVENIO, 4) <> "9030" Then
                         repNF.Update_6(convenio)
                     End If
                 Next
@@ -251,7 +251,7 @@ Partial Public Class frmFaturamentoGrupoA
                         convenio.ANOMES_FAT = strAnomesFat
                         convenio.SIT = "Pago"
 
-                        If convenio.CONVENIO <> String.Empty And Left(convenio.CONVENIO, 4) <> "9030" Then
+                        If convenio.CONVENIO <> String.Empty And Strings.Left(convenio.CONVENIO, 4) <> "9030" Then
                             repNF.Update_6(convenio)
                         End If
 
@@ -316,7 +316,7 @@ Partial Public Class frmFaturamentoGrupoA
                     convenio.ANOMES_FAT = strAnomesFat
                     convenio.SIT = "Pago"
 
-                    If convenio.CONVENIO <> String.Empty And Left(convenio.CONVENIO, 4) <> "9030" Then
+                    If convenio.CONVENIO <> String.Empty And Strings.Left(convenio.CONVENIO, 4) <> "9030" Then
                         repNF.Update_6(convenio)
                     End If
 

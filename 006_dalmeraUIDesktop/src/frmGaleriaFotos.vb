@@ -16,7 +16,7 @@ Public Class frmGaleriaFotos
         Dim converter As New ImageConverter()
         ' An empty list leaves both panels blank; a failed conversion throws out of the
         ' constructor.
-        For Each entidade In entidadeFotoEvidencia
+        For Each entidade As Object In entidadeFotoEvidencia
             imagens.Add(converter.ConvertFrom(entidade.Base64))
         Next
 

@@ -170,12 +170,12 @@ Partial Friend Class frmImpFat
                             ' AUX_CONVENIOS_DIVERSOSURA01. Machines whose names end in the same
                             ' five characters use the same table. Both tables are emptied before
                             ' the query runs, even if the query later finds no rows.
-                            strqueryEXEC = "DELETE FROM AUX_CONVENIOS_DIVERSOS" & Right(My.Computer.Name, 5)
+                            strqueryEXEC = "DELETE FROM AUX_CONVENIOS_DIVERSOS" & Strings.Right(My.Computer.Name, 5)
                             objExecAtualizaBancoDados.QUERY_NAME = strqueryEXEC
                             repositorioExecAtualizaBancosDados.Execute(objExecAtualizaBancoDados)
 
                             strqueryEXEC = ""
-                            strqueryEXEC = "DELETE FROM AUX_CONVENIOS_DIVERSOS_2" & Right(My.Computer.Name, 5)
+                            strqueryEXEC = "DELETE FROM AUX_CONVENIOS_DIVERSOS_2" & Strings.Right(My.Computer.Name, 5)
                             objExecAtualizaBancoDados.QUERY_NAME = strqueryEXEC
                             repositorioExecAtualizaBancosDados.Execute(objExecAtualizaBancoDados)
 
@@ -200,7 +200,7 @@ Partial Friend Class frmImpFat
                             Dim strqueryEXEC As String = ""
                             ' Same per-machine suffix as the Convênios tables. The table is
                             ' emptied before the query, whatever the query returns.
-                            strqueryEXEC = "DELETE FROM AUX_SERVICOS_TAXADOS" & Right(My.Computer.Name, 5)
+                            strqueryEXEC = "DELETE FROM AUX_SERVICOS_TAXADOS" & Strings.Right(My.Computer.Name, 5)
                             objExecAtualizaBancoDados.QUERY_NAME = strqueryEXEC
                             repositorioExecAtualizaBancosDados.Execute(objExecAtualizaBancoDados)
 

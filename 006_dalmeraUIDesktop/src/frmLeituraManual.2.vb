@@ -378,10 +378,10 @@ Partial Friend Class frmLeituraManual
             ' A reading day beyond the length of the previous month is capped to that month's
             ' last day. Example: day 31 after a 30-day month gives day 30 of that previous
             ' month.
-            If dtpLeitura.Value.Day > Day(indTest) Then
+            If dtpLeitura.Value.Day > DateAndTime.Day(indTest) Then
                 ' In VB6.Format, "mm" outside a time context means month, so this keeps
                 ' indTest's month and year.
-                dtpLeituraAnt.Value = CDate(VB6.Format(CStr(Day(indTest)) & "/" & VB6.Format(indTest, "mm/yyyy"), "dd/MM/yyyy"))
+                dtpLeituraAnt.Value = CDate(VB6.Format(CStr(DateAndTime.Day(indTest)) & "/" & VB6.Format(indTest, "mm/yyyy"), "dd/MM/yyyy"))
             Else
                 ' Otherwise the previous date takes the reading's own day, month and year, so
                 ' both pickers show the same date.

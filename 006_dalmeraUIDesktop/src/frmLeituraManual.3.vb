@@ -205,7 +205,7 @@ Partial Friend Class frmLeituraManual
                                     ' Len(.Text) is used as a Boolean, so any nonzero length is
                                     ' True. The guard keeps Left from receiving a length of -1 on
                                     ' empty text, which would throw.
-                                    If Len(.Text) Then .Text = Left(.Text, Len(.Text) - 1)
+                                    If Len(.Text) Then .Text = Strings.Left(.Text, Len(.Text) - 1)
                                 Case Else
                                     ' The grid cell is edited by hand here, one character per
                                     ' keypress. Only characters that IsNumeric accepts are

@@ -134,7 +134,7 @@ Partial Friend Class frmLeituraManual
                         ' A null situation is treated as connected.
                         vSituacao = UCase(IIf(IsDBNull(oItemUCFaturamento.SITUACAO), "L", oItemUCFaturamento.SITUACAO))
                         ' Switch returns Nothing for any code other than D, C, I, N or L.
-                        vSituacao = Switch(vSituacao = "D", "DESLIGADO", vSituacao = "C", "CORTADO", vSituacao = "I", "DESATIVADO", vSituacao = "N", "NÃO LIGADO", vSituacao = "L", "LIGADO")
+                        vSituacao = Interaction.Switch(vSituacao = "D", "DESLIGADO", vSituacao = "C", "CORTADO", vSituacao = "I", "DESATIVADO", vSituacao = "N", "NÃO LIGADO", vSituacao = "L", "LIGADO")
                         vSituacaoDT = IIf(IsDBNull(oItemUCFaturamento.NUM), "L", oItemUCFaturamento.NUM)
 
                         vLeitCons = IIf(IsDBNull(oItemUCFaturamento.ULTLEIT), "0", oItemUCFaturamento.ULTLEIT)

@@ -16,6 +16,9 @@ Partial Class frmLeituraManual
         End If
         MyBase.Dispose(Disposing)
     End Sub
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+    Public ToolTip1 As System.Windows.Forms.ToolTip
     Private objBancoDados As New dalmera.ENTIDADE.entidadeAtualizaBancoDados()
     Private repBancoDados As New dalmera.BLL.Repositorio.repositorioAtualizaBancoDados()
     Private mouseSobreGrid As Boolean = False

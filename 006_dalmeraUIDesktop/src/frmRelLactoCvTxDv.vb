@@ -204,7 +204,7 @@ Friend Class frmRelLactoCvTxDv
                         ' every other selected code is read from convenios here. The two filters
                         ' must stay complementary, or a code would be reported twice or not at
                         ' all.
-                        If Left(.Items(iImp).Text, 4) <> "9040" Then
+                        If Strings.Left(.Items(iImp).Text, 4) <> "9040" Then
                             sCodSel = sCodSel & SqlTexto(.Items(iImp).Text) & ","
                             bemImp = True
                         End If
@@ -214,7 +214,7 @@ Friend Class frmRelLactoCvTxDv
             If Len(Trim(sCodSel)) > 0 Then
                 ' Left drops the trailing comma left by the loop. For example,
                 ' '9030001','9070002', becomes '9030001','9070002'.
-                sSql = sSql & "   AND `convenios`.`convenio` IN(" & Left(sCodSel, Len(sCodSel) - 1) & ") "
+                sSql = sSql & "   AND `convenios`.`convenio` IN(" & Strings.Left(sCodSel, Len(sCodSel) - 1) & ") "
             End If
             ' The query runs only when at least one non-9040 code is selected. With an empty
             ' selection neither query runs, so no rows are written and lPrint shows its "no
@@ -259,7 +259,7 @@ Friend Class frmRelLactoCvTxDv
                         sSql = sSql & " """ & VB6.Format(dDt_fim, "yyyy-MM-dd") & """), " & vbCrLf
                         ' Cuts the last four characters (the comma, the space and vbCrLf), so the
                         ' statement ends at the closing parenthesis of its single row.
-                        sSql = Left(sSql, Len(sSql) - 4)
+                        sSql = Strings.Left(sSql, Len(sSql) - 4)
                         objExecAtuatlizaBancoDados.QUERY_NAME = sSql
                         repositorioExecAtualizaBancoDados.Execute(objExecAtuatlizaBancoDados)
                         BarraProgresso(ProgressBar, lblPerc, lblInfo, 1, 0, "Convênios")
@@ -298,7 +298,7 @@ Friend Class frmRelLactoCvTxDv
                     For iImp = 0 To .Items.Count - 1
                         ' This is the complement of the convenios filter above: only codes
                         ' starting with 9040 are looked up in taxas.
-                        If Left(.Items(iImp).Text, 4) = "9040" Then
+                        If Strings.Left(.Items(iImp).Text, 4) = "9040" Then
                             sCodSel = sCodSel & SqlTexto(.Items(iImp).Text) & ","
                             bemImpTx = True
                         End If
@@ -306,7 +306,7 @@ Friend Class frmRelLactoCvTxDv
                 End If
             End With
             If Len(Trim(sCodSel)) > 0 Then
-                sSql = sSql & " AND `taxas`.`codigo` IN(" & Left(sCodSel, Len(sCodSel) - 1) & ") "
+                sSql = sSql & " AND `taxas`.`codigo` IN(" & Strings.Left(sCodSel, Len(sCodSel) - 1) & ") "
             End If
             If bemImpTx Then
                 objAtuatlizaBancoDados.QUERY_NAME = sSql
@@ -339,7 +339,7 @@ Friend Class frmRelLactoCvTxDv
                         sSql = sSql & " """ & VB6.Format(dDt_fim, "yyyy-MM-dd") & """), " & vbCrLf
                         ' Cuts the trailing comma, space and vbCrLf, as in the convenios loop,
                         ' leaving one complete VALUES row.
-                        sSql = Left(sSql, Len(sSql) - 4)
+                        sSql = Strings.Left(sSql, Len(sSql) - 4)
                         objExecAtuatlizaBancoDados.QUERY_NAME = sSql
                         repositorioExecAtualizaBancoDados.Execute(objExecAtuatlizaBancoDados)
                         BarraProgresso(ProgressBar, lblPerc, lblInfo, 1, 0, "Taxas")
@@ -420,7 +420,7 @@ Friend Class frmRelLactoCvTxDv
                         sSql = sSql & SqlTexto(sCod) & "), "
                     Next
                     ' Drops the trailing comma and space after the last VALUES row.
-                    objExecAtuatlizaBancoDados.QUERY_NAME = Left(sSql, Len(sSql) - 2)
+                    objExecAtuatlizaBancoDados.QUERY_NAME = Strings.Left(sSql, Len(sSql) - 2)
                     repositorioExecAtualizaBancoDados.Execute(objExecAtuatlizaBancoDados)
                 End If
             End With

@@ -347,9 +347,9 @@ Friend Class frmRelReceitaBandeira
                         ' AS and A4 share this branch and grid row 12. Their amounts go to CBT
                         ' column 4, which the XML writes as A4, while the AS tag is always written
                         ' as zero.
-                        If strTa = "AS" Or strTa = "A4" Or Left(strTa, 1) = "B" Then
+                        If strTa = "AS" Or strTa = "A4" Or Strings.Left(strTa, 1) = "B" Then
 
-                            If Left(strTa, 1) <> "B" Then
+                            If Strings.Left(strTa, 1) <> "B" Then
 
                                 dblQtdeBRenda = BuscaVlrItem(strServ, "0302020009") * intSinal
                                 crcVrlLiqBRenda = BuscaVlrItem(strServ, "0302120009") * intSinal

@@ -267,7 +267,7 @@ Partial Friend Class frmRelRendaNaoFaturadaNovo
                     ' minus the day of its reading. For example, in a 31-day month with a reading
                     ' on the 20th, this gives 11. It must be computed here, because the loop below
                     ' overwrites the reading dates with those of earlier invoices.
-                    shrQtdEstorno = UltimoDiaMes(Month(dtpMesAnoReverso.Value), Year(dtpMesAnoReverso.Value)) - Day(dtpData_Leitura)
+                    shrQtdEstorno = UltimoDiaMes(Month(dtpMesAnoReverso.Value), Year(dtpMesAnoReverso.Value)) - DateAndTime.Day(dtpData_Leitura)
 
                     ' This starts as the length of this invoice's reading period. The loop below
                     ' adds the periods of the earlier invoices, so this matches the days covered

@@ -231,7 +231,7 @@ Partial Public Module moduleGlobal
     ''' Returns the bank name, with "(Débito)" appended for debit banks. It returns an empty string
     ''' when no bank matches.
     ''' </summary>
-    Private Function BuscaNMBanco(ByVal astrBanco As String, Optional ByVal sTipo As String = "") As String
+    Public Function BuscaNMBanco(ByVal astrBanco As String, Optional ByVal sTipo As String = "") As String
 
         Dim adblBAN_ID As Integer
 

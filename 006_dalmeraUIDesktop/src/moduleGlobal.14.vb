@@ -53,7 +53,7 @@ Partial Module moduleGlobal
         End Try
     End Function
 
-    Private Function BuscaLivreEspecial(ByVal alngUnidId As Integer) As String
+    Public Function BuscaLivreEspecial(ByVal alngUnidId As Integer) As String
         Dim lobjUCFaturamento As New entidadeUCFaturamento
         Dim lobjRepositorioUCFaturamento As New dalmera.BLL.Repositorio.repositorioUCFaturamento
         Dim intlivreespecial As Short

@@ -1,0 +1,22 @@
+Imports dalmera.BLL.Repositorio
+Imports dalmera.ENTIDADE
+
+Partial Module ModuloGlobal
+
+    ''' <summary>
+    ''' Fills the combo with a clsItemData a row of the query: `Codigo` as ItemData, `Descricao` as the text shown,
+    ''' `Apoio` (when the query has it) as Text1.
+    ''' </summary>
+    Public Sub PreencheCombo_clsItem(ByVal combo As ComboBox, ByVal strSQL As String)
+        Dim objBD As New entidadeAtualizaBancoDados With {.QUERY_NAME = strSQL}
+        Dim dt As DataTable = New repositorioAtualizaBancoDados().Consultar(objBD)
+        combo.Items.Clear()
+        For Each dr As DataRow In dt.Rows
+            combo.Items.Add(New clsItemData With {
+                .ItemData = CLng(dr("Codigo")),
+                .Text = Convert.ToString(dr("Descricao")),
+                .Text1 = If(dt.Columns.Contains("Apoio"), Convert.ToString(dr("Apoio")), String.Empty)})
+        Next
+    End Sub
+
+End Module
