@@ -496,7 +496,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
     ''' Appends one tariff item with seven columns in fixed order: code, value, reference,
     ''' description, sequence label, totaliza, tributa.
     ''' </summary>
-    Public Sub AdicionaGridItem(ByVal astrCodigo As String, ByVal adblValor As Double, ByVal astrReferecia As String, ByVal astrTotaliza As String, Optional ByVal astrTributa As String = "N")
+    Public Sub AdicionaGridItem(ByVal astrCodigo As String, ByVal adblValor As Double, Optional ByVal astrReferecia As String = "", Optional ByVal astrTotaliza As String = "N", Optional ByVal astrTributa As String = "N")
         Dim astrFormat As String
         Try
 
