@@ -63,54 +63,61 @@ Namespace Global.dalmera.Facade.Global
 
     End Class
 
-    ''' <summary>The kinds of tariff flag, table `tipo_bandeira` (alias tb in the screens' filters).</summary>
-    Public Class TipoBandeirasFacade
-        Implements ITipoBandeirasFacade
+    ''' <summary>
+    ''' A register over one table: reads with the screen's WHERE and ORDER BY after its SELECT, writes with the
+    ''' DTO's properties as parameters, deletes by `id`.
+    ''' </summary>
+    Public MustInherit Class CrudFacade(Of TDto As New)
+        Implements ICrudFacade
+
+        Private ReadOnly tabela, consulta, inclusao, alteracao As String
+
+        Protected Sub New(tabela As String, consulta As String, inclusao As String, alteracao As String)
+            Me.tabela = tabela : Me.consulta = consulta : Me.inclusao = inclusao : Me.alteracao = alteracao
+        End Sub
 
         Public Function Read(sigla As String, where As String, orderBy As String) As CrudResultado Implements ICrudFacade.Read
-            Return FacadeFactory.Executar(Function() FacadeFactory.Lidos(repositorioBase.Consultar(Of TipoBandeirasReadResultDto)(
-                "SELECT tb.`id`, tb.`descricao`, tb.`situacao` FROM `tipo_bandeira` tb " & where & " " & orderBy)))
+            Return FacadeFactory.Executar(Function() FacadeFactory.Lidos(repositorioBase.Consultar(Of TDto)(consulta & " " & where & " " & orderBy)))
         End Function
 
         Public Function Create(sigla As String, dto As Object) As CrudResultado Implements ICrudFacade.Create
-            Return FacadeFactory.Executar(Function() FacadeFactory.Gravado(repositorioBase.Executar(
-                "INSERT INTO `tipo_bandeira` (`descricao`, `situacao`, `idusuarios`) VALUES (@Descricao, @Situacao, @IdUsuarios)", dto)))
+            Return FacadeFactory.Executar(Function() FacadeFactory.Gravado(repositorioBase.Executar(inclusao, dto)))
         End Function
 
         Public Function Update(sigla As String, dto As Object) As CrudResultado Implements ICrudFacade.Update
-            Return FacadeFactory.Executar(Function() FacadeFactory.Gravado(repositorioBase.Executar(
-                "UPDATE `tipo_bandeira` SET `descricao` = @Descricao, `situacao` = @Situacao, `idusuarios` = @IdUsuarios WHERE `id` = @Id", dto)))
+            Return FacadeFactory.Executar(Function() FacadeFactory.Gravado(repositorioBase.Executar(alteracao, dto)))
         End Function
 
         Public Function Delete(sigla As String, id As Integer) As CrudResultado Implements ICrudFacade.Delete
             Return FacadeFactory.Executar(Function() FacadeFactory.Gravado(repositorioBase.Executar(
-                "DELETE FROM `tipo_bandeira` WHERE `id` = @Id", New With {.Id = id})))
+                "DELETE FROM `" & tabela & "` WHERE `id` = @Id", New With {.Id = id})))
         End Function
+    End Class
+
+    ''' <summary>The kinds of tariff flag, table `tipo_bandeira` (alias tb in the screens' filters).</summary>
+    Public Class TipoBandeirasFacade
+        Inherits CrudFacade(Of TipoBandeirasReadResultDto)
+        Implements ITipoBandeirasFacade
+
+        Public Sub New()
+            MyBase.New("tipo_bandeira",
+                       "SELECT tb.`id`, tb.`descricao`, tb.`situacao` FROM `tipo_bandeira` tb",
+                       "INSERT INTO `tipo_bandeira` (`descricao`, `situacao`, `idusuarios`) VALUES (@Descricao, @Situacao, @IdUsuarios)",
+                       "UPDATE `tipo_bandeira` SET `descricao` = @Descricao, `situacao` = @Situacao, `idusuarios` = @IdUsuarios WHERE `id` = @Id")
+        End Sub
     End Class
 
     ''' <summary>The flags' values by start of validity, table `bandeiras` (alias b in the screens' filters).</summary>
     Public Class BandeirasFacade
+        Inherits CrudFacade(Of BandeirasReadResultDto)
         Implements IBandeirasFacade
 
-        Public Function Read(sigla As String, where As String, orderBy As String) As CrudResultado Implements ICrudFacade.Read
-            Return FacadeFactory.Executar(Function() FacadeFactory.Lidos(repositorioBase.Consultar(Of BandeirasReadResultDto)(
-                "SELECT b.`id`, b.`idtipo_bandeira` AS `IdTipoBandeira`, b.`vigencia`, b.`valor`, b.`situacao` FROM `bandeiras` b " & where & " " & orderBy)))
-        End Function
-
-        Public Function Create(sigla As String, dto As Object) As CrudResultado Implements ICrudFacade.Create
-            Return FacadeFactory.Executar(Function() FacadeFactory.Gravado(repositorioBase.Executar(
-                "INSERT INTO `bandeiras` (`idtipo_bandeira`, `vigencia`, `valor`, `situacao`, `idusuarios`) VALUES (@IdTipoBandeira, @Vigencia, @Valor, @Situacao, @IdUsuarios)", dto)))
-        End Function
-
-        Public Function Update(sigla As String, dto As Object) As CrudResultado Implements ICrudFacade.Update
-            Return FacadeFactory.Executar(Function() FacadeFactory.Gravado(repositorioBase.Executar(
-                "UPDATE `bandeiras` SET `idtipo_bandeira` = @IdTipoBandeira, `vigencia` = @Vigencia, `valor` = @Valor, `situacao` = @Situacao, `idusuarios` = @IdUsuarios WHERE `id` = @Id", dto)))
-        End Function
-
-        Public Function Delete(sigla As String, id As Integer) As CrudResultado Implements ICrudFacade.Delete
-            Return FacadeFactory.Executar(Function() FacadeFactory.Gravado(repositorioBase.Executar(
-                "DELETE FROM `bandeiras` WHERE `id` = @Id", New With {.Id = id})))
-        End Function
+        Public Sub New()
+            MyBase.New("bandeiras",
+                       "SELECT b.`id`, b.`idtipo_bandeira` AS `IdTipoBandeira`, b.`vigencia`, b.`valor`, b.`situacao` FROM `bandeiras` b",
+                       "INSERT INTO `bandeiras` (`idtipo_bandeira`, `vigencia`, `valor`, `situacao`, `idusuarios`) VALUES (@IdTipoBandeira, @Vigencia, @Valor, @Situacao, @IdUsuarios)",
+                       "UPDATE `bandeiras` SET `idtipo_bandeira` = @IdTipoBandeira, `vigencia` = @Vigencia, `valor` = @Valor, `situacao` = @Situacao, `idusuarios` = @IdUsuarios WHERE `id` = @Id")
+        End Sub
     End Class
 
 End Namespace
