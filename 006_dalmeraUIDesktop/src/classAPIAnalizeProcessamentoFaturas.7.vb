@@ -162,7 +162,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
     ''' The result is rounded to whole units and returned as Integer. Any error, including an
     ''' overflow in that conversion, returns 0.
     ''' </summary>
-    Public Function CalConsumoN(ByVal adblLeiAnt As Double, ByVal adblLeitAtual As Double, ByVal adblConstante As Double, ByVal aintGeraMedia As Short, ByVal astrZona As String, ByVal astrLivro As String, ByVal astrConta As String, ByVal alngConsId As Integer, ByVal alngUnidId As Integer, ByVal adblResiduo As Double, ByRef adblPerdas As Double, aintTarifaBranca As Short) As Integer
+    Public Function CalConsumoN(ByVal adblLeiAnt As Double, ByVal adblLeitAtual As Double, ByVal adblConstante As Double, ByVal aintGeraMedia As Short, ByVal astrZona As String, ByVal astrLivro As String, ByVal astrConta As String, ByVal alngConsId As Integer, ByVal alngUnidId As Integer, ByVal adblResiduo As Double, Optional ByRef adblPerdas As Double = 0, Optional aintTarifaBranca As Short = 0) As Integer
 
         Dim dblLeitAtual As Double, blnRodou As Double = 0, dblConsumo As Double = 0
 

@@ -69,7 +69,7 @@ Partial Public Class frmFaturamentoGrupoA
             Next
         End If
     End Sub
-    Private Sub Convenios(ByVal entidade As entidadeFaturaNova, ByVal devolucao As Boolean, ByVal descontoCCEE As Boolean)
+    Private Sub Convenios(ByVal entidade As entidadeFaturaNova, Optional ByVal devolucao As Boolean = False, Optional ByVal descontoCCEE As Boolean = False)
         Dim strQuery As String = ""
         Dim dt As DataTable
         Dim repConvenios As New repositorioConvenios

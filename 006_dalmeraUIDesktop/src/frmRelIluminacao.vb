@@ -234,7 +234,7 @@ Friend Class frmRelIluminacao
 
                 ' Called once with the total row count, then once per row with a step of 1 at the
                 ' end of the loop.
-                Call BarraProgresso(ProgressBar, lblPerc, lblInfo, , dt.Rows.Count, IIf(aintTipo = "A", "(Arrecadado)", IIf(aintTipo = "F", "(Faturado)", IIf(aintTipo = "R", "(Baixado Reserva)", "(Abertos)"))))
+                Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 0, dt.Rows.Count, IIf(aintTipo = "A", "(Arrecadado)", IIf(aintTipo = "F", "(Faturado)", IIf(aintTipo = "R", "(Baixado Reserva)", "(Abertos)"))))
 
                 For Each row As DataRow In dt.Rows
 
