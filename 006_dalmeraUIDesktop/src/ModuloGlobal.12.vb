@@ -19,4 +19,9 @@ Partial Module ModuloGlobal
         Next
     End Sub
 
+    ''' <summary>The value of the item astrCodigo in an invoice's itensserv text: moduleGlobal's BuscaVlrItem, arguments swapped.</summary>
+    Public Function ChecaItensServ(ByVal astrCodigo As String, ByVal astrItensServ As String) As Double
+        Return moduleGlobal.BuscaVlrItem(astrItensServ, astrCodigo)
+    End Function
+
 End Module
