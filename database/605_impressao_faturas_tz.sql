@@ -778,13 +778,9 @@ CREATE TABLE `temp_item_fatura` (
   `numnf` BIGINT NULL,
   `mesano` VARCHAR(10) NULL,
   `anomes_fat` INT NULL,
-  `cod` VARCHAR(20) NULL,
-  `coditem` VARCHAR(20) NULL,
-  `descr` VARCHAR(255) NULL,
-  `classe` VARCHAR(20) NULL,
-  `ref` VARCHAR(50) NULL,
-  `ta` VARCHAR(20) NULL,
+  `codigo_item` VARCHAR(20) NULL,
   `valor_item` DECIMAL(18,6) NULL,
+  `referencia` VARCHAR(50) NULL,
   PRIMARY KEY (`id`), KEY (`numnf`, `mesano`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 DROP TABLE IF EXISTS `temp_item_fatura_b`;

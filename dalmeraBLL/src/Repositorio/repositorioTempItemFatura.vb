@@ -5,12 +5,16 @@ Namespace Repositorio
     ''' The table `temp_item_fatura`: the items of the invoices laid out for print.
     ''' </summary>
     Public Class repositorioTempItemFatura
-        Inherits repositorioBase
+        Inherits repositorioItensImpressao
+
+        ''' <summary>Writes the items of the invoice NUMNF of MESANO (ANOMES_FAT) into this table (repositorioNf.Execute).</summary>
+        Public Sub Execute(obj As entidadeTempItemFatura)
+            Call New repositorioNf().Execute(Nota(obj.NUMNF, obj.MESANO, obj.ANOMES_FAT))
+        End Sub
 
         ''' <summary>The items of the invoice NUMNF of MESANO (ANOMES_FAT when set), as the report's table.</summary>
         Public Function [Select](obj As entidadeTempItemFatura) As DataTable
-            Dim campos = CamposDefinidos(obj)
-            Return ConsultarTabela("SELECT * FROM `temp_item_fatura`" & If(campos.Count = 0, "", " WHERE " & String.Join(" AND ", campos.Select(Function(c) "`" & c.Key & "` = @" & c.Key))) & " ORDER BY `id`", campos)
+            Return Itens("temp_item_fatura", obj)
         End Function
 
         Public Function Select_1(obj As entidadeTempItemFatura) As DataTable

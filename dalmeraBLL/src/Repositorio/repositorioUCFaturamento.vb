@@ -58,10 +58,17 @@ Namespace Repositorio
             Return Filtrar(obj, {"CONS_ID"}, Nothing, "ORDER BY `zona`, `livro`, `conta`")
         End Function
 
-        ''' <summary>Another unit (id other than ID) with the same zone, book and account.</summary>
-        Public Function Select_2(obj As entidadeUCFaturamento) As List(Of entidadeUCFaturamento)
-            Return Consultar(Of entidadeUCFaturamento)("SELECT * FROM `uc_faturamento` WHERE `zona` = @ZONA AND `livro` = @LIVRO AND `conta` = @CONTA AND `id` <> @ID",
-                                                       New With {obj.ZONA, obj.LIVRO, obj.CONTA, .ID = If(obj.ID, 0)})
+        ''' <summary>
+        ''' Read as a table (the meters survey report) and as entities (the unit register): with INSTAL set, the units of
+        ''' the transformers INSTAL to INSC; else another unit (id other than ID) with the same zone, book and account.
+        ''' </summary>
+        Public Function Select_2(obj As entidadeUCFaturamento) As TabelaEntidades(Of entidadeUCFaturamento)
+            If Not String.IsNullOrEmpty(Trim(obj.INSTAL)) Then
+                Return New TabelaEntidades(Of entidadeUCFaturamento)(ConsultarTabela("SELECT * FROM `uc_faturamento` WHERE CAST(`instal` AS UNSIGNED) BETWEEN @INI AND @FIM " &
+                                                                                     "ORDER BY `instal`, `zona`, `livro`, `conta`", New With {.INI = Val(obj.INSTAL), .FIM = Val(obj.INSC)}))
+            End If
+            Return New TabelaEntidades(Of entidadeUCFaturamento)(ConsultarTabela("SELECT * FROM `uc_faturamento` WHERE `zona` = @ZONA AND `livro` = @LIVRO AND `conta` = @CONTA AND `id` <> @ID",
+                                                                                 New With {obj.ZONA, obj.LIVRO, obj.CONTA, .ID = If(obj.ID, 0)}))
         End Function
 
         Public Function Select_4(obj As entidadeUCFaturamento) As List(Of entidadeUCFaturamento)
