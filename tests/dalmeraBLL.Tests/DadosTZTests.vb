@@ -108,3 +108,30 @@ Public Class ItensImpressaoTests
         End Try
     End Sub
 End Class
+
+Public Class OcorrenciasTests
+
+    <Fact>
+    Public Sub OcorrenciasDoPeriodoNaTabelaDeLeituras()
+        repositorioBase.Executar("DELETE FROM `leitmensal` WHERE `zona` = '096'")
+        repositorioBase.Executar("DELETE FROM `ocorrencia` WHERE `cod` = '96'")
+        Try
+            repositorioBase.Executar("INSERT INTO `ocorrencia` SET `cod` = '96', `descricao` = 'CASA FECHADA TESTE'")
+            For Each l In {New With {.CONTA = "000001", .OC = "96", .DIA = #11/10/2026#}, New With {.CONTA = "000002", .OC = "0", .DIA = #11/11/2026#},
+                           New With {.CONTA = "000003", .OC = "96", .DIA = #12/10/2026#}}
+                repositorioBase.Inserir("leitmensal", New With {.ZONA = "096", .LIVRO = "01", .CONTA = l.CONTA, .ROTA = "96010001", .OCORRENC = l.OC, .DT_LEIT = l.DIA})
+            Next
+            ' The screen's condition, as frmRelOcorrencias builds it for a readings table.
+            Dim lista = New repositorioTempOcorrencias().Select_4(New entidadeTempOcorrencias With {.NOME = "leitmensal", .CODOCOR = "01/11/2026", .DESOCOR = "30/11/2026",
+                .NM_USUARIO = vbCrLf & "      AND LPAD(leitmensal.`ocorrenc`, 2, ""0"") NOT IN ( ""00"") "}).Where(Function(o) o.ZONA = "096").ToList()
+            Assert.Single(lista)
+            Assert.Equal("000001", lista(0).CONTA)
+            Assert.Equal("96", lista(0).CODOCOR)
+            Assert.Equal("CASA FECHADA TESTE", lista(0).DESOCOR)
+            Assert.Equal(202611, lista(0).MESANO_REF)
+        Finally
+            repositorioBase.Executar("DELETE FROM `leitmensal` WHERE `zona` = '096'")
+            repositorioBase.Executar("DELETE FROM `ocorrencia` WHERE `cod` = '96'")
+        End Try
+    End Sub
+End Class
