@@ -1,6 +1,8 @@
 ''' <summary>
-''' A billing unit: a row of `uc_faturamento` (zona, livro, conta, its consumer, meter, constants and last readings).
-''' A field left Nothing is no filter. entidadeNf holds one with the unit of an invoice.
+''' A row of `uc_faturamento`: a consumer unit as billing sees it (address, delivery address, meter, constants,
+''' last readings and consumptions, demand, flags). Numeric, date and flag fields are Object: the screens set them
+''' as text with a dot decimal, as "yyyy-MM-dd" text, as Boolean or as "S"/"N", and test them with IsDBNull.
+''' SITUACAO, TA and CLAS may carry a list or condition for the numbered selects (see repositorioUCFaturamento).
 ''' </summary>
 Public Class entidadeUCFaturamento
     Public Property ZONA As String
@@ -25,209 +27,209 @@ Public Class entidadeUCFaturamento
     Public Property CPF_CNPJ As String
     Public Property REGIAO As String
     Public Property BAIRRO As String
-    Public Property MICRO_GERACAO As String
+    Public Property MICRO_GERACAO As Object
     Public Property UF As String
-    Public Property [CONST] As Double?
-    Public Property IRRIGACAO_AQUICULTURA As String
-    Public Property TARIFA_BRANCA As String
+    Public Property [CONST] As Object
+    Public Property IRRIGACAO_AQUICULTURA As Object
+    Public Property TARIFA_BRANCA As Object
     Public Property CEP As String
-    Public Property BANCO As Integer?
+    Public Property BANCO As String
     Public Property INSC As String
-    Public Property ULTLEIT As Double?
+    Public Property ULTLEIT As Object
     Public Property QUADRA As String
-    Public Property DIAVENC As Integer?
+    Public Property DIAVENC As Object
     Public Property AGENC As String
-    Public Property DATA_LIGACAO As Date?
+    Public Property DATA_LIGACAO As Object
     Public Property LOTE As String
-    Public Property AGRUPA As String
+    Public Property AGRUPA As Object
     Public Property MEDKVARH As String
-    Public Property SEQUENCIA As String
-    Public Property ULT_LEIT_KWH_FP As Double?
+    Public Property SEQUENCIA As Object
+    Public Property ULT_LEIT_KWH_FP As Object
     Public Property DISTRITO As String
-    Public Property ULT_LEIT_KWH_P As Double?
-    Public Property ULTLEIT_REVERSO_FP As Double?
+    Public Property ULT_LEIT_KWH_P As Object
+    Public Property ULTLEIT_REVERSO_FP As Object
     Public Property ELETR As String
-    Public Property CODEND As Integer?
-    Public Property ULT_LEIT_KWH_I As Double?
+    Public Property CODEND As String
+    Public Property ULT_LEIT_KWH_I As Object
     Public Property CC As String
-    Public Property CONST_KWH_FP As Double?
-    Public Property CONST_KWH_P As Double?
-    Public Property CONST_KWH_I As Double?
-    Public Property KWH_RES_FP As Double?
-    Public Property KWH_RES_P As Double?
-    Public Property KWH_REVERSO_RES_FP As Double?
+    Public Property CONST_KWH_FP As Object
+    Public Property CONST_KWH_P As Object
+    Public Property CONST_KWH_I As Object
+    Public Property KWH_RES_FP As Object
+    Public Property KWH_RES_P As Object
+    Public Property KWH_REVERSO_RES_FP As Object
     Public Property RG As String
-    Public Property ULTLEIT_REVERSO_P As Double?
-    Public Property CONST_KVARH_FP As Double?
-    Public Property CONST_KVARH_P As Double?
+    Public Property ULTLEIT_REVERSO_P As Object
+    Public Property CONST_KVARH_FP As Object
+    Public Property CONST_KVARH_P As Object
     Public Property DIS_ENTREGA As String
-    Public Property KWH_RES_I As Double?
-    Public Property KWH_REVERSO_RES_P As Double?
-    Public Property ULT_LEIT_IRRIGANTE_FP As Double?
-    Public Property KWH_REVERSO_RES_I As Double?
-    Public Property ULTLEIT_REVERSO_I As Double?
+    Public Property KWH_RES_I As Object
+    Public Property KWH_REVERSO_RES_P As Object
+    Public Property ULT_LEIT_IRRIGANTE_FP As Object
+    Public Property KWH_REVERSO_RES_I As Object
+    Public Property ULTLEIT_REVERSO_I As Object
     Public Property AGRUPA_ZONA As String
     Public Property FASELIG As String
-    Public Property IDMEDIDOR As Integer?
-    Public Property IDTIPO_MEDIDOR As Integer?
-    Public Property MEDKW As String
-    Public Property RESIDUO_CONSUMO As Double?
-    Public Property ILUM As String
-    Public Property ISENTO As String
-    Public Property ISENTOREATIVO As String
-    Public Property LIVREESPECIAL As String
-    Public Property MEDKVARK As String
+    Public Property IDMEDIDOR As Object
+    Public Property IDTIPO_MEDIDOR As Object
+    Public Property MEDKW As Object
+    Public Property RESIDUO_CONSUMO As Object
+    Public Property ILUM As Object
+    Public Property ISENTO As Object
+    Public Property ISENTOREATIVO As Object
+    Public Property LIVREESPECIAL As Object
+    Public Property MEDKVARK As Object
     Public Property MODELO As String
-    Public Property PAGTO_GOVERNO As String
-    Public Property ISENTO_TAXA_CORREIO As String
-    Public Property ULT_LEIT_KVARH_FP As Double?
-    Public Property CODEND_ENTREGA As Integer?
-    Public Property KWH_IRRIGANTE_RES_FP As Double?
-    Public Property KWH_IRRIGANTE_RES_P As Double?
+    Public Property PAGTO_GOVERNO As Object
+    Public Property ISENTO_TAXA_CORREIO As Object
+    Public Property ULT_LEIT_KVARH_FP As Object
+    Public Property CODEND_ENTREGA As String
+    Public Property KWH_IRRIGANTE_RES_FP As Object
+    Public Property KWH_IRRIGANTE_RES_P As Object
     Public Property UF_ENTREGA As String
-    Public Property ULT_CONS_KWH_FP As Double?
-    Public Property ULT_LEIT_KVARH_P As Double?
+    Public Property ULT_CONS_KWH_FP As Object
+    Public Property ULT_LEIT_KVARH_P As Object
     Public Property BAI_ENTREGA As String
-    Public Property CARGA As Double?
+    Public Property CARGA As Object
     Public Property CEP_ENTREGA As String
     Public Property CID_ENTREGA As String
     Public Property END_ENTREGA As String
-    Public Property KWH_IRRIGANTE_RES_I As Double?
+    Public Property KWH_IRRIGANTE_RES_I As Object
     Public Property RES694 As String
-    Public Property ULT_CONS_KVARH_FP As Double?
-    Public Property ULT_CONS_KWH_P As Double?
+    Public Property ULT_CONS_KVARH_FP As Object
+    Public Property ULT_CONS_KWH_P As Object
     Public Property AGRUPA_CONTA As String
     Public Property AGRUPA_LIVRO As String
-    Public Property DATA_ENTRADA As Date?
-    Public Property DATA_RELIGACAO As Date?
+    Public Property DATA_ENTRADA As Object
+    Public Property DATA_RELIGACAO As Object
     Public Property DISJUNTOR As String
-    Public Property FINAL As String
-    Public Property FPFIXO As Double?
-    Public Property IDTIPO_PADRAO_MEDICAO As Integer?
+    Public Property FINAL As Object
+    Public Property FPFIXO As Object
+    Public Property IDTIPO_PADRAO_MEDICAO As Object
     Public Property INSTAL As String
-    Public Property KVARH As Double?
+    Public Property KVARH As Object
     Public Property MARCA As String
-    Public Property ULT_CONS_KVARH_P As Double?
-    Public Property ENVIO_EMAIL_FATURA As String
-    Public Property PARCIALMENTE_CATIVO As String
-    Public Property ULT_CONS_KWH_I As Double?
-    Public Property ULT_LEIT_KW_FP As Double?
-    Public Property ULT_LEIT_KW_P As Double?
-    Public Property VECTOPROXMES As String
-    Public Property ALTA_TENSAO As String
-    Public Property DATA_CORTE As Date?
-    Public Property ULT_LEIT_CORTE_FP As Double?
-    Public Property ULT_LEIT_CORTE_P As Double?
-    Public Property ULT_LEIT_DESLIGAMENTO_FP As Double?
-    Public Property ULT_LEIT_DESLIGAMENTO_P As Double?
-    Public Property ULT_LEIT_IRRIGANTE_P As Double?
-    Public Property ARREDONDA As Double?
-    Public Property CONST_KVARH_I As Double?
-    Public Property CONST_KW_FP As Double?
-    Public Property CONST_KW_P As Double?
-    Public Property ULT_LEIT_CORTE_I As Double?
-    Public Property ULT_LEIT_DESLIGAMENTO_I As Double?
-    Public Property ULT_LEIT_IRRIGANTE_I As Double?
-    Public Property ULT_LEIT_KVARH_I As Double?
-    Public Property CIRCUITO As String
+    Public Property ULT_CONS_KVARH_P As Object
+    Public Property ENVIO_EMAIL_FATURA As Object
+    Public Property PARCIALMENTE_CATIVO As Object
+    Public Property ULT_CONS_KWH_I As Object
+    Public Property ULT_LEIT_KW_FP As Object
+    Public Property ULT_LEIT_KW_P As Object
+    Public Property VECTOPROXMES As Object
+    Public Property ALTA_TENSAO As Object
+    Public Property DATA_CORTE As Object
+    Public Property ULT_LEIT_CORTE_FP As Object
+    Public Property ULT_LEIT_CORTE_P As Object
+    Public Property ULT_LEIT_DESLIGAMENTO_FP As Object
+    Public Property ULT_LEIT_DESLIGAMENTO_P As Object
+    Public Property ULT_LEIT_IRRIGANTE_P As Object
+    Public Property ARREDONDA As Object
+    Public Property CONST_KVARH_I As Object
+    Public Property CONST_KW_FP As Object
+    Public Property CONST_KW_P As Object
+    Public Property ULT_LEIT_CORTE_I As Object
+    Public Property ULT_LEIT_DESLIGAMENTO_I As Object
+    Public Property ULT_LEIT_IRRIGANTE_I As Object
+    Public Property ULT_LEIT_KVARH_I As Object
+    Public Property CIRCUITO As Object
     Public Property COMPL_ENTREGA As String
-    Public Property CONST_DEMANDA As Double?
-    Public Property CONSTFP As Double?
-    Public Property DATA_DESLIGAMENTO As Date?
-    Public Property GDI As String
-    Public Property GDII As String
-    Public Property GDIII As String
+    Public Property CONST_DEMANDA As Object
+    Public Property CONSTFP As Object
+    Public Property DATA_DESLIGAMENTO As Object
+    Public Property GDI As Object
+    Public Property GDII As Object
+    Public Property GDIII As Object
     Public Property HISTORICO As String
-    Public Property IDALIMENTADOR As Integer?
-    Public Property IDCONDUTOR As Integer?
-    Public Property IDCORRENTE As Integer?
+    Public Property IDALIMENTADOR As Object
+    Public Property IDCONDUTOR As Object
+    Public Property IDCORRENTE As Object
     Public Property LOT_ENTREGA As String
     Public Property NUM_ENTREGA As String
     Public Property QUA_ENTREGA As String
-    Public Property AREA As Double?
+    Public Property AREA As Object
     Public Property BXRENDA As String
     Public Property CICE As String
-    Public Property COD_TIPO_MEDICAO As Integer?
-    Public Property COMPRIMENTO_FIO As Double?
-    Public Property CONST_CONS_FP As Double?
-    Public Property CONST_CONS_P As Double?
-    Public Property CONST_CONSUMO As Double?
-    Public Property CONST_DEMANDA_FP As Double?
-    Public Property CONST_KVARH As Double?
-    Public Property DATA_CONTRATO_DEMANDA As Date?
-    Public Property DEM_CONTR_FP As Double?
-    Public Property DEM_CONTR_FP_ANTERIOR As Double?
-    Public Property DEM_CONTR_PONTA As Double?
-    Public Property DEM_CONTR_PONTA_ANTERIOR As Double?
-    Public Property DEMANDA_CONTR As Double?
-    Public Property DEMANDA_CONTR_ANTERIOR As Double?
-    Public Property DTAFABMEDIDOR As Date?
-    Public Property DTAINSTMEDIDOR As Date?
-    Public Property ENTREGA As String
-    Public Property FIM_PERIODO_TESTE As Date?
+    Public Property COD_TIPO_MEDICAO As Object
+    Public Property COMPRIMENTO_FIO As Object
+    Public Property CONST_CONS_FP As Object
+    Public Property CONST_CONS_P As Object
+    Public Property CONST_CONSUMO As Object
+    Public Property CONST_DEMANDA_FP As Object
+    Public Property CONST_KVARH As Object
+    Public Property DATA_CONTRATO_DEMANDA As Object
+    Public Property DEM_CONTR_FP As Object
+    Public Property DEM_CONTR_FP_ANTERIOR As Object
+    Public Property DEM_CONTR_PONTA As Object
+    Public Property DEM_CONTR_PONTA_ANTERIOR As Object
+    Public Property DEMANDA_CONTR As Object
+    Public Property DEMANDA_CONTR_ANTERIOR As Object
+    Public Property DTAFABMEDIDOR As Object
+    Public Property DTAINSTMEDIDOR As Object
+    Public Property ENTREGA As Object
+    Public Property FIM_PERIODO_TESTE As Object
     Public Property FONE As String
-    Public Property IDCCEE As Integer?
-    Public Property IDCNAE As Integer?
-    Public Property INI_PERIODO_TESTE As Date?
+    Public Property IDCCEE As Object
+    Public Property IDCNAE As Object
+    Public Property INI_PERIODO_TESTE As Object
     Public Property IRR_HR_FIM As String
     Public Property IRR_HR_INI As String
     Public Property ITENSESP As String
-    Public Property KWH_IRRIGANTE_RES As Double?
+    Public Property KWH_IRRIGANTE_RES As Object
     Public Property LACRE As String
-    Public Property LATITUDE As Double?
-    Public Property LEIT As String
-    Public Property LONGITUDE As Double?
-    Public Property PERIODO_TESTE As String
-    Public Property TC_RELACAO_PRIMARIA As Double?
-    Public Property TC_RELACAO_SECUNDARIA As Double?
+    Public Property LATITUDE As String
+    Public Property LEIT As Object
+    Public Property LONGITUDE As String
+    Public Property PERIODO_TESTE As Object
+    Public Property TC_RELACAO_PRIMARIA As Object
+    Public Property TC_RELACAO_SECUNDARIA As Object
     Public Property TIPOUC As String
     Public Property TP_LIGACAO As String
-    Public Property TP_RELACAO_PRIMARIA As Double?
-    Public Property TP_RELACAO_SECUNDARIA As Double?
+    Public Property TP_RELACAO_PRIMARIA As Object
+    Public Property TP_RELACAO_SECUNDARIA As Object
     Public Property TRANSF As String
-    Public Property ULT_CONS_KVARH_I As Double?
-    Public Property ULTKVARH As Double?
-    Public Property ULTLEIT_IRRIGANTE As Double?
-    Public Property ULTLEIT_REVERSO As Double?
-    Public Property AP_SAUDE As String
-    Public Property BLOQUEA_RELIGACAO As String
-    Public Property BLOQUEA_SEG_VIA_FAT As String
-    Public Property CONJUGE_FATURA As String
-    Public Property ENCARGO As String
-    Public Property ENVIO_COB_JUDICIAL As String
-    Public Property ESTUFA As String
-    Public Property FLG_ALIQUOTADIF As String
-    Public Property FLG_AVISO_DEBITO As String
-    Public Property ICMS_DEMANDA_LIDA As String
-    Public Property ICMS_DIFERIDO As String
-    Public Property ICMS_ISENTO_DEMANDA As String
-    Public Property ISENTO_ICMS_TUSD As String
-    Public Property LEITDEMA As Double?
-    Public Property LEITREATIVO As Double?
-    Public Property LIVRE_LEITURA_CONSUMO As String
-    Public Property LIVRE_VERDE As String
-    Public Property LUZ_TODOS As String
-    Public Property PAGTO_DUVIDOSO As String
-    Public Property QH As String
-    Public Property ULT_CONS_KW_FP As Double?
-    Public Property ULT_CONS_KW_P As Double?
-    Public Property VIP_COMERCIAL As String
-    Public Property VIP_TECNICO As String
+    Public Property ULT_CONS_KVARH_I As Object
+    Public Property ULTKVARH As Object
+    Public Property ULTLEIT_IRRIGANTE As Object
+    Public Property ULTLEIT_REVERSO As Object
+    Public Property AP_SAUDE As Object
+    Public Property BLOQUEA_RELIGACAO As Object
+    Public Property BLOQUEA_SEG_VIA_FAT As Object
+    Public Property CONJUGE_FATURA As Object
+    Public Property ENCARGO As Object
+    Public Property ENVIO_COB_JUDICIAL As Object
+    Public Property ESTUFA As Object
+    Public Property FLG_ALIQUOTADIF As Object
+    Public Property FLG_AVISO_DEBITO As Object
+    Public Property ICMS_DEMANDA_LIDA As Object
+    Public Property ICMS_DIFERIDO As Object
+    Public Property ICMS_ISENTO_DEMANDA As Object
+    Public Property ISENTO_ICMS_TUSD As Object
+    Public Property LEITDEMA As Object
+    Public Property LEITREATIVO As Object
+    Public Property LIVRE_LEITURA_CONSUMO As Object
+    Public Property LIVRE_VERDE As Object
+    Public Property LUZ_TODOS As Object
+    Public Property PAGTO_DUVIDOSO As Object
+    Public Property QH As Object
+    Public Property ULT_CONS_KW_FP As Object
+    Public Property ULT_CONS_KW_P As Object
+    Public Property VIP_COMERCIAL As Object
+    Public Property VIP_TECNICO As Object
     Public Property ROTA_FINAL As String
     Public Property ROTA_INICIAL As String
-    Public Property CODCIDADE As Integer?
-    Public Property FAT_QUANT As Integer?
+    Public Property CODCIDADE As String
+    Public Property FAT_QUANT As Object
     Public Property JUL2010 As String
-    Public Property KWH_REVERSO_RES As Double?
+    Public Property KWH_REVERSO_RES As Object
     Public Property MICROGERADOR_DISTRIBUIDO As String
     Public Property RECEBE_MICROGERACAO As String
     Public Property SGDENVIO As String
-    Public Property ULT_LEIT_CORTE As Double?
+    Public Property ULT_LEIT_CORTE As Object
     Public Property ANO_MES As String
-    Public Property ARREDONDA_ANT As Double?
-    Public Property ARREDONDA_TEMP As Double?
+    Public Property ARREDONDA_ANT As Object
+    Public Property ARREDONDA_TEMP As Object
     Public Property CNAE As String
-    Public Property DATALIGACAO As Date?
+    Public Property DATALIGACAO As Object
     Public Property Numero_Caixa As String
     Public Property PESSOA As String
     Public Property TIPO_MEDICAO As String

@@ -16,14 +16,25 @@ Namespace Repositorio
             Return ConsultarTabela("SELECT `id` FROM `servicos` WHERE `idservico` = @IDSERVICO AND `nome` = @NOME ORDER BY `id` DESC LIMIT 1", New With {obj.IDSERVICO, obj.NOME})
         End Function
 
+        ''' <summary>The runs that match the set fields (the list sets none: all), newest first.</summary>
+        Public Function Select_2(obj As entidadeServicos) As List(Of entidadeServicos)
+            Return Selecionar(Of entidadeServicos)("servicos", obj, "ORDER BY `data` DESC, `id` DESC")
+        End Function
+
+        ''' <summary>The runs of the days inicial to final, newest first.</summary>
+        Public Function Select_3(inicial As Date, final As Date) As List(Of entidadeServicos)
+            Return Consultar(Of entidadeServicos)("SELECT * FROM `servicos` WHERE DATE(`data`) BETWEEN DATE(@INICIAL) AND DATE(@FINAL) ORDER BY `data` DESC, `id` DESC",
+                                                  New With {.INICIAL = inicial, .FINAL = final})
+        End Function
+
         ''' <summary>The runs of the job IDSERVICO on the day of DATA that ended in error.</summary>
         Public Function Select_Verifica_Erro(obj As entidadeServicos) As List(Of entidadeServicos)
             Return Consultar(Of entidadeServicos)("SELECT * FROM `servicos` WHERE `idservico` = @IDSERVICO AND DATE(`data`) = DATE(@DATA) AND `erro` = 1", New With {obj.IDSERVICO, obj.DATA})
         End Function
 
-        ''' <summary>Every set field of the run ID (the end of a run sets EXECUTADO and DATA).</summary>
+        ''' <summary>The date of the run ID and whether it ended (its start and its end set DATA and EXECUTADO); the counts stay as Update_1 and Update_2 wrote them.</summary>
         Public Sub Update(obj As entidadeServicos)
-            Atualizar("servicos", obj, "ID")
+            Executar("UPDATE `servicos` SET `data` = @DATA, `executado` = @EXECUTADO WHERE `id` = @ID", New With {obj.DATA, obj.EXECUTADO, obj.ID})
         End Sub
 
         ''' <summary>How many items the run ID found.</summary>
