@@ -2,40 +2,20 @@
 -- menu) needs, all pointing at this machine: the company PRITAVEX (database fatf_pritavex) and its connection
 -- rows, the user `operador` (password `operador`) with its menu permissions, and the configuration keys read on
 -- the way in.
--- The tables below that no data-layer file (database/4xx-6xx) defines yet are created here IF NOT EXISTS, in
--- their plainest form (columns as the entities name them), so that a data-layer file that defines them wins.
+-- The tables are the data layer's (database/4xx-6xx); the two that none defined when this was written
+-- (temp_fatura_nf3e_a/b) are created here IF NOT EXISTS, in their plainest form, so that a data-layer file
+-- that defines them wins.
 
 -- ---------------------------------------------------------------------------------------------------------
--- Login database: users and each user's companies (the system `fatf_` is database/552_cadastros_ns.sql's).
+-- Login database: the user and its company (the system `fatf_` is database/552_cadastros_ns.sql's).
 USE `selteza`;
 
--- repositorioUsuario (frmLogin.btEntrar): the password as Crypt stores it.
-CREATE TABLE IF NOT EXISTS `usuario` (
-  `id`            INT          NOT NULL AUTO_INCREMENT,
-  `login`         VARCHAR(50)  NOT NULL,
-  `senha`         VARCHAR(100) NULL,
-  `nome`          VARCHAR(100) NULL,
-  `administrador` TINYINT(1)   NOT NULL DEFAULT 0,
-  `perfil_menu`   INT          NULL,
-  `ultimo_acesso` DATETIME     NULL,
-  PRIMARY KEY (`id`),
-  KEY (`login`)
-) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
-
--- repositorioUsuarioEmpresa (frmSelecionarRegional): a nonzero permission lets the user into the company.
-CREATE TABLE IF NOT EXISTS `usuario_empresa` (
-  `id_usuario`   INT         NOT NULL,
-  `empresa`      VARCHAR(50) NOT NULL,
-  `id_sistema`   INT         NOT NULL,
-  `id_permissao` INT         NOT NULL DEFAULT 0,
-  PRIMARY KEY (`id_usuario`, `empresa`, `id_sistema`)
-) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
-
--- Password `operador` through Crypt (each character's code plus 128).
+-- Tables of database/601_usuario.sql. The password `operador` through Crypt (each character's code plus 128);
+-- an ID from 1 to 998, which frmSelecionarRegional checks against usuario_empresa; menu profile 1.
 REPLACE INTO `usuario` (`id`, `login`, `senha`, `nome`, `administrador`, `perfil_menu`) VALUES
-  (1, 'operador', 'ïðåòáäïò', 'Operador de Faturamento', 0, 1);
+  (900, 'operador', 'ïðåòáäïò', 'Operador de Faturamento', 0, 1);
 
-REPLACE INTO `usuario_empresa` (`id_usuario`, `empresa`, `id_sistema`, `id_permissao`) VALUES (1, 'pritavex', 1, 1);
+REPLACE INTO `usuario_empresa` (`id_usuario`, `empresa`, `id_sistema`, `id_permissao`) VALUES (900, 'pritavex', 1, 1);
 
 -- The company's connection rows (table of database/402_selteza_ac.sql): one per system, on this machine.
 DELETE FROM `configuracao_empresa_sistema` WHERE `sigla_empresa` = 'PRITAVEX';
@@ -51,33 +31,9 @@ INSERT INTO `configuracao_empresa_sistema` (`sigla_empresa`, `sigla_sistema`, `s
 -- The company's billing database.
 USE `fatf_pritavex`;
 
--- repositorioEmpresa (frmSelecionarRegional.carregaDadosEmpresa, getLogoEmpresa): the company and its logo.
-CREATE TABLE IF NOT EXISTS `empresa` (
-  `codigo`         INT          NOT NULL,
-  `nome`           VARCHAR(100) NULL,
-  `sigla`          VARCHAR(20)  NULL,
-  `cnpj`           VARCHAR(20)  NULL,
-  `insc`           VARCHAR(20)  NULL,
-  `endereco`       VARCHAR(150) NULL,
-  `numero`         VARCHAR(20)  NULL,
-  `bairro`         VARCHAR(100) NULL,
-  `municipio`      VARCHAR(100) NULL,
-  `municipio_ibge` VARCHAR(10)  NULL,
-  `uf`             VARCHAR(2)   NULL,
-  `uf_ibge`        VARCHAR(2)   NULL,
-  `cep`            VARCHAR(10)  NULL,
-  `fone`           VARCHAR(20)  NULL,
-  `fone2`          VARCHAR(20)  NULL,
-  `website`        VARCHAR(100) NULL,
-  `logotipo`       MEDIUMBLOB   NULL,
-  PRIMARY KEY (`codigo`)
-) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
-
--- The logo: a blank 8x8 PNG.
-REPLACE INTO `empresa` (`codigo`, `nome`, `sigla`, `cnpj`, `insc`, `endereco`, `numero`, `bairro`, `municipio`, `municipio_ibge`, `uf`, `uf_ibge`, `cep`, `fone`, `website`, `logotipo`) VALUES
-  (1, 'Cooperativa de Eletrificação Pritavex', 'PRITAVEX', '11222333000181', '123456789', 'Rua Principal', '100', 'Centro',
-   'Rio de Janeiro', '3304557', 'RJ', '33', '20000000', '2133334444', 'www.pritavex.example',
-   X'89504E470D0A1A0A0000000D49484452000000080000000808020000004B6D29DC0000000F4944415478DA63F88F03300C2D0900BA1EBF4189E8B6BB0000000049454E44AE426082');
+-- The company's row (database/501_empresa.sql) gets its logo, which frmSelecionarRegional loads: a blank 8x8 PNG.
+UPDATE `empresa` SET `logotipo` = X'89504E470D0A1A0A0000000D49484452000000080000000808020000004B6D29DC0000000F4944415478DA63F88F03300C2D0900BA1EBF4189E8B6BB0000000049454E44AE426082'
+  WHERE `codigo` = 1;
 
 -- Menu profile 1 of system 1 (frmPrincipal.configMenus): each menu item, its name in upper case, enabled or not.
 REPLACE INTO `permissao_menu` (`id_permissao`, `descricao`) VALUES (1, 'Faturamento');
@@ -106,12 +62,12 @@ CREATE TABLE IF NOT EXISTS `temp_fatura_nf3e_b` LIKE `temp_fatura_nf3e_a`;
 REPLACE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `descricao`, `acesso`) VALUES
   ('empresa.sigla',                   'String',         'PRITAVEX',                  'PRITAVEX', 'Sigla da empresa.', 1),
   ('codigo.empresa',                  'Número Inteiro', '1',                         '1',        'Código da empresa.', 1),
-  ('empresa.nome',                    'String',         'Cooperativa de Eletrificação Pritavex', '', 'Nome da empresa.', 1),
+  ('empresa.nome',                    'String',         'PRITAVEX ENERGIA', '', 'Nome da empresa.', 1),
   ('empresa.0800',                    'String',         '08000000000',               '',         'Telefone 0800.', 1),
   ('empresa.email',                   'String',         'atendimento@pritavex.example', '',      'E-mail da empresa.', 1),
-  ('empresa.municipio',               'String',         'Rio de Janeiro',            '',         'Município da empresa.', 1),
-  ('empresa.uf',                      'String',         'RJ',                        '',         'UF da empresa.', 1),
-  ('empresa.cnpj',                    'String',         '11222333000181',            '',         'CNPJ da empresa.', 1),
+  ('empresa.municipio',               'String',         'PRITAVEX',                  '',         'Município da empresa.', 1),
+  ('empresa.uf',                      'String',         'SP',                        '',         'UF da empresa.', 1),
+  ('empresa.cnpj',                    'String',         '00.000.000/0001-00',        '',         'CNPJ da empresa.', 1),
   ('empresa.cod.res89',               'String',         '',                          '',         'Código da empresa (Res. 89).', 1),
   ('empresa.devduplpgto.automatico',  'String',         'N',                         'N',        'Devolução automática de pagamento em duplicidade.', 1),
   ('reaviso.na.fatura',               'String',         'N',                         'N',        'Reaviso impresso na fatura.', 1),
@@ -129,7 +85,7 @@ REPLACE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `descrica
   ('pesquisa.zona.999',               'String',         'N',                         'N',        'Pesquisa na zona 999.', 1),
   ('empresa.usar.novo.calc.ilum',     'String',         'N',                         'N',        'Novo cálculo de iluminação pública.', 1),
   ('empresa.conjunto',                'String',         '',                          '',         'Conjunto da empresa.', 1),
-  ('empresa.endereco',                'String',         'Rua Principal, 100 - Centro', '',       'Endereço da empresa.', 1),
+  ('empresa.endereco',                'String',         'RUA PRINCIPAL, 100 - CENTRO', '',       'Endereço da empresa.', 1),
   ('empresa.fone',                    'String',         '2133334444',                '',         'Telefone da empresa.', 1),
   ('empresa.site',                    'String',         'www.pritavex.example',      '',         'Site da empresa.', 1),
   ('data.bandeira.inicio',            'String',         '01/01/2015',                '01/01/2015', 'Início das bandeiras tarifárias.', 1),

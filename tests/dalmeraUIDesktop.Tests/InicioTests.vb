@@ -105,7 +105,7 @@ Public Class InicioTests
                 Return False
             End Function)
 
-        Assert.Equal("Cooperativa de Eletrificação Pritavex", titulo)
+        Assert.Equal("PRITAVEX ENERGIA", titulo)
         Assert.DoesNotContain(textos, Function(t) t.StartsWith("Ocorreu"))
         ' Profile 1 of permissao_menu_det: these enabled, the others disabled; Manutenção only for admin and suporte.
         Assert.True(habilitados("mnuCadastros") AndAlso habilitados("mnuCadastros_UnidadesConsumidoras") AndAlso
