@@ -97,3 +97,15 @@ CREATE TABLE `leitmensal` (
   KEY `ix_leitmensal_conta` (`zona`, `livro`, `conta`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- The month's reading photos the app sent (repositorioLeituraMensalFoto), by unit; backed up with the readings.
+DROP TABLE IF EXISTS `leitmensal_foto`;
+CREATE TABLE `leitmensal_foto` (
+  `id`         INT         NOT NULL AUTO_INCREMENT,
+  `rotaitemid` INT         NULL,
+  `unid_id`    INT         NULL,
+  `foto`       LONGBLOB    NULL,
+  `ocorrenc`   VARCHAR(10) NULL,
+  `data`       DATETIME    NULL,
+  PRIMARY KEY (`id`),
+  KEY `ix_leitmensal_foto_unid` (`unid_id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;

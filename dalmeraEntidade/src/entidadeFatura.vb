@@ -1,0 +1,5 @@
+''' <summary>
+''' An invoice row that the closing reports' lInsertFatura would write; nothing fills or calls it.
+''' </summary>
+Public Class entidadeFatura
+End Class
