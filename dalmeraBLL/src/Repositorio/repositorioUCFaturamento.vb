@@ -110,7 +110,7 @@ Namespace Repositorio
         ''' <summary>The unit ID with its consumer, for the connection contract report.</summary>
         Public Function Select_15(obj As entidadeUCFaturamento) As DataTable
             Return ConsultarTabela("SELECT u.*, c.`nome` AS `nome_consumidor`, c.`cpf_cnpj` AS `cpf_cnpj_consumidor`, c.`rg` AS `rg_consumidor` " &
-                                   "FROM `uc_faturamento` u LEFT JOIN `consum` c ON c.`id` = u.`cons_id` WHERE u.`id` = @ID", New With {obj.ID})
+                                   "FROM `uc_faturamento` u LEFT JOIN `consum` c ON c.`consreg` = u.`cons_id` WHERE u.`id` = @ID", New With {obj.ID})
         End Function
 
         ''' <summary>The units of group GRUPO in situation SITUACAO whose class meets CLAS (a condition) and whose meter is IDMEDIDOR.</summary>
