@@ -109,7 +109,7 @@ Public Class frmSelecionarRegional
                         If oUE.ID_PERMISSAO <> 0 Then
                             frmPrincipal.Show()
                             frmPrincipal.BringToFront()
-                            Me.Dispose()
+                            Me.Close()
                         Else
                             MessageBox.Show("Você não tem permissão para acessar a empresa selecionada!", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             ' The button stays disabled until the selection changes and the
@@ -135,7 +135,7 @@ Public Class frmSelecionarRegional
             vstrBD_Veiculos = GetConfig("integracao.bd.veiculos", Nothing, Nothing, "")
             vstrBD_Vida = GetConfig("integracao.bd.vida", Nothing, Nothing, "")
             DeletaTemporariasRelatorio()
-            Me.Dispose()
+            Me.Close()
         Catch ex As Exception
             MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -157,7 +157,6 @@ Public Class frmSelecionarRegional
         Try
             ' Brings the main window forward whenever the picker closes.
             frmPrincipal.BringToFront()
-            Me.Dispose()
         Catch ex As Exception
             MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

@@ -7,7 +7,8 @@ Imports Xunit
 ' The desktop program from its own start, as mono runs it: its entry point (frmLogin; frmPrincipal, which shows
 ' frmSelecionarRegional; the menu), against the rows of database/920_inicio_desktop.sql and the registry values
 ' that scripts/start-desktop.sh writes. A timer made on the program's thread ticks in its message loop and plays
-' the user; Caixas answers the message boxes.
+' the user; Caixas answers the message boxes. One start a test process: the program's default forms and module
+' variables live as long as the process.
 Public Class InicioTests
 
     Public Sub New()
@@ -17,14 +18,12 @@ Public Class InicioTests
         Registry.SetValue(chave, "MySqlPort", "3306")
         Registry.SetValue(chave, "MySqlUserName", "dalmera")
         Registry.SetValue(chave, "MySqlPassWord", Crypt("dalmera"))
-        ' Each start is a new process: nobody has logged in yet.
-        vUsuario = New DadosUsuario()
     End Sub
 
-    ' Runs the program's entry point on a thread of its own until its last form closes. At the first tick that
-    ' finds frmLogin (and no message box open) it logs in as operador with the password given; each later tick hands
-    ' passo the open forms and the texts of the boxes so far; when it returns True they are closed.
-    Private Function Executar(senha As String, passo As Func(Of List(Of Form), List(Of String), Boolean)) As List(Of String)
+    ' Runs the program's entry point on a thread of its own until its last form closes. Each tick with no message
+    ' box open hands passo the open forms and the texts of the boxes so far; when it returns True (or fails) the
+    ' visible forms are closed, as a user closes the program's window (Mono keeps closed forms in OpenForms, hidden).
+    Private Function Executar(passo As Func(Of List(Of Form), List(Of String), Boolean)) As List(Of String)
         Dim textos As List(Of String) = Nothing
         Dim erro As Exception = Nothing
         Dim programa As New Thread(
@@ -32,20 +31,19 @@ Public Class InicioTests
                 Try
                     Using caixas As New Caixas(), relogio As New Windows.Forms.Timer() With {.Interval = 200}
                         textos = caixas.Textos
-                        Dim entrou As Boolean = False
                         Dim fim As Boolean = False
                         AddHandler relogio.Tick,
                             Sub()
                                 Dim abertos = Application.OpenForms.Cast(Of Form)().ToList()
                                 If fim OrElse abertos.Any(Function(f) f.GetType().Name = "MessageBoxForm") Then Return
-                                Dim login = Aberto(abertos, "frmLogin")
-                                If Not entrou Then
-                                    If login IsNot Nothing Then Entrar(login, "operador", senha)
-                                    entrou = login IsNot Nothing
-                                ElseIf passo(abertos, textos) Then
+                                ' A failing step ends the run (an exception here would reach the program's own Catch).
+                                Try
+                                    fim = passo(abertos, textos)
+                                Catch ex As Exception
+                                    erro = ex
                                     fim = True
-                                    abertos.ForEach(Sub(f) f.Close())
-                                End If
+                                End Try
+                                If fim Then abertos.Where(Function(f) f.Visible).ToList().ForEach(Sub(f) f.Close())
                             End Sub
                         relogio.Start()
                         AppDomain.CurrentDomain.ExecuteAssembly(GetType(frmLogin).Assembly.Location)
@@ -56,8 +54,8 @@ Public Class InicioTests
             End Sub) With {.IsBackground = True}
         programa.SetApartmentState(ApartmentState.STA)
         programa.Start()
-        Assert.True(programa.Join(TimeSpan.FromMinutes(3)), "o programa não terminou")
-        If erro IsNot Nothing Then Throw New Exception("o programa falhou", erro)
+        Assert.True(programa.Join(TimeSpan.FromMinutes(3)), "o programa não terminou" & If(erro Is Nothing, "", ": " & erro.GetType().Name & ": " & erro.Message))
+        If erro IsNot Nothing Then Throw New Exception("o programa falhou: " & erro.GetType().Name & ": " & erro.Message)
         Return textos
     End Function
 
@@ -65,46 +63,77 @@ Public Class InicioTests
         Return abertos.FirstOrDefault(Function(f) f.GetType().Name = tipo AndAlso f.Visible)
     End Function
 
+    ' The control of that name, at any depth (Mono's Controls.Find does not look inside containers).
+    Private Shared Function Controle(pai As Control, nome As String) As Control
+        For Each c As Control In pai.Controls
+            Dim achado = If(c.Name = nome, c, Controle(c, nome))
+            If achado IsNot Nothing Then Return achado
+        Next
+        Return Nothing
+    End Function
+
+    ' The menu item of that name, at any depth (Mono's Items.Find looks at one level only).
+    Private Shared Function Item(itens As ToolStripItemCollection, nome As String) As ToolStripItem
+        For Each i As ToolStripItem In itens
+            If i.Name = nome Then Return i
+            Dim menu = TryCast(i, ToolStripMenuItem)
+            Dim achado = If(menu Is Nothing, Nothing, Item(menu.DropDownItems, nome))
+            If achado IsNot Nothing Then Return achado
+        Next
+        Return Nothing
+    End Function
+
     ' Types the login and password and clicks Entrar once the tick has returned (the click opens modal windows).
-    Private Shared Sub Entrar(login As Form, usuario As String, senha As String)
-        login.Controls.Find("txtUsuario", True)(0).Text = usuario
-        login.Controls.Find("txtSenha", True)(0).Text = senha
-        Dim botao = CType(login.Controls.Find("btEntrar", True)(0), Button)
+    Private Shared Sub Entrar(login As Form, senha As String)
+        Controle(login, "txtUsuario").Text = "operador"
+        Controle(login, "txtSenha").Text = senha
+        Dim botao = CType(Controle(login, "btEntrar"), Button)
         login.BeginInvoke(New MethodInvoker(AddressOf botao.PerformClick))
     End Sub
 
     <Fact>
-    Public Sub Entrar_EscolherEmpresa_MenuComAsPermissoesDoPerfil()
-        Dim escolheu As Boolean = False
+    Public Sub SenhaErradaRecusada_DepoisEntraEscolheEmpresa_MenuComAsPermissoesDoPerfil()
+        Dim etapa As Integer = 0
+        Dim recusada As Boolean = False
         Dim titulo As String = Nothing
         Dim habilitados As New Dictionary(Of String, Boolean)
-        Dim textos = Executar("operador",
+        Dim textos = Executar(
             Function(abertos, caixas)
+                Dim login = Aberto(abertos, "frmLogin")
                 Dim regional = Aberto(abertos, "frmSelecionarRegional")
                 Dim principal = Aberto(abertos, "frmPrincipal")
-                If regional IsNot Nothing Then
-                    ' More than one company listed: pick the seeded one.
-                    Dim lista = CType(regional.Controls.Find("lvwEmpresas", True)(0), ListView)
-                    Dim empresa = lista.Items.Cast(Of ListViewItem)().FirstOrDefault(Function(i) i.Text = "PRITAVEX")
-                    If Not escolheu AndAlso empresa IsNot Nothing Then
-                        escolheu = True
-                        empresa.Selected = True
-                        Dim botao = CType(regional.Controls.Find("btSelecionar", True)(0), Button)
-                        regional.BeginInvoke(New MethodInvoker(AddressOf botao.PerformClick))
-                    End If
-                ElseIf principal IsNot Nothing AndAlso abertos.Count = 1 Then
-                    ' frmPrincipal_Load has run to its end.
+                If etapa = 0 AndAlso login IsNot Nothing Then
+                    Entrar(login, "errada")
+                    etapa = 1
+                ElseIf etapa = 1 AndAlso caixas.Contains("A senha digitada está incorreta!") Then
+                    ' Refused: frmLogin stays open and frmPrincipal was not shown.
+                    recusada = login IsNot Nothing AndAlso Not abertos.Any(Function(f) f.GetType().Name = "frmPrincipal")
+                    Entrar(login, "operador")
+                    etapa = 2
+                ElseIf etapa = 2 AndAlso regional IsNot Nothing Then
+                    ' The company list waits for a choice (it chooses by itself when it lists one): pick the seeded one.
+                    Dim empresa = CType(Controle(regional, "lvwEmpresas"), ListView).Items.Cast(Of ListViewItem)().FirstOrDefault(Function(i) i.Text = "PRITAVEX")
+                    If empresa Is Nothing Then Return False
+                    empresa.Selected = True
+                    Dim botao = CType(Controle(regional, "btSelecionar"), Button)
+                    regional.BeginInvoke(New MethodInvoker(AddressOf botao.PerformClick))
+                    etapa = 3
+                ElseIf etapa >= 2 AndAlso principal IsNot Nothing AndAlso abertos.All(Function(f) f Is principal OrElse Not f.Visible) AndAlso
+                       Item(CType(Controle(principal, "BarraEstado"), StatusStrip).Items, "labelNomeDatabase").Text = "fatf_PRITAVEX" Then
+                    ' The company was chosen (the status bar shows its database once the list has closed) and
+                    ' frmPrincipal_Load has run to its end (its wait window is closed).
                     titulo = principal.Text
-                    Dim menu = CType(principal.Controls.Find("MenuPrincipal", True)(0), MenuStrip)
+                    Dim menu = CType(Controle(principal, "MenuPrincipal"), MenuStrip)
                     For Each nome In {"mnuCadastros", "mnuCadastros_UnidadesConsumidoras", "mnuLeiturasFaturamento", "tsmiArrecadacao",
                                       "mnuCadastros_Enderecos_Bairros", "mnuRelatorio", "mnuFerramentas", "mnuManutencao"}
-                        habilitados(nome) = menu.Items.Find(nome, True)(0).Enabled
+                        habilitados(nome) = Item(menu.Items, nome).Enabled
                     Next
                     Return True
                 End If
                 Return False
             End Function)
 
+        Assert.True(recusada)
         Assert.Equal("PRITAVEX ENERGIA", titulo)
         Assert.DoesNotContain(textos, Function(t) t.StartsWith("Ocorreu"))
         ' Profile 1 of permissao_menu_det: these enabled, the others disabled; Manutenção only for admin and suporte.
@@ -112,24 +141,6 @@ Public Class InicioTests
                     habilitados("mnuLeiturasFaturamento") AndAlso habilitados("tsmiArrecadacao"))
         Assert.False(habilitados("mnuCadastros_Enderecos_Bairros") OrElse habilitados("mnuRelatorio") OrElse
                      habilitados("mnuFerramentas") OrElse habilitados("mnuManutencao"))
-    End Sub
-
-    <Fact>
-    Public Sub SenhaErrada_LoginContinuaAberto()
-        Dim loginAberto As Boolean = False
-        Dim principalAberto As Boolean = True
-        Executar("errada",
-            Function(abertos, caixas)
-                If caixas.Contains("A senha digitada está incorreta!") Then
-                    loginAberto = Aberto(abertos, "frmLogin") IsNot Nothing
-                    principalAberto = abertos.Any(Function(f) f.GetType().Name = "frmPrincipal")
-                    Return True
-                End If
-                Return False
-            End Function)
-
-        Assert.True(loginAberto)
-        Assert.False(principalAberto)
     End Sub
 
 End Class
