@@ -3,7 +3,8 @@
 ''' 9070 refunds, 9080 sundries), billed in the months DT_INI to DT_FIM, in the state SIT (Novo, Alterado, Pago, Cancelado,
 ''' Removido); NUMNF and ANOMES_FAT are the invoice it came from (columns numnf_gerou, anomes_fat_gerou). Some callers pass
 ''' a quoted list of states in SIT. DESCRICAO, CODCLASS, VLRPAGO and PAGO are filled by the group A billing, not stored.
-''' DT_INI and DT_FIM are plain dates: the group A billing moves them with AddMonths.
+''' DT_INI and DT_FIM are plain dates: the group A billing moves them with AddMonths; VALOR a plain Double, as it rounds
+''' VALOR - VLRPAGO (an amount of 0 is no filter).
 ''' </summary>
 Public Class entidadeConvenios
     Public Property ID As Integer?
@@ -14,7 +15,7 @@ Public Class entidadeConvenios
     Public Property CONS_ID As Integer?
     Public Property UNID_ID As Integer?
     Public Property CONVENIO As String
-    Public Property VALOR As Double?
+    Public Property VALOR As Double
     Public Property REF As String
     Public Property SIT As String
     Public Property DT_INI As Date

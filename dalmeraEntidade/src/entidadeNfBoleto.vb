@@ -1,7 +1,7 @@
 ''' <summary>
-''' The slip of an invoice to write off at the bank: NUMNF and the bank's NOSSONUMERO.
+''' The slip of an invoice to write off at the bank: NUMNF and the bank's NOSSONUMERO, handed to the write-off as the
+''' hybrid slip it is (classGlobalBaixaBanco.BaixaSicoob takes an entidadeBoletoHibrido).
 ''' </summary>
 Public Class entidadeNfBoleto
-    Public Property NUMNF As Double?
-    Public Property NOSSONUMERO As String
+    Inherits entidadeBoletoHibrido
 End Class

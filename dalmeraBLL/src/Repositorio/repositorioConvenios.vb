@@ -17,11 +17,11 @@ Namespace Repositorio
         Private Const EmVigor As String = " AND @DT_INI BETWEEN `dt_ini` AND `dt_fim`"
         Private Const Abertos As String = " AND `sit` IN ('Novo', 'Alterado')"
 
-        ''' <summary>The set fields that are columns (of those named in somente, when given), under their column names; a date left at its default is unset.</summary>
+        ''' <summary>The set fields that are columns (of those named in somente, when given), under their column names; a date or VALOR left at its default is unset.</summary>
         Private Shared Function Gravaveis(obj As entidadeConvenios, ParamArray somente() As String) As Dictionary(Of String, Object)
             Dim campos As New Dictionary(Of String, Object)
             For Each c In CamposDefinidos(obj)
-                If Not Colunas.Contains(c.Key) OrElse (somente.Length > 0 AndAlso Not somente.Contains(c.Key)) OrElse c.Value.Equals(Date.MinValue) Then Continue For
+                If Not Colunas.Contains(c.Key) OrElse (somente.Length > 0 AndAlso Not somente.Contains(c.Key)) OrElse c.Value.Equals(Date.MinValue) OrElse (c.Key = "VALOR" AndAlso c.Value.Equals(0.0)) Then Continue For
                 campos(If(c.Key = "NUMNF", "numnf_gerou", If(c.Key = "ANOMES_FAT", "anomes_fat_gerou", c.Key))) = c.Value
             Next
             Return campos
