@@ -61,6 +61,18 @@ Public Class DadosACTests
         Assert.Equal("9080000096", lidos.Rows(0)("convenio"))
     End Sub
 
+    ' The consumer register counts the account's agreements before removing it: an amount left unset is no filter.
+    <Fact>
+    Public Sub ContagemDeConveniosDaContaNaoFiltraPeloValor()
+        Dim rep As New repositorioConvenios
+        rep.Insert(New entidadeConvenios With {.ZONA = Zona, .LIVRO = "1", .CONTA = "1", .CONS_ID = 1, .UNID_ID = 2, .CONVENIO = "9080000096", .SIT = "Novo",
+                                               .VALOR = 10, .DT_INI = #1/1/2024#, .DT_FIM = #1/31/2024#})
+
+        Dim contagem = rep.SelectCount(New entidadeConvenios With {.ZONA = Zona, .LIVRO = "1", .CONTA = "1", .CONS_ID = 1, .UNID_ID = 2})
+
+        Assert.Equal(1, Convert.ToInt32(contagem.Rows(0)(0)))
+    End Sub
+
     ' The unit search clears every field and fills one: the cleared ones are no filter, text matches by part.
     <Fact>
     Public Sub BuscaDeConsumidorIgnoraCamposLimpos()
