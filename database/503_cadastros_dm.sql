@@ -49,11 +49,5 @@ CREATE TABLE `disjuntor` (
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 DROP TABLE IF EXISTS `fabricantes`;
-CREATE TABLE `fabricantes` (
-  `id` INT NOT NULL AUTO_INCREMENT,
-  `descricao` VARCHAR(100) NULL,
-  `situacao` VARCHAR(100) NULL,
-  `idusuarios` INT NULL,
-  PRIMARY KEY (`id`)
-) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+CREATE TABLE `fabricantes` LIKE `disjuntor`;
 

@@ -32,19 +32,8 @@ CREATE TABLE `ic_dicficdmic` (
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 DROP TABLE IF EXISTS `ic_dicficdmic2`;
-CREATE TABLE `ic_dicficdmic2` (
-  `id` INT NOT NULL,
-  `id_codigo` DECIMAL(17,4) NULL,
-  `dic_anual` DECIMAL(17,4) NULL,
-  `dic_trimestral` DECIMAL(17,4) NULL,
-  `dic_mensal` DECIMAL(17,4) NULL,
-  `fic_anual` DECIMAL(17,4) NULL,
-  `fic_trimestral` DECIMAL(17,4) NULL,
-  `fic_mensal` DECIMAL(17,4) NULL,
-  `dmic_mensal` DECIMAL(17,4) NULL,
-  `dicri_mensal` DECIMAL(17,4) NULL,
-  KEY `ix_ic_dicficdmic2` (`id`, `id_codigo`)
-) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+CREATE TABLE `ic_dicficdmic2` LIKE `ic_dicficdmic`;
+ALTER TABLE `ic_dicficdmic2` ADD COLUMN `dicri_mensal` DECIMAL(17,4) NULL;
 
 DROP TABLE IF EXISTS `leiturista`;
 CREATE TABLE `leiturista` (
