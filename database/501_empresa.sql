@@ -1,5 +1,5 @@
 -- The company of the billing database (repositorioEmpresa): name, address and the logo the screens and
--- reports print. One row: boletos take the company's CEP when the table holds exactly one.
+-- reports print (here a plain white 32x32 PNG). One row: boletos take the company's CEP when the table holds exactly one.
 USE `fatf_pritavex`;
 
 DROP TABLE IF EXISTS `empresa`;
@@ -24,5 +24,5 @@ CREATE TABLE `empresa` (
   PRIMARY KEY (`codigo`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
-INSERT INTO `empresa` (`codigo`, `nome`, `sigla`, `cnpj`, `endereco`, `numero`, `bairro`, `municipio`, `municipio_ibge`, `uf`, `uf_ibge`, `cep`)
-VALUES (1, 'PRITAVEX ENERGIA', 'PRITAVEX', '00.000.000/0001-00', 'RUA PRINCIPAL', '100', 'CENTRO', 'PRITAVEX', '3500000', 'SP', '35', '13000000');
+INSERT INTO `empresa` (`codigo`, `nome`, `sigla`, `cnpj`, `endereco`, `numero`, `bairro`, `municipio`, `municipio_ibge`, `uf`, `uf_ibge`, `cep`, `logotipo`)
+VALUES (1, 'PRITAVEX ENERGIA', 'PRITAVEX', '00.000.000/0001-00', 'RUA PRINCIPAL', '100', 'CENTRO', 'PRITAVEX', '3500000', 'SP', '35', '13000000', 0x89504e470d0a1a0a0000000d4948445200000020000000200802000000fc18eda3000000264944415478daedcd310d00000c03a0fa37ddaad8b1040c901e8b402010080402814020f8120c8b55f4a6db08713d0000000049454e44ae426082);
