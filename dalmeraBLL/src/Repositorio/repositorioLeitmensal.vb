@@ -132,7 +132,7 @@ Namespace Repositorio
         ''' <summary>The routes of the list ROTA whose readings came back from the reading app (a current reading), one a row in ROTA.</summary>
         Public Function SelectCountRotaRecebida(obj As entidadeLeitmensal) As List(Of entidadeLeitmensal)
             Return Consultar(Of entidadeLeitmensal)("SELECT DISTINCT LEFT(`rota`, 4) AS `ROTA` FROM `leitmensal` `l` WHERE " & NaLista("`l`.`rota`") &
-                                                    " AND `l`.`leit_atual` IS NOT NULL ORDER BY 1", New With {obj.ROTA})
+                                                    " AND IFNULL(`l`.`leit_atual`, 0) <> 0 ORDER BY 1", New With {obj.ROTA})
         End Function
 
         Public Sub Insert(obj As entidadeLeitmensal)
