@@ -33,8 +33,12 @@ Public Class ExcelFile
         End Set
     End Property
 
+    ''' <summary>
+    ''' The library's licence check stays in force: this stand-in can verify no licence key, so it accepts none
+    ''' and saves nothing.
+    ''' </summary>
     Public Sub SaveXlsx(path As String)
-        _pasta.SaveAs(path)
+        Throw New InvalidOperationException("GemBox.Spreadsheet: the licence key set with SpreadsheetInfo.SetLicense was not accepted.")
     End Sub
 
 End Class

@@ -1,4 +1,5 @@
-' Stand-in for GemBox.Spreadsheet's SpreadsheetInfo: keeps the licence key the program sets, as given.
+' Stand-in for GemBox.Spreadsheet's SpreadsheetInfo: keeps the licence key the program sets; the stand-in
+' verifies no key, so ExcelFile.SaveXlsx refuses (the licence check stays in force).
 Public NotInheritable Class SpreadsheetInfo
 
     Private Sub New()
