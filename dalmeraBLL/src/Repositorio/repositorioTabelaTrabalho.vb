@@ -7,7 +7,7 @@ Namespace Repositorio
     Public MustInherit Class repositorioTabelaTrabalho(Of T)
         Inherits repositorioBase
 
-        Private Shared Function Texto(obj As T) As String
+        Protected Shared Function Texto(obj As T) As String
             Return CStr(CallByName(obj, "TABLE", CallType.Get))
         End Function
 
@@ -27,6 +27,12 @@ Namespace Repositorio
             Executar("CREATE TABLE `" & CStr(CallByName(obj, "TABLE", CallType.Get)) & "` (`id_linha` INT NOT NULL AUTO_INCREMENT, " &
                      String.Join(", ", colunas.Select(Function(c) "`" & c & "` " & If(ehTexto(c), "VARCHAR(255) NULL", "DECIMAL(18,4) NULL"))) &
                      ", PRIMARY KEY (`id_linha`)) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4")
+        End Sub
+
+        ''' <summary>Creates the table named in TABLE with exactly the columns given ("name TYPE", in order): for the screens'
+        ''' INSERTs that give their values by position.</summary>
+        Protected Shared Sub CriarNaOrdem(obj As T, ParamArray colunas() As String)
+            Executar("CREATE TABLE `" & Texto(obj) & "` (" & String.Join(", ", colunas) & ") ENGINE=InnoDB DEFAULT CHARSET=utf8mb4")
         End Sub
 
         ''' <summary>The rows of the table named in TABLE whose columns equal the other set fields of obj.</summary>

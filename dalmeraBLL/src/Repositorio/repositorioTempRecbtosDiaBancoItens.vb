@@ -6,5 +6,10 @@ Namespace Repositorio
     ''' </summary>
     Public Class repositorioTempRecbtosDiaBancoItens
         Inherits repositorioTabelaTrabalho(Of entidadeTempRecbtosDiaBancoItens)
+
+        ''' <summary>Creates the items table named in TABLE: item code and value.</summary>
+        Public Sub Execute(obj As entidadeTempRecbtosDiaBancoItens)
+            CriarNaOrdem(obj, "CODIGO VARCHAR(20)", "VALOR DECIMAL(18,4)")
+        End Sub
     End Class
 End Namespace
