@@ -53,56 +53,47 @@ Public Class TabelasTrabalhoTZTests
         End Try
     End Sub
 
+    ' The statement goes in TABLE, as the screens put it.
+    Private Shared Function Sql(Of T)(rep As repositorioTabelaTrabalho(Of T), ent As T, texto As String) As DataTable
+        CallByName(ent, "TABLE", CallType.Let, texto)
+        Return rep.Execute_2(ent)
+    End Function
+
     <Fact>
     Public Sub ProvisaoTomaOsSeusValoresSemAColunaDaIrrigacao()
-        Dim tabela = "temp_pdd_teste_tz2"
         Dim rep As New repositorioTempRecbtos, repItens As New repositorioTempRecbtosItens
-        Dim ent As New entidadeTempRecbtos With {.TABLE = tabela}
-        Dim itens As New entidadeTempRecbtosItens With {.TABLE = tabela & "_itens"}
         Try
-            rep.Execute_1(ent) : repItens.Execute_1(itens)
-            rep.Execute(ent) : repItens.Execute(itens)
+            rep.Execute(New entidadeTempRecbtos With {.TABLE = "temp_pdd_teste_tz2"})
+            repItens.Execute(New entidadeTempRecbtosItens With {.TABLE = "temp_pdd_teste_tz2_itens"})
             ' As RelatorioPaisagemMontaTabela writes them for the provisions report: six texts and 28 amounts; items of four values.
-            ent.TABLE = "INSERT INTO " & tabela & " VALUES (0,'2024-05-31','1010','B1','1','N', " & Valores(27, "1") & ", 40)"
-            rep.Execute_2(ent)
-            itens.TABLE = "INSERT INTO " & tabela & "_itens VALUES ( 0,'2024-05-31','9080000001',7.5)"
-            repItens.Execute_2(itens)
-            ent.TABLE = "SELECT SUM(TOTAL) TOTAL, SUM(SOMATORIA) SOMATORIA FROM " & tabela
-            Dim linha = rep.Execute_2(ent).Rows(0)
+            Sql(rep, New entidadeTempRecbtos, "INSERT INTO temp_pdd_teste_tz2 VALUES (0,'2024-05-31','1010','B1','1','N', " & Valores(27, "1") & ", 40)")
+            Sql(repItens, New entidadeTempRecbtosItens, "INSERT INTO temp_pdd_teste_tz2_itens VALUES ( 0,'2024-05-31','9080000001',7.5)")
+            Dim linha = Sql(rep, New entidadeTempRecbtos, "SELECT SUM(TOTAL) TOTAL, SUM(SOMATORIA) SOMATORIA FROM temp_pdd_teste_tz2").Rows(0)
             Assert.Equal(1D, CDec(linha("TOTAL")))
             Assert.Equal(40D, CDec(linha("SOMATORIA")))
-            itens.TABLE = "SELECT codigo, SUM(valor) AS valor FROM " & tabela & "_itens WHERE MID(codigo, 1, 4) = '9080' GROUP BY codigo"
-            Assert.Equal(7.5D, CDec(repItens.Execute_2(itens).Rows(0)("valor")))
+            Assert.Equal(7.5D, CDec(Sql(repItens, New entidadeTempRecbtosItens, "SELECT SUM(valor) AS valor FROM temp_pdd_teste_tz2_itens WHERE MID(codigo, 1, 4) = '9080'").Rows(0)("valor")))
         Finally
-            ent.TABLE = tabela : itens.TABLE = tabela & "_itens"
-            rep.Execute_1(ent) : repItens.Execute_1(itens)
+            repositorioBase.Executar("DROP TABLE IF EXISTS temp_pdd_teste_tz2, temp_pdd_teste_tz2_itens")
         End Try
     End Sub
 
     <Fact>
     Public Sub RecebimentoDiarioPorBancoTomaOsValoresEntreAspasDaTela()
-        Dim tabela = "temp_recbtos_dia_banco_teste_tz2"
-        Dim rep As New repositorioTempRecbtosDiaBanco, repItens As New repositorioTempRecbtosDiaBancoItens
-        Dim ent As New entidadeTempRecbtosDiaBanco With {.TABLE = tabela}
-        Dim itens As New entidadeTempRecbtosDiaBancoItens With {.TABLE = tabela & "_itens"}
+        Dim rep As New repositorioTempRecbtosDiaBanco
         Try
-            rep.Execute_1(ent) : repItens.Execute_1(itens)
-            rep.Execute(ent) : repItens.Execute(itens)
+            rep.Execute(New entidadeTempRecbtosDiaBanco With {.TABLE = "temp_recbtos_dia_banco_tz2"})
+            Call New repositorioTempRecbtosDiaBancoItens().Execute(New entidadeTempRecbtosDiaBancoItens With {.TABLE = "temp_recbtos_dia_banco_tz2_itens"})
             ' As FrmRelRecebDiaBanco writes them: pay date, bank, bank name, then ten amounts ending with the total.
-            ent.TABLE = "INSERT INTO " & tabela & " VALUES (""2024-05-10"",1,""BANCO UM"",""0.5"",""100.25"",0,0,""3"",""4"",""5"",""6"",""0"",""118.75"")"
-            rep.Execute_2(ent)
-            itens.TABLE = "INSERT INTO " & tabela & "_itens VALUES ( ""9040000001"",""12.5"")"
-            repItens.Execute_2(itens)
-            ent.TABLE = "SELECT DATAPAG, BANCO, NMBANCO, COUNT(*) AS NCONS, SUM(CONSUMO) AS CONSUMO, SUM(ENCARGOS) AS ENCARGOS, SUM(TOTAL) AS TOTAL FROM " & tabela & " GROUP BY DATAPAG, BANCO"
-            Dim linha = rep.Execute_2(ent).Rows(0)
+            Sql(rep, New entidadeTempRecbtosDiaBanco, "INSERT INTO temp_recbtos_dia_banco_tz2 VALUES (""2024-05-10"",1,""BANCO UM"",""0.5"",""100.25"",0,0,""3"",""4"",""5"",""6"",""0"",""118.75"")")
+            Sql(rep, New entidadeTempRecbtosDiaBanco, "INSERT INTO temp_recbtos_dia_banco_tz2_itens VALUES ( ""9040000001"",""12.5"")")
+            Dim linha = Sql(rep, New entidadeTempRecbtosDiaBanco, "SELECT DATAPAG, NMBANCO, SUM(CONSUMO) AS CONSUMO, SUM(ENCARGOS) AS ENCARGOS, SUM(TOTAL) AS TOTAL FROM temp_recbtos_dia_banco_tz2 GROUP BY DATAPAG, BANCO").Rows(0)
             Assert.Equal(New Date(2024, 5, 10), CDate(linha("DATAPAG")))
             Assert.Equal("BANCO UM", linha("NMBANCO"))
             Assert.Equal(100.25D, CDec(linha("CONSUMO")))
             Assert.Equal(3D, CDec(linha("ENCARGOS")))
             Assert.Equal(118.75D, CDec(linha("TOTAL")))
         Finally
-            ent.TABLE = tabela : itens.TABLE = tabela & "_itens"
-            rep.Execute_1(ent) : repItens.Execute_1(itens)
+            repositorioBase.Executar("DROP TABLE IF EXISTS temp_recbtos_dia_banco_tz2, temp_recbtos_dia_banco_tz2_itens")
         End Try
     End Sub
 
