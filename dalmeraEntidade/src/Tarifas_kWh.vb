@@ -1,5 +1,6 @@
 ''' <summary>
 ''' The tariffs of the energy of a group A invoice (TUSD, TE, total, TUSD of the other application), now and before, with their codes (values per kWh or kW, as TarifaProporcional gives them).
+''' The *_subvencao tariffs are the subsidy (CDE) parts the group A billing shows apart; no code sets them, so they stay 0.
 ''' </summary>
 Public Class Tarifas_kWh
     Public Property te As Double
@@ -15,4 +16,6 @@ Public Class Tarifas_kWh
     Public Property codigo_te As String
     Public Property codigo_total As String
     Public Property codigo_tusd As String
+    Public Property total_subvencao As Double
+    Public Property tusd_subvencao As Double
 End Class
