@@ -323,7 +323,7 @@ Partial Class FrmRecebimentos
 
                                 Else
 
-                                    Dim strValorNota = fValorContabilidade(Row2("Classe"), lstrData_Teste)
+                                    Dim strValorNota As Object = fValorContabilidade(Row2("Classe"), lstrData_Teste)
 
                                     ' The lookup result must hold at least three ";" fields. Field
                                     ' 0 goes to the fourth column, and fields 1 and 2 go to the
@@ -348,7 +348,7 @@ Partial Class FrmRecebimentos
 
                 If dt_Temporario_1.Rows.Count > 0 Then
                     For Each Row2 As DataRow In dt_Temporario_1.Rows
-                        Dim strValorNota = fValorContabilidadeTaxas(IIf(IsDBNull(Row2("codigo")), "", Row2("codigo")), lstrData_Teste)
+                        Dim strValorNota As Object = fValorContabilidadeTaxas(IIf(IsDBNull(Row2("codigo")), "", Row2("codigo")), lstrData_Teste)
 
                         strValorNota = Split(strValorNota, ";")
 

@@ -73,7 +73,7 @@ Partial Public Class frmExportaNF3E
         End If
     End Function
 
-    Private Sub ExportaXMLNF3eNader(ByRef caminho As String, ByRef nomeArquivoXML As String, numnf As String, anomes_fat As String)
+    Friend Sub ExportaXMLNF3eNader(ByRef caminho As String, ByRef nomeArquivoXML As String, numnf As String, anomes_fat As String)
         Dim blRetorno As Boolean = False
 
         Dim strXmlProcNFSe As String = Nothing

@@ -191,7 +191,7 @@ Partial Public Class frmSubstituirNF3e
     ''' inválido(a)!". An unmatched message is returned unchanged, without the account or name
     ''' prefix.
     ''' </summary>
-    Private Function MensagemRetorno(strMensagem As String, strConta As String, strNome As String) As String
+    Friend Shared Function MensagemRetorno(strMensagem As String, strConta As String, strNome As String) As String
 
         MensagemRetorno = String.Empty
         Dim strMensagemErro As String = String.Empty

@@ -27,7 +27,7 @@ Partial Module moduleGlobal
     End Function
 
     Public Function TarifaProporcional(ByVal unid_id As String, ByVal adteLeitAnterior As Date, ByVal adteLeitAtual As Date,
-                                       ByVal astrCodTarifa As String, ByVal tabela As String, divisor As Double, Optional ByVal grupoGD As String = "",
+                                       ByVal astrCodTarifa As String, ByVal tabela As String, Optional divisor As Double = 1000, Optional ByVal grupoGD As String = "",
                                        Optional tarifa As String = "") As Double
         Dim dblTarifaProporcional As Double
         Dim strQuery As String
