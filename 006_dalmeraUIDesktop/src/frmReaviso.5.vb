@@ -380,7 +380,7 @@ Partial Friend Class frmReaviso
     End Sub
 
 
-    Private Sub lPrint(ByVal vNomeRPT As String)
+    Friend Sub lPrint(ByVal vNomeRPT As String)
 
         Dim sAuxEmpresa1 As String = ""
         Dim sAuxEmpresa2 As String = ""

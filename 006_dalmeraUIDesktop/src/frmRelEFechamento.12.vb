@@ -121,7 +121,7 @@ Partial Public Class frmRelEFechamento
     ''' Appends public lighting and extra-invoice detail rows to dt_Relatorio_2 for one group. Every
     ''' row has seven values, with the header texts in the last two.
     ''' </summary>
-    Private Sub ImprimeDetalhes(ByVal astrGrupo As String, _
+    Friend Sub ImprimeDetalhes(ByVal astrGrupo As String, _
                         Optional ByVal astrZona As String = "", _
                         Optional ByVal astrCabecTitulo As String = "", _
                         Optional ByVal astrCabecGrupo As String = "")

@@ -70,7 +70,7 @@ Partial Public Class frmRelEFechamento
     Dim istrGrupoG As String    'Na consulta SQL é Variável que receberá o ncon para leiturista do mês
 
     Dim istrTabNf As String 'Monta a construção do nome da Tabela temporária
-    Dim istrTabTemp As String 'Monta a construção do nome da Tabela com valor totalizado
+    Friend istrTabTemp As String 'Monta a construção do nome da Tabela com valor totalizado
     Dim istrTabTempItens As String
     ''' <summary>
     ''' Integer is 32-bit here, so the counter tops out at 2,147,483,647.
@@ -105,6 +105,6 @@ Partial Public Class frmRelEFechamento
     Private lstrOficial As String
     Dim ds_Relatorio As Data.DataSet
     Dim dt_Relatorio_1 As Data.DataTable
-    Dim dt_Relatorio_2 As Data.DataTable
+    Friend dt_Relatorio_2 As Data.DataTable
 
 End Class

@@ -546,7 +546,7 @@ trataErro:
         sBarcodingSignG2a = sBarcodingSignG2a & sValor
 
 
-        sLinhaDigitavelNotificacao = ValidaLinhaDigitavelCodBarrasITAU(sBarcodingSignG2a, sCodBarras, iDig1)
+        sLinhaDigitavelNotificacao = ValidaLinhaDigitavelCodBarras(sBarcodingSignG2a, sCodBarras, iDig1)
 
         sCodigoIa = "UPDATE configuracoes SET valor = " & CInt(sNossoNumeroOriginal) + 1 & ", valor_padrao = " & CInt(sNossoNumeroOriginal) + 1 & " WHERE nome = 'nosso.numero.banco.faturas.boleto.itau'"
         BD.QUERY_NAME = sCodigoIa
