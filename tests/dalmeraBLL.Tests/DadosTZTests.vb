@@ -82,3 +82,56 @@ Public Class DadosTZTests
         End Try
     End Sub
 End Class
+
+Public Class ItensImpressaoTests
+
+    <Fact>
+    Public Sub ItensDaNotaSaemComDescricaoDoCodigo()
+        repositorioBase.Executar("DELETE FROM `nf` WHERE `numnf` = 990201")
+        repositorioBase.Executar("DELETE FROM `temp_item_fatura` WHERE `numnf` = 990201")
+        repositorioBase.Executar("DELETE FROM `codigos` WHERE `num` = '9902010010'")
+        Try
+            repositorioBase.Executar("INSERT INTO `codigos` SET `num` = '9902010010', `descri` = 'CONSUMO TESTE', `codclass` = '1'")
+            Call New repositorioNf().Insert(New entidadeNf With {.NUMNF = 990201, .MESANO = "11/2026", .MESANO_REF = 202611, .ANOMES_FAT = 202611, .ZONA = "099", .LIVRO = "01",
+                                                                 .CONTA = "000009", .GRUPO = "B", .TA = "01B100", .ITENSSERV = "9902010010?12.34$11/2026;"})
+            Dim rep As New repositorioTempItemFatura
+            rep.Execute(New entidadeTempItemFatura With {.NUMNF = 990201, .MESANO = "11/2026", .ANOMES_FAT = 202611})
+            Dim item = rep.Select_1(New entidadeTempItemFatura With {.NUMNF = 990201, .MESANO = "11/2026"}).Rows(0)
+            Assert.Equal("CONSUMO TESTE", item("DESCR"))
+            Assert.Equal("9902010010", item("CODITEM"))
+            Assert.Equal(12.34D, CDec(item("VALOR_ITEM")))
+            Assert.Equal("01B100", item("TA"))
+        Finally
+            repositorioBase.Executar("DELETE FROM `nf` WHERE `numnf` = 990201")
+            repositorioBase.Executar("DELETE FROM `temp_item_fatura` WHERE `numnf` = 990201")
+            repositorioBase.Executar("DELETE FROM `codigos` WHERE `num` = '9902010010'")
+        End Try
+    End Sub
+End Class
+
+Public Class OcorrenciasTests
+
+    <Fact>
+    Public Sub OcorrenciasDoPeriodoNaTabelaDeLeituras()
+        repositorioBase.Executar("DELETE FROM `leitmensal` WHERE `zona` = '096'")
+        repositorioBase.Executar("DELETE FROM `ocorrencia` WHERE `cod` = '96'")
+        Try
+            repositorioBase.Executar("INSERT INTO `ocorrencia` SET `cod` = '96', `descricao` = 'CASA FECHADA TESTE'")
+            For Each l In {New With {.CONTA = "000001", .OC = "96", .DIA = #11/10/2026#}, New With {.CONTA = "000002", .OC = "0", .DIA = #11/11/2026#},
+                           New With {.CONTA = "000003", .OC = "96", .DIA = #12/10/2026#}}
+                repositorioBase.Inserir("leitmensal", New With {.ZONA = "096", .LIVRO = "01", .CONTA = l.CONTA, .ROTA = "96010001", .OCORRENC = l.OC, .DT_LEIT = l.DIA})
+            Next
+            ' The screen's condition, as frmRelOcorrencias builds it for a readings table.
+            Dim lista = New repositorioTempOcorrencias().Select_4(New entidadeTempOcorrencias With {.NOME = "leitmensal", .CODOCOR = "01/11/2026", .DESOCOR = "30/11/2026",
+                .NM_USUARIO = vbCrLf & "      AND LPAD(leitmensal.`ocorrenc`, 2, ""0"") NOT IN ( ""00"") "}).Where(Function(o) o.ZONA = "096").ToList()
+            Assert.Single(lista)
+            Assert.Equal("000001", lista(0).CONTA)
+            Assert.Equal("96", lista(0).CODOCOR)
+            Assert.Equal("CASA FECHADA TESTE", lista(0).DESOCOR)
+            Assert.Equal(202611, lista(0).MESANO_REF)
+        Finally
+            repositorioBase.Executar("DELETE FROM `leitmensal` WHERE `zona` = '096'")
+            repositorioBase.Executar("DELETE FROM `ocorrencia` WHERE `cod` = '96'")
+        End Try
+    End Sub
+End Class
