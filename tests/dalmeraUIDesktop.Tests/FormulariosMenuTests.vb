@@ -58,7 +58,7 @@ Public Class FormulariosMenuTests
     ' The two the menu builds with an argument, as frmPrincipal builds them.
     Private Shared Function Criar(tipo As Type) As Form
         Select Case tipo.Name
-            Case "frmGridCadastros" : Return New frmGridCadastros(EModoFormulario.Consultar)
+            Case "frmGridCadastros" : Return New frmGridCadastros(dalmera.Domain.[Enum].EModoFormulario.Consultar)
             Case "frmCadastroPermissaoMenu" : Return New frmCadastroPermissaoMenu(New MenuStrip())
             Case Else : Return CType(Activator.CreateInstance(tipo, True), Form)
         End Select
