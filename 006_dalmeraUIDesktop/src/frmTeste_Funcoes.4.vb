@@ -130,7 +130,7 @@ Partial Public Class frmTeste_Funcoes
         Dim enableScriptAutomatico As Object = IIf(blnFind = True, Trim(GetConfig(nomeScript)), "N")
 
         If (enableScriptAutomatico = "S") Then
-            Dim objBancoBoleto = New entidadeBoletoHibrido()
+            Dim objBancoBoleto = New entidadeNfBoleto()
             objBancoBoleto.NUMNF = objNfPix.NUMNF
             objBancoBoleto.NOSSONUMERO = objNfPix.NOSSONUMERO
 
