@@ -127,4 +127,23 @@ Public Class TabelasTrabalhoTZTests
             repositorioBase.Executar("DELETE FROM `temp_hist_fatura_a` WHERE `nomemaquina` = 'TESTE_TZ2'")
         End Try
     End Sub
+
+    <Fact>
+    Public Sub HistoricoDaNF3eApagaSoAsFaturasAindaNaoEnviadas()
+        repositorioBase.Executar("DELETE FROM `temp_hist_fatura_nf3e_a` WHERE `nomemaquina` = 'TESTE_TZ2'")
+        Try
+            For Each numnf In {961001, 961002, 961003}
+                repositorioBase.Inserir("temp_hist_fatura_nf3e_a", New With {.NUMNF = numnf, .NOMEMAQUINA = "TESTE_TZ2"})
+            Next
+            Dim rep As New repositorioTempHistFaturaNF3EA
+            rep.Delete(New entidadeTempHistFaturaNF3EA With {.LISTENVIADONF3E = "961001,961003"})
+            Dim ficaram = repositorioBase.ConsultarTabela("SELECT `numnf` FROM `temp_hist_fatura_nf3e_a` ORDER BY `numnf`", Nothing)
+            Assert.Equal({961001L, 961003L}, ficaram.Rows.Cast(Of DataRow).Select(Function(r) CLng(r("numnf"))).ToArray())
+            ' With none sent, the screen passes an empty list: every row goes.
+            rep.Delete(New entidadeTempHistFaturaNF3EA With {.LISTENVIADONF3E = ""})
+            Assert.Equal(0, repositorioBase.ConsultarTabela("SELECT `numnf` FROM `temp_hist_fatura_nf3e_a`", Nothing).Rows.Count)
+        Finally
+            repositorioBase.Executar("DELETE FROM `temp_hist_fatura_nf3e_a` WHERE `nomemaquina` = 'TESTE_TZ2'")
+        End Try
+    End Sub
 End Class

@@ -18,6 +18,10 @@ Namespace Repositorio
             Return CamposDefinidos(obj).Where(Function(c) Not c.Key.StartsWith("LIST", StringComparison.OrdinalIgnoreCase)).ToList()
         End Function
 
+        Private Shared Function ColunasDefinidas(obj As T) As Dictionary(Of String, Object)
+            Return Colunas(obj).ToDictionary(Function(c) c.Key, Function(c) c.Value)
+        End Function
+
         ''' <summary>The rows that match the set fields, of the invoices in LISTNUMNF when it is set.</summary>
         Protected Function Filtrar(obj As T) As List(Of T)
             Dim campos = Colunas(obj)
@@ -29,7 +33,7 @@ Namespace Repositorio
 
         ''' <summary>Writes the set fields over the invoice NUMNF (of ANOMES_FAT when set).</summary>
         Protected Sub Atualiza(obj As T)
-            Dim campos = Colunas(obj).ToDictionary(Function(c) c.Key, Function(c) c.Value)
+            Dim campos = ColunasDefinidas(obj)
             Dim lista As String = CStr(CallByName(obj, "LISTENVIADONF3E", CallType.Get))
             If Not String.IsNullOrEmpty(lista) Then
                 Executar("UPDATE `" & tabela & "` SET " & String.Join(", ", campos.Select(Function(c) "`" & c.Key & "` = @" & c.Key)) & " WHERE `numnf` IN (" & lista & ")", campos)
@@ -38,6 +42,20 @@ Namespace Repositorio
             Else
                 Atualizar(tabela, campos, "NUMNF")
             End If
+        End Sub
+
+        ''' <summary>Writes a row of the set fields that are columns.</summary>
+        Public Sub Insert(obj As T)
+            Inserir(tabela, ColunasDefinidas(obj))
+        End Sub
+
+        ''' <summary>Deletes the rows whose columns equal the set fields (the sent flags and the month MESANOREF).</summary>
+        Public Sub Delete(obj As T)
+            Excluir(tabela, ColunasDefinidas(obj))
+        End Sub
+
+        Public Sub Delete_1(obj As T)
+            Delete(obj)
         End Sub
     End Class
 End Namespace
