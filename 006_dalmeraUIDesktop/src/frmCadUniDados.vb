@@ -11,10 +11,10 @@ Public Class frmCadUniDados
     Friend WithEvents txtConta As TextBox
 
     Public Sub New()
-        dtpMesAno = New dtpAnoMes
-        txtZona = New TextBox With {.Width = 40, .MaxLength = 3}
-        txtLivro = New TextBox With {.Width = 30, .MaxLength = 2}
-        txtConta = New TextBox With {.Width = 70, .MaxLength = 6}
+        dtpMesAno = New dtpAnoMes With {.Name = "dtpMesAno"}
+        txtZona = New TextBox With {.Name = "txtZona", .Width = 40, .MaxLength = 3}
+        txtLivro = New TextBox With {.Name = "txtLivro", .Width = 30, .MaxLength = 2}
+        txtConta = New TextBox With {.Name = "txtConta", .Width = 70, .MaxLength = 6}
         AdicionaFiltros(New Label With {.Text = "Mês/Ano:", .AutoSize = True, .Margin = New Padding(3, 7, 3, 3)}, dtpMesAno,
                         New Label With {.Text = "Zona/Livro/Conta:", .AutoSize = True, .Margin = New Padding(12, 7, 3, 3)}, txtZona, txtLivro, txtConta)
         Name = "frmCadUniDados"

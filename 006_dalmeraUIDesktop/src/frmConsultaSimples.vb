@@ -14,13 +14,13 @@ Public Class frmConsultaSimples
     Friend WithEvents lblRodape As Label
 
     Public Sub New()
-        pnlFiltros = New FlowLayoutPanel With {.Dock = DockStyle.Top, .Height = 40, .Padding = New Padding(6), .WrapContents = False}
-        cmdConsultar = New Button With {.Text = "Consultar", .Size = New Size(90, 26)}
-        cmdFechar = New Button With {.Text = "Fechar", .Size = New Size(90, 26)}
-        dgvDados = New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False, .AllowUserToDeleteRows = False,
+        pnlFiltros = New FlowLayoutPanel With {.Name = "pnlFiltros", .Dock = DockStyle.Top, .Height = 40, .Padding = New Padding(6), .WrapContents = False}
+        cmdConsultar = New Button With {.Name = "cmdConsultar", .Text = "Consultar", .Size = New Size(90, 26)}
+        cmdFechar = New Button With {.Name = "cmdFechar", .Text = "Fechar", .Size = New Size(90, 26)}
+        dgvDados = New DataGridView With {.Name = "dgvDados", .Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False, .AllowUserToDeleteRows = False,
                                            .RowHeadersVisible = False, .SelectionMode = DataGridViewSelectionMode.FullRowSelect, .MultiSelect = False,
                                            .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells}
-        lblRodape = New Label With {.Dock = DockStyle.Bottom, .Height = 22}
+        lblRodape = New Label With {.Name = "lblRodape", .Dock = DockStyle.Bottom, .Height = 22}
         Controls.Add(dgvDados)
         Controls.Add(lblRodape)
         Controls.Add(pnlFiltros)

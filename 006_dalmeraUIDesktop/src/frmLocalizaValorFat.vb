@@ -11,8 +11,8 @@ Public Class frmLocalizaValorFat
     Private frmDestino As Form
 
     Public Sub New()
-        txtValor = New TextBox With {.Width = 100, .TextAlign = HorizontalAlignment.Right}
-        cmdOK = New Button With {.Text = "OK", .Size = New Size(90, 26)}
+        txtValor = New TextBox With {.Name = "txtValor", .Width = 100, .TextAlign = HorizontalAlignment.Right}
+        cmdOK = New Button With {.Name = "cmdOK", .Text = "OK", .Size = New Size(90, 26)}
         AdicionaFiltros(New Label With {.Text = "Valor da fatura:", .AutoSize = True, .Margin = New Padding(3, 7, 3, 3)}, txtValor)
         pnlFiltros.Controls.Add(cmdOK)
         Name = "frmLocalizaValorFat"

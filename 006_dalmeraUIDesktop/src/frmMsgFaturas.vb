@@ -19,13 +19,13 @@ Public Class frmMsgFaturas
     Private objMensagem As entidadeMensagem
 
     Public Sub New()
-        lblMesAno = New Label With {.Text = "Mês/Ano:", .AutoSize = True, .Location = New Point(12, 16)}
-        dtpMesAno = New dtpAnoMes With {.Location = New Point(80, 12)}
-        lblTitulo = New Label With {.Text = "Título:", .AutoSize = True, .Location = New Point(170, 16)}
-        txtTitulo = New TextBox With {.Location = New Point(220, 12), .Width = 300}
-        txtMensagem = New TextBox With {.Location = New Point(12, 44), .Size = New Size(508, 160), .Multiline = True, .ScrollBars = ScrollBars.Vertical}
-        cmdGravar = New Button With {.Text = "Gravar", .Location = New Point(330, 212), .Size = New Size(90, 26)}
-        cmdFechar = New Button With {.Text = "Fechar", .Location = New Point(430, 212), .Size = New Size(90, 26)}
+        lblMesAno = New Label With {.Name = "lblMesAno", .Text = "Mês/Ano:", .AutoSize = True, .Location = New Point(12, 16)}
+        dtpMesAno = New dtpAnoMes With {.Name = "dtpMesAno", .Location = New Point(80, 12)}
+        lblTitulo = New Label With {.Name = "lblTitulo", .Text = "Título:", .AutoSize = True, .Location = New Point(170, 16)}
+        txtTitulo = New TextBox With {.Name = "txtTitulo", .Location = New Point(220, 12), .Width = 300}
+        txtMensagem = New TextBox With {.Name = "txtMensagem", .Location = New Point(12, 44), .Size = New Size(508, 160), .Multiline = True, .ScrollBars = ScrollBars.Vertical}
+        cmdGravar = New Button With {.Name = "cmdGravar", .Text = "Gravar", .Location = New Point(330, 212), .Size = New Size(90, 26)}
+        cmdFechar = New Button With {.Name = "cmdFechar", .Text = "Fechar", .Location = New Point(430, 212), .Size = New Size(90, 26)}
         Controls.AddRange(New Control() {lblMesAno, dtpMesAno, lblTitulo, txtTitulo, txtMensagem, cmdGravar, cmdFechar})
         ClientSize = New Size(532, 250)
         FormBorderStyle = FormBorderStyle.FixedDialog

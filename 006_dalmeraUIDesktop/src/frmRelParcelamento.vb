@@ -9,8 +9,8 @@ Public Class frmRelParcelamento
     Friend WithEvents dtpFim As DateTimePicker
 
     Public Sub New()
-        dtpIni = New DateTimePicker With {.Format = DateTimePickerFormat.Short, .Width = 110, .Value = New Date(Today.Year, Today.Month, 1)}
-        dtpFim = New DateTimePicker With {.Format = DateTimePickerFormat.Short, .Width = 110}
+        dtpIni = New DateTimePicker With {.Name = "dtpIni", .Format = DateTimePickerFormat.Short, .Width = 110, .Value = New Date(Today.Year, Today.Month, 1)}
+        dtpFim = New DateTimePicker With {.Name = "dtpFim", .Format = DateTimePickerFormat.Short, .Width = 110}
         AdicionaFiltros(New Label With {.Text = "Período:", .AutoSize = True, .Margin = New Padding(3, 7, 3, 3)}, dtpIni, dtpFim)
         Name = "frmRelParcelamento"
         Text = "Relatório de Parcelamentos"

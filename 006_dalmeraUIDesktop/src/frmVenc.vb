@@ -8,7 +8,7 @@ Public Class frmVenc
     Friend WithEvents dtpData As DateTimePicker
 
     Public Sub New()
-        dtpData = New DateTimePicker With {.Format = DateTimePickerFormat.Short, .Width = 110}
+        dtpData = New DateTimePicker With {.Name = "dtpData", .Format = DateTimePickerFormat.Short, .Width = 110}
         AdicionaFiltros(New Label With {.Text = "Data base:", .AutoSize = True, .Margin = New Padding(3, 7, 3, 3)}, dtpData)
         Name = "frmVenc"
         Text = "Total de Vencidos e a Vencer"
