@@ -137,6 +137,11 @@ Partial Class frmEnvioFaturaEmail_v2
         Controls.Add(RoundRectGroupBox1)
         Controls.Add(panelHeader)
         Name = "frmEnvioFaturaEmail_v2"
+        ' Each control takes the name of its field, as the designer names them.
+        For Each campo In GetType(frmEnvioFaturaEmail_v2).GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+            Dim controle As Control = TryCast(campo.GetValue(Me), Control)
+            If controle IsNot Nothing AndAlso controle.Name = "" Then controle.Name = campo.Name.TrimStart("_"c)
+        Next
         StartPosition = FormStartPosition.CenterScreen
         Text = "Envio de Faturas por E-mail"
         CType(pbxHeader, System.ComponentModel.ISupportInitialize).EndInit()
