@@ -21,10 +21,15 @@ Namespace Repositorio
         ''' <summary>The rows that match the set fields, of the invoices in LISTNUMNF when it is set.</summary>
         Protected Function Filtrar(obj As T) As List(Of T)
             Dim campos = Colunas(obj)
+            Return Consultar(Of T)("SELECT * FROM `" & tabela & "`" & Condicao(obj, campos) & " ORDER BY `numnf`", campos)
+        End Function
+
+        ''' <summary>The WHERE of the set fields, and of the invoices in LISTNUMNF when it is set ("" when neither).</summary>
+        Private Shared Function Condicao(obj As T, campos As List(Of KeyValuePair(Of String, Object))) As String
             Dim lista As String = CStr(CallByName(obj, "LISTNUMNF", CallType.Get))
             Dim partes = campos.Select(Function(c) "`" & c.Key & "` = @" & c.Key).ToList()
             If Not String.IsNullOrEmpty(lista) Then partes.Add("`numnf` IN (" & lista & ")")
-            Return Consultar(Of T)("SELECT * FROM `" & tabela & "`" & If(partes.Count = 0, "", " WHERE " & String.Join(" AND ", partes)) & " ORDER BY `numnf`", campos)
+            Return If(partes.Count = 0, "", " WHERE " & String.Join(" AND ", partes))
         End Function
 
         ''' <summary>Writes the set fields over the invoice NUMNF (of ANOMES_FAT when set).</summary>
@@ -38,6 +43,22 @@ Namespace Repositorio
             Else
                 Atualizar(tabela, campos, "NUMNF")
             End If
+        End Sub
+
+        ''' <summary>A row of the invoice's NF3e with its set fields (frmExportaNF3E writes one an invoice).</summary>
+        Public Sub Insert(obj As T)
+            Inserir(tabela, Colunas(obj).ToDictionary(Function(c) c.Key, Function(c) c.Value))
+        End Sub
+
+        ''' <summary>Deletes the rows that match the set fields (of the invoices in LISTNUMNF when it is set).</summary>
+        Public Sub Delete(obj As T)
+            Dim campos = Colunas(obj)
+            Executar("DELETE FROM `" & tabela & "`" & Condicao(obj, campos), campos)
+        End Sub
+
+        ''' <summary>The export's first clearing, of the month's sent and re-sent rows: the same match as Delete.</summary>
+        Public Sub Delete_1(obj As T)
+            Delete(obj)
         End Sub
     End Class
 End Namespace
