@@ -39,7 +39,6 @@ CREATE TABLE `microgeracao_distribuida` (
   `zona` VARCHAR(100) NULL,
   `nome` VARCHAR(100) NULL,
   `descricao_classe` VARCHAR(100) NULL,
-  `anomes_fat` VARCHAR(100) NULL,
   `fatura_complementar` VARCHAR(100) NULL,
   KEY `ix_mgd_unidade` (`cons_id`, `unid_id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;

@@ -1,0 +1,123 @@
+-- What 011's calls (dalmera.Util.API.ClassFaturaController) need beside the data-layer files: the helpers that the
+-- invoice print (006's clsImpressaoFaturas_v2) names in its SQL and no other file defines (the number table
+-- `numbers_aux`, the functions BUSCAVALORITEM and MontaItensImpA, the register of consumers `consumidor` of the
+-- database `table_lc`), and one seeded unit: its consumer, its reading, its open invoice of 12/2026 charged at the
+-- bank 756 (Sicoob, whose settings in 100_bancos.sql point at the bank stand-in on 127.0.0.1:18081).
+USE `fatf_pritavex`;
+
+-- The invoice's plant flag (`usina`), which the print reads.
+ALTER TABLE `nf` ADD COLUMN IF NOT EXISTS `usina` TINYINT NULL;
+
+-- The numbers 1..200: the print splits an invoice's item lines (one a line) by joining them.
+DROP TABLE IF EXISTS `numbers_aux`;
+CREATE TABLE `numbers_aux` (`n` INT NOT NULL PRIMARY KEY);
+INSERT INTO `numbers_aux` (`n`) WITH RECURSIVE `s` (`n`) AS (SELECT 1 UNION ALL SELECT `n` + 1 FROM `s` WHERE `n` < 200) SELECT `n` FROM `s`;
+
+DELIMITER //
+
+-- The value of the item `codigo` in an invoice's items (`itensserv`: entries `code?value$...;`, the value with a
+-- decimal point): the sum over the entries whose code begins with `codigo` (0302080099 left out), as moduleGlobal's
+-- BuscaValorItem reads them; 0 when there is none.
+DROP FUNCTION IF EXISTS `BUSCAVALORITEM`//
+CREATE FUNCTION `BUSCAVALORITEM`(`itens` TEXT, `codigo` VARCHAR(20)) RETURNS DECIMAL(18,6) DETERMINISTIC
+BEGIN
+  DECLARE `total` DECIMAL(18,6) DEFAULT 0;
+  DECLARE `i` INT DEFAULT 1;
+  DECLARE `entrada` TEXT;
+  WHILE `i` <= CHAR_LENGTH(IFNULL(`itens`, '')) - CHAR_LENGTH(REPLACE(IFNULL(`itens`, ''), ';', '')) DO
+    SET `entrada` = TRIM(SUBSTRING_INDEX(SUBSTRING_INDEX(`itens`, ';', `i`), ';', -1));
+    IF LOCATE('?', `entrada`) > 0 AND LEFT(`entrada`, CHAR_LENGTH(`codigo`)) = `codigo`
+       AND SUBSTRING_INDEX(`entrada`, '?', 1) <> '0302080099' THEN
+      SET `total` = `total` + IFNULL(CAST(NULLIF(SUBSTRING_INDEX(SUBSTRING_INDEX(`entrada`, '?', -1), '$', 1), '') AS DECIMAL(18,6)), 0);
+    END IF;
+    SET `i` = `i` + 1;
+  END WHILE;
+  RETURN `total`;
+END//
+
+-- The printed item lines of an invoice that has no `itensImp` (one a line: the item's description from `codigos`,
+-- a space, its value with a decimal comma), from the items of the invoice `numnf` of `mesano`.
+DROP FUNCTION IF EXISTS `MontaItensImpA`//
+CREATE FUNCTION `MontaItensImpA`(`p_numnf` BIGINT, `p_anomes_fat` INT, `p_mesano` VARCHAR(10)) RETURNS TEXT READS SQL DATA
+BEGIN
+  DECLARE `itens` TEXT;
+  DECLARE `linhas` TEXT DEFAULT NULL;
+  DECLARE `i` INT DEFAULT 1;
+  DECLARE `entrada` TEXT;
+  SELECT `itensserv` INTO `itens` FROM `nf` WHERE `numnf` = `p_numnf` AND `mesano` = `p_mesano` LIMIT 1;
+  WHILE `i` <= CHAR_LENGTH(IFNULL(`itens`, '')) - CHAR_LENGTH(REPLACE(IFNULL(`itens`, ''), ';', '')) DO
+    SET `entrada` = TRIM(SUBSTRING_INDEX(SUBSTRING_INDEX(`itens`, ';', `i`), ';', -1));
+    IF LOCATE('?', `entrada`) > 0 THEN
+      SET `linhas` = CONCAT_WS('\n', `linhas`, CONCAT(
+        IFNULL((SELECT `descri` FROM `codigos` WHERE `num` = SUBSTRING_INDEX(`entrada`, '?', 1) LIMIT 1), SUBSTRING_INDEX(`entrada`, '?', 1)), ' ',
+        REPLACE(SUBSTRING_INDEX(SUBSTRING_INDEX(`entrada`, '?', -1), '$', 1), '.', ',')));
+    END IF;
+    SET `i` = `i` + 1;
+  END WHILE;
+  RETURN IFNULL(`linhas`, '');
+END//
+
+DELIMITER ;
+
+-- The seeded unit 71.001.0001: its consumer, the unit, the Sicoob bank row and the open invoice 710001 of 12/2026.
+DELETE FROM `consum` WHERE `consreg` = 710001;
+INSERT INTO `consum` (`consreg`, `nome`, `cpf_cnpj`, `rg`, `end`, `numero`, `bairro`, `cidade`, `uf`, `cep`)
+  VALUES (710001, 'MARIA DAS DORES', '12345678909', '1234567', 'RUA DAS PALMEIRAS', '71', 'CENTRO', 'PRITAVEX', 'SP', '13000000');
+
+DELETE FROM `uc_faturamento` WHERE `id` = 710001;
+INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `conta`, `grupo`, `ta`, `clas`, `nome`, `cpf_cnpj`,
+  `end`, `numero`, `bairro`, `cidade`, `uf`, `cep`, `end_entrega`, `num_entrega`, `bai_entrega`, `cid_entrega`, `uf_entrega`, `cep_entrega`,
+  `rota`, `sequencia`, `fase`, `situacao`, `diavenc`, `banco`)
+  VALUES (710001, 710001, 710001, '71', '001', '0001', 'B', '01B100', '9100', 'MARIA DAS DORES', '12345678909',
+  'RUA DAS PALMEIRAS', '71', 'CENTRO', 'PRITAVEX', 'SP', '13000000', 'RUA DAS PALMEIRAS', '71', 'CENTRO', 'PRITAVEX', 'SP', '13000000',
+  '0710', '010', 'M', 'L', 10, '756');
+
+DELETE FROM `bancos` WHERE `ban_id` = 756;
+INSERT INTO `bancos` (`ban_id`, `nrbco`, `nmbco`, `ativo`, `carteira`, `agencia_codigo_beneficiario`)
+  VALUES (756, '756', 'SICOOB', 'S', '1', '3069/123456');
+
+DELETE FROM `nf` WHERE `numnf` = 710001;
+INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, `grupo`, `ta`,
+  `itensserv`, `valortot`, `valorliq`, `flgst`, `codclas`, `dataleit`, `dataleitant`, `datavenc`, `dataem`, `uf`, `fase`, `banco_fatur`,
+  `agencia`, `conta_corrente`, `cfop`, `nome`, `cpf_cnpj`, `dias`)
+  VALUES (710001, '12/2026', 202612, 202612, '71', '001', '0001', 710001, 710001, '0710', 'B', '01B100',
+  '0302010009?150$;9902010010?123.45$12/2026;', 123.45, 123.45, '', '9100', '2026-12-01', '2026-11-01', '2026-12-28', '2026-12-05', 'SP', 'M', '756',
+  '', '', '5.258', 'MARIA DAS DORES', '12345678909', 30);
+UPDATE `nf` SET `num_med` = '710001' WHERE `numnf` = 710001;
+DELETE FROM `nfpix` WHERE `numnf` = 710001;
+
+CREATE DATABASE IF NOT EXISTS `solvilio_pritavex`;
+USE `solvilio_pritavex`;
+
+-- The register of consumers (`table_lc`) that the print joins for the consumer's kind (F, J) and CPF/CNPJ.
+DROP TABLE IF EXISTS `consumidor`;
+CREATE TABLE `consumidor` (
+  `id` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `consreg_fatwin` INT NULL,
+  `tipo` VARCHAR(1) NULL,
+  `cpf_cnpj` VARCHAR(20) NULL,
+  KEY (`consreg_fatwin`)
+);
+INSERT INTO `consumidor` (`consreg_fatwin`, `tipo`, `cpf_cnpj`) VALUES (710001, 'F', '123.456.789-09');
+
+-- The company's set of units (`conjunto`: code and name) that the print shows with the continuity indicators.
+DROP TABLE IF EXISTS `conjunto`;
+CREATE TABLE `conjunto` (
+  `id_conjunto` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `codigo` VARCHAR(20) NULL,
+  `nome` VARCHAR(100) NULL
+);
+INSERT INTO `conjunto` (`codigo`, `nome`) VALUES ('00001', 'PRITAVEX');
+
+CREATE DATABASE IF NOT EXISTS `medicaopritavex`;
+USE `medicaopritavex`;
+
+-- The meters of the metering database (`table_medicao_lc`): number and constants, which the print's technical data reads.
+DROP TABLE IF EXISTS `medidor`;
+CREATE TABLE `medidor` (
+  `numero` VARCHAR(30) NOT NULL PRIMARY KEY,
+  `const_kwh` DECIMAL(12,4) NULL,
+  `const_kwh_p` DECIMAL(12,4) NULL,
+  `const_kwh_fp` DECIMAL(12,4) NULL
+);
+INSERT INTO `medidor` (`numero`, `const_kwh`, `const_kwh_p`, `const_kwh_fp`) VALUES ('710001', 1, 1, 1);
