@@ -84,7 +84,12 @@ INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`
   '0302010009?150$;9902010010?123.45$12/2026;', 123.45, 123.45, '', '9100', '2026-12-01', '2026-11-01', '2026-12-28', '2026-12-05', 'SP', 'M', '756',
   '', '', '5.258', 'MARIA DAS DORES', '12345678909', 30);
 UPDATE `nf` SET `num_med` = '710001' WHERE `numnf` = 710001;
-DELETE FROM `nfpix` WHERE `numnf` = 710001;
+-- A second invoice of the unit, account 71.001.0002, charged at a bank that 011 does not register slips with (341).
+DELETE FROM `nf` WHERE `numnf` = 710002;
+INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, `grupo`,
+  `valortot`, `valorliq`, `flgst`, `datavenc`, `banco_fatur`)
+  VALUES (710002, '12/2026', 202612, 202612, '71', '001', '0002', 710001, 710001, '0710', 'B', 80.10, 80.10, '', '2026-12-28', '341');
+DELETE FROM `nfpix` WHERE `numnf` IN (710001, 710002);
 
 CREATE DATABASE IF NOT EXISTS `solvilio_pritavex`;
 USE `solvilio_pritavex`;

@@ -1,15 +1,40 @@
+using dalmera.BLL.Repositorio;
 using dalmera.Util.API;
 using System;
+using System.Data;
 using System.IO;
 using System.Text;
 using Xunit;
 
 namespace dalmeraUtilAPI.Tests
 {
-    /// <summary>011's calls, as a host program makes them, on the unit that database/710_utilapi.sql seeds.</summary>
-    public class UtilAPITests
+    /// <summary>
+    /// The bank stand-in (stubs/BancoStandIn) in this process on its loopback port, where the Sicoob settings of
+    /// database/100_bancos.sql point. The settings name the client certificate from the repository root, where the
+    /// programs start.
+    /// </summary>
+    public class StandIn : IDisposable
+    {
+        private readonly BancoStandIn.Servidor servidor = new BancoStandIn.Servidor(18081);
+
+        public StandIn()
+        {
+            Environment.CurrentDirectory = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", ".."));
+            servidor.Start();
+        }
+
+        public void Dispose() { servidor.Dispose(); }
+    }
+
+    /// <summary>011's calls, as a host program makes them, on the unit 71.001.0001 that database/710_utilapi.sql seeds.</summary>
+    public class UtilAPITests : IClassFixture<StandIn>
     {
         private readonly ClassFaturaController controller = new ClassFaturaController();
+
+        private static DataTable Pix(long numnf)
+        {
+            return repositorioBase.ConsultarTabela("SELECT `nfpix`.*, `nf`.`codbarra` FROM `nfpix` JOIN `nf` USING (`numnf`, `mesano`) WHERE `numnf` = @numnf", new { numnf });
+        }
 
         [Fact]
         public void GeraFaturaDevolveOPdfDaFatura()
@@ -21,6 +46,32 @@ namespace dalmeraUtilAPI.Tests
                 Assert.Empty(caixas.Textos);
             }
             Assert.Equal("%PDF", Encoding.ASCII.GetString(pdf, 0, 4));
+        }
+
+        [Fact]
+        public void GerarPixOuBoletoHibridoRegistraOBoletoNoBancoEGuardaOPix()
+        {
+            repositorioBase.Executar("DELETE FROM `nfpix` WHERE `numnf` = 710001");
+
+            Assert.True(controller.GerarPixOuBoletoHibrido("PRITAVEX", "B", "71", "001", "0001", "122026"));
+
+            DataTable pix = Pix(710001);
+            Assert.Equal(1, pix.Rows.Count);
+            Assert.Equal("SICOOB", pix.Rows[0]["banident"]);
+            Assert.Equal("756", Convert.ToString(pix.Rows[0]["banarrec"]));
+            Assert.NotEqual("", Convert.ToString(pix.Rows[0]["pixleitura"]));
+            Assert.NotEqual("", Convert.ToString(pix.Rows[0]["codbarra"]));
+
+            // An invoice that has its PIX already is not sent to the bank again.
+            Assert.True(controller.GerarPixOuBoletoHibrido("PRITAVEX", "B", "71", "001", "0001", "122026"));
+            Assert.Equal(1, Pix(710001).Rows.Count);
+        }
+
+        [Fact]
+        public void GerarPixOuBoletoHibridoRecusaUmBancoSemRegistro()
+        {
+            Assert.False(controller.GerarPixOuBoletoHibrido("PRITAVEX", "B", "71", "001", "0002", "122026"));
+            Assert.Equal(0, Pix(710002).Rows.Count);
         }
     }
 }
