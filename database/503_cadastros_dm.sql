@@ -2,8 +2,8 @@
 -- executors, and the meter register's breakers and manufacturers.
 USE `fatf_pritavex`;
 
-DROP TABLE IF EXISTS `feriado`;
-CREATE TABLE `feriado` (
+DROP TABLE IF EXISTS `feriados`;
+CREATE TABLE `feriados` (
   `cod` INT NOT NULL AUTO_INCREMENT,
   `tipo` VARCHAR(100) NULL,
   `data` DATETIME NULL,

@@ -174,6 +174,9 @@ CREATE TABLE `nis` (
   `evento` VARCHAR(100) NULL,
   `nome_nis` VARCHAR(100) NULL,
   `ativo` INT NULL,
+  `data_cadastro` DATE NULL,
+  `data_desativacao` DATE NULL,
+  `desconto_social` VARCHAR(1) NULL,
   PRIMARY KEY (`id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 

@@ -59,6 +59,100 @@ END//
 
 DELIMITER ;
 
+-- The settings that the group B calculation (classAPIAnalizeProcessamentoFaturas.CalcularFaturaNormal) reads and
+-- no other file holds, at their plainest: no limits, rounding, discounts, grouping or mail charges; invoice and NSU
+-- numbers from 0.
+INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `descricao`, `acesso`) VALUES
+  ('agrupa.cobrar.correio', 'String', 'N', 'N', NULL, 1),
+  ('arredondar.total.nf', 'String', 'N', 'N', NULL, 1),
+  ('atualizar.conv.antigos', 'String', 'N', 'N', NULL, 1),
+  ('calcular.cip.pela.tarifa.ip', 'String', 'False', 'False', NULL, 1),
+  ('calcular.unidades.desligadas', 'String', 'False', 'False', NULL, 1),
+  ('codigo.agrupamento.correio', 'String', '0', '0', NULL, 1),
+  ('desc.icms.te.sp', 'String', '0', '0', NULL, 1),
+  ('desconto.agua.esgoto.sane', 'String', '0', '0', NULL, 1),
+  ('fatura.Calculo.GD.Irrigante.Medidor3Canais', 'String', 'N', 'N', NULL, 1),
+  ('limite.residencial', 'String', '0', '0', NULL, 1),
+  ('limite.rural', 'String', '0', '0', NULL, 1),
+  ('nao.faturar.menor.15.dias', 'String', 'N', 'N', NULL, 1),
+  ('percentual.media', 'String', '0', '0', NULL, 1),
+  ('ultimo.nr.fiscal', 'String', '0', '0', NULL, 1),
+  ('ultimo.nr.fiscal.mg', 'String', '0', '0', NULL, 1),
+  ('ultimo.nr.fiscal.rj', 'String', '0', '0', NULL, 1),
+  ('ultimo.nr.nsu', 'String', '0', '0', NULL, 1);
+
+-- The size in pixels of the PIX QR code that the invoice print draws (clsImpressaoFaturas_v2.GeraImagemPixNovo).
+INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `descricao`, `acesso`) VALUES
+  ('resize.image.qrcode.pix.width', 'Número Inteiro', '200', '200', NULL, 1),
+  ('resize.image.qrcode.pix.height', 'Número Inteiro', '200', '200', NULL, 1);
+
+-- The calculation's own settings (GetConfigGeral("config_calculo", ...)), as `configuracoes`; absent keys take the
+-- defaults the code gives.
+DROP TABLE IF EXISTS `config_calculo`;
+CREATE TABLE `config_calculo` (
+  `nome` VARCHAR(255) NOT NULL PRIMARY KEY,
+  `tipo` VARCHAR(50) NOT NULL DEFAULT 'String',
+  `valor` TEXT NULL,
+  `descricao` TEXT NULL
+);
+
+-- `tarifa_gd`: the compensated energy's discount percentages (TUSD, TE) of each GD group (0: none), by tariff code and period (dd/MM/yyyy text).
+DROP TABLE IF EXISTS `tarifa_gd`;
+CREATE TABLE `tarifa_gd` (
+  `id` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `num` VARCHAR(20) NULL,
+  `unidade` VARCHAR(10) NULL,
+  `valor_gd0_tusd` DECIMAL(18,8) NULL,
+  `valor_gd0_te` DECIMAL(18,8) NULL,
+  `valor_gd1_tusd` DECIMAL(18,8) NULL,
+  `valor_gd1_te` DECIMAL(18,8) NULL,
+  `valor_gd2_tusd` DECIMAL(18,8) NULL,
+  `valor_gd2_te` DECIMAL(18,8) NULL,
+  `valor_gd3_tusd` DECIMAL(18,8) NULL,
+  `valor_gd3_te` DECIMAL(18,8) NULL,
+  `data_inicio` VARCHAR(10) NULL,
+  `data_final` VARCHAR(10) NULL,
+  KEY (`num`)
+);
+
+-- `tarifa_gd_scee`: the compensated energy's tariffs (TUSD, TE) of each GD group (0: none), by tariff code and period (dd/MM/yyyy text).
+DROP TABLE IF EXISTS `tarifa_gd_scee`;
+CREATE TABLE `tarifa_gd_scee` (
+  `id` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `num` VARCHAR(20) NULL,
+  `unidade` VARCHAR(10) NULL,
+  `valor_gd0_tusd` DECIMAL(18,8) NULL,
+  `valor_gd0_te` DECIMAL(18,8) NULL,
+  `valor_gd1_tusd` DECIMAL(18,8) NULL,
+  `valor_gd1_te` DECIMAL(18,8) NULL,
+  `valor_gd2_tusd` DECIMAL(18,8) NULL,
+  `valor_gd2_te` DECIMAL(18,8) NULL,
+  `valor_gd3_tusd` DECIMAL(18,8) NULL,
+  `valor_gd3_te` DECIMAL(18,8) NULL,
+  `data_inicio` VARCHAR(10) NULL,
+  `data_final` VARCHAR(10) NULL,
+  KEY (`num`)
+);
+
+-- `tarifa_antiga_gd_scee`: the former compensated energy tariffs, for readings that span a tariff change, by tariff code and period (dd/MM/yyyy text).
+DROP TABLE IF EXISTS `tarifa_antiga_gd_scee`;
+CREATE TABLE `tarifa_antiga_gd_scee` (
+  `id` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  `num` VARCHAR(20) NULL,
+  `unidade` VARCHAR(10) NULL,
+  `valor_gd0_tusd` DECIMAL(18,8) NULL,
+  `valor_gd0_te` DECIMAL(18,8) NULL,
+  `valor_gd1_tusd` DECIMAL(18,8) NULL,
+  `valor_gd1_te` DECIMAL(18,8) NULL,
+  `valor_gd2_tusd` DECIMAL(18,8) NULL,
+  `valor_gd2_te` DECIMAL(18,8) NULL,
+  `valor_gd3_tusd` DECIMAL(18,8) NULL,
+  `valor_gd3_te` DECIMAL(18,8) NULL,
+  `data_inicio` VARCHAR(10) NULL,
+  `data_final` VARCHAR(10) NULL,
+  KEY (`num`)
+);
+
 -- The seeded unit 71.001.0001: its consumer, the unit, the Sicoob bank row and the open invoice 710001 of 12/2026.
 DELETE FROM `consum` WHERE `consreg` = 710001;
 INSERT INTO `consum` (`consreg`, `nome`, `cpf_cnpj`, `rg`, `end`, `numero`, `bairro`, `cidade`, `uf`, `cep`)
@@ -67,10 +161,10 @@ INSERT INTO `consum` (`consreg`, `nome`, `cpf_cnpj`, `rg`, `end`, `numero`, `bai
 DELETE FROM `uc_faturamento` WHERE `id` = 710001;
 INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `conta`, `grupo`, `ta`, `clas`, `nome`, `cpf_cnpj`,
   `end`, `numero`, `bairro`, `cidade`, `uf`, `cep`, `end_entrega`, `num_entrega`, `bai_entrega`, `cid_entrega`, `uf_entrega`, `cep_entrega`,
-  `rota`, `sequencia`, `fase`, `situacao`, `diavenc`, `banco`)
+  `rota`, `sequencia`, `fase`, `situacao`, `diavenc`, `banco`, `const`)
   VALUES (710001, 710001, 710001, '71', '001', '0001', 'B', '01B100', '9100', 'MARIA DAS DORES', '12345678909',
   'RUA DAS PALMEIRAS', '71', 'CENTRO', 'PRITAVEX', 'SP', '13000000', 'RUA DAS PALMEIRAS', '71', 'CENTRO', 'PRITAVEX', 'SP', '13000000',
-  '0710', '010', 'M', 'L', 10, '756');
+  '0710', '010', 'M', 'L', 10, '756', 1);
 
 DELETE FROM `bancos` WHERE `ban_id` = 756;
 INSERT INTO `bancos` (`ban_id`, `nrbco`, `nmbco`, `ativo`, `carteira`, `agencia_codigo_beneficiario`)
@@ -84,6 +178,13 @@ INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`
   '0302010009?150$;9902010010?123.45$12/2026;', 123.45, 123.45, '', '9100', '2026-12-01', '2026-11-01', '2026-12-28', '2026-12-05', 'SP', 'M', '756',
   '', '', '5.258', 'MARIA DAS DORES', '12345678909', 30);
 UPDATE `nf` SET `num_med` = '710001' WHERE `numnf` = 710001;
+-- The unit's reading of the billing month (`mes.ano.faturamento`, 11/2026), read and ready to bill (status 5).
+DELETE FROM `leitmensal` WHERE `unid_id` = 710001;
+INSERT INTO `leitmensal` (`zona`, `livro`, `conta`, `rota`, `seq`, `unid_id`, `cons_id`, `leit_ant`, `leit_atual`, `consumo`, `consumofat`,
+  `dt_leitant`, `dt_leit`, `dt_aprest`, `dt_proxima_leit`, `status`, `sit`, `ocorrenc`, `classe`, `ta`, `fase`, `const`, `diavenc`, `int_micro_geracao`, `nome`)
+  VALUES ('71', '001', '0001', '0710', '010', 710001, 710001, 1000, 1150, 150, 150,
+  '2026-10-31', '2026-11-30', '2026-12-01', '2026-12-31', 5, 'L', '', '9100', '01B100', 'M', 1, 10, 0, 'MARIA DAS DORES');
+
 -- A second invoice of the unit, account 71.001.0002, charged at a bank that 011 does not register slips with (341).
 DELETE FROM `nf` WHERE `numnf` = 710002;
 INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, `grupo`,

@@ -1,5 +1,5 @@
 ''' <summary>
-''' A row of `feriado` (holidays): TIPO F federal, E state, M municipal (of MUNICIPIO, a city number).
+''' A row of `feriados` (holidays): TIPO F federal, E state, M municipal (of MUNICIPIO, a city number).
 ''' </summary>
 Public Class entidadeFeriado
     Public Property COD As Integer?

@@ -50,7 +50,7 @@ Public Class entidadeNf
     Public Property CONST_MED As String
     Public Property NUM_MED As String
     Public Property CFOP As String
-    Public Property NSU As Double?
+    Public Property NSU As Object
     Public Property MENSAGEM_BANDEIRA As String
     Public Property TARIFA_BRANCA As Integer?
     Public Property IRRIGACAO_AQUICULTURA As Integer?

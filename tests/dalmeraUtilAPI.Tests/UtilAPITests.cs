@@ -67,6 +67,34 @@ namespace dalmeraUtilAPI.Tests
             Assert.Equal(1, Pix(710001).Rows.Count);
         }
 
+        /// <summary>AnalizarFaturaNormal of the unit, by zone, book and account, after its reading was set to leit_atual.</summary>
+        private DataRow Analisar(int leituraAtual)
+        {
+            repositorioBase.Executar("UPDATE `leitmensal` SET `leit_atual` = @leituraAtual, `consumo` = NULL, `consumofat` = NULL WHERE `unid_id` = 710001", new { leituraAtual });
+            using (var caixas = new Caixas())
+            {
+                Assert.True(controller.AnalizarFaturaNormal("API", "", "", 0, false, "", "", true, "71", "001", "0001"));
+                Assert.Empty(caixas.Textos);
+            }
+            return repositorioBase.ConsultarTabela("SELECT `consumo`, `consumofat` FROM `leitmensal` WHERE `unid_id` = 710001").Rows[0];
+        }
+
+        [Fact]
+        public void AnalizarFaturaNormalFaturaOConsumoLido()
+        {
+            DataRow leitura = Analisar(1150);
+            Assert.Equal(150m, leitura["consumo"]);
+            Assert.Equal(150m, leitura["consumofat"]);
+        }
+
+        [Fact]
+        public void AnalizarFaturaNormalFaturaOMinimoMonofasicoAbaixoDele()
+        {
+            DataRow leitura = Analisar(1010);
+            Assert.Equal(10m, leitura["consumo"]);
+            Assert.Equal(30m, leitura["consumofat"]);
+        }
+
         [Fact]
         public void GerarPixOuBoletoHibridoRecusaUmBancoSemRegistro()
         {

@@ -2,7 +2,7 @@ Imports dalmera.ENTIDADE
 
 Namespace Repositorio
     ''' <summary>
-    ''' The table `feriado`: holidays, federal (F), state (E) or municipal (M, of a city).
+    ''' The table `feriados`: holidays, federal (F), state (E) or municipal (M, of a city).
     ''' </summary>
     Public Class repositorioFeriado
         Inherits repositorioBase
@@ -15,17 +15,17 @@ Namespace Repositorio
 
         ''' <summary>The holidays of the type TIPO (and city MUNICIPIO) chosen, by date; no type chosen: all.</summary>
         Public Function [Select](obj As entidadeFeriado) As List(Of entidadeFeriado)
-            Return Consultar(Of entidadeFeriado)("SELECT * FROM `feriado` WHERE" & DoTipo & " ORDER BY `data`", Parametros(obj))
+            Return Consultar(Of entidadeFeriado)("SELECT * FROM `feriados` WHERE" & DoTipo & " ORDER BY `data`", Parametros(obj))
         End Function
 
         ''' <summary>One row, one column: how many holidays of the type (and city) fall on the day DATA.</summary>
         Public Function SelectCount(obj As entidadeFeriado) As DataTable
-            Return ConsultarTabela("SELECT COUNT(*) AS `total` FROM `feriado` WHERE" & DoTipo & " AND DATE(`data`) = DATE(@DATA)", Parametros(obj))
+            Return ConsultarTabela("SELECT COUNT(*) AS `total` FROM `feriados` WHERE" & DoTipo & " AND DATE(`data`) = DATE(@DATA)", Parametros(obj))
         End Function
 
         ''' <summary>One row, one column: how many holidays of the type (and city) the year of DATA has.</summary>
         Public Function SelectCount_1(obj As entidadeFeriado) As DataTable
-            Return ConsultarTabela("SELECT COUNT(*) AS `total` FROM `feriado` WHERE" & DoTipo & " AND YEAR(`data`) = YEAR(@DATA)", Parametros(obj))
+            Return ConsultarTabela("SELECT COUNT(*) AS `total` FROM `feriados` WHERE" & DoTipo & " AND YEAR(`data`) = YEAR(@DATA)", Parametros(obj))
         End Function
 
         Public Sub Insert(obj As entidadeFeriado)
@@ -36,13 +36,13 @@ Namespace Repositorio
         Public Sub Insert_1(obj As entidadeFeriado)
             Dim p = Parametros(obj)
             p("ANO") = CDate(obj.DESCRICAO).Year
-            Executar("INSERT INTO `feriado` (`tipo`, `data`, `descricao`, `municipio`) SELECT `tipo`, DATE_ADD(`data`, INTERVAL (@ANO - YEAR(`data`)) YEAR), `descricao`, `municipio` " &
-                     "FROM `feriado` WHERE" & DoTipo & " AND YEAR(`data`) = YEAR(@DATA)", p)
+            Executar("INSERT INTO `feriados` (`tipo`, `data`, `descricao`, `municipio`) SELECT `tipo`, DATE_ADD(`data`, INTERVAL (@ANO - YEAR(`data`)) YEAR), `descricao`, `municipio` " &
+                     "FROM `feriados` WHERE" & DoTipo & " AND YEAR(`data`) = YEAR(@DATA)", p)
         End Sub
 
         ''' <summary>Writes the description of the holiday of the type (and city) on the day DATA.</summary>
         Public Sub Update(obj As entidadeFeriado)
-            Executar("UPDATE `feriado` SET `descricao` = @DESCRICAO WHERE" & DoTipo & " AND DATE(`data`) = DATE(@DATA)", Parametros(obj))
+            Executar("UPDATE `feriados` SET `descricao` = @DESCRICAO WHERE" & DoTipo & " AND DATE(`data`) = DATE(@DATA)", Parametros(obj))
         End Sub
 
         ''' <summary>Removes the holiday COD.</summary>
