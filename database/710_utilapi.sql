@@ -5,8 +5,10 @@
 -- bank 756 (Sicoob, whose settings in 100_bancos.sql point at the bank stand-in on 127.0.0.1:18081).
 USE `fatf_pritavex`;
 
--- The invoice's plant flag (`usina`), which the print reads.
+-- The invoice's plant flag (`usina`), which the print reads; in both invoice tables, which closing a route copies
+-- one into the other column by column.
 ALTER TABLE `nf` ADD COLUMN IF NOT EXISTS `usina` TINYINT NULL;
+ALTER TABLE `nftransicao` ADD COLUMN IF NOT EXISTS `usina` TINYINT NULL;
 
 -- The numbers 1..200: the print splits an invoice's item lines (one a line) by joining them.
 DROP TABLE IF EXISTS `numbers_aux`;

@@ -16,7 +16,7 @@ Public Class DadosDMTests
     Public Sub Dispose() Implements IDisposable.Dispose
         repositorioBase.Excluir("leitmensal", New With {.ZONA = Zona})
         repositorioBase.Excluir("uc_faturamento", New With {.ZONA = Zona})
-        repositorioBase.Excluir("feriado", New With {.MUNICIPIO = 99913})
+        repositorioBase.Excluir("feriados", New With {.MUNICIPIO = 99913})
         repositorioBase.Executar("DELETE FROM `distrito` WHERE `cod` LIKE '990999%'")
     End Sub
 

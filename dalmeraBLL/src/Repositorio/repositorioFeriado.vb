@@ -29,7 +29,7 @@ Namespace Repositorio
         End Function
 
         Public Sub Insert(obj As entidadeFeriado)
-            Inserir("feriado", obj)
+            Inserir("feriados", obj)
         End Sub
 
         ''' <summary>Copies the holidays of the type (and city) of the year of DATA into the year of the date written in DESCRICAO.</summary>
@@ -47,7 +47,7 @@ Namespace Repositorio
 
         ''' <summary>Removes the holiday COD.</summary>
         Public Sub Delete2(obj As entidadeFeriado)
-            Excluir("feriado", New With {obj.COD})
+            Excluir("feriados", New With {obj.COD})
         End Sub
     End Class
 End Namespace
