@@ -119,41 +119,11 @@ CREATE TABLE `tarifa_gd` (
 
 -- `tarifa_gd_scee`: the compensated energy's tariffs (TUSD, TE) of each GD group (0: none), by tariff code and period (dd/MM/yyyy text).
 DROP TABLE IF EXISTS `tarifa_gd_scee`;
-CREATE TABLE `tarifa_gd_scee` (
-  `id` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  `num` VARCHAR(20) NULL,
-  `unidade` VARCHAR(10) NULL,
-  `valor_gd0_tusd` DECIMAL(18,8) NULL,
-  `valor_gd0_te` DECIMAL(18,8) NULL,
-  `valor_gd1_tusd` DECIMAL(18,8) NULL,
-  `valor_gd1_te` DECIMAL(18,8) NULL,
-  `valor_gd2_tusd` DECIMAL(18,8) NULL,
-  `valor_gd2_te` DECIMAL(18,8) NULL,
-  `valor_gd3_tusd` DECIMAL(18,8) NULL,
-  `valor_gd3_te` DECIMAL(18,8) NULL,
-  `data_inicio` VARCHAR(10) NULL,
-  `data_final` VARCHAR(10) NULL,
-  KEY (`num`)
-);
+CREATE TABLE `tarifa_gd_scee` LIKE `tarifa_gd`;
 
 -- `tarifa_antiga_gd_scee`: the former compensated energy tariffs, for readings that span a tariff change, by tariff code and period (dd/MM/yyyy text).
 DROP TABLE IF EXISTS `tarifa_antiga_gd_scee`;
-CREATE TABLE `tarifa_antiga_gd_scee` (
-  `id` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  `num` VARCHAR(20) NULL,
-  `unidade` VARCHAR(10) NULL,
-  `valor_gd0_tusd` DECIMAL(18,8) NULL,
-  `valor_gd0_te` DECIMAL(18,8) NULL,
-  `valor_gd1_tusd` DECIMAL(18,8) NULL,
-  `valor_gd1_te` DECIMAL(18,8) NULL,
-  `valor_gd2_tusd` DECIMAL(18,8) NULL,
-  `valor_gd2_te` DECIMAL(18,8) NULL,
-  `valor_gd3_tusd` DECIMAL(18,8) NULL,
-  `valor_gd3_te` DECIMAL(18,8) NULL,
-  `data_inicio` VARCHAR(10) NULL,
-  `data_final` VARCHAR(10) NULL,
-  KEY (`num`)
-);
+CREATE TABLE `tarifa_antiga_gd_scee` LIKE `tarifa_gd`;
 
 -- The seeded unit 71.001.0001: its consumer, the unit, the Sicoob bank row and the open invoice 710001 of 12/2026.
 DELETE FROM `consum` WHERE `consreg` = 710001;
