@@ -3,6 +3,11 @@ Imports dalmera.BLL.Repositorio
 Partial Public Class frmExportaNF3E
     Inherits System.Windows.Forms.Form
 
+    ' No piece called InitializeComponent, so the screen opened empty.
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     ''' <summary>The folder where the XML files are written; cmdArquivo fills the older txtArquivo the same way.</summary>
     Private Sub btnDiretorio_Click(sender As Object, e As EventArgs) Handles btnDiretorio.Click, cmdArquivo.Click
         Try
