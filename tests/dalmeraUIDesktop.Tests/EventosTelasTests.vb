@@ -1,5 +1,6 @@
 Imports System.Reflection
 Imports System.Windows.Forms
+Imports dalmera.BLL.Repositorio
 Imports dalmera.UI.Desktop
 Imports Xunit
 
@@ -170,9 +171,7 @@ Public Class EventosTelasTests
 
     <Fact>
     Public Sub Convenios_SalvarGravaOItemNovoEExcluirTiraONaoGravado()
-        Dim repo As Type = GetType(dalmera.BLL.Repositorio.repositorioBase)
-        Dim executar = Sub(sql As String) repo.GetMethod("Executar").Invoke(Nothing, New Object() {sql, Nothing, Nothing})
-        executar("DELETE FROM `convenios` WHERE `zona` = '991'")
+        repositorioBase.Executar("DELETE FROM `convenios` WHERE `zona` = '991'")
         Using caixas As New Caixas, tela = Abrir(Criar("frmConvenios"))
             Item(Of TextBox)(tela, "txtZona").Text = "991"
             Item(Of TextBox)(tela, "txtLivro").Text = "01"
@@ -204,11 +203,10 @@ Public Class EventosTelasTests
             Clicar(tela, "cmdSalvar")
             Assert.Contains("Dados gravados com sucesso!", caixas.Textos)
         End Using
-        Dim linhas = CType(GetType(dalmera.BLL.Repositorio.repositorioBase).GetMethod("ConsultarTabela").Invoke(Nothing,
-            New Object() {"SELECT `convenio`, `valor`, `sit`, `ref`, `cons_id`, `unid_id`, `usuario_cadastro` FROM `convenios` WHERE `zona` = '991'", Nothing, Nothing}), DataTable)
+        Dim linhas = repositorioBase.ConsultarTabela("SELECT `convenio`, `valor`, `sit`, `ref`, `cons_id`, `unid_id`, `usuario_cadastro` FROM `convenios` WHERE `zona` = '991'")
         Assert.Equal(1, linhas.Rows.Count)
         Assert.Equal("9030000001|10.5|Novo|PARCELA 1|5|6|suporte", String.Join("|", linhas.Rows(0).ItemArray.Select(Function(v) Convert.ToString(v, Globalization.CultureInfo.InvariantCulture))))
-        executar("DELETE FROM `convenios` WHERE `zona` = '991'")
+        repositorioBase.Executar("DELETE FROM `convenios` WHERE `zona` = '991'")
     End Sub
 
     <Fact>
@@ -249,6 +247,37 @@ Public Class EventosTelasTests
             Clicar(tela, "btn_Faturamento_Normal_Fechar")
             Assert.True(tela.IsDisposed OrElse Not tela.Visible)
         End Using
+    End Sub
+
+    ' Two units of a route of their own (990001 and 990002), due day 18.
+    Private Shared Sub Unidades(Optional criar As Boolean = True)
+        repositorioBase.Executar("DELETE FROM `uc_faturamento` WHERE `id` IN (990001, 990002)")
+        If criar Then
+            repositorioBase.Executar("INSERT INTO `uc_faturamento` (`id`, `zona`, `livro`, `conta`, `rota`, `sequencia`, `grupo`, `cons_id`, `diavenc`, `clas`) VALUES " &
+                                     "(990001, '991', '01', '000001', '9998', 1, 'B', 5, 18, '1'), (990002, '991', '01', '000002', '9998', 2, 'B', 6, 18, '1')")
+        End If
+    End Sub
+
+    <Fact>
+    Public Sub TesteFuncoes_VencimentosDaUnidade()
+        Unidades()
+        Try
+            Using caixas As New Caixas, tela = Abrir(Criar("frmTeste_Funcoes"))
+                Item(Of TextBox)(tela, "txtIdentificacaoConsumidor").Text = "99101000001"
+                ' Presented on Monday 09/11/2026: five business days later, and the unit's due day 18 after that.
+                Item(Of DateTimePicker)(tela, "dtpDataApresentacao").Value = New Date(2026, 11, 9)
+                Clicar(tela, "btnCalcularVencimento")
+                Assert.Equal(New Date(2026, 11, 16), Item(Of DateTimePicker)(tela, "dtpDataVencimentoNormal").Value.Date)
+                Assert.True(Item(Of DateTimePicker)(tela, "dtpDataVencimentoPP").Value.Date > New Date(2026, 11, 20))
+                Assert.Equal(New Date(2026, 11, 18), Item(Of DateTimePicker)(tela, "dtpVencimentoReal").Value.Date)
+
+                Item(Of TextBox)(tela, "txtIdentificacaoConsumidor").Text = "99901000009"
+                Clicar(tela, "btnCalcularVencimento")
+                Assert.Contains("Unidade Consumidora não localizada!", caixas.Textos)
+            End Using
+        Finally
+            Unidades(False)
+        End Try
     End Sub
 
 End Class
