@@ -2,8 +2,8 @@
 -- executors, and the meter register's breakers and manufacturers.
 USE `fatf_pritavex`;
 
-DROP TABLE IF EXISTS `feriado`;
-CREATE TABLE `feriado` (
+DROP TABLE IF EXISTS `feriados`;
+CREATE TABLE `feriados` (
   `cod` INT NOT NULL AUTO_INCREMENT,
   `tipo` VARCHAR(100) NULL,
   `data` DATETIME NULL,
@@ -49,11 +49,5 @@ CREATE TABLE `disjuntor` (
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 DROP TABLE IF EXISTS `fabricantes`;
-CREATE TABLE `fabricantes` (
-  `id` INT NOT NULL AUTO_INCREMENT,
-  `descricao` VARCHAR(100) NULL,
-  `situacao` VARCHAR(100) NULL,
-  `idusuarios` INT NULL,
-  PRIMARY KEY (`id`)
-) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+CREATE TABLE `fabricantes` LIKE `disjuntor`;
 

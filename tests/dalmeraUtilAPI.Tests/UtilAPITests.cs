@@ -1,0 +1,105 @@
+using dalmera.BLL.Repositorio;
+using dalmera.Util.API;
+using System;
+using System.Data;
+using System.IO;
+using System.Text;
+using Xunit;
+
+namespace dalmeraUtilAPI.Tests
+{
+    /// <summary>
+    /// The bank stand-in (stubs/BancoStandIn) in this process on its loopback port, where the Sicoob settings of
+    /// database/100_bancos.sql point. The settings name the client certificate from the repository root, where the
+    /// programs start.
+    /// </summary>
+    public class StandIn : IDisposable
+    {
+        private readonly BancoStandIn.Servidor servidor = new BancoStandIn.Servidor(18081);
+
+        public StandIn()
+        {
+            Environment.CurrentDirectory = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", ".."));
+            servidor.Start();
+        }
+
+        public void Dispose() { servidor.Dispose(); }
+    }
+
+    /// <summary>011's calls, as a host program makes them, on the unit 71.001.0001 that database/710_utilapi.sql seeds.</summary>
+    public class UtilAPITests : IClassFixture<StandIn>
+    {
+        private readonly ClassFaturaController controller = new ClassFaturaController();
+
+        private static DataTable Pix(long numnf)
+        {
+            return repositorioBase.ConsultarTabela("SELECT `nfpix`.*, `nf`.`codbarra` FROM `nfpix` JOIN `nf` USING (`numnf`, `mesano`) WHERE `numnf` = @numnf", new { numnf });
+        }
+
+        [Fact]
+        public void GeraFaturaDevolveOPdfDaFatura()
+        {
+            byte[] pdf;
+            using (var caixas = new Caixas())
+            {
+                pdf = controller.GeraFatura("710001", "122026");
+                Assert.Empty(caixas.Textos);
+            }
+            Assert.Equal("%PDF", Encoding.ASCII.GetString(pdf, 0, 4));
+        }
+
+        [Fact]
+        public void GerarPixOuBoletoHibridoRegistraOBoletoNoBancoEGuardaOPix()
+        {
+            repositorioBase.Executar("DELETE FROM `nfpix` WHERE `numnf` = 710001");
+
+            Assert.True(controller.GerarPixOuBoletoHibrido("PRITAVEX", "B", "71", "001", "0001", "122026"));
+
+            DataTable pix = Pix(710001);
+            Assert.Equal(1, pix.Rows.Count);
+            Assert.Equal("SICOOB", pix.Rows[0]["banident"]);
+            Assert.Equal("756", Convert.ToString(pix.Rows[0]["banarrec"]));
+            Assert.NotEqual("", Convert.ToString(pix.Rows[0]["pixleitura"]));
+            Assert.NotEqual("", Convert.ToString(pix.Rows[0]["codbarra"]));
+
+            // An invoice that has its PIX already is not sent to the bank again.
+            Assert.True(controller.GerarPixOuBoletoHibrido("PRITAVEX", "B", "71", "001", "0001", "122026"));
+            Assert.Equal(1, Pix(710001).Rows.Count);
+        }
+
+        /// <summary>AnalizarFaturaNormal of the unit, by zone, book and account, after its reading was set to leit_atual.</summary>
+        private DataRow Analisar(int leituraAtual)
+        {
+            repositorioBase.Executar("UPDATE `leitmensal` SET `leit_atual` = @leituraAtual, `consumo` = NULL, `consumofat` = NULL WHERE `unid_id` = 710001", new { leituraAtual });
+            using (var caixas = new Caixas())
+            {
+                Assert.True(controller.AnalizarFaturaNormal("API", "", "", 0, false, "", "", true, "71", "001", "0001"));
+                Assert.Empty(caixas.Textos);
+            }
+            return repositorioBase.ConsultarTabela("SELECT `consumo`, `consumofat` FROM `leitmensal` WHERE `unid_id` = 710001").Rows[0];
+        }
+
+        [Fact]
+        public void AnalizarFaturaNormalFaturaOConsumoLido()
+        {
+            DataRow leitura = Analisar(1150);
+            Assert.Equal(150m, leitura["consumo"]);
+            Assert.Equal(150m, leitura["consumofat"]);
+        }
+
+        [Fact]
+        public void AnalizarFaturaNormalFaturaOMinimoMonofasicoAbaixoDele()
+        {
+            DataRow leitura = Analisar(1010);
+            Assert.Equal(10m, leitura["consumo"]);
+            Assert.Equal(30m, leitura["consumofat"]);
+        }
+
+        [Fact]
+        public void GerarPixOuBoletoHibridoRecusaUmBancoSemRegistro()
+        {
+            Assert.False(controller.GerarPixOuBoletoHibrido("PRITAVEX", "B", "71", "001", "0002", "122026"));
+            Assert.Equal(0, Pix(710002).Rows.Count);
+        }
+    }
+}
