@@ -91,10 +91,7 @@ Public Class InicioTests
         login.BeginInvoke(New MethodInvoker(AddressOf botao.PerformClick))
     End Sub
 
-    ' Skipped until the company pick is settled: with the company list waiting for a click, the step that picks
-    ' PRITAVEX fails under Mono with an ArgumentException after the item is selected (the start with the company
-    ' chosen by itself passed: login, menu permissions, title).
-    <Fact(Skip:="company pick under Mono: ArgumentException in the picking step, see the comment")>
+    <Fact>
     Public Sub SenhaErradaRecusada_DepoisEntraEscolheEmpresa_MenuComAsPermissoesDoPerfil()
         Dim etapa As Integer = 0
         Dim recusada As Boolean = False
@@ -114,12 +111,15 @@ Public Class InicioTests
                     Entrar(login, "operador")
                     etapa = 2
                 ElseIf etapa = 2 AndAlso regional IsNot Nothing Then
-                    ' The company list waits for a choice (it chooses by itself when it lists one): pick the seeded one.
+                    ' The company list waits for a choice (it chooses by itself when it lists one): pick the seeded one,
+                    ' in the form's own message loop (selecting from the timer's tick throws under Mono).
                     Dim empresa = CType(Controle(regional, "lvwEmpresas"), ListView).Items.Cast(Of ListViewItem)().FirstOrDefault(Function(i) i.Text = "PRITAVEX")
                     If empresa Is Nothing Then Return False
-                    empresa.Selected = True
                     Dim botao = CType(Controle(regional, "btSelecionar"), Button)
-                    regional.BeginInvoke(New MethodInvoker(AddressOf botao.PerformClick))
+                    regional.BeginInvoke(New MethodInvoker(Sub()
+                                                               empresa.Selected = True
+                                                               botao.PerformClick()
+                                                           End Sub))
                     etapa = 3
                 ElseIf etapa >= 2 AndAlso principal IsNot Nothing AndAlso abertos.All(Function(f) f Is principal OrElse Not f.Visible) AndAlso
                        Item(CType(Controle(principal, "BarraEstado"), StatusStrip).Items, "labelNomeDatabase").Text = "fatf_PRITAVEX" Then
