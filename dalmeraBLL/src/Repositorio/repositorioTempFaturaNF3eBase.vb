@@ -51,7 +51,7 @@ Namespace Repositorio
 
         ''' <summary>A row of the invoice's NF3e with its set fields (frmExportaNF3E writes one an invoice).</summary>
         Public Sub Insert(obj As T)
-            Inserir(tabela, Colunas(obj).ToDictionary(Function(c) c.Key, Function(c) c.Value))
+            Inserir(tabela, ColunasDefinidas(obj))
         End Sub
 
         ''' <summary>Deletes the rows that match the set fields (of the invoices in LISTNUMNF when it is set).</summary>
