@@ -224,7 +224,7 @@ CREATE TABLE `uc_faturamento` (
   `rn` VARCHAR(100) NULL,
   `rota` VARCHAR(100) NULL,
   `rotagrupo` VARCHAR(100) NULL,
-  `sequencia` DECIMAL(18,4) NULL,
+  `sequencia` VARCHAR(100) NULL,
   `sgdenvio` VARCHAR(100) NULL,
   `situacao` VARCHAR(100) NULL,
   `social` VARCHAR(100) NULL,

@@ -6,6 +6,8 @@ command -v mono >/dev/null 2>&1 || need="$need mono-complete"
 command -v xvfb-run >/dev/null 2>&1 || need="$need xvfb xauth"
 command -v mariadbd >/dev/null 2>&1 || [ -x /usr/sbin/mariadbd ] || need="$need mariadb-server"
 command -v openssl >/dev/null 2>&1 || need="$need openssl"
+# The broker of the invoice-publishing service (scripts/rabbitmq.sh).
+[ -x /usr/lib/rabbitmq/bin/rabbitmq-server ] || need="$need rabbitmq-server"
 # The report stand-in (stubs/CrystalReports) writes its PDFs in DejaVu Sans.
 [ -e /usr/share/fonts/truetype/dejavu/DejaVuSans.ttf ] || need="$need fonts-dejavu-core"
 # PDFsharp draws the NF3e PDF in Liberation Sans (Arial's metrics).

@@ -1,5 +1,5 @@
 #!/usr/bin/env bash
-# The README's test command: installs, builds, starts MariaDB, loads database/, runs every test project.
+# The README's test command: installs, builds, starts MariaDB, loads database/, starts RabbitMQ, runs every test project.
 set -e
 root="$(cd "$(dirname "$0")/.." && pwd)"
 cd "$root"
@@ -7,6 +7,7 @@ bash scripts/install.sh
 . scripts/env.sh
 dotnet build dalmera.sln -nologo -v q -clp:ErrorsOnly
 bash scripts/db.sh
+bash scripts/rabbitmq.sh || echo "RabbitMQ did not start: the tests that publish to it fail"
 runner="$(find "${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net472" -name xunit.console.exe | head -1)"
 passed=0; failed=0; status=0
 # Every test project that the solution builds.

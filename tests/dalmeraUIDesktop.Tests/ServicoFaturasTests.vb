@@ -1,0 +1,60 @@
+Imports System.Configuration
+Imports System.Text
+Imports dalmera.BLL.Repositorio
+Imports dalmera.UI.Desktop
+Imports Newtonsoft.Json.Linq
+Imports RabbitMQ.Client
+Imports Xunit
+
+' The invoice-publishing service against the broker of the rabbitmq.* settings, which scripts/test.sh starts
+' (scripts/rabbitmq.sh), over the units of database/850_servico_faturas.sql.
+Public Class ServicoFaturasTests
+    Private Shared ReadOnly Filas As String() = {"task_enviar_faturas_grupoA", "task_enviar_faturas_grupoB", "task_enviar_faturas_pagas"}
+
+    ' Takes every message off the queue and returns the NUMNF of each.
+    Private Shared Function Retirar(fila As String) As List(Of Double)
+        Dim s = ConfigurationManager.AppSettings
+        Dim fabrica As New ConnectionFactory With {.HostName = s("rabbitmq.host"), .Port = CInt(s("rabbitmq.port")), .UserName = s("rabbitmq.user"),
+                                                   .Password = s("rabbitmq.password"), .VirtualHost = s("rabbitmq.vhost")}
+        Dim numeros As New List(Of Double)
+        Using conexao = fabrica.CreateConnection(), canal = conexao.CreateModel()
+            canal.QueueDeclare(fila, True, False, False, Nothing)
+            Dim mensagem = canal.BasicGet(fila, True)
+            While mensagem IsNot Nothing
+                numeros.Add(CDbl(JObject.Parse(Encoding.UTF8.GetString(mensagem.Body.ToArray()))("NUMNF")))
+                mensagem = canal.BasicGet(fila, True)
+            End While
+        End Using
+        Return numeros
+    End Function
+
+    <Fact>
+    Public Sub EnviaAsFaturasNovasEPagasUmaVezEGuardaOProgresso()
+        Dim ultima As Double = CDbl(repositorioBase.ConsultarTabela("SELECT IFNULL(MAX(`numnf`), 0) FROM `nf`").Rows(0)(0))
+        SetConfig("ultima.nf.grupo.a.site", "STRING", CStr(ultima))
+        SetConfig("ultima.nf.grupo.b.site", "STRING", CStr(ultima))
+        SetConfig("data.servico.enviar.faturas.pagas.site", "STRING", Date.Today.AddDays(-2).ToShortDateString())
+        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `zona`, `livro`, `conta`, `grupo`, `codclas`, `flgst`, `datapag`) VALUES " &
+                                 "(@a, '12/2026', '85', '001', '0001', 'A', '2100', '', NULL), (@b, '12/2026', '85', '001', '0002', 'B', '9100', 'P', @pago)",
+                                 New With {.a = ultima + 1, .b = ultima + 2, .pago = Date.Today.AddDays(-1)})
+        For Each fila In Filas : Retirar(fila) : Next
+
+        Dim servico As New classWindowsServiceProcessamentoFaturas
+        servico.EnviarFaturas()
+        servico.EnviarFaturasPagas()
+
+        Assert.Equal({ultima + 1}, Retirar(Filas(0)))
+        Assert.Equal({ultima + 2}, Retirar(Filas(1)))
+        Assert.Single(Retirar(Filas(2)), Function(n) n = ultima + 2)
+        Assert.Equal(CStr(ultima + 1), GetConfig("ultima.nf.grupo.a.site"))
+        Assert.Equal(CStr(ultima + 2), GetConfig("ultima.nf.grupo.b.site"))
+        Assert.Equal(Date.Today.ToShortDateString(), GetConfig("data.servico.enviar.faturas.pagas.site"))
+
+        servico.EnviarFaturas()
+        servico.EnviarFaturasPagas()
+
+        Assert.Empty(Retirar(Filas(0)))
+        Assert.Empty(Retirar(Filas(1)))
+        Assert.DoesNotContain(ultima + 2, Retirar(Filas(2)))
+    End Sub
+End Class
