@@ -9,8 +9,8 @@ REPLACE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `descrica
   ('ultima.nf.grupo.b.site', 'STRING', '850000', '0', 'Última fatura do grupo B enviada ao site', 0),
   ('data.servico.enviar.faturas.pagas.site', 'STRING', DATE_FORMAT(CURDATE() - INTERVAL 2 DAY, '%d/%m/%Y'), '', 'Data desde a qual as faturas pagas são enviadas ao site', 0);
 
--- Their units, 85.001.0001 (group A) and 85.001.0002 (group B), and a group A invoice of 12/2026, open, and a group B
--- invoice of 12/2026 paid yesterday. The service reads the unit's meter (medkvark) and spouse flag (conjuge_fatura).
+-- Two units, 85.001.0001 (group A) and 85.001.0002 (group B), each with an invoice of 12/2026 not sent yet: 850001 open,
+-- 850002 paid yesterday. The service reads the unit's meter (medkvark) and spouse flag (conjuge_fatura).
 DELETE FROM `uc_faturamento` WHERE `id` IN (850001, 850002);
 INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `conta`, `grupo`, `nome`, `rota`, `sequencia`, `medkvark`, `conjuge_fatura`) VALUES
   (850001, 850001, 850001, '85', '001', '0001', 'A', 'INDUSTRIA PRITAVEX', '0850', '010', 8500011, 0),
