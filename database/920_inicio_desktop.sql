@@ -1,7 +1,7 @@
 -- The rows that the start of 006 (scripts/start-desktop.sh: frmLogin, frmPrincipal, frmSelecionarRegional, the
 -- menu) needs, all pointing at this machine: the company PRITAVEX (database fatf_pritavex) and its connection
--- rows, the user `operador` (password `operador`) with its menu permissions, and the configuration keys read on
--- the way in.
+-- rows, the users `operador` (password `operador`) with its menu permissions and `suporte` (password `suporte`),
+-- to whom frmPrincipal gives the whole menu, and the configuration keys read on the way in.
 -- The tables are the data layer's (database/4xx-6xx); the two that none defined when this was written
 -- (temp_fatura_nf3e_a/b) are created here IF NOT EXISTS, in their plainest form, so that a data-layer file
 -- that defines them wins.
@@ -10,12 +10,15 @@
 -- Login database: the user and its company (the system `fatf_` is database/552_cadastros_ns.sql's).
 USE `selteza`;
 
--- Tables of database/601_usuario.sql. The password `operador` through Crypt (each character's code plus 128);
--- an ID from 1 to 998, which frmSelecionarRegional checks against usuario_empresa; menu profile 1.
+-- Tables of database/601_usuario.sql. The passwords `operador` and `suporte` through Crypt (each character's code
+-- plus 128); IDs from 1 to 998, which frmSelecionarRegional checks against usuario_empresa; operador has menu
+-- profile 1, suporte none (frmPrincipal gives the logins admin and suporte the whole menu) and is administrator.
 REPLACE INTO `usuario` (`id`, `login`, `senha`, `nome`, `administrador`, `perfil_menu`) VALUES
-  (900, 'operador', 'ïðåòáäïò', 'Operador de Faturamento', 0, 1);
+  (900, 'operador', 'ïðåòáäïò', 'Operador de Faturamento', 0, 1),
+  (901, 'suporte',  'óõðïòôå',  'Suporte',                 1, NULL);
 
-REPLACE INTO `usuario_empresa` (`id_usuario`, `empresa`, `id_sistema`, `id_permissao`) VALUES (900, 'pritavex', 1, 1);
+REPLACE INTO `usuario_empresa` (`id_usuario`, `empresa`, `id_sistema`, `id_permissao`) VALUES
+  (900, 'pritavex', 1, 1), (901, 'pritavex', 1, 1);
 
 -- The company's connection rows (table of database/402_selteza_ac.sql): one per system, on this machine.
 DELETE FROM `configuracao_empresa_sistema` WHERE `sigla_empresa` = 'PRITAVEX';
