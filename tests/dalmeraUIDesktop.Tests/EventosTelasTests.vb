@@ -210,27 +210,6 @@ Public Class EventosTelasTests
     End Sub
 
     <Fact>
-    Public Sub ExportaNF3E_DiretorioLimpoEscolhaDaListaEExportarSemPasta()
-        Using caixas As New Caixas, tela = Abrir(New frmExportaNF3E())
-            Item(Of TextBox)(tela, "txtDiretorio").Text = "/tmp"
-            Clicar(tela, "btLimparTipoLogradouro")
-            Assert.Equal("", Item(Of TextBox)(tela, "txtDiretorio").Text)
-
-            Dim lista = Item(Of ListView)(tela, "lvwEnviarNF3e")
-            lista.Columns.Add("NF")
-            lista.Items.Add("20").Selected = True
-            lista.Items.Add("10").Selected = True
-            Disparar(lista, "OnClick", EventArgs.Empty)
-            Assert.Equal("20,10", Item(Of String)(tela, "listNF3eSelecionada"))
-            Disparar(lista, "OnColumnClick", New ColumnClickEventArgs(0))
-            Assert.Equal("10", lista.Items(0).Text)
-
-            Clicar(tela, "btn_Exportar")
-            Assert.Contains("Favor escolha o local do arquivo!", caixas.Textos)
-        End Using
-    End Sub
-
-    <Fact>
     Public Sub VerifContaGBNovo_AbreNoMesDoFaturamentoEPedeAUnidadeIndividual()
         Using caixas As New Caixas, tela = New frmVerifContaGBNovo()
             tela.SetaParamentros("N")
@@ -279,5 +258,40 @@ Public Class EventosTelasTests
             Unidades(False)
         End Try
     End Sub
+
+    ' Screens opened from their menu item in the running program (Programa), as a user opens them.
+    <Collection("Programa")>
+    Public Class PeloMenu
+        Private ReadOnly p As Programa
+
+        Public Sub New(p As Programa)
+            Me.p = p
+        End Sub
+
+        <Fact>
+        Public Sub ExportaNF3E_DiretorioLimpoEscolhaDaListaEExportarSemPasta()
+            p.Menu("mnuMovimentacaoArquivos_NF3E_Exportar")
+            Dim tela = p.Tela("frmExportaNF3E")
+            p.Ui(Sub()
+                     Using tela
+                         Item(Of TextBox)(tela, "txtDiretorio").Text = "/tmp"
+                         Clicar(tela, "btLimparTipoLogradouro")
+                         Assert.Equal("", Item(Of TextBox)(tela, "txtDiretorio").Text)
+
+                         Dim lista = Item(Of ListView)(tela, "lvwEnviarNF3e")
+                         lista.Columns.Add("NF")
+                         lista.Items.Add("20").Selected = True
+                         lista.Items.Add("10").Selected = True
+                         Disparar(lista, "OnClick", EventArgs.Empty)
+                         Assert.Equal("20,10", Item(Of String)(tela, "listNF3eSelecionada"))
+                         Disparar(lista, "OnColumnClick", New ColumnClickEventArgs(0))
+                         Assert.Equal("10", lista.Items(0).Text)
+
+                         Clicar(tela, "btn_Exportar")
+                         Assert.Contains("Favor escolha o local do arquivo!", p.Caixas.Textos)
+                     End Using
+                 End Sub)
+        End Sub
+    End Class
 
 End Class
