@@ -113,9 +113,9 @@ Friend Class frmCadastroTransferencias
                 ' Each destination field is written even when empty. A null or empty value goes
                 ' out as "", never Nothing.
                 If String.IsNullOrEmpty(txtCodDes.Text) Then
-                    objUcFaturamento.CODEND_ENTREGA = ""
+                    objUcFaturamento.CODEND = ""
                 Else
-                    objUcFaturamento.CODEND_ENTREGA = txtCodDes.Text
+                    objUcFaturamento.CODEND = txtCodDes.Text
                 End If
                 If String.IsNullOrEmpty(txtUfDes.Text) Then
                     objUcFaturamento.UF = ""
@@ -191,13 +191,12 @@ Friend Class frmCadastroTransferencias
                 BarraProgresso(ProgressBar, lblPerc, lblInfo, 0, AuxRegEnd.Count, "")
 
 
-                ' In this pass the destination code goes to CODEND and the address to the _ENTREGA
-                ' fields. The first pass wrote the code to CODEND_ENTREGA and the address to the
-                ' main fields.
+                ' In this pass the destination code and address go to the _ENTREGA fields, as the
+                ' first pass wrote them to the main fields.
                 If String.IsNullOrEmpty(txtCodDes.Text) Then
-                    objUcFaturamento.CODEND = ""
+                    objUcFaturamento.CODEND_ENTREGA = ""
                 Else
-                    objUcFaturamento.CODEND = txtCodDes.Text
+                    objUcFaturamento.CODEND_ENTREGA = txtCodDes.Text
                 End If
                 If String.IsNullOrEmpty(txtUfDes.Text) Then
                     objUcFaturamento.UF_ENTREGA = ""

@@ -36,9 +36,9 @@ Namespace Repositorio
                                                 New Dictionary(Of String, Object) From {{"COD", obj.COD}})
         End Function
 
-        ''' <summary>The neighbourhoods of the district number CODDIST, by code.</summary>
+        ''' <summary>The neighbourhoods of the district CODDIST (the address picker passes the district's full code), by code.</summary>
         Public Function SelectOthersTables_3(obj As entidadeBairro) As List(Of entidadeBairro)
-            Return Selecionar(Of entidadeBairro)("bairro", New With {obj.CODDIST}, "ORDER BY `cod`")
+            Return Consultar(Of entidadeBairro)("SELECT * FROM `bairro` WHERE `cod` LIKE CONCAT(@CODDIST, '%') ORDER BY `cod`", New With {obj.CODDIST})
         End Function
 
         ''' <summary>One row, one column: how many neighbourhoods the district COD holds.</summary>
