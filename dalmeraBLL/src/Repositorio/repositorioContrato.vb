@@ -7,9 +7,10 @@ Namespace Repositorio
     Public Class repositorioContrato
         Inherits repositorioBase
 
-        ''' <summary>The items that match the key set (CONS_ID, UNID_ID, REFERENCIA, CODIGO).</summary>
+        ''' <summary>The items that match the key set (CONS_ID, UNID_ID, REFERENCIA, CODIGO); the screen's 0, 01/01/0001 and "" are no filter.</summary>
         Public Function Select2(obj As entidadeContrato) As List(Of entidadeContrato)
-            Return Selecionar(Of entidadeContrato)("contrato", New With {obj.CONS_ID, obj.UNID_ID, obj.REFERENCIA, obj.CODIGO}, "ORDER BY `referencia`, `codigo`")
+            Return Selecionar(Of entidadeContrato)("contrato", New With {.CONS_ID = If(obj.CONS_ID = 0, Nothing, obj.CONS_ID), .UNID_ID = If(obj.UNID_ID = 0, Nothing, obj.UNID_ID),
+                                                   .REFERENCIA = If(obj.REFERENCIA = Date.MinValue, Nothing, obj.REFERENCIA), .CODIGO = If(obj.CODIGO = "", Nothing, obj.CODIGO)}, "ORDER BY `referencia`, `codigo`")
         End Function
 
         Public Sub Insert(obj As entidadeContrato)

@@ -7,10 +7,11 @@ Namespace Repositorio
     Public Class repositorioControleUtrpDevol
         Inherits repositorioBase
 
-        ''' <summary>The items that match the key set (CONS_ID, UNID_ID, REFERENCIA, CODIGO), each with its code's description.</summary>
+        ''' <summary>The items that match the key set (CONS_ID, UNID_ID, REFERENCIA, CODIGO), each with its code's description; the screen's 0, 01/01/0001 and "" are no filter.</summary>
         Public Function [Select](obj As entidadeControleUtrpDevol) As List(Of entidadeControleUtrpDevol)
             Dim tabela = ConsultarTabela("SELECT `u`.*, `c`.`descri` AS `codigo_descri` FROM `controle_utrp_devol` `u` LEFT JOIN `codigos` `c` ON `c`.`num` = `u`.`codigo` " &
-                                         "WHERE `u`.`cons_id` = @CONS_ID AND `u`.`unid_id` = @UNID_ID AND `u`.`referencia` = @REFERENCIA AND `u`.`codigo` = @CODIGO " &
+                                         "WHERE (@CONS_ID = 0 OR `u`.`cons_id` = @CONS_ID) AND (@UNID_ID = 0 OR `u`.`unid_id` = @UNID_ID) AND " &
+                                         "(YEAR(@REFERENCIA) = 1 OR `u`.`referencia` = @REFERENCIA) AND (@CODIGO = '' OR `u`.`codigo` = @CODIGO) " &
                                          "ORDER BY `u`.`referencia`, `u`.`codigo`", New With {obj.CONS_ID, obj.UNID_ID, obj.REFERENCIA, obj.CODIGO})
             Dim lista = Mapear(Of entidadeControleUtrpDevol)(tabela)
             For i = 0 To lista.Count - 1
