@@ -12,6 +12,8 @@ bash scripts/db.sh
 
 # The stand-ins, each when nothing listens on its port yet; their output goes to /tmp/dalmera/<name>.log.
 mkdir -p /tmp/dalmera/update/dalmera.ui.desktop /tmp/dalmera/retorno
+# The folders that the settings of database/800_configuracoes_telas.sql name for the files the screens write.
+mkdir -p /tmp/dalmera/{banco,pix,logomarca,faturas,email,xml,nis,relatorios,grafica,backup}
 livre() { ! (exec 3<>"/dev/tcp/127.0.0.1/$1") 2>/dev/null; }
 inicia() { local porta="$1" nome="$2"; shift 2
   if livre "$porta"; then
