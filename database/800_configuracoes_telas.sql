@@ -180,7 +180,7 @@ INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `de
   ('dir.duplicidade.pagamento', 'String', '/tmp/dalmera/relatorios/', '/tmp/dalmera/relatorios/', 'Pasta do relatório de duplicidade de pagamento.', 1),
   ('pdd.limites', 'String', '090;360;180;090;360;360;360;360;090', '090;360;180;090;360;360;360;360;090', 'Dias de atraso da PDD por classe.', 1),
   ('data.vencimento', 'String', '7;10;12;14;20;25;30;', '7;12;14;20;25;30;', 'Dias de vencimento.', 1),
-  ('dir.sorteio', 'String', '/tmp/dalmera/relatorios/', '/tmp/dalmera/relatorios/', 'Diretório para guardar os arquivos da tela de Sorteio das Unidades Consumidora', 1),
+  ('dir.sorteio', 'String', '/tmp/dalmera/relatorios', '/tmp/dalmera/relatorios', 'Diretório para guardar os arquivos da tela de Sorteio das Unidades Consumidora', 1),
   ('dir.grafica', 'String', '/tmp/dalmera/grafica/', '/tmp/dalmera/grafica/', 'Diretório para guardar os arquivos para envio para grafica.', 1),
   ('data.corte.fatura.concorrente', 'String', '30/11/2026', '30/11/2026', 'Data de corte das faturas concorrentes.', 1),
   ('dir.backup', 'String', '/tmp/dalmera/backup/', '/tmp/dalmera/backup/', 'Diretório para guardar os backups realizados antes do fechamento mensal', 1),
