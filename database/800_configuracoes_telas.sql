@@ -189,11 +189,7 @@ INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `de
 -- Importar MelreLia (clsImportadorMelreLia: units without a bank are shown, not given the default bank;
 -- frmImportaMelreLia).
   ('importador.faturamento.atualiza.banco.padrao.automatico', 'Boolean', 'False', 'False', 'Atribui o banco padrão às unidades sem banco na importação.', 1),
-  ('tratamento.uc', 'String', 'N', 'N', 'Tratamento das unidades na importação.', 1),
--- The paid invoices sent to the site (classWindowsServiceProcessamentoFaturas): from the billing month on.
-  ('data.servico.enviar.faturas.pagas.site', 'String', '01/11/2026', '', 'Data das faturas pagas enviadas ao site.', 1),
-  ('ultima.nf.grupo.a.site', 'String', '0', '0', 'Última fatura do grupo A enviada ao site.', 1),
-  ('ultima.nf.grupo.b.site', 'String', '0', '0', 'Última fatura do grupo B enviada ao site.', 1);
+  ('tratamento.uc', 'String', 'N', 'N', 'Tratamento das unidades na importação.', 1);
 
 -- The grouping that id_agrupamento_email names.
 INSERT IGNORE INTO `agrupa` (`codigo`, `descricao`) VALUES (1, 'ENVIO POR E-MAIL');
