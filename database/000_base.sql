@@ -20,3 +20,7 @@ ALTER USER 'dalmera'@'localhost' IDENTIFIED BY 'dalmera';
 GRANT ALL PRIVILEGES ON *.* TO 'dalmera'@'127.0.0.1';
 GRANT ALL PRIVILEGES ON *.* TO 'dalmera'@'localhost';
 FLUSH PRIVILEGES;
+
+-- The server's mode as the given SQL expects it (database/mariadb.cnf), also for a server started without that
+-- file: not strict, so text such as '' or '0,0000' written into number columns is taken with a warning.
+SET GLOBAL sql_mode = 'NO_ENGINE_SUBSTITUTION';

@@ -1,6 +1,8 @@
 -- The invoices and their PIX charges (issue 14, N-S): nf, nftransicao (the invoices of a route before it is
 -- closed, the same columns), nfpix and nftransicaopix, and the voltage-level refunds. Columns as the SQL text and
--- the entities name them.
+-- the entities name them. `nf` has no `nome` (the name is the unit's: the reports CREATE TABLE ... AS SELECT *
+-- of nf joined to configuracoes, whose `nome` would be a duplicate), and keeps the index names that the SQL
+-- hints with USE/FORCE INDEX.
 USE `fatf_pritavex`;
 
 DROP TABLE IF EXISTS `nf`;
@@ -76,12 +78,33 @@ CREATE TABLE `nf` (
   `ibge` VARCHAR(255) NULL,
   `pag_gov` VARCHAR(255) NULL,
   `sgdenvio` VARCHAR(255) NULL,
-  `nome` VARCHAR(255) NULL,
   `matricula` VARCHAR(255) NULL,
-  `mobile` INT NULL,
-  `mobile_retorno` INT NULL,
+  `mobile` INT NULL DEFAULT 0,
+  `mobile_retorno` INT NULL DEFAULT 0,
   `dias` VARCHAR(255) NULL,
-  KEY `ix_nf_numnf` (`numnf`, `mesano_ref`), KEY `ix_nf_conta` (`zona`, `livro`, `conta`)
+  `tipouc` VARCHAR(2) NULL,
+  `social` VARCHAR(1) NULL,
+  `multa` DECIMAL(15,2) NULL,
+  `datadivida` DATETIME NULL,
+  `dataprazo` DATETIME NULL,
+  `motivopgto` VARCHAR(255) NULL,
+  `motivosegvia` VARCHAR(255) NULL,
+  `usuariosegvia` VARCHAR(255) NULL,
+  `datasegvia` DATETIME NULL,
+  `envio_bco` VARCHAR(255) NULL,
+  `usina` TINYINT NULL DEFAULT 0,
+  `suprimento` TINYINT NULL DEFAULT 0,
+  `baixa_nfv` VARCHAR(255) NULL,
+  `site_envio` VARCHAR(255) NULL,
+  `site` TINYINT NULL DEFAULT 0,
+  `lc_envio` TINYINT NULL DEFAULT 0,
+  `id_consum_antigo` INT NULL,
+  `id_uc_antigo` INT NULL,
+  KEY `ix_nf_numnf` (`numnf`, `mesano_ref`), KEY `ix_nf_conta` (`zona`, `livro`, `conta`),
+  KEY `idx_numnf` (`numnf`), KEY `keyflgst` (`flgst`), KEY `keymesanoref` (`mesano_ref`), KEY `keymesano` (`mesano`),
+  KEY `keycons` (`cons_id`), KEY `keyunid` (`unid_id`), KEY `keyzona` (`zona`), KEY `keylivro` (`livro`),
+  KEY `keyconta` (`conta`), KEY `keyclasse` (`codclas`), KEY `keydatapag` (`datapag`), KEY `keygrupo` (`grupo`),
+  KEY `keyvenc` (`datavenc`), KEY `keyrota` (`rota`), KEY `keyrotaquatro` (`rota_quatro`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 DROP TABLE IF EXISTS `nftransicao`;

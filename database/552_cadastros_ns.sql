@@ -109,14 +109,14 @@ CREATE TABLE `permissao_menu` (
 
 DROP TABLE IF EXISTS `permissao_menu_det`;
 CREATE TABLE `permissao_menu_det` (
-  `id_detalhe` INT NOT NULL AUTO_INCREMENT,
-  `id_permissao` INT NULL,
-  `id_sistema` INT NULL,
+  `id_detalhe` INT NOT NULL,
+  `id_permissao` INT NOT NULL,
+  `id_sistema` INT NOT NULL,
   `name` VARCHAR(100) NULL,
   `text` VARCHAR(100) NULL,
   `parent_id` VARCHAR(100) NULL,
   `habilitado` INT NULL,
-  PRIMARY KEY (`id_detalhe`)
+  PRIMARY KEY (`id_permissao`, `id_sistema`, `id_detalhe`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 DROP TABLE IF EXISTS `ocorrencia`;

@@ -295,5 +295,5 @@ CREATE TABLE `uc_faturamento` (
   PRIMARY KEY (`id`),
   KEY `zlc` (`zona`, `livro`, `conta`),
   KEY `cons_id` (`cons_id`),
-  KEY `rota` (`rota`)
+  KEY `idx_rota` (`rota`), KEY `idx_zona` (`zona`), KEY `idx_livro` (`livro`), KEY `idx_conta` (`conta`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;

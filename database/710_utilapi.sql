@@ -5,11 +5,6 @@
 -- bank 756 (Sicoob, whose settings in 100_bancos.sql point at the bank stand-in on 127.0.0.1:18081).
 USE `fatf_pritavex`;
 
--- The invoice's plant flag (`usina`), which the print reads; in both invoice tables, which closing a route copies
--- one into the other column by column.
-ALTER TABLE `nf` ADD COLUMN IF NOT EXISTS `usina` TINYINT NULL;
-ALTER TABLE `nftransicao` ADD COLUMN IF NOT EXISTS `usina` TINYINT NULL;
-
 -- The numbers 1..200: the print splits an invoice's item lines (one a line) by joining them.
 DROP TABLE IF EXISTS `numbers_aux`;
 CREATE TABLE `numbers_aux` (`n` INT NOT NULL PRIMARY KEY);
@@ -125,7 +120,7 @@ CREATE TABLE `tarifa_gd_scee` LIKE `tarifa_gd`;
 DROP TABLE IF EXISTS `tarifa_antiga_gd_scee`;
 CREATE TABLE `tarifa_antiga_gd_scee` LIKE `tarifa_gd`;
 
--- The seeded unit 71.001.0001: its consumer, the unit, the Sicoob bank row and the open invoice 710001 of 12/2026.
+-- The seeded unit 071.01.000001 (zone, book and account as the screens type and pad them: 3, 2 and 6 digits): its consumer, the unit, the Sicoob bank row and the open invoice 710001 of 12/2026.
 DELETE FROM `consum` WHERE `consreg` = 710001;
 INSERT INTO `consum` (`consreg`, `nome`, `cpf_cnpj`, `rg`, `end`, `numero`, `bairro`, `cidade`, `uf`, `cep`)
   VALUES (710001, 'MARIA DAS DORES', '12345678909', '1234567', 'RUA DAS PALMEIRAS', '71', 'CENTRO', 'PRITAVEX', 'SP', '13000000');
@@ -134,7 +129,7 @@ DELETE FROM `uc_faturamento` WHERE `id` = 710001;
 INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `conta`, `grupo`, `ta`, `clas`, `nome`, `cpf_cnpj`,
   `end`, `numero`, `bairro`, `cidade`, `uf`, `cep`, `end_entrega`, `num_entrega`, `bai_entrega`, `cid_entrega`, `uf_entrega`, `cep_entrega`,
   `rota`, `sequencia`, `fase`, `situacao`, `diavenc`, `banco`, `const`)
-  VALUES (710001, 710001, 710001, '71', '001', '0001', 'B', '01B100', '9100', 'MARIA DAS DORES', '12345678909',
+  VALUES (710001, 710001, 710001, '071', '01', '000001', 'B', '01B100', '9100', 'MARIA DAS DORES', '12345678909',
   'RUA DAS PALMEIRAS', '71', 'CENTRO', 'PRITAVEX', 'SP', '13000000', 'RUA DAS PALMEIRAS', '71', 'CENTRO', 'PRITAVEX', 'SP', '13000000',
   '0710', '010', 'M', 'L', 10, '756', 1);
 
@@ -145,23 +140,23 @@ INSERT INTO `bancos` (`ban_id`, `nrbco`, `nmbco`, `ativo`, `carteira`, `agencia_
 DELETE FROM `nf` WHERE `numnf` = 710001;
 INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, `grupo`, `ta`,
   `itensserv`, `valortot`, `valorliq`, `flgst`, `codclas`, `dataleit`, `dataleitant`, `datavenc`, `dataem`, `uf`, `fase`, `banco_fatur`,
-  `agencia`, `conta_corrente`, `cfop`, `nome`, `cpf_cnpj`, `dias`)
-  VALUES (710001, '12/2026', 202612, 202612, '71', '001', '0001', 710001, 710001, '0710', 'B', '01B100',
+  `agencia`, `conta_corrente`, `cfop`, `cpf_cnpj`, `dias`)
+  VALUES (710001, '12/2026', 202612, 202612, '071', '01', '000001', 710001, 710001, '0710', 'B', '01B100',
   '0302010009?150$;9902010010?123.45$12/2026;', 123.45, 123.45, '', '9100', '2026-12-01', '2026-11-01', '2026-12-28', '2026-12-05', 'SP', 'M', '756',
-  '', '', '5.258', 'MARIA DAS DORES', '12345678909', 30);
+  '', '', '5.258', '12345678909', 30);
 UPDATE `nf` SET `num_med` = '710001' WHERE `numnf` = 710001;
 -- The unit's reading of the billing month (`mes.ano.faturamento`, 11/2026), read and ready to bill (status 5).
 DELETE FROM `leitmensal` WHERE `unid_id` = 710001;
 INSERT INTO `leitmensal` (`zona`, `livro`, `conta`, `rota`, `seq`, `unid_id`, `cons_id`, `leit_ant`, `leit_atual`, `consumo`, `consumofat`,
   `dt_leitant`, `dt_leit`, `dt_aprest`, `dt_proxima_leit`, `status`, `sit`, `ocorrenc`, `classe`, `ta`, `fase`, `const`, `diavenc`, `int_micro_geracao`, `nome`)
-  VALUES ('71', '001', '0001', '0710', '010', 710001, 710001, 1000, 1150, 150, 150,
+  VALUES ('071', '01', '000001', '0710', '010', 710001, 710001, 1000, 1150, 150, 150,
   '2026-10-31', '2026-11-30', '2026-12-01', '2026-12-31', 5, 'L', '', '9100', '01B100', 'M', 1, 10, 0, 'MARIA DAS DORES');
 
--- A second invoice of the unit, account 71.001.0002, charged at a bank that 011 does not register slips with (341).
+-- A second invoice of the unit, account 071.01.000002, charged at a bank that 011 does not register slips with (341).
 DELETE FROM `nf` WHERE `numnf` = 710002;
 INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, `grupo`,
   `valortot`, `valorliq`, `flgst`, `datavenc`, `banco_fatur`)
-  VALUES (710002, '12/2026', 202612, 202612, '71', '001', '0002', 710001, 710001, '0710', 'B', 80.10, 80.10, '', '2026-12-28', '341');
+  VALUES (710002, '12/2026', 202612, 202612, '071', '01', '000002', 710001, 710001, '0710', 'B', 80.10, 80.10, '', '2026-12-28', '341');
 DELETE FROM `nfpix` WHERE `numnf` IN (710001, 710002);
 
 CREATE DATABASE IF NOT EXISTS `solvilio_pritavex`;

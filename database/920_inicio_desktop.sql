@@ -17,7 +17,8 @@ REPLACE INTO `usuario` (`id`, `login`, `senha`, `nome`, `administrador`, `perfil
 
 REPLACE INTO `usuario_empresa` (`id_usuario`, `empresa`, `id_sistema`, `id_permissao`) VALUES (900, 'pritavex', 1, 1);
 
--- The company's connection rows (table of database/402_selteza_ac.sql): one per system, on this machine.
+-- The company's connection rows (table of database/402_selteza_ac.sql): one per system, on this machine. The
+-- billing database's name is upper case, as frmCadastroUsuarios compares it (the server ignores the case).
 DELETE FROM `configuracao_empresa_sistema` WHERE `sigla_empresa` = 'PRITAVEX';
 INSERT INTO `configuracao_empresa_sistema` (`sigla_empresa`, `sigla_sistema`, `server`, `port`, `user`, `password`, `table`) VALUES
   ('PRITAVEX', 'SELTEZA',     '127.0.0.1', '3306', 'dalmera', 'dalmera', 'selteza'),
@@ -25,7 +26,7 @@ INSERT INTO `configuracao_empresa_sistema` (`sigla_empresa`, `sigla_sistema`, `s
   ('PRITAVEX', 'CTB',         '127.0.0.1', '3306', 'dalmera', 'dalmera', 'ctb'),
   ('PRITAVEX', 'CTB_EMPRESA', '127.0.0.1', '3306', 'dalmera', 'dalmera', 'ctb_pritavex'),
   ('PRITAVEX', 'DORVOLIA',    '127.0.0.1', '3306', 'dalmera', 'dalmera', 'dorvolia'),
-  ('PRITAVEX', 'FAT',         '127.0.0.1', '3306', 'dalmera', 'dalmera', 'fatf_pritavex');
+  ('PRITAVEX', 'FAT',         '127.0.0.1', '3306', 'dalmera', 'dalmera', 'FATF_PRITAVEX');
 
 -- ---------------------------------------------------------------------------------------------------------
 -- The company's billing database.

@@ -26,7 +26,7 @@ namespace dalmeraUtilAPI.Tests
         public void Dispose() { servidor.Dispose(); }
     }
 
-    /// <summary>011's calls, as a host program makes them, on the unit 71.001.0001 that database/710_utilapi.sql seeds.</summary>
+    /// <summary>011's calls, as a host program makes them, on the unit 071.01.000001 that database/710_utilapi.sql seeds.</summary>
     public class UtilAPITests : IClassFixture<StandIn>
     {
         private readonly ClassFaturaController controller = new ClassFaturaController();
@@ -53,7 +53,7 @@ namespace dalmeraUtilAPI.Tests
         {
             repositorioBase.Executar("DELETE FROM `nfpix` WHERE `numnf` = 710001");
 
-            Assert.True(controller.GerarPixOuBoletoHibrido("PRITAVEX", "B", "71", "001", "0001", "122026"));
+            Assert.True(controller.GerarPixOuBoletoHibrido("PRITAVEX", "B", "071", "01", "000001", "122026"));
 
             DataTable pix = Pix(710001);
             Assert.Equal(1, pix.Rows.Count);
@@ -63,7 +63,7 @@ namespace dalmeraUtilAPI.Tests
             Assert.NotEqual("", Convert.ToString(pix.Rows[0]["codbarra"]));
 
             // An invoice that has its PIX already is not sent to the bank again.
-            Assert.True(controller.GerarPixOuBoletoHibrido("PRITAVEX", "B", "71", "001", "0001", "122026"));
+            Assert.True(controller.GerarPixOuBoletoHibrido("PRITAVEX", "B", "071", "01", "000001", "122026"));
             Assert.Equal(1, Pix(710001).Rows.Count);
         }
 
@@ -73,7 +73,7 @@ namespace dalmeraUtilAPI.Tests
             repositorioBase.Executar("UPDATE `leitmensal` SET `leit_atual` = @leituraAtual, `consumo` = NULL, `consumofat` = NULL WHERE `unid_id` = 710001", new { leituraAtual });
             using (var caixas = new Caixas())
             {
-                Assert.True(controller.AnalizarFaturaNormal("API", "", "", 0, false, "", "", true, "71", "001", "0001"));
+                Assert.True(controller.AnalizarFaturaNormal("API", "", "", 0, false, "", "", true, "071", "01", "000001"));
                 Assert.Empty(caixas.Textos);
             }
             return repositorioBase.ConsultarTabela("SELECT `consumo`, `consumofat` FROM `leitmensal` WHERE `unid_id` = 710001").Rows[0];
@@ -98,7 +98,7 @@ namespace dalmeraUtilAPI.Tests
         [Fact]
         public void GerarPixOuBoletoHibridoRecusaUmBancoSemRegistro()
         {
-            Assert.False(controller.GerarPixOuBoletoHibrido("PRITAVEX", "B", "71", "001", "0002", "122026"));
+            Assert.False(controller.GerarPixOuBoletoHibrido("PRITAVEX", "B", "071", "01", "000002", "122026"));
             Assert.Equal(0, Pix(710002).Rows.Count);
         }
     }
