@@ -24,7 +24,7 @@ CREATE TABLE `log_servicos` (
 
 DROP TABLE IF EXISTS `devolucao`;
 CREATE TABLE `devolucao` (
-  `id`       INT           NOT NULL AUTO_INCREMENT,
+  `regnum`   INT           NOT NULL AUTO_INCREMENT,
   `nf`       DOUBLE        NOT NULL,
   `mesano`   VARCHAR(7)    NOT NULL,
   `zona`     VARCHAR(10)   NULL,
@@ -32,9 +32,14 @@ CREATE TABLE `devolucao` (
   `conta`    VARCHAR(10)   NULL,
   `ta`       VARCHAR(10)   NULL,
   `dataemis` DATETIME      NULL,
-  `valor`    DOUBLE        NULL,
+  `valor`    DECIMAL(15,2) NULL,
   `banarrec` INT           NULL,
   `pagto`    DATE          NULL,
-  PRIMARY KEY (`id`),
+  `vecto`    DATE          NULL,
+  `datadevol` DATE         NULL,
+  `estado`   VARCHAR(1)    NULL,
+  `impressao` VARCHAR(1)   NULL,
+  `tipo_pgto` INT          NULL,
+  PRIMARY KEY (`regnum`),
   KEY (`nf`, `mesano`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;

@@ -177,6 +177,26 @@ CREATE TABLE `nis` (
   `data_cadastro` DATE NULL,
   `data_desativacao` DATE NULL,
   `desconto_social` VARCHAR(1) NULL,
+  `cpf_nis` VARCHAR(20) NULL,
+  `rg_nis` VARCHAR(30) NULL,
+  `data_alteracao` DATE NULL,
+  `data_nascimento` DATE NULL,
+  `uf_nascimento` VARCHAR(2) NULL,
+  `validade` DATE NULL,
+  `dtcadbf` DATE NULL,
+  `codmunic` VARCHAR(10) NULL,
+  `cod_familiar_fam` BIGINT NULL,
+  `endereco_nis` VARCHAR(255) NULL,
+  `numero_beneficio_bpc` VARCHAR(30) NULL,
+  `rani` VARCHAR(30) NULL,
+  `bpc` VARCHAR(1) NULL,
+  `indigena` VARCHAR(1) NULL,
+  `quilombola` VARCHAR(1) NULL,
+  `multifamiliar` VARCHAR(1) NULL,
+  `ap_saude` VARCHAR(1) NULL,
+  `bxrenda` VARCHAR(1) NULL,
+  `fase` VARCHAR(1) NULL,
+  `flgst` VARCHAR(1) NULL,
   PRIMARY KEY (`id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -192,11 +212,15 @@ CREATE TABLE `parcelamento` (
   `id_parcela` INT NULL,
   `numero_parcela` INT NULL,
   `referencia` VARCHAR(100) NULL,
-  `valor` DECIMAL(15,4) NULL,
+  `valor` DECIMAL(15,2) NULL,
   `data_referencia` DATETIME NULL,
   `dt_cadastro` DATETIME NULL,
   `anomes_fat` VARCHAR(100) NULL,
   `flg` VARCHAR(100) NULL,
+  `usuario_cadastro` VARCHAR(50) NULL,
+  `data_alterado` DATETIME NULL,
+  `usuario_alterado` VARCHAR(50) NULL,
+  `motivo` VARCHAR(255) NULL,
   PRIMARY KEY (`id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -208,8 +232,8 @@ CREATE TABLE `reserva` (
   `livro` VARCHAR(100) NULL,
   `conta` VARCHAR(100) NULL,
   `datares` DATETIME NULL,
-  `valortot` DECIMAL(15,4) NULL,
-  `valorliq` DECIMAL(15,4) NULL
+  `valortot` DECIMAL(15,2) NULL,
+  `valorliq` DECIMAL(15,2) NULL
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 DROP TABLE IF EXISTS `reativo`;
@@ -247,6 +271,31 @@ CREATE TABLE `solserv` (
   `unid_id` INT NULL,
   `unid` VARCHAR(100) NULL,
   `zlc` VARCHAR(100) NULL,
+  `protocolo` VARCHAR(20) NULL,
+  `data_soli` DATE NULL,
+  `hora_soli` VARCHAR(8) NULL,
+  `datasolu` DATE NULL,
+  `horasolu` VARCHAR(8) NULL,
+  `nomesol` VARCHAR(100) NULL,
+  `cpf` VARCHAR(20) NULL,
+  `docsol` VARCHAR(30) NULL,
+  `dddtelsol` VARCHAR(3) NULL,
+  `telsol` VARCHAR(15) NULL,
+  `dddcelsol` VARCHAR(3) NULL,
+  `celsol` VARCHAR(15) NULL,
+  `itensserv` TEXT NULL,
+  `ponto_refer` VARCHAR(255) NULL,
+  `atendente` VARCHAR(100) NULL,
+  `descr_serv` VARCHAR(255) NULL,
+  `prioridade` VARCHAR(1) NULL,
+  `solicit_meio` VARCHAR(1) NULL,
+  `zona_solic` VARCHAR(1) NULL,
+  `tp_ligacao` VARCHAR(1) NULL,
+  `padrao` VARCHAR(1) NULL,
+  `cod_executor` INT NULL,
+  `sgdenvio` VARCHAR(1) NULL,
+  `sit` VARCHAR(1) NULL DEFAULT 'A',
+  `nm_usuario` VARCHAR(100) NULL,
   PRIMARY KEY (`cod`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 

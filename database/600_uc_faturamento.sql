@@ -44,7 +44,6 @@ CREATE TABLE `uc_faturamento` (
   `codcidade` VARCHAR(100) NULL,
   `codend` VARCHAR(100) NULL,
   `codend_entrega` VARCHAR(100) NULL,
-  `codigo` VARCHAR(100) NULL,
   `compl_entrega` VARCHAR(100) NULL,
   `complement` VARCHAR(100) NULL,
   `comprimento_fio` DECIMAL(18,4) NULL,

@@ -205,7 +205,7 @@ Public Class EventosTelasTests
         End Using
         Dim linhas = repositorioBase.ConsultarTabela("SELECT `convenio`, `valor`, `sit`, `ref`, `cons_id`, `unid_id`, `usuario_cadastro` FROM `convenios` WHERE `zona` = '991'")
         Assert.Equal(1, linhas.Rows.Count)
-        Assert.Equal("9030000001|10.5|Novo|PARCELA 1|5|6|suporte", String.Join("|", linhas.Rows(0).ItemArray.Select(Function(v) Convert.ToString(v, Globalization.CultureInfo.InvariantCulture))))
+        Assert.Equal("9030000001|10.50|Novo|PARCELA 1|5|6|suporte", String.Join("|", linhas.Rows(0).ItemArray.Select(Function(v) Convert.ToString(v, Globalization.CultureInfo.InvariantCulture))))
         repositorioBase.Executar("DELETE FROM `convenios` WHERE `zona` = '991'")
     End Sub
 

@@ -15,7 +15,7 @@ Namespace Repositorio
                                                            "qkw_contr_fp", "qkw_contr_p", "qkw_dif_fat_fp", "qkw_dif_fat_p", "qkw_fat", "qkw_fat_fp", "qkw_fat_p", "qkw_fatu_fp", _
                                                            "qkw_fatu_p", "qkwh_dev_fp", "qkwh_dev_p", "qkwh_fat", "qkwh_fat_ban", "qkwh_fat_fp", "qkwh_fat_fp_ban", _
                                                            "qkwh_fat_fp_liv", "qkwh_fat_i", "qkwh_fat_i_ban", "qkwh_fat_p_ban", "qkwh_fat_p_liv", "qkwh_reversofp", _
-                                                           "qkwh_reversofp_sefaz", "qkwh_reversoi", "qkwh_reversoi_sefaz", "qkwh_reversop", "qkwh_utr_fp", "qkwh_utr_p", _
+                                                           "qkwh_reversofp_sefaz", "qkwh_reversoi", "qkwh_reversoi_sefaz", "qkwh_reversop", "qkwh_reversop_sefaz", "qkwh_utr_fp", "qkwh_utr_p", _
                                                            "retencao", "sequencia", "sld_arred", "tarifa_branca", "taxados", "tip", "total", "vconreat", "vconreat_fp", "vdemreat", _
                                                            "vdemreat_fp", "vdemreat_p", "vkw_cob_ccee", "vkw_dev_ccee", "vkw_dif_fat_fp", "vkw_dif_fat_p", "vkw_dsc_prov", _
                                                            "vkw_dsc_real", "vkw_fat", "vkw_fat_fp", "vkw_fat_p", "vkw_fatu_fp", "vkwh_cob_ccee", "vkwh_dev_ccee", "vkwh_dev_fp", _

@@ -1,0 +1,70 @@
+-- The complaints of the consumer service (frmReclam, Atendimento's history, Relatórios > Reclamações) and their
+-- kinds. Columns as the statements read them. Re-runnable.
+USE `fatf_pritavex`;
+
+CREATE TABLE IF NOT EXISTS `tipo_reclamacao` (
+  `id`   INT          NOT NULL AUTO_INCREMENT,
+  `nome` VARCHAR(100) NULL,
+  PRIMARY KEY (`id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+-- A complaint: protocol and code, who asked (unit unid_id of group unid A/B, or avulsa with no unit), its kind,
+-- priority (U/N), origin (P/F/E/S/O), region (U/R), the dates and hours of request, conclusion, cancel and
+-- reversal with their texts, resolvida (0 open, 1 solved, 2 cancelled) and procedente (S/N).
+CREATE TABLE IF NOT EXISTS `reclamacao` (
+  `id`               INT          NOT NULL AUTO_INCREMENT,
+  `cod`              INT          NULL,
+  `protocolo`        VARCHAR(14)  NULL,
+  `unid_id`          INT          NULL,
+  `unid`             VARCHAR(1)   NULL,
+  `cons_id`          INT          NULL,
+  `avulsa`           TINYINT      NULL DEFAULT 0,
+  `zona`             VARCHAR(10)  NULL,
+  `livro`            VARCHAR(10)  NULL,
+  `conta`            VARCHAR(10)  NULL,
+  `rota`             VARCHAR(10)  NULL,
+  `nome`             VARCHAR(100) NULL,
+  `nomesol`          VARCHAR(100) NULL,
+  `cpf_cnpj`         VARCHAR(20)  NULL,
+  `rg_ie`            VARCHAR(20)  NULL,
+  `end`              VARCHAR(100) NULL,
+  `numero`           VARCHAR(10)  NULL,
+  `complement`       VARCHAR(50)  NULL,
+  `quadra`           VARCHAR(30)  NULL,
+  `lote`             VARCHAR(20)  NULL,
+  `bairro`           VARCHAR(100) NULL,
+  `distrito`         VARCHAR(100) NULL,
+  `cidade`           VARCHAR(100) NULL,
+  `uf`               VARCHAR(2)   NULL,
+  `cep`              VARCHAR(10)  NULL,
+  `ddd`              VARCHAR(3)   NULL,
+  `fone`             VARCHAR(15)  NULL,
+  `ponto_refer`      VARCHAR(255) NULL,
+  `atendente`        VARCHAR(100) NULL,
+  `cod_executor`     INT          NULL,
+  `tipo_reclamacao`  INT          NULL,
+  `prioridade`       VARCHAR(1)   NULL,
+  `origem`           VARCHAR(1)   NULL,
+  `regiao`           VARCHAR(1)   NULL,
+  `resolvida`        TINYINT      NULL DEFAULT 0,
+  `procedente`       VARCHAR(1)   NULL,
+  `visita_tecnica`   VARCHAR(1)   NULL,
+  `dt_agenda`        DATE         NULL,
+  `dt_solicitacao`   DATE         NULL,
+  `hr_solicitacao`   VARCHAR(8)   NULL,
+  `dt_conclusao`     DATE         NULL,
+  `hr_conclusao`     VARCHAR(8)   NULL,
+  `dt_cancelada`     DATE         NULL,
+  `hr_cancelada`     VARCHAR(8)   NULL,
+  `dt_estorno`       DATE         NULL,
+  `hr_estorno`       VARCHAR(8)   NULL,
+  `txt_reclamacao`   TEXT         NULL,
+  `txt_conclusao`    TEXT         NULL,
+  `txt_cancelada`    TEXT         NULL,
+  `txt_estorno`      TEXT         NULL,
+  `txt_comunicacao`  TEXT         NULL,
+  `txt_remediacao`   TEXT         NULL,
+  PRIMARY KEY (`id`),
+  KEY (`protocolo`),
+  KEY (`unid_id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
