@@ -5,11 +5,6 @@
 -- bank 756 (Sicoob, whose settings in 100_bancos.sql point at the bank stand-in on 127.0.0.1:18081).
 USE `fatf_pritavex`;
 
--- The invoice's plant flag (`usina`), which the print reads; in both invoice tables, which closing a route copies
--- one into the other column by column.
-ALTER TABLE `nf` ADD COLUMN IF NOT EXISTS `usina` TINYINT NULL;
-ALTER TABLE `nftransicao` ADD COLUMN IF NOT EXISTS `usina` TINYINT NULL;
-
 -- The numbers 1..200: the print splits an invoice's item lines (one a line) by joining them.
 DROP TABLE IF EXISTS `numbers_aux`;
 CREATE TABLE `numbers_aux` (`n` INT NOT NULL PRIMARY KEY);
@@ -125,7 +120,7 @@ CREATE TABLE `tarifa_gd_scee` LIKE `tarifa_gd`;
 DROP TABLE IF EXISTS `tarifa_antiga_gd_scee`;
 CREATE TABLE `tarifa_antiga_gd_scee` LIKE `tarifa_gd`;
 
--- The seeded unit 71.001.0001: its consumer, the unit, the Sicoob bank row and the open invoice 710001 of 12/2026.
+-- The seeded unit 071.01.000001 (zone, book and account as the screens type and pad them: 3, 2 and 6 digits): its consumer, the unit, the Sicoob bank row and the open invoice 710001 of 12/2026.
 DELETE FROM `consum` WHERE `consreg` = 710001;
 INSERT INTO `consum` (`consreg`, `nome`, `cpf_cnpj`, `rg`, `end`, `numero`, `bairro`, `cidade`, `uf`, `cep`)
   VALUES (710001, 'MARIA DAS DORES', '12345678909', '1234567', 'RUA DAS PALMEIRAS', '71', 'CENTRO', 'PRITAVEX', 'SP', '13000000');
@@ -134,7 +129,7 @@ DELETE FROM `uc_faturamento` WHERE `id` = 710001;
 INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `conta`, `grupo`, `ta`, `clas`, `nome`, `cpf_cnpj`,
   `end`, `numero`, `bairro`, `cidade`, `uf`, `cep`, `end_entrega`, `num_entrega`, `bai_entrega`, `cid_entrega`, `uf_entrega`, `cep_entrega`,
   `rota`, `sequencia`, `fase`, `situacao`, `diavenc`, `banco`, `const`)
-  VALUES (710001, 710001, 710001, '71', '001', '0001', 'B', '01B100', '9100', 'MARIA DAS DORES', '12345678909',
+  VALUES (710001, 710001, 710001, '071', '01', '000001', 'B', '01B100', '9100', 'MARIA DAS DORES', '12345678909',
   'RUA DAS PALMEIRAS', '71', 'CENTRO', 'PRITAVEX', 'SP', '13000000', 'RUA DAS PALMEIRAS', '71', 'CENTRO', 'PRITAVEX', 'SP', '13000000',
   '0710', '010', 'M', 'L', 10, '756', 1);
 
@@ -145,23 +140,23 @@ INSERT INTO `bancos` (`ban_id`, `nrbco`, `nmbco`, `ativo`, `carteira`, `agencia_
 DELETE FROM `nf` WHERE `numnf` = 710001;
 INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, `grupo`, `ta`,
   `itensserv`, `valortot`, `valorliq`, `flgst`, `codclas`, `dataleit`, `dataleitant`, `datavenc`, `dataem`, `uf`, `fase`, `banco_fatur`,
-  `agencia`, `conta_corrente`, `cfop`, `nome`, `cpf_cnpj`, `dias`)
-  VALUES (710001, '12/2026', 202612, 202612, '71', '001', '0001', 710001, 710001, '0710', 'B', '01B100',
+  `agencia`, `conta_corrente`, `cfop`, `cpf_cnpj`, `dias`)
+  VALUES (710001, '12/2026', 202612, 202612, '071', '01', '000001', 710001, 710001, '0710', 'B', '01B100',
   '0302010009?150$;9902010010?123.45$12/2026;', 123.45, 123.45, '', '9100', '2026-12-01', '2026-11-01', '2026-12-28', '2026-12-05', 'SP', 'M', '756',
-  '', '', '5.258', 'MARIA DAS DORES', '12345678909', 30);
+  '', '', '5.258', '12345678909', 30);
 UPDATE `nf` SET `num_med` = '710001' WHERE `numnf` = 710001;
 -- The unit's reading of the billing month (`mes.ano.faturamento`, 11/2026), read and ready to bill (status 5).
 DELETE FROM `leitmensal` WHERE `unid_id` = 710001;
 INSERT INTO `leitmensal` (`zona`, `livro`, `conta`, `rota`, `seq`, `unid_id`, `cons_id`, `leit_ant`, `leit_atual`, `consumo`, `consumofat`,
   `dt_leitant`, `dt_leit`, `dt_aprest`, `dt_proxima_leit`, `status`, `sit`, `ocorrenc`, `classe`, `ta`, `fase`, `const`, `diavenc`, `int_micro_geracao`, `nome`)
-  VALUES ('71', '001', '0001', '0710', '010', 710001, 710001, 1000, 1150, 150, 150,
+  VALUES ('071', '01', '000001', '0710', '010', 710001, 710001, 1000, 1150, 150, 150,
   '2026-10-31', '2026-11-30', '2026-12-01', '2026-12-31', 5, 'L', '', '9100', '01B100', 'M', 1, 10, 0, 'MARIA DAS DORES');
 
--- A second invoice of the unit, account 71.001.0002, charged at a bank that 011 does not register slips with (341).
+-- A second invoice of the unit, account 071.01.000002, charged at a bank that 011 does not register slips with (341).
 DELETE FROM `nf` WHERE `numnf` = 710002;
 INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, `grupo`,
   `valortot`, `valorliq`, `flgst`, `datavenc`, `banco_fatur`)
-  VALUES (710002, '12/2026', 202612, 202612, '71', '001', '0002', 710001, 710001, '0710', 'B', 80.10, 80.10, '', '2026-12-28', '341');
+  VALUES (710002, '12/2026', 202612, 202612, '071', '01', '000002', 710001, 710001, '0710', 'B', 80.10, 80.10, '', '2026-12-28', '341');
 DELETE FROM `nfpix` WHERE `numnf` IN (710001, 710002);
 
 CREATE DATABASE IF NOT EXISTS `solvilio_pritavex`;
@@ -174,6 +169,40 @@ CREATE TABLE `consumidor` (
   `consreg_fatwin` INT NULL,
   `tipo` VARCHAR(1) NULL,
   `cpf_cnpj` VARCHAR(20) NULL,
+  `id_antigo` INT NULL,
+  `nome` VARCHAR(100) NULL,
+  `associado` TINYINT NULL,
+  `matricula` VARCHAR(20) NULL,
+  `rg` VARCHAR(20) NULL,
+  `ie` VARCHAR(20) NULL,
+  `telefone` VARCHAR(20) NULL,
+  `celular` VARCHAR(20) NULL,
+  `fax` VARCHAR(20) NULL,
+  `email` VARCHAR(100) NULL,
+  `nome_pai` VARCHAR(100) NULL,
+  `nome_mae` VARCHAR(100) NULL,
+  `conjuge` VARCHAR(100) NULL,
+  `estado_civil` VARCHAR(30) NULL,
+  `profissao` VARCHAR(60) NULL,
+  `data_cadastro` DATETIME NULL,
+  `data_nascimento` DATE NULL,
+  `uf_nascimento` VARCHAR(2) NULL,
+  `id_endereco` INT NULL,
+  `endereco` VARCHAR(100) NULL,
+  `numero` VARCHAR(10) NULL,
+  `complemento` VARCHAR(50) NULL,
+  `quadra` VARCHAR(30) NULL,
+  `lote` VARCHAR(20) NULL,
+  `bairro` VARCHAR(100) NULL,
+  `distrito` VARCHAR(100) NULL,
+  `municipio` VARCHAR(100) NULL,
+  `uf` VARCHAR(2) NULL,
+  `cep` VARCHAR(10) NULL,
+  `id_banco` INT NULL,
+  `descricao_banco` VARCHAR(100) NULL,
+  `agencia` VARCHAR(20) NULL,
+  `conta_corrente` VARCHAR(20) NULL,
+  `observacao` TEXT NULL,
   KEY (`consreg_fatwin`)
 );
 INSERT INTO `consumidor` (`consreg_fatwin`, `tipo`, `cpf_cnpj`) VALUES (710001, 'F', '123.456.789-09');
@@ -196,6 +225,30 @@ CREATE TABLE `medidor` (
   `numero` VARCHAR(30) NOT NULL PRIMARY KEY,
   `const_kwh` DECIMAL(12,4) NULL,
   `const_kwh_p` DECIMAL(12,4) NULL,
-  `const_kwh_fp` DECIMAL(12,4) NULL
+  `const_kwh_fp` DECIMAL(12,4) NULL,
+  `id` INT NULL,
+  `unid_id` INT NULL,
+  `grupo` VARCHAR(1) NULL,
+  `situacao` VARCHAR(20) NULL,
+  `modelo` VARCHAR(60) NULL,
+  `numero_digitos` INT NULL,
+  `data_fabricacao` DATE NULL,
+  `fase_ligacao` VARCHAR(4) NULL,
+  `const_kw` DECIMAL(12,4) NULL,
+  `const_kw_p` DECIMAL(12,4) NULL,
+  `const_kw_fp` DECIMAL(12,4) NULL,
+  `const_kvarh` DECIMAL(12,4) NULL,
+  `const_kvarh_p` DECIMAL(12,4) NULL,
+  `const_kvarh_fp` DECIMAL(12,4) NULL,
+  `id_fabricante` INT NULL, `descricao_fabricante` VARCHAR(100) NULL,
+  `id_tipo_medidor` INT NULL, `descricao_tipo_medidor` VARCHAR(100) NULL,
+  `id_tipo_fase` INT NULL, `descricao_tipo_fase` VARCHAR(100) NULL,
+  `id_tipo_grandeza_medida` INT NULL, `descricao_tipo_grandeza_medida` VARCHAR(100) NULL,
+  `id_tipo_padrao_medicao` INT NULL, `descricao_tipo_padrao_medicao` VARCHAR(100) NULL,
+  `id_corrente` INT NULL, `descricao_corrente` VARCHAR(100) NULL,
+  `id_tensao` INT NULL, `descricao_tensao` VARCHAR(100) NULL,
+  `id_disjuntor` INT NULL, `descricao_disjuntor` VARCHAR(100) NULL,
+  `id_transformador` INT NULL, `descricao_transformador` VARCHAR(100) NULL,
+  KEY (`id`)
 );
 INSERT INTO `medidor` (`numero`, `const_kwh`, `const_kwh_p`, `const_kwh_fp`) VALUES ('710001', 1, 1, 1);
