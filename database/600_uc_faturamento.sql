@@ -44,7 +44,6 @@ CREATE TABLE `uc_faturamento` (
   `codcidade` VARCHAR(100) NULL,
   `codend` VARCHAR(100) NULL,
   `codend_entrega` VARCHAR(100) NULL,
-  `codigo` VARCHAR(100) NULL,
   `compl_entrega` VARCHAR(100) NULL,
   `complement` VARCHAR(100) NULL,
   `comprimento_fio` DECIMAL(18,4) NULL,
@@ -295,5 +294,5 @@ CREATE TABLE `uc_faturamento` (
   PRIMARY KEY (`id`),
   KEY `zlc` (`zona`, `livro`, `conta`),
   KEY `cons_id` (`cons_id`),
-  KEY `rota` (`rota`)
+  KEY `idx_rota` (`rota`), KEY `idx_zona` (`zona`), KEY `idx_livro` (`livro`), KEY `idx_conta` (`conta`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
