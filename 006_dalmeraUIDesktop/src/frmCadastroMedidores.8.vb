@@ -31,7 +31,7 @@ Partial Class frmCadastroMedidores
                 .IDTIPO_FASES = Convert.ToInt32(Trim(IIf(String.IsNullOrEmpty(txtIdTipoFases.Text), "0", txtIdTipoFases.Text)))
                 .IDDISJUNTOR = Convert.ToInt32(Trim(IIf(String.IsNullOrEmpty(txtIdDisjuntor.Text), "0", txtIdDisjuntor.Text)))
                 .IDSITUACAO = Convert.ToInt32(Trim(IIf(String.IsNullOrEmpty("7"), "0", "7")))
-                .IDDISJUNTOR = Convert.ToInt32(Trim(IIf(String.IsNullOrEmpty(txtIdTipoPadraoMedicao.Text), "0", txtIdTipoPadraoMedicao.Text)))
+                .IDTIPO_PADRAO_MEDICAO = Convert.ToInt32(Trim(IIf(String.IsNullOrEmpty(txtIdTipoPadraoMedicao.Text), "0", txtIdTipoPadraoMedicao.Text)))
                 ' Checked phases are joined in the fixed order A, B, C, N. For example, A and N
                 ' checked gives "AN", and nothing checked gives "".
                 .FASE_LIGACAO = Trim(IIf(chkFaseA.CheckState = CheckState.Checked, "A", "") & IIf(chkFaseB.CheckState = CheckState.Checked, "B", "") & IIf(chkFaseC.CheckState = CheckState.Checked, "C", "") & IIf(chkFaseN.CheckState = CheckState.Checked, "N", ""))
@@ -93,7 +93,7 @@ Partial Class frmCadastroMedidores
                 .IDDISJUNTOR = Convert.ToInt32(Trim(IIf(String.IsNullOrEmpty(txtIdDisjuntor.Text), "0", txtIdDisjuntor.Text)))
                 ' Here the status id comes from the form, while lInsert sets it from a constant.
                 .IDSITUACAO = Convert.ToInt32(Trim(IIf(String.IsNullOrEmpty(txtIdSituacao.Text), "0", txtIdSituacao.Text)))
-                .IDDISJUNTOR = Convert.ToInt32(Trim(IIf(String.IsNullOrEmpty(txtIdTipoPadraoMedicao.Text), "0", txtIdTipoPadraoMedicao.Text)))
+                .IDTIPO_PADRAO_MEDICAO = Convert.ToInt32(Trim(IIf(String.IsNullOrEmpty(txtIdTipoPadraoMedicao.Text), "0", txtIdTipoPadraoMedicao.Text)))
                 .FASE_LIGACAO = Trim(IIf(chkFaseA.CheckState = CheckState.Checked, "A", "") & IIf(chkFaseB.CheckState = CheckState.Checked, "B", "") & IIf(chkFaseC.CheckState = CheckState.Checked, "C", "") & IIf(chkFaseN.CheckState = CheckState.Checked, "N", ""))
                 .MODELO = Trim(IIf(String.IsNullOrEmpty(txtModelo.Text), " ", Trim(txtModelo.Text)))
                 .FABRICACAO = Convert.ToDateTime(Trim(IIf(String.IsNullOrEmpty(dtpFabricacao.Value.ToShortDateString), DateTime.Now, Trim(dtpFabricacao.Value))))
