@@ -429,9 +429,9 @@ Friend Class frmCadastroTensao
 		Try
 			objTensao.DESCRICAO = Trim(CStr(IIf(String.IsNullOrEmpty(txtDescricao.Text), " ", txtDescricao.Text)))
             objTensao.SIGLA = Trim(CStr(IIf(String.IsNullOrEmpty(txtSigla.Text), " ", txtSigla.Text)))
-            ' An empty value is saved as 0. Text that Convert.ToInt32 cannot parse makes lInsert
-            ' return False.
-            objTensao.VALOR = Convert.ToInt32(Trim(CStr(IIf(String.IsNullOrEmpty(txtValor.Text), "0", txtValor.Text))))
+            ' An empty value is saved as 0. The Leave handler shows the value with grouping (13.800), which CInt
+            ' reads back; text it cannot parse makes lInsert return False.
+            objTensao.VALOR = CInt(Trim(CStr(IIf(String.IsNullOrEmpty(txtValor.Text), "0", txtValor.Text))))
 
             repositorioTensao.Insert(objTensao)
 
@@ -451,7 +451,7 @@ Friend Class frmCadastroTensao
             objTensao.ID = Convert.ToInt32(Trim(CStr(IIf(String.IsNullOrEmpty(txtId.Text), "0", txtId.Text))))
             objTensao.DESCRICAO = Trim(CStr(IIf(String.IsNullOrEmpty(txtDescricao.Text), " ", txtDescricao.Text)))
             objTensao.SIGLA = Trim(CStr(IIf(String.IsNullOrEmpty(txtSigla.Text), " ", txtSigla.Text)))
-            objTensao.VALOR = Convert.ToInt32(Trim(CStr(IIf(String.IsNullOrEmpty(txtValor.Text), "0", txtValor.Text))))
+            objTensao.VALOR = CInt(Trim(CStr(IIf(String.IsNullOrEmpty(txtValor.Text), "0", txtValor.Text))))
 
             repositorioTensao.Update(objTensao)
 
