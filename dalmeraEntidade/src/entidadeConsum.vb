@@ -1,10 +1,11 @@
 ''' <summary>
 ''' A row of `consum` (consumers): CONSREG is the consumer's register number; name, documents (CGC for the CPF or CNPJ),
-''' address (END, NUMERO, COMPLEMENT, ..., CODEND the address code), contacts and personal data.
+''' address (END, NUMERO, COMPLEMENT, ..., CODEND the address code), contacts and personal data. MATRICULA and
+''' DT_NASCTO are Object: the register screen writes them as text or 0, the lists read them with IsDBNull.
 ''' </summary>
 Public Class entidadeConsum
     Public Property CONSREG As Integer?
-    Public Property MATRICULA As Integer?
+    Public Property MATRICULA As Object
     Public Property NOME As String
     Public Property CGC As String
     Public Property CPF_CNPJ As String
@@ -32,7 +33,7 @@ Public Class entidadeConsum
     Public Property EMAIL As String
     Public Property NOMECONTATO As String
     Public Property TELCONTATO As String
-    Public Property DT_NASCTO As Date?
+    Public Property DT_NASCTO As Object
     Public Property DT_CADASTRO As Date?
     Public Property ESTADO_CIVIL As String
     Public Property PROFISSAO As String

@@ -1,6 +1,8 @@
 ''' <summary>
 ''' A row of `consumos`: the last twelve months of an account's consumption history, slot 11 the latest; each slot i
 ''' holds CONSUMOi (text, "*" marks an estimate), LEITi, DIASi, MEDIAi, MESANOi, OCORRENCIAi, VALORi and DATAPAGi.
+''' MEDIAi, DATAPAGi and DIAS11 are Object: the invoice print and the NF3e export blank them with " " and write the
+''' payment date as "yyyy-MM-dd" text, the month close writes the days as text.
 ''' </summary>
 Public Class entidadeConsumos
     Public Property ZONA As String
@@ -11,97 +13,97 @@ Public Class entidadeConsumos
     Public Property CONSUMO0 As String
     Public Property LEIT0 As String
     Public Property DIAS0 As Integer?
-    Public Property MEDIA0 As Double?
+    Public Property MEDIA0 As Object
     Public Property MESANO0 As String
     Public Property OCORRENCIA0 As String
     Public Property VALOR0 As Double?
-    Public Property DATAPAG0 As Date?
+    Public Property DATAPAG0 As Object
     Public Property CONSUMO1 As String
     Public Property LEIT1 As String
     Public Property DIAS1 As Integer?
-    Public Property MEDIA1 As Double?
+    Public Property MEDIA1 As Object
     Public Property MESANO1 As String
     Public Property OCORRENCIA1 As String
     Public Property VALOR1 As Double?
-    Public Property DATAPAG1 As Date?
+    Public Property DATAPAG1 As Object
     Public Property CONSUMO2 As String
     Public Property LEIT2 As String
     Public Property DIAS2 As Integer?
-    Public Property MEDIA2 As Double?
+    Public Property MEDIA2 As Object
     Public Property MESANO2 As String
     Public Property OCORRENCIA2 As String
     Public Property VALOR2 As Double?
-    Public Property DATAPAG2 As Date?
+    Public Property DATAPAG2 As Object
     Public Property CONSUMO3 As String
     Public Property LEIT3 As String
     Public Property DIAS3 As Integer?
-    Public Property MEDIA3 As Double?
+    Public Property MEDIA3 As Object
     Public Property MESANO3 As String
     Public Property OCORRENCIA3 As String
     Public Property VALOR3 As Double?
-    Public Property DATAPAG3 As Date?
+    Public Property DATAPAG3 As Object
     Public Property CONSUMO4 As String
     Public Property LEIT4 As String
     Public Property DIAS4 As Integer?
-    Public Property MEDIA4 As Double?
+    Public Property MEDIA4 As Object
     Public Property MESANO4 As String
     Public Property OCORRENCIA4 As String
     Public Property VALOR4 As Double?
-    Public Property DATAPAG4 As Date?
+    Public Property DATAPAG4 As Object
     Public Property CONSUMO5 As String
     Public Property LEIT5 As String
     Public Property DIAS5 As Integer?
-    Public Property MEDIA5 As Double?
+    Public Property MEDIA5 As Object
     Public Property MESANO5 As String
     Public Property OCORRENCIA5 As String
     Public Property VALOR5 As Double?
-    Public Property DATAPAG5 As Date?
+    Public Property DATAPAG5 As Object
     Public Property CONSUMO6 As String
     Public Property LEIT6 As String
     Public Property DIAS6 As Integer?
-    Public Property MEDIA6 As Double?
+    Public Property MEDIA6 As Object
     Public Property MESANO6 As String
     Public Property OCORRENCIA6 As String
     Public Property VALOR6 As Double?
-    Public Property DATAPAG6 As Date?
+    Public Property DATAPAG6 As Object
     Public Property CONSUMO7 As String
     Public Property LEIT7 As String
     Public Property DIAS7 As Integer?
-    Public Property MEDIA7 As Double?
+    Public Property MEDIA7 As Object
     Public Property MESANO7 As String
     Public Property OCORRENCIA7 As String
     Public Property VALOR7 As Double?
-    Public Property DATAPAG7 As Date?
+    Public Property DATAPAG7 As Object
     Public Property CONSUMO8 As String
     Public Property LEIT8 As String
     Public Property DIAS8 As Integer?
-    Public Property MEDIA8 As Double?
+    Public Property MEDIA8 As Object
     Public Property MESANO8 As String
     Public Property OCORRENCIA8 As String
     Public Property VALOR8 As Double?
-    Public Property DATAPAG8 As Date?
+    Public Property DATAPAG8 As Object
     Public Property CONSUMO9 As String
     Public Property LEIT9 As String
     Public Property DIAS9 As Integer?
-    Public Property MEDIA9 As Double?
+    Public Property MEDIA9 As Object
     Public Property MESANO9 As String
     Public Property OCORRENCIA9 As String
     Public Property VALOR9 As Double?
-    Public Property DATAPAG9 As Date?
+    Public Property DATAPAG9 As Object
     Public Property CONSUMO10 As String
     Public Property LEIT10 As String
     Public Property DIAS10 As Integer?
-    Public Property MEDIA10 As Double?
+    Public Property MEDIA10 As Object
     Public Property MESANO10 As String
     Public Property OCORRENCIA10 As String
     Public Property VALOR10 As Double?
-    Public Property DATAPAG10 As Date?
+    Public Property DATAPAG10 As Object
     Public Property CONSUMO11 As String
     Public Property LEIT11 As String
-    Public Property DIAS11 As Integer?
-    Public Property MEDIA11 As Double?
+    Public Property DIAS11 As Object
+    Public Property MEDIA11 As Object
     Public Property MESANO11 As String
     Public Property OCORRENCIA11 As String
     Public Property VALOR11 As Double?
-    Public Property DATAPAG11 As Date?
+    Public Property DATAPAG11 As Object
 End Class

@@ -4,10 +4,11 @@
 ''' Removido); NUMNF and ANOMES_FAT are the invoice it came from (columns numnf_gerou, anomes_fat_gerou). Some callers pass
 ''' a quoted list of states in SIT. DESCRICAO, CODCLASS, VLRPAGO and PAGO are filled by the group A billing, not stored.
 ''' DT_INI and DT_FIM are plain dates: the group A billing moves them with AddMonths; VALOR a plain Double, as it rounds
-''' VALOR - VLRPAGO (an amount of 0 is no filter).
+''' VALOR - VLRPAGO (an amount of 0 is no filter). ID and VLRPAGO are Object: the group A billing sets them from a
+''' looked-up text and from a decimal total.
 ''' </summary>
 Public Class entidadeConvenios
-    Public Property ID As Integer?
+    Public Property ID As Object
     Public Property ID_ANTIGO As Integer?
     Public Property ZONA As String
     Public Property LIVRO As String
@@ -29,6 +30,6 @@ Public Class entidadeConvenios
     Public Property BANIDENT As String
     Public Property DESCRICAO As String
     Public Property CODCLASS As String
-    Public Property VLRPAGO As Double?
+    Public Property VLRPAGO As Object
     Public Property PAGO As Boolean?
 End Class

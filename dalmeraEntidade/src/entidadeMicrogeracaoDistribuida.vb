@@ -1,9 +1,9 @@
 ''' <summary>
 ''' A row of `microgeracao_distribuida` (a generating unit, CONS_ID/UNID_ID, and a unit that receives its energy,
-''' the *_D fields, with its share VALOR).
+''' the *_D fields, with its share VALOR). CONS_ID is Object: the consumer register hands on the consumer number as typed.
 ''' </summary>
 Public Class entidadeMicrogeracaoDistribuida
-    Public Property CONS_ID As Integer?
+    Public Property CONS_ID As Object
     Public Property UNID_ID As Integer?
     Public Property CONS_ID_D As String
     Public Property VALOR As Object

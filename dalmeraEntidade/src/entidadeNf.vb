@@ -1,15 +1,17 @@
 ''' <summary>
 ''' An invoice: a row of `nf` (and of `nftransicao`, its copy before it is closed). A field left Nothing is no filter;
-''' DATAVENC is a Date (011 hands it on as one), unset while it holds Date.MinValue.
+''' DATAVENC is a Date (011 hands it on as one), unset while it holds Date.MinValue; NUMNF is a Double (the billing
+''' hands an unset one on as 0), unset while it holds 0. VALORLIQ, ANOMES_FAT, DATAEM, DATAAPR and DATAPROXLEIT are Object:
+''' callers write a row's value, text or a number, and read them with IsDBNull or as text.
 ''' Some methods take SQL text in TA (a WHERE fragment), FLGMEDFAT or AGENCIA (an operator); DATAINICIAL and DATAFINAL
 ''' carry a period, MESANOINI and MESANOFIM a yyyyMM range. The nested entities hold the joined rows of the unit,
 ''' the consumer, the class, the PIX of the invoice and its voltage-level refund, where a method joins them.
 ''' </summary>
 Public Class entidadeNf
-    Public Property NUMNF As Double?
+    Public Property NUMNF As Double
     Public Property MESANO As String
     Public Property MESANO_REF As Integer?
-    Public Property ANOMES_FAT As Integer?
+    Public Property ANOMES_FAT As Object
     Public Property ZONA As String
     Public Property LIVRO As String
     Public Property CONTA As String
@@ -21,15 +23,15 @@ Public Class entidadeNf
     Public Property ITENSSERV As String
     Public Property ITENSIMP As String
     Public Property VALORTOT As Double?
-    Public Property VALORLIQ As Double?
+    Public Property VALORLIQ As Object
     Public Property FLGST As String
     Public Property CODCLAS As String
     Public Property DATALEIT As Object
     Public Property DATALEITANT As Object
     Public Property DATAVENC As Date
-    Public Property DATAEM As Date?
-    Public Property DATAAPR As Date?
-    Public Property DATAPROXLEIT As Date?
+    Public Property DATAEM As Object
+    Public Property DATAAPR As Object
+    Public Property DATAPROXLEIT As Object
     Public Property DATAPAG As Date?
     Public Property DATAST As Date?
     Public Property UF As String

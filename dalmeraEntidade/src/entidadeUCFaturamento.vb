@@ -1,6 +1,6 @@
 ''' <summary>
 ''' A row of `uc_faturamento`: a consumer unit as billing sees it (address, delivery address, meter, constants,
-''' last readings and consumptions, demand, flags). Numeric, date and flag fields are Object: the screens set them
+''' last readings and consumptions, demand, flags). Numeric, date and flag fields (and the keys CONS_ID, UNID_ID) are Object: the screens set them
 ''' as text with a dot decimal, as "yyyy-MM-dd" text, as Boolean or as "S"/"N", and test them with IsDBNull.
 ''' SITUACAO, TA and CLAS may carry a list or condition for the numbered selects (see repositorioUCFaturamento).
 ''' </summary>
@@ -8,11 +8,11 @@ Public Class entidadeUCFaturamento
     Public Property ZONA As String
     Public Property CONTA As String
     Public Property LIVRO As String
-    Public Property CONS_ID As Integer?
+    Public Property CONS_ID As Object
     Public Property ID As Integer?
     Public Property GRUPO As String
     Public Property NOME As String
-    Public Property UNID_ID As Integer?
+    Public Property UNID_ID As Object
     Public Property ROTA As String
     Public Property CLAS As String
     Public Property SITUACAO As String

@@ -28,7 +28,7 @@ Public Class NotasTests
             Dim notas = rep.Select_22(New entidadeNf With {.NUMNF = 990001})
             Assert.Single(notas)
             Dim nota = notas(0)
-            Assert.Equal(150.25, nota.VALORLIQ.Value)
+            Assert.Equal(150.25, CDbl(nota.VALORLIQ))
             Assert.Equal(#11/10/2026#, nota.DATALEIT)
             Assert.Equal("UNIDADE TESTE", nota.entidadeUCFATURAMENTO.NOME)
             Assert.Equal("12345678901", nota.entidadeCONSUM.CGC)
@@ -66,7 +66,7 @@ Public Class NotasTests
             repTrans.Delete(filtro)
 
             Dim notas = New repositorioNf().Select(New entidadeNf With {.MESANO_REF = 202611, .ZONA = "099"})
-            Assert.Equal({990001.0, 990002.0}, notas.Select(Function(n) n.NUMNF.Value).ToArray())
+            Assert.Equal({990001.0, 990002.0}, notas.Select(Function(n) n.NUMNF).ToArray())
             Assert.Equal("P", notas(0).FLGST)
             Assert.Equal("", notas(1).FLGST)
             Dim rotas = repTrans.Select_2(New entidadeNfTransicao With {.MESANO = "11/2026"})

@@ -125,10 +125,11 @@ Namespace Repositorio
             Return Nothing
         End Function
 
-        ''' <summary>The set fields of obj: an unset DATAVENC (Date.MinValue) left out, FLGST given as SQL text ("''") written as its value.</summary>
+        ''' <summary>The set fields of obj: an unset DATAVENC (Date.MinValue) or NUMNF (0) left out, FLGST given as SQL text ("''") written as its value.</summary>
         Friend Shared Function Campos(obj As entidadeNf) As IDictionary(Of String, Object)
             Dim valores = CamposDefinidos(obj).ToDictionary(Function(c) c.Key, Function(c) c.Value)
             If obj.DATAVENC = Date.MinValue Then valores.Remove("DATAVENC")
+            If obj.NUMNF = 0 Then valores.Remove("NUMNF")
             If valores.ContainsKey("FLGST") Then valores("FLGST") = Convert.ToString(valores("FLGST")).Trim("'"c)
             Return valores
         End Function
@@ -206,7 +207,7 @@ Namespace Repositorio
 
         ''' <summary>The account's last 12 invoices not cancelled, newest first, up to the month asked (ANOMES_FAT yyyyMM or MESANO MM/yyyy).</summary>
         Public Function Select_7(obj As entidadeNf) As List(Of entidadeNf)
-            Dim ate As Integer? = obj.ANOMES_FAT
+            Dim ate As Integer? = If(IsNumeric(obj.ANOMES_FAT), CInt(obj.ANOMES_FAT), CType(Nothing, Integer?))
             If ate Is Nothing AndAlso Not String.IsNullOrEmpty(obj.MESANO) AndAlso obj.MESANO.Length >= 7 Then ate = CInt(obj.MESANO.Substring(3, 4) & obj.MESANO.Substring(0, 2))
             Return Consultar(Of entidadeNf)("SELECT * FROM `nf` WHERE `zona` = @ZONA AND `livro` = @LIVRO AND `conta` = @CONTA AND `cons_id` = @CONS_ID" &
                                             " AND `unid_id` = @UNID_ID AND IFNULL(`flgst`, '') <> 'C'" & If(ate.HasValue, " AND `mesano_ref` <= @ATE", "") &
@@ -586,7 +587,7 @@ Namespace Repositorio
         ''' One row of tabela a service item of itens ("code?value$reference;"): numnf, mesano, anomes_fat, codigo_item,
         ''' valor_item, referencia.
         ''' </summary>
-        Friend Shared Sub GravarItens(tabela As String, numnf As Double?, mesano As String, anomesFat As Integer?, itens As String)
+        Friend Shared Sub GravarItens(tabela As String, numnf As Double?, mesano As String, anomesFat As Object, itens As String)
             For Each item In If(itens, "").Split(";"c)
                 Dim partes = item.Trim().Split("?"c)
                 If partes.Length < 2 OrElse partes(0).Trim() = "" Then Continue For

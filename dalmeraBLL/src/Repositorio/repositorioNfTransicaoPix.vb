@@ -9,16 +9,16 @@ Namespace Repositorio
 
         ''' <summary>The charges that match the set fields (callers set NUMNF, MESANO and GRUPO).</summary>
         Public Function [Select](obj As entidadeNfTransicaoPix) As List(Of entidadeNfTransicaoPix)
-            Return Selecionar(Of entidadeNfTransicaoPix)("nftransicaopix", obj)
+            Return Selecionar(Of entidadeNfTransicaoPix)("nftransicaopix", repositorioNfPix.Campos(obj))
         End Function
 
         Public Sub Insert(obj As entidadeNfTransicaoPix)
-            Inserir("nftransicaopix", obj)
+            Inserir("nftransicaopix", repositorioNfPix.Campos(obj))
         End Sub
 
         ''' <summary>The charge settled at the bank: the rows that match the set fields.</summary>
         Public Sub Delete(obj As entidadeNfTransicaoPix)
-            Excluir("nftransicaopix", obj)
+            Excluir("nftransicaopix", repositorioNfPix.Campos(obj))
         End Sub
     End Class
 End Namespace

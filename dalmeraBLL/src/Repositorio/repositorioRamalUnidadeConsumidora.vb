@@ -21,7 +21,7 @@ Namespace Repositorio
         ''' <summary>The links of the unit IDUNIDADE_CONSUMIDORA to lines other than IDRAMAL (their situations).</summary>
         Public Function Select_1(obj As entidadeRamalUnidadeConsumidora) As List(Of entidadeRamalUnidadeConsumidora)
             Return Selecionar(Of entidadeRamalUnidadeConsumidora)("ramal_unidade_consumidora", New With {obj.IDUNIDADE_CONSUMIDORA}, "ORDER BY `id`") _
-                .Where(Function(r) r.IDRAMAL.GetValueOrDefault() <> obj.IDRAMAL.GetValueOrDefault()).ToList()
+                .Where(Function(r) Val(Convert.ToString(r.IDRAMAL)) <> Val(Convert.ToString(obj.IDRAMAL))).ToList()
         End Function
 
         ''' <summary>The service lines of the unit given in entidadeUNIDADECONSUMIDORA (UNID_ID, CONS_ID, GRUPO).</summary>
