@@ -157,6 +157,11 @@ INSERT INTO `leitmensal` (`zona`, `livro`, `conta`, `rota`, `seq`, `unid_id`, `c
   VALUES ('71', '001', '0001', '0710', '010', 710001, 710001, 1000, 1150, 150, 150,
   '2026-10-31', '2026-11-30', '2026-12-01', '2026-12-31', 5, 'L', '', '9100', '01B100', 'M', 1, 10, 0, 'MARIA DAS DORES');
 
+-- The energy tariff of the unit's kind (TA 01B1..: the code 01B1011101), R$ 800.00 a MWh from 01/01/2026.
+DELETE FROM `tarifa` WHERE `num` = '01B1011101';
+INSERT INTO `tarifa` (`num`, `referencia`, `limitkwh`, `descri`, `valor`, `datanova`, `valor_base_economica`, `valor_sem_subsidio`, `un`)
+  VALUES ('01B1011101', '2026-01-01', '999999', 'CONSUMO B1', 800, '01/01/2026', 800, 800, 'MWh');
+
 -- A second invoice of the unit, account 71.001.0002, charged at a bank that 011 does not register slips with (341).
 DELETE FROM `nf` WHERE `numnf` = 710002;
 INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, `grupo`,

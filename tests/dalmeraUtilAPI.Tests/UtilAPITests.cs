@@ -95,6 +95,34 @@ namespace dalmeraUtilAPI.Tests
             Assert.Equal(30m, leitura["consumofat"]);
         }
 
+        /// <summary>
+        /// CalcularFaturaNormal after the analysis: the invoice of the billing month (11/2026) billed from the reading and the
+        /// tariff (removed after, as the other calls list the account's invoices).
+        /// </summary>
+        [Fact]
+        public void CalcularFaturaNormalGravaAFaturaDoConsumoLido()
+        {
+            const string nova = "DELETE FROM `nf` WHERE `unid_id` = 710001 AND `mesano` = '11/2026'";
+            Analisar(1150);
+            repositorioBase.Executar(nova);
+            try
+            {
+                using (var caixas = new Caixas())
+                {
+                    Assert.True(controller.CalcularFaturaNormal("API", "", "", 0, false, "", "", true, "71", "001", "0001"));
+                    Assert.Empty(caixas.Textos);
+                }
+                DataRow nota = repositorioBase.ConsultarTabela("SELECT `valortot`, `valorliq`, `itensimp` FROM `nf` WHERE `unid_id` = 710001 AND `mesano` = '11/2026'").Rows[0];
+                Assert.Equal(120m, nota["valortot"]);
+                Assert.Equal(120m, nota["valorliq"]);
+                Assert.Matches(@"^0302020090 \( 150 x 0,80000 \) +120,00", (string)nota["itensimp"]);
+            }
+            finally
+            {
+                repositorioBase.Executar(nova);
+            }
+        }
+
         [Fact]
         public void GerarPixOuBoletoHibridoRecusaUmBancoSemRegistro()
         {
