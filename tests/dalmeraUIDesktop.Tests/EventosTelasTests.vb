@@ -292,6 +292,33 @@ Public Class EventosTelasTests
                      End Using
                  End Sub)
         End Sub
+
+        <Fact>
+        Public Sub CadastroConsumidor_SalvarGravaONovoConsumidor()
+            Const nome As String = "CONSUMIDOR DE TESTE"
+            repositorioBase.Executar("DELETE FROM `consum` WHERE `nome` = @nome", New With {nome})
+            p.Menu("mnuCadastros_UnidadesConsumidoras")
+            Dim tela = p.Tela("frmCadastroConsumidor")
+            p.Ui(Sub()
+                     Using tela
+                         Item(Of RadioButton)(tela, "opbFisicaC").Checked = True
+                         Item(Of TextBox)(tela, "txtNomeC").Text = nome
+                         Item(Of TextBox)(tela, "txtCpfC").Text = "529.982.247-25"
+                         Item(Of TextBox)(tela, "txtMatriculaC").Text = "4321"
+                         Item(Of TextBox)(tela, "txtDtNasctoC").Text = "10/05/1980"
+                         Item(Of ComboBox)(tela, "cmbEstCivilC").SelectedIndex = 1
+                         Item(Of Button)(tela, "cmdSalvarC").Enabled = True
+                         Clicar(tela, "cmdSalvarC")
+                     End Using
+                 End Sub)
+            Assert.Contains("Consumidor criado com sucesso!", p.Caixas.Textos)
+            ' Found again as the search by name finds it: the registration number and birth date typed as text.
+            Dim achado = New repositorioConsum().SelectOthersTables_1(New dalmera.ENTIDADE.entidadeConsum With {.NOME = nome}).Single()
+            Assert.Equal(4321, CInt(achado.MATRICULA))
+            Assert.Equal(New Date(1980, 5, 10), CDate(achado.DT_NASCTO))
+            Assert.Equal("52998224725", achado.CGC)
+            repositorioBase.Executar("DELETE FROM `consum` WHERE `nome` = @nome", New With {nome})
+        End Sub
     End Class
 
 End Class
