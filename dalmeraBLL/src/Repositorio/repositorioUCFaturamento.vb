@@ -190,8 +190,13 @@ Namespace Repositorio
             Return Filtrar(obj, ZLC)
         End Function
 
+        ''' <summary>The unit search: the search screen clears every field ("" or 0) and fills the one chosen; each field with a value
+        ''' filters, text by part, GRUPO and the others by value; AGRUPA_ZONA "999" leaves out the units of zone 999. By name.</summary>
         Public Function SelectOthersTables_3(obj As entidadeUCFaturamento) As List(Of entidadeUCFaturamento)
-            Return Filtrar(obj, {"UNID_ID", "CONS_ID"})
+            Dim campos = Preenchidos(obj, CamposDefinidos(obj).Select(Function(c) c.Key).ToArray())
+            Dim onde = campos.Select(Function(c) If(c.Key = "AGRUPA_ZONA", "`zona` <> @AGRUPA_ZONA", "`" & c.Key & "`" &
+                                         If(TypeOf c.Value Is String AndAlso c.Key <> "GRUPO", " LIKE CONCAT('%', @" & c.Key & ", '%')", " = @" & c.Key))).ToList()
+            Return Consultar(Of entidadeUCFaturamento)("SELECT * FROM `" & Tabela & "`" & If(onde.Count = 0, "", " WHERE " & String.Join(" AND ", onde)) & " ORDER BY `nome`", campos)
         End Function
 
         Public Function SelectOthersTables_4(obj As entidadeUCFaturamento) As List(Of entidadeUCFaturamento)
@@ -245,8 +250,18 @@ Namespace Repositorio
             Return Filtrar(obj, UnidadeZLC)
         End Function
 
+        ''' <summary>The unit ID as the metering register sees it: its row of `unidade_consumidora` (unid_id = ID) made or brought in step.</summary>
+        Private Shared Sub Espelha(id As Object)
+            Executar("INSERT INTO `unidade_consumidora` (`unid_id`) SELECT @ID FROM DUAL WHERE NOT EXISTS (SELECT 1 FROM `unidade_consumidora` WHERE `unid_id` = @ID); " &
+                     "UPDATE `unidade_consumidora` `u` JOIN `uc_faturamento` `f` ON `f`.`id` = `u`.`unid_id` SET `u`.`cons_id` = `f`.`cons_id`, `u`.`zona` = `f`.`zona`, " &
+                     "`u`.`livro` = `f`.`livro`, `u`.`conta` = `f`.`conta`, `u`.`grupo` = `f`.`grupo`, `u`.`nome` = `f`.`nome`, `u`.`situacao` = `f`.`situacao`, `u`.`idmedidor` = `f`.`idmedidor` WHERE `f`.`id` = @ID",
+                     New With {.ID = id})
+        End Sub
+
+        ''' <summary>A new unit, in `uc_faturamento` and in `unidade_consumidora`.</summary>
         Public Sub Insert(obj As entidadeUCFaturamento)
-            Inserir(Tabela, obj)
+            Dim novo = Inserir(Tabela, obj)
+            Espelha(If(obj.ID.GetValueOrDefault() <> 0, obj.ID.Value, novo))
         End Sub
 
         ''' <summary>The installation address of the unit (transfer of addresses).</summary>
@@ -272,8 +287,10 @@ Namespace Repositorio
             Atualiza(obj)
         End Sub
 
+        ''' <summary>The unit register's save, also into `unidade_consumidora`.</summary>
         Public Sub Update_5(obj As entidadeUCFaturamento)
             Atualiza(obj)
+            If obj.ID.HasValue Then Espelha(obj.ID)
         End Sub
 
         ''' <summary>The last readings and consumptions of the unit ID (month closing).</summary>
