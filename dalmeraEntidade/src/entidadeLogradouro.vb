@@ -1,6 +1,6 @@
 ''' <summary>
 ''' A row of `logra` (streets): COD is the full code, UF (2) city (4) district (2) neighbourhood (3)
-''' street (5); CODNUM the street's number, CODCID, CODDIST and CODBAI its city's, district's and
+''' street (4), 15 digits as the unit register keeps them; CODNUM the street's number, CODCID, CODDIST and CODBAI its city's, district's and
 ''' neighbourhood's. The register's list also shows where it lies (the nested entities).
 ''' </summary>
 Public Class entidadeLogradouro

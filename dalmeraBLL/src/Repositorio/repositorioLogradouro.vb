@@ -2,7 +2,7 @@ Imports dalmera.ENTIDADE
 
 Namespace Repositorio
     ''' <summary>
-    ''' The table `logra`: streets, coded UF (2) city (4) district (2) neighbourhood (3) street (5).
+    ''' The table `logra`: streets, coded UF (2) city (4) district (2) neighbourhood (3) street (4): 15 digits, as the unit register keeps an address code (frmCadastroConsumidor.15.vb).
     ''' </summary>
     Public Class repositorioLogradouro
         Inherits repositorioBase
@@ -42,7 +42,7 @@ Namespace Repositorio
         Public Sub Insert2(obj As entidadeLogradouro)
             obj.CODDIST = Convert.ToString(obj.entidadeDISTRITO.CODNUM)
             obj.COD = Format(CLng(obj.entidadeMUNIC.CODUF), "00") & Format(CLng(obj.CODCID), "0000") & Format(CLng(obj.CODDIST), "00") &
-                      Format(CLng(obj.CODBAI), "000") & Format(obj.CODNUM.Value, "00000")
+                      Format(CLng(obj.CODBAI), "000") & Format(obj.CODNUM.Value, "0000")
             Inserir("logra", obj)
         End Sub
 
