@@ -12,9 +12,10 @@ Namespace Repositorio
             Me.tabela = tabela
         End Sub
 
-        ''' <summary>The rows that match the set fields (the register loads one by ID).</summary>
+        ''' <summary>The rows that match the set fields (the register loads one by ID); an ID of 0 is no filter (the reports list them all).</summary>
         Public Function [Select](obj As T) As List(Of T)
-            Return Selecionar(Of T)(tabela, obj)
+            Return Selecionar(Of T)(tabela, CamposDefinidos(obj).Where(Function(c) Not (c.Key.Equals("ID", StringComparison.OrdinalIgnoreCase) AndAlso Val(c.Value) = 0)).
+                                               ToDictionary(Function(c) c.Key, Function(c) c.Value))
         End Function
 
         ''' <summary>The row of the highest ID among those that match the set fields: the one just saved.</summary>
