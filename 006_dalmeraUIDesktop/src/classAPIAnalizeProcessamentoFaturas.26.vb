@@ -286,7 +286,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 
             End If
 
-            stringItens = ComponentesFatura(astrGruTar, astrClasse, stringItensServ, adteLeitura)
+            stringItens = stringItensServ & ComponentesFatura(astrGruTar, astrClasse, stringItensServ, adteLeitura)
 
             If stringLocalProjeto.ToUpper = "API" Then
                 ' atualiza dados

@@ -78,6 +78,7 @@ Partial Public Class frmVerifContaGBNovo
     Private Sub frmVerifContaGBNovo_Load(sender As Object, e As EventArgs) Handles Me.Load
         Try
             istrMesAnoFat = GetConfig("mes.ano.faturamento", Nothing, Nothing, "")
+            gFormularioParaLog = Me.Text
             istrTabela = "temp_fatb33_" & DateTime.Now.ToString("yyyymmddHHMMSS")
             sCriaTabelaAuxiliares()
             PreencheRotas()

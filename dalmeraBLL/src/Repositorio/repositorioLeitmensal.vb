@@ -13,7 +13,7 @@ Namespace Repositorio
 
         ''' <summary>
         ''' The billing's choice of readings: those of the month of DT_LEIT, of status up to STATUS, in the
-        ''' route range ROTA_INICIAL-ROTA_FINAL, of the unit ZONA/LIVRO/CONTA, of the routes listed in ROTA
+        ''' route range ROTA_INICIAL-ROTA_FINAL (numbers, as the screens list them: 810 is '0810'), of the unit ZONA/LIVRO/CONTA, of the routes listed in ROTA
         ''' (01,02 or '0001','0002'), of micro-generating units (INT_MICRO_GERACAO 1) and of distributed
         ''' generation (MICRO_GERACAO_DISTRIBUIDA 1); empty fields choose nothing.
         ''' </summary>
@@ -25,8 +25,8 @@ Namespace Repositorio
                        End Sub
             If Definido(obj.DT_LEIT) Then usar("DATE_FORMAT(`l`.`dt_leit`, '%Y%m') = DATE_FORMAT(@DT_LEIT, '%Y%m')", "DT_LEIT", obj.DT_LEIT)
             If obj.STATUS.HasValue Then usar("IFNULL(`l`.`status`, 0) <= @STATUS", "STATUS", obj.STATUS)
-            If Definido(obj.ROTA_INICIAL) Then usar("LEFT(`l`.`rota`, 4) >= @ROTA_INICIAL", "ROTA_INICIAL", obj.ROTA_INICIAL)
-            If Definido(obj.ROTA_FINAL) Then usar("LEFT(`l`.`rota`, 4) <= @ROTA_FINAL", "ROTA_FINAL", obj.ROTA_FINAL)
+            If Definido(obj.ROTA_INICIAL) Then usar("CAST(LEFT(`l`.`rota`, 4) AS DECIMAL) >= @ROTA_INICIAL", "ROTA_INICIAL", obj.ROTA_INICIAL)
+            If Definido(obj.ROTA_FINAL) Then usar("CAST(LEFT(`l`.`rota`, 4) AS DECIMAL) <= @ROTA_FINAL", "ROTA_FINAL", obj.ROTA_FINAL)
             If Definido(obj.ZONA) Then usar("`l`.`zona` = @ZONA", "ZONA", obj.ZONA)
             If Definido(obj.LIVRO) Then usar("`l`.`livro` = @LIVRO", "LIVRO", obj.LIVRO)
             If Definido(obj.CONTA) Then usar("`l`.`conta` = @CONTA", "CONTA", obj.CONTA)

@@ -134,7 +134,7 @@ Namespace Repositorio
         ''' <summary>How many units (QTDE) of each SITUACAO: of a route range (ROTA_INICIAL-ROTA_FINAL), a route list (ROTA, quoted) or one unit (ZONA, LIVRO, CONTA).</summary>
         Public Function Select_18(obj As entidadeUCFaturamento) As DataTable
             Dim condicoes As New List(Of String)
-            If Not String.IsNullOrEmpty(obj.ROTA_INICIAL) Then condicoes.Add("`rota` BETWEEN @ROTA_INICIAL AND @ROTA_FINAL")
+            If Not String.IsNullOrEmpty(obj.ROTA_INICIAL) Then condicoes.Add("CAST(LEFT(`rota`, 4) AS DECIMAL) BETWEEN @ROTA_INICIAL AND @ROTA_FINAL")
             If Not String.IsNullOrEmpty(obj.ROTA) Then condicoes.Add("`rota` IN (" & obj.ROTA & ")")
             Dim campos = Preenchidos(obj, ZLC)
             condicoes.AddRange(campos.Select(Function(c) "`" & c.Key & "` = @" & c.Key))
