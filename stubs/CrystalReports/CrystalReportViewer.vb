@@ -1,6 +1,7 @@
 ' Stand-in for CrystalDecisions.Windows.Forms.CrystalReportViewer of the Crystal Reports runtime (not
 ' available here). It shows the report it is given in tabs of read-only grids: the parameter values first,
-' then each table of the data source and of each subreport. Zoom scales the font of the tabs and grids.
+' then each table of the data source and of each subreport. Zoom scales the font of the tabs and grids. Its
+' toolbar's Exportar (ExportReport) saves the report as a PDF file the user names.
 Imports CrystalDecisions.CrystalReports.Engine
 
 Namespace CrystalDecisions.Windows.Forms
@@ -9,12 +10,15 @@ Namespace CrystalDecisions.Windows.Forms
         Inherits UserControl
 
         Private ReadOnly _abas As New TabControl()
+        Private ReadOnly _exportar As New Button() With {.Name = "btnExportar", .Text = "Exportar", .Dock = DockStyle.Top}
         Private ReadOnly _fonteBase As Font
         Private _reportSource As Object
 
         Public Sub New()
             _abas.Dock = DockStyle.Fill
             Controls.Add(_abas)
+            Controls.Add(_exportar)
+            AddHandler _exportar.Click, Sub(s, e) ExportReport()
             _fonteBase = _abas.Font
         End Sub
 
@@ -51,6 +55,15 @@ Namespace CrystalDecisions.Windows.Forms
                 Abas(relatorio, "")
             End Set
         End Property
+
+        ''' <summary>Asks for a file name and writes the report there as PDF.</summary>
+        Public Sub ExportReport()
+            Dim relatorio As ReportDocument = TryCast(_reportSource, ReportDocument)
+            If relatorio Is Nothing Then Return
+            Using dialogo As New SaveFileDialog() With {.Filter = "PDF (*.pdf)|*.pdf", .DefaultExt = "pdf"}
+                If dialogo.ShowDialog(Me) = DialogResult.OK Then relatorio.ExportToDisk(CrystalDecisions.Shared.ExportFormatType.PortableDocFormat, dialogo.FileName)
+            End Using
+        End Sub
 
         ''' <summary>Zoom in percent of the normal size.</summary>
         Public Sub Zoom(ByVal zoomLevel As Integer)
