@@ -49,7 +49,7 @@ CREATE TABLE `uc_faturamento` (
   `complement` VARCHAR(100) NULL,
   `comprimento_fio` DECIMAL(18,4) NULL,
   `comprovante_rural` VARCHAR(100) NULL,
-  `conjuge_fatura` TINYINT NULL,
+  `conjuge_fatura` TINYINT NULL DEFAULT 0,
   `cons_id` INT NULL,
   `consloc_id` DECIMAL(18,4) NULL,
   `const` DECIMAL(18,4) NULL,

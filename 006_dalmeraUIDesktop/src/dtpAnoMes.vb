@@ -23,6 +23,7 @@ Public Class dtpAnoMes
     <System.ComponentModel.Browsable(True)>
     Public Overrides Property Text As String
         Get
+            If MaskedTextBox1 Is Nothing Then Return "" ' asked by the base constructor, before the box exists
             If MaskedTextBox1.Text.Replace("/", "").Trim() = "" Then Return ""
             Return MaskedTextBox1.Text
         End Get
