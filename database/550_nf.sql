@@ -26,7 +26,7 @@ CREATE TABLE `nf` (
   `dataleit` DATETIME NULL,
   `dataleitant` DATETIME NULL,
   `datavenc` DATETIME NULL,
-  `dataem` DATETIME NULL,
+  `dataem` DATE NULL,
   `dataapr` DATETIME NULL,
   `dataproxleit` DATETIME NULL,
   `datapag` DATETIME NULL,

@@ -380,7 +380,7 @@ CREATE TABLE `temp_fatura_nf3e_a` (
   `chavenf3e` VARCHAR(44) NULL,
   `data_aut_sefaz` DATETIME NULL,
   `xml_proc_nf3e` LONGTEXT NULL,
-  `numnf` DECIMAL(18,6) NULL,
+  `numnf` BIGINT NULL,
   `enviadonf3e` TINYINT(1) NULL,
   `reenviadonf3e` TINYINT(1) NULL,
   `mesano` TEXT NULL,
@@ -592,7 +592,7 @@ DROP TABLE IF EXISTS `temp_fatura_nf3e_b`;
 CREATE TABLE `temp_fatura_nf3e_b` (
   `id` INT NOT NULL AUTO_INCREMENT,
   `data_aut_sefaz` DATETIME NULL,
-  `numnf` DECIMAL(18,6) NULL,
+  `numnf` BIGINT NULL,
   `enviadonf3e` TINYINT(1) NULL,
   `anomes_fat` TEXT NULL,
   `reenviadonf3e` TINYINT(1) NULL,

@@ -218,7 +218,9 @@ Partial Public Class frmExportaNF3E
 
                 strQuery += " UPDATE `TEMP_FATURA_NF3E_A` " & vbCrLf
                 strQuery += String.Format(" SET `ENVIADONF3E` = {0} ", If(blRetorno, "1", "0")) & vbCrLf
-                strQuery += String.Format("   , `JSONDADOSSEFAZ` = '{0}' ", SetStringMySql(strMensagemRetornoNF3e, False)) & vbCrLf
+                ' An authorized NF3e keeps the whole reply (its key and protocol), which the consult,
+                ' cancel and substitute screens read from JSONDADOSSEFAZ; a rejection keeps its message.
+                strQuery += String.Format("   , `JSONDADOSSEFAZ` = '{0}' ", SetStringMySql(If(blRetorno, strJsonDadosSefaz, strMensagemRetornoNF3e), False)) & vbCrLf
                 strQuery += String.Format("   , `JSONDADOSSEFAZ_ORI` = '{0}' ", SetStringMySql(strJsonDadosSefaz, False)) & vbCrLf
                 ' The key and the authorised XML are written only on success, so a rejection
                 ' leaves any values already stored in those columns unchanged.

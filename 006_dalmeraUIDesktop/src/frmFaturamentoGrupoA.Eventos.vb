@@ -222,13 +222,14 @@ Partial Public Class frmFaturamentoGrupoA
 
     ''' <summary>
     ''' Calculates the invoice of the readings on the screen into entidadeCalculada, which
-    ''' btnSalvarFatura stores.
+    ''' btnSalvarFatura stores: the items with their NF3e codes (CalcularFatura_ItensV3), which the
+    ''' save writes into nf3e_item.
     ''' </summary>
     Private Sub btnCalcularFatura_Click(sender As Object, e As EventArgs) Handles btnCalcularFatura.Click
         Try
             If lngUnidId = 0 OrElse Not ValidaDadosUnidadeConsumidora() Then Exit Sub
             entidadeCalculada = New entidadeFaturaNova
-            CalcularFatura(entidadeCalculada)
+            CalcularFatura_ItensV3(entidadeCalculada)
         Catch ex As Exception
             MessageBox.Show("Erro ao calcular a fatura!", "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

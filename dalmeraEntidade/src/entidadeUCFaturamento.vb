@@ -78,7 +78,7 @@ Public Class entidadeUCFaturamento
     Public Property ISENTO As Object
     Public Property ISENTOREATIVO As Object
     Public Property LIVREESPECIAL As Object
-    Public Property MEDKVARK As Object
+    Public Property MEDKVARK As String
     Public Property MODELO As String
     Public Property PAGTO_GOVERNO As Object
     Public Property ISENTO_TAXA_CORREIO As Object

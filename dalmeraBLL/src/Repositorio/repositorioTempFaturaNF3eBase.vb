@@ -1,7 +1,8 @@
 Namespace Repositorio
     ''' <summary>
     ''' The NF3e of the invoices of one group (temp_fatura_nf3e_a, temp_fatura_nf3e_b): the selects filter by the set fields,
-    ''' LISTNUMNF (a list of invoice numbers, "1,2,3") goes into an IN as given; the updates write the set fields over the
+    ''' LISTNUMNF (a list of invoice numbers, "1,2,3") goes into an IN as given, and ENVIADONF3E and REENVIADONF3E both
+    ''' true choose the NF3e sent or re-sent (either flag, as frmDesFaturamento reads them); the updates write the set fields over the
     ''' invoice NUMNF (of ANOMES_FAT when set), or over the invoices listed in LISTENVIADONF3E.
     ''' </summary>
     Public MustInherit Class repositorioTempFaturaNF3eBase(Of T As New)
@@ -25,7 +26,11 @@ Namespace Repositorio
         ''' <summary>The rows that match the set fields, of the invoices in LISTNUMNF when it is set.</summary>
         Protected Function Filtrar(obj As T) As List(Of T)
             Dim campos = Colunas(obj)
-            Return Consultar(Of T)("SELECT * FROM `" & tabela & "`" & Condicao(obj, campos) & " ORDER BY `numnf`", campos)
+            Dim enviadas As Boolean = {"ENVIADONF3E", "REENVIADONF3E"}.All(Function(f) campos.Any(Function(c) c.Key = f AndAlso CBool(c.Value)))
+            If enviadas Then campos.RemoveAll(Function(c) c.Key = "ENVIADONF3E" OrElse c.Key = "REENVIADONF3E")
+            Dim onde As String = Condicao(obj, campos)
+            If enviadas Then onde &= If(onde = "", " WHERE ", " AND ") & "(`enviadonf3e` = 1 OR `reenviadonf3e` = 1)"
+            Return Consultar(Of T)("SELECT * FROM `" & tabela & "`" & onde & " ORDER BY `numnf`", campos)
         End Function
 
         ''' <summary>The WHERE of the set fields, and of the invoices in LISTNUMNF when it is set ("" when neither).</summary>
