@@ -80,7 +80,7 @@ CREATE TABLE `uc_faturamento` (
   `data_entrada` DATE NULL,
   `data_ligacao` DATE NULL,
   `data_ramal` DATE NULL,
-  `data_religacao` DATE NULL,
+  `data_religacao` DATE NULL DEFAULT '1900-01-01',
   `decap_data` DATE NULL,
   `decap_num` VARCHAR(100) NULL,
   `dem_contr_fp` DECIMAL(18,4) NULL,
