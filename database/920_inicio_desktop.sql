@@ -70,7 +70,7 @@ REPLACE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `descrica
   ('empresa.email',                   'String',         'atendimento@pritavex.example', '',      'E-mail da empresa.', 1),
   ('empresa.municipio',               'String',         'PRITAVEX',                  '',         'Município da empresa.', 1),
   ('empresa.uf',                      'String',         'SP',                        '',         'UF da empresa.', 1),
-  ('empresa.cnpj',                    'String',         '00.000.000/0001-00',        '',         'CNPJ da empresa.', 1),
+  ('empresa.cnpj',                    'String',         '00000000000100',            '',         'CNPJ da empresa (só os dígitos: nomes de arquivos DEVEC e SEF, NF3e).', 1),
   ('empresa.cod.res89',               'String',         '',                          '',         'Código da empresa (Res. 89).', 1),
   ('empresa.devduplpgto.automatico',  'String',         'N',                         'N',        'Devolução automática de pagamento em duplicidade.', 1),
   ('reaviso.na.fatura',               'String',         'N',                         'N',        'Reaviso impresso na fatura.', 1),

@@ -249,8 +249,9 @@ Friend Class frmExportaMaioresDevedores
             ' after that date, so the listing reflects the debt as it stood then.
             lstrSql = lstrSql & "   AND (nf.flgst <> 'P' OR (nf.flgst = 'P' AND nf.datapag > '" & VB6.Format(dtpBase.Value, "yyyy-MM-dd") & "'))" & vbNewLine
             lstrSql = lstrSql & "   AND (nf.flgst <> 'C' OR (nf.flgst = 'C' AND nf.datast > '" & VB6.Format(dtpBase.Value, "yyyy-MM-dd") & "'))" & vbNewLine
-            lstrSql = lstrSql & "   AND (IFNULL(uc_faturamento.`situacao`,'I') <> 'C' AND IFNULL(uc_faturamento.`data_corte`,'" & VB6.Format(dtpBase.Value, "yyyy-MM-dd") & "') > '" & VB6.Format(dtpBase.Value, "yyyy-MM-dd") & "') " & vbNewLine
-            lstrSql = lstrSql & "   AND (IFNULL(uc_faturamento.`situacao`,'I') <> 'D' AND IFNULL(uc_faturamento.`data_desligamento`,'" & VB6.Format(dtpBase.Value, "yyyy-MM-dd") & "') > '" & VB6.Format(dtpBase.Value, "yyyy-MM-dd") & "')  " & vbNewLine
+            ' Likewise a unit cut or disconnected only after that date (or never) keeps its debts.
+            lstrSql = lstrSql & "   AND (IFNULL(uc_faturamento.`situacao`,'I') <> 'C' OR IFNULL(uc_faturamento.`data_corte`,'" & VB6.Format(dtpBase.Value, "yyyy-MM-dd") & "') > '" & VB6.Format(dtpBase.Value, "yyyy-MM-dd") & "') " & vbNewLine
+            lstrSql = lstrSql & "   AND (IFNULL(uc_faturamento.`situacao`,'I') <> 'D' OR IFNULL(uc_faturamento.`data_desligamento`,'" & VB6.Format(dtpBase.Value, "yyyy-MM-dd") & "') > '" & VB6.Format(dtpBase.Value, "yyyy-MM-dd") & "')  " & vbNewLine
 
             ' This line ends without vbNewLine; the leading spaces of the next condition keep the
             ' SQL tokens apart. A missing uc_faturamento row counts as situacao 'I' here and is
