@@ -385,7 +385,7 @@ Friend Class frmEmissaoSubvencao
 							If blnNovoVinculo Then
 								intCbaConsumo = IIf(IsDBNull(tmpResult("cons_id")), 0, tmpResult("cons_id"))
 								strTipoLigacao = IIf(IsDBNull(tmpResult("codclas")), "", tmpResult("codclas"))
-								strClasse = BuscaClasse(strTipoLigacao)
+								strClasse = BuscaClasse(VB.Left(strTipoLigacao, 1))
 								Call InsereSCS("U", "R", dtpMesAno.Value, strMatricula)
 								If primeiro_uc Then
 									primeiro_uc = False

@@ -98,7 +98,6 @@ Partial Class frmExportaFaturamento
         Me.cmdExporta.Text = "&Exportar"
         Me.cmdExporta.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         Me.cmdExporta.UseVisualStyleBackColor = False
-        Me.cmdExporta.Visible = False
         '
         'cmdFechar
         '
