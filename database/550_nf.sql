@@ -29,7 +29,7 @@ CREATE TABLE `nf` (
   `dataem` DATETIME NULL,
   `dataapr` DATETIME NULL,
   `dataproxleit` DATETIME NULL,
-  `datapag` DATETIME NULL,
+  `datapag` DATETIME NULL DEFAULT '0000-00-00', -- unpaid: the zero date, as the screens write it and test it
   `datast` DATETIME NULL,
   `uf` VARCHAR(255) NULL,
   `fase` VARCHAR(255) NULL,
