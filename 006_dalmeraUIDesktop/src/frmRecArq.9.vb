@@ -430,12 +430,12 @@ Partial Friend Class frmRecArq
 
                     'Mover arquivos processados da rede para a pasta baixados
                     If gstrEmpresa_Sigla = "PRITAVEX" Then
-                        ' The name is the text after the last backslash. The file moves to a
+                        ' The name is the text after the last folder separator. The file moves to a
                         ' baixados subfolder beside it, renamed as BX, today's ddMMyyyy, "-" and
                         ' the name. File.Move throws if that folder is missing or the target
                         ' already exists, as when the same name is moved twice in one day. That
                         ' error lands in the Catch after all postings are done.
-                        sNomeArquivo = Me.txtArq.Text.Split("\")(Me.txtArq.Text.Split("\").Length - 1)
+                        sNomeArquivo = System.IO.Path.GetFileName(Me.txtArq.Text)
                         System.IO.File.Move(Me.txtArq.Text, Me.txtArq.Text.Replace(sNomeArquivo, "baixados\" + "BX" + DateTime.Now.ToString("ddMMyyyy") + "-" + sNomeArquivo))
 
                     End If
