@@ -391,10 +391,10 @@ Partial Public Class frmPrincipal
     Private Sub mnuRelatorio_ConferenciaFaturamento_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRelatorio_ConferenciaFaturamento.Click
         Try
             Dim frm As New frmRelEFechamento()
-            ' SetaDados runs before the form is shown so its settings apply from the first load.
-            ' This entry passes "nftransicao" with the flags True, False, the reverse of the
-            ' annual entry below.
-            frm.SetaDados("nftransicao", True, False)
+            ' SetaDados runs once the form's own Load has set its defaults (Load comes at the first
+            ' show), so its settings are the ones kept. This entry passes "nftransicao" with the
+            ' flags True, False, the reverse of the annual entry below.
+            AddHandler frm.Load, Sub() frm.SetaDados("nftransicao", True, False)
             ' This entry is modal, so the conference report blocks the main window while open. The
             ' annual report, built from the same form class, is modeless.
             frm.ShowDialog(Me)
@@ -417,7 +417,7 @@ Partial Public Class frmPrincipal
             Dim frm As New frmRelEFechamento()
             ' This is the same form class as the conference report, fed "nf" with the flags
             ' reversed. Since it uses Show, several annual reports can be open side by side.
-            frm.SetaDados("nf", False, True)
+            AddHandler frm.Load, Sub() frm.SetaDados("nf", False, True)
             frm.Show(Me)
         Catch ex As Exception
             MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -112,9 +112,8 @@ Partial Public Class frmRelEFechamento
             Dim descricao As String = GetFiltroPrefixo()
 
             ' NF is chosen only when both boxes are checked, and NFTRANSICAO when only chkTrans is
-            ' checked. With chkTrans unchecked, istrTabNf is not assigned and keeps its current
-            ' value. If that value matches neither case, nothing is read and the function returns
-            ' False without a message.
+            ' checked. With chkTrans unchecked, istrTabNf keeps the table SetaDados gave ("nf" for
+            ' the annual report), matched below without case.
             If chkTrans.CheckState = System.Windows.Forms.CheckState.Checked And chkPreviaFat.CheckState = System.Windows.Forms.CheckState.Checked Then
                 istrTabNf = "NF"
             ElseIf chkTrans.CheckState = System.Windows.Forms.CheckState.Checked Then
@@ -134,7 +133,7 @@ Partial Public Class frmRelEFechamento
             dtmIni = CDate("01/" & VB6.Format(dtmFim, "MM/yyyy"))
 
 
-            Select Case istrTabNf
+            Select Case UCase(istrTabNf)
                 Case "NF"
 
                     objNotaFiscal_Fat_Complementar.FLGST = "C"

@@ -36,12 +36,18 @@ Namespace Repositorio
             Return Linhas(Of entidadeTempEstatis)(obj)
         End Function
 
+        ''' <summary>The public lighting of each tariff group (GRUPO set: the groups that begin with it): GRUPO and the sum of TIP as TARIFA_BRANCA.</summary>
         Public Function Select_1(obj As entidadeTempEstatis) As List(Of entidadeTempEstatis)
-            Return Linhas(Of entidadeTempEstatis)(obj)
+            Return Consultar(Of entidadeTempEstatis)("SELECT `grupo`, SUM(`tip`) AS `tarifa_branca` FROM `" & Texto(obj) & "`" & DoGrupo(obj) & " GROUP BY `grupo`", obj)
         End Function
 
+        ''' <summary>The extra invoices counted in one row: cancelled (FLGST "C"), rebilled (FLGMEDFAT 2) and final (FATURA_FINAL 1).</summary>
         Public Function Select_2(obj As entidadeTempEstatis) As List(Of entidadeTempEstatis)
-            Return Linhas(Of entidadeTempEstatis)(obj)
+            Return Consultar(Of entidadeTempEstatis)("SELECT SUM(`flgst` = 'C') AS `flgst`, SUM(`flgmedfat` = 2) AS `flgmedfat`, SUM(`fatura_final` = 1) AS `fatura_final` FROM `" & Texto(obj) & "`" & DoGrupo(obj), obj)
+        End Function
+
+        Private Shared Function DoGrupo(obj As entidadeTempEstatis) As String
+            Return If(obj.GRUPO Is Nothing, "", " WHERE LEFT(`grupo`, CHAR_LENGTH(@GRUPO)) = @GRUPO")
         End Function
     End Class
 End Namespace
