@@ -55,17 +55,47 @@ Friend Class frmRelMercado
         ' Setting an index on load means SelectedIndex is never -1 when Emitir is clicked.
         cTipo.SelectedIndex = 0
     End Sub
+    ' The month's totals by class, all zones added, in the company's municipality.
     Private Sub Municipio()
+        Dim objRepositorioEmpresa As New dalmera.BLL.Repositorio.repositorioEmpresa
+        Dim nKwh, nQtd As Integer
 
-
+        carregaDados()
+        For Each x As dalmera.ENTIDADE.entidadeEmpresa In objRepositorioEmpresa.Select(New dalmera.ENTIDADE.entidadeEmpresa)
+            SubTit = Replace(x.MUNICIPIO, "'", "")
+        Next
+        For nC = 1 To 10
+            nKwh = 0 : nQtd = 0 : tt(nC) = 0
+            For nZ = 0 To 100
+                nKwh = nKwh + kwhf(nC, nZ) : tt(nC) = tt(nC) + valor(nC, nZ) : nQtd = nQtd + qtd(nC, nZ)
+            Next
+            If nQtd > 0 Then GravaLinha(nC, "", SubTit, nKwh, tt(nC), nQtd)
+        Next
+        lPrint("rptConsumidorAVencer")
     End Sub
 
+    ' The month's totals by zone and class.
     Private Sub Zona()
+        For nZ = 0 To 100
+            For nC = 1 To 10
+                If qtd(nC, nZ) > 0 Then GravaLinha(nC, Format(nZ, "000"), "", kwhf(nC, nZ), valor(nC, nZ), qtd(nC, nZ))
+            Next
+        Next
+        lPrint("rptConsumidorAVencer")
+    End Sub
 
+    ' A line of the report in the work table AUX_VENC that lPrint reads.
+    Private Sub GravaLinha(ByVal nClasse As Integer, ByVal sZona As String, ByVal sCidade As String, ByVal nKwh As Integer, ByVal nValor As Double, ByVal nQtd As Integer)
+        objExecAtualizaBancoDados.QUERY_NAME = "insert into AUX_VENC (TIPO, DATAAUX, CLASSE, ZONA, NMCIDADE, KWH_FAT, CONSUMO, TOTAL, NCONS) values ('" & cTipo.Text & "', '" & Replace(Trim(tMesAno.Text), "'", "") & "', '" & nClasse & "', '" & sZona & "', '" & sCidade & "', '" & nKwh & "', '" & Format(nValor, "0.00") & "', '" & Format(nValor, "0.00") & "', '" & nQtd & "')"
+        repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
     End Sub
 
     Private Sub carregaDados()
 
+        ' Each run starts the totals and the work table from nothing.
+        Array.Clear(kwhf, 0, kwhf.Length) : Array.Clear(valor, 0, valor.Length) : Array.Clear(qtd, 0, qtd.Length)
+        objExecAtualizaBancoDados.QUERY_NAME = "delete from AUX_VENC"
+        repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
         info.Text = "Carregando dados..."
         ' Refresh repaints the label at once, because the UI thread stays busy until the loop
         ' ends.
