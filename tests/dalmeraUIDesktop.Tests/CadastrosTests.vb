@@ -1,0 +1,174 @@
+Imports System.Windows.Forms
+Imports dalmera.BLL.Repositorio
+Imports Xunit
+
+' The registers of Cadastros (issue 25) opened from their menu item in the running program, each given a record and
+' asserting the row written and read back. Rows a screen needs and no screen of the menu writes go in by SQL.
+Partial Public Class EventosTelasTests
+
+    <Collection("Programa")>
+    Public Class CadastrosPeloMenu
+        Private ReadOnly p As Programa
+
+        Public Sub New(p As Programa)
+            Me.p = p
+        End Sub
+
+        Private Shared Function Valor(sql As String) As Object
+            Return repositorioBase.ConsultarTabela(sql).Rows(0)(0)
+        End Function
+
+        <Fact>
+        Public Sub ContratosKwh_ListaOsContratosDaUnidadeGravados()
+            repositorioBase.Executar("DELETE FROM `contrato` WHERE `unid_id` = 710001")
+            p.Menu("mnuCadastros_Auxiliares_ContratoskWh")
+            Dim tela = p.Tela("frmCadastroContratos")
+            p.Ui(Sub()
+                     Using tela
+                         For Each codigo In {0, 1}
+                             Sair(tela, "txtZona", "071") : Sair(tela, "txtLivro", "01") : Sair(tela, "txtConta", "1")
+                             Clicar(tela, "btNovo")
+                             Item(Of ComboBox)(tela, "cmbCodigo").SelectedIndex = codigo
+                             Item(Of TextBox)(tela, "txtValor").Text = CStr(1500 + codigo)
+                             Clicar(tela, "btSalvar")
+                         Next
+                         ' The list after a save has no filter: both contracts of the unit are in it.
+                         Dim valores = Item(Of ListView)(tela, "lvwContratos").Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(3).Text)
+                         Assert.Equal({"1500", "1501"}, valores.OrderBy(Function(v) v))
+                     End Using
+                 End Sub)
+            Assert.Equal(2L, CLng(Valor("SELECT COUNT(*) FROM `contrato` WHERE `unid_id` = 710001")))
+            repositorioBase.Executar("DELETE FROM `contrato` WHERE `unid_id` = 710001")
+        End Sub
+
+        <Fact>
+        Public Sub Transferencias_EnderecosEscolhidosNaArvoreMudamAUnidade()
+            Const origem As String = "359901010010001", destino As String = "359901010010002"
+            repositorioBase.Executar("REPLACE INTO `munic` (`cod`, `codnum`, `coduf`, `nome`) VALUES ('359901', 9901, 35, 'CIDADE TESTE'); " &
+                                     "REPLACE INTO `distrito` (`cod`, `codnum`, `codcid`, `nome`) VALUES ('35990101', 9901, '9901', 'SEDE TESTE'); " &
+                                     "REPLACE INTO `bairro` (`cod`, `codnum`, `nome`, `coddist`) VALUES ('35990101001', 9901, 'BAIRRO TESTE', '9901'); " &
+                                     "REPLACE INTO `logra` (`cod`, `codnum`, `codcid`, `coddist`, `codbai`, `nome`, `cep`) VALUES " &
+                                     "('" & origem & "', 9901, '9901', '9901', '9901', 'RUA ORIGEM', '13500-001'), ('" & destino & "', 9902, '9901', '9901', '9901', 'RUA DESTINO', '13500-002'); " &
+                                     "REPLACE INTO `uc_faturamento` (`id`, `zona`, `livro`, `conta`, `nome`, `codend`) VALUES (995001, '995', '01', '000001', 'UNIDADE TRANSFERIDA', '" & origem & "')")
+            p.Menu("mnuCadastros_Enderecos_Transferencias")
+            Dim tela = p.Tela("frmCadastroTransferencias")
+            For Each escolha In {"cmdBusOrg|RUA ORIGEM", "cmdBusDes|RUA DESTINO"}
+                p.Ui(Sub() Clicar(tela, escolha.Split("|"c)(0)))
+                Dim arvore = p.Tela("frmPreencherEnderecos")
+                p.Ui(Sub()
+                         ' State, city, district, neighbourhood, street: each click loads the level below.
+                         Dim no = Item(Of TreeView)(arvore, "TrvData").Nodes(0)
+                         For Each nome In {"Estado", "SP", "CIDADE TESTE", "SEDE TESTE", "BAIRRO TESTE", escolha.Split("|"c)(1)}
+                             no = If(no.Text.Contains(nome), no, no.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text.Contains(nome)))
+                             Disparar(Item(Of TreeView)(arvore, "TrvData"), "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(no, MouseButtons.Left, 1, 0, 0))
+                         Next
+                         Clicar(arvore, "cmdConfirmar")
+                     End Sub)
+            Next
+            p.Ui(Sub()
+                     Using tela
+                         Assert.Equal(destino, Item(Of TextBox)(tela, "txtCodDes").Text)
+                         Clicar(tela, "cmdProcessar")
+                     End Using
+                 End Sub)
+            Dim unidade = repositorioBase.ConsultarTabela("SELECT `codend`, `end` FROM `uc_faturamento` WHERE `id` = 995001").Rows(0)
+            Assert.Equal({destino, "RUA DESTINO"}, {CStr(unidade(0)), CStr(unidade(1))})
+            repositorioBase.Executar("DELETE FROM `uc_faturamento` WHERE `id` = 995001; DELETE FROM `logra` WHERE `codbai` = '9901'; DELETE FROM `bairro` WHERE `cod` = '35990101001'; " &
+                                     "DELETE FROM `distrito` WHERE `cod` = '35990101'; DELETE FROM `munic` WHERE `cod` = '359901'")
+        End Sub
+
+        <Fact>
+        Public Sub Medidor_GravaODisjuntorEOPadraoDeMedicao()
+            repositorioBase.Executar("REPLACE INTO `disjuntor` (`id`, `descricao`) VALUES (991, 'DJ TESTE'); REPLACE INTO `tipo_padrao_medicao` (`id`, `descricao`) VALUES (992, 'PADRAO TESTE'); " &
+                                     "DELETE FROM `medidores` WHERE `numero` = 'TESTE-9901'")
+            p.Menu("mnuCadastros_Medicao_Medidor")
+            Dim tela = p.Tela("frmCadastroMedidores")
+            p.Ui(Sub()
+                     Using tela
+                         Clicar(tela, "cmdNovo")
+                         Item(Of TextBox)(tela, "txtNumero").Text = "TESTE-9901"
+                         Sair(tela, "txtIdDisjuntor", "991")
+                         Sair(tela, "txtIdTipoPadraoMedicao", "992")
+                         Item(Of TextBox)(tela, "txtConstKWh").Text = "1"
+                         Clicar(tela, "cmdSalvar")
+                     End Using
+                 End Sub)
+            Dim medidor = repositorioBase.ConsultarTabela("SELECT `iddisjuntor`, `idtipo_padrao_medicao` FROM `medidores` WHERE `numero` = 'TESTE-9901'").Rows(0)
+            Assert.Equal({991, 992}, {CInt(medidor(0)), CInt(medidor(1))})
+            repositorioBase.Executar("DELETE FROM `medidores` WHERE `numero` = 'TESTE-9901'; DELETE FROM `disjuntor` WHERE `id` = 991; DELETE FROM `tipo_padrao_medicao` WHERE `id` = 992")
+        End Sub
+
+        <Fact>
+        Public Sub Tensao_GravaOValorQueASaidaDoCampoAgrupa()
+            repositorioBase.Executar("DELETE FROM `tensao` WHERE `sigla` = 'MT-T'")
+            p.Menu("mnuCadastros_Auxiliares_Tensao")
+            Dim tela = p.Tela("frmCadastroTensao")
+            p.Ui(Sub()
+                     Using tela
+                         Clicar(tela, "cmdNovo")
+                         Sair(tela, "txtValor", "13800")
+                         Assert.Equal("13.800", Item(Of TextBox)(tela, "txtValor").Text)
+                         Item(Of TextBox)(tela, "txtSigla").Text = "MT-T"
+                         Item(Of TextBox)(tela, "txtDescricao").Text = "MEDIA TENSAO TESTE"
+                         Clicar(tela, "cmdSalvar")
+                     End Using
+                 End Sub)
+            Assert.Equal(13800, CInt(Valor("SELECT `valor` FROM `tensao` WHERE `sigla` = 'MT-T'")))
+            repositorioBase.Executar("DELETE FROM `tensao` WHERE `sigla` = 'MT-T'")
+        End Sub
+
+        <Fact>
+        Public Sub FichaUCBT_EntregaAoRelatorioAsUnidadesDaFaixaDeTransformadores()
+            Dim tipos = {"tipo_fases", "tipo_medidor", "tipo_grandeza_medida"}
+            repositorioBase.Executar("REPLACE INTO `uc_faturamento` (`id`, `zona`, `livro`, `conta`, `nome`, `instal`) VALUES (995002, '995', '01', '000002', 'UNIDADE DO TRAFO 2', '0002'); " &
+                                     String.Join(" ", tipos.Select(Function(t) "REPLACE INTO `" & t & "` (`id`, `descricao`) VALUES (9901, 'TIPO TESTE');")))
+            p.Menu("mnuCadastros_Medicao_ImprimeFichaUCBT")
+            Dim tela = p.Tela("frmRelatorioMedidoresLevantamento")
+            p.Ui(Sub()
+                     Sair(tela, "_txtIdTransformador_0", "1")
+                     Sair(tela, "_txtIdTransformador_1", "2")
+                 End Sub)
+            p.Post(Sub() Clicar(tela, "cmdImprimir"))
+            Dim visor = p.Tela("frmViewRelatorios")
+            p.Ui(Sub()
+                     ' The data set the report was given (the stand-in keeps a copy of it).
+                     Dim relatorio = Item(Of Object)(visor, "rpt")
+                     Dim dados = CType(GetType(CrystalDecisions.CrystalReports.Engine.ReportDocument).GetField("_dados", Membros).GetValue(relatorio), DataSet)
+                     Dim unidades = dados.Tables("REL_MEDIDORES_LEVANTAMENTO").Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("nome")))
+                     Assert.Contains("UNIDADE DO TRAFO 2", unidades)
+                     ' The types are listed whole (the report passes ID 0).
+                     Assert.All(tipos, Sub(t) Assert.Contains(9901, dados.Tables("REL_MEDIDORES_LEVANTAMENTO_" & t.ToUpper).Rows.Cast(Of DataRow)().Select(Function(r) CInt(r("ID")))))
+                     visor.Close()
+                 End Sub)
+            p.Ui(Sub() tela.Close())
+            repositorioBase.Executar("DELETE FROM `uc_faturamento` WHERE `id` = 995002; " & String.Join(" ", tipos.Select(Function(t) "DELETE FROM `" & t & "` WHERE `id` = 9901;")))
+        End Sub
+
+        <Fact>
+        Public Sub UnidadesConsumidoras_LocalizaPelaZLCECarregaAUnidade()
+            p.Menu("mnuCadastros_UnidadesConsumidoras")
+            Dim tela = p.Tela("frmCadastroConsumidor")
+            p.Ui(Sub() Clicar(tela, "cmdPesquisaUnidade"))
+            Dim busca = p.Tela("frmLocalizaUnidade")
+            p.Ui(Sub()
+                     Item(Of ComboBox)(busca, "cmbOpcoes").SelectedIndex = 1
+                     Item(Of TextBox)(busca, "txtZona").Text = "071"
+                     Item(Of TextBox)(busca, "txtLivro").Text = "01"
+                     Item(Of TextBox)(busca, "txtConta").Text = "000001"
+                     Clicar(busca, "cmdLocalizar")
+                     Dim lista = Item(Of ListView)(busca, "lvwLocalizaUnidades")
+                     Assert.Equal({"710001"}, lista.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
+                     lista.FocusedItem = lista.Items(0)
+                     Disparar(lista, "OnDoubleClick", EventArgs.Empty)
+                 End Sub)
+            p.Ui(Sub()
+                     Using tela
+                         ' The unit's flags hold "N"/0: loading it shows no CarregaDadosUnidade box.
+                         Assert.Equal("MARIA DAS DORES", Item(Of TextBox)(tela, "txtNomeU").Text)
+                         Assert.DoesNotContain(p.Caixas.Textos, Function(t) t.Contains("CarregaDadosUnidade"))
+                     End Using
+                 End Sub)
+        End Sub
+    End Class
+
+End Class
