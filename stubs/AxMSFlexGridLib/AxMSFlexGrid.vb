@@ -72,8 +72,7 @@ Namespace AxMSFlexGridLib
         Public Property FillStyle As FillStyleSettings = FillStyleSettings.flexFillSingle
         Public Property ScrollBars As ScrollBarsSettings = ScrollBarsSettings.flexScrollBarBoth
         Public Property AllowUserResizing As AllowUserResizeSettings = AllowUserResizeSettings.flexResizeNone
-        ''' <summary>The saved state of the ActiveX control from the form's resources; kept, not read.</summary>
-        Public Property OcxState As AxHost.State
+        Private _ocxState As AxHost.State
 
         Public Event ClickEvent As EventHandler
         Public Event DblClick As EventHandler
@@ -312,6 +311,23 @@ Namespace AxMSFlexGridLib
                     Return String.Compare(a, b, StringComparison.CurrentCulture)
             End Select
         End Function
+
+        ''' <summary>The saved state of the ActiveX control from the form's resources: its layout (EstadoGrade)
+        ''' is applied when the designer sets it.</summary>
+        Public Property OcxState As AxHost.State
+            Get
+                Return _ocxState
+            End Get
+            Set(ByVal value As AxHost.State)
+                _ocxState = value
+                Dim estado = TryCast(value, EstadoGrade)
+                If estado Is Nothing Then Return
+                Rows = estado.Rows
+                Cols = estado.Cols
+                FixedRows = estado.FixedRows
+                FixedCols = estado.FixedCols
+            End Set
+        End Property
 
 #End Region
 
