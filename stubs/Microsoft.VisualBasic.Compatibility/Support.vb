@@ -25,11 +25,14 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             Return Y * TwipsPorPixel
         End Function
 
+        ' Index -1 (nothing selected) gives "", as VB6's List(-1) does.
         Public Function GetItemString(ByVal LB As ListBox, ByVal Index As Integer) As String
+            If Index = -1 Then Return ""
             Return LB.GetItemText(LB.Items(Index))
         End Function
 
         Public Function GetItemString(ByVal CB As ComboBox, ByVal Index As Integer) As String
+            If Index = -1 Then Return ""
             Return CB.GetItemText(CB.Items(Index))
         End Function
 
