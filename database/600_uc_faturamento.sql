@@ -44,12 +44,11 @@ CREATE TABLE `uc_faturamento` (
   `codcidade` VARCHAR(100) NULL,
   `codend` VARCHAR(100) NULL,
   `codend_entrega` VARCHAR(100) NULL,
-  `codigo` VARCHAR(100) NULL,
   `compl_entrega` VARCHAR(100) NULL,
   `complement` VARCHAR(100) NULL,
   `comprimento_fio` DECIMAL(18,4) NULL,
   `comprovante_rural` VARCHAR(100) NULL,
-  `conjuge_fatura` TINYINT NULL,
+  `conjuge_fatura` TINYINT NULL DEFAULT 0,
   `cons_id` INT NULL,
   `consloc_id` DECIMAL(18,4) NULL,
   `const` DECIMAL(18,4) NULL,
@@ -80,7 +79,7 @@ CREATE TABLE `uc_faturamento` (
   `data_entrada` DATE NULL,
   `data_ligacao` DATE NULL,
   `data_ramal` DATE NULL,
-  `data_religacao` DATE NULL,
+  `data_religacao` DATE NULL DEFAULT '1900-01-01',
   `decap_data` DATE NULL,
   `decap_num` VARCHAR(100) NULL,
   `dem_contr_fp` DECIMAL(18,4) NULL,
@@ -224,7 +223,7 @@ CREATE TABLE `uc_faturamento` (
   `rn` VARCHAR(100) NULL,
   `rota` VARCHAR(100) NULL,
   `rotagrupo` VARCHAR(100) NULL,
-  `sequencia` DECIMAL(18,4) NULL,
+  `sequencia` VARCHAR(100) NULL,
   `sgdenvio` VARCHAR(100) NULL,
   `situacao` VARCHAR(100) NULL,
   `social` VARCHAR(100) NULL,
@@ -295,5 +294,5 @@ CREATE TABLE `uc_faturamento` (
   PRIMARY KEY (`id`),
   KEY `zlc` (`zona`, `livro`, `conta`),
   KEY `cons_id` (`cons_id`),
-  KEY `rota` (`rota`)
+  KEY `idx_rota` (`rota`), KEY `idx_zona` (`zona`), KEY `idx_livro` (`livro`), KEY `idx_conta` (`conta`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;

@@ -205,29 +205,8 @@ Public Class EventosTelasTests
         End Using
         Dim linhas = repositorioBase.ConsultarTabela("SELECT `convenio`, `valor`, `sit`, `ref`, `cons_id`, `unid_id`, `usuario_cadastro` FROM `convenios` WHERE `zona` = '991'")
         Assert.Equal(1, linhas.Rows.Count)
-        Assert.Equal("9030000001|10.5|Novo|PARCELA 1|5|6|suporte", String.Join("|", linhas.Rows(0).ItemArray.Select(Function(v) Convert.ToString(v, Globalization.CultureInfo.InvariantCulture))))
+        Assert.Equal("9030000001|10.50|Novo|PARCELA 1|5|6|suporte", String.Join("|", linhas.Rows(0).ItemArray.Select(Function(v) Convert.ToString(v, Globalization.CultureInfo.InvariantCulture))))
         repositorioBase.Executar("DELETE FROM `convenios` WHERE `zona` = '991'")
-    End Sub
-
-    <Fact>
-    Public Sub ExportaNF3E_DiretorioLimpoEscolhaDaListaEExportarSemPasta()
-        Using caixas As New Caixas, tela = Abrir(New frmExportaNF3E())
-            Item(Of TextBox)(tela, "txtDiretorio").Text = "/tmp"
-            Clicar(tela, "btLimparTipoLogradouro")
-            Assert.Equal("", Item(Of TextBox)(tela, "txtDiretorio").Text)
-
-            Dim lista = Item(Of ListView)(tela, "lvwEnviarNF3e")
-            lista.Columns.Add("NF")
-            lista.Items.Add("20").Selected = True
-            lista.Items.Add("10").Selected = True
-            Disparar(lista, "OnClick", EventArgs.Empty)
-            Assert.Equal("20,10", Item(Of String)(tela, "listNF3eSelecionada"))
-            Disparar(lista, "OnColumnClick", New ColumnClickEventArgs(0))
-            Assert.Equal("10", lista.Items(0).Text)
-
-            Clicar(tela, "btn_Exportar")
-            Assert.Contains("Favor escolha o local do arquivo!", caixas.Textos)
-        End Using
     End Sub
 
     <Fact>
@@ -279,5 +258,67 @@ Public Class EventosTelasTests
             Unidades(False)
         End Try
     End Sub
+
+    ' Screens opened from their menu item in the running program (Programa), as a user opens them.
+    <Collection("Programa")>
+    Public Class PeloMenu
+        Private ReadOnly p As Programa
+
+        Public Sub New(p As Programa)
+            Me.p = p
+        End Sub
+
+        <Fact>
+        Public Sub ExportaNF3E_DiretorioLimpoEscolhaDaListaEExportarSemPasta()
+            p.Menu("mnuMovimentacaoArquivos_NF3E_Exportar")
+            Dim tela = p.Tela("frmExportaNF3E")
+            p.Ui(Sub()
+                     Using tela
+                         Item(Of TextBox)(tela, "txtDiretorio").Text = "/tmp"
+                         Clicar(tela, "btLimparTipoLogradouro")
+                         Assert.Equal("", Item(Of TextBox)(tela, "txtDiretorio").Text)
+
+                         Dim lista = Item(Of ListView)(tela, "lvwEnviarNF3e")
+                         lista.Columns.Add("NF")
+                         lista.Items.Add("20").Selected = True
+                         lista.Items.Add("10").Selected = True
+                         Disparar(lista, "OnClick", EventArgs.Empty)
+                         Assert.Equal("20,10", Item(Of String)(tela, "listNF3eSelecionada"))
+                         Disparar(lista, "OnColumnClick", New ColumnClickEventArgs(0))
+                         Assert.Equal("10", lista.Items(0).Text)
+
+                         Clicar(tela, "btn_Exportar")
+                         Assert.Contains("Favor escolha o local do arquivo!", p.Caixas.Textos)
+                     End Using
+                 End Sub)
+        End Sub
+
+        <Fact>
+        Public Sub CadastroConsumidor_SalvarGravaONovoConsumidor()
+            Const nome As String = "CONSUMIDOR DE TESTE"
+            repositorioBase.Executar("DELETE FROM `consum` WHERE `nome` = @nome", New With {nome})
+            p.Menu("mnuCadastros_UnidadesConsumidoras")
+            Dim tela = p.Tela("frmCadastroConsumidor")
+            p.Ui(Sub()
+                     Using tela
+                         Item(Of RadioButton)(tela, "opbFisicaC").Checked = True
+                         Item(Of TextBox)(tela, "txtNomeC").Text = nome
+                         Item(Of TextBox)(tela, "txtCpfC").Text = "529.982.247-25"
+                         Item(Of TextBox)(tela, "txtMatriculaC").Text = "4321"
+                         Item(Of TextBox)(tela, "txtDtNasctoC").Text = "10/05/1980"
+                         Item(Of ComboBox)(tela, "cmbEstCivilC").SelectedIndex = 1
+                         Item(Of Button)(tela, "cmdSalvarC").Enabled = True
+                         Clicar(tela, "cmdSalvarC")
+                     End Using
+                 End Sub)
+            Assert.Contains("Consumidor criado com sucesso!", p.Caixas.Textos)
+            ' Found again as the search by name finds it: the registration number and birth date typed as text.
+            Dim achado = New repositorioConsum().SelectOthersTables_1(New dalmera.ENTIDADE.entidadeConsum With {.NOME = nome}).Single()
+            Assert.Equal(4321, CInt(achado.MATRICULA))
+            Assert.Equal(New Date(1980, 5, 10), CDate(achado.DT_NASCTO))
+            Assert.Equal("52998224725", achado.CGC)
+            repositorioBase.Executar("DELETE FROM `consum` WHERE `nome` = @nome", New With {nome})
+        End Sub
+    End Class
 
 End Class

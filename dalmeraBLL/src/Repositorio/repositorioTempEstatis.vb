@@ -15,7 +15,7 @@ Namespace Repositorio
                                                            "qkw_contr_fp", "qkw_contr_p", "qkw_dif_fat_fp", "qkw_dif_fat_p", "qkw_fat", "qkw_fat_fp", "qkw_fat_p", "qkw_fatu_fp", _
                                                            "qkw_fatu_p", "qkwh_dev_fp", "qkwh_dev_p", "qkwh_fat", "qkwh_fat_ban", "qkwh_fat_fp", "qkwh_fat_fp_ban", _
                                                            "qkwh_fat_fp_liv", "qkwh_fat_i", "qkwh_fat_i_ban", "qkwh_fat_p_ban", "qkwh_fat_p_liv", "qkwh_reversofp", _
-                                                           "qkwh_reversofp_sefaz", "qkwh_reversoi", "qkwh_reversoi_sefaz", "qkwh_reversop", "qkwh_utr_fp", "qkwh_utr_p", _
+                                                           "qkwh_reversofp_sefaz", "qkwh_reversoi", "qkwh_reversoi_sefaz", "qkwh_reversop", "qkwh_reversop_sefaz", "qkwh_utr_fp", "qkwh_utr_p", _
                                                            "retencao", "sequencia", "sld_arred", "tarifa_branca", "taxados", "tip", "total", "vconreat", "vconreat_fp", "vdemreat", _
                                                            "vdemreat_fp", "vdemreat_p", "vkw_cob_ccee", "vkw_dev_ccee", "vkw_dif_fat_fp", "vkw_dif_fat_p", "vkw_dsc_prov", _
                                                            "vkw_dsc_real", "vkw_fat", "vkw_fat_fp", "vkw_fat_p", "vkw_fatu_fp", "vkwh_cob_ccee", "vkwh_dev_ccee", "vkwh_dev_fp", _
@@ -36,12 +36,18 @@ Namespace Repositorio
             Return Linhas(Of entidadeTempEstatis)(obj)
         End Function
 
+        ''' <summary>The public lighting of each tariff group (GRUPO set: the groups that begin with it): GRUPO and the sum of TIP as TARIFA_BRANCA.</summary>
         Public Function Select_1(obj As entidadeTempEstatis) As List(Of entidadeTempEstatis)
-            Return Linhas(Of entidadeTempEstatis)(obj)
+            Return Consultar(Of entidadeTempEstatis)("SELECT `grupo`, SUM(`tip`) AS `tarifa_branca` FROM `" & Texto(obj) & "`" & DoGrupo(obj) & " GROUP BY `grupo`", obj)
         End Function
 
+        ''' <summary>The extra invoices counted in one row: cancelled (FLGST "C"), rebilled (FLGMEDFAT 2) and final (FATURA_FINAL 1).</summary>
         Public Function Select_2(obj As entidadeTempEstatis) As List(Of entidadeTempEstatis)
-            Return Linhas(Of entidadeTempEstatis)(obj)
+            Return Consultar(Of entidadeTempEstatis)("SELECT SUM(`flgst` = 'C') AS `flgst`, SUM(`flgmedfat` = 2) AS `flgmedfat`, SUM(`fatura_final` = 1) AS `fatura_final` FROM `" & Texto(obj) & "`" & DoGrupo(obj), obj)
+        End Function
+
+        Private Shared Function DoGrupo(obj As entidadeTempEstatis) As String
+            Return If(obj.GRUPO Is Nothing, "", " WHERE LEFT(`grupo`, CHAR_LENGTH(@GRUPO)) = @GRUPO")
         End Function
     End Class
 End Namespace
