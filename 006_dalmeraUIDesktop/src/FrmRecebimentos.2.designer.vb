@@ -177,6 +177,7 @@ Partial Class FrmRecebimentos
         '
         'dtpFim
         '
+        Me.dtpFim.CustomFormat = "dd/MM/yyyy"
         Me.dtpFim.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.dtpFim.Location = New System.Drawing.Point(192, 5)
         Me.dtpFim.Name = "dtpFim"

@@ -79,11 +79,13 @@ Partial Class FrmRelRecebDiaBanco
 		Me.fmeAux.Size = New System.Drawing.Size(161, 68)
 		Me.fmeAux.TabIndex = 3
 		Me.fmeAux.TabStop = False
+		Me.dtpFim.CustomFormat = "dd/MM/yyyy"
 		Me.dtpFim.Format = System.Windows.Forms.DateTimePickerFormat.Custom
 		Me.dtpFim.Location = New System.Drawing.Point(71, 37)
 		Me.dtpFim.Name = "dtpFim"
 		Me.dtpFim.Size = New System.Drawing.Size(81, 21)
 		Me.dtpFim.TabIndex = 4
+		Me.dtpIni.CustomFormat = "dd/MM/yyyy"
 		Me.dtpIni.Format = System.Windows.Forms.DateTimePickerFormat.Custom
 		Me.dtpIni.Location = New System.Drawing.Point(71, 12)
 		Me.dtpIni.Name = "dtpIni"

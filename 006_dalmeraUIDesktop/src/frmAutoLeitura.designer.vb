@@ -232,6 +232,7 @@ Partial Class frmAutoLeitura
 		'dtLeitura
 		'
 		Me.dtLeitura.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.dtLeitura.CustomFormat = "dd/MM/yyyy"
 		Me.dtLeitura.Format = System.Windows.Forms.DateTimePickerFormat.Custom
 		Me.dtLeitura.Location = New System.Drawing.Point(335, 41)
 		Me.dtLeitura.Name = "dtLeitura"

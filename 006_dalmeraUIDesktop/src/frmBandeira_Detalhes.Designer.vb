@@ -186,6 +186,7 @@ Partial Class frmBandeira_Detalhes
         '
         'dtVigencia
         '
+        Me.dtVigencia.CustomFormat = "dd/MM/yyyy"
         Me.dtVigencia.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.dtVigencia.Location = New System.Drawing.Point(36, 128)
         Me.dtVigencia.MinimumSize = New System.Drawing.Size(0, 30)

@@ -48,7 +48,7 @@ Partial Class frmDeclaracaoQuitacao
         Me.fmeAux = New Microsoft.VisualBasic.Compatibility.VB6.GroupBoxArray(components)
         Me.lblAux = New Microsoft.VisualBasic.Compatibility.VB6.LabelArray(components)
         Me.dtpAno = New System.Windows.Forms.DateTimePicker()
-        Me.dtpFaturas = New System.Windows.Forms.DateTimePicker()
+        Me.dtpFaturas = New SeletorDataTexto()
         Me.lsvFaturas = New System.Windows.Forms.ListView()
         Me._fmeAux_5.SuspendLayout()
         Me._fmeAux_3.SuspendLayout()

@@ -145,6 +145,7 @@ Partial Class frmEnviarNis
 		'
 		'DTPMesAno
 		'
+		Me.DTPMesAno.CustomFormat = "dd/MM/yyyy"
 		Me.DTPMesAno.Format = System.Windows.Forms.DateTimePickerFormat.Custom
 		Me.DTPMesAno.Location = New System.Drawing.Point(56, 8)
 		Me.DTPMesAno.Name = "DTPMesAno"

@@ -149,6 +149,7 @@ Partial Class frmEnviarRotaParaLeituraAPP
         '
         'dtpLeitura
         '
+        Me.dtpLeitura.CustomFormat = "dd/MM/yyyy"
         Me.dtpLeitura.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.dtpLeitura.Location = New System.Drawing.Point(88, 73)
         Me.dtpLeitura.Name = "dtpLeitura"

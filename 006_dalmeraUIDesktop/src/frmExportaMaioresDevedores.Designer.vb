@@ -175,6 +175,7 @@
         '
         'dtpBase
         '
+        Me.dtpBase.CustomFormat = "dd/MM/yyyy"
         Me.dtpBase.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.dtpBase.Location = New System.Drawing.Point(54, 1)
         Me.dtpBase.Name = "dtpBase"

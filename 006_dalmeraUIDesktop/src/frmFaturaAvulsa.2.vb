@@ -217,6 +217,7 @@ Partial Friend Class frmFaturaAvulsa
         '
         'DTPProxLeit
         '
+        Me.DTPProxLeit.CustomFormat = "dd/MM/yyyy"
         Me.DTPProxLeit.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.DTPProxLeit.Location = New System.Drawing.Point(109, 184)
         Me.DTPProxLeit.Name = "DTPProxLeit"
@@ -225,6 +226,7 @@ Partial Friend Class frmFaturaAvulsa
         '
         'DTPVectoPP
         '
+        Me.DTPVectoPP.CustomFormat = "dd/MM/yyyy"
         Me.DTPVectoPP.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.DTPVectoPP.Location = New System.Drawing.Point(109, 152)
         Me.DTPVectoPP.Name = "DTPVectoPP"
@@ -233,6 +235,7 @@ Partial Friend Class frmFaturaAvulsa
         '
         'DTPVencto
         '
+        Me.DTPVencto.CustomFormat = "dd/MM/yyyy"
         Me.DTPVencto.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.DTPVencto.Location = New System.Drawing.Point(109, 120)
         Me.DTPVencto.Name = "DTPVencto"
@@ -241,6 +244,7 @@ Partial Friend Class frmFaturaAvulsa
         '
         'DTPApresenta
         '
+        Me.DTPApresenta.CustomFormat = "dd/MM/yyyy"
         Me.DTPApresenta.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.DTPApresenta.Location = New System.Drawing.Point(109, 88)
         Me.DTPApresenta.Name = "DTPApresenta"
@@ -249,6 +253,7 @@ Partial Friend Class frmFaturaAvulsa
         '
         'DTPFaturamento
         '
+        Me.DTPFaturamento.CustomFormat = "dd/MM/yyyy"
         Me.DTPFaturamento.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.DTPFaturamento.Location = New System.Drawing.Point(109, 56)
         Me.DTPFaturamento.Name = "DTPFaturamento"
@@ -257,6 +262,7 @@ Partial Friend Class frmFaturaAvulsa
         '
         'DTPLeitAnt
         '
+        Me.DTPLeitAnt.CustomFormat = "dd/MM/yyyy"
         Me.DTPLeitAnt.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.DTPLeitAnt.Location = New System.Drawing.Point(109, 24)
         Me.DTPLeitAnt.Name = "DTPLeitAnt"
@@ -265,6 +271,7 @@ Partial Friend Class frmFaturaAvulsa
         '
         'DTPLeitAtu
         '
+        Me.DTPLeitAtu.CustomFormat = "dd/MM/yyyy"
         Me.DTPLeitAtu.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.DTPLeitAtu.Location = New System.Drawing.Point(109, 216)
         Me.DTPLeitAtu.Name = "DTPLeitAtu"

@@ -1295,6 +1295,7 @@ Partial Class frmLeituraManual
         '
         'dtpLeitura
         '
+        Me.dtpLeitura.CustomFormat = "dd/MM/yyyy"
         Me.dtpLeitura.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.dtpLeitura.Location = New System.Drawing.Point(148, 12)
         Me.dtpLeitura.Name = "dtpLeitura"
@@ -1303,6 +1304,7 @@ Partial Class frmLeituraManual
         '
         'dtpLeituraAnt
         '
+        Me.dtpLeituraAnt.CustomFormat = "dd/MM/yyyy"
         Me.dtpLeituraAnt.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.dtpLeituraAnt.Location = New System.Drawing.Point(148, 40)
         Me.dtpLeituraAnt.Name = "dtpLeituraAnt"

@@ -182,6 +182,7 @@ Partial Class frmPalm
 		Me.lsvRotas.TabIndex = 10
 		Me.lsvRotas.UseCompatibleStateImageBehavior = False
 		Me.lsvRotas.View = System.Windows.Forms.View.List
+		Me.dtpLeitura.CustomFormat = "dd/MM/yyyy"
 		Me.dtpLeitura.Format = System.Windows.Forms.DateTimePickerFormat.Custom
 		Me.dtpLeitura.Location = New System.Drawing.Point(88, 67)
 		Me.dtpLeitura.Name = "dtpLeitura"

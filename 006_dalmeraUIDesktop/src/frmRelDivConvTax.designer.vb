@@ -149,6 +149,7 @@ Partial Class frmRelDivConvTax
         '
         'dtpIni
         '
+        Me.dtpIni.CustomFormat = "dd/MM/yyyy"
         Me.dtpIni.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.dtpIni.Location = New System.Drawing.Point(71, 36)
         Me.dtpIni.Name = "dtpIni"
@@ -157,6 +158,7 @@ Partial Class frmRelDivConvTax
         '
         'dtpFim
         '
+        Me.dtpFim.CustomFormat = "dd/MM/yyyy"
         Me.dtpFim.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.dtpFim.Location = New System.Drawing.Point(199, 36)
         Me.dtpFim.Name = "dtpFim"

@@ -195,6 +195,7 @@ Partial Class frmRelReavisos
 		Me.chkFaturas.TabIndex = 17
 		Me.chkFaturas.Text = "Faturas em:"
 		Me.chkFaturas.UseVisualStyleBackColor = False
+		Me.dtpMesAno.CustomFormat = "dd/MM/yyyy"
 		Me.dtpMesAno.Format = System.Windows.Forms.DateTimePickerFormat.Custom
 		Me.dtpMesAno.Location = New System.Drawing.Point(69, 14)
 		Me.dtpMesAno.Name = "dtpMesAno"
