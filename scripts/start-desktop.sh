@@ -9,6 +9,8 @@ bash scripts/install.sh
 . scripts/env.sh
 dotnet build dalmera.sln -nologo -v q -clp:ErrorsOnly
 bash scripts/db.sh
+# The download and processed folders of the bank return files (Retorno Banco), as the settings name them.
+mysql -uroot -N -e "SELECT \`valor\` FROM \`fatf_pritavex\`.\`configuracoes\` WHERE \`nome\` LIKE 'CAMINHO.%DOWNLOADARQUIVOMOVIMENTACAO.%'" | xargs mkdir -p
 
 # The stand-ins, each when nothing listens on its port yet; their output goes to /tmp/dalmera/<name>.log.
 mkdir -p /tmp/dalmera/update/dalmera.ui.desktop /tmp/dalmera/retorno
