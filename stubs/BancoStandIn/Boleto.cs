@@ -92,6 +92,9 @@ namespace BancoStandIn
         public string BrCode;
         public string Location;
 
+        /// <summary>Makes the copy-and-paste code from the location and the current amount.</summary>
+        public void Codificar() => BrCode = Pix.CopiaECola(Location, decimal.Parse(Valor, CultureInfo.InvariantCulture), "DALMERA", "CUIABA", TxId);
+
         public JObject Json() => new JObject
         {
             ["calendario"] = new JObject { ["criacao"] = Criacao.ToString("yyyy-MM-ddTHH:mm:ss.fffZ"), ["expiracao"] = Expiracao },

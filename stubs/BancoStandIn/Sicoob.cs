@@ -114,7 +114,7 @@ namespace BancoStandIn
                     Devedor = corpo["devedor"], Valor = (string)corpo["valor"]["original"], Chave = (string)corpo["chave"],
                 };
                 cob.Location = local + "/sicoob/pix/qr/" + cob.TxId;
-                cob.BrCode = Pix.CopiaECola(cob.Location, decimal.Parse(cob.Valor, CultureInfo.InvariantCulture), "DALMERA", "CUIABA", cob.TxId);
+                cob.Codificar();
                 cobrancas[cob.TxId] = cob;
                 return new Resposta(201, cob.Json());
             }
@@ -131,7 +131,11 @@ namespace BancoStandIn
                 }
                 if (corpo["calendario"] != null) cob.Expiracao = (int)corpo["calendario"]["expiracao"];
                 if (corpo["devedor"] != null) cob.Devedor = corpo["devedor"];
-                if (corpo["valor"] != null) cob.Valor = (string)corpo["valor"]["original"];
+                if (corpo["valor"] != null)
+                {
+                    cob.Valor = (string)corpo["valor"]["original"];
+                    cob.Codificar();
+                }
                 if (corpo["chave"] != null) cob.Chave = (string)corpo["chave"];
                 cob.Revisao++;
                 return new Resposta(200, cob.Json());
