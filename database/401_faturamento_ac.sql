@@ -444,7 +444,8 @@ ALTER TABLE `consumos_historico` DROP PRIMARY KEY,
   ADD KEY (`anomes_fechamento`, `unid_id`);
 
 -- Amounts billed or credited to the accounts over a period (repositorioConvenios): convenio is the item code
--- (codigos.num), sit Novo, Alterado, Pago, Cancelado or Removido; numnf_gerou/anomes_fat_gerou the invoice it came from.
+-- (codigos.num), sit Novo, Alterado, Pago, Cancelado or Removido; numnf_gerou/anomes_fat_gerou the invoice it came from,
+-- read as numnf/anomes_fat by the group A billing's SQL.
 DROP TABLE IF EXISTS `convenios`;
 CREATE TABLE `convenios` (
   `id`                INT           NOT NULL AUTO_INCREMENT,
@@ -471,6 +472,8 @@ CREATE TABLE `convenios` (
   `motivo`            VARCHAR(255)  NULL,
   `numnf_gerou`       DOUBLE        NULL,
   `anomes_fat_gerou`  VARCHAR(7)    NULL,
+  `numnf`             DOUBLE        AS (`numnf_gerou`) VIRTUAL,
+  `anomes_fat`        VARCHAR(7)    AS (`anomes_fat_gerou`) VIRTUAL,
   `banarrec`          INT           NULL,
   `banident`          VARCHAR(100)  NULL,
   PRIMARY KEY (`id`),

@@ -9,10 +9,10 @@ Namespace Repositorio
     Public Class repositorioConvenios
         Inherits repositorioBase
 
-        ''' <summary>The columns the entity writes; NUMNF and ANOMES_FAT are stored as numnf_gerou and anomes_fat_gerou.</summary>
+        ''' <summary>The columns the entity writes; NUMNF and ANOMES_FAT are stored as numnf_gerou and anomes_fat_gerou (read back as numnf and anomes_fat).</summary>
         Private Shared ReadOnly Colunas As String() = {"ID", "ID_ANTIGO", "ZONA", "LIVRO", "CONTA", "CONS_ID", "UNID_ID", "CONVENIO", "VALOR", "REF", "SIT",
                                                        "DT_INI", "DT_FIM", "DT_CADASTRO", "DT_ALTERACAO", "USUARIO_CADASTRO", "NUMNF", "ANOMES_FAT", "BANARREC", "BANIDENT"}
-        Private Const Lidos As String = "(SELECT *, `numnf_gerou` AS `numnf`, `anomes_fat_gerou` AS `anomes_fat` FROM `convenios`) `c`"
+        Private Const Lidos As String = "`convenios` `c`"
         Private Const Conta As String = "`zona` = @ZONA AND `livro` = @LIVRO AND `conta` = @CONTA"
         Private Const EmVigor As String = " AND @DT_INI BETWEEN `dt_ini` AND `dt_fim`"
         Private Const Abertos As String = " AND `sit` IN ('Novo', 'Alterado')"
