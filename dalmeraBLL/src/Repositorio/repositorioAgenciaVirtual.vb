@@ -25,15 +25,19 @@ Namespace Repositorio
         End Sub
 
         Public Sub InsertConsumidor(obj As entidadeDm_Consumidor)
+            obj.Id = Nothing
             obj.Id = CInt(Inserir(Tabela("dm_consumidor"), obj))
         End Sub
 
-        ''' <summary>Sends the meter of a route item; its Id is set from the new row.</summary>
+        ''' <summary>Sends the meter of a route item; its Id is set from the new row (the screen reuses one entity for
+        ''' every unit, so the previous row's Id is not written again; the same for the consumer and the channel).</summary>
         Public Sub InsertMedidor(obj As entidadeDm_Medidor)
+            obj.Id = Nothing
             obj.Id = CInt(Inserir(Tabela("dm_medidor"), obj))
         End Sub
 
         Public Sub InsertMedidorCanal(obj As entidadeDm_medidorcanal)
+            obj.Id = Nothing
             obj.Id = CInt(Inserir(Tabela("dm_medidorcanal"), obj))
         End Sub
 
