@@ -138,7 +138,7 @@ Partial Friend Class frmFaturaAvulsa
             entidadenftransicao.VALORLIQ = idblTotalLiquid
             entidadenftransicao.FLGST = "''"
             entidadenftransicao.DIAS = ""
-            entidadenftransicao.DATAPAG = CDate("'0000-00-00'")
+            entidadenftransicao.DATAPAG = Nothing
             entidadenftransicao.CODBARRA = lstrNumBarras
             entidadenftransicao.DVCODBARRA = lstrDVBarras
             entidadenftransicao.CODHASH = UCase(lstrHash)

@@ -44,10 +44,9 @@ Namespace Repositorio
             Return Consultar(Of entidadeTarifa)("SELECT * FROM `tarifa` WHERE `num` LIKE CONCAT(@NUM, '%')" & EmVigor & " ORDER BY `num`, `limitkwh`", New With {obj.NUM, obj.REFERENCIA})
         End Function
 
-        ''' <summary>The tariff of description DESCRI in force at the date DATANOVA, latest first.</summary>
+        ''' <summary>The bands that the condition in DESCRI ("LEFT(num,8) = '01B10111' ") selects, in force at the date DATANOVA, first the first code.</summary>
         Public Function Select_6(obj As entidadeTarifa) As List(Of entidadeTarifa)
-            Return Consultar(Of entidadeTarifa)("SELECT * FROM `tarifa` WHERE `descri` = @DESCRI AND STR_TO_DATE(`datanova`, '%d/%m/%Y') <= @DATANOVA " &
-                                                "ORDER BY STR_TO_DATE(`datanova`, '%d/%m/%Y') DESC, `num`", New With {obj.DESCRI, obj.DATANOVA})
+            Return Consultar(Of entidadeTarifa)("SELECT * FROM `tarifa` WHERE " & obj.DESCRI & EmVigor & " ORDER BY `num`, `limitkwh`", New With {.REFERENCIA = obj.DATANOVA})
         End Function
 
         ''' <summary>The tariffs that the condition in NUM ("AND (num BETWEEN ...)") selects, in force at REFERENCIA, first the first code.</summary>
