@@ -1,8 +1,8 @@
 -- The functions and procedures that the screens' SQL calls and no other file makes, written from their callers:
 -- the original billing month of an invoice, the consumption averages and last consumptions of a unit, the tariff of
 -- a reading period in proportion to the days of each tariff, text without accents, the item values of an invoice,
--- the NF3e key's check digit, an invoice's items into the work table, the codes of the address registers and the
--- Link Center's fees still to bill. Re-runnable.
+-- the NF3e key's check digit, a unit's state in the subsidy control, an invoice's items into the work table, the
+-- codes of the address registers and the Link Center's fees still to bill. Re-runnable.
 USE `fatf_pritavex`;
 
 DELIMITER //
@@ -214,5 +214,13 @@ BEGIN
     DEALLOCATE PREPARE `taxas`;
   END IF;
 END//
+
+-- The state of a unit ('U') or beneficiary ('B') in the subsidy control (scs): the action of its latest record
+-- (R registered, A altered, D deactivated, E reactivated), NULL when it has none. Controle Subvenções reactivates
+-- a deactivated unit that is billed as low income again.
+DROP FUNCTION IF EXISTS `SCSchecaStatus`//
+CREATE FUNCTION `SCSchecaStatus`(`p_identificador` VARCHAR(30), `p_tpoperacao` VARCHAR(1)) RETURNS VARCHAR(1) READS SQL DATA
+  RETURN (SELECT `tpacao` FROM `scs` WHERE `identificador` = `p_identificador` AND `tpoperacao` = `p_tpoperacao`
+           ORDER BY `dtregistro` DESC, `id` DESC LIMIT 1)//
 
 DELIMITER ;
