@@ -1,0 +1,164 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports dalmera.BLL.Repositorio
+Imports Xunit
+
+' Movimentação Arquivos, Arrecadação and Atendimento Comercial (issue 27), each screen from its menu item, on an
+' invoice of the seeded unit 071.01.000001 that the test writes (its number above the highest of nf).
+<Collection("Programa")>
+Public Class ArquivosArrecadacaoTests
+    Private ReadOnly p As Programa
+
+    Public Sub New(p As Programa)
+        Me.p = p
+    End Sub
+
+    Private Shared Function Fatura(mesano As String, vencimento As Date, valor As Decimal, Optional ta As String = "01B100",
+                                   Optional codclas As String = "9100", Optional itens As String = "") As Long
+        Dim numnf = CLng(repositorioBase.ConsultarTabela("SELECT IFNULL(MAX(`numnf`), 0) + 1 FROM `nf`").Rows(0)(0))
+        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, " &
+                                 "`rota`, `grupo`, `ta`, `codclas`, `itensserv`, `valortot`, `valorliq`, `flgst`, `datavenc`, `cpf_cnpj`) VALUES " &
+                                 "(@numnf, @mesano, @ref, @ref, '071', '01', '000001', 710001, 710001, '0710', MID(@ta, 3, 1), @ta, @codclas, @itens, " &
+                                 "@valor, @valor, '', @vencimento, '12345678909')",
+                                 New With {numnf, mesano, .ref = CInt(Right(mesano, 4) & Left(mesano, 2)), ta, codclas, itens, valor, vencimento})
+        Return numnf
+    End Function
+
+    Private Shared Function C(Of T As Control)(tela As Form, nome As String) As T
+        Return CType(Programa.Controle(tela, nome), T)
+    End Function
+
+    Private Shared Function Pasta(nome As String) As String
+        Return Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "i27", nome)).FullName
+    End Function
+
+    ' A unit never cut nor disconnected (no cut date) owes its overdue invoice.
+    <Fact>
+    Public Sub ExportaMaioresDevedores_AUnidadeNuncaCortadaDeve()
+        Dim numnf = Fatura("10/2026", #10/15/2026#, 321.09D)
+        Dim arquivo = Path.Combine(Pasta("devedores"), numnf & ".csv")
+        p.Menu("mnuMovimentacaoArquivos_ExportaMaioresDevedores")
+        Dim tela = p.Tela("frmExportaMaioresDevedores")
+        p.Ui(Sub()
+                 Using tela
+                     C(Of DateTimePicker)(tela, "dtpBase").Value = #12/1/2026#
+                     C(Of ListView)(tela, "lvsClasses").Items(1).Checked = True
+                     C(Of Button)(tela, "cmdProcessar").PerformClick()
+                     C(Of TextBox)(tela, "txtArquivo").Text = arquivo
+                     C(Of TextBox)(tela, "txtSeqIni").Text = "1"
+                     C(Of TextBox)(tela, "txtSeqFim").Text = "999"
+                     C(Of Button)(tela, "cmdExporta").PerformClick()
+                 End Using
+             End Sub)
+        ' The unit's row; its invoices are lines of one quoted cell.
+        Dim texto = File.ReadAllText(arquivo)
+        Assert.Contains(";071;01;000001;""", texto)
+        Assert.Contains(numnf.ToString("000000000") & " de 10/2026 - Vencimento: 15/10/2026 - R$ 321,09", texto)
+    End Sub
+
+    ' The file is named with the company's CNPJ as digits, in the folder chosen.
+    <Fact>
+    Public Sub ExportarDevec_LinhaDoConsumidorLivre()
+        Dim numnf = Fatura("08/2026", #8/20/2026#, 9000D, "01AL00", "3100", "0302010010?41000$08/2026;0302010011?7000$08/2026;")
+        Dim destino = Pasta("devec" & numnf)
+        p.Menu("mnuMovimentacaoArquivos_ExportarDevec")
+        Dim tela = p.Tela("frmExportaArquivoDevec")
+        p.Ui(Sub()
+                 Using tela
+                     C(Of DateTimePicker)(tela, "dtpMesAno").Value = #8/1/2026#
+                     C(Of TextBox)(tela, "txtPasta").Text = destino
+                     C(Of Button)(tela, "btExportar").PerformClick()
+                 End Using
+             End Sub)
+        Assert.Contains("00000000000100;202608;12345678909;7101000001;48,000;", File.ReadAllText(Path.Combine(destino, "DEVEC-00000000000100-202608.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub ExportaFaturas_PorFaturamento()
+        Dim numnf = Fatura("09/2026", #9/25/2026#, 87.65D)
+        Dim arquivo = Path.Combine(Pasta("faturas"), numnf & ".csv")
+        p.Menu("mnuMovimentacaoArquivos_ExportaFaturas")
+        Dim tela = p.Tela("frmExportaFaturamento")
+        p.Ui(Sub()
+                 Using tela
+                     C(Of RadioButton)(tela, "opbMesAnoFaturamento").Checked = True
+                     C(Of DateTimePicker)(tela, "dtpMesAno").Value = #9/1/2026#
+                     C(Of TextBox)(tela, "txtArquivo").Text = arquivo
+                     Dim exportar = C(Of Button)(tela, "cmdExporta")
+                     Assert.True(exportar.Visible)
+                     exportar.PerformClick()
+                 End Using
+             End Sub)
+        Assert.Contains(File.ReadAllLines(arquivo), Function(l) l.StartsWith(numnf & ";09/2026;202609;202609;071;01;000001;MARIA DAS DORES;"))
+    End Sub
+
+    ' An unpaid invoice (datapag as the table keeps it) is settled with no "already paid" warning.
+    <Fact>
+    Public Sub ArrecadacaoManual_BaixaAFaturaEmAberto()
+        Dim numnf = Fatura("07/2026", #7/20/2026#, 45.67D)
+        p.Menu("MenuArrecadacaoManual")
+        Dim tela = p.Tela("frmRecMan")
+        Dim avisos = p.Caixas.Textos.Count
+        p.Ui(Sub()
+                 Dim bancos = C(Of ComboBox)(tela, "cmbBancos")
+                 bancos.SelectedIndex = bancos.Items.Cast(Of Object)().ToList().FindIndex(Function(b) bancos.GetItemText(b).StartsWith("756"))
+                 C(Of DateTimePicker)(tela, "dtpPagamento").Value = #12/10/2026#
+                 C(Of TextBox)(tela, "txtFatura").Text = CStr(numnf)
+                 C(Of TextBox)(tela, "txtMesAno").Text = "07/2026"
+                 C(Of Button)(tela, "cmdReceber").PerformClick()
+                 Dim motivo = C(Of TextBox)(tela, "txtMotivo")
+                 motivo.Text = "pago no caixa"
+                 GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(motivo, {New KeyPressEventArgs(ChrW(13))})
+             End Sub)
+        Assert.DoesNotContain(p.Caixas.Textos.Skip(avisos), Function(t) t.StartsWith("Esta fatura já foi paga"))
+        p.Post(Sub() C(Of Button)(tela, "cmdSalvar").PerformClick())
+        p.Esperar(Function() repositorioBase.ConsultarTabela("SELECT `flgst` FROM `nf` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)(0).ToString() = "P")
+        Dim paga = repositorioBase.ConsultarTabela("SELECT `datapag`, `banarrec` FROM `nf` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)
+        Assert.Equal(#12/10/2026#, CDate(paga("datapag")))
+        Assert.Equal(756, CInt(paga("banarrec")))
+        p.Ui(Sub() Programa.Abertas().Where(Function(f) f.GetType().Name <> "frmPrincipal").ToList().ForEach(Sub(f) f.Close()))
+    End Sub
+
+    ' A notice with no deadline is written as VB6 wrote the date 0.
+    <Fact>
+    Public Sub Reaviso_GravaOReavisoDaFaturaVencida()
+        Dim numnf = Fatura("06/2026", #6/15/2026#, 77.7D)
+        p.Menu("mnuAtendimentoComercial_ReavisoCorte_Reaviso")
+        Dim tela = p.Tela("frmReaviso")
+        p.Ui(Sub()
+                 Using tela
+                     C(Of RadioButton)(tela, "opbIndividual").Checked = True
+                     C(Of TextBox)(tela, "txtZona").Text = "071"
+                     C(Of TextBox)(tela, "txtLivro").Text = "01"
+                     C(Of TextBox)(tela, "txtConta").Text = "000001"
+                     C(Of DateTimePicker)(tela, "dtpVecto").Value = #6/30/2026#
+                     C(Of DateTimePicker)(tela, "dtpReaviso").Value = #7/1/2026#
+                     C(Of Button)(tela, "cmdFiltrar").PerformClick()
+                     C(Of Button)(tela, "cmdProcessar").PerformClick()
+                 End Using
+             End Sub)
+        Dim reaviso = repositorioBase.ConsultarTabela("SELECT `sit`, `datareav`, `prazoreav`, `dataprazo` FROM `concorte` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)
+        Assert.Equal({"R", "01/07/2026", "16/07/2026", "30/12/1899"}, {reaviso("sit"), CDate(reaviso("datareav")).ToString("dd/MM/yyyy"),
+                     CDate(reaviso("prazoreav")).ToString("dd/MM/yyyy"), CDate(reaviso("dataprazo")).ToString("dd/MM/yyyy")})
+    End Sub
+
+    ' The unit of a low-income invoice is registered as residential.
+    <Fact>
+    Public Sub ControleSubvencoes_RegistrarUC()
+        Fatura("05/2026", #5/20/2026#, 12.34D, "01B105", "9105")
+        Dim arquivo = Path.Combine(Pasta("subvencoes"), "registraruc.xml")
+        p.Menu("mnuMovimentacaoArquivos_ControleSubvencao")
+        Dim tela = p.Tela("frmEmissaoSubvencao")
+        p.Ui(Sub()
+                 Using tela
+                     C(Of DateTimePicker)(tela, "dtpMesAno").Value = #5/1/2026#
+                     C(Of TextBox)(tela, "txtArquivo").Text = arquivo
+                     C(Of Button)(tela, "cmdGerar").PerformClick()
+                 End Using
+             End Sub)
+        Dim xml = File.ReadAllText(arquivo)
+        Assert.Contains("<unidade_consumidora codigo=""07101000001"">", xml)
+        Assert.Contains("<classe_consumo>RES</classe_consumo>", xml)
+    End Sub
+End Class
