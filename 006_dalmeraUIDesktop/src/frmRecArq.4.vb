@@ -438,6 +438,7 @@ Partial Friend Class frmRecArq
                                 ' A 1 is shown as Dinheiro, a 2 as Cheque and anything else as Não
                                 ' Identificado.
                                 lstrTipBaixa = Trim(Mid(lstrLinha, 141, 1))
+                                lstrNumLin = CStr(lintLin)
 
                                 ' Twelve characters from position 33 of the 44-character reference
                                 ' field.
@@ -456,13 +457,13 @@ Partial Friend Class frmRecArq
                                         ' A two-digit year below 50 means 20xx and otherwise 19xx,
                                         ' so 49 gives 2049 and 50 gives 1950.
                                         lstrNroDoc = Trim(Mid(lstrReMvPo, 29, 2) & "/" & IIf(Val(Mid(lstrReMvPo, 31, 2)) < 50, "20" & Mid(lstrReMvPo, 31, 2), "19" & Mid(lstrReMvPo, 31, 2)))
-                                        lstrUnid = Mid(Trim(lstrReMvPo), 33, 3)
+                                        lstrSigla = Mid(Trim(lstrReMvPo), 33, 3)
                                         lstrParc = Mid(Trim(lstrReMvPo), 36, 2)
                                         lstrMesAno = Mid(Trim(lstrReMvPo), 38, 7)
                                     Else
                                         lstrDbCod = Val(Mid(lstrReMvPo, 20, 5))
                                         lstrNroDoc = Trim(Mid(lstrReMvPo, 27, 2) & "/" & Mid(lstrReMvPo, 29, 4))
-                                        lstrUnid = Mid(Trim(lstrReMvPo), 33, 3)
+                                        lstrSigla = Mid(Trim(lstrReMvPo), 33, 3)
                                         lstrParc = Mid(Trim(lstrReMvPo), 36, 2)
                                         lstrMesAno = Mid(Trim(lstrReMvPo), 38, 6)
                                     End If
@@ -488,7 +489,7 @@ Partial Friend Class frmRecArq
                                 ElseIf gstrEmpresa_Sigla = "PELTANIX" Or gstrEmpresa_Sigla = "SELRITRA" Then
                                     lstrDbCod = Val(Mid(lstrReMvPo, 20, 5))
                                     lstrNroDoc = Trim(Mid(lstrReMvPo, 27, 2) & "/" & Mid(lstrReMvPo, 29, 4))
-                                    lstrUnid = Mid(Trim(lstrReMvPo), 33, 3)
+                                    lstrSigla = Mid(Trim(lstrReMvPo), 33, 3)
                                     lstrParc = Mid(Trim(lstrReMvPo), 36, 2)
                                     lstrMesAno = Mid(Trim(lstrReMvPo), 38, 6)
 
@@ -497,7 +498,7 @@ Partial Friend Class frmRecArq
                                     ' field starts one position further right.
                                     lstrDbCod = Val(Mid(lstrReMvPo, 20, 7))
                                     lstrNroDoc = Trim(Mid(lstrReMvPo, 28, 2) & "/" & Mid(lstrReMvPo, 30, 4))
-                                    lstrUnid = Mid(Trim(lstrReMvPo), 34, 3)
+                                    lstrSigla = Mid(Trim(lstrReMvPo), 34, 3)
                                     lstrParc = Mid(Trim(lstrReMvPo), 37, 2)
                                     lstrMesAno = Mid(Trim(lstrReMvPo), 39, 6)
 
@@ -509,13 +510,13 @@ Partial Friend Class frmRecArq
                                     If llngUF = 20 Then
                                         lstrDbCod = Val(Mid(lstrReMvPo, 20, 5))
                                         lstrNroDoc = Trim(Mid(lstrReMvPo, 27, 2) & "/" & Mid(lstrReMvPo, 29, 4))
-                                        lstrUnid = Mid(Trim(lstrReMvPo), 33, 3)
+                                        lstrSigla = Mid(Trim(lstrReMvPo), 33, 3)
                                         lstrParc = Mid(Trim(lstrReMvPo), 36, 2)
                                         lstrMesAno = Mid(Trim(lstrReMvPo), 38, 6)
                                     Else
                                         lstrDbCod = Val(Mid(lstrReMvPo, 20, 7))
                                         lstrNroDoc = Trim(Mid(lstrReMvPo, 28, 2) & "/" & Mid(lstrReMvPo, 30, 4))
-                                        lstrUnid = Mid(Trim(lstrReMvPo), 34, 3)
+                                        lstrSigla = Mid(Trim(lstrReMvPo), 34, 3)
                                         lstrParc = Mid(Trim(lstrReMvPo), 37, 2)
                                         lstrMesAno = Mid(Trim(lstrReMvPo), 39, 6)
                                     End If
@@ -862,6 +863,7 @@ Partial Friend Class frmRecArq
                                 lstrTipoMov = Trim(Mid(lstrLinha, 117, 1))
                                 lstrDescri = Trim(Mid(lstrLinha, 118, 32)) 'Usado para atrelar ao objeto descriOrigem de baixas s/ doc de cobrança ou créditos
                                 lstrTipBaixa = Trim(Mid(lstrLinha, 141, 1))
+                                lstrNumLin = CStr(lintLin)
 
                                 lstrCliCod = Mid(lstrReMvPo, 33, 12)
 
@@ -873,13 +875,13 @@ Partial Friend Class frmRecArq
                                     If llngUF <= 12 Then
                                         lstrDbCod = Val(Mid(lstrReMvPo, 20, 9))
                                         lstrNroDoc = Trim(Mid(lstrReMvPo, 29, 2) & "/" & IIf(Val(Mid(lstrReMvPo, 31, 2)) < 50, "20" & Mid(lstrReMvPo, 31, 2), "19" & Mid(lstrReMvPo, 31, 2)))
-                                        lstrUnid = Mid(Trim(lstrReMvPo), 33, 3)
+                                        lstrSigla = Mid(Trim(lstrReMvPo), 33, 3)
                                         lstrParc = Mid(Trim(lstrReMvPo), 36, 2)
                                         lstrMesAno = Mid(Trim(lstrReMvPo), 38, 7)
                                     Else
                                         lstrDbCod = Val(Mid(lstrReMvPo, 20, 5))
                                         lstrNroDoc = Trim(Mid(lstrReMvPo, 27, 2) & "/" & Mid(lstrReMvPo, 29, 4))
-                                        lstrUnid = Mid(Trim(lstrReMvPo), 33, 3)
+                                        lstrSigla = Mid(Trim(lstrReMvPo), 33, 3)
                                         lstrParc = Mid(Trim(lstrReMvPo), 36, 2)
                                         lstrMesAno = Mid(Trim(lstrReMvPo), 38, 6)
                                     End If
@@ -900,14 +902,14 @@ Partial Friend Class frmRecArq
                                 ElseIf gstrEmpresa_Sigla = "PELTANIX" Or gstrEmpresa_Sigla = "SELRITRA" Then
                                     lstrDbCod = Val(Mid(lstrReMvPo, 20, 5))
                                     lstrNroDoc = Trim(Mid(lstrReMvPo, 27, 2) & "/" & Mid(lstrReMvPo, 29, 4))
-                                    lstrUnid = Mid(Trim(lstrReMvPo), 33, 3)
+                                    lstrSigla = Mid(Trim(lstrReMvPo), 33, 3)
                                     lstrParc = Mid(Trim(lstrReMvPo), 36, 2)
                                     lstrMesAno = Mid(Trim(lstrReMvPo), 38, 6)
 
                                 ElseIf gstrEmpresa_Sigla = "BELVARIA" Then
                                     lstrDbCod = Val(Mid(lstrReMvPo, 20, 7))
                                     lstrNroDoc = Trim(Mid(lstrReMvPo, 28, 2) & "/" & Mid(lstrReMvPo, 30, 4))
-                                    lstrUnid = Mid(Trim(lstrReMvPo), 34, 3)
+                                    lstrSigla = Mid(Trim(lstrReMvPo), 34, 3)
                                     lstrParc = Mid(Trim(lstrReMvPo), 37, 2)
                                     lstrMesAno = Mid(Trim(lstrReMvPo), 39, 6)
 
@@ -918,16 +920,16 @@ Partial Friend Class frmRecArq
                                     If llngUF = 20 Then
                                         lstrDbCod = Val(Mid(lstrReMvPo, 20, 5))
                                         lstrNroDoc = Trim(Mid(lstrReMvPo, 27, 2) & "/" & Mid(lstrReMvPo, 29, 4))
-                                        lstrUnid = Mid(Trim(lstrReMvPo), 33, 3)
+                                        lstrSigla = Mid(Trim(lstrReMvPo), 33, 3)
                                         lstrParc = Mid(Trim(lstrReMvPo), 36, 2)
                                         lstrMesAno = Mid(Trim(lstrReMvPo), 38, 6)
                                     Else
-                                        lstrUnid = Mid(Trim(lstrReMvPo), 34, 3)
+                                        lstrSigla = Mid(Trim(lstrReMvPo), 34, 3)
                                         ' A unit above 1 moves to the layout whose unit starts one
                                         ' position earlier, whose document number starts at 22 and
                                         ' whose year has two digits.
-                                        If lstrUnid > 1 Then
-                                            lstrUnid = Mid(Trim(lstrReMvPo), 33, 3)
+                                        If lstrSigla > 1 Then
+                                            lstrSigla = Mid(Trim(lstrReMvPo), 33, 3)
                                             lstrDbCod = Val(Mid(lstrReMvPo, 22, 7))
                                             lstrNroDoc = Trim(Mid(lstrReMvPo, 29, 2) & "/" & IIf(Val(Mid(lstrReMvPo, 31, 2)) < 50, "20" & Mid(lstrReMvPo, 31, 2), "19" & Mid(lstrReMvPo, 31, 2)))
                                             lstrParc = Mid(Trim(lstrReMvPo), 36, 2)
