@@ -197,6 +197,7 @@ CREATE TABLE `codigos` (
   `situacao`             VARCHAR(20)  NULL,
   `flgcasc`              VARCHAR(1)   NULL,
   `flgconv115`           VARCHAR(1)   NULL,
+  `clasconv115`          VARCHAR(4)   NULL,
   `flgmedidor`           VARCHAR(1)   NULL,
   `flgpiscof`            VARCHAR(1)   NULL,
   `flgproc`              VARCHAR(1)   NULL,
@@ -231,10 +232,11 @@ CREATE TABLE `controle_utrp_devol` (
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 -- Overdue-invoice notices and cuts (repositorioConcorte): the overdue invoice (numnf, mesano) of an account and
--- the invoice that carries the notice (fat_numnf, fat_anomes_fat).
+-- the invoice that carries the notice (fat_numnf, fat_anomes_fat); each notice numbered by regnum, the key by which
+-- the cut screens (frmCortes, frmConfirmaCorteEspecial) pick it.
 DROP TABLE IF EXISTS `concorte`;
 CREATE TABLE `concorte` (
-  `id`             INT           NOT NULL AUTO_INCREMENT,
+  `regnum`         INT           NOT NULL AUTO_INCREMENT,
   `cons_id`        INT           NULL,
   `unid_id`        INT           NULL,
   `zona`           VARCHAR(10)   NOT NULL,
@@ -265,12 +267,11 @@ CREATE TABLE `concorte` (
   `leitura`        VARCHAR(20)   NULL,
   `codbarra`       VARCHAR(60)   NULL,
   `dvcodbarra`     VARCHAR(10)   NULL,
-  `regnum`         VARCHAR(20)   NULL,
   `ordimp`         INT           NULL,
   `grafica`        VARCHAR(1)    NULL,
   `ap_saude`       VARCHAR(1)    NULL,
   `concorte`       VARCHAR(1)    NULL,
-  PRIMARY KEY (`id`),
+  PRIMARY KEY (`regnum`),
   KEY (`zona`, `livro`, `conta`, `numnf`),
   KEY (`fat_numnf`, `fat_anomes_fat`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
