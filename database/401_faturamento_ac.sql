@@ -204,7 +204,6 @@ CREATE TABLE `codigos` (
   `codclass`             VARCHAR(10)  NULL,
   `limitkwh`             DOUBLE       NULL,
   `regra_especial`       VARCHAR(10)  NULL,
-  `cancelada`            VARCHAR(1)   NULL,
   `cta_cred_rec_ass`     VARCHAR(30)  NULL,
   `cta_cred_rec_nass`    VARCHAR(30)  NULL,
   `cta_cre_arre`         VARCHAR(30)  NULL,
