@@ -236,7 +236,7 @@ Partial Friend Class frmRelRendaNaoFaturadaNovo
 
                     shrQtdDiasRef = 0
 
-                    strData = Now.ToOADate
+                    strData = Now
 
                     dblCodNf = IIf(IsDBNull(dr("numnf")) = True, 0, dr("numnf"))
                     shrFatComp = IIf(IsDBNull(dr("fatura_complementar")) = True, 0, dr("fatura_complementar"))
