@@ -548,7 +548,7 @@ Friend Class frmEmissaoBaixaRendaVI
                         strSql = strSql & "SELECT t5_kwhc   , t6_kwhc   , t7_kwhc   , t8_kwhc, kwhc, "
                         strSql = strSql & "       t5_valor  , t6_valor  , t7_valor  , t8_valor, res_valor, "
                         strSql = strSql & "       t5_bxvalor, t6_bxvalor, t7_bxvalor, t8_bxvalor "
-                        strSql = strSql & "  FROM planilha_bxrenda "
+                        strSql = strSql & "  FROM " & istrTabela & " "
                         strSql = strSql & vetFaixaA(intX) & vctFase(j)
 
                         objatualizacaobancodados.QUERY_NAME = strSql

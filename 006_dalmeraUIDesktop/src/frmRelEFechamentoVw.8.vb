@@ -127,8 +127,8 @@ Partial Public Class frmRelEFechamentoVw
                 strFiltro = strFiltro & " And " & istrTabNf & ".ROTA_QUATRO >= '" & EscapaTexto(Microsoft.VisualBasic.Left(codId, 2) & Microsoft.VisualBasic.Right(VB6.GetItemString(cmbRotaIni, cmbRotaIni.SelectedIndex), 2)) & "'"
                 strFiltro = strFiltro & " AND " & istrTabNf & ".ROTA_QUATRO <= '" & EscapaTexto(Microsoft.VisualBasic.Right(codId, 2) & Microsoft.VisualBasic.Right(VB6.GetItemString(cmbRotaFim, cmbRotaFim.SelectedIndex), 2)) & "'"
             Else
-                strFiltro = strFiltro & " AND " & istrTabNf & ".CADERNO  >= '" & Convert.ToInt32(VB6.GetItemString(cmbRotaIni, cmbRotaIni.SelectedIndex)) & "'"
-                strFiltro = strFiltro & " AND " & istrTabNf & ".CADERNO  <= '" & Convert.ToInt32(VB6.GetItemString(cmbRotaFim, cmbRotaFim.SelectedIndex)) & "'"
+                strFiltro = strFiltro & " AND " & istrTabNf & ".CADERNO  >= " & Convert.ToInt32(VB6.GetItemString(cmbRotaIni, cmbRotaIni.SelectedIndex))
+                strFiltro = strFiltro & " AND " & istrTabNf & ".CADERNO  <= " & Convert.ToInt32(VB6.GetItemString(cmbRotaFim, cmbRotaFim.SelectedIndex))
             End If
 
             If Len(Microsoft.VisualBasic.Trim(astrFiltro_Zona)) > 0 Then

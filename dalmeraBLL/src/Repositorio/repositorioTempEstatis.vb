@@ -23,8 +23,22 @@ Namespace Repositorio
                                                            "vkwh_fat_fp_liv", "vkwh_fat_i", "vkwh_fat_i_ban", "vkwh_fat_p_ban", "vkwh_fat_p_liv", "vkwh_reverso_importe", _
                                                            "vkwh_reversofp", "vkwh_reversofp_sefaz", "vkwh_reversoi", "vkwh_reversoi_sefaz", "vkwh_reversop", _
                                                            "vkwh_reversop_sefaz", "vkwh_utr_fp", "vkwh_utr_p", "zona", "grupo", "qkwh_cons", "qkwh_fat_p", "vconreat_p", _
-                                                           "vkw_fatu_p", "vkwh_cons", "vkwh_fat_p", "flgmedfat"}
-        Private Shared ReadOnly ColunasTexto As String() = {"classe", "conta", "grupo", "grupot", "livro", "mesano", "nome", "zona", "fase", "flgst", "sequencia", "tipo"}
+                                                           "vkw_fatu_p", "vkwh_cons", "vkwh_fat_p", "flgmedfat", _
+                                                           "matricula", "numnf", "grupo_tarifario", "classe_faturada", "descricao_classe", "mesano_referencia", "anomes_fat", "data_emissao", _
+                                                           "data_apresentacao", "data_vencimento", "data_leitura_atual", "data_leitura_anterior", "valor_juros_ece", "valor_diferenca_ece", "valor_ece", _
+                                                           "valor_liquido", "qtde_fx1", "qtde_fx2", "qtde_fx3", "qtde_fx4", "vlr_fx1", "vlr_fx2", "vlr_fx3", "vlr_fx4", "kwh_lido", "base_icms_1", _
+                                                           "aliquota_icms_1", "valor_icms_1", "base_icms_2", "aliquota_icms_2", "valor_icms_2", "aliquota_pis", "aliquota_cofins", "receitas_financeiras", _
+                                                           "ressarcimento_idqual", "valor_encargo_uso_sis_trans", "desconto_must", "encargo_kwh_faturado_ponta", "encargo_valor_kwh_faturado_ponta", _
+                                                           "encargo_kwh_faturado_fora_ponta", "encargo_valor_kwh_faturado_fora_ponta", "mwh_medio", "mwh_medio_horas", "valor_reverso", "valor_reverso_ban", _
+                                                           "reverso_ponta", "reverso_ponta_bandeira", "reverso_fora_de_ponta", "reverso_fora_de_ponta_bandeira", "bandeira_vlr_kwh_fat", _
+                                                           "bandeira_valor_kwh_fat_ponta", "bandeira_valor_kwh_fat_fora_ponta", "valor_energia_desconto_provisorio", "valor_energia_desconto_realizado", _
+                                                           "valor_energia_devolucao_diferenca_ccee", "valor_energia_cobranca_diferenca_ccee", "consumo_ponta", "consumo_fora_ponta", "reverso_fora_ponta", _
+                                                           "reverso_residuo_fora_ponta", "tusd", "consumo_medido", "reverso_lido", "datast", "data_pagamento", "kwh_faturado_ponta", _
+                                                           "kwh_faturado_intermediaria", "kwh_faturado_fora_ponta", "vlr_faturado_ponta", "vlr_faturado_intermediaria", "vlr_faturado_fora_ponta", _
+                                                           "valor_diversos_impostos"}
+        Private Shared ReadOnly ColunasTexto As String() = {"classe", "conta", "grupo", "grupot", "livro", "mesano", "nome", "zona", "fase", "flgst", "sequencia", "tipo", _
+                                                                 "matricula", "grupo_tarifario", "classe_faturada", "descricao_classe", "mesano_referencia", "data_emissao", "data_apresentacao", _
+                                                                 "data_vencimento", "data_leitura_atual", "data_leitura_anterior", "datast", "data_pagamento"}
 
         ''' <summary>Creates the table named in TABLE.</summary>
         Public Sub Execute(obj As entidadeTempEstatis)
