@@ -14,9 +14,9 @@ DELIMITER //
 
 -- The value of the item `codigo` in an invoice's items (`itensserv`: entries `code?value$...;`, the value with a
 -- decimal point): the sum over the entries whose code begins with `codigo` (0302080099 left out), as moduleGlobal's
--- BuscaValorItem reads them; 0 when there is none.
+-- BuscaValorItem reads them; 0 when there is none. A DOUBLE, as the Samp report reads it.
 DROP FUNCTION IF EXISTS `BUSCAVALORITEM`//
-CREATE FUNCTION `BUSCAVALORITEM`(`itens` TEXT, `codigo` VARCHAR(20)) RETURNS DECIMAL(18,6) DETERMINISTIC
+CREATE FUNCTION `BUSCAVALORITEM`(`itens` TEXT, `codigo` VARCHAR(20)) RETURNS DOUBLE DETERMINISTIC
 BEGIN
   DECLARE `total` DECIMAL(18,6) DEFAULT 0;
   DECLARE `i` INT DEFAULT 1;
