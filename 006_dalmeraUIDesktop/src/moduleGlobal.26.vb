@@ -229,12 +229,13 @@ Partial Public Module moduleGlobal
     ''' <summary>
     ''' Parses with the invariant culture and any number style, so "1.5" gives 1.5 while "1,5" reads
     ''' the comma as a thousands separator and gives 15. Nothing, blank or unparsable input returns
-    ''' 0.
+    ''' 0. A number (a DECIMAL column's value) is taken as it is, not through its text in the current culture.
     ''' </summary>
     Public Function SafeDecimal(value As Object) As Decimal
         If value Is Nothing OrElse String.IsNullOrWhiteSpace(value.ToString()) Then
             Return 0
         End If
+        If TypeOf value Is Decimal Then Return DirectCast(value, Decimal)
 
         Dim result As Decimal
         If Decimal.TryParse(value.ToString(), Globalization.NumberStyles.Any, Globalization.CultureInfo.InvariantCulture, result) Then
