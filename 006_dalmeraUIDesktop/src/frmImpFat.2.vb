@@ -418,9 +418,9 @@ Partial Friend Class frmImpFat
                 End If
             End If
 
-            If LvClasses.Items(1).Checked = False Then
+            If LvClasses.Items(0).Checked = False Then
                 LvClasses.Tag = CStr(0)
-                For ilngConta = 2 To LvClasses.Items.Count
+                For ilngConta = 1 To LvClasses.Items.Count - 1
                     If LvClasses.Items(ilngConta).Checked = True Then
                         If CDbl(LvClasses.Tag) = 0 Then
                             strAux = strAux & " and tipouc='" & Val(LvClasses.Items(ilngConta).Text) & "'"

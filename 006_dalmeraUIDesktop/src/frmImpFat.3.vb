@@ -96,7 +96,7 @@ Partial Friend Class frmImpFat
                 Next
             End If
 
-            For ilngConta = 1 To LvClasses.Items.Count - 1
+            For ilngConta = 0 To LvClasses.Items.Count - 1
                 LvClasses.Items(ilngConta).Checked = True
             Next
 
