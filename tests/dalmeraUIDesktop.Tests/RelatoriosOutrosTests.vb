@@ -50,4 +50,45 @@ Public Class RelatoriosOutrosTests
             repositorioBase.Executar("DELETE FROM `nf` WHERE `mesano` = '07/2031'")
         End Try
     End Sub
+
+    <Fact>
+    Public Sub ServicosTaxados_SoAClasseMarcada()
+        Const limpa As String = "DELETE FROM `nf` WHERE `numnf` IN (9041, 9042); DELETE FROM `codigos` WHERE `num` IN ('0301000098', '0301000099', '9040000098')"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `codigos` (`num`, `descri`) VALUES ('0301000098', 'CLASSE A'), ('0301000099', 'CLASSE B'), ('9040000098', 'VISTORIA'); " &
+            "INSERT INTO `nf` (`numnf`, `mesano`, `flgst`, `datapag`, `tipouc`, `codclas`, `ta`, `itensserv`) VALUES " &
+            "(9041, '07/2031', 'P', '2031-07-10', '98', '9100', '01B100', '9040000098?25.00$;'), (9042, '07/2031', 'P', '2031-07-11', '99', '9100', '01B100', '9040000098?40.00$;')")
+        Try
+            p.Menu("mnuRelatorio_Servicos_ServicosTaxados")
+            Dim tela = p.Tela("frmImpFat")
+            Dim visualizar = p.Ui(Function()
+                                      Programa.Controle(tela, "txtPeriodoIni").Text = "01/07/2031"
+                                      Programa.Controle(tela, "txtPeriodoFin").Text = "31/07/2031"
+                                      ' The first class stands for all: unchecked, only the class 99 checked.
+                                      For Each classe As ListViewItem In CType(Programa.Controle(tela, "LvClasses"), ListView).Items
+                                          classe.Checked = classe.Text = "99"
+                                      Next
+                                      Return CType(Programa.Controle(tela, "cmdVisual"), Button)
+                                  End Function)
+            Dim linha = Relatorio(visualizar).Rows.Cast(Of DataRow)().Single()
+            Assert.Equal("9040000098 VISTORIA 40", $"{linha("CODIGO")} {linha("DESCRICAO")} {linha("VALOR")}")
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
+End Class
+
+' Transferência Tusd (Novo) adds its DECIMAL columns through SafeDecimal for the totals under the grid.
+Public Class SafeDecimalTests
+    <Fact>
+    Public Sub UmDecimalValeOQueE()
+        Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("pt-BR")
+        Try
+            Assert.Equal(320.5D, dalmera.UI.Desktop.moduleGlobal.SafeDecimal(320.5D))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultura
+        End Try
+    End Sub
 End Class
