@@ -299,6 +299,8 @@ Public Class EventosTelasTests
             repositorioBase.Executar("DELETE FROM `consum` WHERE `nome` = @nome", New With {nome})
             p.Menu("mnuCadastros_UnidadesConsumidoras")
             Dim tela = p.Tela("frmCadastroConsumidor")
+            ' Its Load reads the unselected tariff combo's item -1 (VB6's List(-1): ""), no error box.
+            Assert.DoesNotContain(p.Caixas.Textos, Function(t) t.Contains("LigDesTabLeit"))
             p.Ui(Sub()
                      Using tela
                          Item(Of RadioButton)(tela, "opbFisicaC").Checked = True
@@ -318,6 +320,28 @@ Public Class EventosTelasTests
             Assert.Equal(New Date(1980, 5, 10), CDate(achado.DT_NASCTO))
             Assert.Equal("52998224725", achado.CGC)
             repositorioBase.Executar("DELETE FROM `consum` WHERE `nome` = @nome", New With {nome})
+        End Sub
+
+        ' Caderno de Leitura lists the seeded route: the reading period read back from its pickers' text (Custom
+        ' format) and the reading grid written past its first columns (its 112 columns from the form's OcxState).
+        <Fact>
+        Public Sub CadernoLeitura_ListaARota()
+            ' The seeded reading's occurrence and photo flags ('' by the columns' default) as the numbers it reads.
+            repositorioBase.Executar("UPDATE `leitmensal` SET `ocorrenc` = '0', `foto_evidencia` = '0' WHERE `unid_id` = 710001")
+            p.Menu("mnuLeiturasFaturamento_GrupoB_CadernoLeitura")
+            Dim tela = p.Tela("frmLeituraManual")
+            Dim linha = p.Ui(Function()
+                                 Using tela
+                                     Dim rota = Item(Of ComboBox)(tela, "cmbRota")
+                                     rota.SelectedIndex = rota.FindStringExact("0710")
+                                     Clicar(tela, "cmdBusca")
+                                     Dim grade = Item(Of AxMSFlexGridLib.AxMSFlexGrid)(tela, "mfgLeitura")
+                                     Return Enumerable.Range(1, 11).Select(Function(c) grade.get_TextMatrix(1, c)).ToArray()
+                                 End Using
+                             End Function)
+            ' Zone, book, account, name; the reading's consumption in column 11.
+            Assert.Equal({"071", "01", "000001", "MARIA DAS DORES"}, linha.Take(4))
+            Assert.Equal("150", linha(10))
         End Sub
     End Class
 
