@@ -1,0 +1,94 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports dalmera.BLL.Repositorio
+Imports Xunit
+
+' Relatórios > Outros opened from their menu items in the running program, reading what a report was handed:
+' the Crystal stand-in keeps a copy of its data source (the viewer's rpt).
+<Collection("Programa")>
+Public Class RelatoriosOutrosTests
+    Private ReadOnly p As Programa
+
+    Public Sub New(p As Programa)
+        Me.p = p
+    End Sub
+
+    ' Clicks the button (the viewer is modal) and returns the rows of the report the viewer shows, closing it.
+    Private Function Relatorio(botao As Button) As DataTable
+        p.Post(AddressOf botao.PerformClick)
+        Dim visor = p.Tela("frmViewRelatorios")
+        Return p.Ui(Function()
+                        Dim rpt = visor.GetType().GetField("rpt").GetValue(visor)
+                        Dim tabelas = rpt.GetType().BaseType.BaseType.GetProperty("Tabelas", BindingFlags.NonPublic Or BindingFlags.Instance)
+                        visor.Close()
+                        Return CType(tabelas.GetValue(rpt), IEnumerable(Of DataTable)).Single()
+                    End Function)
+    End Function
+
+    <Fact>
+    Public Sub Mercado_TotaisPorMunicipioEPorZona()
+        repositorioBase.Executar("DELETE FROM `nf` WHERE `mesano` = '07/2031'")
+        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `zona`, `codclas`, `itensserv`) VALUES " &
+            "(9031, '07/2031', '091', '9100', '0302010009?100$;0302020009?80.00$;'), (9032, '07/2031', '092', '9100', '0302010009?50$;0302020009?40.00$;'), " &
+            "(9033, '07/2031', '092', '4100', '0302010009?300$;0302020009?240.00$;')")
+        Try
+            p.Menu("mnuRelatorio_Outros_Mercado")
+            Dim tela = p.Tela("frmRelMercado")
+            Dim emitir = p.Ui(Function()
+                                  Programa.Controle(tela, "tMesAno").Text = "07/2031"
+                                  Return CType(Programa.Controle(tela, "Command1"), Button)
+                              End Function)
+            ' By municipality: every zone of a class added, in the company's municipality.
+            Dim linhas = Relatorio(emitir).Rows.Cast(Of DataRow)().Select(Function(r) $"{r("CLASSE")} {r("NMCIDADE")} {r("KWH_FAT")} {r("TOTAL")} {r("NCONS")}")
+            Assert.Equal({"4 PRITAVEX 300 240,00 1", "9 PRITAVEX 150 120,00 2"}, linhas)
+            ' By zone: a line a zone and class.
+            p.Ui(Sub() CType(Programa.Controle(tela, "cTipo"), ComboBox).SelectedIndex = 1)
+            linhas = Relatorio(emitir).Rows.Cast(Of DataRow)().Select(Function(r) $"{r("ZONA")} {r("CLASSE")} {r("KWH_FAT")} {r("TOTAL")} {r("NCONS")}")
+            Assert.Equal({"091 9 100 80,00 1", "092 4 300 240,00 1", "092 9 50 40,00 1"}, linhas)
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar("DELETE FROM `nf` WHERE `mesano` = '07/2031'")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ServicosTaxados_SoAClasseMarcada()
+        Const limpa As String = "DELETE FROM `nf` WHERE `numnf` IN (9041, 9042); DELETE FROM `codigos` WHERE `num` IN ('0301000098', '0301000099', '9040000098')"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `codigos` (`num`, `descri`) VALUES ('0301000098', 'CLASSE A'), ('0301000099', 'CLASSE B'), ('9040000098', 'VISTORIA'); " &
+            "INSERT INTO `nf` (`numnf`, `mesano`, `flgst`, `datapag`, `tipouc`, `codclas`, `ta`, `itensserv`) VALUES " &
+            "(9041, '07/2031', 'P', '2031-07-10', '98', '9100', '01B100', '9040000098?25.00$;'), (9042, '07/2031', 'P', '2031-07-11', '99', '9100', '01B100', '9040000098?40.00$;')")
+        Try
+            p.Menu("mnuRelatorio_Servicos_ServicosTaxados")
+            Dim tela = p.Tela("frmImpFat")
+            Dim visualizar = p.Ui(Function()
+                                      Programa.Controle(tela, "txtPeriodoIni").Text = "01/07/2031"
+                                      Programa.Controle(tela, "txtPeriodoFin").Text = "31/07/2031"
+                                      ' The first class stands for all: unchecked, only the class 99 checked.
+                                      For Each classe As ListViewItem In CType(Programa.Controle(tela, "LvClasses"), ListView).Items
+                                          classe.Checked = classe.Text = "99"
+                                      Next
+                                      Return CType(Programa.Controle(tela, "cmdVisual"), Button)
+                                  End Function)
+            Dim linha = Relatorio(visualizar).Rows.Cast(Of DataRow)().Single()
+            Assert.Equal("9040000098 VISTORIA 40", $"{linha("CODIGO")} {linha("DESCRICAO")} {linha("VALOR")}")
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
+End Class
+
+' Transferência Tusd (Novo) adds its DECIMAL columns through SafeDecimal for the totals under the grid.
+Public Class SafeDecimalTests
+    <Fact>
+    Public Sub UmDecimalValeOQueE()
+        Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("pt-BR")
+        Try
+            Assert.Equal(320.5D, dalmera.UI.Desktop.moduleGlobal.SafeDecimal(320.5D))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultura
+        End Try
+    End Sub
+End Class
