@@ -1,6 +1,7 @@
 -- The month's readings (repositorioLeitmensal): one a unit (zona, livro, conta), with what the billing
 -- analysis writes back; the first four characters of rota are the route. Numbers default to 0 and texts to ''
--- (the reading log compares every field of the old and the new reading as text).
+-- (the reading log compares every field of the old and the new reading as text). leit_ant and leit_atual
+-- are whole counts (the reading book and the month's close strip their separators).
 USE `fatf_pritavex`;
 
 DROP TABLE IF EXISTS `leitmensal`;
@@ -9,9 +10,9 @@ CREATE TABLE `leitmensal` (
   `livro` VARCHAR(100) NULL DEFAULT '',
   `conta` VARCHAR(100) NULL DEFAULT '',
   `rota` VARCHAR(100) NULL DEFAULT '',
-  `leit_atual` DECIMAL(17,4) NULL DEFAULT 0,
+  `leit_atual` BIGINT NULL DEFAULT 0,
   `dt_leit` DATETIME NULL,
-  `leit_ant` DECIMAL(17,4) NULL DEFAULT 0,
+  `leit_ant` BIGINT NULL DEFAULT 0,
   `leitura_atual_intermediario` DECIMAL(17,4) NULL DEFAULT 0,
   `leitura_atual_ponta` DECIMAL(17,4) NULL DEFAULT 0,
   `dt_leitant` DATETIME NULL,

@@ -150,7 +150,7 @@ DELETE FROM `leitmensal` WHERE `unid_id` = 710001;
 INSERT INTO `leitmensal` (`zona`, `livro`, `conta`, `rota`, `seq`, `unid_id`, `cons_id`, `leit_ant`, `leit_atual`, `consumo`, `consumofat`,
   `dt_leitant`, `dt_leit`, `dt_aprest`, `dt_proxima_leit`, `status`, `sit`, `ocorrenc`, `classe`, `ta`, `fase`, `const`, `diavenc`, `int_micro_geracao`, `nome`)
   VALUES ('071', '01', '000001', '0710', '010', 710001, 710001, 1000, 1150, 150, 150,
-  '2026-10-31', '2026-11-30', '2026-12-01', '2026-12-31', 5, 'L', '', '9100', '01B100', 'M', 1, 10, 0, 'MARIA DAS DORES');
+  '2026-10-31', '2026-11-30', '2026-12-01', '2026-12-31', 5, 'L', NULL, '9100', '01B100', 'M', 1, 10, 0, 'MARIA DAS DORES');
 
 -- The energy tariff of the unit's kind (TA 01B1..: the code 01B1011101), R$ 800.00 a MWh from 01/01/2026.
 DELETE FROM `tarifa` WHERE `num` = '01B1011101';
@@ -160,8 +160,8 @@ INSERT INTO `tarifa` (`num`, `referencia`, `limitkwh`, `descri`, `valor`, `datan
 -- A second invoice of the unit, account 071.01.000002, charged at a bank that 011 does not register slips with (341).
 DELETE FROM `nf` WHERE `numnf` = 710002;
 INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, `grupo`,
-  `valortot`, `valorliq`, `flgst`, `datavenc`, `banco_fatur`)
-  VALUES (710002, '12/2026', 202612, 202612, '071', '01', '000002', 710001, 710001, '0710', 'B', 80.10, 80.10, '', '2026-12-28', '341');
+  `valortot`, `valorliq`, `flgst`, `datavenc`, `banco_fatur`, `uf`)
+  VALUES (710002, '12/2026', 202612, 202612, '071', '01', '000002', 710001, 710001, '0710', 'B', 80.10, 80.10, '', '2026-12-28', '341', 'SP');
 DELETE FROM `nfpix` WHERE `numnf` IN (710001, 710002);
 
 CREATE DATABASE IF NOT EXISTS `solvilio_pritavex`;
