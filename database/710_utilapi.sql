@@ -160,8 +160,8 @@ INSERT INTO `tarifa` (`num`, `referencia`, `limitkwh`, `descri`, `valor`, `datan
 -- A second invoice of the unit, account 071.01.000002, charged at a bank that 011 does not register slips with (341).
 DELETE FROM `nf` WHERE `numnf` = 710002;
 INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, `grupo`,
-  `valortot`, `valorliq`, `flgst`, `datavenc`, `banco_fatur`, `uf`)
-  VALUES (710002, '12/2026', 202612, 202612, '071', '01', '000002', 710001, 710001, '0710', 'B', 80.10, 80.10, '', '2026-12-28', '341', 'SP');
+  `valortot`, `valorliq`, `flgst`, `datavenc`, `banco_fatur`, `uf`, `ta`)
+  VALUES (710002, '12/2026', 202612, 202612, '071', '01', '000002', 710001, 710001, '0710', 'B', 80.10, 80.10, '', '2026-12-28', '341', 'SP', '01B100');
 DELETE FROM `nfpix` WHERE `numnf` IN (710001, 710002);
 
 CREATE DATABASE IF NOT EXISTS `solvilio_pritavex`;
