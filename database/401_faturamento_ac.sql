@@ -280,6 +280,8 @@ DROP TABLE IF EXISTS `consum`;
 CREATE TABLE `consum` (
   `consreg`         INT          NOT NULL AUTO_INCREMENT,
   `matricula`       INT          NULL,
+  `id_antigo`       INT          NULL,
+  `idestado_civil`  INT          NULL,
   `nome`            VARCHAR(150) NULL,
   `cgc`             VARCHAR(20)  NULL,
   `cpf_cnpj`        VARCHAR(20)  NULL,

@@ -167,7 +167,8 @@ DELETE FROM `nfpix` WHERE `numnf` IN (710001, 710002);
 CREATE DATABASE IF NOT EXISTS `solvilio_pritavex`;
 USE `solvilio_pritavex`;
 
--- The register of consumers (`table_lc`) that the print joins for the consumer's kind (F, J) and CPF/CNPJ.
+-- The register of consumers (`table_lc`) that the print joins for the consumer's kind (F, J) and CPF/CNPJ; the
+-- start of billing (Iniciar Faturamento) copies its name and documents to billing's consum.
 DROP TABLE IF EXISTS `consumidor`;
 CREATE TABLE `consumidor` (
   `id` INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
@@ -210,7 +211,8 @@ CREATE TABLE `consumidor` (
   `observacao` TEXT NULL,
   KEY (`consreg_fatwin`)
 );
-INSERT INTO `consumidor` (`consreg_fatwin`, `tipo`, `cpf_cnpj`) VALUES (710001, 'F', '123.456.789-09');
+INSERT INTO `consumidor` (`consreg_fatwin`, `tipo`, `cpf_cnpj`, `nome`, `rg`, `numero`, `uf`, `cep`)
+  VALUES (710001, 'F', '123.456.789-09', 'MARIA DAS DORES', '1234567', '71', 'SP', '13000000');
 
 -- The company's set of units (`conjunto`: code and name) that the print shows with the continuity indicators.
 DROP TABLE IF EXISTS `conjunto`;

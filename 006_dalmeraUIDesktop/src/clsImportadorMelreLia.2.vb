@@ -6,7 +6,7 @@ Public Class clsImportadorMelreLia
     Public Class DynamicEntity
         Inherits DynamicObject
 
-        Friend properties As Dictionary(Of String, Object)
+        Public properties As Dictionary(Of String, Object)
 
         Public Sub New()
             properties = New Dictionary(Of String, Object)()
@@ -82,8 +82,9 @@ Public Class clsImportadorMelreLia
     End Class
 
     Public Class DynamicComparer
+        Implements IEqualityComparer(Of DynamicEntity)
 
-        Public Function [Equals](ByVal x As DynamicEntity, ByVal y As DynamicEntity) As Boolean
+        Public Function [Equals](ByVal x As DynamicEntity, ByVal y As DynamicEntity) As Boolean Implements IEqualityComparer(Of DynamicEntity).Equals
             If ReferenceEquals(x, y) Then
                 Return True
             End If
@@ -107,7 +108,7 @@ Public Class clsImportadorMelreLia
         ''' <summary>
         ''' Unlike Equals, a Nothing entity throws here instead of being handled.
         ''' </summary>
-        Public Function GetHashCode(ByVal entity As DynamicEntity) As Integer
+        Public Function GetHashCode(ByVal entity As DynamicEntity) As Integer Implements IEqualityComparer(Of DynamicEntity).GetHashCode
             If entity Is Nothing Then
                 Throw New ArgumentNullException("entity")
             End If

@@ -1236,7 +1236,7 @@ Partial Public Class clsImportadorMelreLia
                 entidade.AddProperty(column.ColumnName, data_convertida.ToString("yyyy-MM-dd"))
             ElseIf Boolean.TryParse(row(column).ToString(), bool_convertido) Then
                 entidade.AddProperty(column.ColumnName, bool_convertido)
-            ElseIf row(column).ToString.Contains(",") And Double.TryParse(row(column), double_convertido) Then
+            ElseIf row(column).ToString.Contains(",") AndAlso Double.TryParse(row(column), double_convertido) Then
                 entidade.AddProperty(column.ColumnName, double_convertido.ToString(culture))
             Else
                 entidade.AddProperty(column.ColumnName, row(column).ToString.Replace("\", ""))
