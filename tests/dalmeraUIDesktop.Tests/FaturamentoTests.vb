@@ -1,0 +1,209 @@
+Imports System.Windows.Forms
+Imports dalmera.BLL.Repositorio
+Imports dalmera.UI.Desktop
+Imports Xunit
+
+' Leituras/Faturamento and NF3e (issue 26) from their menu items, on units of the test's own (083.01.000001, route
+' 0830, which the route lists offer as 830) and the seeded B1 energy tariff (01B1011101, R$ 800,00 a MWh,
+' database/710_utilapi.sql), in the billing month 11/2026.
+<Collection("Programa")>
+Public Class FaturamentoTests
+    Private ReadOnly p As Programa
+
+    Public Sub New(p As Programa)
+        Me.p = p
+        Limpar()
+        repositorioBase.Executar("INSERT INTO `consum` (`consreg`, `nome`, `cpf_cnpj`, `uf`) VALUES (830001, 'TESTE FATURAMENTO', '52998224725', 'SP')")
+        repositorioBase.Executar("INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `conta`, `grupo`, `ta`, `clas`, `nome`, `cpf_cnpj`, " &
+                                 "`uf`, `rota`, `sequencia`, `fase`, `situacao`, `diavenc`, `banco`, `const`, `micro_geracao`, `pessoa`, `data_ligacao`, `codcidade`, `agrupa`) " &
+                                 "VALUES (830001, 830001, 830001, '083', '01', '000001', 'B', '01B100', '9101', 'TESTE FATURAMENTO', '52998224725', 'SP', '0830', '010', " &
+                                 "'M', 'L', 10, '756', 1, 0, 'F', '2020-01-10', 1, 1)")
+    End Sub
+
+    Private Shared Sub Limpar()
+        repositorioBase.Executar("DELETE FROM `nf3e_item` WHERE `numnf` IN (SELECT `numnf` FROM `nf` WHERE `unid_id` = 830003 UNION SELECT `numnf` FROM `nftransicao` WHERE `unid_id` = 830003)")
+        repositorioBase.Executar("DELETE FROM `temp_fatura_nf3e_a` WHERE `zona` = '083'")
+        For Each tabela In {"nftransicao", "nf", "leitmensal", "uc_faturamento"}
+            repositorioBase.Executar("DELETE FROM `" & tabela & "` WHERE `unid_id` IN (830001, 830003)")
+        Next
+        repositorioBase.Executar("DELETE FROM `leitura` WHERE `id_unid` = 830003")
+        repositorioBase.Executar("DELETE FROM `tarifa` WHERE `num` LIKE '01A401%'")
+        repositorioBase.Executar("DELETE FROM `consum` WHERE `consreg` = 830001")
+    End Sub
+
+    Private Sub Clicar(tela As Form, botao As String)
+        p.Ui(Sub() CType(Programa.Controle(tela, botao), Button).PerformClick())
+    End Sub
+
+    ' Types into a box and leaves it, as the focus does (its Leave handler runs).
+    Private Sub Sair(tela As Form, caixa As String, texto As String)
+        p.Ui(Sub()
+                 Dim c = Programa.Controle(tela, caixa)
+                 c.Text = texto
+                 c.GetType().GetMethod("OnLeave", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
+             End Sub)
+    End Sub
+
+    ' Processamento de Faturas of the route: the unit's reading of the month, 3000 to 3250 (250 kWh), billed at the
+    ' tariff; the invoice is left in nftransicao.
+    Private Sub Processar()
+        repositorioBase.Executar("INSERT INTO `leitmensal` (`zona`, `livro`, `conta`, `rota`, `seq`, `unid_id`, `cons_id`, `leit_ant`, `leit_atual`, `consumo`, " &
+                                 "`consumofat`, `dt_leitant`, `dt_leit`, `dt_aprest`, `dt_proxima_leit`, `status`, `sit`, `classe`, `ta`, `fase`, `const`, `diavenc`, " &
+                                 "`int_micro_geracao`, `nome`) VALUES ('083', '01', '000001', '0830', '010', 830001, 830001, 3000, 3250, 250, 250, '2026-10-30', " &
+                                 "'2026-11-30', '2026-12-01', '2026-12-30', 3, 'L', '9101', '01B100', 'M', 1, 10, 0, 'TESTE FATURAMENTO')")
+        p.Menu("mnuLeiturasFaturamento_GrupoB_AnalizeProcessamentoFaturas")
+        Dim tela = p.Tela("frmVerifContaGBNovo")
+        p.Ui(Sub()
+                 Programa.Controle(tela, "cbx_Faturamento_Normal_Por_Faixa_Rotas_Inicio").Text = "830"
+                 Programa.Controle(tela, "cbx_Faturamento_Normal_Por_Faixa_Rotas_Termino").Text = "830"
+             End Sub)
+        Clicar(tela, "btn_Faturamento_Normal_Por_Faixa_Rotas_Buscar")
+        Clicar(tela, "btn_Faturamento_Normal_Analizar")
+        Clicar(tela, "btn_Faturamento_Normal_Processar")
+        p.Ui(Sub() tela.Close())
+    End Sub
+
+    ' 250 x 0,80 = R$ 200,00.
+    <Fact>
+    Public Sub ProcessamentoFaturas_FaturaOConsumoLidoPelaTarifa()
+        Processar()
+        Assert.Contains("Fatura normal calculada com sucesso.", p.Caixas.Textos)
+        Dim fatura = repositorioBase.ConsultarTabela("SELECT `valortot`, `itensserv` FROM `nftransicao` WHERE `unid_id` = 830001").Rows(0)
+        Assert.Equal(200D, CDec(fatura("valortot")))
+        Assert.Contains("0302020090?200$ ( 250 x 0,80000 )", CStr(fatura("itensserv")))
+        Limpar()
+    End Sub
+
+    ' Finalizar De Rota's move of the unit's invoices from nftransicao to nf.
+    Private Shared Sub FinalizarRota(unidade As Integer)
+        repositorioBase.Executar("INSERT INTO `nf` SELECT * FROM `nftransicao` WHERE `unid_id` = @unidade", New With {unidade})
+        repositorioBase.Executar("DELETE FROM `nftransicao` WHERE `unid_id` = @unidade", New With {unidade})
+    End Sub
+
+    ' Grupo A Cálculo of a group A unit (083.02.000001, contracted demand 100 kW peak and 120 kW off-peak) with the
+    ' month's readings typed: 1500 kWh and 90 kW peak, 4000 kWh and 110 kW off-peak; the A4 tariffs R$ 1.100,00 and
+    ' 450,00 a MWh (their energy parts, TE, 400,00 and 300,00), R$ 45,00 and 15,00 a kW. Calculates and saves the
+    ' invoice; returns the screen's total.
+    Private Function SalvarFaturaGrupoA() As String
+        repositorioBase.Executar("INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `conta`, `grupo`, `ta`, `clas`, `nome`, `cpf_cnpj`, " &
+                                 "`uf`, `rota`, `sequencia`, `fase`, `situacao`, `diavenc`, `banco`, `const`, `micro_geracao`, `pessoa`, `data_ligacao`, `codcidade`, " &
+                                 "`agrupa`, `const_kwh_p`, `const_kwh_fp`, `const_kw_p`, `const_kw_fp`, `dem_contr_ponta`, `dem_contr_fp`, `tensao`, `tipo_medicao`, " &
+                                 "`complement`, `numero_caixa`) VALUES (830003, 830003, 830001, '083', '02', '000001', 'A', '01A400', '3100', 'TESTE GRUPO A', " &
+                                 "'11222333000181', 'SP', '0831', '010', 'T', 'L', 10, '756', 1, 0, 'J', '2020-01-10', 1, 0, 1, 1, 1, 1, 100, 120, '13800', '1', '', '')")
+        repositorioBase.Executar("INSERT INTO `tarifa` (`num`, `referencia`, `limitkwh`, `descri`, `valor`, `datanova`, `un`) VALUES " &
+                                 "('01A4011105', '2026-01-01', '999999', 'A4 PONTA', 1100, '01/01/2026', 'MWh'), ('01A4011106', '2026-01-01', '999999', 'A4 FORA PONTA', 450, '01/01/2026', 'MWh'), " &
+                                 "('01A4011305', '2026-01-01', '999999', 'A4 TE PONTA', 400, '01/01/2026', 'MWh'), ('01A4011306', '2026-01-01', '999999', 'A4 TE FORA PONTA', 300, '01/01/2026', 'MWh'), " &
+                                 "('01A4012101', '2026-01-01', '999999', 'A4 DEMANDA PONTA', 45, '01/01/2026', 'kW'), ('01A4012102', '2026-01-01', '999999', 'A4 DEMANDA FORA PONTA', 15, '01/01/2026', 'kW')")
+        p.Caixas.Resposta = DialogResult.Yes
+        p.Menu("mnuLeiturasFaturamento_GrupoA_Calculo")
+        Dim tela = p.Tela("frmFaturamentoGrupoA")
+        Sair(tela, "txtZona", "083")
+        Sair(tela, "txtLivro", "02")
+        Sair(tela, "txtConta", "000001")
+        Sair(tela, "txtLeituraAtualP", "1500")
+        Sair(tela, "txtLeituraAtualFP", "4000")
+        Sair(tela, "txtDemandaAtualP", "90")
+        Sair(tela, "txtDemandaAtualFP", "110")
+        Clicar(tela, "btnSalvarLeituras")
+        Clicar(tela, "btnCalcularFatura")
+        Dim total = p.Ui(Function() Programa.Controle(tela, "lblTotal").Text)
+        Clicar(tela, "btnSalvarFatura")
+        p.Ui(Sub() tela.Close())
+        p.Caixas.Resposta = DialogResult.None
+        Return total
+    End Function
+
+    ' Energy 1500 x 1,10 + 4000 x 0,45; demand 90 x 45 + 110 x 15, and the 10 kW short of each contracted demand.
+    <Fact>
+    Public Sub FaturamentoGrupoA_CalculaESalvaOsItensDaFatura()
+        Assert.Equal("R$ 9.750,00", SalvarFaturaGrupoA())
+        Assert.Contains("Fatura Salva com Sucesso!", p.Caixas.Textos)
+        Assert.Equal(9750D, CDec(repositorioBase.ConsultarTabela("SELECT `valortot` FROM `nftransicao` WHERE `unid_id` = 830003").Rows(0)(0)))
+        Dim itens = repositorioBase.ConsultarTabela("SELECT `prod_x_prod`, `prod_v_prod` FROM `nf3e_item` i JOIN `nftransicao` n ON n.`numnf` = i.`numnf` " &
+                                                    "WHERE n.`unid_id` = 830003 AND i.`prod_v_prod` <> 0 ORDER BY i.`n_item`").Rows.Cast(Of DataRow)()
+        Assert.Equal({"CONSUMO PONTA 1650", "CONSUMO FORA PONTA 1800", "DEMANDA PONTA 4050", "DIF. DEMANDA CONTRATADA PONTA 450", "DEMANDA FORA PONTA 1650",
+                      "DIF. DEMANDA CONTRATADA FORA PONTA 150"}, itens.Select(Function(i) CStr(i(0)).Trim() & " " & CDec(i(1)).ToString("0")))
+        Limpar()
+    End Sub
+
+    ' The group A invoice, its route closed, is sent from NF3e Enviar to the authorization stand-in (started here
+    ' unless one runs), which authorizes it; NF3e Cancelar then cancels it there.
+    <Fact>
+    Public Sub NF3e_FaturaGrupoAAutorizadaECancelada()
+        SalvarFaturaGrupoA()
+        FinalizarRota(830003)
+        Dim numnf = CStr(repositorioBase.ConsultarTabela("SELECT `numnf` FROM `nf` WHERE `unid_id` = 830003").Rows(0)(0))
+        Dim pasta = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "nf3e_teste")).FullName
+        Dim autorizador As New NF3eAutorizador.Autorizador(Configuration.ConfigurationManager.AppSettings(dalmera.SuiteClient.NSSuite.ChaveUrl))
+        Try
+            autorizador.Iniciar()
+        Catch ex As Net.HttpListenerException
+            autorizador = Nothing
+        End Try
+        Try
+            p.Menu("mnuMovimentacaoArquivos_NF3E_Exportar")
+            Dim envio = p.Tela("frmExportaNF3E")
+            p.Ui(Sub()
+                     Programa.Controle(envio, "txtDiretorio").Text = pasta
+                     CType(Programa.Controle(envio, "opbGrupoA"), RadioButton).Checked = True
+                 End Sub)
+            Clicar(envio, "btn_Exportar")
+            p.Ui(Sub() envio.Close())
+            Dim nf3e = repositorioBase.ConsultarTabela("SELECT `enviadonf3e`, `jsondadossefaz` FROM `temp_fatura_nf3e_a` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)
+            Assert.True(CBool(nf3e("enviadonf3e")))
+            Assert.Contains("Autorizado", CStr(nf3e("jsondadossefaz")))
+
+            p.Caixas.Resposta = DialogResult.Yes
+            p.Menu("mnuMovimentacaoArquivos_NF3E_Cancelar")
+            Dim cancela = p.Tela("frmCancelarNF3E")
+            p.Ui(Sub()
+                     CType(Programa.Controle(cancela, "opbGrupoA"), RadioButton).Checked = True
+                     Programa.Controle(cancela, "txtArquivo").Text = pasta
+                     Programa.Controle(cancela, "txtNF3E").Text = numnf
+                 End Sub)
+            Clicar(cancela, "cmdCancelar")
+            p.Ui(Sub() cancela.Close())
+            p.Caixas.Resposta = DialogResult.None
+            Assert.Contains("Arquivo XML Cancelado com sucesso", String.Join("|", p.Caixas.Textos))
+            Assert.True(CBool(repositorioBase.ConsultarTabela("SELECT `canceladonf3e` FROM `temp_fatura_nf3e_a` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)(0)))
+        Finally
+            If autorizador IsNot Nothing Then autorizador.Parar()
+        End Try
+        Limpar()
+    End Sub
+
+    ' The invoice of Processamento de Faturas, its route closed, mailed from Fatura por E-mail to the consumer's
+    ' address through the SMTP sink (started here on the email.PortaSMTP port), with its PDF.
+    <Fact>
+    Public Sub FaturaPorEmail_EnviaAFaturaEmPdf()
+        Processar()
+        FinalizarRota(830001)
+        repositorioBase.Executar("UPDATE `consum` SET `email` = 'teste.fatura@cliente.example' WHERE `consreg` = 830001")
+        Dim sink As New SmtpSink.ServidorSmtp(CInt(GetConfig("email.PortaSMTP")), IO.Path.Combine(IO.Path.GetTempPath(), "email_teste_" & Date.Now.Ticks))
+        sink.Iniciar()
+        Try
+            p.Menu("mnuLeiturasFaturamento_FaturaEmail")
+            Dim tela = p.Tela("frmEnvioFaturaEmail_v2")
+            p.Ui(Sub()
+                     Programa.Controle(tela, "dtpMesAnoDe").Text = "11/2026"
+                     Programa.Controle(tela, "dtpMesAnoAte").Text = "11/2026"
+                 End Sub)
+            Clicar(tela, "btnConsultar")
+            p.Ui(Sub()
+                     Dim grade = CType(Programa.Controle(tela, "dgvFaturas"), DataGridView)
+                     Dim linha = grade.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("Identificador").Value).StartsWith("083"))
+                     grade.GetType().GetMethod("OnCellContentClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                         Invoke(grade, {New DataGridViewCellEventArgs(grade.Columns("Selecionar").Index, linha.Index)})
+                 End Sub)
+            p.Post(Sub() CType(Programa.Controle(tela, "btnEnviarSelecionados"), Button).PerformClick())
+            p.Esperar(Function() IO.Directory.GetFiles(sink.Pasta, "*.eml").Length > 0 AndAlso Programa.Aberta("FrmBarraProgressoGenerica") Is Nothing, 120)
+            p.Ui(Sub() tela.Close())
+        Finally
+            sink.Parar()
+        End Try
+        Dim mensagem = IO.File.ReadAllText(IO.Directory.GetFiles(sink.Pasta, "*.eml").Single())
+        Assert.Contains("X-Envelope-To: <teste.fatura@cliente.example>", mensagem)
+        Assert.Contains("application/pdf", mensagem)
+        Limpar()
+    End Sub
+End Class
