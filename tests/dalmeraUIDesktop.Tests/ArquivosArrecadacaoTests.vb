@@ -161,4 +161,70 @@ Public Class ArquivosArrecadacaoTests
         Assert.Contains("<unidade_consumidora codigo=""07101000001"">", xml)
         Assert.Contains("<classe_consumo>RES</classe_consumo>", xml)
     End Sub
+    ' A utility bill paid at Caixa's counter: the file's G record names the invoice in its bar code (number, month,
+    ' zone, book, account); it is settled, the file's items are written (its header numbered as the file) and the file
+    ' goes to baixados.
+    <Fact>
+    Public Sub RetornoContaDeConsumo_BaixaAFaturaDoCodigoDeBarras()
+        Dim numnf = Fatura("04/2026", #4/20/2026#, 56.78D)
+        repositorioBase.Executar("REPLACE INTO `bancos` (`ban_id`, `nrbco`, `nmbco`, `tpmovto`, `grupo`, `ativo`) VALUES (104, '104', 'CAIXA ECONOMICA', 'A', 'A', 'S')")
+        Dim destino = Pasta("retorno" & numnf)
+        Directory.CreateDirectory(Path.Combine(destino, "baixados"))
+        Dim arquivo = Path.Combine(destino, "arr104.ret")
+        Dim barra = "8360" & "00000005678" & "0001" & numnf.ToString("000000000") & "0426" & "071" & "01" & "0000001"
+        File.WriteAllLines(arquivo, {("A2" & "112233".PadRight(20) & "PRITAVEX".PadRight(20) & "104" & "CAIXA".PadRight(20) & "20260419" & (numnf Mod 1000000).ToString("000000") & "04CODIGO DE BARRAS").PadRight(150),
+                                     ("G" & "0420".PadRight(20) & "20260418" & "20260419" & barra & "000000005678" & "0000120" & "00000001" & "04200001" & "1" & Space(23) & "1").PadRight(150),
+                                     ("Z000003" & "00000000000005678").PadRight(150)})
+        p.Menu("mnuRecebimentos_DiretoArrecadadores")
+        Dim tela = p.Tela("frmRecArq")
+        p.Ui(Sub()
+                 Dim bancos = C(Of ComboBox)(tela, "cmbBanco")
+                 bancos.SelectedIndex = bancos.Items.Cast(Of Object)().ToList().FindIndex(Function(b) bancos.GetItemText(b).StartsWith("104"))
+                 C(Of TextBox)(tela, "txtArq").Text = arquivo
+                 C(Of TextBox)(tela, "txtMesAno").Text = "04/2026"
+                 C(Of Button)(tela, "cmdAnalis").PerformClick()
+             End Sub)
+        p.Caixas.Resposta = DialogResult.Yes
+        p.Post(Sub() C(Of Button)(tela, "cmdExec").PerformClick())
+        ' The general listing is shown (modal) before the file is moved.
+        p.Esperar(Function() Programa.Aberta("frmViewRelatorios") IsNot Nothing)
+        p.Caixas.Resposta = DialogResult.None
+        p.Ui(Sub() Programa.Aberta("frmViewRelatorios").Close())
+        p.Esperar(Function() File.Exists(Path.Combine(destino, "baixados", "BX" & Date.Now.ToString("ddMMyyyy") & "-arr104.ret")))
+        p.Ui(Sub() tela.Close())
+        Assert.Equal("P", repositorioBase.ConsultarTabela("SELECT `flgst` FROM `nf` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)(0))
+        Assert.Equal("Baixada", repositorioBase.ConsultarTabela("SELECT `avisos` FROM `bxarqbco_arr_itens` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)(0))
+    End Sub
+
+    ' A cut made before the invoice was paid is registered afterwards on its notice, picked by its number (regnum).
+    <Fact>
+    Public Sub RegistrarCorteEspecial_GravaODiaDoCorteNoReaviso()
+        Dim numnf = Fatura("03/2026", #3/15/2026#, 99.99D)
+        repositorioBase.Executar("UPDATE `nf` SET `flgst` = 'P', `datapag` = '2026-04-10' WHERE `numnf` = @numnf", New With {numnf})
+        repositorioBase.Executar("INSERT INTO `concorte` (`cons_id`, `unid_id`, `zona`, `livro`, `conta`, `numnf`, `mesano`, `valor`, `datavenc`, `datapag`, " &
+                                 "`datareav`, `prazoreav`, `dataentrega`, `sit`, `ta`) VALUES (710001, 710001, '071', '01', '000001', @numnf, '03/2026', " &
+                                 "99.99, '2026-03-15', '2026-04-10', '2026-03-20', '2026-04-05', '2026-03-21', 'P', '01B100')", New With {numnf})
+        Dim regnum = CInt(repositorioBase.ConsultarTabela("SELECT `regnum` FROM `concorte` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)(0))
+        p.Menu("mnuAtendimentoComercial_ReavisoCorte_RegistrarCorteEspecial")
+        Dim tela = p.Tela("frmConfirmaCorteEspecial")
+        Try
+            p.Ui(Sub()
+                     Using tela
+                         C(Of TextBox)(tela, "txtZona").Text = "071"
+                         C(Of TextBox)(tela, "txtLivro").Text = "01"
+                         C(Of TextBox)(tela, "txtConta").Text = "000001"
+                         C(Of Button)(tela, "cmdBuscar").PerformClick()
+                         Dim faturas As Object = Programa.Controle(tela, "msfgDados")
+                         faturas.Row = Enumerable.Range(1, faturas.Rows - 1).First(Function(r) faturas.get_TextMatrix(r, 15) = CStr(regnum))
+                         GetType(Control).GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(faturas, {EventArgs.Empty})
+                         C(Of DateTimePicker)(tela, "dtpCorte").Value = #4/8/2026#
+                         C(Of Button)(tela, "cmdSalvar").PerformClick()
+                     End Using
+                 End Sub)
+            Assert.Equal(#4/8/2026#, CDate(repositorioBase.ConsultarTabela("SELECT `datacorte` FROM `concorte` WHERE `regnum` = @regnum", New With {regnum}).Rows(0)(0)))
+        Finally
+            repositorioBase.Executar("UPDATE `uc_faturamento` SET `situacao` = 'L', `data_corte` = NULL WHERE `id` = 710001")
+            repositorioBase.Executar("DELETE FROM `concorte` WHERE `regnum` = @regnum", New With {regnum})
+        End Try
+    End Sub
 End Class
