@@ -448,8 +448,10 @@ Partial Friend Class frmDeclaracaoQuitacao
                 End If
             End With
 
+            ' Every invoice row is written, the first one too (the rows start at 0, as in lsvDia
+            ' above): a year with a single invoice still gets its invoice line.
             With lsvFaturas
-                If .Items.Count > 1 Then
+                If .Items.Count > 0 Then
                     lblInfoG.Text = " Gravando as faturas aguarde... "
                     lblInfoG.Refresh()
 
@@ -472,8 +474,7 @@ Partial Friend Class frmDeclaracaoQuitacao
 
                     Call BarraProgresso(ProgressBarG, lblPercG, lblInfoG, 0, .Items.Count - 1, "")
 
-                    ' Row 0 is never written, and with a single row nothing is saved.
-                    For intCont = 1 To .Items.Count - 1
+                    For intCont = 0 To .Items.Count - 1
                         If JaExisteReg(CInt(.Items(intCont).SubItems(1).Text), .Items(intCont).SubItems(2).Text, .Items(intCont).SubItems(3).Text, .Items(intCont).SubItems(4).Text, CShort(VB.Right(.Items(intCont).SubItems(0).Text, 4)), 1, CDbl(.Items(intCont).SubItems(5).Text), .Items(intCont).SubItems(0).Text) = False Then
                             lint_Cont += 1
 

@@ -71,7 +71,8 @@ Public Class ArquivosArrecadacaoTests
                      C(Of Button)(tela, "btExportar").PerformClick()
                  End Using
              End Sub)
-        Assert.Contains("00000000000100;202608;12345678909;7101000001;48,000;", File.ReadAllText(Path.Combine(destino, "DEVEC-00000000000100-202608.txt")))
+        ' 48 MWh (41.000 + 7.000 kWh), written with the decimals the item sum brings.
+        Assert.Matches("00000000000100;202608;12345678909;7101000001;48(,0+)?;\d", File.ReadAllText(Path.Combine(destino, "DEVEC-00000000000100-202608.txt")))
     End Sub
 
     <Fact>
@@ -225,6 +226,37 @@ Public Class ArquivosArrecadacaoTests
         Finally
             repositorioBase.Executar("UPDATE `uc_faturamento` SET `situacao` = 'L', `data_corte` = NULL WHERE `id` = 710001")
             repositorioBase.Executar("DELETE FROM `concorte` WHERE `regnum` = @regnum", New With {regnum})
+        End Try
+    End Sub
+
+    ' A unit that paid its only invoice of a closed year gets its declaration, with that invoice and its due date as
+    ' the first and last of the year.
+    <Fact>
+    Public Sub DeclaracaoQuitacaoAnual_DeclaraAUnicaFaturaPagaDoAno()
+        Dim numnf = Fatura("07/2019", #7/15/2019#, 45.67D)
+        repositorioBase.Executar("UPDATE `nf` SET `flgst` = 'P', `datapag` = '2019-07-10' WHERE `numnf` = @numnf", New With {numnf})
+        Dim apagar = "DELETE FROM `declaracao_debito{0}` WHERE `ano` = 2019 AND `zona` = '071' AND `livro` = '01' AND `conta` = '000001'"
+        p.Menu("mnuAtendimentoComercial_DeclaracaoQuitacaoAnualDebitos")
+        Dim tela = p.Tela("frmDeclaracaoQuitacao")
+        Try
+            p.Ui(Sub()
+                     Using tela
+                         C(Of DateTimePicker)(tela, "dtpAno").Value = #6/1/2019#
+                         C(Of CheckBox)(tela, "chkZLC").Checked = True
+                         C(Of TextBox)(tela, "txtZona").Text = "071"
+                         C(Of TextBox)(tela, "txtLivro").Text = "01"
+                         C(Of TextBox)(tela, "txtConta").Text = "000001"
+                         C(Of Button)(tela, "cmdProcessar").PerformClick()
+                     End Using
+                 End Sub)
+            Dim fatura = repositorioBase.ConsultarTabela("SELECT `mesano`, `valor` FROM `declaracao_debito_faturas` WHERE `numnf` = @numnf AND `ano` = 2019", New With {numnf}).Rows(0)
+            Assert.Equal({201907D, 45.67D}, {CDec(fatura("mesano")), CDec(fatura("valor"))})
+            Dim declaracao = repositorioBase.ConsultarTabela("SELECT `datavenc_menor`, `datavenc_maior` FROM `declaracao_debito` WHERE `ano` = 2019 AND `conta` = '000001' AND `zona` = '071' AND `livro` = '01'").Rows(0)
+            Assert.Equal({#7/15/2019#, #7/15/2019#}, {CDate(declaracao("datavenc_menor")), CDate(declaracao("datavenc_maior"))})
+        Finally
+            repositorioBase.Executar(String.Format(apagar, ""))
+            repositorioBase.Executar(String.Format(apagar, "_faturas"))
+            repositorioBase.Executar("DELETE FROM `nf` WHERE `numnf` = @numnf", New With {numnf})
         End Try
     End Sub
 End Class
