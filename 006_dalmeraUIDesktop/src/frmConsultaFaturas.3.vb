@@ -106,15 +106,15 @@ Partial Public Class frmConsultaFaturas
                 .Cells(cValorSubvencao.Index).Value = fatura("valor_subvencao")
                 .Cells(cValorDiversos.Index).Value = fatura("valor_diversos")
                 .Cells(cValorDevolucoes.Index).Value = fatura("valor_devolucoes")
-                ' Only this average is guarded. A DBNull or non-numeric value is shown as 0
-                ' instead of the raw value.
+                ' A unit with no earlier invoice has no averages (DBNull): they are shown as 0, as the
+                ' report adds the peak and off-peak ones.
                 If Not IsDBNull(fatura("consumo_medio_lido")) AndAlso IsNumeric(fatura("consumo_medio_lido")) Then
                     .Cells(cMediaLida.Index).Value = Convert.ToDouble(fatura("consumo_medio_lido"))
                 Else
                     .Cells(cMediaLida.Index).Value = 0R
                 End If
-                .Cells(cMediaLidaPonta.Index).Value = fatura("consumo_medio_lido_p")
-                .Cells(cMediaLidaFPonta.Index).Value = fatura("consumo_medio_lido_fp")
+                .Cells(cMediaLidaPonta.Index).Value = If(IsDBNull(fatura("consumo_medio_lido_p")), 0R, fatura("consumo_medio_lido_p"))
+                .Cells(cMediaLidaFPonta.Index).Value = If(IsDBNull(fatura("consumo_medio_lido_fp")), 0R, fatura("consumo_medio_lido_fp"))
                 ' "C" maps to Cancelada and "P" maps to Paga. Any other flag, including an
                 ' unexpected one, is shown as Em Aberto.
                 .Cells(cSituacao.Index).Value = IIf(fatura("flgst") = "C", "Cancelada", IIf(fatura("flgst") = "P", "Paga", "Em Aberto"))
