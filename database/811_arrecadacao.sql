@@ -35,17 +35,18 @@ CREATE TABLE IF NOT EXISTS `execucao_automatica` (
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 -- Relatórios > Arrecadação > Duplicidade (frmRelDuplicidadePagto): the movements of the double payments (refunds,
--- billed and collected items) with the running balances, and the refunds entered by hand.
+-- billed and collected items) with the running balances, and the refunds entered by hand. Its columns in the order of
+-- AUX_DUPLICIDADE_PAGAMENTO, which the screen fills with INSERT ... SELECT *.
 CREATE TABLE IF NOT EXISTS `duplicidade_pagamento` (
-  `id`             INT           NOT NULL AUTO_INCREMENT,
   `anomes`         INT           NULL,
+  `id`             INT           NOT NULL AUTO_INCREMENT,
   `movto`          DATE          NULL,
+  `lancado`        DECIMAL(15,2) NULL,
+  `cobranca`       DECIMAL(15,2) NULL,
   `faturado`       DECIMAL(15,2) NULL,
   `arrecadado`     DECIMAL(15,2) NULL,
   `saldo_aberto`   DECIMAL(15,2) NULL,
-  `lancado`        DECIMAL(15,2) NULL,
   `manual`         DECIMAL(15,2) NULL,
-  `cobranca`       DECIMAL(15,2) NULL,
   `saldo_contabil` DECIMAL(15,2) NULL,
   `numnf`          BIGINT        NULL,
   `mesano`         VARCHAR(7)    NULL,
