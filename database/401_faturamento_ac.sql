@@ -197,6 +197,7 @@ CREATE TABLE `codigos` (
   `situacao`             VARCHAR(20)  NULL,
   `flgcasc`              VARCHAR(1)   NULL,
   `flgconv115`           VARCHAR(1)   NULL,
+  `clasconv115`          VARCHAR(4)   NULL,
   `flgmedidor`           VARCHAR(1)   NULL,
   `flgpiscof`            VARCHAR(1)   NULL,
   `flgproc`              VARCHAR(1)   NULL,
@@ -230,10 +231,11 @@ CREATE TABLE `controle_utrp_devol` (
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 -- Overdue-invoice notices and cuts (repositorioConcorte): the overdue invoice (numnf, mesano) of an account and
--- the invoice that carries the notice (fat_numnf, fat_anomes_fat).
+-- the invoice that carries the notice (fat_numnf, fat_anomes_fat); each notice numbered by regnum, the key by which
+-- the cut screens (frmCortes, frmConfirmaCorteEspecial) pick it.
 DROP TABLE IF EXISTS `concorte`;
 CREATE TABLE `concorte` (
-  `id`             INT           NOT NULL AUTO_INCREMENT,
+  `regnum`         INT           NOT NULL AUTO_INCREMENT,
   `cons_id`        INT           NULL,
   `unid_id`        INT           NULL,
   `zona`           VARCHAR(10)   NOT NULL,
@@ -264,12 +266,11 @@ CREATE TABLE `concorte` (
   `leitura`        VARCHAR(20)   NULL,
   `codbarra`       VARCHAR(60)   NULL,
   `dvcodbarra`     VARCHAR(10)   NULL,
-  `regnum`         VARCHAR(20)   NULL,
   `ordimp`         INT           NULL,
   `grafica`        VARCHAR(1)    NULL,
   `ap_saude`       VARCHAR(1)    NULL,
   `concorte`       VARCHAR(1)    NULL,
-  PRIMARY KEY (`id`),
+  PRIMARY KEY (`regnum`),
   KEY (`zona`, `livro`, `conta`, `numnf`),
   KEY (`fat_numnf`, `fat_anomes_fat`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
@@ -443,7 +444,8 @@ ALTER TABLE `consumos_historico` DROP PRIMARY KEY,
   ADD KEY (`anomes_fechamento`, `unid_id`);
 
 -- Amounts billed or credited to the accounts over a period (repositorioConvenios): convenio is the item code
--- (codigos.num), sit Novo, Alterado, Pago, Cancelado or Removido; numnf_gerou/anomes_fat_gerou the invoice it came from.
+-- (codigos.num), sit Novo, Alterado, Pago, Cancelado or Removido; numnf_gerou/anomes_fat_gerou the invoice it came from,
+-- read as numnf/anomes_fat by the group A billing's SQL.
 DROP TABLE IF EXISTS `convenios`;
 CREATE TABLE `convenios` (
   `id`                INT           NOT NULL AUTO_INCREMENT,
@@ -470,6 +472,8 @@ CREATE TABLE `convenios` (
   `motivo`            VARCHAR(255)  NULL,
   `numnf_gerou`       DOUBLE        NULL,
   `anomes_fat_gerou`  VARCHAR(7)    NULL,
+  `numnf`             DOUBLE        AS (`numnf_gerou`) VIRTUAL,
+  `anomes_fat`        VARCHAR(7)    AS (`anomes_fat_gerou`) VIRTUAL,
   `banarrec`          INT           NULL,
   `banident`          VARCHAR(100)  NULL,
   PRIMARY KEY (`id`),
