@@ -1,0 +1,58 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports dalmera.BLL.Repositorio
+Imports Xunit
+
+' Relatórios > Conferência do Faturamento opened from its menu item in the running program, reading what the report
+' was handed (the Crystal stand-in keeps a copy of its data source).
+<Collection("Programa")>
+Public Class RelatoriosFechamentoTests
+    Private ReadOnly p As Programa
+
+    Public Sub New(p As Programa)
+        Me.p = p
+    End Sub
+
+    ' The billing month (mes.ano.faturamento) is the one the conference is for: its invoices in transition are totalled.
+    <Fact>
+    Public Sub ConferenciaDoFaturamento_TotalizaOMesEmFaturamento()
+        Dim mesAno = CStr(repositorioBase.ConsultarTabela("SELECT `valor` FROM `configuracoes` WHERE `nome` = 'mes.ano.faturamento'").Rows(0)(0))
+        Dim anoMes = mesAno.Substring(3) & mesAno.Substring(0, 2)
+        Const limpa As String = "DELETE FROM `nftransicao` WHERE `rota` = '9128'; DELETE FROM `nf` WHERE `rota` = '9128'; DELETE FROM `munic` WHERE `cod` = '912800'"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `munic` (`cod`, `nome`, `zona`) VALUES ('912800', 'CONFERENCIA', '912'); " &
+            "INSERT INTO `nf` (`numnf`, `mesano`, `rota`) VALUES (912800, '01/2031', '9128'); " &
+            "INSERT INTO `nftransicao` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, `grupo`, `ta`, `codclas`, `flgst`, `fase`, `valortot`, `itensserv`) VALUES " &
+            $"(912801, '{mesAno}', {anoMes}, {anoMes}, '912', '01', '000001', 912801, 912801, '9128', 'B', '01B100', '9101', '', 'M', 120, '030201009?150$;030202009?120.00$;'), " &
+            $"(912802, '{mesAno}', {anoMes}, {anoMes}, '912', '01', '000002', 912802, 912802, '9128', 'B', '01B100', '9101', '', 'M', 160, '030201009?200$;030202009?160.00$;')")
+        Try
+            p.Menu("mnuRelatorio_ConferenciaFaturamento")
+            Dim tela = p.Tela("frmRelEFechamento")
+            Dim imprimir = p.Ui(Function()
+                                    For Each combo In {"cmbMesIni", "cmbMesFim", "cmbRotaIni", "cmbRotaFim"}
+                                        Dim c = CType(Programa.Controle(tela, combo), ComboBox)
+                                        c.SelectedIndex = c.FindStringExact(If(combo.StartsWith("cmbMes"), mesAno.Substring(0, 2), "9128"))
+                                    Next
+                                    Programa.Controle(tela, "txtAno").Text = mesAno.Substring(3)
+                                    For Each cidade As ListViewItem In CType(Programa.Controle(tela, "lvsCidades"), ListView).Items
+                                        cidade.Checked = True
+                                    Next
+                                    Return CType(Programa.Controle(tela, "cmdImprimir"), Button)
+                                End Function)
+            p.Post(AddressOf imprimir.PerformClick)
+            Dim visor = p.Tela("frmViewRelatorios")
+            Dim tabelas = p.Ui(Function()
+                                   Dim rpt = visor.GetType().GetField("rpt").GetValue(visor)
+                                   Dim lista = rpt.GetType().BaseType.BaseType.GetProperty("Tabelas", BindingFlags.NonPublic Or BindingFlags.Instance)
+                                   visor.Close()
+                                   Return CType(lista.GetValue(rpt), IEnumerable(Of DataTable)).ToList()
+                               End Function)
+            ' Group B, class by class: the two residential units, 350 kWh billed.
+            Assert.Contains(tabelas(0).Rows.Cast(Of DataRow)(), Function(r) $"{r("GRUPO102")} {r("GRUPO106")}" = "2 350,00")
+            Assert.StartsWith($"NÃO OFICIAL - SIMPLES CONFERÊNCIA {mesAno.Substring(0, 2)} de {mesAno.Substring(3)}", CStr(tabelas(1).Rows(0)("CABECALHO01")))
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
+End Class
