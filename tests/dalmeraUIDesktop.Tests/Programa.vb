@@ -183,6 +183,19 @@ Public Class Programa
         Return Ui(Function() Aberta("frmPrincipal"))
     End Function
 
+    ' Clicks the button (the report viewer is modal) and returns the tables of the report the viewer shows (the
+    ' Crystal stand-in keeps a copy of its data source), closing it.
+    Public Function Relatorio(botao As Button) As List(Of DataTable)
+        Post(AddressOf botao.PerformClick)
+        Dim visor = Tela("frmViewRelatorios")
+        Return Ui(Function()
+                      Dim rpt = visor.GetType().GetField("rpt").GetValue(visor)
+                      Dim tabelas = rpt.GetType().BaseType.BaseType.GetProperty("Tabelas", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                      visor.Close()
+                      Return CType(tabelas.GetValue(rpt), IEnumerable(Of DataTable)).ToList()
+                  End Function)
+    End Function
+
     ' Clicks the main menu's item of that name, as a user does (a disabled item does nothing).
     Public Sub Menu(nome As String)
         Dim principal = Tela("frmPrincipal")

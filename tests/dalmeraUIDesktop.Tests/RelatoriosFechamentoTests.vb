@@ -1,10 +1,9 @@
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports dalmera.BLL.Repositorio
 Imports Xunit
 
 ' Relatórios > Conferência do Faturamento opened from its menu item in the running program, reading what the report
-' was handed (the Crystal stand-in keeps a copy of its data source).
+' was handed.
 <Collection("Programa")>
 Public Class RelatoriosFechamentoTests
     Private ReadOnly p As Programa
@@ -39,14 +38,7 @@ Public Class RelatoriosFechamentoTests
                                     Next
                                     Return CType(Programa.Controle(tela, "cmdImprimir"), Button)
                                 End Function)
-            p.Post(AddressOf imprimir.PerformClick)
-            Dim visor = p.Tela("frmViewRelatorios")
-            Dim tabelas = p.Ui(Function()
-                                   Dim rpt = visor.GetType().GetField("rpt").GetValue(visor)
-                                   Dim lista = rpt.GetType().BaseType.BaseType.GetProperty("Tabelas", BindingFlags.NonPublic Or BindingFlags.Instance)
-                                   visor.Close()
-                                   Return CType(lista.GetValue(rpt), IEnumerable(Of DataTable)).ToList()
-                               End Function)
+            Dim tabelas = p.Relatorio(imprimir)
             ' Group B, class by class: the two residential units, 350 kWh billed.
             Assert.Contains(tabelas(0).Rows.Cast(Of DataRow)(), Function(r) $"{r("GRUPO102")} {r("GRUPO106")}" = "2 350,00")
             Assert.StartsWith($"NÃO OFICIAL - SIMPLES CONFERÊNCIA {mesAno.Substring(0, 2)} de {mesAno.Substring(3)}", CStr(tabelas(1).Rows(0)("CABECALHO01")))

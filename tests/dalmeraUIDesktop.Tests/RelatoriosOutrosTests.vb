@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports dalmera.BLL.Repositorio
 Imports Xunit
@@ -13,16 +12,8 @@ Public Class RelatoriosOutrosTests
         Me.p = p
     End Sub
 
-    ' Clicks the button (the viewer is modal) and returns the rows of the report the viewer shows, closing it.
     Private Function Relatorio(botao As Button) As DataTable
-        p.Post(AddressOf botao.PerformClick)
-        Dim visor = p.Tela("frmViewRelatorios")
-        Return p.Ui(Function()
-                        Dim rpt = visor.GetType().GetField("rpt").GetValue(visor)
-                        Dim tabelas = rpt.GetType().BaseType.BaseType.GetProperty("Tabelas", BindingFlags.NonPublic Or BindingFlags.Instance)
-                        visor.Close()
-                        Return CType(tabelas.GetValue(rpt), IEnumerable(Of DataTable)).Single()
-                    End Function)
+        Return p.Relatorio(botao).Single()
     End Function
 
     <Fact>
