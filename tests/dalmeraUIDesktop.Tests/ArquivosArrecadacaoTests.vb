@@ -8,13 +8,24 @@ Imports Xunit
 ' invoice of the seeded unit 071.01.000001 that the test writes (its number above the highest of nf).
 <Collection("Programa")>
 Public Class ArquivosArrecadacaoTests
+    Implements IDisposable
     Private ReadOnly p As Programa
+    Private ReadOnly faturas As New List(Of Long)
 
     Public Sub New(p As Programa)
         Me.p = p
     End Sub
 
-    Private Shared Function Fatura(mesano As String, vencimento As Date, valor As Decimal, Optional ta As String = "01B100",
+    ' The invoices a test wrote go when it ends, with their notices: the unit's open invoices are what other tests' calls
+    ' (011's PIX) go through, and its notices what the notice screens list.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If faturas.Count = 0 Then Return
+        For Each tabela In {"concorte", "nf"}
+            repositorioBase.Executar("DELETE FROM `" & tabela & "` WHERE `numnf` IN (" & String.Join(",", faturas) & ")")
+        Next
+    End Sub
+
+    Private Function Fatura(mesano As String, vencimento As Date, valor As Decimal, Optional ta As String = "01B100",
                                    Optional codclas As String = "9100", Optional itens As String = "") As Long
         Dim numnf = CLng(repositorioBase.ConsultarTabela("SELECT IFNULL(MAX(`numnf`), 0) + 1 FROM `nf`").Rows(0)(0))
         repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, " &
@@ -22,6 +33,7 @@ Public Class ArquivosArrecadacaoTests
                                  "(@numnf, @mesano, @ref, @ref, '071', '01', '000001', 710001, 710001, '0710', MID(@ta, 3, 1), @ta, @codclas, @itens, " &
                                  "@valor, @valor, '', @vencimento, '12345678909')",
                                  New With {numnf, mesano, .ref = CInt(Right(mesano, 4) & Left(mesano, 2)), ta, codclas, itens, valor, vencimento})
+        faturas.Add(numnf)
         Return numnf
     End Function
 
@@ -98,6 +110,8 @@ Public Class ArquivosArrecadacaoTests
     <Fact>
     Public Sub ArrecadacaoManual_BaixaAFaturaEmAberto()
         Dim numnf = Fatura("07/2026", #7/20/2026#, 45.67D)
+        ' The screen lists the banks of movement type D, by number, agency and name.
+        repositorioBase.Executar("UPDATE `bancos` SET `tpmovto` = 'D', `nrag` = IFNULL(`nrag`, '3069') WHERE `ban_id` = 756")
         p.Menu("MenuArrecadacaoManual")
         Dim tela = p.Tela("frmRecMan")
         Dim avisos = p.Caixas.Textos.Count
@@ -225,7 +239,6 @@ Public Class ArquivosArrecadacaoTests
             Assert.Equal(#4/8/2026#, CDate(repositorioBase.ConsultarTabela("SELECT `datacorte` FROM `concorte` WHERE `regnum` = @regnum", New With {regnum}).Rows(0)(0)))
         Finally
             repositorioBase.Executar("UPDATE `uc_faturamento` SET `situacao` = 'L', `data_corte` = NULL WHERE `id` = 710001")
-            repositorioBase.Executar("DELETE FROM `concorte` WHERE `regnum` = @regnum", New With {regnum})
         End Try
     End Sub
 
@@ -256,7 +269,6 @@ Public Class ArquivosArrecadacaoTests
         Finally
             repositorioBase.Executar(String.Format(apagar, ""))
             repositorioBase.Executar(String.Format(apagar, "_faturas"))
-            repositorioBase.Executar("DELETE FROM `nf` WHERE `numnf` = @numnf", New With {numnf})
         End Try
     End Sub
 End Class
