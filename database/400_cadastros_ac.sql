@@ -148,6 +148,7 @@ CREATE TABLE `bairro` (
   `codnum`   INT          NOT NULL,
   `nome`     VARCHAR(100) NOT NULL DEFAULT '',
   `coddist`  VARCHAR(10)  NULL,
+  `livro`    VARCHAR(2)   NULL,
   PRIMARY KEY (`cod`),
   KEY (`coddist`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;

@@ -1,8 +1,8 @@
 -- The invoices and their PIX charges (issue 14, N-S): nf, nftransicao (the invoices of a route before it is
 -- closed, the same columns), nfpix and nftransicaopix, and the voltage-level refunds. Columns as the SQL text and
 -- the entities name them. `nf` has no `nome` (the name is the unit's: the reports CREATE TABLE ... AS SELECT *
--- of nf joined to configuracoes, whose `nome` would be a duplicate), and keeps the index names that the SQL
--- hints with USE/FORCE INDEX.
+-- of nf joined to configuracoes, whose `nome` would be a duplicate), keeps the index names that the SQL hints with
+-- USE/FORCE INDEX, and its flags start at 0 (flgmedfat N), as the SQL compares them.
 USE `fatf_pritavex`;
 
 DROP TABLE IF EXISTS `nf`;
@@ -36,9 +36,9 @@ CREATE TABLE `nf` (
   `uf` VARCHAR(255) NULL,
   `fase` VARCHAR(255) NULL,
   `tensao` VARCHAR(255) NULL,
-  `micro_geracao` INT NULL,
-  `micro_geracao_distribuida` INT NULL,
-  `micro_geracao_convenio_sefaz` INT NULL,
+  `micro_geracao` INT NULL DEFAULT 0,
+  `micro_geracao_distribuida` INT NULL DEFAULT 0,
+  `micro_geracao_convenio_sefaz` INT NULL DEFAULT 0,
   `banident` VARCHAR(255) NULL,
   `banarrec` INT NULL,
   `banco_fatur` VARCHAR(255) NULL,
@@ -53,19 +53,19 @@ CREATE TABLE `nf` (
   `cfop` VARCHAR(255) NULL,
   `nsu` BIGINT NULL,
   `mensagem_bandeira` VARCHAR(255) NULL,
-  `tarifa_branca` INT NULL,
-  `irrigacao_aquicultura` INT NULL,
-  `fatura_final` INT NULL,
-  `fatura_complementar` INT NULL,
+  `tarifa_branca` INT NULL DEFAULT 0,
+  `irrigacao_aquicultura` INT NULL DEFAULT 0,
+  `fatura_final` INT NULL DEFAULT 0,
+  `fatura_complementar` INT NULL DEFAULT 0,
   `cancelada_mesano` VARCHAR(255) NULL,
   `cancelada_numnf` BIGINT NULL,
   `anomes_cancelamento` VARCHAR(255) NULL,
   `motivocanc` VARCHAR(255) NULL,
-  `flgmedfat` VARCHAR(255) NULL,
-  `livre_verde` INT NULL,
-  `parcialmente_cativo` INT NULL,
-  `livreespecial` INT NULL,
-  `periodo_teste` INT NULL,
+  `flgmedfat` VARCHAR(255) NULL DEFAULT 'N',
+  `livre_verde` INT NULL DEFAULT 0,
+  `parcialmente_cativo` INT NULL DEFAULT 0,
+  `livreespecial` INT NULL DEFAULT 0,
+  `periodo_teste` INT NULL DEFAULT 0,
   `regiao` VARCHAR(255) NULL,
   `caderno` VARCHAR(255) NULL,
   `caderno_sequencia` VARCHAR(255) NULL,

@@ -1,6 +1,7 @@
 -- Collection tables that the screens' SQL names and no other file makes: manual write-off prints, the runs of the
 -- automatic jobs, double payments and manual refunds, bank slip numbers, the print shop and subsidy registers, and
--- the work tables of the debt-clearance declaration. Columns as the statements write and read them. Re-runnable.
+-- the work tables of the debt-clearance declaration, the website's invoices. Columns as the statements write and read
+-- them. Re-runnable.
 USE `fatf_pritavex`;
 
 -- Baixa manual (frmRecMan): each write-off batch of a payment date and bank gets the next index_impressao, which
@@ -156,4 +157,16 @@ CREATE TABLE IF NOT EXISTS `aux_rel_declaracao_debito_faturas` (
   `zona`       VARCHAR(10)  NULL,
   `livro`      VARCHAR(10)  NULL,
   `conta`      VARCHAR(12)  NULL
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+-- The company's website database: the invoices published there, which Voltar Fatura takes off (by numnf and the
+-- month; id_numero_fiscal and id_ano_mes as the Grupo A / IP screen names them in the database of site.database).
+CREATE DATABASE IF NOT EXISTS `pritavex` CHARACTER SET utf8mb4 COLLATE utf8mb4_general_ci;
+CREATE TABLE IF NOT EXISTS `pritavex`.`selteza_faturasnet` (
+  `numnf`            BIGINT        NULL,
+  `mesano`           INT           NULL,
+  `id_numero_fiscal` BIGINT        NULL,
+  `id_ano_mes`       INT           NULL,
+  KEY (`numnf`, `mesano`),
+  KEY (`id_numero_fiscal`, `id_ano_mes`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;

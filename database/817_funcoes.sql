@@ -1,7 +1,7 @@
 -- The functions and procedures that the screens' SQL calls and no other file makes, written from their callers:
 -- the original billing month of an invoice, the consumption averages and last consumptions of a unit, the tariff of
 -- a reading period in proportion to the days of each tariff, text without accents, the item values of an invoice,
--- the NF3e key's check digit, an invoice's items into the work table, the codes of the address registers and the
+-- the NF3e key's check digit, the subsidy control's state, an invoice's items into the work table, the codes of the address registers and the
 -- Link Center's fees still to bill. Re-runnable.
 USE `fatf_pritavex`;
 
@@ -138,6 +138,13 @@ BEGIN
   END WHILE;
   RETURN IF(MOD(`v_soma`, 11) < 2, 0, 11 - MOD(`v_soma`, 11));
 END//
+
+-- The subsidy control's state of an identifier (unit or consumer, p_operacao U/C): the action (tpacao) of its latest
+-- `scs` row; NULL when it has none.
+DROP FUNCTION IF EXISTS `SCSchecaStatus`//
+CREATE FUNCTION `SCSchecaStatus`(`p_identificador` VARCHAR(30), `p_operacao` VARCHAR(1)) RETURNS VARCHAR(1) READS SQL DATA
+  RETURN (SELECT `tpacao` FROM `scs` WHERE `identificador` = `p_identificador` AND `tpoperacao` = `p_operacao`
+           ORDER BY `dtregistro` DESC, `id` DESC LIMIT 1)//
 
 -- The items of the transition invoice numnf of mesano (itensserv: code?value$reference;) into temp_item_fatura,
 -- one row an item, as the group A save then reads them.

@@ -1,0 +1,98 @@
+Imports System.Windows.Forms
+Imports dalmera.BLL.Repositorio
+Imports dalmera.UI.Desktop
+Imports Xunit
+
+' The database's functions (database/817_funcoes.sql) through the screens and queries that call them, in the running
+' program (Programa), on invoices of their own of the seeded unit 071.01.000001 (ids 99090x).
+<Collection("Programa")>
+Public Class FuncoesBancoTests
+    Private ReadOnly p As Programa
+
+    Public Sub New(p As Programa)
+        Me.p = p
+    End Sub
+
+    Private Shared Sub Faturas(ParamArray valores() As String)
+        repositorioBase.Executar("DELETE FROM `nf` WHERE `numnf` BETWEEN 990900 AND 990999")
+        For Each v In valores
+            repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `grupo`, `ta`, `codclas`, " &
+                                     "`flgst`, `dataleitant`, `dataleit`, `dataem`, `itensserv`, `cancelada_numnf`, `cancelada_mesano`) VALUES " & v)
+        Next
+    End Sub
+
+    ' Consulta Média: the average and the last consumptions of the unit before the month, over its invoices not
+    ' cancelled, each in the month it was first billed (the rebill 990903 of 11/2026 counts as 10/2026).
+    <Fact>
+    Public Sub ConsultaMedia_MediaEUltimosConsumosPeloMesOriginal()
+        Faturas("(990901, '09/2026', 202609, 202609, '071', '01', '000001', 710001, 710001, 'B', '01B100', '9101', 'P', '2026-08-01', '2026-09-01', '2026-09-05', '030201008?100$;', NULL, NULL)",
+                "(990902, '10/2026', 202610, 202610, '071', '01', '000001', 710001, 710001, 'B', '01B100', '9101', 'C', '2026-09-01', '2026-10-01', '2026-10-05', '030201008?900$;', NULL, NULL)",
+                "(990903, '11/2026', 202611, 202611, '071', '01', '000001', 710001, 710001, 'B', '01B100', '9101', '', '2026-09-01', '2026-10-01', '2026-11-05', '030201008?300$;', 990902, '10/2026')")
+        Try
+            p.Menu("mnuRelatorios_Faturas_ConsultaMedia")
+            Dim tela = p.Tela("frmPesquisaConsumoMedia")
+            p.Ui(Sub()
+                     CType(Programa.Controle(tela, "dtpMesAno"), DateTimePicker).Value = #11/1/2026#
+                     Programa.Controle(tela, "cmbRota").Text = "0710"
+                 End Sub)
+            p.Post(Sub() CType(Programa.Controle(tela, "btPesquisar"), Button).PerformClick())
+            p.Esperar(Function() Programa.Aberta("FrmBarraProgressoGenerica") Is Nothing AndAlso TypeOf CType(Programa.Controle(tela, "dtgResult"), DataGridView).DataSource Is DataTable)
+            p.Ui(Sub()
+                     Dim linha = CType(CType(Programa.Controle(tela, "dtgResult"), DataGridView).DataSource, DataTable).Select("conta = '000001'").Single()
+                     Assert.Equal(200D, Convert.ToDecimal(linha("media")))
+                     Assert.Equal("10/2026: 300 | 09/2026: 100", linha("UltimosConsumos"))
+                     tela.Close()
+                 End Sub)
+        Finally
+            Faturas()
+        End Try
+    End Sub
+
+    ' Transferência Tusd (Novo): the tariffs of the reading period, each in proportion to its days (16 at 500 and 14
+    ' at 600 R$/MWh give 0,546667 R$/kWh); the TUSD and TE parts likewise.
+    <Fact>
+    Public Sub TransferenciaTusd_TarifaProporcionalAosDiasDoPeriodo()
+        repositorioBase.Executar("DELETE FROM `tarifa` WHERE `num` IN ('01B1011101', '01B1011201', '01B1011301')")
+        repositorioBase.Executar("INSERT INTO `tarifa` (`num`, `referencia`, `valor`) VALUES ('01B1011101', '2026-01-01', 500), ('01B1011101', '2026-11-01', 600), " &
+                                 "('01B1011201', '2026-01-01', 300), ('01B1011301', '2026-01-01', 200), ('01B1011301', '2026-11-01', 300)")
+        Faturas("(990904, '11/2026', 202611, 202611, '071', '01', '000001', 710001, 710001, 'B', '01B100', '9101', '', '2026-10-16', '2026-11-15', '2026-11-16', '030201009?100$;030202009?55$;', NULL, NULL)")
+        Try
+            p.Menu("mnuRelatorio_Outros_MediaTusdNovo")
+            Dim tela = p.Tela("frmRelTransferenciaTusd")
+            p.Ui(Sub() Programa.Controle(tela, "dtpMesAnoDe").Text = "11/2026")
+            p.Post(Sub() CType(Programa.Controle(tela, "btnProcessarDados"), Button).PerformClick())
+            p.Esperar(Function() Programa.Aberta("FrmBarraProgressoGenerica") Is Nothing AndAlso CType(Programa.Controle(tela, "btnImprimir"), Button).Enabled)
+            Dim tarifas = repositorioBase.ConsultarTabela("SELECT `tarifa_total`, `tarifa_tusd`, `tarifa_te` FROM `aux_media_tusd_tarifas` WHERE `dataleit` = '2026-11-15'").Rows(0)
+            Assert.Equal({0.546667D, 0.3D, 0.246667D}, {tarifas(0), tarifas(1), tarifas(2)}.Select(Function(v) Convert.ToDecimal(v)).ToArray())
+            p.Ui(Sub() tela.Close())
+        Finally
+            Faturas()
+            repositorioBase.Executar("DELETE FROM `tarifa` WHERE `num` IN ('01B1011101', '01B1011201', '01B1011301')")
+        End Try
+    End Sub
+
+    ' The queries of the TSEE DMR (the address without accents) and of the NF3e's identification (the access key's
+    ' modulo-11 check digit).
+    <Fact>
+    Public Sub DmrEIdentificacaoNF3e_EnderecoSemAcentosEDigitoDaChave()
+        repositorioBase.Executar("UPDATE `uc_faturamento` SET `end` = 'RUA SÃO JOÃO' WHERE `id` = 710001")
+        Faturas("(990905, '11/2026', 202611, 202611, '071', '01', '000001', 710001, 710001, 'B', '01B100', '9105', '', '2026-10-16', '2026-11-15', '2026-11-16', '030201009?100$;', NULL, NULL)")
+        Try
+            p.Menu("mnuMovimentacaoArquivos_EmissaoTseeDmr")
+            Dim tela = p.Tela("frmEmissaoTseeDmr_v2")
+            p.Ui(Sub()
+                     CType(Programa.Controle(tela, "dtpMesAno"), DateTimePicker).Value = #11/1/2026#
+                     Dim dmr = CType(tela.GetType().GetMethod("Retorna_DMR_Anual").Invoke(tela, Nothing), DataTable)
+                     Assert.Equal("RUA SAO JOAO, 71", dmr.Select("numnf = 990905").Single()("logradouro"))
+                     tela.Close()
+                 End Sub)
+            Dim ide = BuscaDadosNF3e("ide", "990905", "202611").Rows(0)
+            Dim chave = CStr(ide("chNF3e"))
+            Dim soma = Enumerable.Range(0, 43).Sum(Function(i) CInt(chave(42 - i).ToString()) * (2 + i Mod 8))
+            Assert.Equal(If(soma Mod 11 < 2, 0, 11 - soma Mod 11).ToString(), chave.Substring(43))
+        Finally
+            Faturas()
+            repositorioBase.Executar("UPDATE `uc_faturamento` SET `end` = 'RUA DAS PALMEIRAS' WHERE `id` = 710001")
+        End Try
+    End Sub
+End Class
