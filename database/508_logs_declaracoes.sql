@@ -76,6 +76,8 @@ CREATE TABLE IF NOT EXISTS `declaracao_debito` (
  `tensao`        VARCHAR(10)  DEFAULT NULL,
  `medidor`       VARCHAR(18)  DEFAULT NULL,
  `agrupa`        VARCHAR(5)  DEFAULT NULL,
+ `datavenc_menor` DATE        DEFAULT NULL,
+ `datavenc_maior` DATE        DEFAULT NULL,
   PRIMARY KEY  (`ano`,`cons_id`,`zona`,`livro`,`conta`)
 ) ENGINE=InnoDB DEFAULT CHARSET=latin1;
 

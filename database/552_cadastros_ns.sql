@@ -220,6 +220,9 @@ CREATE TABLE `parcelamento` (
   `usuario_cadastro` VARCHAR(50) NULL,
   `data_alterado` DATETIME NULL,
   `usuario_alterado` VARCHAR(50) NULL,
+  `usuario_alteracao` VARCHAR(50) NULL,
+  `usuario_removido` VARCHAR(50) NULL,
+  `usuario_cancelado` VARCHAR(50) NULL,
   `motivo` VARCHAR(255) NULL,
   PRIMARY KEY (`id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;

@@ -170,3 +170,55 @@ CREATE TABLE IF NOT EXISTS `pritavex`.`selteza_faturasnet` (
   KEY (`numnf`, `mesano`),
   KEY (`id_numero_fiscal`, `id_ano_mes`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+-- The bank return files registered (Retorno: frmRecArq), collection and direct debit, with their items: the screen
+-- creates them IF NOT EXISTS in an older shape, so they are made here with the columns its inserts write (who
+-- registered the file and when).
+CREATE TABLE IF NOT EXISTS `bxarqbco_arr` (
+  `banid` INT NOT NULL DEFAULT 0, `datarquivo` DATE NOT NULL DEFAULT '0000-00-00', `seqarquivo` INT NOT NULL DEFAULT 0,
+  `arquivo` VARCHAR(255) NULL, `usuario_baixa` VARCHAR(100) NULL, `id_usuario_baixa` INT NULL, `data_hora_baixa` DATETIME NULL,
+  `pre_reg` INT DEFAULT 0, `pre_vlr` DECIMAL(14,2) NULL, `pre_tax` DECIMAL(14,2) NULL,
+  `rec_reg` INT DEFAULT 0, `rec_vlr` DECIMAL(14,2) NULL, `rec_tax` DECIMAL(14,2) NULL,
+  `res_reg` INT DEFAULT 0, `res_vlr` DECIMAL(14,2) NULL, `res_tax` DECIMAL(14,2) NULL,
+  `dub_reg` INT DEFAULT 0, `dub_vlr` DECIMAL(14,2) NULL, `dub_tax` DECIMAL(14,2) NULL,
+  `efe_reg` INT DEFAULT 0, `efe_vlr` DECIMAL(14,2) NULL, `efe_tax` DECIMAL(14,2) NULL,
+  `est_nec` INT DEFAULT 0, `est_rec` INT DEFAULT 0, `est_dev` INT DEFAULT 0,
+  PRIMARY KEY (`banid`, `datarquivo`, `seqarquivo`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE IF NOT EXISTS `bxarqbco_arr_itens` (
+  `banid` INT NOT NULL DEFAULT 0, `datarquivo` DATE NOT NULL DEFAULT '0000-00-00', `seqarquivo` INT NOT NULL DEFAULT 0,
+  `seqreg` INT NOT NULL DEFAULT 0, `zona` CHAR(3) NULL, `livro` CHAR(2) NULL, `conta` CHAR(6) NULL,
+  `numnf` DOUBLE NOT NULL DEFAULT 0, `mesano` VARCHAR(7) NOT NULL DEFAULT '', `datapgto` DATE DEFAULT '0000-00-00',
+  `datacred` DATE DEFAULT '0000-00-00', `datavcto` DATE DEFAULT '0000-00-00', `recebido` DECIMAL(14,2) NULL,
+  `tarifa` DECIMAL(14,2) NULL, `nrbco` CHAR(3) NULL, `nrag` VARCHAR(7) NULL, `formaarr` VARCHAR(255) NULL,
+  `avisos` VARCHAR(255) NULL, `grupo` CHAR(1) NULL, `diferenca` DOUBLE NOT NULL DEFAULT 0,
+  `unid_id` INT NOT NULL DEFAULT 0, `cons_id` INT NOT NULL DEFAULT 0,
+  PRIMARY KEY (`banid`, `datarquivo`, `seqarquivo`, `seqreg`),
+  KEY `keyzona` (`zona`), KEY `keylivro` (`livro`), KEY `keyconta` (`conta`), KEY `keygrupo` (`grupo`), KEY `keynumnf` (`numnf`), KEY `keymesano` (`mesano`),
+  CONSTRAINT `fk_itens_bxarqbco_arr` FOREIGN KEY (`banid`, `datarquivo`, `seqarquivo`) REFERENCES `bxarqbco_arr` (`banid`, `datarquivo`, `seqarquivo`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE IF NOT EXISTS `bxarqbco_deb` (
+  `banid` INT NOT NULL DEFAULT 0, `datarquivo` DATE NOT NULL DEFAULT '0000-00-00', `seqarquivo` INT NOT NULL DEFAULT 0,
+  `arquivo` VARCHAR(255) NULL, `usuario_baixa` VARCHAR(100) NULL, `id_usuario_baixa` INT NULL, `data_hora_baixa` DATETIME NULL,
+  `pre_reg` INT DEFAULT 0, `pre_vlr` DECIMAL(14,2) NULL, `pre_tax` DECIMAL(14,2) NULL,
+  `deb_reg` INT DEFAULT 0, `deb_vlr` DECIMAL(14,2) NULL, `deb_tax` DECIMAL(14,2) NULL,
+  `ndb_reg` INT DEFAULT 0, `ndb_vlr` DECIMAL(14,2) NULL, `ndb_tax` DECIMAL(14,2) NULL,
+  `dub_reg` INT DEFAULT 0, `dub_vlr` DECIMAL(14,2) NULL, `dub_tax` DECIMAL(14,2) NULL,
+  `efe_reg` INT DEFAULT 0, `efe_vlr` DECIMAL(14,2) NULL, `efe_tax` DECIMAL(14,2) NULL,
+  `est_nec` INT DEFAULT 0, `est_rec` INT DEFAULT 0, `est_dev` INT DEFAULT 0,
+  PRIMARY KEY (`banid`, `datarquivo`, `seqarquivo`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE IF NOT EXISTS `bxarqbco_deb_itens` (
+  `banid` INT NOT NULL DEFAULT 0, `datarquivo` DATE NOT NULL DEFAULT '0000-00-00', `seqarquivo` INT NOT NULL DEFAULT 0,
+  `seqreg` INT NOT NULL DEFAULT 0, `zona` CHAR(3) NULL, `livro` CHAR(2) NULL, `conta` CHAR(6) NULL,
+  `numnf` DOUBLE NOT NULL DEFAULT 0, `mesano` VARCHAR(7) NOT NULL DEFAULT '', `datadbto` DATE DEFAULT '0000-00-00',
+  `datavcto` DATE DEFAULT '0000-00-00', `debitado` DECIMAL(14,2) NULL, `tarifa` DECIMAL(14,2) NULL, `nrbco` CHAR(3) NULL,
+  `nrag` VARCHAR(10) NULL, `formadeb` VARCHAR(255) NULL, `movimento` VARCHAR(255) NULL, `avisos` VARCHAR(255) NULL,
+  `grupo` CHAR(1) NULL, `diferenca` DOUBLE NOT NULL DEFAULT 0, `unid_id` INT NOT NULL DEFAULT 0, `cons_id` INT NOT NULL DEFAULT 0,
+  PRIMARY KEY (`banid`, `datarquivo`, `seqarquivo`, `seqreg`),
+  KEY `keyzona` (`zona`), KEY `keylivro` (`livro`), KEY `keyconta` (`conta`), KEY `keygrupo` (`grupo`), KEY `keynumnf` (`numnf`), KEY `keymesano` (`mesano`),
+  CONSTRAINT `fk_itens_bxarqbco_deb` FOREIGN KEY (`banid`, `datarquivo`, `seqarquivo`) REFERENCES `bxarqbco_deb` (`banid`, `datarquivo`, `seqarquivo`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;

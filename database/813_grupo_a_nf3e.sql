@@ -105,7 +105,8 @@ CREATE TABLE IF NOT EXISTS `leitura_autoproducao_outras` (
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 -- The free-market discounts of a unit (item code, value, billing month and reference month yyyyMM) and the average
--- prices of free consumers (the import of the SEF file creates the table in this shape on its own, too).
+-- prices of free consumers (the import of the SEF file creates the table in this shape too, without the id that the
+-- register of average prices reads).
 CREATE TABLE IF NOT EXISTS `descontoprovisorio` (
   `id`             INT           NOT NULL AUTO_INCREMENT,
   `cons_id`        INT           NULL,
@@ -137,7 +138,9 @@ CREATE TABLE IF NOT EXISTS `precomediolivre` (
   `nomearquivo`     VARCHAR(200) NULL DEFAULT '',
   `cons_id`         INT          NOT NULL DEFAULT 0,
   `unid_id`         INT          NOT NULL DEFAULT 0,
+  `id`              INT          NOT NULL AUTO_INCREMENT,
   PRIMARY KEY (`referencia`, `cnpj`),
+  UNIQUE KEY (`id`),
   KEY `idx_cons_id` (`cons_id`),
   KEY `idx_unid_id` (`unid_id`),
   KEY `idx_nomearquivo` (`nomearquivo`)
