@@ -40,6 +40,7 @@ CREATE TABLE `leitmensal` (
   `media` DECIMAL(17,4) NULL DEFAULT 0,
   `status` INT NULL DEFAULT 0,
   `int_micro_geracao` INT NULL DEFAULT 0,
+  `micro_geracao_distribuida` INT NULL DEFAULT 0,
   `consumo` DECIMAL(17,4) NULL DEFAULT 0,
   `unid_id` INT NULL DEFAULT 0,
   `dt_aprest` DATETIME NULL,
