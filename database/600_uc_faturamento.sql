@@ -210,7 +210,6 @@ CREATE TABLE `uc_faturamento` (
   `parcialmente_cativo` TINYINT NULL DEFAULT 0,
   `perc` DECIMAL(18,4) NULL,
   `perc_reducao_geracao` DECIMAL(18,4) NULL,
-  `anomes_fat` VARCHAR(6) NULL,
   `perc_retencao` DECIMAL(18,4) NULL,
   `periodo_teste` INT NULL,
   `pessoa` VARCHAR(100) NULL,
