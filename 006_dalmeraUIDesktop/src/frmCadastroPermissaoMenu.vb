@@ -629,7 +629,7 @@ Public Class frmCadastroPermissaoMenu
 
             For Each mMenuItem In pMenuStrip.Items
                 ' "&" mnemonic markers and "..." are stripped from the text shown. Name keeps the
-                ' menu item's Name, which is what ticks are saved and matched by.
+                ' menu item's Name, which ticks are saved by in upper case and matched by.
                 mTreeNode = CType(New TreeNode(Replace(Replace(mMenuItem.Text, "&", ""), "...", "")), TreeNode)
                 mTreeNode.Name = mMenuItem.Name
                 Call getChildNodes(mMenuItem, mTreeNode)
@@ -699,8 +699,7 @@ Public Class frmCadastroPermissaoMenu
     Private Sub getNode(ByVal Node As TreeNode, ByVal nodeName As String, ByVal nodeVisible As Boolean)
         Try
 
-            ' Only the node side is upper-cased, so nodeName matches only when it is already upper
-            ' case.
+            ' Only the node side is upper-cased: SaveNode stores the names in upper case.
             If Node.Name.ToUpper = nodeName Then
                 Node.Checked = nodeVisible
             End If
@@ -737,7 +736,8 @@ Public Class frmCadastroPermissaoMenu
         Try
 
             mIdDetalhe = Node.Tag
-            mNodeName = Node.Name
+            ' Upper case, as the main menu (setMenuEnabled) and getNode compare the names.
+            mNodeName = Node.Name.ToUpper
             mNodeText = Node.Text
             mParentId = -1
             mVisible = Node.Checked
