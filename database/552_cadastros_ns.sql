@@ -402,6 +402,8 @@ CREATE TABLE `plano_contas` (
   `id` INT NOT NULL AUTO_INCREMENT,
   `conta` VARCHAR(100) NULL,
   `descricao` VARCHAR(100) NULL,
+  `conta_impressao` VARCHAR(30) NULL,
+  `id_empresa` INT NULL,
   `ativo` INT NULL DEFAULT 1,
   PRIMARY KEY (`id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;

@@ -102,7 +102,7 @@ REPLACE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `descrica
   ('empresa.sistema.comercial',       'String',         '',                          '',         'Sistema comercial da empresa.', 1),
   ('msg.fat.local.votacao',           'String',         'N',                         'N',        'Mensagem de local de votação na fatura.', 1),
   ('msg.texto.local.votacao',         'String',         '',                          '',         'Texto do local de votação.', 1),
-  ('site.database',                   'String',         '',                          '',         'Banco de dados do site.', 1),
+  ('site.database',                   'String',         'pritavex',                  '',         'Banco de dados do site.', 1),
   ('integracao.bd.veiculos',          'String',         'bd_veiculos',               'bd_veiculos', 'Banco de dados de veículos.', 1),
   ('integracao.bd.vida',              'String',         'bd_vida',                   'bd_vida',  'Banco de dados de obras.', 1),
   ('mes.ano.faturamento',             'String',         '11/2026',                   '',         'Mês/ano em faturamento.', 1),

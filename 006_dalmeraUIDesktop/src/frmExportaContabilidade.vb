@@ -24,6 +24,8 @@ Partial Public Class frmExportaContabilidade
 
             Dim StrSql As String
 
+            Call sCriaTabelaTemp()
+
             StrSql = ""
 
             StrSql = "delete from temp_contabilidade"
@@ -341,6 +343,10 @@ Partial Public Class frmExportaContabilidade
 
             objExecAtualizaBancoDados.QUERY_NAME = vSql
             repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
+
+            ' The entry's id goes back to the caller, which writes it into the entry's line (SetDetalhe).
+            objAtualizaBancoDados.QUERY_NAME = "SELECT LAST_INSERT_ID()"
+            pIdHeader = repositorioAtualizaBancoDados.Consultar(objAtualizaBancoDados).Rows(0)(0)
 
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: SetCabecalho" + lblInfo.Text, "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
