@@ -221,9 +221,9 @@ Public Class frmGDCompensacao
             campos.Add("injetado")
             campos.Add("injetado_ponta")
             campos.Add("injetado_foraponta")
-            campos.Add("compensacao_mes")
             campos.Add("compensacao_mes_ponta")
             campos.Add("compensacao_mes_foraponta")
+            campos.Add("compensacao_mes")
 
 
             Dim regraFiltroPeriodo As String = ""
