@@ -245,6 +245,7 @@ Public Class frmMetaDesconto
                     Conta = IIf(IsDBNull(dr("conta")), "", dr("conta"))
                     Cons_id = IIf(IsDBNull(dr("cons_id")), 0, dr("cons_id"))
                     Unid_id = IIf(IsDBNull(dr("unid_id")), 0, dr("unid_id"))
+                    Ocorrencia = IIf(IsDBNull(dr("ocorrencia")), 0, dr("ocorrencia"))
 
                     Dias_apurado = IIf(IsDBNull(dr("dias")), 0, dr("dias"))
                     Consumo_apurado = Arredondar(IIf(IsDBNull(dr("consumo_faturado")), 0, dr("consumo_faturado")), 2)
