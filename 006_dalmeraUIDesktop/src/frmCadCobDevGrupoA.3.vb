@@ -54,8 +54,8 @@ Partial Friend Class frmCadCobDevGrupoA
             lstrSQL = lstrSQL & "numero_fiscal = " & Val(txtNumNf.Text) & ", "
             ' The month box holds MM/YYYY. Joining the last four characters and then the first two
             ' gives the number YYYYMM, the same key that the search builds for anomes_ref.
-            lstrSQL = lstrSQL & "anomes_ref = " & Val(Right(txtMesAno.Text, 4) & Left(txtMesAno.Text, 2)) & ", "
-            lstrSQL = lstrSQL & "anomes_fat = " & Val(Right(txtMesAnoFat.Text, 4) & Left(txtMesAnoFat.Text, 2)) & " "
+            lstrSQL = lstrSQL & "anomes_ref = " & Val(Strings.Right(txtMesAno.Text, 4) & Strings.Left(txtMesAno.Text, 2)) & ", "
+            lstrSQL = lstrSQL & "anomes_fat = " & Val(Strings.Right(txtMesAnoFat.Text, 4) & Strings.Left(txtMesAnoFat.Text, 2)) & " "
             ' Only an update is limited to one row. An insert takes every SET column from the
             ' form.
             If idblId > 0 Then
@@ -151,8 +151,8 @@ Partial Friend Class frmCadCobDevGrupoA
                     ' The reactive tariff is cut from the item's reference text, not its value.
                     ' Spaces are removed, the last 8 characters are kept, and the final one is
                     ' dropped. For example, text ending "0,12345X" gives "0,12345".
-                    txtTar_Rea_P.Text = VB6.Format(Left(Right(Replace(BuscaRefItem(lstrNotaFiscal, "0302020013"), " ", ""), 8), 7), "#,#####0.00000")
-                    txtTar_Rea_F.Text = VB6.Format(Left(Right(Replace(BuscaRefItem(lstrNotaFiscal, "0302020014"), " ", ""), 8), 7), "#,#####0.00000")
+                    txtTar_Rea_P.Text = VB6.Format(Strings.Left(Strings.Right(Replace(BuscaRefItem(lstrNotaFiscal, "0302020013"), " ", ""), 8), 7), "#,#####0.00000")
+                    txtTar_Rea_F.Text = VB6.Format(Strings.Left(Strings.Right(Replace(BuscaRefItem(lstrNotaFiscal, "0302020014"), " ", ""), 8), 7), "#,#####0.00000")
                     TarifaHorosazonal(dtmData, dtmDataAnterior, False)
                     ' This looks up a saved correction using the same zona, livro, conta, nota and
                     ' reference month that the save writes. A match sets idblId so the next save
@@ -162,7 +162,7 @@ Partial Friend Class frmCadCobDevGrupoA
                     lstrSQL = lstrSQL & "livro = '" & SqlTexto(txtLivro.Text) & "' AND "
                     lstrSQL = lstrSQL & "conta = '" & SqlTexto(txtConta.Text) & "' AND "
                     lstrSQL = lstrSQL & "numero_fiscal = " & Val(txtNumNf.Text) & " AND "
-                    lstrSQL = lstrSQL & "anomes_ref = " & Val(Right(txtMesAno.Text, 4) & Left(txtMesAno.Text, 2)) & " "
+                    lstrSQL = lstrSQL & "anomes_ref = " & Val(Strings.Right(txtMesAno.Text, 4) & Strings.Left(txtMesAno.Text, 2)) & " "
                     objEntidadeBD.QUERY_NAME = lstrSQL
                     objPesquisa = objRepositorioBD.Consultar(objEntidadeBD)
                     If objPesquisa.Rows.Count <> 0 Then
@@ -177,7 +177,7 @@ Partial Friend Class frmCadCobDevGrupoA
                             ' anomes_fat is stored as YYYYMM and turned back into MM/YYYY for the
                             ' box, the reverse of the save. A null gives "0/0", which saves as 0.
                             txtMesAnoFat.Text = IIf(IsDBNull(objRow2("anomes_fat")), 0, objRow2("anomes_fat"))
-                            txtMesAnoFat.Text = Right(txtMesAnoFat.Text, 2) & "/" & Left(txtMesAnoFat.Text, 4)
+                            txtMesAnoFat.Text = Strings.Right(txtMesAnoFat.Text, 2) & "/" & Strings.Left(txtMesAnoFat.Text, 4)
                             ' Runs after the corrected quantities are loaded from the saved
                             ' record.
                             CalcVlr_Dif()

@@ -12,10 +12,6 @@ Partial Public Class frmFatGrupoAaaa
 
 #End Region
 
-    Private Shared Function EscapaSQL(ByVal valor As String) As String
-        Return Replace(Replace(valor, "\", "\\"), "'", "''")
-    End Function
-
     Private Sub Grava_Fatura()
         Dim lStrSQL As String
         Dim lStrSQL_Hash As String

@@ -251,7 +251,7 @@ Partial Public Class frmFaturaporEmail
         DtTable = New DataTable
 
         ' A missing or unreadable image file throws here, and the exception reaches the caller.
-        lbytImage = File.ReadAllBytes(dalmera.moduleGlobal.GetConfig("imagem.banco.faturas.boleto", Nothing, Nothing, ""))
+        lbytImage = File.ReadAllBytes(moduleGlobal.GetConfig("imagem.banco.faturas.boleto", Nothing, Nothing, ""))
 
         DtTable.Columns.Add("NUMNF", GetType(Integer))
         DtTable.Columns.Add("ACEITE_BANCO", GetType(String))
@@ -271,26 +271,26 @@ Partial Public Class frmFaturaporEmail
             ' characters throw.
             sNossoNumero = Mid(sCodBarras, 22, 7)
             DtTable.Rows.Add(vNumNF,
-                            dalmera.moduleGlobal.GetConfig("aceite.banco.faturas.boleto", Nothing, Nothing, ""),
-                            dalmera.moduleGlobal.GetConfig("agencia.codbeneficiario.banco.faturas.boleto", Nothing, Nothing, ""),
-                            dalmera.moduleGlobal.GetConfig("carteira.banco.faturas.boleto", Nothing, Nothing, ""),
-                            dalmera.moduleGlobal.GetConfig("especie.banco.faturas.boleto", Nothing, Nothing, ""),
-                            dalmera.moduleGlobal.GetConfig("especies.banco.faturas.boleto", Nothing, Nothing, ""),
+                            moduleGlobal.GetConfig("aceite.banco.faturas.boleto", Nothing, Nothing, ""),
+                            moduleGlobal.GetConfig("agencia.codbeneficiario.banco.faturas.boleto", Nothing, Nothing, ""),
+                            moduleGlobal.GetConfig("carteira.banco.faturas.boleto", Nothing, Nothing, ""),
+                            moduleGlobal.GetConfig("especie.banco.faturas.boleto", Nothing, Nothing, ""),
+                            moduleGlobal.GetConfig("especies.banco.faturas.boleto", Nothing, Nothing, ""),
                             lbytImage,
-                            dalmera.moduleGlobal.GetConfig("nome.banco.faturas.boleto", Nothing, Nothing, ""),
+                            moduleGlobal.GetConfig("nome.banco.faturas.boleto", Nothing, Nothing, ""),
                             sNossoNumero,
-                            dalmera.moduleGlobal.GetConfig("numero.banco.faturas.boleto", Nothing, Nothing, ""))
+                            moduleGlobal.GetConfig("numero.banco.faturas.boleto", Nothing, Nothing, ""))
         Else
             DtTable.Rows.Add(vNumNF,
-                            dalmera.moduleGlobal.GetConfig("aceite.banco.faturas.boleto", Nothing, Nothing, ""),
-                            dalmera.moduleGlobal.GetConfig("agencia.codbeneficiario.banco.faturas.boleto", Nothing, Nothing, ""),
-                            dalmera.moduleGlobal.GetConfig("carteira.banco.faturas.boleto", Nothing, Nothing, ""),
-                            dalmera.moduleGlobal.GetConfig("especie.banco.faturas.boleto", Nothing, Nothing, ""),
-                            dalmera.moduleGlobal.GetConfig("especies.banco.faturas.boleto", Nothing, Nothing, ""),
+                            moduleGlobal.GetConfig("aceite.banco.faturas.boleto", Nothing, Nothing, ""),
+                            moduleGlobal.GetConfig("agencia.codbeneficiario.banco.faturas.boleto", Nothing, Nothing, ""),
+                            moduleGlobal.GetConfig("carteira.banco.faturas.boleto", Nothing, Nothing, ""),
+                            moduleGlobal.GetConfig("especie.banco.faturas.boleto", Nothing, Nothing, ""),
+                            moduleGlobal.GetConfig("especies.banco.faturas.boleto", Nothing, Nothing, ""),
                             lbytImage,
-                            dalmera.moduleGlobal.GetConfig("nome.banco.faturas.boleto", Nothing, Nothing, ""),
-                            dalmera.moduleGlobal.GetConfig("nosso.numero.banco.faturas.boleto", Nothing, Nothing, ""),
-                            dalmera.moduleGlobal.GetConfig("numero.banco.faturas.boleto", Nothing, Nothing, ""))
+                            moduleGlobal.GetConfig("nome.banco.faturas.boleto", Nothing, Nothing, ""),
+                            moduleGlobal.GetConfig("nosso.numero.banco.faturas.boleto", Nothing, Nothing, ""),
+                            moduleGlobal.GetConfig("numero.banco.faturas.boleto", Nothing, Nothing, ""))
         End If
 
         FaturaBanco = DtTable

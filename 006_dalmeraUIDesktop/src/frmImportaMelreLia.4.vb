@@ -194,9 +194,4 @@ Partial Friend Class frmImportaMelreLia
         End Try
     End Sub
 
-    Private Shared Function EscapaTextoSql(ByVal valor As String) As String
-        If valor Is Nothing Then Return ""
-        Return valor.Replace("\", "\\").Replace("'", "\'")
-    End Function
-
 End Class

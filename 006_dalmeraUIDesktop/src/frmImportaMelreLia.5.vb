@@ -345,14 +345,6 @@ Partial Friend Class frmImportaMelreLia
     End Sub
 
     ''' <summary>
-    ''' Backslashes are doubled before quotes are escaped. In the reverse order, the backslash added
-    ''' in front of each quote would be doubled as well. For example, O'Brien becomes O\'Brien.
-    ''' </summary>
-    Private Function EscapaSql(ByVal valor As String) As String
-        Return Replace(Replace(valor, "\", "\\"), "'", "\'")
-    End Function
-
-    ''' <summary>
     ''' Splits on commas, trims each item and drops empty items. Items made only of digits are
     ''' emitted bare, and anything else is quoted and escaped. For example, "12, 7a,,30" gives
     ''' 12,'7a',30, and text holding only commas gives "".

@@ -241,16 +241,6 @@ Partial Class frmImportaMelreLia
 
     End Sub
 
-    ''' <summary>
-    ''' Escapes text for a single-quoted MySQL literal and returns "" for Nothing. Backslashes must
-    ''' be doubled before quotes are escaped; in the reverse order, the backslash added for each
-    ''' quote would be doubled too. Example: O'Neil\ becomes O\'Neil\\.
-    ''' </summary>
-    Private Function EscapaTextoSql(ByVal strValor As String) As String
-        If strValor Is Nothing Then Return ""
-        Return Replace(Replace(strValor, "\", "\\"), "'", "\'")
-    End Function
-
 #End Region
 
 End Class

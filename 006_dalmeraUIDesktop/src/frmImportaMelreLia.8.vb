@@ -869,15 +869,6 @@ Partial Friend Class frmImportaMelreLia
 	End Sub
 
 	''' <summary>
-	''' Backslashes are doubled before quotes are escaped. The reverse order would double the
-	''' backslash added in front of each quote. Example: O'Neil\x becomes O\'Neil\\x, which is the
-	''' form a MySQL string literal expects.
-	''' </summary>
-	Private Shared Function TextoSql(ByVal valor As String) As String
-		Return Replace(Replace(valor, "\", "\\"), "'", "\'")
-	End Function
-
-	''' <summary>
 	''' Rebuilds a comma-separated list so that only parsed integers reach the IN clause. Blank
 	''' items are skipped, so "12, 7,,30" gives "12,7,30". Any non-numeric item throws
 	''' FormatException, and a value outside Long throws OverflowException.

@@ -49,36 +49,36 @@ Partial Public Class frmMovtoVeiculo_old
         ' A non-empty "bd.integracao.melrelia" setting switches the search to open link-center
         ' orders; otherwise it uses the billing solserv table.
         If Modulos.classPrincipal.GetConfig("bd.integracao.melrelia", Nothing, bd_veiculos, "") <> "" Then
-            Dim frm As New Apoio.UI.frmPesquisaSimples
-            frm.p1FormOrigem = Me
+            Dim frm As New DorvoLia.Frm_Pesquisa_Simples
+            frm.pFrm_Owner = Me
             ' The callback is named by a string, so renaming LocalizarOSMelreLia breaks this
             ' search without a compile error.
-            frm.p2MetodoOrigem = "LocalizarOSMelreLia"
-            frm.p3Tabela = bd_melrelia & ".os"
+            frm.pstr_Method_Owner = "LocalizarOSMelreLia"
+            frm.pstr_Table_Name = bd_melrelia & ".os"
             ' Only orders with neither a completion nor a cancellation date are offered.
-            frm.p4CriterioOpcional = "isnull(data_conclusao) and isnull(data_cancelamento)"
-            frm.p5OrdemListagem = "data desc"
-            frm.p6Colunas = modPesquisa.p6OS_lc
-            frm.p7ColunasLista = modPesquisa.p7OS_lc
-            frm.p8ColunasFiltro = modPesquisa.p8OS_lc
-            frm.p9RetornarResultado = True
+            frm.pstr_Criterion_Optional = "isnull(data_conclusao) and isnull(data_cancelamento)"
+            frm.pstr_Order_By = "data desc"
+            frm.pstr_Columns_Friends = modPesquisa.p6OS_lc
+            frm.pstr_Columns_Names = modPesquisa.p7OS_lc
+            frm.pstr_Column_Filters = modPesquisa.p8OS_lc
+            frm.pbln_Result_Return = True
             ' Two return columns, matching the two parameters LocalizarOSMelreLia takes.
-            frm.p11QtdeColunasRetorno = 2
+            frm.pint_Quantity_Of_Return = 2
             frm.Show(Me)
         Else
             'essa sera a base utilizada atualmente, na implementacao para uso interno tecnico
-            Dim frm As New Apoio.UI.frmPesquisaSimples
-            frm.p1FormOrigem = Me
+            Dim frm As New DorvoLia.Frm_Pesquisa_Simples
+            frm.pFrm_Owner = Me
             ' The callback is named by a string, so renaming LocalizarOS breaks this search
             ' without a compile error.
-            frm.p2MetodoOrigem = "LocalizarOS"
-            frm.p3Tabela = Modulos.classPrincipal.GetConfig("bd.integracao.faturamento", Nothing, "", "") & ".solserv"
-            frm.p4CriterioOpcional = ""
-            frm.p5OrdemListagem = "data_soli desc"
-            frm.p6Colunas = modPesquisa.p6OS
-            frm.p7ColunasLista = modPesquisa.p7OS
-            frm.p8ColunasFiltro = modPesquisa.p8OS
-            frm.p9RetornarResultado = True
+            frm.pstr_Method_Owner = "LocalizarOS"
+            frm.pstr_Table_Name = Modulos.classPrincipal.GetConfig("bd.integracao.faturamento", Nothing, "", "") & ".solserv"
+            frm.pstr_Criterion_Optional = ""
+            frm.pstr_Order_By = "data_soli desc"
+            frm.pstr_Columns_Friends = modPesquisa.p6OS
+            frm.pstr_Columns_Names = modPesquisa.p7OS
+            frm.pstr_Column_Filters = modPesquisa.p8OS
+            frm.pbln_Result_Return = True
             frm.Show(Me)
         End If
     End Sub
