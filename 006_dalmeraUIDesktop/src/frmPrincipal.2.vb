@@ -569,7 +569,8 @@ Partial Public Class frmPrincipal
 
     Private Sub mnuCadastros_Auxiliares_Bancos_Click(sender As Object, e As EventArgs) Handles mnuCadastros_Auxiliares_Bancos.Click
         Try
-
+            Dim vFrmCadastroBancos As New frmCadastroBancos
+            vFrmCadastroBancos.Show(Me)
         Catch ex As Exception
             MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

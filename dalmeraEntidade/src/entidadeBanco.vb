@@ -1,5 +1,5 @@
 ''' <summary>
-''' A row of `bancos`: a collecting bank (BAN_ID, NRBCO, NMBCO), its branch and address, movement type (TPMOVTO "D" debit), slip file settings and accounting accounts. BAN_ID is a plain Integer: 011 (C#) reads it as int; the repositories filter by it explicitly.
+''' A row of `bancos`: a collecting bank (BAN_ID, NRBCO, NMBCO), its branch and address, movement type (TPMOVTO "D" debit), slip file settings and accounting accounts. BAN_ID is a plain Integer: 011 (C#) reads it as int; the repositories filter by it explicitly. The register reads the sequence and the account ids as text (String.IsNullOrEmpty) and writes numbers into them: they are String.
 ''' </summary>
 Public Class entidadeBanco
     Public Property BAN_ID As Integer
@@ -16,7 +16,7 @@ Public Class entidadeBanco
     Public Property TEL As String
     Public Property TIPO As String
     Public Property CONVENIO As String
-    Public Property SEQUENCIAL As Long?
+    Public Property SEQUENCIAL As String
     Public Property NMARQUIVO As String
     Public Property NMARQEXTESAO As String
     Public Property GRUPO As String
@@ -26,6 +26,6 @@ Public Class entidadeBanco
     Public Property ATIVO As String
     Public Property COMERCIO As String
     Public Property CONTABILIZA As String
-    Public Property ID_CONTA_DEBITO As Long?
-    Public Property ID_CONTA_CREDITO As Long?
+    Public Property ID_CONTA_DEBITO As String
+    Public Property ID_CONTA_CREDITO As String
 End Class
