@@ -1,11 +1,7 @@
 Imports System.IO
 Imports System.Text.RegularExpressions
-Imports PdfSharp
-Imports PdfSharp.Drawing
 Imports PdfSharp.Drawing.Layout
 Imports PdfSharp.Pdf
-' PDFsharp 6 (the version served) names the font style enum XFontStyleEx.
-Imports XFontStyle = PdfSharp.Drawing.XFontStyleEx
 
 Public Class PdfNF3eGenerator
 

@@ -49,12 +49,15 @@ Partial Public Class frmImpFaturas
         Return DtTable
     End Function
 
-    ''' <summary>The overdue notices printed on the invoice (numnf, mesanoref, reaviso) from the user's print batch.</summary>
+    ''' <summary>
+    ''' The overdue notices printed on the invoice (numnf, mesanoref, reaviso) from the user's print batch. The invoice and
+    ''' month go to the session as parameters (one connection serves the caller's query), which the text reads.
+    ''' </summary>
     Private Function QueryReavisos(ByVal adblNumNf As Object, ByVal astrMesAnoRef As Object) As String
+        repositorioBase.Executar("SET @reaviso_numnf = @numnf, @reaviso_mesanoref = @mesanoref",
+                                 New With {.numnf = Val(Convert.ToString(adblNumNf)), .mesanoref = Convert.ToString(astrMesAnoRef)})
         Return "SELECT `numnf`, `mesanoref`, `reaviso_mensagem` AS `reaviso` FROM `temp_fatura` " &
-               " WHERE `numnf` = " & Val(Convert.ToString(adblNumNf)) &
-               "   AND `mesanoref` = '" & Convert.ToString(astrMesAnoRef).Replace("\", "\\").Replace("'", "''") & "'" &
-               "   AND IFNULL(`reaviso_mensagem`, '') <> '' "
+               " WHERE `numnf` = @reaviso_numnf AND `mesanoref` = @reaviso_mesanoref AND IFNULL(`reaviso_mensagem`, '') <> '' "
     End Function
 
     ''' <summary>The run's invoices as a PDF file of their own (Fatura_yyyyMMddHHmmss.pdf) in sCaminhoPDF.</summary>

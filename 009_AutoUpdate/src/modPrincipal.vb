@@ -278,23 +278,23 @@ Public Class modPrincipal
 	End Function
 
 	Public Shared Function GetProxyStatus(ByVal pNomeSistema As String) As Integer
-		Return My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\New Service System\" & pNomeSistema & "\Proxy", "ProxyStatus", "0")
+		Return My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CalvaBex\" & pNomeSistema & "\Proxy", "ProxyStatus", "0")
 	End Function
 
 	Public Shared Function GetProxyHost(ByVal pNomeSistema As String) As String
-		Return My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\New Service System\" & pNomeSistema & "\Proxy", "ProxyHostname", "")
+		Return My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CalvaBex\" & pNomeSistema & "\Proxy", "ProxyHostname", "")
 	End Function
 
 	Public Shared Function GetProxyPort(ByVal pNomeSistema As String) As String
-		Return My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\New Service System\" & pNomeSistema & "\Proxy", "ProxyPort", "")
+		Return My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CalvaBex\" & pNomeSistema & "\Proxy", "ProxyPort", "")
 	End Function
 
 	Public Shared Function GetProxyUser(ByVal pNomeSistema As String) As String
-		Return My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\New Service System\" & pNomeSistema & "\Proxy", "ProxyUsername", "")
+		Return My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CalvaBex\" & pNomeSistema & "\Proxy", "ProxyUsername", "")
 	End Function
 
 	Public Shared Function GetProxyPass(ByVal pNomeSistema As String) As String
-		Return Crypt(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\New Service System\" & pNomeSistema & "\Proxy", "ProxyPassword", ""))
+		Return Crypt(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CalvaBex\" & pNomeSistema & "\Proxy", "ProxyPassword", ""))
 	End Function
 
 	Public Shared Sub ListarArquivosPasta(ByVal pCaminho As String, ByRef pArquivos As String())
