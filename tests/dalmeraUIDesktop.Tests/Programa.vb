@@ -73,17 +73,21 @@ Public Class Programa
         Entrar(login, senha)
     End Sub
 
-    ' Runs f on the program's thread and returns its result; its exception (a failed Assert) is thrown here.
+    ' Runs f on the program's thread and returns its result; its exception (a failed Assert) is thrown here, and
+    ' the program's end (an exception that nothing caught ends it) while it waits.
     Public Function Ui(Of T)(f As Func(Of T)) As T
         Dim resultado As T
         Dim falha As Exception = Nothing
-        alvo.Invoke(New MethodInvoker(Sub()
-                                          Try
-                                              resultado = f()
-                                          Catch ex As Exception
-                                              falha = ex
-                                          End Try
-                                      End Sub))
+        Dim pedido = alvo.BeginInvoke(New MethodInvoker(Sub()
+                                                            Try
+                                                                resultado = f()
+                                                            Catch ex As Exception
+                                                                falha = ex
+                                                            End Try
+                                                        End Sub))
+        While Not pedido.AsyncWaitHandle.WaitOne(200)
+            If Terminou Then Throw New Exception("o programa terminou", erro)
+        End While
         If falha IsNot Nothing Then ExceptionDispatchInfo.Capture(falha).Throw()
         Return resultado
     End Function
@@ -95,6 +99,12 @@ Public Class Programa
            End Function)
     End Sub
 
+    Public ReadOnly Property Terminou As Boolean
+        Get
+            Return Not fio.IsAlive
+        End Get
+    End Property
+
     ' Hands a to the program's thread and returns at once (clicks that open modal windows).
     Public Sub Post(a As Action)
         alvo.BeginInvoke(a)
@@ -104,7 +114,7 @@ Public Class Programa
     Public Sub Esperar(cond As Func(Of Boolean), Optional segundos As Integer = 60)
         Dim fim = Date.Now.AddSeconds(segundos)
         Do
-            If Not fio.IsAlive Then Throw New Exception("o programa terminou", erro)
+            If Terminou Then Throw New Exception("o programa terminou", erro)
             If alvo IsNot Nothing AndAlso Ui(cond) Then Return
             Thread.Sleep(200)
         Loop While Date.Now < fim
@@ -122,7 +132,7 @@ Public Class Programa
 
     ' Whether a form's Load runs below (its wait window and message boxes pump messages): a screen is ready once
     ' its Load has ended.
-    Private Shared Function Carregando() As Boolean
+    Public Shared Function Carregando() As Boolean
         Return New StackTrace().GetFrames().Any(Function(q) q.GetMethod().Name = "OnLoad")
     End Function
 
