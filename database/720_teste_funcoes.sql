@@ -12,9 +12,3 @@ INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`
   '', '', '5.258', 'MARIA DAS DORES', '12345678909', 31);
 DELETE FROM `nfpix` WHERE `numnf` = 1198569;
 
--- The settings MontaCodBarras reads to make a Sicoob bar code (the cooperative and client of the bank's settings).
-INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `descricao`, `acesso`) VALUES
-  ('codigo.barras.consumo', 'Boolean', 'False', 'False', 'Código de barras de consumo (FEBRABAN) em vez do boleto.', 1),
-  ('numero.banco.faturas.boleto', 'String', '756', '756', 'Número do banco dos boletos.', 1),
-  ('numero.cooperativa.banco.sicoob', 'String', '3069', '3069', 'Cooperativa Sicoob do boleto.', 1),
-  ('numero.cliente.banco.sicoob', 'String', '123456', '123456', 'Cliente Sicoob do boleto.', 1);

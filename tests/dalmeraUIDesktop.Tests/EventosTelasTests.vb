@@ -205,7 +205,7 @@ Public Class EventosTelasTests
         End Using
         Dim linhas = repositorioBase.ConsultarTabela("SELECT `convenio`, `valor`, `sit`, `ref`, `cons_id`, `unid_id`, `usuario_cadastro` FROM `convenios` WHERE `zona` = '991'")
         Assert.Equal(1, linhas.Rows.Count)
-        Assert.Equal("9030000001|10.5|Novo|PARCELA 1|5|6|suporte", String.Join("|", linhas.Rows(0).ItemArray.Select(Function(v) Convert.ToString(v, Globalization.CultureInfo.InvariantCulture))))
+        Assert.Equal("9030000001|10.50|Novo|PARCELA 1|5|6|suporte", String.Join("|", linhas.Rows(0).ItemArray.Select(Function(v) Convert.ToString(v, Globalization.CultureInfo.InvariantCulture))))
         repositorioBase.Executar("DELETE FROM `convenios` WHERE `zona` = '991'")
     End Sub
 
@@ -291,6 +291,57 @@ Public Class EventosTelasTests
                          Assert.Contains("Favor escolha o local do arquivo!", p.Caixas.Textos)
                      End Using
                  End Sub)
+        End Sub
+
+        <Fact>
+        Public Sub CadastroConsumidor_SalvarGravaONovoConsumidor()
+            Const nome As String = "CONSUMIDOR DE TESTE"
+            repositorioBase.Executar("DELETE FROM `consum` WHERE `nome` = @nome", New With {nome})
+            p.Menu("mnuCadastros_UnidadesConsumidoras")
+            Dim tela = p.Tela("frmCadastroConsumidor")
+            ' Its Load reads the unselected tariff combo's item -1 (VB6's List(-1): ""), no error box.
+            Assert.DoesNotContain(p.Caixas.Textos, Function(t) t.Contains("LigDesTabLeit"))
+            p.Ui(Sub()
+                     Using tela
+                         Item(Of RadioButton)(tela, "opbFisicaC").Checked = True
+                         Item(Of TextBox)(tela, "txtNomeC").Text = nome
+                         Item(Of TextBox)(tela, "txtCpfC").Text = "529.982.247-25"
+                         Item(Of TextBox)(tela, "txtMatriculaC").Text = "4321"
+                         Item(Of TextBox)(tela, "txtDtNasctoC").Text = "10/05/1980"
+                         Item(Of ComboBox)(tela, "cmbEstCivilC").SelectedIndex = 1
+                         Item(Of Button)(tela, "cmdSalvarC").Enabled = True
+                         Clicar(tela, "cmdSalvarC")
+                     End Using
+                 End Sub)
+            Assert.Contains("Consumidor criado com sucesso!", p.Caixas.Textos)
+            ' Found again as the search by name finds it: the registration number and birth date typed as text.
+            Dim achado = New repositorioConsum().SelectOthersTables_1(New dalmera.ENTIDADE.entidadeConsum With {.NOME = nome}).Single()
+            Assert.Equal(4321, CInt(achado.MATRICULA))
+            Assert.Equal(New Date(1980, 5, 10), CDate(achado.DT_NASCTO))
+            Assert.Equal("52998224725", achado.CGC)
+            repositorioBase.Executar("DELETE FROM `consum` WHERE `nome` = @nome", New With {nome})
+        End Sub
+
+        ' Caderno de Leitura lists the seeded route: the reading period read back from its pickers' text (Custom
+        ' format) and the reading grid written past its first columns (its 112 columns from the form's OcxState).
+        <Fact>
+        Public Sub CadernoLeitura_ListaARota()
+            ' The seeded reading's occurrence and photo flags ('' by the columns' default) as the numbers it reads.
+            repositorioBase.Executar("UPDATE `leitmensal` SET `ocorrenc` = '0', `foto_evidencia` = '0' WHERE `unid_id` = 710001")
+            p.Menu("mnuLeiturasFaturamento_GrupoB_CadernoLeitura")
+            Dim tela = p.Tela("frmLeituraManual")
+            Dim linha = p.Ui(Function()
+                                 Using tela
+                                     Dim rota = Item(Of ComboBox)(tela, "cmbRota")
+                                     rota.SelectedIndex = rota.FindStringExact("0710")
+                                     Clicar(tela, "cmdBusca")
+                                     Dim grade = Item(Of AxMSFlexGridLib.AxMSFlexGrid)(tela, "mfgLeitura")
+                                     Return Enumerable.Range(1, 11).Select(Function(c) grade.get_TextMatrix(1, c)).ToArray()
+                                 End Using
+                             End Function)
+            ' Zone, book, account, name; the reading's consumption in column 11.
+            Assert.Equal({"071", "01", "000001", "MARIA DAS DORES"}, linha.Take(4))
+            Assert.Equal("150", linha(10))
         End Sub
     End Class
 
