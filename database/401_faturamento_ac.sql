@@ -314,8 +314,6 @@ CREATE TABLE `consum` (
   `dt_nascto`       DATE         NULL,
   `dt_cadastro`     DATE         NULL,
   `estado_civil`    VARCHAR(1)   NULL,
-  `idestado_civil`  INT          NULL,
-  `id_antigo`       INT          NULL,
   `profissao`       VARCHAR(60)  NULL,
   `nome_conjuge`    VARCHAR(150) NULL,
   `nomepai`         VARCHAR(150) NULL,
