@@ -139,6 +139,13 @@ BEGIN
   RETURN IF(MOD(`v_soma`, 11) < 2, 0, 11 - MOD(`v_soma`, 11));
 END//
 
+-- The subsidy control's state of an identifier (unit or consumer, p_operacao U/C): the action (tpacao) of its latest
+-- `scs` row; NULL when it has none.
+DROP FUNCTION IF EXISTS `SCSchecaStatus`//
+CREATE FUNCTION `SCSchecaStatus`(`p_identificador` VARCHAR(30), `p_operacao` VARCHAR(1)) RETURNS VARCHAR(1) READS SQL DATA
+  RETURN (SELECT `tpacao` FROM `scs` WHERE `identificador` = `p_identificador` AND `tpoperacao` = `p_operacao`
+           ORDER BY `dtregistro` DESC, `id` DESC LIMIT 1)//
+
 -- The items of the transition invoice numnf of mesano (itensserv: code?value$reference;) into temp_item_fatura,
 -- one row an item, as the group A save then reads them.
 DROP PROCEDURE IF EXISTS `CriaItensFaturaTrans2`//
