@@ -228,28 +228,35 @@ Public Class frmGerenciador_Link_Center_v2
     End Sub
 
     Private Sub frmGerenciador_Link_Center_v2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' An error here is shown and closes the screen: Mono runs Load after Show has returned to the
+        ' menu's Try, and an exception that leaves Load ends the program's message loop.
+        Try
 
-        column_button_importar.Image = imageImportar
-        column_button_info.Image = imageInfo
+            column_button_importar.Image = imageImportar
+            column_button_info.Image = imageInfo
 
-        ' The lookup tables are imported once per form instance. This runs before a radio button
-        ' is checked below, because checking one fires CheckedChanged and fills the grid.
-        If Not importouSubTabelas Then
-            Gerencial.Insert_Update("municipios", "", "", True)
-            Gerencial.Insert_Update("distritos", "", "", True)
-            Gerencial.Insert_Update("bairros", "", "", True)
-            Gerencial.Insert_Update("logradouros", "", "", True)
-            Gerencial.Insert_Update("agrupamentos", "", "", True)
-            Gerencial.Insert_Update("consumidores", "", "", True)
-            importouSubTabelas = Not importouSubTabelas
-        End If
+            ' The lookup tables are imported once per form instance. This runs before a radio button
+            ' is checked below, because checking one fires CheckedChanged and fills the grid.
+            If Not importouSubTabelas Then
+                Gerencial.Insert_Update("municipios", "", "", True)
+                Gerencial.Insert_Update("distritos", "", "", True)
+                Gerencial.Insert_Update("bairros", "", "", True)
+                Gerencial.Insert_Update("logradouros", "", "", True)
+                Gerencial.Insert_Update("agrupamentos", "", "", True)
+                Gerencial.Insert_Update("consumidores", "", "", True)
+                importouSubTabelas = Not importouSubTabelas
+            End If
 
-        If vUsuario.LOGIN = "admin" Or vUsuario.LOGIN = "operador1" Then
-            rdbNovaUnidade.Checked = True
-        Else
-            rdbTodos.Checked = True
-        End If
+            If vUsuario.LOGIN = "admin" Or vUsuario.LOGIN = "operador1" Then
+                rdbNovaUnidade.Checked = True
+            Else
+                rdbTodos.Checked = True
+            End If
 
+        Catch ex As Exception
+            MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: frmGerenciador_Link_Center_v2_Load", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Close()
+        End Try
     End Sub
 
     Private Sub dgvGerenciador_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles dgvGerenciador.CellFormatting
