@@ -228,8 +228,8 @@ Public Class frmGerenciador_Link_Center_v2
     End Sub
 
     Private Sub frmGerenciador_Link_Center_v2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' An error here is shown and closes the screen: Mono runs Load after Show has returned to the
-        ' menu's Try, and an exception that leaves Load ends the program's message loop.
+        ' An error here is shown and closes the screen: under Mono an exception that leaves Load never
+        ' reaches the menu's Try (Show prints it and returns) and the program's message loop ends.
         Try
 
             column_button_importar.Image = imageImportar
