@@ -18,5 +18,10 @@ if [ -n "$need" ]; then
 fi
 # Table and database names without case (database/mariadb.cnf).
 [ -d /etc/mysql/mariadb.conf.d ] && cp "$(dirname "$0")/../database/mariadb.cnf" /etc/mysql/mariadb.conf.d/60-dalmera.cnf
+# Back-up and Restaurar Back-up (006) run the MariaDB client programs by their Windows names from the folder the
+# programs start in (the repository root); Fazer Back-up looks for mysqldump.exe in the program's folder.
+for d in "$(dirname "$0")/.." "$(dirname "$0")/../006_dalmeraUIDesktop/src/bin/Debug"; do
+  mkdir -p "$d"; ln -sf "$(command -v mysqldump)" "$d/mysqldump.exe"; ln -sf "$(command -v mysql)" "$d/mysql.exe"
+done
 # PixSicoob asks for the Windows name of the Brazilian time zone.
 [ -e "/usr/share/zoneinfo/E. South America Standard Time" ] || ln -s America/Sao_Paulo "/usr/share/zoneinfo/E. South America Standard Time"
