@@ -1,0 +1,41 @@
+Imports System.Windows.Forms
+Imports dalmera.BLL.Repositorio
+Imports Xunit
+
+' The tools of Ferramentas (issue 30) opened from their menu item in the running program.
+Partial Public Class EventosTelasTests
+
+    <Collection("Programa")>
+    Public Class FerramentasPeloMenu
+        Private ReadOnly p As Programa
+
+        Public Sub New(p As Programa)
+            Me.p = p
+        End Sub
+
+        ' A new profile with Cadastros ticked: its rows carry the items' names in upper case, as the main menu compares
+        ' them, so the profile read back ticks the items it saved.
+        <Fact>
+        Public Sub Permissoes_NovoPerfilRelidoComOsItensMarcados()
+            p.Menu("mnuFerramentas_Controle_Permissoes")
+            Dim tela = p.Tela("frmCadastroPermissaoMenu")
+            Dim perfil As Integer
+            p.Ui(Sub()
+                     Using tela
+                         Item(Of ToolStripButton)(tela, "btNovo").PerformClick()
+                         Item(Of TextBox)(tela, "txtDescricao").Text = "PERFIL DE TESTE"
+                         Dim arvore = Item(Of TreeView)(tela, "tvPermissoes")
+                         arvore.Nodes.Find("mnuCadastros", False)(0).Checked = True
+                         Item(Of ToolStripButton)(tela, "btSalvar").PerformClick()
+                         perfil = CInt(Item(Of TextBox)(tela, "txtCodigo").Text)
+                         Assert.True(arvore.Nodes.Find("mnuCadastros_UnidadesConsumidoras", True)(0).Checked)
+                         Assert.False(arvore.Nodes.Find("mnuRelatorio", False)(0).Checked)
+                     End Using
+                 End Sub)
+            Dim linha = repositorioBase.ConsultarTabela("SELECT `habilitado` FROM `permissao_menu_det` WHERE `id_permissao` = " & perfil &
+                                                       " AND `name` = BINARY 'MNUCADASTROS_UNIDADESCONSUMIDORAS'").Rows
+            Assert.Equal(-1, CInt(linha(0)(0)))
+            repositorioBase.Executar("DELETE FROM `permissao_menu_det` WHERE `id_permissao` = " & perfil & "; DELETE FROM `permissao_menu` WHERE `id_permissao` = " & perfil)
+        End Sub
+    End Class
+End Class
