@@ -1,8 +1,8 @@
 -- The invoices and their PIX charges (issue 14, N-S): nf, nftransicao (the invoices of a route before it is
 -- closed, the same columns), nfpix and nftransicaopix, and the voltage-level refunds. Columns as the SQL text and
 -- the entities name them. `nf` has no `nome` (the name is the unit's: the reports CREATE TABLE ... AS SELECT *
--- of nf joined to configuracoes, whose `nome` would be a duplicate), and keeps the index names that the SQL
--- hints with USE/FORCE INDEX. The invoice's flag columns are 0 unless written, as the billing writes them.
+-- of nf joined to configuracoes, whose `nome` would be a duplicate), keeps the index names that the SQL hints with
+-- USE/FORCE INDEX, and its flags start at 0 (flgmedfat N), as the SQL compares them.
 USE `fatf_pritavex`;
 
 DROP TABLE IF EXISTS `nf`;
@@ -61,7 +61,7 @@ CREATE TABLE `nf` (
   `cancelada_numnf` BIGINT NULL,
   `anomes_cancelamento` VARCHAR(255) NULL,
   `motivocanc` VARCHAR(255) NULL,
-  `flgmedfat` VARCHAR(255) NULL,
+  `flgmedfat` VARCHAR(255) NULL DEFAULT 'N',
   `livre_verde` INT NULL DEFAULT 0,
   `parcialmente_cativo` INT NULL DEFAULT 0,
   `livreespecial` INT NULL DEFAULT 0,

@@ -1,6 +1,7 @@
 -- Collection tables that the screens' SQL names and no other file makes: manual write-off prints, the runs of the
 -- automatic jobs, double payments and manual refunds, bank slip numbers, the print shop and subsidy registers, and
--- the work tables of the debt-clearance declaration. Columns as the statements write and read them. Re-runnable.
+-- the work tables of the debt-clearance declaration, the website's invoices. Columns as the statements write and read
+-- them. Re-runnable.
 USE `fatf_pritavex`;
 
 -- Baixa manual (frmRecMan): each write-off batch of a payment date and bank gets the next index_impressao, which
@@ -157,4 +158,68 @@ CREATE TABLE IF NOT EXISTS `aux_rel_declaracao_debito_faturas` (
   `zona`       VARCHAR(10)  NULL,
   `livro`      VARCHAR(10)  NULL,
   `conta`      VARCHAR(12)  NULL
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+-- The company's website database: the invoices published there, which Voltar Fatura takes off (by numnf and the
+-- month; id_numero_fiscal and id_ano_mes as the Grupo A / IP screen names them in the database of site.database).
+CREATE DATABASE IF NOT EXISTS `pritavex` CHARACTER SET utf8mb4 COLLATE utf8mb4_general_ci;
+CREATE TABLE IF NOT EXISTS `pritavex`.`selteza_faturasnet` (
+  `numnf`            BIGINT        NULL,
+  `mesano`           INT           NULL,
+  `id_numero_fiscal` BIGINT        NULL,
+  `id_ano_mes`       INT           NULL,
+  KEY (`numnf`, `mesano`),
+  KEY (`id_numero_fiscal`, `id_ano_mes`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+-- The bank return files registered (Retorno: frmRecArq), collection and direct debit, with their items: the screen
+-- creates them IF NOT EXISTS in an older shape, so they are made here with the columns its inserts write (who
+-- registered the file and when).
+CREATE TABLE IF NOT EXISTS `bxarqbco_arr` (
+  `banid` INT NOT NULL DEFAULT 0, `datarquivo` DATE NOT NULL DEFAULT '0000-00-00', `seqarquivo` INT NOT NULL DEFAULT 0,
+  `arquivo` VARCHAR(255) NULL, `usuario_baixa` VARCHAR(100) NULL, `id_usuario_baixa` INT NULL, `data_hora_baixa` DATETIME NULL,
+  `pre_reg` INT DEFAULT 0, `pre_vlr` DECIMAL(14,2) NULL, `pre_tax` DECIMAL(14,2) NULL,
+  `rec_reg` INT DEFAULT 0, `rec_vlr` DECIMAL(14,2) NULL, `rec_tax` DECIMAL(14,2) NULL,
+  `res_reg` INT DEFAULT 0, `res_vlr` DECIMAL(14,2) NULL, `res_tax` DECIMAL(14,2) NULL,
+  `dub_reg` INT DEFAULT 0, `dub_vlr` DECIMAL(14,2) NULL, `dub_tax` DECIMAL(14,2) NULL,
+  `efe_reg` INT DEFAULT 0, `efe_vlr` DECIMAL(14,2) NULL, `efe_tax` DECIMAL(14,2) NULL,
+  `est_nec` INT DEFAULT 0, `est_rec` INT DEFAULT 0, `est_dev` INT DEFAULT 0,
+  PRIMARY KEY (`banid`, `datarquivo`, `seqarquivo`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE IF NOT EXISTS `bxarqbco_arr_itens` (
+  `banid` INT NOT NULL DEFAULT 0, `datarquivo` DATE NOT NULL DEFAULT '0000-00-00', `seqarquivo` INT NOT NULL DEFAULT 0,
+  `seqreg` INT NOT NULL DEFAULT 0, `zona` CHAR(3) NULL, `livro` CHAR(2) NULL, `conta` CHAR(6) NULL,
+  `numnf` DOUBLE NOT NULL DEFAULT 0, `mesano` VARCHAR(7) NOT NULL DEFAULT '', `datapgto` DATE DEFAULT '0000-00-00',
+  `datacred` DATE DEFAULT '0000-00-00', `datavcto` DATE DEFAULT '0000-00-00', `recebido` DECIMAL(14,2) NULL,
+  `tarifa` DECIMAL(14,2) NULL, `nrbco` CHAR(3) NULL, `nrag` VARCHAR(7) NULL, `formaarr` VARCHAR(255) NULL,
+  `avisos` VARCHAR(255) NULL, `grupo` CHAR(1) NULL, `diferenca` DOUBLE NOT NULL DEFAULT 0,
+  `unid_id` INT NOT NULL DEFAULT 0, `cons_id` INT NOT NULL DEFAULT 0,
+  PRIMARY KEY (`banid`, `datarquivo`, `seqarquivo`, `seqreg`),
+  KEY `keyzona` (`zona`), KEY `keylivro` (`livro`), KEY `keyconta` (`conta`), KEY `keygrupo` (`grupo`), KEY `keynumnf` (`numnf`), KEY `keymesano` (`mesano`),
+  CONSTRAINT `fk_itens_bxarqbco_arr` FOREIGN KEY (`banid`, `datarquivo`, `seqarquivo`) REFERENCES `bxarqbco_arr` (`banid`, `datarquivo`, `seqarquivo`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE IF NOT EXISTS `bxarqbco_deb` (
+  `banid` INT NOT NULL DEFAULT 0, `datarquivo` DATE NOT NULL DEFAULT '0000-00-00', `seqarquivo` INT NOT NULL DEFAULT 0,
+  `arquivo` VARCHAR(255) NULL, `usuario_baixa` VARCHAR(100) NULL, `id_usuario_baixa` INT NULL, `data_hora_baixa` DATETIME NULL,
+  `pre_reg` INT DEFAULT 0, `pre_vlr` DECIMAL(14,2) NULL, `pre_tax` DECIMAL(14,2) NULL,
+  `deb_reg` INT DEFAULT 0, `deb_vlr` DECIMAL(14,2) NULL, `deb_tax` DECIMAL(14,2) NULL,
+  `ndb_reg` INT DEFAULT 0, `ndb_vlr` DECIMAL(14,2) NULL, `ndb_tax` DECIMAL(14,2) NULL,
+  `dub_reg` INT DEFAULT 0, `dub_vlr` DECIMAL(14,2) NULL, `dub_tax` DECIMAL(14,2) NULL,
+  `efe_reg` INT DEFAULT 0, `efe_vlr` DECIMAL(14,2) NULL, `efe_tax` DECIMAL(14,2) NULL,
+  `est_nec` INT DEFAULT 0, `est_rec` INT DEFAULT 0, `est_dev` INT DEFAULT 0,
+  PRIMARY KEY (`banid`, `datarquivo`, `seqarquivo`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE IF NOT EXISTS `bxarqbco_deb_itens` (
+  `banid` INT NOT NULL DEFAULT 0, `datarquivo` DATE NOT NULL DEFAULT '0000-00-00', `seqarquivo` INT NOT NULL DEFAULT 0,
+  `seqreg` INT NOT NULL DEFAULT 0, `zona` CHAR(3) NULL, `livro` CHAR(2) NULL, `conta` CHAR(6) NULL,
+  `numnf` DOUBLE NOT NULL DEFAULT 0, `mesano` VARCHAR(7) NOT NULL DEFAULT '', `datadbto` DATE DEFAULT '0000-00-00',
+  `datavcto` DATE DEFAULT '0000-00-00', `debitado` DECIMAL(14,2) NULL, `tarifa` DECIMAL(14,2) NULL, `nrbco` CHAR(3) NULL,
+  `nrag` VARCHAR(10) NULL, `formadeb` VARCHAR(255) NULL, `movimento` VARCHAR(255) NULL, `avisos` VARCHAR(255) NULL,
+  `grupo` CHAR(1) NULL, `diferenca` DOUBLE NOT NULL DEFAULT 0, `unid_id` INT NOT NULL DEFAULT 0, `cons_id` INT NOT NULL DEFAULT 0,
+  PRIMARY KEY (`banid`, `datarquivo`, `seqarquivo`, `seqreg`),
+  KEY `keyzona` (`zona`), KEY `keylivro` (`livro`), KEY `keyconta` (`conta`), KEY `keygrupo` (`grupo`), KEY `keynumnf` (`numnf`), KEY `keymesano` (`mesano`),
+  CONSTRAINT `fk_itens_bxarqbco_deb` FOREIGN KEY (`banid`, `datarquivo`, `seqarquivo`) REFERENCES `bxarqbco_deb` (`banid`, `datarquivo`, `seqarquivo`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
