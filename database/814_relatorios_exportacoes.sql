@@ -324,15 +324,3 @@ CREATE TABLE IF NOT EXISTS `leituras_unidb_lc` (
   `atualizado`            TINYINT       NULL,
   PRIMARY KEY (`id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
-
--- Exporta Contabilidade's work table (its own create, sCriaTabelaTemp, has no caller; Listar empties it first).
-CREATE TABLE IF NOT EXISTS `temp_contabilidade` (
-  `id`        INT           NOT NULL AUTO_INCREMENT,
-  `numnf`     VARCHAR(10)   NULL,
-  `codigo`    VARCHAR(20)   NULL,
-  `valor`     DECIMAL(10,2) NULL DEFAULT 0,
-  `contadeb`  VARCHAR(30)   NULL,
-  `contacred` VARCHAR(30)   NULL,
-  `classe`    VARCHAR(20)   NULL,
-  PRIMARY KEY (`id`)
-) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
