@@ -113,21 +113,9 @@ Public Class FormulariosMenuTests
         "mnuFerramentas_Email", "TestesToolStripMenuItem"}
 
     ' The screens (or items, where none opens) that still open on an error box or end the program, until the issues that
-    ' mend them land (settings rows: 21, database objects: 22, entity types: 23, grid stand-in and date pickers: 24, the
-    ' areas' screens: 25-30). A screen leaves the list when it opens clean: the test fails while it stays on it.
-    Private Shared ReadOnly AindaAbremComErro As String() = {
-        "frmCadastroConsumidor", "frmCadastroCodigoClasse", "frmIndicadorContinuidade",
-        "mnuLeiturasFaturamento_GrupoA_Calculo", "mnuLeiturasFaturamento_GrupoB_CadernoLeitura",
-        "mnuLeiturasFaturamento_GrupoB_AnalizeProcessamentoFaturas", "mnuLeiturasFaturamento_GrupoB_FaturaAvulsa",
-        "mnuLeiturasFaturamento_GrupoB_RefaturamentoCanceladas",
-        "mnuLeiturasFaturamento_GrupoB_EnviarRotaParaLeituraDoAPP", "FaturaFinalToolStripMenuItem",
-        "frmDeclaracaoQuitacao", "frmReaviso", "mnuLeiturasFaturamento_FaturaEmail", "frmFinalizarRota",
-        "mnuLeiturasFaturamento_Finalizar_Mes", "FrmEnviarBcos", "frmEnvioGrafica", "frmRecArq", "frmDevolucao",
-        "frmArrec", "frmConfirmaEntrega", "frmCortes", "frmConfirmaCorteEspecial", "frmRelEFechamento",
-        "frmRelSampNovo", "frmRelEFechamentoVw", "frmRelDuplicidadePagto", "frmRelFaturasPagas", "frmRelConsumVencto",
-        "frmRelIluminacao", "FrmPDD", "frmRelMediaTusd", "mnuRelatorio_Outros_Reclamacoes_ReclamacaoGeral",
-        "frmRelOrdemServico", "frmRelGtf", "frmRelItaipuRepasse", "frmRelMediaConsumo", "frmRelInadimplencia",
-        "frmCadastroPermissaoMenu", "mnuFerramentas_Faturamento_GerencialMelreLia"}
+    ' mend them land (Relatórios: 28); frmCadastroPermissaoMenu's box is uxtheme.dll's SetWindowTheme, which Mono lacks
+    ' (issue 30 leaves it). A screen leaves the list when it opens clean: the test fails while it stays on it.
+    Private Shared ReadOnly AindaAbremComErro As String() = {"frmRelFaturasPagas", "frmRelConsumVencto", "frmCadastroPermissaoMenu"}
 
     ' Clicks the item and waits for its screen, its Load ended (Show returns after Load; ShowDialog once the screen is
     ' closed; a Load that asks for a file or folder is closed in its dialog), closes what it opened; returns the
