@@ -344,7 +344,8 @@ Partial Friend Class frmCadastroBancos
             txtNmBco.Text = vbNullString
             txtEndereco.Text = vbNullString
             txtBairro.Text = vbNullString
-            mskcep.Text = vbNullString
+            ' The masked boxes are emptied with "": Mono's MaskedTextBox throws on Nothing once it has a mask.
+            mskcep.Text = String.Empty
             txtCidade.Text = vbNullString
             txtUf.Text = vbNullString
             txtConvenio.Text = vbNullString
@@ -363,8 +364,8 @@ Partial Friend Class frmCadastroBancos
                 txtB04(i).Text = vbNullString
             Next i
 
-            mskContaCredito.Text = vbNullString
-            mskContaDebito.Text = vbNullString
+            mskContaCredito.Text = String.Empty
+            mskContaDebito.Text = String.Empty
             txtcoddeb.Text = String.Empty
             txtcodcred.Text = String.Empty
             chkAtivo.Checked = False
