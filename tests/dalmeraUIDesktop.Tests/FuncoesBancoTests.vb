@@ -22,17 +22,18 @@ Public Class FuncoesBancoTests
     End Sub
 
     ' Consulta Média: the average and the last consumptions of the unit before the month, over its invoices not
-    ' cancelled, each in the month it was first billed (the rebill 990903 of 11/2026 counts as 10/2026).
+    ' cancelled, each in the month it was first billed (the rebill 990903 of 11/2019 counts as 10/2019); months before
+    ' the invoices of the seed and of the other tests.
     <Fact>
     Public Sub ConsultaMedia_MediaEUltimosConsumosPeloMesOriginal()
-        Faturas("(990901, '09/2026', 202609, 202609, '071', '01', '000001', 710001, 710001, 'B', '01B100', '9101', 'P', '2026-08-01', '2026-09-01', '2026-09-05', '030201008?100$;', NULL, NULL)",
-                "(990902, '10/2026', 202610, 202610, '071', '01', '000001', 710001, 710001, 'B', '01B100', '9101', 'C', '2026-09-01', '2026-10-01', '2026-10-05', '030201008?900$;', NULL, NULL)",
-                "(990903, '11/2026', 202611, 202611, '071', '01', '000001', 710001, 710001, 'B', '01B100', '9101', '', '2026-09-01', '2026-10-01', '2026-11-05', '030201008?300$;', 990902, '10/2026')")
+        Faturas("(990901, '09/2019', 201909, 201909, '071', '01', '000001', 710001, 710001, 'B', '01B100', '9101', 'P', '2019-08-01', '2019-09-01', '2019-09-05', '030201008?100$;', NULL, NULL)",
+                "(990902, '10/2019', 201910, 201910, '071', '01', '000001', 710001, 710001, 'B', '01B100', '9101', 'C', '2019-09-01', '2019-10-01', '2019-10-05', '030201008?900$;', NULL, NULL)",
+                "(990903, '11/2019', 201911, 201911, '071', '01', '000001', 710001, 710001, 'B', '01B100', '9101', '', '2019-09-01', '2019-10-01', '2019-11-05', '030201008?300$;', 990902, '10/2019')")
         Try
             p.Menu("mnuRelatorios_Faturas_ConsultaMedia")
             Dim tela = p.Tela("frmPesquisaConsumoMedia")
             p.Ui(Sub()
-                     CType(Programa.Controle(tela, "dtpMesAno"), DateTimePicker).Value = #11/1/2026#
+                     CType(Programa.Controle(tela, "dtpMesAno"), DateTimePicker).Value = #11/1/2019#
                      Programa.Controle(tela, "cmbRota").Text = "0710"
                  End Sub)
             p.Post(Sub() CType(Programa.Controle(tela, "btPesquisar"), Button).PerformClick())
@@ -40,7 +41,7 @@ Public Class FuncoesBancoTests
             p.Ui(Sub()
                      Dim linha = CType(CType(Programa.Controle(tela, "dtgResult"), DataGridView).DataSource, DataTable).Select("conta = '000001'").Single()
                      Assert.Equal(200D, Convert.ToDecimal(linha("media")))
-                     Assert.Equal("10/2026: 300 | 09/2026: 100", linha("UltimosConsumos"))
+                     Assert.Equal("10/2019: 300 | 09/2019: 100", linha("UltimosConsumos"))
                      tela.Close()
                  End Sub)
         Finally
@@ -48,12 +49,13 @@ Public Class FuncoesBancoTests
         End Try
     End Sub
 
-    ' Transferência Tusd (Novo): the tariffs of the reading period, each in proportion to its days (16 at 500 and 14
-    ' at 600 R$/MWh give 0,546667 R$/kWh); the TUSD and TE parts likewise.
+    ' Transferência Tusd (Novo): the tariffs of the reading period, each in proportion to its days (16 at the seeded 800
+    ' and 14 at 600 R$/MWh give 0,706667 R$/kWh); the TUSD and TE parts likewise.
     <Fact>
     Public Sub TransferenciaTusd_TarifaProporcionalAosDiasDoPeriodo()
-        repositorioBase.Executar("DELETE FROM `tarifa` WHERE `num` IN ('01B1011101', '01B1011201', '01B1011301')")
-        repositorioBase.Executar("INSERT INTO `tarifa` (`num`, `referencia`, `valor`) VALUES ('01B1011101', '2026-01-01', 500), ('01B1011101', '2026-11-01', 600), " &
+        Const Minhas As String = "DELETE FROM `tarifa` WHERE (`num` = '01B1011101' AND `referencia` = '2026-11-01') OR `num` IN ('01B1011201', '01B1011301')"
+        repositorioBase.Executar(Minhas)
+        repositorioBase.Executar("INSERT INTO `tarifa` (`num`, `referencia`, `valor`) VALUES ('01B1011101', '2026-11-01', 600), " &
                                  "('01B1011201', '2026-01-01', 300), ('01B1011301', '2026-01-01', 200), ('01B1011301', '2026-11-01', 300)")
         Faturas("(990904, '11/2026', 202611, 202611, '071', '01', '000001', 710001, 710001, 'B', '01B100', '9101', '', '2026-10-16', '2026-11-15', '2026-11-16', '030201009?100$;030202009?55$;', NULL, NULL)")
         Try
@@ -63,11 +65,11 @@ Public Class FuncoesBancoTests
             p.Post(Sub() CType(Programa.Controle(tela, "btnProcessarDados"), Button).PerformClick())
             p.Esperar(Function() Programa.Aberta("FrmBarraProgressoGenerica") Is Nothing AndAlso CType(Programa.Controle(tela, "btnImprimir"), Button).Enabled)
             Dim tarifas = repositorioBase.ConsultarTabela("SELECT `tarifa_total`, `tarifa_tusd`, `tarifa_te` FROM `aux_media_tusd_tarifas` WHERE `dataleit` = '2026-11-15'").Rows(0)
-            Assert.Equal({0.546667D, 0.3D, 0.246667D}, {tarifas(0), tarifas(1), tarifas(2)}.Select(Function(v) Convert.ToDecimal(v)).ToArray())
+            Assert.Equal({0.706667D, 0.3D, 0.246667D}, {tarifas(0), tarifas(1), tarifas(2)}.Select(Function(v) Convert.ToDecimal(v)).ToArray())
             p.Ui(Sub() tela.Close())
         Finally
             Faturas()
-            repositorioBase.Executar("DELETE FROM `tarifa` WHERE `num` IN ('01B1011101', '01B1011201', '01B1011301')")
+            repositorioBase.Executar(Minhas)
         End Try
     End Sub
 
