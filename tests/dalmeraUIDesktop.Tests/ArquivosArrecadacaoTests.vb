@@ -110,29 +110,35 @@ Public Class ArquivosArrecadacaoTests
     <Fact>
     Public Sub ArrecadacaoManual_BaixaAFaturaEmAberto()
         Dim numnf = Fatura("07/2026", #7/20/2026#, 45.67D)
-        ' The screen lists the banks of movement type D, by number, agency and name.
+        ' The screen lists the banks of movement type D, by number, agency and name (the seed's Sicoob, as it was, after).
+        Dim banco = repositorioBase.ConsultarTabela("SELECT `tpmovto`, `nrag` FROM `bancos` WHERE `ban_id` = 756").Rows(0)
         repositorioBase.Executar("UPDATE `bancos` SET `tpmovto` = 'D', `nrag` = IFNULL(`nrag`, '3069') WHERE `ban_id` = 756")
-        p.Menu("MenuArrecadacaoManual")
-        Dim tela = p.Tela("frmRecMan")
-        Dim avisos = p.Caixas.Textos.Count
-        p.Ui(Sub()
-                 Dim bancos = C(Of ComboBox)(tela, "cmbBancos")
-                 bancos.SelectedIndex = bancos.Items.Cast(Of Object)().ToList().FindIndex(Function(b) bancos.GetItemText(b).StartsWith("756"))
-                 C(Of DateTimePicker)(tela, "dtpPagamento").Value = #12/10/2026#
-                 C(Of TextBox)(tela, "txtFatura").Text = CStr(numnf)
-                 C(Of TextBox)(tela, "txtMesAno").Text = "07/2026"
-                 C(Of Button)(tela, "cmdReceber").PerformClick()
-                 Dim motivo = C(Of TextBox)(tela, "txtMotivo")
-                 motivo.Text = "pago no caixa"
-                 GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(motivo, {New KeyPressEventArgs(ChrW(13))})
-             End Sub)
-        Assert.DoesNotContain(p.Caixas.Textos.Skip(avisos), Function(t) t.StartsWith("Esta fatura já foi paga"))
-        p.Post(Sub() C(Of Button)(tela, "cmdSalvar").PerformClick())
-        p.Esperar(Function() repositorioBase.ConsultarTabela("SELECT `flgst` FROM `nf` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)(0).ToString() = "P")
-        Dim paga = repositorioBase.ConsultarTabela("SELECT `datapag`, `banarrec` FROM `nf` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)
-        Assert.Equal(#12/10/2026#, CDate(paga("datapag")))
-        Assert.Equal(756, CInt(paga("banarrec")))
-        p.Ui(Sub() Programa.Abertas().Where(Function(f) f.GetType().Name <> "frmPrincipal").ToList().ForEach(Sub(f) f.Close()))
+        Try
+            p.Menu("MenuArrecadacaoManual")
+            Dim tela = p.Tela("frmRecMan")
+            Dim avisos = p.Caixas.Textos.Count
+            p.Ui(Sub()
+                     Dim bancos = C(Of ComboBox)(tela, "cmbBancos")
+                     bancos.SelectedIndex = bancos.Items.Cast(Of Object)().ToList().FindIndex(Function(b) bancos.GetItemText(b).StartsWith("756"))
+                     C(Of DateTimePicker)(tela, "dtpPagamento").Value = #12/10/2026#
+                     C(Of TextBox)(tela, "txtFatura").Text = CStr(numnf)
+                     C(Of TextBox)(tela, "txtMesAno").Text = "07/2026"
+                     C(Of Button)(tela, "cmdReceber").PerformClick()
+                     Dim motivo = C(Of TextBox)(tela, "txtMotivo")
+                     motivo.Text = "pago no caixa"
+                     GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(motivo, {New KeyPressEventArgs(ChrW(13))})
+                 End Sub)
+            Assert.DoesNotContain(p.Caixas.Textos.Skip(avisos), Function(t) t.StartsWith("Esta fatura já foi paga"))
+            p.Post(Sub() C(Of Button)(tela, "cmdSalvar").PerformClick())
+            ' Saved, it prints the receipt (modal) before the screen can close.
+            p.Esperar(Function() Programa.Aberta("frmViewRelatorios") IsNot Nothing)
+            p.Ui(Sub() Programa.Aberta("frmViewRelatorios").Close())
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar("UPDATE `bancos` SET `tpmovto` = @tpmovto, `nrag` = @nrag WHERE `ban_id` = 756", New With {.tpmovto = banco("tpmovto"), .nrag = banco("nrag")})
+        End Try
+        Dim paga = repositorioBase.ConsultarTabela("SELECT `flgst`, `datapag`, `banarrec` FROM `nf` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)
+        Assert.Equal({"P", "10/12/2026", "756"}, {paga("flgst").ToString(), CDate(paga("datapag")).ToString("dd/MM/yyyy"), paga("banarrec").ToString()})
     End Sub
 
     ' A notice with no deadline is written as VB6 wrote the date 0.
