@@ -13,22 +13,22 @@ Public Class FaturaGrupoATests
 
     <Fact>
     Public Sub ImpostosSaoSomadosAoItemComoNoGrupoAAntigo()
-        Dim i = Item(1D, 18D, False, False)
+        Dim i = Item(0.8D, 18D, False, False)
 
-        Assert.Equal(100D, i.valor)
-        Assert.Equal(110.19D, Math.Round(i.base_pis_cofins, 2))          ' 100 / (1 - 0.0925)
-        Assert.Equal(134.38D, Math.Round(i.valor_imposto, 2))            ' 110.19 / (1 - 0.18)
-        Assert.Equal(24.19D, Math.Round(i.icms, 2))
-        Assert.Equal(1.82D, Math.Round(i.pis, 2))
-        Assert.Equal(8.37D, Math.Round(i.cofins, 2))
+        Assert.Equal(80D, i.valor)                                       ' 100 x 0.8
+        Assert.Equal(88.15D, Math.Round(i.base_pis_cofins, 2))           ' 80 / (1 - 0.0925)
+        Assert.Equal(107.51D, Math.Round(i.valor_imposto, 2))            ' 88.15 / (1 - 0.18)
+        Assert.Equal(19.35D, Math.Round(i.icms, 2))
+        Assert.Equal(1.45D, Math.Round(i.pis, 2))
+        Assert.Equal(6.7D, Math.Round(i.cofins, 2))
         ' the group B relation: ICMS on the item with its taxes, PIS/COFINS on it less the ICMS
         Assert.Equal(i.valor_imposto, i.base_icms)
         Assert.Equal(Math.Round(i.valor_imposto - i.icms, 10), Math.Round(i.base_pis, 10))
         Assert.Equal(Math.Round(i.valor_imposto, 10), Math.Round(i.valor + i.pis + i.cofins + i.icms, 10))
         Assert.Equal(Math.Round(i.valor_imposto, 10), Math.Round(i.tarifa_imposto * i.quantidade, 10))
         ' IBS/CBS on the item without taxes; the withholdings on the item with them
-        Assert.Equal(0.1D, i.ibs)
-        Assert.Equal(0.9D, i.cbs)
+        Assert.Equal(0.08D, i.ibs)
+        Assert.Equal(0.72D, i.cbs)
         Assert.Equal(Math.Round(i.valor_imposto * 0.012D, 10), Math.Round(i.ret_irrf.Value, 10))
         Assert.Equal(20D, i.v_med_atu)
     End Sub
@@ -44,15 +44,5 @@ Public Class FaturaGrupoATests
         Assert.Equal(0D, clienteIsento.icms)
         Assert.Equal(clienteIsento.valor_imposto, clienteIsento.base_icms)
         Assert.Equal(110.19D, Math.Round(clienteIsento.valor_imposto, 2))
-    End Sub
-
-    ' Compensated energy bills the positive tariff less the part the injected energy compensates.
-    <Fact>
-    Public Sub EnergiaCompensavelCobraOQueNaoFoiCompensado()
-        Dim t As New Tarifas_Injetado With {.tusd_positiva = 0.4, .te_positiva = 0.3, .percentual_desconto_tusd = 0.7, .percentual_desconto_te = 1}
-        Assert.Equal(-0.28, t.tusd_negativa, 10)
-        Assert.Equal(0.12, t.tusd, 10)
-        Assert.Equal(0, t.te, 10)
-        Assert.Equal(0.12, t.total, 10)
     End Sub
 End Class

@@ -34,7 +34,8 @@ namespace dalmera.UI.API.Tests
         {
             var resposta = Get("api/fatura");
             // FaturaController holds no action yet: Web API's route found the controller and says so.
-            Assert.Contains("Fatura", resposta.Content.ReadAsStringAsync().Result);
+            Assert.Equal(System.Net.HttpStatusCode.NotFound, resposta.StatusCode);
+            Assert.Contains("No action was found on the controller 'Fatura' that matches the request.", resposta.Content.ReadAsStringAsync().Result);
         }
 
         [Fact]

@@ -1,8 +1,11 @@
 using dalmera.BLL.Repositorio;
 using dalmera.Util.API;
+using PdfSharp.Pdf;
+using PdfSharp.Pdf.IO;
 using System;
 using System.Data;
 using System.IO;
+using System.Linq;
 using System.Text;
 using Xunit;
 
@@ -45,7 +48,11 @@ namespace dalmeraUtilAPI.Tests
                 pdf = controller.GeraFatura("710001", "122026");
                 Assert.Empty(caixas.Textos);
             }
-            Assert.Equal("%PDF", Encoding.ASCII.GetString(pdf, 0, 4));
+            // The report's text as the stand-in writes it: the unit's identification row, with the invoice's number and
+            // month, its account and the amount due.
+            var documento = PdfReader.Open(new MemoryStream(pdf), PdfDocumentOpenMode.Import);
+            string texto = string.Concat(documento.Pages.Cast<PdfPage>().Select(p => Encoding.GetEncoding(1252).GetString(p.Contents.CreateSingleContent().Stream.UnfilteredValue)));
+            Assert.Matches(@"\(710001 \| 202612 \| B \| +\| 071\.01\.000001 \|.*\| 123,45 \|", texto);
         }
 
         [Fact]
