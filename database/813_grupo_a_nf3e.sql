@@ -142,6 +142,8 @@ CREATE TABLE IF NOT EXISTS `precomediolivre` (
   KEY `idx_unid_id` (`unid_id`),
   KEY `idx_nomearquivo` (`nomearquivo`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+-- The register of average prices (frmCadastroPrecoMedioLivre) lists, edits and deletes a price by its id.
+ALTER TABLE `precomediolivre` ADD COLUMN IF NOT EXISTS `id` INT NOT NULL AUTO_INCREMENT UNIQUE;
 
 -- Group A charges and refunds of a month (frmCadCobDevGrupoA): quantities and tariffs of each post, and their taxes.
 CREATE TABLE IF NOT EXISTS `cobranca_devolucao_grupo_a` (

@@ -96,14 +96,14 @@ Public Class frmCadastroPercentualDescontoLivre
         End If
 
         Dim identificacao As String = (txtZona.Text & txtLivro.Text & txtConta.Text).Replace("\", "\\").Replace("'", "''")
-        unid_id = GetValorTabela("", "", "", "", String.Format("SELECT IFNULL(`id`, 0) AS `unid_id` FROM `uc_faturamento` WHERE CONCAT(`zona`, `livro`, `conta`) IN ('{0}')", identificacao))
+        unid_id = GetValorTabela("", "", "", "", "", String.Format("SELECT IFNULL(`id`, 0) AS `unid_id` FROM `uc_faturamento` WHERE CONCAT(`zona`, `livro`, `conta`) IN ('{0}')", identificacao))
 
         If unid_id <> "" Then
-            cons_id = GetValorTabela("", "", "", "", String.Format("SELECT IFNULL(`cons_id`, 0) AS `cons_id` FROM `uc_faturamento` WHERE `id` IN ('{0}')", unid_id))
+            cons_id = GetValorTabela("", "", "", "", "", String.Format("SELECT IFNULL(`cons_id`, 0) AS `cons_id` FROM `uc_faturamento` WHERE `id` IN ('{0}')", unid_id))
             zona = txtZona.Text
             livro = txtLivro.Text
             conta = txtConta.Text
-            txtConsumidor.Text = GetValorTabela("", "", "", "", String.Format("SELECT IFNULL(`nome`, '') AS `nome` FROM `uc_faturamento` WHERE `id` IN ('{0}')", unid_id))
+            txtConsumidor.Text = GetValorTabela("", "", "", "", "", String.Format("SELECT IFNULL(`nome`, '') AS `nome` FROM `uc_faturamento` WHERE `id` IN ('{0}')", unid_id))
         Else
             cons_id = CType(0, String)
             zona = CType(0, String)

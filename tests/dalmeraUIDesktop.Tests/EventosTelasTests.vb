@@ -138,37 +138,6 @@ Public Class EventosTelasTests
         End Using
     End Sub
 
-    ' A screen that opens the search and takes the unit back through SetaCodigo, as frmConvenios does.
-    Public Class Chamador
-        Inherits Form
-        Public Recebido As String
-        Public Sub SetaCodigo(unidade As Integer, zona As String, livro As String, conta As String, grupo As String)
-            Recebido = String.Join("|", unidade, zona, livro, conta, grupo)
-        End Sub
-    End Class
-
-    <Fact>
-    Public Sub LocalizaUnidade_VoltarDevolveAUnidadeEscolhida()
-        Using caixas As New Caixas, chamador As New Chamador, busca = Criar("frmLocalizaUnidade")
-            chamador.Show()
-            Abrir(busca)
-            Chamar(busca, "SetaLocalizaUnidade", "U", chamador, "")
-            Assert.False(chamador.Enabled)
-            Dim lista = Item(Of ListView)(busca, "lvwLocalizaUnidades")
-            Dim linha = lista.Items.Add("77", "77", "")
-            For coluna = 1 To 21
-                linha.SubItems.Add(Choose(Math.Min(coluna, 4), "001", "02", "000003", " ").ToString())
-            Next
-            linha.SubItems(21).Text = "B"
-            linha.Focused = True
-            Item(Of Button)(busca, "cmdVoltar").Enabled = True
-            Clicar(busca, "cmdVoltar")
-            Assert.Equal("77|001|02|000003|B", chamador.Recebido)
-            Assert.True(chamador.Enabled)
-            Assert.True(busca.IsDisposed OrElse Not busca.Visible)
-        End Using
-    End Sub
-
     <Fact>
     Public Sub Convenios_SalvarGravaOItemNovoEExcluirTiraONaoGravado()
         repositorioBase.Executar("DELETE FROM `convenios` WHERE `zona` = '991'")
@@ -209,31 +178,12 @@ Public Class EventosTelasTests
         repositorioBase.Executar("DELETE FROM `convenios` WHERE `zona` = '991'")
     End Sub
 
-    <Fact>
-    Public Sub VerifContaGBNovo_AbreNoMesDoFaturamentoEPedeAUnidadeIndividual()
-        Using caixas As New Caixas, tela = New frmVerifContaGBNovo()
-            tela.SetaParamentros("N")
-            Abrir(tela)
-            Assert.Equal("11/2026", tela.istrMesAnoFat)
-            Assert.StartsWith("temp_fatb33_", Item(Of String)(tela, "istrTabela"))
-            Assert.True(Item(Of Button)(tela, "btn_Faturamento_Normal_Por_Faixa_Rotas_Buscar").Enabled)
-            Assert.False(Item(Of Button)(tela, "btn_Faturamento_Normal_Analizar").Enabled)
-
-            Item(Of RadioButton)(tela, "rbt_Faturamento_Normal_Individual").Checked = True
-            Clicar(tela, "btn_Faturamento_Normal_Individual_Buscar")
-            Assert.Contains("Favor informe a unidade consumidora!", caixas.Textos)
-
-            Clicar(tela, "btn_Faturamento_Normal_Fechar")
-            Assert.True(tela.IsDisposed OrElse Not tela.Visible)
-        End Using
-    End Sub
-
-    ' Two units of a route of their own (990001 and 990002), due day 18.
+    ' Two units of a route of their own (990001 and 990002), due day 18; route 0001 comes first in route order.
     Private Shared Sub Unidades(Optional criar As Boolean = True)
         repositorioBase.Executar("DELETE FROM `uc_faturamento` WHERE `id` IN (990001, 990002)")
         If criar Then
             repositorioBase.Executar("INSERT INTO `uc_faturamento` (`id`, `zona`, `livro`, `conta`, `rota`, `sequencia`, `grupo`, `cons_id`, `diavenc`, `clas`) VALUES " &
-                                     "(990001, '991', '01', '000001', '9998', 1, 'B', 5, 18, '1'), (990002, '991', '01', '000002', '9998', 2, 'B', 6, 18, '1')")
+                                     "(990001, '991', '01', '000001', '0001', 1, 'B', 5, 18, '1'), (990002, '991', '01', '000002', '0001', 2, 'B', 6, 18, '1')")
         End If
     End Sub
 
@@ -268,29 +218,204 @@ Public Class EventosTelasTests
             Me.p = p
         End Sub
 
+        ' NF3e Enviar, with no folder, asks for one; with one, after sending what is left of the month (nothing here: both
+        ' invoices of January 2031 are authorized), it lists the month's invoices of the group by unit with the reply. A
+        ' click picks the rows to send, a column click sorts, a double click shows an invoice's reply.
         <Fact>
-        Public Sub ExportaNF3E_DiretorioLimpoEscolhaDaListaEExportarSemPasta()
+        Public Sub ExportaNF3E_ListaAsNotasDoMesEAEscolha()
+            Const apagar As String = "DELETE FROM `temp_fatura_nf3e_a` WHERE `anomes_fat` = '203101'"
+            repositorioBase.Executar(apagar)
+            repositorioBase.Executar("INSERT INTO `temp_fatura_nf3e_a` (`numnf`, `anomes_fat`, `zona`, `livro`, `conta`, `nomecons`, `valortot`, `enviadonf3e`, `jsondadossefaz`) " &
+                                     "VALUES (990020, '203101', '991', '01', '000001', 'PRIMEIRA', 120, 1, 'Autorizado o uso 1'), (990010, '203101', '991', '01', '000002', 'SEGUNDA', 80, 1, 'Autorizado o uso 2')")
             p.Menu("mnuMovimentacaoArquivos_NF3E_Exportar")
             Dim tela = p.Tela("frmExportaNF3E")
             p.Ui(Sub()
                      Using tela
-                         Item(Of TextBox)(tela, "txtDiretorio").Text = "/tmp"
-                         Clicar(tela, "btLimparTipoLogradouro")
-                         Assert.Equal("", Item(Of TextBox)(tela, "txtDiretorio").Text)
-
-                         Dim lista = Item(Of ListView)(tela, "lvwEnviarNF3e")
-                         lista.Columns.Add("NF")
-                         lista.Items.Add("20").Selected = True
-                         lista.Items.Add("10").Selected = True
-                         Disparar(lista, "OnClick", EventArgs.Empty)
-                         Assert.Equal("20,10", Item(Of String)(tela, "listNF3eSelecionada"))
-                         Disparar(lista, "OnColumnClick", New ColumnClickEventArgs(0))
-                         Assert.Equal("10", lista.Items(0).Text)
-
                          Clicar(tela, "btn_Exportar")
                          Assert.Contains("Favor escolha o local do arquivo!", p.Caixas.Textos)
+                         Item(Of DateTimePicker)(tela, "dtpMesAno").Value = #1/1/2031#
+                         Item(Of RadioButton)(tela, "opbGrupoA").Checked = True
+                         Item(Of TextBox)(tela, "txtDiretorio").Text = IO.Path.GetTempPath()
+                         Clicar(tela, "btn_Exportar")
+                         Dim lista = Item(Of ListView)(tela, "lvwEnviarNF3e")
+                         Assert.Equal({"990020|203101|99101000001|PRIMEIRA|120|Autorizada|Autorizado o uso 1", "990010|203101|99101000002|SEGUNDA|80|Autorizada|Autorizado o uso 2"},
+                                      lista.Items.Cast(Of ListViewItem)().Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(c) c.Text))))
+
+                         lista.Items(1).Selected = True
+                         Disparar(lista, "OnClick", EventArgs.Empty)
+                         Assert.Equal("990010", Item(Of String)(tela, "listNF3eSelecionada"))
+                         Disparar(lista, "OnColumnClick", New ColumnClickEventArgs(0))
+                         Assert.Equal("990010", lista.Items(0).Text)
+                         lista.FocusedItem = lista.Items(1)
+                         Disparar(lista, "OnDoubleClick", EventArgs.Empty)
+                         Assert.Equal({"990020", "Autorizado o uso 1"}, {Item(Of TextBox)(tela, "txtNF").Text, Item(Of RichTextBox)(tela, "txtMensagem").Text})
                      End Using
                  End Sub)
+            repositorioBase.Executar(apagar)
+        End Sub
+
+        ' Convênios' search button opens the unit search (the screen waits); the unit found by zone, book and account
+        ' goes back to Convênios, which shows it.
+        <Fact>
+        Public Sub Convenios_ABuscaDevolveAUnidadeEscolhida()
+            p.Menu("mnuFerramentas_Faturamento_ConveniosDiversosTaxas")
+            Dim tela = p.Tela("frmConvenios")
+            p.Ui(Sub() Clicar(tela, "cmdProc"))
+            Dim busca = p.Tela("frmLocalizaUnidade")
+            p.Ui(Sub()
+                     Using tela
+                         Assert.False(tela.Enabled)
+                         Item(Of TextBox)(busca, "txtZona").Text = "071"
+                         Item(Of TextBox)(busca, "txtLivro").Text = "01"
+                         Sair(busca, "txtConta", "1")
+                         Item(Of ListView)(busca, "lvwLocalizaUnidades").Items(0).Focused = True
+                         Clicar(busca, "cmdVoltar")
+                         Assert.True(tela.Enabled)
+                         Assert.Equal({"000001", "MARIA DAS DORES"}, {Item(Of TextBox)(tela, "txtConta").Text, Item(Of Label)(tela, "lblNomeUC").Text.Trim()})
+                     End Using
+                 End Sub)
+        End Sub
+
+        ' Processamento de Faturas, Individual: with no unit it asks for one; the seeded unit has its connected units and
+        ' readings of the month counted.
+        <Fact>
+        Public Sub ProcessamentoFaturas_BuscaIndividualContaAUnidade()
+            p.Menu("mnuLeiturasFaturamento_GrupoB_AnalizeProcessamentoFaturas")
+            Dim tela = p.Tela("frmVerifContaGBNovo")
+            p.Ui(Sub()
+                     Using tela
+                         Item(Of RadioButton)(tela, "rbt_Faturamento_Normal_Individual").Checked = True
+                         Clicar(tela, "btn_Faturamento_Normal_Individual_Buscar")
+                         Assert.Contains("Favor informe a unidade consumidora!", p.Caixas.Textos)
+                         Item(Of TextBox)(tela, "txt_Faturamento_Normal_Individual_Zona").Text = "071"
+                         Item(Of TextBox)(tela, "txt_Faturamento_Normal_Individual_Livro").Text = "01"
+                         Item(Of TextBox)(tela, "txt_Faturamento_Normal_Individual_Conta").Text = "000001"
+                         Clicar(tela, "btn_Faturamento_Normal_Individual_Buscar")
+                         Assert.Equal({"1", "1"}, {Item(Of TextBox)(tela, "txt_Faturamento_Normal_Total_Consumidores_Ligados").Text,
+                                                   Item(Of TextBox)(tela, "txt_Faturamento_Normal_Total_Leituras_Ligados").Text})
+                     End Using
+                 End Sub)
+        End Sub
+
+        ' Fatura Final: the seeded unit, with no final invoice yet, is shown with its reading of the billing month.
+        <Fact>
+        Public Sub FaturaFinal_BuscaAUnidadeEASuaLeitura()
+            p.Menu("FaturaFinalToolStripMenuItem")
+            Dim tela = p.Tela("frmVerifContaGBNovo")
+            p.Ui(Sub()
+                     Using tela
+                         Item(Of TextBox)(tela, "txt_Fatura_Final_Zona").Text = "071"
+                         Item(Of TextBox)(tela, "txt_Fatura_Final_Livro").Text = "01"
+                         Item(Of TextBox)(tela, "txt_Fatura_Final_Conta").Text = "000001"
+                         Clicar(tela, "btn_Fatura_Final_Busca_Nota_Fiscal")
+                         Assert.Equal({"MARIA DAS DORES", "LIGADO", "1.000", "30/11/2026"},
+                                      {"Nome_Unidade_Consumidora", "Situacao_Unidade_Consumidora", "Leitura_Anterior", "Data_Leitura_Atual"}.Select(Function(c) Item(Of TextBox)(tela, "txt_Fatura_Final_" & c).Text))
+                     End Using
+                 End Sub)
+        End Sub
+
+        ' Faturamentos (frmArrec) steps through the units in route order, from the first: 990001 and 990002 of route 0001.
+        <Fact>
+        Public Sub Arrec_ProximoEAnteriorSeguemARota()
+            Unidades()
+            Try
+                p.Menu("mnuAtendimentoComercialUC_Faturamentos")
+                Dim tela = p.Tela("frmArrec")
+                Dim mostradas = p.Ui(Function() {"cmdProximo", "cmdProximo", "cmdAnterior"}.Select(Function(b)
+                                                                                                         Clicar(tela, b)
+                                                                                                         Return Item(Of TextBox)(tela, "txtIdent").Text
+                                                                                                     End Function).ToArray())
+                p.Ui(Sub() tela.Close())
+                Assert.Equal({"991.01.000001", "991.01.000002", "991.01.000001"}, mostradas)
+            Finally
+                Unidades(False)
+            End Try
+        End Sub
+
+        Private Shared Sub LimparGrupoA()
+            For Each tabela In {"uc_faturamento` WHERE `id", "nf` WHERE `unid_id", "leitura` WHERE `id_unid", "precomediolivre` WHERE `unid_id", "descontoprovisorio` WHERE `unid_id"}
+                repositorioBase.Executar("DELETE FROM `" & tabela & "` = 990003")
+            Next
+        End Sub
+
+        ' A free-market group A unit (992.01.000001, TA 01AL00) with its October invoice (1000 + 3000 kWh, ICMS 18%),
+        ' opened in Grupo A Cálculo (it has no average price nor discount yet).
+        Private Function GrupoALivre() As Form
+            LimparGrupoA()
+            repositorioBase.Executar("INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `conta`, `rota`, `sequencia`, `grupo`, `ta`, `clas`, `nome`, `diavenc`) " &
+                                     "VALUES (990003, 990003, 710001, '992', '01', '000001', '0992', 1, 'A', '01AL00', '3100', 'LIVRE TESTE', 10)")
+            repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `grupo`, `ta`, `codclas`, `itensserv`) " &
+                                     "VALUES (990003, '10/2026', 202610, 202610, '992', '01', '000001', 990003, 710001, 'A', '01AL00', '3100', '0302010010?1000$10/2026;0302010011?3000$10/2026;0302030002?18$10/2026;')")
+            p.Menu("mnuLeiturasFaturamento_GrupoA_Calculo")
+            Dim tela = p.Tela("frmFaturamentoGrupoA")
+            p.Ui(Sub()
+                     Sair(tela, "txtZona", "992")
+                     Sair(tela, "txtLivro", "01")
+                     Sair(tela, "txtConta", "000001")
+                 End Sub)
+            Return tela
+        End Function
+
+        <Fact>
+        Public Sub FaturamentoGrupoA_SalvarLeiturasGravaAsDoMes()
+            Dim tela = GrupoALivre()
+            p.Ui(Sub()
+                     Using tela
+                         Sair(tela, "txtLeituraAtualP", "1500")
+                         Sair(tela, "txtLeituraAtualFP", "4000")
+                         Clicar(tela, "btnSalvarLeituras")
+                     End Using
+                 End Sub)
+            Dim leitura = repositorioBase.ConsultarTabela("SELECT `mesano`, `zlc`, `leitura_atual_ponta`, `consumo_ponta`, `leitura_atual_fora_ponta` FROM `leitura` WHERE `id_unid` = 990003").Rows(0)
+            Assert.Equal("11/2026|99201000001|1500|1500|4000", String.Join("|", leitura.ItemArray.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0"), v))))
+            LimparGrupoA()
+        End Sub
+
+        ' Its free-market registers, opened from their buttons for the unit, list October's average price (R$ 250,00 a
+        ' MWh) and November's provisional energy discount; once they close, the screen has the price, its purchase on
+        ' October's 4000 kWh (R$ 1.000,00) with the ICMS on top (18%: R$ 219,51), and the discount.
+        <Fact>
+        Public Sub FaturamentoGrupoA_CadastrosDoLivreTrazemPrecoMedioEDesconto()
+            Dim tela = GrupoALivre()
+            repositorioBase.Executar("INSERT INTO `precomediolivre` (`referencia`, `cons_id`, `unid_id`, `preco_medio_mwh`) VALUES (202610, 710001, 990003, 250)")
+            repositorioBase.Executar("INSERT INTO `descontoprovisorio` (`cons_id`, `unid_id`, `codigo`, `valor`, `mesano`, `referencia`) VALUES (710001, 990003, '0302010055', 12.5, 202611, 202611)")
+            For Each cadastro In {"btnPrecoMedio frmCadastroPrecoMedioLivre", "btnCadastroPercentualConsumidorLivres frmCadastroPercentualDescontoLivre"}.Select(Function(c) c.Split(" "c))
+                p.Post(Sub() Item(Of Button)(tela, cadastro(0)).PerformClick())
+                Dim registro = p.Tela(cadastro(1))
+                Assert.Equal(1, p.Ui(Function()
+                                         Dim linhas = Item(Of DataGridView)(registro, "dgvDados").Rows.Count
+                                         registro.Close()
+                                         Return linhas
+                                     End Function))
+            Next
+            Dim valores = p.Ui(Function()
+                                   Using tela
+                                       Return {"txtPrecoMedio", "txtEnergiaComprada", "txtValorICMSAuxiliar", "txtDescontoProvisorioEnergia"}.Select(Function(c) Item(Of TextBox)(tela, c).Text).ToArray()
+                                   End Using
+                               End Function)
+            Assert.Equal({"0,25000", "1.000,00000", "219,51", "12,50000%"}, valores)
+            LimparGrupoA()
+        End Sub
+
+        ' Manutenção > Testes, Tarifa Social: the Link Center's beneficiary of the seeded consumer comes into nis, and the
+        ' Link Center keeps the id it has there.
+        <Fact>
+        Public Sub TesteFuncoes_TarifaSocialTrazOBeneficiario()
+            Const apagar As String = "DELETE FROM `nis` WHERE `nome_nis` = 'BENEFICIARIO TESTE'; DELETE FROM `solvilio_pritavex`.`tarifa_social` WHERE `nome_beneficiario` = 'BENEFICIARIO TESTE'"
+            repositorioBase.Executar(apagar)
+            repositorioBase.Executar("INSERT INTO `solvilio_pritavex`.`tarifa_social` (`id_consumidor`, `nome_beneficiario`, `tipo_beneficio`, `codigo_familiar`) " &
+                                     "SELECT `id`, 'BENEFICIARIO TESTE', 'BPC', 4242 FROM `solvilio_pritavex`.`consumidor` WHERE `consreg_fatwin` = 710001")
+            p.Menu("TestesToolStripMenuItem")
+            Dim tela = p.Tela("frmTeste_Funcoes")
+            p.Ui(Sub()
+                     Using tela
+                         Clicar(tela, "btnTarifaSocial")
+                     End Using
+                 End Sub)
+            Dim beneficiario = repositorioBase.ConsultarTabela("SELECT `nis`.`cons_id`, `nis`.`bpc`, `nis`.`cod_familiar_fam`, `ts`.`id_fatwin` = `nis`.`id` FROM `nis` " &
+                                                               "JOIN `solvilio_pritavex`.`tarifa_social` `ts` ON `ts`.`nome_beneficiario` = `nis`.`nome_nis` WHERE `nis`.`nome_nis` = 'BENEFICIARIO TESTE'").Rows(0)
+            Assert.Equal("710001|S|4242|1", String.Join("|", beneficiario.ItemArray))
+            repositorioBase.Executar(apagar)
         End Sub
 
         <Fact>
