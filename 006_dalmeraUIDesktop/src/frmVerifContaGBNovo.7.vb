@@ -22,6 +22,8 @@ Partial Public Class frmVerifContaGBNovo
                 ' same form instance cannot bring them back.
                 tb_Faturamento.TabPages.Remove(tb_Faturamento_tp_Normal)
                 tb_Refaturamento_Fatura_Final.TabPages.Remove(tb_Refaturamento_Fatura_Final_Refaturamento)
+                btn_Refaturamento_Calcular.Visible = False
+                btn_Fatura_Final_Calcular.Visible = True
                 ' Final bills and both rebilling modes use the same fixed window size. Normal
                 ' billing keeps the size set in the designer.
                 Me.Size = New Size(850, 628)

@@ -20,7 +20,7 @@ Partial Public Class frmVerifContaGBNovo
     Public WithEvents dtp_ReFaturamento_Fatura_Final_Data_Leitura_Atual As System.Windows.Forms.DateTimePicker
     Public WithEvents dtp_Faturamento_Normal_Data_Faturamento As System.Windows.Forms.DateTimePicker
 
-    Private Sub btn_Fatura_Final_Calcular_Click(sender As Object, e As EventArgs)
+    Private Sub btn_Fatura_Final_Calcular_Click(sender As Object, e As EventArgs) Handles btn_Fatura_Final_Calcular.Click
         Dim lOK As Boolean
 
         Dim ProcessamentoAPI As New classAPIAnalizeProcessamentoFaturas
@@ -43,6 +43,7 @@ Partial Public Class frmVerifContaGBNovo
                 lsb_Faturamento_Normal_Avisos.Items.Clear()
 
                 SetAvisos("Iniciando o Processamento Financeiro... ")
+                lOK = ProcessamentoAPI.CalcularFaturaNormalFinal("FORM", istrMesAnoFat, istrTabela, idblPercentual)
 
                 If lOK Then
                     MessageBox.Show("Fatura Final calculada com sucesso.", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -44,13 +44,18 @@ Public Class FaturamentoTests
              End Sub)
     End Sub
 
-    ' Processamento de Faturas of the route: the unit's reading of the month, 3000 to 3250 (250 kWh), billed at the
-    ' tariff; the invoice is left in nftransicao.
-    Private Sub Processar()
+    ' The unit's reading of the month, 3000 to 3250 (250 kWh).
+    Private Shared Sub Ler()
         repositorioBase.Executar("INSERT INTO `leitmensal` (`zona`, `livro`, `conta`, `rota`, `seq`, `unid_id`, `cons_id`, `leit_ant`, `leit_atual`, `consumo`, " &
                                  "`consumofat`, `dt_leitant`, `dt_leit`, `dt_aprest`, `dt_proxima_leit`, `status`, `sit`, `classe`, `ta`, `fase`, `const`, `diavenc`, " &
                                  "`int_micro_geracao`, `nome`) VALUES ('083', '01', '000001', '0830', '010', 830001, 830001, 3000, 3250, 250, 250, '2026-10-30', " &
                                  "'2026-11-30', '2026-12-01', '2026-12-30', 3, 'L', '9101', '01B100', 'M', 1, 10, 0, 'TESTE FATURAMENTO')")
+    End Sub
+
+    ' Processamento de Faturas of the route: the unit's reading of the month, 3000 to 3250 (250 kWh), billed at the
+    ' tariff; the invoice is left in nftransicao.
+    Private Sub Processar()
+        Ler()
         p.Menu("mnuLeiturasFaturamento_GrupoB_AnalizeProcessamentoFaturas")
         Dim tela = p.Tela("frmVerifContaGBNovo")
         p.Ui(Sub()
@@ -71,6 +76,28 @@ Public Class FaturamentoTests
         Dim fatura = repositorioBase.ConsultarTabela("SELECT `valortot`, `itensserv` FROM `nftransicao` WHERE `unid_id` = 830001").Rows(0)
         Assert.Equal(200D, CDec(fatura("valortot")))
         Assert.Contains("0302020090?200$ ( 250 x 0,80000 )", CStr(fatura("itensserv")))
+        Limpar()
+    End Sub
+
+    ' Fatura Final of the unit (its menu item): found by zona, livro and conta, its reading of the month billed at the tariff.
+    <Fact>
+    Public Sub FaturaFinal_CalculaAFaturaDaLeituraDoMes()
+        Ler()
+        p.Menu("FaturaFinalToolStripMenuItem")
+        Dim tela = p.Tela("frmVerifContaGBNovo")
+        Try
+            p.Ui(Sub()
+                     Programa.Controle(tela, "txt_Fatura_Final_Zona").Text = "083"
+                     Programa.Controle(tela, "txt_Fatura_Final_Livro").Text = "01"
+                     Programa.Controle(tela, "txt_Fatura_Final_Conta").Text = "000001"
+                 End Sub)
+            Clicar(tela, "btn_Fatura_Final_Busca_Nota_Fiscal")
+            Clicar(tela, "btn_Fatura_Final_Calcular")
+        Finally
+            p.Ui(Sub() tela.Close())
+        End Try
+        Assert.Contains("Fatura Final calculada com sucesso.", p.Caixas.Textos)
+        Assert.Equal(200D, CDec(repositorioBase.ConsultarTabela("SELECT `valortot` FROM `nftransicao` WHERE `unid_id` = 830001").Rows(0)(0)))
         Limpar()
     End Sub
 
