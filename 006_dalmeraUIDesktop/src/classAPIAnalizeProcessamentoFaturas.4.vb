@@ -422,7 +422,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                                                         MEDIDOR, [CONST], OCORRENC, Media, LEIT_ATUAL, LEIT_ANT, CONSUMO, integerConsumoFatur, RESIDUO, REVERSO_ATUAL, REVERSO_ANT, REVERSO + REVERSOFATREST,
                                               REVERSOFAT, REVERSOFATREST, KWH_RECEBIDO_FORA_PONTA, LEIT_IRRIGANTE_ATUAL, LEIT_IRRIGANTE_ANT, dlb_TOTALIRRIGSERV, dblb_TOTALIRRIGFAT, FP, KVARHATUAL, KVARH, CONSUMOKVARH, jInt, Custo_Conexao,
                                               LEIT_ANT_PONTA, LEIT_ATUAL_PONTA, LEIT_ANT_INTERMEDIARIO, LEIT_ATUAL_INTERMEDIARIO, LEIT_ANT_FORA_PONTA, LEIT_ATUAL_FORA_PONTA, KWH_PONTA, KWH_INTERMEDIARIO, KWH_FORA_PONTA,
-                                              RESIDUO_PONTA, RESIDUO_INTERMEDIARIO, RESIDUO_FORA_PONTA, dblKWH_REVERSO_MES_ANT, DDEMANDAATUAL)
+                                              RESIDUO_PONTA, RESIDUO_INTERMEDIARIO, RESIDUO_FORA_PONTA, dblKWH_REVERSO_MES_ANT, DDEMANDAATUAL, 1)
 
                         End If
                     End If

@@ -101,6 +101,32 @@ Public Class FaturamentoTests
         Limpar()
     End Sub
 
+    ' Refaturamento de Canceladas: the unit's cancelled invoice 830101 of 11/2026 (3000 to 3250) found by number and month,
+    ' its current reading retyped as 3230; the new invoice bills the 230 kWh at the tariff and names the cancelled one.
+    <Fact>
+    Public Sub Refaturamento_RefaturaACanceladaComALeituraDigitada()
+        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, `grupo`, `ta`, `codclas`, " &
+                                 "`fase`, `uf`, `const_med`, `flgst`, `valortot`, `dataleit`, `dataleitant`, `datavenc`, `dataem`, `itensserv`) VALUES (830101, '11/2026', " &
+                                 "202611, '083', '01', '000001', 830001, 830001, '0830', 'B', '01B100', '9101', 'M', 'SP', 1, 'C', 200, '2026-11-30', '2026-10-30', " &
+                                 "'2026-12-10', '2026-12-01', '0302010080?250;0302010090?250;0302990039?3250;0302990040?3000;')")
+        p.Menu("mnuLeiturasFaturamento_GrupoB_RefaturamentoCanceladas")
+        Dim tela = p.Tela("frmVerifContaGBNovo")
+        Try
+            p.Ui(Sub()
+                     Programa.Controle(tela, "txt_Refaturamento_Numero_Nota_Fiscal").Text = "830101"
+                     Programa.Controle(tela, "txt_Refaturamento_Mes_Ano_Nota_Fiscal").Text = "11/2026"
+                 End Sub)
+            Clicar(tela, "btn_Refaturamento_Busca_Nota_Fiscal")
+            Sair(tela, "txt_Refaturamento_Fatura_Final_Leitura_Atual", "3230")
+            Clicar(tela, "btn_Refaturamento_Calcular")
+        Finally
+            p.Ui(Sub() tela.Close())
+        End Try
+        Dim fatura = repositorioBase.ConsultarTabela("SELECT `valortot`, `cancelada_numnf` FROM `nftransicao` WHERE `unid_id` = 830001").Rows(0)
+        Assert.Equal({184D, 830101D}, {CDec(fatura(0)), CDec(fatura(1))})
+        Limpar()
+    End Sub
+
     ' Finalizar De Rota's move of the unit's invoices from nftransicao to nf.
     Private Shared Sub FinalizarRota(unidade As Integer)
         repositorioBase.Executar("INSERT INTO `nf` SELECT * FROM `nftransicao` WHERE `unid_id` = @unidade", New With {unidade})
