@@ -93,7 +93,7 @@ Public Class FrmImportaLeiturasGrupoA
             registro = Mid(linha, 1, 8)
             If intContReg = 1 Then
                 strComando = ""
-                strComando = strComando & "SELECT A.Zona, A.Livro, A.Conta, A.anomes_fat, A.kwh_reverso_res_p, A.kwh_reverso_res_fp, A.CONS_ID, A.ID  "
+                strComando = strComando & "SELECT A.Zona, A.Livro, A.Conta, B.cpf_cnpj, A.kwh_reverso_res_p, A.kwh_reverso_res_fp, A.CONS_ID, A.ID  "
                 strComando = strComando & "  FROM `uc_faturamento` A inner join CONSUM B ON(A.CONS_ID = B.CONSREG)"
                 strComando = strComando & "  WHERE `idmedidor` = '" & CInt(registro) & "' "
                 objAtualizaBancoDados.QUERY_NAME = strComando
@@ -105,7 +105,7 @@ Public Class FrmImportaLeiturasGrupoA
                         strZona = IIf(IsDBNull(dr("Zona")), "", dr("Zona"))
                         strLivro = IIf(IsDBNull(dr("Livro")), "", dr("Livro"))
                         strConta = IIf(IsDBNull(dr("Conta")), "", dr("Conta"))
-                        strCPFCNPJConsum = IIf(IsDBNull(dr("anomes_fat")), "", dr("anomes_fat"))
+                        strCPFCNPJConsum = IIf(IsDBNull(dr("cpf_cnpj")), "", dr("cpf_cnpj"))
                         lngIdUnid = IIf(IsDBNull(dr("id")), 0, dr("id"))
                         lngIdConsum = IIf(IsDBNull(dr("CONS_ID")), 0, dr("CONS_ID"))
                     Next
@@ -138,7 +138,7 @@ Public Class FrmImportaLeiturasGrupoA
         strComando = strComando & "       `id_consumidor`, "
         strComando = strComando & "       `mesano` "
         strComando = strComando & "  FROM `leitura` "
-        strComando = strComando & " WHERE `mesano` = '" & dtpPeriodo.Value & "' "
+        strComando = strComando & " WHERE `mesano` = '" & dtpPeriodo.Text & "' "
         strComando = strComando & "   AND `id_consumidor` = " & lngIdConsum & " "
         objAtualizaBancoDados.QUERY_NAME = strComando
         dt3 = repositorioAtualizaBancoDados.Consultar(objAtualizaBancoDados)
@@ -158,8 +158,8 @@ Public Class FrmImportaLeiturasGrupoA
         strComando = strComando & "consumo_fp= '" & TextoSql(strConsumFP) & "',"
         strComando = strComando & "demanda_p= '" & TextoSql(strDemandaP) & "',"
         strComando = strComando & "demanda_fp= '" & TextoSql(strDemandaFP) & "',"
-        ' mesano uses the picker's default Date text, as in the lookup above.
-        strComando = strComando & "mesano= '" & dtpPeriodo.Value & "', "
+        ' mesano is the picker's text (MM/yyyy), as Grupo A Cálculo reads it.
+        strComando = strComando & "mesano= '" & dtpPeriodo.Text & "', "
         strComando = strComando & "kvarh= '" & TextoSql(strKVarH) & "', "
         strComando = strComando & "kvarh_fp= '" & TextoSql(strKVarhFP) & "', "
         strComando = strComando & "id_unid= " & lngIdUnid & ", "
@@ -169,7 +169,7 @@ Public Class FrmImportaLeiturasGrupoA
         ' Only an update gets a WHERE, built from the same key as the existence check.
         If blnExisteLeitura Then
             strComando = strComando & " WHERE `id_consumidor` = " & lngIdConsum & " "
-            strComando = strComando & "   AND `mesano`       = '" & dtpPeriodo.Value & "' "
+            strComando = strComando & "   AND `mesano`       = '" & dtpPeriodo.Text & "' "
 
         End If
 

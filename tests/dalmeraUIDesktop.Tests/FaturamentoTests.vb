@@ -26,7 +26,7 @@ Public Class FaturamentoTests
         For Each tabela In {"nftransicao", "nf", "leitmensal", "uc_faturamento"}
             repositorioBase.Executar("DELETE FROM `" & tabela & "` WHERE `unid_id` IN (830001, 830003)")
         Next
-        repositorioBase.Executar("DELETE FROM `leitura` WHERE `id_unid` = 830003")
+        repositorioBase.Executar("DELETE FROM `leitura` WHERE `id_unid` IN (830001, 830003)")
         repositorioBase.Executar("DELETE FROM `tarifa` WHERE `num` LIKE '01A401%'")
         repositorioBase.Executar("DELETE FROM `consum` WHERE `consreg` = 830001")
     End Sub
@@ -124,6 +124,30 @@ Public Class FaturamentoTests
         End Try
         Dim fatura = repositorioBase.ConsultarTabela("SELECT `valortot`, `cancelada_numnf` FROM `nftransicao` WHERE `unid_id` = 830001").Rows(0)
         Assert.Equal({184D, 830101D}, {CDec(fatura(0)), CDec(fatura(1))})
+        Limpar()
+    End Sub
+
+    ' Grupo A Importar Leitura: the meter's file (its number on the first line, consumptions on the fourth, demands on the
+    ' fifth, at fixed columns) read into the unit's readings of the month the picker shows, as Grupo A Cálculo reads them.
+    <Fact>
+    Public Sub ImportarLeituraGrupoA_GravaALeituraDoMes()
+        repositorioBase.Executar("UPDATE `uc_faturamento` SET `idmedidor` = 83001 WHERE `id` = 830001")
+        Dim arquivo = IO.Path.GetTempFileName()
+        IO.File.WriteAllLines(arquivo, {"00083001", "X", "X", "X".PadRight(247) & "000000001500", "X".PadRight(12) & "00090      00110"})
+        p.Menu("mnuLeiturasFaturamento_GrupoA_ImportarLeituras")
+        Dim tela = p.Tela("FrmImportaLeiturasGrupoA")
+        Try
+            p.Ui(Sub()
+                     CType(Programa.Controle(tela, "dtpPeriodo"), DateTimePicker).Value = #11/1/2026#
+                     Programa.Controle(tela, "txtArquivo").Text = arquivo
+                 End Sub)
+            Clicar(tela, "cmdImporta")
+        Finally
+            p.Ui(Sub() tela.Close())
+            IO.File.Delete(arquivo)
+        End Try
+        Dim leitura = repositorioBase.ConsultarTabela("SELECT `consumo_p`, `demanda_p`, `demanda_fp` FROM `leitura` WHERE `id_unid` = 830001 AND `mesano` = '11/2026'").Rows(0)
+        Assert.Equal({1500D, 90D, 110D}, leitura.ItemArray.Select(Function(v) CDec(v)))
         Limpar()
     End Sub
 
