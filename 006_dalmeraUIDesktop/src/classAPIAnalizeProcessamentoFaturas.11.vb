@@ -375,9 +375,9 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 				objEntidadeNF.UNID_ID = intUnidade
 				objEntidadeNF.GRUPO = "B"
 				If aintTipoFaturamento = 2 Then
-					objEntidadeNF.FLGMEDFAT = Convert.ToString(aintTipoFaturamento)
+					objEntidadeNF.FLGMEDFAT = IIf(aintTipoFaturamento = 2, "S", "N")
 				Else
-					objEntidadeNF.FLGMEDFAT = Convert.ToString(aintTipoFaturamento)
+					objEntidadeNF.FLGMEDFAT = IIf(aintTipoFaturamento = 2, "S", "N")
 				End If
 				If aintTipoFaturamento = 1 Then
 					objEntidadeNF.FATURA_FINAL = 1
@@ -505,18 +505,18 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 				objEntidadeNF.CPF_CNPJ = strCPFCNPJ
 				objEntidadeNF.MENSAGEM_BANDEIRA = " "
 				If aintTipoFaturamento = 2 Then
-					objEntidadeNF.FLGMEDFAT = Convert.ToString(aintTipoFaturamento)
+					objEntidadeNF.FLGMEDFAT = IIf(aintTipoFaturamento = 2, "S", "N")
 					objEntidadeNF.CANCELADA_NUMNF = adblNumNfCanc
 					objEntidadeNF.CANCELADA_MESANO = astrMesAnoCanc
 
 				ElseIf aintTipoFaturamento = 1 Then
 					objEntidadeNF.FATURA_FINAL = 1
-					objEntidadeNF.FLGMEDFAT = Convert.ToString(aintTipoFaturamento)
+					objEntidadeNF.FLGMEDFAT = IIf(aintTipoFaturamento = 2, "S", "N")
 					objEntidadeNF.CANCELADA_NUMNF = 0
 					objEntidadeNF.CANCELADA_MESANO = " "
 				Else
 					objEntidadeNF.FATURA_FINAL = 0
-					objEntidadeNF.FLGMEDFAT = "0"
+					objEntidadeNF.FLGMEDFAT = "N"
 					objEntidadeNF.CANCELADA_NUMNF = 0
 					objEntidadeNF.CANCELADA_MESANO = " "
 				End If
@@ -571,11 +571,11 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 				objEntidadeNFTransicao.GRUPO = "B"
 
 				If aintTipoFaturamento = 2 Then
-					objEntidadeNFTransicao.FLGMEDFAT = Convert.ToString(aintTipoFaturamento)
+					objEntidadeNFTransicao.FLGMEDFAT = IIf(aintTipoFaturamento = 2, "S", "N")
 					objEntidadeNFTransicao.CANCELADA_NUMNF = adblNumNfCanc
 					objEntidadeNFTransicao.CANCELADA_MESANO = astrMesAnoCanc
 				Else
-					objEntidadeNFTransicao.FLGMEDFAT = Convert.ToString(aintTipoFaturamento)
+					objEntidadeNFTransicao.FLGMEDFAT = IIf(aintTipoFaturamento = 2, "S", "N")
 				End If
 				If aintTipoFaturamento = 1 Then
 					objEntidadeNFTransicao.FATURA_FINAL = 1
@@ -678,17 +678,17 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 				objEntidadeNFTransicao.MENSAGEM_BANDEIRA = " "
 				If aintTipoFaturamento = 2 Then
 					objEntidadeNFTransicao.FATURA_FINAL = 0
-					objEntidadeNFTransicao.FLGMEDFAT = Convert.ToString(aintTipoFaturamento)
+					objEntidadeNFTransicao.FLGMEDFAT = IIf(aintTipoFaturamento = 2, "S", "N")
 					objEntidadeNFTransicao.CANCELADA_NUMNF = adblNumNfCanc
 					objEntidadeNFTransicao.CANCELADA_MESANO = astrMesAnoCanc
 				ElseIf aintTipoFaturamento = 1 Then
 					objEntidadeNFTransicao.FATURA_FINAL = 1
-					objEntidadeNFTransicao.FLGMEDFAT = Convert.ToString(aintTipoFaturamento)
+					objEntidadeNFTransicao.FLGMEDFAT = IIf(aintTipoFaturamento = 2, "S", "N")
 					objEntidadeNFTransicao.CANCELADA_NUMNF = 0
 					objEntidadeNFTransicao.CANCELADA_MESANO = " "
 				Else
 					objEntidadeNFTransicao.FATURA_FINAL = 0
-					objEntidadeNFTransicao.FLGMEDFAT = "0"
+					objEntidadeNFTransicao.FLGMEDFAT = "N"
 					objEntidadeNFTransicao.CANCELADA_NUMNF = 0
 					objEntidadeNFTransicao.CANCELADA_MESANO = " "
 				End If

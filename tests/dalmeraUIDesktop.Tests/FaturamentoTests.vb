@@ -73,9 +73,10 @@ Public Class FaturamentoTests
     Public Sub ProcessamentoFaturas_FaturaOConsumoLidoPelaTarifa()
         Processar()
         Assert.Contains("Fatura normal calculada com sucesso.", p.Caixas.Textos)
-        Dim fatura = repositorioBase.ConsultarTabela("SELECT `valortot`, `itensserv` FROM `nftransicao` WHERE `unid_id` = 830001").Rows(0)
+        Dim fatura = repositorioBase.ConsultarTabela("SELECT `valortot`, `itensserv`, `flgmedfat` FROM `nftransicao` WHERE `unid_id` = 830001").Rows(0)
         Assert.Equal(200D, CDec(fatura("valortot")))
         Assert.Contains("0302020090?200$ ( 250 x 0,80000 )", CStr(fatura("itensserv")))
+        Assert.Equal("N", fatura("flgmedfat"))
         Limpar()
     End Sub
 
@@ -122,8 +123,9 @@ Public Class FaturamentoTests
         Finally
             p.Ui(Sub() tela.Close())
         End Try
-        Dim fatura = repositorioBase.ConsultarTabela("SELECT `valortot`, `cancelada_numnf` FROM `nftransicao` WHERE `unid_id` = 830001").Rows(0)
+        Dim fatura = repositorioBase.ConsultarTabela("SELECT `valortot`, `cancelada_numnf`, `flgmedfat` FROM `nftransicao` WHERE `unid_id` = 830001").Rows(0)
         Assert.Equal({184D, 830101D}, {CDec(fatura(0)), CDec(fatura(1))})
+        Assert.Equal("S", fatura(2))
         Limpar()
     End Sub
 
