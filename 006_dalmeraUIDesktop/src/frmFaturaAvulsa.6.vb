@@ -155,9 +155,9 @@ Partial Friend Class frmFaturaAvulsa
                 ' The local value is not reread after the default is written. On this call "-1" or
                 ' empty therefore still fails the "S" test below, and the BELVARIA branch returns
                 ' False. The other branch never reads this setting.
-                SetConfig("CALCULAR_BAIXARENDA", "String", "S", "S", "Calcular Baixa Renda (S/N).", 0)
+                SetConfig("calcular.baixarenda", "String", "S", "S", "Calcular Baixa Renda (S/N).", 0)
             ElseIf lstrCalcBxRenda = "" Then
-                SetConfig("CALCULAR_BAIXARENDA", "String", "S", "S", "Calcular Baixa Renda (S/N).", 0)
+                SetConfig("calcular.baixarenda", "String", "S", "S", "Calcular Baixa Renda (S/N).", 0)
             End If
 
 
