@@ -362,6 +362,7 @@ CREATE TABLE IF NOT EXISTS `uc` (
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 CREATE TABLE IF NOT EXISTS `laudo_tensao` (
+  `sequencia_os` INT NULL,
   `data_inicial` DATETIME NULL,
   `data_final` DATETIME NULL,
   `drp` DECIMAL(15,4) NULL,
