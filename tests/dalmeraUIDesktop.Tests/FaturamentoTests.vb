@@ -153,6 +153,55 @@ Public Class FaturamentoTests
         Limpar()
     End Sub
 
+    ' Fatura Avulsa of the unit with its readings typed (3000 to 3250), the low-income setting left empty: the invoice
+    ' bills the 250 kWh at the tariff, and the setting's default is written under the name it is read by.
+    <Fact>
+    Public Sub FaturaAvulsa_FaturaALeituraDigitada()
+        repositorioBase.Executar("DELETE FROM `configuracoes` WHERE `nome` = 'calcular.baixarenda'")
+        p.Menu("mnuLeiturasFaturamento_GrupoB_FaturaAvulsa")
+        Dim tela = p.Tela("frmFaturaAvulsa")
+        Try
+            p.Ui(Sub()
+                     For Each campo In {"txtZona=083", "txtLivro=01", "txtConta=000001", "txtMesano=11/2026", "txtLeitAnt=3000", "txtLeitAtu=3250", "txtConsumo=250"}
+                         Programa.Controle(tela, campo.Split("="c)(0)).Text = campo.Split("="c)(1)
+                     Next
+                 End Sub)
+            Clicar(tela, "cmdProcessar")
+        Finally
+            p.Ui(Sub() tela.Close())
+            repositorioBase.Executar("REPLACE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `descricao`, `acesso`) VALUES ('calcular.baixarenda', 'String', 'S', 'S', 'Calcular Baixa Renda (S/N).', 1)")
+        End Try
+        Assert.Equal(200D, CDec(repositorioBase.ConsultarTabela("SELECT `valortot` FROM `nftransicao` WHERE `unid_id` = 830001").Rows(0)(0)))
+        Limpar()
+    End Sub
+
+    ' Cálculo de Nível de Tensão, the unit found through its search: its service order is listed with the dates and
+    ' verdict of the order's voltage report.
+    <Fact>
+    Public Sub NivelTensao_ListaAOrdemComSeuLaudo()
+        repositorioBase.Executar("INSERT INTO `os` (`id`, `id_sub`, `sequencia_os`, `status`, `data`, `id_uc`) VALUES (2026, 1, 83001, 'CONCLUIDA', '2026-10-05', 830001)")
+        repositorioBase.Executar("INSERT INTO `laudo_tensao` (`sequencia_os`, `data_inicial`, `data_final`, `procedente`) VALUES (83001, '2026-10-05', '2026-10-12', 1)")
+        p.Menu("mnuLeiturasFaturamento_CalculoNivelTensao")
+        Dim tela = p.Tela("frmCalcNivelTensao")
+        Try
+            Clicar(tela, "cmdLocalizar")
+            Dim busca = p.Tela("frmLocalizaUnidade")
+            p.Ui(Sub()
+                     Programa.Controle(busca, "txtZona").Text = "083"
+                     Programa.Controle(busca, "txtLivro").Text = "01"
+                 End Sub)
+            Sair(busca, "txtConta", "1")
+            p.Ui(Sub() CType(Programa.Controle(busca, "lvwLocalizaUnidades"), ListView).Items(0).Focused = True)
+            Clicar(busca, "cmdVoltar")
+            Dim ordem = p.Ui(Function() CType(Programa.Controle(tela, "lvwNivelTensao"), ListView).Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(c) c.Text).ToArray())
+            Assert.Equal({"83001", "05/10/2026 00:00:00", "12/10/2026 00:00:00", "Sim"}, {ordem(2), ordem(7), ordem(8), ordem(9)})
+        Finally
+            p.Ui(Sub() tela.Close())
+            repositorioBase.Executar("DELETE FROM `laudo_tensao` WHERE `sequencia_os` = 83001")
+            repositorioBase.Executar("DELETE FROM `os` WHERE `sequencia_os` = 83001")
+        End Try
+    End Sub
+
     ' Finalizar De Rota's move of the unit's invoices from nftransicao to nf.
     Private Shared Sub FinalizarRota(unidade As Integer)
         repositorioBase.Executar("INSERT INTO `nf` SELECT * FROM `nftransicao` WHERE `unid_id` = @unidade", New With {unidade})
