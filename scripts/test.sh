@@ -15,7 +15,8 @@ for proj in $(grep -oE '"tests\\[^"]+proj"' dalmera.sln | tr -d '"' | tr '\\' /)
   name="$(basename "$proj" | sed 's/\.[a-z]*proj$//')"
   dll="$(dirname "$proj")/bin/Debug/$name.dll"
   out="$(mktemp)"
-  xvfb-run -a mono "$runner" "$dll" -parallel none -noshadow 2>&1 | tee "$out" || status=1
+  # A run that hangs is ended (and counted as failed) well before CI's own limit.
+  timeout -k 30 1800 xvfb-run -a mono "$runner" "$dll" -parallel none -noshadow 2>&1 | tee "$out" || status=1
   line="$(grep -E "^\s*$name\s+Total:" "$out" | tail -1)"
   if [ -z "$line" ]; then echo "$name: no result"; failed=$((failed+1)); status=1; continue; fi
   t=$(echo "$line" | sed -E 's/.*Total: ([0-9]+).*/\1/')

@@ -15,7 +15,8 @@ Public Class Caixas
 
     Private Sub relogio_Tick(sender As Object, e As EventArgs) Handles relogio.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f.GetType().Name = "MessageBoxForm" Then
+            ' A box of another thread (another run of the program) is that thread's to answer.
+            If f.GetType().Name = "MessageBoxForm" AndAlso Not f.InvokeRequired Then
                 ' Mono keeps the message in a private field of its MessageBoxForm.
                 Dim campo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                 Textos.Add(If(campo Is Nothing, f.Text, CStr(campo.GetValue(f))))

@@ -62,6 +62,9 @@ Public Class Programa
                         Me.Caixas = caixas
                         Dim criado = controle.Handle
                         alvo = controle
+                        ' Mono's WindowsFormsSynchronizationContext posts (a BackgroundWorker's end) to one static
+                        ' control, made on the first thread that needed it: this run's thread is the one that pumps.
+                        GetType(WindowsFormsSynchronizationContext).GetField("invoke_control", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, controle)
                         AppDomain.CurrentDomain.ExecuteAssembly(GetType(frmLogin).Assembly.Location)
                     End Using
                 Catch ex As Exception
@@ -118,7 +121,10 @@ Public Class Programa
             If alvo IsNot Nothing AndAlso Ui(cond) Then Return
             Thread.Sleep(200)
         Loop While Date.Now < fim
-        Throw New TimeoutException("abertas: " & String.Join(", ", Ui(Function() Abertas().Select(Function(f) f.GetType().Name))))
+        Dim nomes = String.Join(", ", Ui(Function() Abertas().Select(Function(f) f.GetType().Name)))
+        ' The windows left open would hold the next tests: closed, the newest first, all but the menu.
+        Post(Sub() Abertas().Where(Function(f) f.GetType().Name <> "frmPrincipal").Reverse().ToList().ForEach(Sub(f) f.Close()))
+        Throw New TimeoutException("abertas: " & nomes)
     End Sub
 
     ' The visible forms (Mono keeps closed forms in OpenForms, hidden); on the program's thread.
