@@ -35,6 +35,15 @@ Public Class FaturamentoTests
         p.Ui(Sub() CType(Programa.Controle(tela, botao), Button).PerformClick())
     End Sub
 
+    ' Types into the boxes named, each "name=text".
+    Private Sub Preencher(tela As Form, ParamArray campos() As String)
+        p.Ui(Sub()
+                 For Each campo In campos
+                     Programa.Controle(tela, campo.Split("="c)(0)).Text = campo.Split("="c)(1)
+                 Next
+             End Sub)
+    End Sub
+
     ' Types into a box and leaves it, as the focus does (its Leave handler runs).
     Private Sub Sair(tela As Form, caixa As String, texto As String)
         p.Ui(Sub()
@@ -87,11 +96,7 @@ Public Class FaturamentoTests
         p.Menu("FaturaFinalToolStripMenuItem")
         Dim tela = p.Tela("frmVerifContaGBNovo")
         Try
-            p.Ui(Sub()
-                     Programa.Controle(tela, "txt_Fatura_Final_Zona").Text = "083"
-                     Programa.Controle(tela, "txt_Fatura_Final_Livro").Text = "01"
-                     Programa.Controle(tela, "txt_Fatura_Final_Conta").Text = "000001"
-                 End Sub)
+            Preencher(tela, "txt_Fatura_Final_Zona=083", "txt_Fatura_Final_Livro=01", "txt_Fatura_Final_Conta=000001")
             Clicar(tela, "btn_Fatura_Final_Busca_Nota_Fiscal")
             Clicar(tela, "btn_Fatura_Final_Calcular")
         Finally
@@ -113,10 +118,7 @@ Public Class FaturamentoTests
         p.Menu("mnuLeiturasFaturamento_GrupoB_RefaturamentoCanceladas")
         Dim tela = p.Tela("frmVerifContaGBNovo")
         Try
-            p.Ui(Sub()
-                     Programa.Controle(tela, "txt_Refaturamento_Numero_Nota_Fiscal").Text = "830101"
-                     Programa.Controle(tela, "txt_Refaturamento_Mes_Ano_Nota_Fiscal").Text = "11/2026"
-                 End Sub)
+            Preencher(tela, "txt_Refaturamento_Numero_Nota_Fiscal=830101", "txt_Refaturamento_Mes_Ano_Nota_Fiscal=11/2026")
             Clicar(tela, "btn_Refaturamento_Busca_Nota_Fiscal")
             Sair(tela, "txt_Refaturamento_Fatura_Final_Leitura_Atual", "3230")
             Clicar(tela, "btn_Refaturamento_Calcular")
@@ -161,11 +163,7 @@ Public Class FaturamentoTests
         p.Menu("mnuLeiturasFaturamento_GrupoB_FaturaAvulsa")
         Dim tela = p.Tela("frmFaturaAvulsa")
         Try
-            p.Ui(Sub()
-                     For Each campo In {"txtZona=083", "txtLivro=01", "txtConta=000001", "txtMesano=11/2026", "txtLeitAnt=3000", "txtLeitAtu=3250", "txtConsumo=250"}
-                         Programa.Controle(tela, campo.Split("="c)(0)).Text = campo.Split("="c)(1)
-                     Next
-                 End Sub)
+            Preencher(tela, "txtZona=083", "txtLivro=01", "txtConta=000001", "txtMesano=11/2026", "txtLeitAnt=3000", "txtLeitAtu=3250", "txtConsumo=250")
             Clicar(tela, "cmdProcessar")
         Finally
             p.Ui(Sub() tela.Close())
@@ -186,10 +184,7 @@ Public Class FaturamentoTests
         Try
             Clicar(tela, "cmdLocalizar")
             Dim busca = p.Tela("frmLocalizaUnidade")
-            p.Ui(Sub()
-                     Programa.Controle(busca, "txtZona").Text = "083"
-                     Programa.Controle(busca, "txtLivro").Text = "01"
-                 End Sub)
+            Preencher(busca, "txtZona=083", "txtLivro=01")
             Sair(busca, "txtConta", "1")
             p.Ui(Sub() CType(Programa.Controle(busca, "lvwLocalizaUnidades"), ListView).Items(0).Focused = True)
             Clicar(busca, "cmdVoltar")
