@@ -365,7 +365,7 @@ Friend Class frmEmissaoBxRJul2010
                     FileOpen(tintFile, txtArquivo.Text, OpenMode.Output)
 
                     With mfgDados
-                        If .Rows > 1 Then
+                        If .Rows > 0 Then
                             Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 0, .Rows, " Gerando Arquivo ")
 
                             For lngCntRow = 0 To .Rows - 1

@@ -12,17 +12,36 @@ Public Class ArquivosArrecadacaoTests
     Private ReadOnly p As Programa
     Private ReadOnly faturas As New List(Of Long)
 
+    ' The rows the screens add besides the invoices (notices, also on the seed's invoices; subsidy and manual write-off
+    ' records; the audit of the unit's changes), by their key, and the unit as it was.
+    Private Shared ReadOnly Novas As String() = {"concorte regnum", "scs id", "reimpressaobaixamanual id", "auditoria id"}
+    Private ReadOnly ultimos As New List(Of Object)
+    Private Shared ReadOnly Colunas As String() = {"historico", "situacao", "data_corte", "jul2010", "bx0402"}
+    Private ReadOnly unidade As DataRow
+
     Public Sub New(p As Programa)
         Me.p = p
+        For Each t In Novas.Select(Function(n) n.Split(" "c))
+            ultimos.Add(repositorioBase.ConsultarTabela("SELECT IFNULL(MAX(`" & t(1) & "`), 0) FROM `" & t(0) & "`").Rows(0)(0))
+        Next
+        unidade = repositorioBase.ConsultarTabela("SELECT `" & String.Join("`, `", Colunas) & "` FROM `uc_faturamento` WHERE `id` = 710001").Rows(0)
     End Sub
 
-    ' The invoices a test wrote go when it ends, with their notices: the unit's open invoices are what other tests' calls
-    ' (011's PIX) go through, and its notices what the notice screens list.
+    ' What a test left open (a failure midway) closes, the last opened first; the invoices a test wrote go with the rows
+    ' it added: the unit's open invoices are what other tests' calls (011's PIX) go through, and its notices what the
+    ' notice screens list.
     Public Sub Dispose() Implements IDisposable.Dispose
-        If faturas.Count = 0 Then Return
-        For Each tabela In {"concorte", "nf"}
-            repositorioBase.Executar("DELETE FROM `" & tabela & "` WHERE `numnf` IN (" & String.Join(",", faturas) & ")")
+        p.Caixas.Resposta = DialogResult.None
+        For Each tela In Enumerable.Reverse(p.Ui(Function() Programa.Abertas()))
+            If tela.GetType().Name <> "frmPrincipal" Then p.Ui(Sub() tela.Close())
         Next
+        repositorioBase.Executar("UPDATE `uc_faturamento` SET " & String.Join(", ", Colunas.Select(Function(c) "`" & c & "` = @" & c)) & " WHERE `id` = 710001",
+                                 Colunas.ToDictionary(Function(c) c, Function(c) unidade(c)))
+        For i = 0 To Novas.Length - 1
+            Dim t = Novas(i).Split(" "c)
+            repositorioBase.Executar("DELETE FROM `" & t(0) & "` WHERE `" & t(1) & "` > @ultimo", New With {.ultimo = ultimos(i)})
+        Next
+        If faturas.Count > 0 Then repositorioBase.Executar("DELETE FROM `nf` WHERE `numnf` IN (" & String.Join(",", faturas) & ")")
     End Sub
 
     Private Function Fatura(mesano As String, vencimento As Date, valor As Decimal, Optional ta As String = "01B100",
@@ -182,6 +201,24 @@ Public Class ArquivosArrecadacaoTests
         Assert.Contains("<unidade_consumidora codigo=""07101000001"">", xml)
         Assert.Contains("<classe_consumo>RES</classe_consumo>", xml)
     End Sub
+    ' The units of the low-income list of July 2010, one line each, also a lone one (its 07/2010 invoice's class and the
+    ' unit's low-income flag give the invoice code 6).
+    <Fact>
+    Public Sub BxRendaJul2010_GravaAUnicaUnidade()
+        Fatura("07/2010", #7/20/2010#, 33.3D, "01B104", "9104")
+        repositorioBase.Executar("UPDATE `uc_faturamento` SET `jul2010` = 'S', `bx0402` = 'S' WHERE `id` = 710001")
+        Dim arquivo = Path.Combine(Pasta("bxrenda"), "BR_414_7_2010.TXT")
+        p.Menu("mnuMovimentacaoArquivos_EnviarBxRendaJul2010")
+        Dim tela = p.Tela("frmEmissaoBxRJul2010")
+        p.Ui(Sub()
+                 Using tela
+                     C(Of TextBox)(tela, "txtArquivo").Text = arquivo
+                     C(Of Button)(tela, "cmdExporta").PerformClick()
+                 End Using
+             End Sub)
+        Assert.Matches("^[^;]*;jul2010;07101000001;1;6;MARIA DAS DORES;RUA DAS PALMEIRAS, 71.*;PRITAVEX;SP;$", Assert.Single(File.ReadAllLines(arquivo)))
+    End Sub
+
     ' A utility bill paid at Caixa's counter: the file's G record names the invoice in its bar code (number, month,
     ' zone, book, account); it is settled, the file's items are written (its header numbered as the file) and the file
     ' goes to baixados.
@@ -189,6 +226,16 @@ Public Class ArquivosArrecadacaoTests
     Public Sub RetornoContaDeConsumo_BaixaAFaturaDoCodigoDeBarras()
         Dim numnf = Fatura("04/2026", #4/20/2026#, 56.78D)
         repositorioBase.Executar("REPLACE INTO `bancos` (`ban_id`, `nrbco`, `nmbco`, `tpmovto`, `grupo`, `ativo`) VALUES (104, '104', 'CAIXA ECONOMICA', 'A', 'A', 'S')")
+        Try
+            RetornoContaDeConsumo(numnf)
+        Finally
+            repositorioBase.Executar("DELETE FROM `bancos` WHERE `ban_id` = 104")
+            repositorioBase.Executar("DELETE FROM `bxarqbco_arr` WHERE `banid` = 104 AND `seqarquivo` = @seq", New With {.seq = numnf Mod 1000000})
+            repositorioBase.Executar("DELETE FROM `bxarqbco_arr_itens` WHERE `numnf` = @numnf", New With {numnf})
+        End Try
+    End Sub
+
+    Private Sub RetornoContaDeConsumo(numnf As Long)
         Dim destino = Pasta("retorno" & numnf)
         Directory.CreateDirectory(Path.Combine(destino, "baixados"))
         Dim arquivo = Path.Combine(destino, "arr104.ret")
@@ -228,24 +275,20 @@ Public Class ArquivosArrecadacaoTests
         Dim regnum = CInt(repositorioBase.ConsultarTabela("SELECT `regnum` FROM `concorte` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)(0))
         p.Menu("mnuAtendimentoComercial_ReavisoCorte_RegistrarCorteEspecial")
         Dim tela = p.Tela("frmConfirmaCorteEspecial")
-        Try
-            p.Ui(Sub()
-                     Using tela
-                         C(Of TextBox)(tela, "txtZona").Text = "071"
-                         C(Of TextBox)(tela, "txtLivro").Text = "01"
-                         C(Of TextBox)(tela, "txtConta").Text = "000001"
-                         C(Of Button)(tela, "cmdBuscar").PerformClick()
-                         Dim faturas As Object = Programa.Controle(tela, "msfgDados")
-                         faturas.Row = Enumerable.Range(1, faturas.Rows - 1).First(Function(r) faturas.get_TextMatrix(r, 15) = CStr(regnum))
-                         GetType(Control).GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(faturas, {EventArgs.Empty})
-                         C(Of DateTimePicker)(tela, "dtpCorte").Value = #4/8/2026#
-                         C(Of Button)(tela, "cmdSalvar").PerformClick()
-                     End Using
-                 End Sub)
-            Assert.Equal(#4/8/2026#, CDate(repositorioBase.ConsultarTabela("SELECT `datacorte` FROM `concorte` WHERE `regnum` = @regnum", New With {regnum}).Rows(0)(0)))
-        Finally
-            repositorioBase.Executar("UPDATE `uc_faturamento` SET `situacao` = 'L', `data_corte` = NULL WHERE `id` = 710001")
-        End Try
+        p.Ui(Sub()
+                 Using tela
+                     C(Of TextBox)(tela, "txtZona").Text = "071"
+                     C(Of TextBox)(tela, "txtLivro").Text = "01"
+                     C(Of TextBox)(tela, "txtConta").Text = "000001"
+                     C(Of Button)(tela, "cmdBuscar").PerformClick()
+                     Dim faturas As Object = Programa.Controle(tela, "msfgDados")
+                     faturas.Row = Enumerable.Range(1, faturas.Rows - 1).First(Function(r) faturas.get_TextMatrix(r, 15) = CStr(regnum))
+                     GetType(Control).GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(faturas, {EventArgs.Empty})
+                     C(Of DateTimePicker)(tela, "dtpCorte").Value = #4/8/2026#
+                     C(Of Button)(tela, "cmdSalvar").PerformClick()
+                 End Using
+             End Sub)
+        Assert.Equal(#4/8/2026#, CDate(repositorioBase.ConsultarTabela("SELECT `datacorte` FROM `concorte` WHERE `regnum` = @regnum", New With {regnum}).Rows(0)(0)))
     End Sub
 
     ' A unit that paid its only invoice of a closed year gets its declaration, with that invoice and its due date as
