@@ -46,30 +46,30 @@ Public Class CadastroBancosTests
         repositorioBase.Executar("DELETE FROM `bancos` WHERE `nrbco` = '341'")
         p.Menu("mnuCadastros_Auxiliares_Bancos")
         Dim tela = p.Tela("frmCadastroBancos")
-
-        Abrir(tela, "756")
-        p.Ui(Sub() CType(Programa.Controle(tela, "cmdNovo"), Button).PerformClick())
-        Digitar(tela, "txtNrBco", "341", "txtNmBco", "BANCO TESTE", "txtAgencia", "1234", "txtCidade", "NITEROI")
-        Clicar(tela, "cmdSalvar", "Banco criado com sucesso!")
-        Dim criado = Banco()
-        Assert.Equal("BANCO TESTE|1234|NITEROI", String.Join("|", criado(0)("nmbco"), criado(0)("nrag"), criado(0)("cidade")))
-
-        Abrir(tela, "341")
-        Assert.Equal(criado(0)("ban_id") & "|BANCO TESTE|1234", p.Ui(Function() String.Join("|", {"txtBanId", "txtNmBco", "txtAgencia"}.Select(Function(c) Programa.Controle(tela, c).Text))))
-        Digitar(tela, "txtNmBco", "BANCO ALTERADO")
-        Clicar(tela, "cmdSalvar", "Banco atualizado com sucesso!")
-        Assert.Equal("BANCO ALTERADO", Banco().Rows.Cast(Of DataRow)().Single()("nmbco"))
-
-        Abrir(tela, "341")
-        p.Caixas.Resposta = DialogResult.Yes
         Try
+            Abrir(tela, "756")
+            p.Ui(Sub() CType(Programa.Controle(tela, "cmdNovo"), Button).PerformClick())
+            Digitar(tela, "txtNrBco", "341", "txtNmBco", "BANCO TESTE", "txtAgencia", "1234", "txtCidade", "NITEROI")
+            Clicar(tela, "cmdSalvar", "Banco criado com sucesso!")
+            Dim criado = Banco()
+            Assert.Equal("BANCO TESTE|1234|NITEROI", String.Join("|", criado(0)("nmbco"), criado(0)("nrag"), criado(0)("cidade")))
+
+            Abrir(tela, "341")
+            Assert.Equal(criado(0)("ban_id") & "|BANCO TESTE|1234", p.Ui(Function() String.Join("|", {"txtBanId", "txtNmBco", "txtAgencia"}.Select(Function(c) Programa.Controle(tela, c).Text))))
+            Digitar(tela, "txtNmBco", "BANCO ALTERADO")
+            Clicar(tela, "cmdSalvar", "Banco atualizado com sucesso!")
+            Assert.Equal("BANCO ALTERADO", Banco().Rows.Cast(Of DataRow)().Single()("nmbco"))
+
+            Abrir(tela, "341")
+            p.Caixas.Resposta = DialogResult.Yes
             Clicar(tela, "cmdExcluir", "Banco excluído com sucesso!")
+            Assert.Equal(0, Banco().Rows.Count)
+            Assert.DoesNotContain("341", p.Ui(Function() CType(Programa.Controle(tela, "lvwBancos"), ListView).Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToList()))
         Finally
             p.Caixas.Resposta = DialogResult.None
+            p.Ui(Sub() tela.Close())
+            repositorioBase.Executar("DELETE FROM `bancos` WHERE `nrbco` = '341'")
         End Try
-        Assert.Equal(0, Banco().Rows.Count)
-        Assert.DoesNotContain("341", p.Ui(Function() CType(Programa.Controle(tela, "lvwBancos"), ListView).Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToList()))
-        p.Ui(Sub() tela.Close())
     End Sub
 
 End Class

@@ -142,10 +142,17 @@ Public Class FormulariosMenuTests
             Catch ex As TimeoutException
             End Try
             tela = p.Ui(Function() If(telas().FirstOrDefault(Function(f) f.GetType().Name <> "frmAguarde")?.GetType().Name, nome))
+            Dim fechadas As New HashSet(Of Form)
             p.Esperar(Function()
-                          telas().AsEnumerable().Reverse().ToList().ForEach(Sub(f) f.Close())
+                          telas().AsEnumerable().Reverse().ToList().ForEach(Sub(f)
+                                                                                fechadas.Add(f)
+                                                                                f.Close()
+                                                                            End Sub)
                           Return terminou AndAlso Not telas().Any()
                       End Function)
+            ' A modal screen is not disposed by its Close: left to the finalizer, Mono's Form.Dispose lays out its
+            ' owner's controls off the program's thread and throws, which ends the test run.
+            p.Ui(Sub() fechadas.ToList().ForEach(Sub(f) f.Dispose()))
         Catch ex As Exception
             erros.Add(ex.Message & If(ex.InnerException Is Nothing, "", " (" & ex.InnerException.Message & ")"))
         End Try

@@ -30,27 +30,34 @@ Public Class TesteFuncoesTests
         Using banco As New BancoStandIn.Servidor(18081)
             banco.Start()
             ' The settings name the client certificate from the repository root, where the program starts.
+            Dim pasta = Environment.CurrentDirectory
             Environment.CurrentDirectory = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", ".."))
-            repositorioBase.Executar("UPDATE `nf` SET `codbarra` = NULL, `dvcodbarra` = NULL, `codbarra_imagem` = NULL WHERE `numnf` = 1198569")
-            repositorioBase.Executar("DELETE FROM `nfpix` WHERE `numnf` = 1198569; DELETE FROM `arrecadacao_automatica` WHERE `numnf` = 1198569")
+            ' The invoice as database/720 seeds it, before and after.
+            Dim limpar As Action = Sub() repositorioBase.Executar("UPDATE `nf` SET `codbarra` = NULL, `dvcodbarra` = NULL, `codbarra_imagem` = NULL WHERE `numnf` = 1198569; " &
+                                                                 "DELETE FROM `nfpix` WHERE `numnf` = 1198569; DELETE FROM `arrecadacao_automatica` WHERE `numnf` = 1198569")
+            limpar()
             p.Menu("TestesToolStripMenuItem")
             Dim tela = p.Tela("frmTeste_Funcoes")
             Dim clicar As Action(Of String) = Sub(botao) p.Ui(Sub() CType(Programa.Controle(tela, botao), Button).PerformClick())
+            Try
+                clicar("btnAtualizarCodigoBarras")
+                Dim codigo = Fatura()
+                Assert.Matches("^7569\d12180000009876\d{25}$", Convert.ToString(codigo("codbarra_imagem")))
+                Assert.Equal(47, Convert.ToString(codigo("codbarra")).Length)
+                Assert.NotEqual("", Convert.ToString(codigo("dvcodbarra")))
 
-            clicar("btnAtualizarCodigoBarras")
-            Dim codigo = Fatura()
-            Assert.Matches("^7569\d12180000009876\d{25}$", Convert.ToString(codigo("codbarra_imagem")))
-            Assert.Equal(47, Convert.ToString(codigo("codbarra")).Length)
-            Assert.NotEqual("", Convert.ToString(codigo("dvcodbarra")))
-
-            clicar("btnAtualizarBoleto")
-            Dim primeiro = Assert.Single(Boletos())
-            Assert.NotEqual(codigo("codbarra_imagem"), Fatura()("codbarra_imagem"))
-            clicar("btnAtualizarBoleto")
-            Assert.NotEqual(primeiro, Assert.Single(Boletos()))
-            Assert.Equal("B", repositorioBase.ConsultarTabela("SELECT `tipo` FROM `arrecadacao_automatica` WHERE `numnf` = 1198569").Rows.Cast(Of DataRow)().Single()(0))
-            Assert.DoesNotContain(p.Caixas.Textos, Function(t) t.Contains("AtualizarBoleto") OrElse t.Contains("AtualizarCodigoBarras"))
-            p.Ui(Sub() tela.Close())
+                clicar("btnAtualizarBoleto")
+                Dim primeiro = Assert.Single(Boletos())
+                Assert.NotEqual(codigo("codbarra_imagem"), Fatura()("codbarra_imagem"))
+                clicar("btnAtualizarBoleto")
+                Assert.NotEqual(primeiro, Assert.Single(Boletos()))
+                Assert.Equal("B", repositorioBase.ConsultarTabela("SELECT `tipo` FROM `arrecadacao_automatica` WHERE `numnf` = 1198569").Rows.Cast(Of DataRow)().Single()(0))
+                Assert.DoesNotContain(p.Caixas.Textos, Function(t) t.Contains("AtualizarBoleto") OrElse t.Contains("AtualizarCodigoBarras"))
+            Finally
+                p.Ui(Sub() tela.Close())
+                limpar()
+                Environment.CurrentDirectory = pasta
+            End Try
         End Using
     End Sub
 
