@@ -2,7 +2,8 @@
 -- invoice print (006's clsImpressaoFaturas_v2) names in its SQL and no other file defines (the number table
 -- `numbers_aux`, the functions BUSCAVALORITEM and MontaItensImpA, the register of consumers `consumidor` of the
 -- database `table_lc`), and one seeded unit: its consumer, its reading, its open invoice of 12/2026 charged at the
--- bank 756 (Sicoob, whose settings in 100_bancos.sql point at the bank stand-in on 127.0.0.1:18081).
+-- bank 756 (Sicoob, whose settings in 100_bancos.sql point at the bank stand-in on 127.0.0.1:18081; movement type N,
+-- no debit, as the bank register writes it).
 USE `fatf_pritavex`;
 
 -- The numbers 1..200: the print splits an invoice's item lines (one a line) by joining them.
@@ -134,8 +135,8 @@ INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `cont
   '0710', '010', 'M', 'L', 10, '756', 1);
 
 DELETE FROM `bancos` WHERE `ban_id` = 756;
-INSERT INTO `bancos` (`ban_id`, `nrbco`, `nmbco`, `ativo`, `carteira`, `agencia_codigo_beneficiario`)
-  VALUES (756, '756', 'SICOOB', 'S', '1', '3069/123456');
+INSERT INTO `bancos` (`ban_id`, `nrbco`, `nmbco`, `tpmovto`, `ativo`, `carteira`, `agencia_codigo_beneficiario`)
+  VALUES (756, '756', 'SICOOB', 'N', 'S', '1', '3069/123456');
 
 DELETE FROM `nf` WHERE `numnf` = 710001;
 INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, `grupo`, `ta`,
