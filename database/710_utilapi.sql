@@ -137,6 +137,9 @@ INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `cont
 DELETE FROM `bancos` WHERE `ban_id` = 756;
 INSERT INTO `bancos` (`ban_id`, `nrbco`, `nmbco`, `tpmovto`, `ativo`, `carteira`, `agencia_codigo_beneficiario`)
   VALUES (756, '756', 'SICOOB', 'N', 'S', '1', '3069/123456');
+-- A second bank, Caixa's collection (group A), as its return files name it: the bank lists read past the first row
+-- (frmReaviso's automatic run, on closing Faturas Pagas, reads lsvBancos.Items(1)).
+REPLACE INTO `bancos` (`ban_id`, `nrbco`, `nmbco`, `tpmovto`, `grupo`, `ativo`) VALUES (104, '104', 'CAIXA ECONOMICA', 'A', 'A', 'S');
 
 DELETE FROM `nf` WHERE `numnf` = 710001;
 INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, `grupo`, `ta`,
