@@ -97,6 +97,9 @@ CREATE TABLE `caduni_cronograma` (
   `dt_anomes_inicio_mensagem` DATE NULL,
   `dt_limite_atualizacao`     DATE NULL,
   `dt_anomes_cancelamento`    DATE NULL,
+  `descricao_caduni_grupos`    VARCHAR(255) NULL,
+  `descricao_caduni_processos` VARCHAR(255) NULL,
+  `ativo`                     TINYINT NOT NULL DEFAULT 1,
   PRIMARY KEY (`id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 

@@ -284,12 +284,22 @@ CREATE TABLE IF NOT EXISTS `ger_melrelia` (
   PRIMARY KEY (`id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- The groups of the single register (Cadastro Único): ANEEL code, year, description.
+-- The groups of the single register (Cadastro Único): ANEEL code, year, description; active, as the registers'
+-- lookups (ctrl_form_SetaCodigo) read them.
 CREATE TABLE IF NOT EXISTS `caduni_grupos` (
   `id`        INT          NOT NULL AUTO_INCREMENT,
   `aneel`     VARCHAR(20)  NULL,
   `ano`       VARCHAR(4)   NULL,
   `descricao` VARCHAR(255) NULL,
+  `ativo`     TINYINT      NOT NULL DEFAULT 1,
+  PRIMARY KEY (`id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+-- The processes of the single register, which the schedule (frmCadUniCronograma) searches and names.
+CREATE TABLE IF NOT EXISTS `caduni_processos` (
+  `id`        INT          NOT NULL AUTO_INCREMENT,
+  `descricao` VARCHAR(255) NULL,
+  `ativo`     TINYINT      NOT NULL DEFAULT 1,
   PRIMARY KEY (`id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 

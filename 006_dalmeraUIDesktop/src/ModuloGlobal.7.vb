@@ -436,7 +436,7 @@ Partial Module ModuloGlobal
                                                 If LCase(Mid(ControlName.Name, 4)) = (LCase(column.ColumnName) & "_" & astrTabela) Then
 
                                                     If TypeOf ControlName Is TextBox Then
-                                                        ControlName.Text = IIf(IsDBNull(row(I)) = True, "", row(I))
+                                                        ControlName.Text = IIf(IsDBNull(row(column)) = True, "", row(column))
                                                         'campo preenchido
                                                         I = I + 1
                                                         If ControlName.Text = "" Then ControlName.Text = "não existe registro"

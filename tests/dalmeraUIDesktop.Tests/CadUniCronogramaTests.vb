@@ -1,0 +1,53 @@
+Imports System.Windows.Forms
+Imports dalmera.BLL.Repositorio
+Imports dalmera.UI.Desktop
+Imports Xunit
+
+' frmCadUniCronograma (built, with no menu item) in the program started as suporte: a schedule of a group and a process
+' saved through the registers' generic save, then found again with the names its lookups show.
+<Collection("Programa")>
+Public Class CadUniCronogramaTests
+    Private ReadOnly p As Programa
+
+    Public Sub New(p As Programa)
+        Me.p = p
+    End Sub
+
+    <Fact>
+    Public Sub Cronograma_SalvaELocalizaComOsNomesDoGrupoEDoProcesso()
+        Dim limpar As Action = Sub() repositorioBase.Executar("DELETE FROM `caduni_cronograma` WHERE `ano` = 2031; DELETE FROM `caduni_grupos` WHERE `aneel` = 'T31'; DELETE FROM `caduni_processos` WHERE `descricao` = 'PROCESSO T31'")
+        limpar()
+        repositorioBase.Executar("INSERT INTO `caduni_grupos` (`aneel`, `ano`, `descricao`) VALUES ('T31', '2031', 'GRUPO T31'); INSERT INTO `caduni_processos` (`descricao`) VALUES ('PROCESSO T31')")
+        Dim grupo = repositorioBase.ConsultarTabela("SELECT `id` FROM `caduni_grupos` WHERE `aneel` = 'T31'").Rows(0)(0).ToString()
+        Dim processo = repositorioBase.ConsultarTabela("SELECT `id` FROM `caduni_processos` WHERE `descricao` = 'PROCESSO T31'").Rows(0)(0).ToString()
+        ' A Friend class of the program: made by name, its SetaCodigo called late-bound.
+        Dim tela As Object = p.Ui(Function()
+                                      Dim f = CType(Activator.CreateInstance(GetType(frmLogin).Assembly.GetType("dalmera.UI.Desktop.frmCadUniCronograma")), Form)
+                                      f.Show()
+                                      Return f
+                                  End Function)
+        Dim campos As Func(Of String) = Function() p.Ui(Function() String.Join("|", {"txtAno", "txtDescricao_Caduni_Grupos", "txtDescricao_Caduni_Processos"}.Select(Function(c) Programa.Controle(tela, c).Text)))
+        Try
+            p.Ui(Sub()
+                     CType(Programa.Controle(tela, "cmdNovo"), Button).PerformClick()
+                     Programa.Controle(tela, "txtAno").Text = "2031"
+                     tela.SetaCodigo("caduni_grupos", grupo)
+                     tela.SetaCodigo("caduni_processos", processo)
+                 End Sub)
+            Assert.Equal("2031|GRUPO T31|PROCESSO T31", campos())
+            p.Ui(Sub() CType(Programa.Controle(tela, "cmdSalvar"), Button).PerformClick())
+            Dim salvo = repositorioBase.ConsultarTabela("SELECT `id`, `id_caduni_grupos`, `id_caduni_processos` FROM `caduni_cronograma` WHERE `ano` = 2031").Rows.Cast(Of DataRow)().Single()
+            Assert.Equal(grupo & "|" & processo, salvo(1) & "|" & salvo(2))
+
+            p.Ui(Sub()
+                     CType(Programa.Controle(tela, "cmdNovo"), Button).PerformClick()
+                     tela.SetaCodigo("caduni_cronograma", salvo(0).ToString())
+                 End Sub)
+            Assert.Equal("2031|GRUPO T31|PROCESSO T31", campos())
+        Finally
+            p.Ui(Sub() tela.Close())
+            limpar()
+        End Try
+    End Sub
+
+End Class
