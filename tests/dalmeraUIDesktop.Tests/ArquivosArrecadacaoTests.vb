@@ -18,7 +18,6 @@ Public Class ArquivosArrecadacaoTests
     Private ReadOnly ultimos As New List(Of Object)
     Private Shared ReadOnly Colunas As String() = {"historico", "situacao", "data_corte", "jul2010", "bx0402"}
     Private ReadOnly unidade As DataRow
-    Private caixa As Boolean
 
     Public Sub New(p As Programa)
         Me.p = p
@@ -43,13 +42,6 @@ Public Class ArquivosArrecadacaoTests
             repositorioBase.Executar("DELETE FROM `" & t(0) & "` WHERE `" & t(1) & "` > @ultimo", New With {.ultimo = ultimos(i)})
         Next
         If faturas.Count > 0 Then repositorioBase.Executar("DELETE FROM `nf` WHERE `numnf` IN (" & String.Join(",", faturas) & ")")
-        If caixa Then repositorioBase.Executar("DELETE FROM `bancos` WHERE `ban_id` = 104")
-    End Sub
-
-    ' Caixa, a collecting bank (the seed has Sicoob alone), as long as the test runs.
-    Private Sub BancoCaixa()
-        repositorioBase.Executar("REPLACE INTO `bancos` (`ban_id`, `nrbco`, `nmbco`, `tpmovto`, `grupo`, `ativo`) VALUES (104, '104', 'CAIXA ECONOMICA', 'A', 'A', 'S')")
-        caixa = True
     End Sub
 
     Private Function Fatura(mesano As String, vencimento As Date, valor As Decimal, Optional ta As String = "01B100",
@@ -172,8 +164,6 @@ Public Class ArquivosArrecadacaoTests
     <Fact>
     Public Sub Reaviso_GravaOReavisoDaFaturaVencida()
         Dim numnf = Fatura("06/2026", #6/15/2026#, 77.7D)
-        ' Its bank filter reads the list's second bank (frmReaviso.4.vb:231).
-        BancoCaixa()
         p.Menu("mnuAtendimentoComercial_ReavisoCorte_Reaviso")
         Dim tela = p.Tela("frmReaviso")
         p.Ui(Sub()
@@ -235,7 +225,6 @@ Public Class ArquivosArrecadacaoTests
     <Fact>
     Public Sub RetornoContaDeConsumo_BaixaAFaturaDoCodigoDeBarras()
         Dim numnf = Fatura("04/2026", #4/20/2026#, 56.78D)
-        BancoCaixa()
         Try
             RetornoContaDeConsumo(numnf)
         Finally
