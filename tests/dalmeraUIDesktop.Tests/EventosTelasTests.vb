@@ -218,6 +218,15 @@ Public Class EventosTelasTests
             Me.p = p
         End Sub
 
+        ' Closes what a test left open (also when it failed), the newest window first, one at a time.
+        Private Sub Fechar()
+            p.Esperar(Function()
+                          Dim abertas = Programa.Abertas().Where(Function(f) f.GetType().Name <> "frmPrincipal").ToList()
+                          If abertas.Count > 0 Then abertas.Last().Close()
+                          Return abertas.Count = 0
+                      End Function, 10)
+        End Sub
+
         ' NF3e Enviar, with no folder, asks for one; with one, after sending what is left of the month (nothing here: both
         ' invoices of January 2031 are authorized), it lists the month's invoices of the group by unit with the reply. A
         ' click picks the rows to send, a column click sorts, a double click shows an invoice's reply.
@@ -227,53 +236,61 @@ Public Class EventosTelasTests
             repositorioBase.Executar(apagar)
             repositorioBase.Executar("INSERT INTO `temp_fatura_nf3e_a` (`numnf`, `anomes_fat`, `zona`, `livro`, `conta`, `nomecons`, `valortot`, `enviadonf3e`, `jsondadossefaz`) " &
                                      "VALUES (990020, '203101', '991', '01', '000001', 'PRIMEIRA', 120, 1, 'Autorizado o uso 1'), (990010, '203101', '991', '01', '000002', 'SEGUNDA', 80, 1, 'Autorizado o uso 2')")
-            p.Menu("mnuMovimentacaoArquivos_NF3E_Exportar")
-            Dim tela = p.Tela("frmExportaNF3E")
-            p.Ui(Sub()
-                     Using tela
-                         Clicar(tela, "btn_Exportar")
-                         Assert.Contains("Favor escolha o local do arquivo!", p.Caixas.Textos)
-                         Item(Of DateTimePicker)(tela, "dtpMesAno").Value = #1/1/2031#
-                         Item(Of RadioButton)(tela, "opbGrupoA").Checked = True
-                         Item(Of TextBox)(tela, "txtDiretorio").Text = IO.Path.GetTempPath()
-                         Clicar(tela, "btn_Exportar")
-                         Dim lista = Item(Of ListView)(tela, "lvwEnviarNF3e")
-                         Assert.Equal({"990020|203101|99101000001|PRIMEIRA|120|Autorizada|Autorizado o uso 1", "990010|203101|99101000002|SEGUNDA|80|Autorizada|Autorizado o uso 2"},
-                                      lista.Items.Cast(Of ListViewItem)().Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(c) c.Text))))
+            Try
+                p.Menu("mnuMovimentacaoArquivos_NF3E_Exportar")
+                Dim tela = p.Tela("frmExportaNF3E")
+                p.Ui(Sub()
+                         Using tela
+                             Clicar(tela, "btn_Exportar")
+                             Assert.Contains("Favor escolha o local do arquivo!", p.Caixas.Textos)
+                             Item(Of DateTimePicker)(tela, "dtpMesAno").Value = #1/1/2031#
+                             Item(Of RadioButton)(tela, "opbGrupoA").Checked = True
+                             Item(Of TextBox)(tela, "txtDiretorio").Text = IO.Path.GetTempPath()
+                             Clicar(tela, "btn_Exportar")
+                             Dim lista = Item(Of ListView)(tela, "lvwEnviarNF3e")
+                             Assert.Equal({"990020|203101|99101000001|PRIMEIRA|120|Autorizada|Autorizado o uso 1", "990010|203101|99101000002|SEGUNDA|80|Autorizada|Autorizado o uso 2"},
+                                          lista.Items.Cast(Of ListViewItem)().Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(c) c.Text))))
 
-                         lista.Items(1).Selected = True
-                         Disparar(lista, "OnClick", EventArgs.Empty)
-                         Assert.Equal("990010", Item(Of String)(tela, "listNF3eSelecionada"))
-                         Disparar(lista, "OnColumnClick", New ColumnClickEventArgs(0))
-                         Assert.Equal("990010", lista.Items(0).Text)
-                         lista.FocusedItem = lista.Items(1)
-                         Disparar(lista, "OnDoubleClick", EventArgs.Empty)
-                         Assert.Equal({"990020", "Autorizado o uso 1"}, {Item(Of TextBox)(tela, "txtNF").Text, Item(Of RichTextBox)(tela, "txtMensagem").Text})
-                     End Using
-                 End Sub)
-            repositorioBase.Executar(apagar)
+                             lista.Items(1).Selected = True
+                             Disparar(lista, "OnClick", EventArgs.Empty)
+                             Assert.Equal("990010", Item(Of String)(tela, "listNF3eSelecionada"))
+                             Disparar(lista, "OnColumnClick", New ColumnClickEventArgs(0))
+                             Assert.Equal("990010", lista.Items(0).Text)
+                             lista.FocusedItem = lista.Items(1)
+                             Disparar(lista, "OnDoubleClick", EventArgs.Empty)
+                             Assert.Equal({"990020", "Autorizado o uso 1"}, {Item(Of TextBox)(tela, "txtNF").Text, Item(Of RichTextBox)(tela, "txtMensagem").Text})
+                         End Using
+                     End Sub)
+            Finally
+                Fechar()
+                repositorioBase.Executar(apagar)
+            End Try
         End Sub
 
         ' Convênios' search button opens the unit search (the screen waits); the unit found by zone, book and account
         ' goes back to Convênios, which shows it.
         <Fact>
         Public Sub Convenios_ABuscaDevolveAUnidadeEscolhida()
-            p.Menu("mnuFerramentas_Faturamento_ConveniosDiversosTaxas")
-            Dim tela = p.Tela("frmConvenios")
-            p.Ui(Sub() Clicar(tela, "cmdProc"))
-            Dim busca = p.Tela("frmLocalizaUnidade")
-            p.Ui(Sub()
-                     Using tela
-                         Assert.False(tela.Enabled)
-                         Item(Of TextBox)(busca, "txtZona").Text = "071"
-                         Item(Of TextBox)(busca, "txtLivro").Text = "01"
-                         Sair(busca, "txtConta", "1")
-                         Item(Of ListView)(busca, "lvwLocalizaUnidades").Items(0).Focused = True
-                         Clicar(busca, "cmdVoltar")
-                         Assert.True(tela.Enabled)
-                         Assert.Equal({"000001", "MARIA DAS DORES"}, {Item(Of TextBox)(tela, "txtConta").Text, Item(Of Label)(tela, "lblNomeUC").Text.Trim()})
-                     End Using
-                 End Sub)
+            Try
+                p.Menu("mnuFerramentas_Faturamento_ConveniosDiversosTaxas")
+                Dim tela = p.Tela("frmConvenios")
+                p.Ui(Sub() Clicar(tela, "cmdProc"))
+                Dim busca = p.Tela("frmLocalizaUnidade")
+                p.Ui(Sub()
+                         Using tela
+                             Assert.False(tela.Enabled)
+                             Item(Of TextBox)(busca, "txtZona").Text = "071"
+                             Item(Of TextBox)(busca, "txtLivro").Text = "01"
+                             Sair(busca, "txtConta", "1")
+                             Item(Of ListView)(busca, "lvwLocalizaUnidades").Items(0).Focused = True
+                             Clicar(busca, "cmdVoltar")
+                             Assert.True(tela.Enabled)
+                             Assert.Equal({"000001", "MARIA DAS DORES"}, {Item(Of TextBox)(tela, "txtConta").Text, Item(Of Label)(tela, "lblNomeUC").Text.Trim()})
+                         End Using
+                     End Sub)
+            Finally
+                Fechar()
+            End Try
         End Sub
 
         ' Processamento de Faturas, Individual: with no unit it asks for one; the seeded unit has its connected units and
@@ -325,9 +342,9 @@ Public Class EventosTelasTests
                                                                                                          Clicar(tela, b)
                                                                                                          Return Item(Of TextBox)(tela, "txtIdent").Text
                                                                                                      End Function).ToArray())
-                p.Ui(Sub() tela.Close())
                 Assert.Equal({"991.01.000001", "991.01.000002", "991.01.000001"}, mostradas)
             Finally
+                Fechar()
                 Unidades(False)
             End Try
         End Sub
@@ -358,43 +375,51 @@ Public Class EventosTelasTests
 
         <Fact>
         Public Sub FaturamentoGrupoA_SalvarLeiturasGravaAsDoMes()
-            Dim tela = GrupoALivre()
-            p.Ui(Sub()
-                     Using tela
+            Try
+                Dim tela = GrupoALivre()
+                p.Ui(Sub()
                          Sair(tela, "txtLeituraAtualP", "1500")
                          Sair(tela, "txtLeituraAtualFP", "4000")
                          Clicar(tela, "btnSalvarLeituras")
-                     End Using
-                 End Sub)
-            Dim leitura = repositorioBase.ConsultarTabela("SELECT `mesano`, `zlc`, `leitura_atual_ponta`, `consumo_ponta`, `leitura_atual_fora_ponta` FROM `leitura` WHERE `id_unid` = 990003").Rows(0)
-            Assert.Equal("11/2026|99201000001|1500|1500|4000", String.Join("|", leitura.ItemArray.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0"), v))))
-            LimparGrupoA()
+                     End Sub)
+                Dim leitura = repositorioBase.ConsultarTabela("SELECT `mesano`, `zlc`, `leitura_atual_ponta`, `consumo_ponta`, `leitura_atual_fora_ponta` FROM `leitura` WHERE `id_unid` = 990003").Rows(0)
+                Assert.Equal("11/2026|99201000001|1500|1500|4000", String.Join("|", leitura.ItemArray.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0"), v))))
+            Finally
+                Fechar()
+                LimparGrupoA()
+            End Try
         End Sub
 
         ' Its free-market registers, opened from their buttons for the unit, list October's average price (R$ 250,00 a
-        ' MWh) and November's provisional energy discount; once they close, the screen has the price, its purchase on
-        ' October's 4000 kWh (R$ 1.000,00) with the ICMS on top (18%: R$ 219,51), and the discount.
+        ' MWh) and November's provisional energy discount; once they close (and the click's handler has ended: the modal
+        ' loop runs what is queued before it returns), the screen has the price, its purchase on October's 4000 kWh
+        ' (R$ 1.000,00) with the ICMS on top (18%: R$ 219,51), and the discount.
         <Fact>
         Public Sub FaturamentoGrupoA_CadastrosDoLivreTrazemPrecoMedioEDesconto()
-            Dim tela = GrupoALivre()
-            repositorioBase.Executar("INSERT INTO `precomediolivre` (`referencia`, `cons_id`, `unid_id`, `preco_medio_mwh`) VALUES (202610, 710001, 990003, 250)")
-            repositorioBase.Executar("INSERT INTO `descontoprovisorio` (`cons_id`, `unid_id`, `codigo`, `valor`, `mesano`, `referencia`) VALUES (710001, 990003, '0302010055', 12.5, 202611, 202611)")
-            For Each cadastro In {"btnPrecoMedio frmCadastroPrecoMedioLivre", "btnCadastroPercentualConsumidorLivres frmCadastroPercentualDescontoLivre"}.Select(Function(c) c.Split(" "c))
-                p.Post(Sub() Item(Of Button)(tela, cadastro(0)).PerformClick())
-                Dim registro = p.Tela(cadastro(1))
-                Assert.Equal(1, p.Ui(Function()
-                                         Dim linhas = Item(Of DataGridView)(registro, "dgvDados").Rows.Count
-                                         registro.Close()
-                                         Return linhas
-                                     End Function))
-            Next
-            Dim valores = p.Ui(Function()
-                                   Using tela
-                                       Return {"txtPrecoMedio", "txtEnergiaComprada", "txtValorICMSAuxiliar", "txtDescontoProvisorioEnergia"}.Select(Function(c) Item(Of TextBox)(tela, c).Text).ToArray()
-                                   End Using
-                               End Function)
-            Assert.Equal({"0,25000", "1.000,00000", "219,51", "12,50000%"}, valores)
-            LimparGrupoA()
+            Try
+                Dim tela = GrupoALivre()
+                repositorioBase.Executar("INSERT INTO `precomediolivre` (`referencia`, `cons_id`, `unid_id`, `preco_medio_mwh`) VALUES (202610, 710001, 990003, 250)")
+                repositorioBase.Executar("INSERT INTO `descontoprovisorio` (`cons_id`, `unid_id`, `codigo`, `valor`, `mesano`, `referencia`) VALUES (710001, 990003, '0302010055', 12.5, 202611, 202611)")
+                For Each cadastro In {"btnPrecoMedio frmCadastroPrecoMedioLivre", "btnCadastroPercentualConsumidorLivres frmCadastroPercentualDescontoLivre"}.Select(Function(c) c.Split(" "c))
+                    Dim feito As Boolean = False
+                    p.Post(Sub()
+                               Item(Of Button)(tela, cadastro(0)).PerformClick()
+                               feito = True
+                           End Sub)
+                    Dim registro = p.Tela(cadastro(1))
+                    Assert.Equal(1, p.Ui(Function()
+                                             Dim linhas = Item(Of DataGridView)(registro, "dgvDados").Rows.Count
+                                             registro.Close()
+                                             Return linhas
+                                         End Function))
+                    p.Esperar(Function() feito, 10)
+                Next
+                Dim valores = p.Ui(Function() {"txtPrecoMedio", "txtEnergiaComprada", "txtValorICMSAuxiliar", "txtDescontoProvisorioEnergia"}.Select(Function(c) Item(Of TextBox)(tela, c).Text).ToArray())
+                Assert.Equal({"0,25000", "1.000,00000", "219,51", "12,50000%"}, valores)
+            Finally
+                Fechar()
+                LimparGrupoA()
+            End Try
         End Sub
 
         ' Manutenção > Testes, Tarifa Social: the Link Center's beneficiary of the seeded consumer comes into nis, and the
@@ -405,17 +430,17 @@ Public Class EventosTelasTests
             repositorioBase.Executar(apagar)
             repositorioBase.Executar("INSERT INTO `solvilio_pritavex`.`tarifa_social` (`id_consumidor`, `nome_beneficiario`, `tipo_beneficio`, `codigo_familiar`) " &
                                      "SELECT `id`, 'BENEFICIARIO TESTE', 'BPC', 4242 FROM `solvilio_pritavex`.`consumidor` WHERE `consreg_fatwin` = 710001")
-            p.Menu("TestesToolStripMenuItem")
-            Dim tela = p.Tela("frmTeste_Funcoes")
-            p.Ui(Sub()
-                     Using tela
-                         Clicar(tela, "btnTarifaSocial")
-                     End Using
-                 End Sub)
-            Dim beneficiario = repositorioBase.ConsultarTabela("SELECT `nis`.`cons_id`, `nis`.`bpc`, `nis`.`cod_familiar_fam`, `ts`.`id_fatwin` = `nis`.`id` FROM `nis` " &
-                                                               "JOIN `solvilio_pritavex`.`tarifa_social` `ts` ON `ts`.`nome_beneficiario` = `nis`.`nome_nis` WHERE `nis`.`nome_nis` = 'BENEFICIARIO TESTE'").Rows(0)
-            Assert.Equal("710001|S|4242|1", String.Join("|", beneficiario.ItemArray))
-            repositorioBase.Executar(apagar)
+            Try
+                p.Menu("TestesToolStripMenuItem")
+                Dim tela = p.Tela("frmTeste_Funcoes")
+                p.Ui(Sub() Clicar(tela, "btnTarifaSocial"))
+                Dim beneficiario = repositorioBase.ConsultarTabela("SELECT `nis`.`cons_id`, `nis`.`bpc`, `nis`.`cod_familiar_fam`, `ts`.`id_fatwin` = `nis`.`id` FROM `nis` " &
+                                                                   "JOIN `solvilio_pritavex`.`tarifa_social` `ts` ON `ts`.`nome_beneficiario` = `nis`.`nome_nis` WHERE `nis`.`nome_nis` = 'BENEFICIARIO TESTE'").Rows(0)
+                Assert.Equal("710001|S|4242|1", String.Join("|", beneficiario.ItemArray))
+            Finally
+                Fechar()
+                repositorioBase.Executar(apagar)
+            End Try
         End Sub
 
         <Fact>
