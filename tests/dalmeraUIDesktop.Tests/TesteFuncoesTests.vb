@@ -7,10 +7,23 @@ Imports Xunit
 ' two buttons on the invoice the form works on (1198569 of 202509, database/720_teste_funcoes.sql).
 <Collection("Programa")>
 Public Class TesteFuncoesTests
+    Implements IDisposable
     Private ReadOnly p As Programa
 
     Public Sub New(p As Programa)
         Me.p = p
+    End Sub
+
+    ' After the test, also a failed one: the screen closed and the seed's invoice as it was, with no slip (Faturas Pagas'
+    ' check of overdue invoices, on closing, reads it).
+    Public Sub Dispose() Implements IDisposable.Dispose
+        p.Ui(Sub() Programa.Abertas().Where(Function(f) f.GetType().Name = "frmTeste_Funcoes").ToList().ForEach(Sub(f) f.Close()))
+        SemBoleto()
+    End Sub
+
+    Private Shared Sub SemBoleto()
+        repositorioBase.Executar("UPDATE `nf` SET `codbarra` = NULL, `dvcodbarra` = NULL, `codbarra_imagem` = NULL WHERE `numnf` = 1198569")
+        repositorioBase.Executar("DELETE FROM `nfpix` WHERE `numnf` = 1198569; DELETE FROM `arrecadacao_automatica` WHERE `numnf` = 1198569")
     End Sub
 
     Private Shared Function Fatura() As DataRow
@@ -31,8 +44,7 @@ Public Class TesteFuncoesTests
             banco.Start()
             ' The settings name the client certificate from the repository root, where the program starts.
             Environment.CurrentDirectory = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", ".."))
-            repositorioBase.Executar("UPDATE `nf` SET `codbarra` = NULL, `dvcodbarra` = NULL, `codbarra_imagem` = NULL WHERE `numnf` = 1198569")
-            repositorioBase.Executar("DELETE FROM `nfpix` WHERE `numnf` = 1198569; DELETE FROM `arrecadacao_automatica` WHERE `numnf` = 1198569")
+            SemBoleto()
             p.Menu("TestesToolStripMenuItem")
             Dim tela = p.Tela("frmTeste_Funcoes")
             Dim clicar As Action(Of String) = Sub(botao) p.Ui(Sub() CType(Programa.Controle(tela, botao), Button).PerformClick())
@@ -50,7 +62,6 @@ Public Class TesteFuncoesTests
             Assert.NotEqual(primeiro, Assert.Single(Boletos()))
             Assert.Equal("B", repositorioBase.ConsultarTabela("SELECT `tipo` FROM `arrecadacao_automatica` WHERE `numnf` = 1198569").Rows.Cast(Of DataRow)().Single()(0))
             Assert.DoesNotContain(p.Caixas.Textos, Function(t) t.Contains("AtualizarBoleto") OrElse t.Contains("AtualizarCodigoBarras"))
-            p.Ui(Sub() tela.Close())
         End Using
     End Sub
 
