@@ -319,6 +319,10 @@ Partial Public Class frmPrincipal
     Private Sub frmPrincipal_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         ' The lock is released whenever closing begins.
         LiberaProcessamentoFaturas()
+        ' The screens shown with Show(Me) close with the menu, as .NET closes owned forms (Mono leaves them open).
+        For Each frm As Form In OwnedForms
+            frm.Close()
+        Next
     End Sub
 
     Private Sub mnuMovimentacaoConsultarFaturaPendente_Click(sender As Object, e As EventArgs) Handles mnuMovimentacaoConsultarFaturaPendente.Click

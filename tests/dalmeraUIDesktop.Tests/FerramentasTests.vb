@@ -20,22 +20,25 @@ Partial Public Class EventosTelasTests
             p.Menu("mnuFerramentas_Controle_Permissoes")
             Dim tela = p.Tela("frmCadastroPermissaoMenu")
             Dim perfil As Integer
-            p.Ui(Sub()
-                     Using tela
-                         Item(Of ToolStripButton)(tela, "btNovo").PerformClick()
-                         Item(Of TextBox)(tela, "txtDescricao").Text = "PERFIL DE TESTE"
-                         Dim arvore = Item(Of TreeView)(tela, "tvPermissoes")
-                         arvore.Nodes.Find("mnuCadastros", False)(0).Checked = True
-                         Item(Of ToolStripButton)(tela, "btSalvar").PerformClick()
-                         perfil = CInt(Item(Of TextBox)(tela, "txtCodigo").Text)
-                         Assert.True(arvore.Nodes.Find("mnuCadastros_UnidadesConsumidoras", True)(0).Checked)
-                         Assert.False(arvore.Nodes.Find("mnuRelatorio", False)(0).Checked)
-                     End Using
-                 End Sub)
-            Dim linha = repositorioBase.ConsultarTabela("SELECT `habilitado` FROM `permissao_menu_det` WHERE `id_permissao` = " & perfil &
-                                                       " AND `name` = BINARY 'MNUCADASTROS_UNIDADESCONSUMIDORAS'").Rows
-            Assert.Equal(-1, CInt(linha(0)(0)))
-            repositorioBase.Executar("DELETE FROM `permissao_menu_det` WHERE `id_permissao` = " & perfil & "; DELETE FROM `permissao_menu` WHERE `id_permissao` = " & perfil)
+            Try
+                p.Ui(Sub()
+                         Using tela
+                             Item(Of ToolStripButton)(tela, "btNovo").PerformClick()
+                             Item(Of TextBox)(tela, "txtDescricao").Text = "PERFIL DE TESTE"
+                             Dim arvore = Item(Of TreeView)(tela, "tvPermissoes")
+                             arvore.Nodes.Find("mnuCadastros", False)(0).Checked = True
+                             Item(Of ToolStripButton)(tela, "btSalvar").PerformClick()
+                             perfil = CInt(Item(Of TextBox)(tela, "txtCodigo").Text)
+                             Assert.True(arvore.Nodes.Find("mnuCadastros_UnidadesConsumidoras", True)(0).Checked)
+                             Assert.False(arvore.Nodes.Find("mnuRelatorio", False)(0).Checked)
+                         End Using
+                     End Sub)
+                Dim linha = repositorioBase.ConsultarTabela("SELECT `habilitado` FROM `permissao_menu_det` WHERE `id_permissao` = " & perfil &
+                                                           " AND `name` = BINARY 'MNUCADASTROS_UNIDADESCONSUMIDORAS'").Rows
+                Assert.Equal(-1, CInt(linha(0)(0)))
+            Finally
+                repositorioBase.Executar("DELETE `d`, `m` FROM `permissao_menu` `m` LEFT JOIN `permissao_menu_det` `d` USING (`id_permissao`) WHERE `m`.`descricao` = 'PERFIL DE TESTE'")
+            End Try
         End Sub
     End Class
 End Class
