@@ -321,7 +321,7 @@ Partial Public Class frmPrincipal
         LiberaProcessamentoFaturas()
         ' The screens shown with Show(Me) close with the menu, as .NET closes owned forms (Mono leaves them open).
         For Each frm As Form In OwnedForms
-            frm.Close()
+            If frm.Visible Then frm.Close()
         Next
     End Sub
 

@@ -115,7 +115,7 @@ Public Class FormulariosMenuTests
     ' The screens (or items, where none opens) that still open on an error box or end the program, until the issues that
     ' mend them land (Relatórios: 28); frmCadastroPermissaoMenu's box is uxtheme.dll's SetWindowTheme, which Mono lacks
     ' (issue 30 leaves it). A screen leaves the list when it opens clean: the test fails while it stays on it.
-    Private Shared ReadOnly AindaAbremComErro As String() = {"frmRelFaturasPagas", "frmRelConsumVencto", "frmCadastroPermissaoMenu"}
+    Private Shared ReadOnly AindaAbremComErro As String() = {"frmRelConsumVencto", "frmCadastroPermissaoMenu"}
 
     ' Clicks the item and waits for its screen, its Load ended (Show returns after Load; ShowDialog once the screen is
     ' closed; a Load that asks for a file or folder is closed in its dialog), closes what it opened; returns the
