@@ -145,6 +145,34 @@ Partial Public Class EventosTelasTests
         End Sub
 
         <Fact>
+        Public Sub Tarifas_ListaOGrupoEGravaOValorAlterado()
+            repositorioBase.Executar("REPLACE INTO `tarifa` (`num`, `referencia`, `limitkwh`, `descri`, `valor`, `datanova`) VALUES ('01B9011101', '2026-02-01', '999999', 'TARIFA TESTE', 500, '01/02/2026')")
+            Try
+                p.Menu("mnuCadastros_Auxiliares_Tarifas")
+                Dim tela = p.Tela("frmCadastroTarifas")
+                p.Ui(Sub()
+                         Using tela
+                             ' The group list shows the code prefix the screen cuts from the text: the group's tariffs of the date are listed.
+                             Dim grupo = Item(Of ComboBox)(tela, "cmbGrupoTarifario")
+                             grupo.SelectedIndex = grupo.FindString("01B901 - ")
+                             Dim data = Item(Of ComboBox)(tela, "cmbData")
+                             data.SelectedIndex = data.FindString("01/02/2026")
+                             Dim lista = Item(Of ListView)(tela, "lvwTarifas")
+                             Assert.Equal({"01B9011101"}, lista.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
+                             lista.FocusedItem = lista.Items(0)
+                             Disparar(lista, "OnDoubleClick", EventArgs.Empty)
+                             Item(Of TextBox)(tela, "txtValor").Text = "0,75"
+                             Clicar(tela, "cmdOk")
+                             Clicar(tela, "cmdSalvar")
+                         End Using
+                     End Sub)
+                Assert.Equal(0.75D, CDec(Valor("SELECT `valor` FROM `tarifa` WHERE `num` = '01B9011101'")))
+            Finally
+                repositorioBase.Executar("DELETE FROM `tarifa` WHERE `num` = '01B9011101'")
+            End Try
+        End Sub
+
+        <Fact>
         Public Sub UnidadesConsumidoras_LocalizaPelaZLCECarregaAUnidade()
             p.Menu("mnuCadastros_UnidadesConsumidoras")
             Dim tela = p.Tela("frmCadastroConsumidor")

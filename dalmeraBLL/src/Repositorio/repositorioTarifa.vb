@@ -68,9 +68,10 @@ Namespace Repositorio
             Return SelectOthersTables_1(obj)
         End Function
 
-        ''' <summary>The tariff codes with their description (NUM, DESCRI), for a list.</summary>
+        ''' <summary>The tariff groups, for a list: NUM the group's code prefix (4 characters for 01A, 6 for 01AP and the rest, as the
+        ''' register cuts it), DESCRI that prefix followed by the description (the register reads the group from the text's start).</summary>
         Public Function SelectOthersTables_3(obj As entidadeTarifa) As List(Of entidadeTarifa)
-            Return Consultar(Of entidadeTarifa)("SELECT `num`, MAX(`descri`) AS `descri` FROM `tarifa` GROUP BY `num` ORDER BY `num`")
+            Return Consultar(Of entidadeTarifa)("SELECT LEFT(`num`, IF(`num` LIKE '01A%' AND `num` NOT LIKE '01AP%', 4, 6)) AS `num`, CONCAT(LEFT(`num`, IF(`num` LIKE '01A%' AND `num` NOT LIKE '01AP%', 4, 6)), ' - ', MAX(`descri`)) AS `descri` FROM `tarifa` GROUP BY 1 ORDER BY 1")
         End Function
 
         Public Sub Insert(obj As entidadeTarifa)
