@@ -33,6 +33,7 @@ CREATE TABLE `nf` (
   `dataproxleit` DATETIME NULL,
   `datapag` DATETIME NULL DEFAULT '0000-00-00', -- unpaid: the zero date, as the screens write it and test it
   `datast` DATETIME NULL,
+  `cidade` VARCHAR(255) NULL,
   `uf` VARCHAR(255) NULL,
   `fase` VARCHAR(255) NULL,
   `tensao` VARCHAR(255) NULL,

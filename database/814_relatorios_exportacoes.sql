@@ -74,11 +74,13 @@ CREATE TABLE IF NOT EXISTS `conv115` (
 -- Inadimplência: the cells of the regulator's XML (line, column) of each code; the COVID report's monthly totals.
 CREATE TABLE IF NOT EXISTS `inadimplencia_cod_xml` (
   `id`     INT         NOT NULL AUTO_INCREMENT,
-  `sigla`  VARCHAR(20) NULL,
-  `linha`  INT         NULL,
-  `coluna` INT         NULL,
+  `sigla`  VARCHAR(20)  NULL,
+  `linha`  VARCHAR(100) NULL,
+  `coluna` VARCHAR(20)  NULL,
   PRIMARY KEY (`id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+-- linha and coluna are the texts of the screen's grid (class name in its first column, month header in its first row).
+ALTER TABLE `inadimplencia_cod_xml` MODIFY `linha` VARCHAR(100) NULL, MODIFY `coluna` VARCHAR(20) NULL;
 
 CREATE TABLE IF NOT EXISTS `inadimplentes_fatur` (
   `data`                     DATE          NOT NULL,
