@@ -193,3 +193,27 @@ CREATE TABLE IF NOT EXISTS `ramal` (
   `status_sub`            VARCHAR(30)  NULL,
   PRIMARY KEY (`id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+-- In billing's database: what the Link Center manager and importer did to a unit's readings (readings' swap
+-- authorized or not, change of holder, meter change), with the readings, constants and remainders before and after.
+USE `fatf_pritavex`;
+
+CREATE TABLE IF NOT EXISTS `auditoria_importador_gerenciador_leituras` (
+  `id`                           INT           NOT NULL AUTO_INCREMENT,
+  `unid_id`                      INT           NULL,
+  `zona`                         VARCHAR(3)    NULL,
+  `livro`                        VARCHAR(2)    NULL,
+  `conta`                        VARCHAR(6)    NULL,
+  `acao`                         VARCHAR(100)  NULL,
+  `ultima_leitura_antes`         DECIMAL(15,4) NULL,
+  `ultima_leitura_depois`        DECIMAL(15,4) NULL,
+  `constante_anterior`           DECIMAL(15,4) NULL,
+  `constante_atual`              DECIMAL(15,4) NULL,
+  `residuo_anterior`             DECIMAL(15,4) NULL,
+  `residuo_atual`                DECIMAL(15,4) NULL,
+  `ultima_leitura_troca_medidor` DECIMAL(15,4) NULL,
+  `leitura_novo_medidor`         DECIMAL(15,4) NULL,
+  `id_usuario`                   INT           NULL,
+  `data_hora`                    DATETIME      NULL,
+  PRIMARY KEY (`id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
