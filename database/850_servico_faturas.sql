@@ -9,16 +9,16 @@ REPLACE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `descrica
   ('ultima.nf.grupo.b.site', 'STRING', '850000', '0', 'Última fatura do grupo B enviada ao site', 0),
   ('data.servico.enviar.faturas.pagas.site', 'STRING', DATE_FORMAT(CURDATE() - INTERVAL 2 DAY, '%d/%m/%Y'), '', 'Data desde a qual as faturas pagas são enviadas ao site', 0);
 
--- Two units, 85.001.0001 (group A) and 85.001.0002 (group B), each with an invoice of 12/2026 not sent yet: 850001 open,
+-- Two units, 085.01.000001 (group A) and 085.01.000002 (group B), each with an invoice of 12/2026 not sent yet: 850001 open,
 -- 850002 paid yesterday. The service reads the unit's meter (medkvark) and spouse flag (conjuge_fatura).
 DELETE FROM `uc_faturamento` WHERE `id` IN (850001, 850002);
 INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `conta`, `grupo`, `nome`, `rota`, `sequencia`, `medkvark`, `conjuge_fatura`) VALUES
-  (850001, 850001, 850001, '85', '001', '0001', 'A', 'INDUSTRIA PRITAVEX', '0850', '010', 8500011, 0),
-  (850002, 850002, 850002, '85', '001', '0002', 'B', 'JOAO DA SILVA', '0850', '020', 0, 0);
+  (850001, 850001, 850001, '085', '01', '000001', 'A', 'INDUSTRIA PRITAVEX', '0850', '010', 8500011, 0),
+  (850002, 850002, 850002, '085', '01', '000002', 'B', 'JOAO DA SILVA', '0850', '020', 0, 0);
 DELETE FROM `nf` WHERE `numnf` IN (850001, 850002);
 INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, `grupo`, `ta`,
   `itensserv`, `valortot`, `valorliq`, `flgst`, `codclas`, `dataleit`, `dataleitant`, `datavenc`, `datapag`) VALUES
-  (850001, '12/2026', 202612, 202612, '85', '001', '0001', 850001, 850001, '0850', 'A', '01A400',
+  (850001, '12/2026', 202612, 202612, '085', '01', '000001', 850001, 850001, '0850', 'A', '01A400',
    '0302010016?300$;0302010008?12000$;', 4321.00, 4321.00, '', '2100', '2026-12-01', '2026-11-01', '2026-12-28', NULL),
-  (850002, '12/2026', 202612, 202612, '85', '001', '0002', 850002, 850002, '0850', 'B', '01B100',
+  (850002, '12/2026', 202612, 202612, '085', '01', '000002', 850002, 850002, '0850', 'B', '01B100',
    '030201009?150$;030202009?123.45$;', 123.45, 123.45, 'P', '9100', '2026-12-01', '2026-11-01', '2026-12-28', CURDATE() - INTERVAL 1 DAY);

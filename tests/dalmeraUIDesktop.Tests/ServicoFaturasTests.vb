@@ -35,7 +35,7 @@ Public Class ServicoFaturasTests
         SetConfig("ultima.nf.grupo.b.site", "STRING", CStr(ultima))
         SetConfig("data.servico.enviar.faturas.pagas.site", "STRING", Date.Today.AddDays(-2).ToShortDateString())
         repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `zona`, `livro`, `conta`, `grupo`, `codclas`, `flgst`, `datapag`) VALUES " &
-                                 "(@a, '12/2026', '85', '001', '0001', 'A', '2100', '', NULL), (@b, '12/2026', '85', '001', '0002', 'B', '9100', 'P', @pago)",
+                                 "(@a, '12/2026', '085', '01', '000001', 'A', '2100', '', NULL), (@b, '12/2026', '085', '01', '000002', 'B', '9100', 'P', @pago)",
                                  New With {.a = ultima + 1, .b = ultima + 2, .pago = Date.Today.AddDays(-1)})
         For Each fila In Filas : Retirar(fila) : Next
 
