@@ -36,6 +36,13 @@ SELECT `nf`.*,
        `nf`.`mesano_ref` AS `mesano_referencia`
   FROM `nf`;
 
+-- Impressão de Faturas (frmImpressaoFaturas_v2, frmFaturamentoGrupoA, frmArrec): the invoices of both tables, read
+-- when the ones picked lie some in nf and some still in nftransicao.
+CREATE OR REPLACE VIEW `vw_faturas` AS
+SELECT * FROM `nf`
+UNION ALL
+SELECT * FROM `nftransicao`;
+
 -- The instalments of the units (Parcelamento): those still to bill (flg '') and those billed with their invoice's
 -- state (flgst '' open, P paid).
 CREATE OR REPLACE VIEW `vwexporta_parcelamento_faturado` AS
