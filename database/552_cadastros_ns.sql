@@ -234,6 +234,8 @@ CREATE TABLE `reserva` (
   `zona` VARCHAR(100) NULL,
   `livro` VARCHAR(100) NULL,
   `conta` VARCHAR(100) NULL,
+  `flgst` VARCHAR(1) NULL,
+  `banarrec` INT NULL,
   `datares` DATETIME NULL,
   `valortot` DECIMAL(15,2) NULL,
   `valorliq` DECIMAL(15,2) NULL
