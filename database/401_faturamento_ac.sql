@@ -290,6 +290,7 @@ CREATE TABLE `consum` (
   `cpf_cnpj`        VARCHAR(20)  NULL,
   `rg`              VARCHAR(30)  NULL,
   `insc`            VARCHAR(30)  NULL,
+  `ie`              VARCHAR(30)  NULL,
   `ctps`            VARCHAR(30)  NULL,
   `titulo_eleitor`  VARCHAR(30)  NULL,
   `end`             VARCHAR(150) NULL,

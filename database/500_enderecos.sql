@@ -34,5 +34,6 @@ CREATE TABLE `logra` (
   `nome`               VARCHAR(150) NOT NULL DEFAULT '',
   `cep`                VARCHAR(9)   NULL,
   `descricao_completa` VARCHAR(255) NULL,
+  `codigo_sgd`         VARCHAR(20)  NULL,
   PRIMARY KEY (`cod`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
