@@ -97,6 +97,9 @@ CREATE TABLE `caduni_cronograma` (
   `dt_anomes_inicio_mensagem` DATE NULL,
   `dt_limite_atualizacao`     DATE NULL,
   `dt_anomes_cancelamento`    DATE NULL,
+  `descricao_caduni_grupos`    VARCHAR(255) NULL,
+  `descricao_caduni_processos` VARCHAR(255) NULL,
+  `ativo`                     TINYINT NOT NULL DEFAULT 1,
   PRIMARY KEY (`id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -287,6 +290,7 @@ CREATE TABLE `consum` (
   `cpf_cnpj`        VARCHAR(20)  NULL,
   `rg`              VARCHAR(30)  NULL,
   `insc`            VARCHAR(30)  NULL,
+  `ie`              VARCHAR(30)  NULL,
   `ctps`            VARCHAR(30)  NULL,
   `titulo_eleitor`  VARCHAR(30)  NULL,
   `end`             VARCHAR(150) NULL,
@@ -315,6 +319,9 @@ CREATE TABLE `consum` (
   `dt_cadastro`     DATE         NULL,
   `estado_civil`    VARCHAR(1)   NULL,
   `profissao`       VARCHAR(60)  NULL,
+  `idprofissao`     INT          NULL,
+  `idnacionalidade` INT          NULL,
+  `et`              INT          NULL DEFAULT 0,
   `nome_conjuge`    VARCHAR(150) NULL,
   `nomepai`         VARCHAR(150) NULL,
   `nomemae`         VARCHAR(150) NULL,
