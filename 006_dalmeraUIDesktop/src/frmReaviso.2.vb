@@ -256,6 +256,8 @@ Partial Friend Class frmReaviso
 
                 ' Executa a pesquisa
                 Call ExecutaAutomatico()
+                ' Closed here as .NET closes an owned window with its owner (Mono leaves it open).
+                sfrmAguarde.Close()
                 cmdFechar.Enabled = True
             End If
         Catch ex As Exception
