@@ -112,10 +112,10 @@ Public Class FormulariosMenuTests
         "mnuFerramentas_ExportaContabilidade", "mnuFerramentas_Servicos", "SaldoMovimentaçãoToolStripMenuItem",
         "mnuFerramentas_Email", "TestesToolStripMenuItem"}
 
-    ' The screens (or items, where none opens) that still open on an error box or end the program, until the issues that
-    ' mend them land (Relatórios: 28); frmCadastroPermissaoMenu's box is uxtheme.dll's SetWindowTheme, which Mono lacks
-    ' (issue 30 leaves it). A screen leaves the list when it opens clean: the test fails while it stays on it.
-    Private Shared ReadOnly AindaAbremComErro As String() = {"frmRelFaturasPagas", "frmRelConsumVencto", "frmCadastroPermissaoMenu"}
+    ' The screens (or items, where none opens) that still show an error box or end the program, until the issues that
+    ' mend them land: frmCadastroPermissaoMenu's box is uxtheme.dll's SetWindowTheme, which Mono lacks (issue 30 leaves
+    ' it). A screen leaves the list when it opens clean: the test fails while it stays on it.
+    Private Shared ReadOnly AindaAbremComErro As String() = {"frmCadastroPermissaoMenu"}
 
     ' Clicks the item and waits for its screen, its Load ended (Show returns after Load; ShowDialog once the screen is
     ' closed; a Load that asks for a file or folder is closed in its dialog), closes what it opened; returns the
@@ -142,10 +142,17 @@ Public Class FormulariosMenuTests
             Catch ex As TimeoutException
             End Try
             tela = p.Ui(Function() If(telas().FirstOrDefault(Function(f) f.GetType().Name <> "frmAguarde")?.GetType().Name, nome))
+            Dim fechadas As New HashSet(Of Form)
             p.Esperar(Function()
-                          telas().AsEnumerable().Reverse().ToList().ForEach(Sub(f) f.Close())
+                          telas().AsEnumerable().Reverse().ToList().ForEach(Sub(f)
+                                                                                fechadas.Add(f)
+                                                                                f.Close()
+                                                                            End Sub)
                           Return terminou AndAlso Not telas().Any()
                       End Function)
+            ' A modal screen is not disposed by its Close: left to the finalizer, Mono's Form.Dispose lays out its
+            ' owner's controls off the program's thread and throws, which ends the test run.
+            p.Ui(Sub() fechadas.ToList().ForEach(Sub(f) f.Dispose()))
         Catch ex As Exception
             erros.Add(ex.Message & If(ex.InnerException Is Nothing, "", " (" & ex.InnerException.Message & ")"))
         End Try
