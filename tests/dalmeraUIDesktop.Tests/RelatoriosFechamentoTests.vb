@@ -47,4 +47,21 @@ Public Class RelatoriosFechamentoTests
             repositorioBase.Executar(limpa)
         End Try
     End Sub
+
+    ' Closing Faturas Pagas - Bancos runs the reminders of the overdue invoices (frmReaviso, unattended): its wait
+    ' window goes with the run.
+    <Fact>
+    Public Sub FaturasPagas_AoFecharOReavisoFechaSuaEspera()
+        Dim ultimo = repositorioBase.ConsultarTabela("SELECT IFNULL(MAX(`regnum`), 0) FROM `concorte`").Rows(0)(0)
+        Try
+            p.Menu("FaturasPagasBancosToolStripMenuItem")
+            Dim tela = p.Tela("frmRelFaturasPagas")
+            p.Ui(Sub() tela.Close())
+            p.Esperar(Function() Programa.Aberta("frmRelFaturasPagas") Is Nothing)
+            Assert.Null(p.Ui(Function() Programa.Aberta("frmAguarde")))
+        Finally
+            p.Ui(Sub() Programa.Abertas().Where(Function(f) f.GetType().Name = "frmAguarde").ToList().ForEach(Sub(f) f.Close()))
+            repositorioBase.Executar("DELETE FROM `concorte` WHERE `regnum` > @ultimo", New With {ultimo})
+        End Try
+    End Sub
 End Class
