@@ -278,9 +278,8 @@ Partial Public Class frmSubstituirNF3e
                 entidadeTempFaturaNF3EA.ENVIADONF3E = 1
                 entidadeTempFaturaNF3EA.REENVIADONF3E = True
                 entidadeTempFaturaNF3EA.CANCELADONF3E = False
-                ' Uses the picked month itself, not the previous month used when looking up the
-                ' replacing invoice.
-                entidadeTempFaturaNF3EA.MESANOREF = Format(dtpMesAno.Value, "yyyyMM")
+                ' The month the substitute was looked up in (the one before the picked month), its replaced invoice's.
+                entidadeTempFaturaNF3EA.MESANOREF = Format(dtpMesAno.Value.AddMonths(-1), "yyyyMM")
                 entidadeTempFaturaNF3EA.LISTNUMNF = listNF3eSelecionada
                 resultado = repositorioTempFaturaNF3EA.Select_2(entidadeTempFaturaNF3EA)
             End If
@@ -347,7 +346,7 @@ Partial Public Class frmSubstituirNF3e
                 entidadeTempFaturaNF3EB.ENVIADONF3E = True
                 entidadeTempFaturaNF3EB.REENVIADONF3E = False
                 entidadeTempFaturaNF3EB.CANCELADONF3E = False
-                entidadeTempFaturaNF3EB.MESANOREF = Format(dtpMesAno.Value, "yyyyMM")
+                entidadeTempFaturaNF3EB.MESANOREF = Format(dtpMesAno.Value.AddMonths(-1), "yyyyMM")
                 entidadeTempFaturaNF3EB.LISTNUMNF = listNF3eSelecionada
                 resultado = repositorioTempFaturaNF3EB.Select_2(entidadeTempFaturaNF3EB)
             End If

@@ -22,7 +22,7 @@ Public Class FaturamentoTests
 
     Private Shared Sub Limpar()
         repositorioBase.Executar("DELETE FROM `nf3e_item` WHERE `numnf` IN (SELECT `numnf` FROM `nf` WHERE `unid_id` = 830003 UNION SELECT `numnf` FROM `nftransicao` WHERE `unid_id` = 830003)")
-        repositorioBase.Executar("DELETE FROM `temp_fatura_nf3e_a` WHERE `zona` = '083'")
+        repositorioBase.Executar("DELETE FROM `temp_fatura_nf3e_a` WHERE `zona` = '083' OR `numnf` = 830901")
         For Each tabela In {"nftransicao", "nf", "leitmensal", "uc_faturamento"}
             repositorioBase.Executar("DELETE FROM `" & tabela & "` WHERE `unid_id` IN (830001, 830003)")
         Next
@@ -257,25 +257,8 @@ Public Class FaturamentoTests
         FinalizarRota(830003)
         Dim numnf = CStr(repositorioBase.ConsultarTabela("SELECT `numnf` FROM `nf` WHERE `unid_id` = 830003").Rows(0)(0))
         Dim pasta = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "nf3e_teste")).FullName
-        Dim autorizador As New NF3eAutorizador.Autorizador(Configuration.ConfigurationManager.AppSettings(dalmera.SuiteClient.NSSuite.ChaveUrl))
+        Dim autorizador = Autorizar(pasta, numnf)
         Try
-            autorizador.Iniciar()
-        Catch ex As Net.HttpListenerException
-            autorizador = Nothing
-        End Try
-        Try
-            p.Menu("mnuMovimentacaoArquivos_NF3E_Exportar")
-            Dim envio = p.Tela("frmExportaNF3E")
-            p.Ui(Sub()
-                     Programa.Controle(envio, "txtDiretorio").Text = pasta
-                     CType(Programa.Controle(envio, "opbGrupoA"), RadioButton).Checked = True
-                 End Sub)
-            Clicar(envio, "btn_Exportar")
-            p.Ui(Sub() envio.Close())
-            Dim nf3e = repositorioBase.ConsultarTabela("SELECT `enviadonf3e`, `jsondadossefaz` FROM `temp_fatura_nf3e_a` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)
-            Assert.True(CBool(nf3e("enviadonf3e")))
-            Assert.Contains("Autorizado", CStr(nf3e("jsondadossefaz")))
-
             p.Caixas.Resposta = DialogResult.Yes
             p.Menu("mnuMovimentacaoArquivos_NF3E_Cancelar")
             Dim cancela = p.Tela("frmCancelarNF3E")
@@ -289,6 +272,71 @@ Public Class FaturamentoTests
             p.Caixas.Resposta = DialogResult.None
             Assert.Contains("Arquivo XML Cancelado com sucesso", String.Join("|", p.Caixas.Textos))
             Assert.True(CBool(repositorioBase.ConsultarTabela("SELECT `canceladonf3e` FROM `temp_fatura_nf3e_a` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)(0)))
+        Finally
+            If autorizador IsNot Nothing Then autorizador.Parar()
+        End Try
+        Limpar()
+    End Sub
+
+    ' NF3e Enviar of the month's group A invoices to the authorization stand-in (started here unless one runs, then
+    ' Nothing): the invoice numnf is authorized.
+    Private Function Autorizar(pasta As String, numnf As String) As NF3eAutorizador.Autorizador
+        Dim autorizador As New NF3eAutorizador.Autorizador(Configuration.ConfigurationManager.AppSettings(dalmera.SuiteClient.NSSuite.ChaveUrl))
+        Try
+            autorizador.Iniciar()
+        Catch ex As Net.HttpListenerException
+            autorizador = Nothing
+        End Try
+        p.Menu("mnuMovimentacaoArquivos_NF3E_Exportar")
+        Dim envio = p.Tela("frmExportaNF3E")
+        p.Ui(Sub()
+                 Programa.Controle(envio, "txtDiretorio").Text = pasta
+                 CType(Programa.Controle(envio, "opbGrupoA"), RadioButton).Checked = True
+             End Sub)
+        Clicar(envio, "btn_Exportar")
+        p.Ui(Sub() envio.Close())
+        Dim nf3e = repositorioBase.ConsultarTabela("SELECT `enviadonf3e`, `jsondadossefaz` FROM `temp_fatura_nf3e_a` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)
+        Assert.True(CBool(nf3e("enviadonf3e")))
+        Assert.Contains("Autorizado", CStr(nf3e("jsondadossefaz")))
+        Return autorizador
+    End Function
+
+    ' The authorized group A invoice rebilled as 830901 (naming it in cancelada_numnf and cancelada_mesano, with its
+    ' items), which Substituir NF3e (the month after) finds from the number typed and sends: the stand-in authorizes the
+    ' substitute, and the replaced invoice's row keeps its reply, marked re-sent.
+    <Fact>
+    Public Sub NF3e_SubstituiAFaturaAutorizada()
+        SalvarFaturaGrupoA()
+        FinalizarRota(830003)
+        Dim numnf = CStr(repositorioBase.ConsultarTabela("SELECT `numnf` FROM `nf` WHERE `unid_id` = 830003").Rows(0)(0))
+        Dim pasta = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "nf3e_teste")).FullName
+        Dim autorizador = Autorizar(pasta, numnf)
+        Try
+            repositorioBase.Executar("CREATE TEMPORARY TABLE `t_nf` SELECT * FROM `nf` WHERE `numnf` = @numnf; CREATE TEMPORARY TABLE `t_item` SELECT * FROM `nf3e_item` WHERE `numnf` = @numnf; " &
+                                     "UPDATE `t_nf` SET `numnf` = 830901, `cancelada_numnf` = @numnf, `cancelada_mesano` = '11/2026', `flgmedfat` = 'S'; UPDATE `t_item` SET `id` = `id` + 830000, `numnf` = 830901; " &
+                                     "INSERT INTO `nf` SELECT * FROM `t_nf`; INSERT INTO `nf3e_item` SELECT * FROM `t_item`", New With {numnf})
+            p.Caixas.Resposta = DialogResult.Yes
+            p.Menu("mnuMovimentacaoArquivos_NF3E_Substituir")
+            Dim tela = p.Tela("frmSubstituirNF3e")
+            Try
+                p.Ui(Sub()
+                         CType(Programa.Controle(tela, "opbGrupoA"), RadioButton).Checked = True
+                         CType(Programa.Controle(tela, "dtpMesAno"), DateTimePicker).Value = #12/1/2026#
+                         Programa.Controle(tela, "txtNF3e").Text = "830901"
+                         Programa.Controle(tela, "txtDiretorio").Text = pasta
+                         CType(Programa.Controle(tela, "cboMotivoSubstituicao"), ComboBox).SelectedIndex = 0
+                     End Sub)
+                Clicar(tela, "btnConsultar")
+                Clicar(tela, "btnGerar")
+            Finally
+                p.Ui(Sub() tela.Close())
+                p.Caixas.Resposta = DialogResult.None
+            End Try
+            Dim substituta = repositorioBase.ConsultarTabela("SELECT `enviadonf3e`, `chavenf3e` FROM `temp_fatura_nf3e_a` WHERE `numnf` = 830901").Rows(0)
+            Assert.True(CBool(substituta(0)))
+            Dim substituida = repositorioBase.ConsultarTabela("SELECT `reenviadonf3e`, `jsondadossefaz_ori` FROM `temp_fatura_nf3e_a` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)
+            Assert.True(CBool(substituida(0)))
+            Assert.Contains("""chNF3e"":""" & CStr(substituta(1)) & """", CStr(substituida(1)))
         Finally
             If autorizador IsNot Nothing Then autorizador.Parar()
         End Try
