@@ -2,7 +2,8 @@
 -- the original billing month of an invoice, the consumption averages and last consumptions of a unit, the tariff of
 -- a reading period in proportion to the days of each tariff, text without accents, the item values of an invoice,
 -- the NF3e key's check digit, a unit's state in the subsidy control, an invoice's items into the work table, the
--- codes of the address registers and the Link Center's fees still to bill. Re-runnable.
+-- codes of the address registers, the Link Center's fees still to bill and the latitude and longitude of a unit's UTM
+-- coordinates. Re-runnable.
 USE `fatf_pritavex`;
 
 DELIMITER //
@@ -229,5 +230,43 @@ DROP FUNCTION IF EXISTS `SCSchecaStatus`//
 CREATE FUNCTION `SCSchecaStatus`(`p_identificador` VARCHAR(30), `p_tpoperacao` VARCHAR(1)) RETURNS VARCHAR(1) READS SQL DATA
   RETURN (SELECT `tpacao` FROM `scs` WHERE `identificador` = `p_identificador` AND `tpoperacao` = `p_tpoperacao`
            ORDER BY `dtregistro` DESC, `id` DESC LIMIT 1)//
+
+-- Latitude and longitude in degrees (WGS84/SIRGAS2000) of a unit's UTM easting (nox) and northing (noy) for the
+-- TSEE file: the standard inverse Transverse Mercator, k0 0.9996, false easting 500000, false northing 10000000.
+DROP FUNCTION IF EXISTS `fn_utm_to_grau`//
+CREATE FUNCTION `fn_utm_to_grau`(`p_x` DOUBLE, `p_y` DOUBLE, `p_lon` BOOLEAN) RETURNS DOUBLE DETERMINISTIC
+BEGIN
+  DECLARE `a` DOUBLE DEFAULT 6378137;
+  DECLARE `e2` DOUBLE DEFAULT (2 - 1 / 298.257223563) / 298.257223563;
+  DECLARE `ep2` DOUBLE DEFAULT `e2` / (1 - `e2`);
+  DECLARE `e1` DOUBLE DEFAULT (1 - SQRT(1 - `e2`)) / (1 + SQRT(1 - `e2`));
+  DECLARE `k0` DOUBLE DEFAULT 0.9996;
+  -- Zone 21 South: the company's time zone names Cuiabá (001_dalmeraBancos/src/Sicoob/PixSicoob.cs:50).
+  DECLARE `lon0` DOUBLE DEFAULT -57;
+  DECLARE `mu` DOUBLE DEFAULT (`p_y` - 10000000) / `k0` / (`a` * (1 - `e2` / 4 - 3 * POW(`e2`, 2) / 64 - 5 * POW(`e2`, 3) / 256));
+  DECLARE `phi1` DOUBLE DEFAULT `mu` + (3 * `e1` / 2 - 27 * POW(`e1`, 3) / 32) * SIN(2 * `mu`)
+    + (21 * POW(`e1`, 2) / 16 - 55 * POW(`e1`, 4) / 32) * SIN(4 * `mu`) + 151 * POW(`e1`, 3) / 96 * SIN(6 * `mu`)
+    + 1097 * POW(`e1`, 4) / 512 * SIN(8 * `mu`);
+  DECLARE `c1` DOUBLE DEFAULT `ep2` * POW(COS(`phi1`), 2);
+  DECLARE `t1` DOUBLE DEFAULT POW(TAN(`phi1`), 2);
+  DECLARE `n1` DOUBLE DEFAULT `a` / SQRT(1 - `e2` * POW(SIN(`phi1`), 2));
+  DECLARE `r1` DOUBLE DEFAULT `a` * (1 - `e2`) / POW(1 - `e2` * POW(SIN(`phi1`), 2), 1.5);
+  DECLARE `d` DOUBLE DEFAULT (`p_x` - 500000) / (`n1` * `k0`);
+  IF `p_lon` THEN
+    RETURN `lon0` + DEGREES((`d` - (1 + 2 * `t1` + `c1`) * POW(`d`, 3) / 6
+      + (5 - 2 * `c1` + 28 * `t1` - 3 * POW(`c1`, 2) + 8 * `ep2` + 24 * POW(`t1`, 2)) * POW(`d`, 5) / 120) / COS(`phi1`));
+  END IF;
+  RETURN DEGREES(`phi1` - `n1` * TAN(`phi1`) / `r1` * (POW(`d`, 2) / 2
+    - (5 + 3 * `t1` + 10 * `c1` - 4 * POW(`c1`, 2) - 9 * `ep2`) * POW(`d`, 4) / 24
+    + (61 + 90 * `t1` + 298 * `c1` + 45 * POW(`t1`, 2) - 252 * `ep2` - 3 * POW(`c1`, 2)) * POW(`d`, 6) / 720));
+END//
+
+DROP FUNCTION IF EXISTS `fn_utm_to_lat`//
+CREATE FUNCTION `fn_utm_to_lat`(`p_x` DOUBLE, `p_y` DOUBLE) RETURNS DOUBLE DETERMINISTIC
+  RETURN `fn_utm_to_grau`(`p_x`, `p_y`, FALSE)//
+
+DROP FUNCTION IF EXISTS `fn_utm_to_lon`//
+CREATE FUNCTION `fn_utm_to_lon`(`p_x` DOUBLE, `p_y` DOUBLE) RETURNS DOUBLE DETERMINISTIC
+  RETURN `fn_utm_to_grau`(`p_x`, `p_y`, TRUE)//
 
 DELIMITER ;
