@@ -73,11 +73,12 @@ Public Class FuncoesBancoTests
         End Try
     End Sub
 
-    ' The queries of the TSEE DMR (the address without accents) and of the NF3e's identification (the access key's
-    ' modulo-11 check digit).
+    ' The queries of the TSEE DMR (the address without accents, the unit's UTM coordinates as latitude and longitude)
+    ' and of the NF3e's identification (the access key's modulo-11 check digit).
     <Fact>
     Public Sub DmrEIdentificacaoNF3e_EnderecoSemAcentosEDigitoDaChave()
         repositorioBase.Executar("UPDATE `uc_faturamento` SET `end` = 'RUA SÃO JOÃO' WHERE `id` = 710001")
+        repositorioBase.Executar($"INSERT INTO `{gstrBDCMelreLia}`.`uc` (`unid_id_fatwin`, `nox`, `noy`) VALUES (710001, '597000', '8275000')")
         Faturas("(990905, '11/2026', 202611, 202611, '071', '01', '000001', 710001, 710001, 'B', '01B100', '9105', '', '2026-10-16', '2026-11-15', '2026-11-16', '030201009?100$;', NULL, NULL)")
         Try
             p.Menu("mnuMovimentacaoArquivos_EmissaoTseeDmr")
@@ -86,6 +87,8 @@ Public Class FuncoesBancoTests
                      CType(Programa.Controle(tela, "dtpMesAno"), DateTimePicker).Value = #11/1/2026#
                      Dim dmr = CType(tela.GetType().GetMethod("Retorna_DMR_Anual").Invoke(tela, Nothing), DataTable)
                      Assert.Equal("RUA SAO JOAO, 71", dmr.Select("numnf = 990905").Single()("logradouro"))
+                     Dim novo = CType(tela.GetType().GetMethod("Retorna_DMR_Novo").Invoke(tela, Nothing), DataTable).Select("CodUC = '07101000001'").Single()
+                     Assert.Equal({"-15,600936", "-56,095193"}, {novo("MdaLatitudeUC"), novo("MdaLongitudeUC")})
                      tela.Close()
                  End Sub)
             Dim ide = BuscaDadosNF3e("ide", "990905", "202611").Rows(0)
@@ -95,6 +98,7 @@ Public Class FuncoesBancoTests
         Finally
             Faturas()
             repositorioBase.Executar("UPDATE `uc_faturamento` SET `end` = 'RUA DAS PALMEIRAS' WHERE `id` = 710001")
+            repositorioBase.Executar($"DELETE FROM `{gstrBDCMelreLia}`.`uc` WHERE `unid_id_fatwin` = 710001")
         End Try
     End Sub
 End Class
