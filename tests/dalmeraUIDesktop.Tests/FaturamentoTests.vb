@@ -26,13 +26,22 @@ Public Class FaturamentoTests
         For Each tabela In {"nftransicao", "nf", "leitmensal", "uc_faturamento"}
             repositorioBase.Executar("DELETE FROM `" & tabela & "` WHERE `unid_id` IN (830001, 830003)")
         Next
-        repositorioBase.Executar("DELETE FROM `leitura` WHERE `id_unid` = 830003")
+        repositorioBase.Executar("DELETE FROM `leitura` WHERE `id_unid` IN (830001, 830003)")
         repositorioBase.Executar("DELETE FROM `tarifa` WHERE `num` LIKE '01A401%'")
         repositorioBase.Executar("DELETE FROM `consum` WHERE `consreg` = 830001")
     End Sub
 
     Private Sub Clicar(tela As Form, botao As String)
         p.Ui(Sub() CType(Programa.Controle(tela, botao), Button).PerformClick())
+    End Sub
+
+    ' Types into the boxes named, each "name=text".
+    Private Sub Preencher(tela As Form, ParamArray campos() As String)
+        p.Ui(Sub()
+                 For Each campo In campos
+                     Programa.Controle(tela, campo.Split("="c)(0)).Text = campo.Split("="c)(1)
+                 Next
+             End Sub)
     End Sub
 
     ' Types into a box and leaves it, as the focus does (its Leave handler runs).
@@ -44,13 +53,18 @@ Public Class FaturamentoTests
              End Sub)
     End Sub
 
-    ' Processamento de Faturas of the route: the unit's reading of the month, 3000 to 3250 (250 kWh), billed at the
-    ' tariff; the invoice is left in nftransicao.
-    Private Sub Processar()
+    ' The unit's reading of the month, 3000 to 3250 (250 kWh).
+    Private Shared Sub Ler()
         repositorioBase.Executar("INSERT INTO `leitmensal` (`zona`, `livro`, `conta`, `rota`, `seq`, `unid_id`, `cons_id`, `leit_ant`, `leit_atual`, `consumo`, " &
                                  "`consumofat`, `dt_leitant`, `dt_leit`, `dt_aprest`, `dt_proxima_leit`, `status`, `sit`, `classe`, `ta`, `fase`, `const`, `diavenc`, " &
                                  "`int_micro_geracao`, `nome`) VALUES ('083', '01', '000001', '0830', '010', 830001, 830001, 3000, 3250, 250, 250, '2026-10-30', " &
                                  "'2026-11-30', '2026-12-01', '2026-12-30', 3, 'L', '9101', '01B100', 'M', 1, 10, 0, 'TESTE FATURAMENTO')")
+    End Sub
+
+    ' Processamento de Faturas of the route: the unit's reading of the month, 3000 to 3250 (250 kWh), billed at the
+    ' tariff; the invoice is left in nftransicao.
+    Private Sub Processar()
+        Ler()
         p.Menu("mnuLeiturasFaturamento_GrupoB_AnalizeProcessamentoFaturas")
         Dim tela = p.Tela("frmVerifContaGBNovo")
         p.Ui(Sub()
@@ -68,10 +82,119 @@ Public Class FaturamentoTests
     Public Sub ProcessamentoFaturas_FaturaOConsumoLidoPelaTarifa()
         Processar()
         Assert.Contains("Fatura normal calculada com sucesso.", p.Caixas.Textos)
-        Dim fatura = repositorioBase.ConsultarTabela("SELECT `valortot`, `itensserv` FROM `nftransicao` WHERE `unid_id` = 830001").Rows(0)
+        Dim fatura = repositorioBase.ConsultarTabela("SELECT `valortot`, `itensserv`, `flgmedfat` FROM `nftransicao` WHERE `unid_id` = 830001").Rows(0)
         Assert.Equal(200D, CDec(fatura("valortot")))
         Assert.Contains("0302020090?200$ ( 250 x 0,80000 )", CStr(fatura("itensserv")))
+        Assert.Equal("N", fatura("flgmedfat"))
         Limpar()
+    End Sub
+
+    ' Fatura Final of the unit (its menu item): found by zona, livro and conta, its reading of the month billed at the tariff.
+    <Fact>
+    Public Sub FaturaFinal_CalculaAFaturaDaLeituraDoMes()
+        Ler()
+        p.Menu("FaturaFinalToolStripMenuItem")
+        Dim tela = p.Tela("frmVerifContaGBNovo")
+        Try
+            Preencher(tela, "txt_Fatura_Final_Zona=083", "txt_Fatura_Final_Livro=01", "txt_Fatura_Final_Conta=000001")
+            Clicar(tela, "btn_Fatura_Final_Busca_Nota_Fiscal")
+            Clicar(tela, "btn_Fatura_Final_Calcular")
+        Finally
+            p.Ui(Sub() tela.Close())
+        End Try
+        Assert.Contains("Fatura Final calculada com sucesso.", p.Caixas.Textos)
+        Assert.Equal(200D, CDec(repositorioBase.ConsultarTabela("SELECT `valortot` FROM `nftransicao` WHERE `unid_id` = 830001").Rows(0)(0)))
+        Limpar()
+    End Sub
+
+    ' Refaturamento de Canceladas: the unit's cancelled invoice 830101 of 11/2026 (3000 to 3250) found by number and month,
+    ' its current reading retyped as 3230; the new invoice bills the 230 kWh at the tariff and names the cancelled one.
+    <Fact>
+    Public Sub Refaturamento_RefaturaACanceladaComALeituraDigitada()
+        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, `grupo`, `ta`, `codclas`, " &
+                                 "`fase`, `uf`, `const_med`, `flgst`, `valortot`, `dataleit`, `dataleitant`, `datavenc`, `dataem`, `itensserv`) VALUES (830101, '11/2026', " &
+                                 "202611, '083', '01', '000001', 830001, 830001, '0830', 'B', '01B100', '9101', 'M', 'SP', 1, 'C', 200, '2026-11-30', '2026-10-30', " &
+                                 "'2026-12-10', '2026-12-01', '0302010080?250;0302010090?250;0302990039?3250;0302990040?3000;')")
+        p.Menu("mnuLeiturasFaturamento_GrupoB_RefaturamentoCanceladas")
+        Dim tela = p.Tela("frmVerifContaGBNovo")
+        Try
+            Preencher(tela, "txt_Refaturamento_Numero_Nota_Fiscal=830101", "txt_Refaturamento_Mes_Ano_Nota_Fiscal=11/2026")
+            Clicar(tela, "btn_Refaturamento_Busca_Nota_Fiscal")
+            Sair(tela, "txt_Refaturamento_Fatura_Final_Leitura_Atual", "3230")
+            Clicar(tela, "btn_Refaturamento_Calcular")
+        Finally
+            p.Ui(Sub() tela.Close())
+        End Try
+        Dim fatura = repositorioBase.ConsultarTabela("SELECT `valortot`, `cancelada_numnf`, `flgmedfat` FROM `nftransicao` WHERE `unid_id` = 830001").Rows(0)
+        Assert.Equal({184D, 830101D}, {CDec(fatura(0)), CDec(fatura(1))})
+        Assert.Equal("S", fatura(2))
+        Limpar()
+    End Sub
+
+    ' Grupo A Importar Leitura: the meter's file (its number on the first line, consumptions on the fourth, demands on the
+    ' fifth, at fixed columns) read into the unit's readings of the month the picker shows, as Grupo A Cálculo reads them.
+    <Fact>
+    Public Sub ImportarLeituraGrupoA_GravaALeituraDoMes()
+        repositorioBase.Executar("UPDATE `uc_faturamento` SET `idmedidor` = 83001 WHERE `id` = 830001")
+        Dim arquivo = IO.Path.GetTempFileName()
+        IO.File.WriteAllLines(arquivo, {"00083001", "X", "X", "X".PadRight(247) & "000000001500", "X".PadRight(12) & "00090      00110"})
+        p.Menu("mnuLeiturasFaturamento_GrupoA_ImportarLeituras")
+        Dim tela = p.Tela("FrmImportaLeiturasGrupoA")
+        Try
+            p.Ui(Sub()
+                     CType(Programa.Controle(tela, "dtpPeriodo"), DateTimePicker).Value = #11/1/2026#
+                     Programa.Controle(tela, "txtArquivo").Text = arquivo
+                 End Sub)
+            Clicar(tela, "cmdImporta")
+        Finally
+            p.Ui(Sub() tela.Close())
+            IO.File.Delete(arquivo)
+        End Try
+        Dim leitura = repositorioBase.ConsultarTabela("SELECT `consumo_p`, `demanda_p`, `demanda_fp` FROM `leitura` WHERE `id_unid` = 830001 AND `mesano` = '11/2026'").Rows(0)
+        Assert.Equal({1500D, 90D, 110D}, leitura.ItemArray.Select(Function(v) CDec(v)))
+        Limpar()
+    End Sub
+
+    ' Fatura Avulsa of the unit with its readings typed (3000 to 3250), the low-income setting left empty: the invoice
+    ' bills the 250 kWh at the tariff, and the setting's default is written under the name it is read by.
+    <Fact>
+    Public Sub FaturaAvulsa_FaturaALeituraDigitada()
+        repositorioBase.Executar("DELETE FROM `configuracoes` WHERE `nome` = 'calcular.baixarenda'")
+        p.Menu("mnuLeiturasFaturamento_GrupoB_FaturaAvulsa")
+        Dim tela = p.Tela("frmFaturaAvulsa")
+        Try
+            Preencher(tela, "txtZona=083", "txtLivro=01", "txtConta=000001", "txtMesano=11/2026", "txtLeitAnt=3000", "txtLeitAtu=3250", "txtConsumo=250")
+            Clicar(tela, "cmdProcessar")
+        Finally
+            p.Ui(Sub() tela.Close())
+            repositorioBase.Executar("REPLACE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `descricao`, `acesso`) VALUES ('calcular.baixarenda', 'String', 'S', 'S', 'Calcular Baixa Renda (S/N).', 1)")
+        End Try
+        Assert.Equal(200D, CDec(repositorioBase.ConsultarTabela("SELECT `valortot` FROM `nftransicao` WHERE `unid_id` = 830001").Rows(0)(0)))
+        Limpar()
+    End Sub
+
+    ' Cálculo de Nível de Tensão, the unit found through its search: its service order is listed with the dates and
+    ' verdict of the order's voltage report.
+    <Fact>
+    Public Sub NivelTensao_ListaAOrdemComSeuLaudo()
+        repositorioBase.Executar("INSERT INTO `os` (`id`, `id_sub`, `sequencia_os`, `status`, `data`, `id_uc`) VALUES (2026, 1, 83001, 'CONCLUIDA', '2026-10-05', 830001)")
+        repositorioBase.Executar("INSERT INTO `laudo_tensao` (`sequencia_os`, `data_inicial`, `data_final`, `procedente`) VALUES (83001, '2026-10-05', '2026-10-12', 1)")
+        p.Menu("mnuLeiturasFaturamento_CalculoNivelTensao")
+        Dim tela = p.Tela("frmCalcNivelTensao")
+        Try
+            Clicar(tela, "cmdLocalizar")
+            Dim busca = p.Tela("frmLocalizaUnidade")
+            Preencher(busca, "txtZona=083", "txtLivro=01")
+            Sair(busca, "txtConta", "1")
+            p.Ui(Sub() CType(Programa.Controle(busca, "lvwLocalizaUnidades"), ListView).Items(0).Focused = True)
+            Clicar(busca, "cmdVoltar")
+            Dim ordem = p.Ui(Function() CType(Programa.Controle(tela, "lvwNivelTensao"), ListView).Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(c) c.Text).ToArray())
+            Assert.Equal({"83001", "05/10/2026 00:00:00", "12/10/2026 00:00:00", "Sim"}, {ordem(2), ordem(7), ordem(8), ordem(9)})
+        Finally
+            p.Ui(Sub() tela.Close())
+            repositorioBase.Executar("DELETE FROM `laudo_tensao` WHERE `sequencia_os` = 83001")
+            repositorioBase.Executar("DELETE FROM `os` WHERE `sequencia_os` = 83001")
+        End Try
     End Sub
 
     ' Finalizar De Rota's move of the unit's invoices from nftransicao to nf.
