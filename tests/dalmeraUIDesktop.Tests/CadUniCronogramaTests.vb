@@ -21,11 +21,9 @@ Public Class CadUniCronogramaTests
         Dim grupo = repositorioBase.ConsultarTabela("SELECT `id` FROM `caduni_grupos` WHERE `aneel` = 'T31'").Rows(0)(0).ToString()
         Dim processo = repositorioBase.ConsultarTabela("SELECT `id` FROM `caduni_processos` WHERE `descricao` = 'PROCESSO T31'").Rows(0)(0).ToString()
         ' A Friend class of the program: made by name, its SetaCodigo called late-bound.
-        Dim tela As Object = p.Ui(Function()
-                                      Dim f = CType(Activator.CreateInstance(GetType(frmLogin).Assembly.GetType("dalmera.UI.Desktop.frmCadUniCronograma")), Form)
-                                      f.Show()
-                                      Return f
-                                  End Function)
+        ' Under Mono its Load may run after Show has returned: the test goes on once the Load has ended.
+        p.Post(Sub() CType(Activator.CreateInstance(GetType(frmLogin).Assembly.GetType("dalmera.UI.Desktop.frmCadUniCronograma")), Form).Show())
+        Dim tela As Object = p.Tela("frmCadUniCronograma")
         Dim campos As Func(Of String) = Function() p.Ui(Function() String.Join("|", {"txtAno", "txtDescricao_Caduni_Grupos", "txtDescricao_Caduni_Processos"}.Select(Function(c) Programa.Controle(tela, c).Text)))
         Try
             p.Ui(Sub()
