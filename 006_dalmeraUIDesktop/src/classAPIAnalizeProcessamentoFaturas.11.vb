@@ -375,9 +375,9 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 				objEntidadeNF.UNID_ID = intUnidade
 				objEntidadeNF.GRUPO = "B"
 				If aintTipoFaturamento = 2 Then
-					objEntidadeNF.FLGMEDFAT = IIf(aintTipoFaturamento = 2, "S", "N")
+					objEntidadeNF.FLGMEDFAT = "S"
 				Else
-					objEntidadeNF.FLGMEDFAT = IIf(aintTipoFaturamento = 2, "S", "N")
+					objEntidadeNF.FLGMEDFAT = "N"
 				End If
 				If aintTipoFaturamento = 1 Then
 					objEntidadeNF.FATURA_FINAL = 1
@@ -505,13 +505,13 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 				objEntidadeNF.CPF_CNPJ = strCPFCNPJ
 				objEntidadeNF.MENSAGEM_BANDEIRA = " "
 				If aintTipoFaturamento = 2 Then
-					objEntidadeNF.FLGMEDFAT = IIf(aintTipoFaturamento = 2, "S", "N")
+					objEntidadeNF.FLGMEDFAT = "S"
 					objEntidadeNF.CANCELADA_NUMNF = adblNumNfCanc
 					objEntidadeNF.CANCELADA_MESANO = astrMesAnoCanc
 
 				ElseIf aintTipoFaturamento = 1 Then
 					objEntidadeNF.FATURA_FINAL = 1
-					objEntidadeNF.FLGMEDFAT = IIf(aintTipoFaturamento = 2, "S", "N")
+					objEntidadeNF.FLGMEDFAT = "N"
 					objEntidadeNF.CANCELADA_NUMNF = 0
 					objEntidadeNF.CANCELADA_MESANO = " "
 				Else
@@ -571,11 +571,11 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 				objEntidadeNFTransicao.GRUPO = "B"
 
 				If aintTipoFaturamento = 2 Then
-					objEntidadeNFTransicao.FLGMEDFAT = IIf(aintTipoFaturamento = 2, "S", "N")
+					objEntidadeNFTransicao.FLGMEDFAT = "S"
 					objEntidadeNFTransicao.CANCELADA_NUMNF = adblNumNfCanc
 					objEntidadeNFTransicao.CANCELADA_MESANO = astrMesAnoCanc
 				Else
-					objEntidadeNFTransicao.FLGMEDFAT = IIf(aintTipoFaturamento = 2, "S", "N")
+					objEntidadeNFTransicao.FLGMEDFAT = "N"
 				End If
 				If aintTipoFaturamento = 1 Then
 					objEntidadeNFTransicao.FATURA_FINAL = 1
@@ -678,12 +678,12 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 				objEntidadeNFTransicao.MENSAGEM_BANDEIRA = " "
 				If aintTipoFaturamento = 2 Then
 					objEntidadeNFTransicao.FATURA_FINAL = 0
-					objEntidadeNFTransicao.FLGMEDFAT = IIf(aintTipoFaturamento = 2, "S", "N")
+					objEntidadeNFTransicao.FLGMEDFAT = "S"
 					objEntidadeNFTransicao.CANCELADA_NUMNF = adblNumNfCanc
 					objEntidadeNFTransicao.CANCELADA_MESANO = astrMesAnoCanc
 				ElseIf aintTipoFaturamento = 1 Then
 					objEntidadeNFTransicao.FATURA_FINAL = 1
-					objEntidadeNFTransicao.FLGMEDFAT = IIf(aintTipoFaturamento = 2, "S", "N")
+					objEntidadeNFTransicao.FLGMEDFAT = "N"
 					objEntidadeNFTransicao.CANCELADA_NUMNF = 0
 					objEntidadeNFTransicao.CANCELADA_MESANO = " "
 				Else
