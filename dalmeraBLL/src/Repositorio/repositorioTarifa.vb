@@ -71,7 +71,7 @@ Namespace Repositorio
         ''' <summary>The tariff groups, for a list: NUM the group's code prefix (4 characters for 01A, 6 for 01AP and the rest, as the
         ''' register cuts it), DESCRI that prefix followed by the description (the register reads the group from the text's start).</summary>
         Public Function SelectOthersTables_3(obj As entidadeTarifa) As List(Of entidadeTarifa)
-            Return Consultar(Of entidadeTarifa)("SELECT LEFT(`num`, IF(`num` LIKE '01A%' AND `num` NOT LIKE '01AP%', 4, 6)) AS `num`, CONCAT(LEFT(`num`, IF(`num` LIKE '01A%' AND `num` NOT LIKE '01AP%', 4, 6)), ' - ', MAX(`descri`)) AS `descri` FROM `tarifa` GROUP BY 1 ORDER BY 1")
+            Return Consultar(Of entidadeTarifa)("SELECT `num`, CONCAT(`num`, ' - ', MAX(`descri`)) AS `descri` FROM (SELECT LEFT(`num`, IF(`num` LIKE '01A%' AND `num` NOT LIKE '01AP%', 4, 6)) AS `num`, `descri` FROM `tarifa`) AS `grupos` GROUP BY `num` ORDER BY `num`")
         End Function
 
         Public Sub Insert(obj As entidadeTarifa)
