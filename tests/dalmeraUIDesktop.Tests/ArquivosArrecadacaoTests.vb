@@ -27,14 +27,12 @@ Public Class ArquivosArrecadacaoTests
         unidade = repositorioBase.ConsultarTabela("SELECT `" & String.Join("`, `", Colunas) & "` FROM `uc_faturamento` WHERE `id` = 710001").Rows(0)
     End Sub
 
-    ' What a test left open (a failure midway) closes, the last opened first; the invoices a test wrote go with the rows
+    ' What a test left open (a failure midway) closes (p.Fechar); the invoices a test wrote go with the rows
     ' it added: the unit's open invoices are what other tests' calls (011's PIX) go through, and its notices what the
     ' notice screens list.
     Public Sub Dispose() Implements IDisposable.Dispose
         p.Caixas.Resposta = DialogResult.None
-        For Each tela In Enumerable.Reverse(p.Ui(Function() Programa.Abertas()))
-            If tela.GetType().Name <> "frmPrincipal" Then p.Ui(Sub() tela.Close())
-        Next
+        p.Fechar()
         repositorioBase.Executar("UPDATE `uc_faturamento` SET " & String.Join(", ", Colunas.Select(Function(c) "`" & c & "` = @" & c)) & " WHERE `id` = 710001",
                                  Colunas.ToDictionary(Function(c) c, Function(c) unidade(c)))
         For i = 0 To Novas.Length - 1

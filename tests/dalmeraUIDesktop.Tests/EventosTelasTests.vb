@@ -218,15 +218,6 @@ Public Class EventosTelasTests
             Me.p = p
         End Sub
 
-        ' Closes what a test left open (also when it failed), the newest window first, one at a time.
-        Private Sub Fechar()
-            p.Esperar(Function()
-                          Dim abertas = Programa.Abertas().Where(Function(f) f.GetType().Name <> "frmPrincipal").ToList()
-                          If abertas.Count > 0 Then abertas.Last().Close()
-                          Return abertas.Count = 0
-                      End Function, 10)
-        End Sub
-
         ' NF3e Enviar, with no folder, asks for one; with one, after sending what is left of the month (nothing here: both
         ' invoices of January 2031 are authorized), it lists the month's invoices of the group by unit with the reply. A
         ' click picks the rows to send, a column click sorts, a double click shows an invoice's reply.
@@ -262,7 +253,7 @@ Public Class EventosTelasTests
                          End Using
                      End Sub)
             Finally
-                Fechar()
+                p.Fechar()
                 repositorioBase.Executar(apagar)
             End Try
         End Sub
@@ -289,7 +280,7 @@ Public Class EventosTelasTests
                          End Using
                      End Sub)
             Finally
-                Fechar()
+                p.Fechar()
             End Try
         End Sub
 
@@ -344,7 +335,7 @@ Public Class EventosTelasTests
                                                                                                      End Function).ToArray())
                 Assert.Equal({"991.01.000001", "991.01.000002", "991.01.000001"}, mostradas)
             Finally
-                Fechar()
+                p.Fechar()
                 Unidades(False)
             End Try
         End Sub
@@ -385,7 +376,7 @@ Public Class EventosTelasTests
                 Dim leitura = repositorioBase.ConsultarTabela("SELECT `mesano`, `zlc`, `leitura_atual_ponta`, `consumo_ponta`, `leitura_atual_fora_ponta` FROM `leitura` WHERE `id_unid` = 990003").Rows(0)
                 Assert.Equal("11/2026|99201000001|1500|1500|4000", String.Join("|", leitura.ItemArray.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0"), v))))
             Finally
-                Fechar()
+                p.Fechar()
                 LimparGrupoA()
             End Try
         End Sub
@@ -417,7 +408,7 @@ Public Class EventosTelasTests
                 Dim valores = p.Ui(Function() {"txtPrecoMedio", "txtEnergiaComprada", "txtValorICMSAuxiliar", "txtDescontoProvisorioEnergia"}.Select(Function(c) Item(Of TextBox)(tela, c).Text).ToArray())
                 Assert.Equal({"0,25000", "1.000,00000", "219,51", "12,50000%"}, valores)
             Finally
-                Fechar()
+                p.Fechar()
                 LimparGrupoA()
             End Try
         End Sub
@@ -438,7 +429,7 @@ Public Class EventosTelasTests
                                                                    "JOIN `solvilio_pritavex`.`tarifa_social` `ts` ON `ts`.`nome_beneficiario` = `nis`.`nome_nis` WHERE `nis`.`nome_nis` = 'BENEFICIARIO TESTE'").Rows(0)
                 Assert.Equal("710001|S|4242|1", String.Join("|", beneficiario.ItemArray))
             Finally
-                Fechar()
+                p.Fechar()
                 repositorioBase.Executar(apagar)
             End Try
         End Sub

@@ -127,6 +127,16 @@ Public Class Programa
         Throw New TimeoutException("abertas: " & nomes)
     End Sub
 
+    ' Closes what a test left open, all but the menu, the newest first (a modal window ends its loop before the one
+    ' below it), and waits until they are closed.
+    Public Sub Fechar()
+        Esperar(Function()
+                    Dim restantes = Abertas().Where(Function(f) f.GetType().Name <> "frmPrincipal").ToList()
+                    If restantes.Count > 0 Then restantes.Last().Close()
+                    Return restantes.Count = 0
+                End Function, 10)
+    End Sub
+
     ' The visible forms (Mono keeps closed forms in OpenForms, hidden); on the program's thread.
     Public Shared Function Abertas() As List(Of Form)
         Return Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible).ToList()
