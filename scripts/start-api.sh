@@ -6,5 +6,5 @@ cd "$root"
 bash scripts/install.sh
 . scripts/env.sh
 dotnet build 002_dalmeraUIAPI/host -nologo -v q -clp:ErrorsOnly
-bash scripts/db.sh
+bash scripts/db.sh --keep
 exec mono 002_dalmeraUIAPI/host/bin/Debug/dalmera.UI.API.Host.exe "$@"

@@ -1,21 +1,20 @@
 #!/usr/bin/env bash
-# Starts the desktop program (006) as a user starts it: installs, builds, starts MariaDB and loads database/,
-# starts the loopback stand-ins it needs when they are not running, writes the registry values it reads into
-# Mono's registry and runs it under Mono (on Xvfb when there is no display).
+# Starts the desktop program (006) as a user starts it: installs, builds, starts MariaDB and loads database/ when it
+# is not loaded (the data entered stays from start to start), makes the folders the settings name, starts the
+# loopback stand-ins it needs when they are not running, writes the registry values it reads into Mono's registry
+# and runs it under Mono (on Xvfb when there is no display).
 set -e
 root="$(cd "$(dirname "$0")/.." && pwd)"
 cd "$root"
 bash scripts/install.sh
 . scripts/env.sh
 dotnet build dalmera.sln -nologo -v q -clp:ErrorsOnly
-bash scripts/db.sh
-# The download and processed folders of the bank return files (Retorno Banco), as the settings name them.
-mysql -uroot -N -e "SELECT \`valor\` FROM \`fatf_pritavex\`.\`configuracoes\` WHERE \`nome\` LIKE 'CAMINHO.%DOWNLOADARQUIVOMOVIMENTACAO.%'" | xargs mkdir -p
+bash scripts/db.sh --keep
 
-# The stand-ins, each when nothing listens on its port yet; their output goes to /tmp/dalmera/<name>.log.
-mkdir -p /tmp/dalmera/update/dalmera.ui.desktop /tmp/dalmera/retorno
-# The folders that the settings of database/800_configuracoes_telas.sql name for the files the screens write.
-mkdir -p /tmp/dalmera/{banco,pix,logomarca,faturas,email,xml,nis,relatorios,grafica,backup}
+# The stand-ins, each when nothing listens on its port yet; their output goes to /tmp/dalmera/<name>.log. The folder
+# for the return files of Arrecadação's Retorno screens, named by no setting: frmRecArq moves each processed file to
+# the baixados folder beside it.
+mkdir -p /tmp/dalmera/update/dalmera.ui.desktop /tmp/dalmera/retorno/baixados
 livre() { ! (exec 3<>"/dev/tcp/127.0.0.1/$1") 2>/dev/null; }
 inicia() { local porta="$1" nome="$2"; shift 2
   if livre "$porta"; then
@@ -28,6 +27,7 @@ inicia() { local porta="$1" nome="$2"; shift 2
 inicia 18083 update stubs/UpdateServer/bin/Debug/UpdateServer.exe 18083 /tmp/dalmera/update
 inicia 18081 bancos stubs/BancoStandIn/bin/Debug/BancoStandIn.exe
 inicia 2525 smtp stubs/SmtpSink/bin/Debug/SmtpSink.exe 2525 "$root/mailsink"
+inicia 18082 nf3e stubs/NF3eAutorizador/bin/Debug/NF3eAutorizador.exe
 
 # The registry values frmLogin reads (Mono keeps them under ~/.mono/registry and /etc/mono/registry): the
 # .NET 3.5 check, and the MySQL server of this machine, its password as Crypt stores it ("dalmera", each

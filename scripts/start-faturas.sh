@@ -8,6 +8,6 @@ bash scripts/install.sh
 . scripts/env.sh
 dotnet build 006_dalmeraUIDesktop/host -nologo -v q -clp:ErrorsOnly
 # database/ is loaded only when it is not, so that the service's progress (its configuracoes rows) stays from run to run.
-mysql -uroot -e 'SELECT 1 FROM `fatf_pritavex`.`configuracoes` LIMIT 1' >/dev/null 2>&1 || bash scripts/db.sh
+bash scripts/db.sh --keep
 bash scripts/rabbitmq.sh
 exec mono 006_dalmeraUIDesktop/host/bin/Debug/dalmera.UI.Desktop.Host.exe "$@"

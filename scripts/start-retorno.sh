@@ -7,7 +7,6 @@ cd "$root"
 bash scripts/install.sh
 . scripts/env.sh
 dotnet build 003_dalmeraUtil/host -nologo -v q -clp:ErrorsOnly
-bash scripts/db.sh
-# The download and processed folders of the return files, as the settings name them.
-mysql -uroot -N -e "SELECT \`valor\` FROM \`fatf_pritavex\`.\`configuracoes\` WHERE \`nome\` LIKE 'CAMINHO.%DOWNLOADARQUIVOMOVIMENTACAO.%'" | xargs mkdir -p
+# database/ is loaded only when it is not (the invoices to settle stay); the return folders the settings name are made.
+bash scripts/db.sh --keep
 exec mono 003_dalmeraUtil/host/bin/Debug/dalmera.Util.Host.exe "$@"
