@@ -95,7 +95,7 @@ CREATE TABLE `leitmensal` (
   `contacorrente` VARCHAR(100) NULL DEFAULT '',
   `rgie` VARCHAR(100) NULL DEFAULT '',
   `agencia` VARCHAR(100) NULL DEFAULT '',
-  `foto_evidencia` VARCHAR(100) NULL DEFAULT '',
+  `foto_evidencia` INT NULL DEFAULT 0,
   `banarrec` DECIMAL(17,4) NULL DEFAULT 0,
   `cpfcnpj` VARCHAR(100) NULL DEFAULT '',
   KEY `ix_leitmensal_conta` (`zona`, `livro`, `conta`)

@@ -467,8 +467,6 @@ Public Class EventosTelasTests
         ' format) and the reading grid written past its first columns (its 112 columns from the form's OcxState).
         <Fact>
         Public Sub CadernoLeitura_ListaARota()
-            ' The seeded reading's occurrence and photo flags ('' by the columns' default) as the numbers it reads.
-            repositorioBase.Executar("UPDATE `leitmensal` SET `ocorrenc` = '0', `foto_evidencia` = '0' WHERE `unid_id` = 710001")
             p.Menu("mnuLeiturasFaturamento_GrupoB_CadernoLeitura")
             Dim tela = p.Tela("frmLeituraManual")
             Dim linha = p.Ui(Function()
