@@ -25,9 +25,8 @@ Public Class InicioTests
             Assert.DoesNotContain(p.Caixas.Textos, Function(t) t.StartsWith("Ocorreu"))
             ' Profile 1 of permissao_menu_det: these enabled, the others disabled; Manutenção only for admin and suporte.
             Assert.True(habilitados("mnuCadastros") AndAlso habilitados("mnuCadastros_UnidadesConsumidoras") AndAlso
-                        habilitados("mnuLeiturasFaturamento") AndAlso habilitados("tsmiArrecadacao"))
-            Assert.False(habilitados("mnuCadastros_Enderecos_Bairros") OrElse habilitados("mnuRelatorio") OrElse
-                         habilitados("mnuFerramentas") OrElse habilitados("mnuManutencao"))
+                        habilitados("mnuLeiturasFaturamento") AndAlso habilitados("tsmiArrecadacao") AndAlso habilitados("mnuCadastros_Enderecos_Bairros"))
+            Assert.False(habilitados("mnuRelatorio") OrElse habilitados("mnuFerramentas") OrElse habilitados("mnuManutencao"))
         End Using
     End Sub
 
