@@ -50,13 +50,12 @@ Public Class FuncoesBancoTests
     End Sub
 
     ' Transferência Tusd (Novo): the tariffs of the reading period, each in proportion to its days (16 at the seeded 800
-    ' and 14 at 600 R$/MWh give 0,706667 R$/kWh); the TUSD and TE parts likewise.
+    ' and 14 at 600 R$/MWh give 0,706667 R$/kWh); the TUSD and TE parts likewise (the seeded TUSD 300, TE 500 then 300).
     <Fact>
     Public Sub TransferenciaTusd_TarifaProporcionalAosDiasDoPeriodo()
-        Const Minhas As String = "DELETE FROM `tarifa` WHERE (`num` = '01B1011101' AND `referencia` = '2026-11-01') OR `num` IN ('01B1011201', '01B1011301')"
+        Const Minhas As String = "DELETE FROM `tarifa` WHERE `num` IN ('01B1011101', '01B1011301') AND `referencia` = '2026-11-01'"
         repositorioBase.Executar(Minhas)
-        repositorioBase.Executar("INSERT INTO `tarifa` (`num`, `referencia`, `valor`) VALUES ('01B1011101', '2026-11-01', 600), " &
-                                 "('01B1011201', '2026-01-01', 300), ('01B1011301', '2026-01-01', 200), ('01B1011301', '2026-11-01', 300)")
+        repositorioBase.Executar("INSERT INTO `tarifa` (`num`, `referencia`, `valor`) VALUES ('01B1011101', '2026-11-01', 600), ('01B1011301', '2026-11-01', 300)")
         Faturas("(990904, '11/2026', 202611, 202611, '071', '01', '000001', 710001, 710001, 'B', '01B100', '9101', '', '2026-10-16', '2026-11-15', '2026-11-16', '030201009?100$;030202009?55$;', NULL, NULL)")
         Try
             p.Menu("mnuRelatorio_Outros_MediaTusdNovo")
@@ -65,7 +64,7 @@ Public Class FuncoesBancoTests
             p.Post(Sub() CType(Programa.Controle(tela, "btnProcessarDados"), Button).PerformClick())
             p.Esperar(Function() Programa.Aberta("FrmBarraProgressoGenerica") Is Nothing AndAlso CType(Programa.Controle(tela, "btnImprimir"), Button).Enabled)
             Dim tarifas = repositorioBase.ConsultarTabela("SELECT `tarifa_total`, `tarifa_tusd`, `tarifa_te` FROM `aux_media_tusd_tarifas` WHERE `dataleit` = '2026-11-15'").Rows(0)
-            Assert.Equal({0.706667D, 0.3D, 0.246667D}, {tarifas(0), tarifas(1), tarifas(2)}.Select(Function(v) Convert.ToDecimal(v)).ToArray())
+            Assert.Equal({0.706667D, 0.3D, 0.406667D}, {tarifas(0), tarifas(1), tarifas(2)}.Select(Function(v) Convert.ToDecimal(v)).ToArray())
             p.Ui(Sub() tela.Close())
         Finally
             Faturas()

@@ -15,9 +15,9 @@ Namespace Repositorio
             Return CamposDefinidos(obj).ToDictionary(Function(c) c.Key, Function(c) If(TypeOf c.Value Is String AndAlso CStr(c.Value) = "NULL", DBNull.Value, c.Value))
         End Function
 
-        ''' <summary>The rows of the code NUM in force at REFERENCIA.</summary>
+        ''' <summary>The rows of the code NUM in force at REFERENCIA; with no REFERENCIA, all its rows, the latest last (its description and band).</summary>
         Public Function [Select](obj As entidadeTarifa) As List(Of entidadeTarifa)
-            Return Consultar(Of entidadeTarifa)("SELECT * FROM `tarifa` WHERE `num` = @NUM" & EmVigor & " ORDER BY `num`, `limitkwh`", New With {obj.NUM, obj.REFERENCIA})
+            Return Consultar(Of entidadeTarifa)("SELECT * FROM `tarifa` WHERE `num` = @NUM" & If(obj.REFERENCIA Is Nothing, "", EmVigor) & " ORDER BY `num`, `referencia`, `limitkwh`", New With {obj.NUM, obj.REFERENCIA})
         End Function
 
         ''' <summary>The register's grid: the tariffs of the date REFERENCIA (all when it is the least date), of the code prefix LIMITKWH whose length NUM_OITO gives.</summary>
