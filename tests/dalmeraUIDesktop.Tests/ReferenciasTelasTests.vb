@@ -1,0 +1,210 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports dalmera.BLL.Repositorio
+Imports Xunit
+
+' The screens that read database/'s defaults and seed rows (issue 38), opened from their menu item: what they read back
+' is what is stored, and what they save keeps it.
+Partial Public Class EventosTelasTests
+
+    <Collection("Programa")>
+    Public Class ReferenciasPeloMenu
+        Private ReadOnly p As Programa
+
+        Public Sub New(p As Programa)
+            Me.p = p
+        End Sub
+
+        Private Shared Function Linhas(sql As String) As String
+            Return String.Join(";", repositorioBase.ConsultarTabela(sql).Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray)))
+        End Function
+
+        Private Shared Iterator Function Nos(lista As TreeNodeCollection) As IEnumerable(Of TreeNode)
+            For Each n As TreeNode In lista
+                Yield n
+                For Each filho In Nos(n.Nodes)
+                    Yield filho
+                Next
+            Next
+        End Function
+
+        ' Caderno de Leitura opened on route 0938, its dates confirmed.
+        Private Function Caderno() As Form
+            p.Menu("mnuLeiturasFaturamento_GrupoB_CadernoLeitura")
+            Dim tela = p.Tela("frmLeituraManual")
+            p.Ui(Sub()
+                     Dim rota = Item(Of ComboBox)(tela, "cmbRota")
+                     rota.SelectedIndex = rota.FindStringExact("0938")
+                     Clicar(tela, "cmdBusca")
+                 End Sub)
+            Return tela
+        End Function
+
+        ' A route's reading typed and saved by the Caderno (a new row, its other columns at their defaults) comes back
+        ' when the route is opened again.
+        <Fact>
+        Public Sub CadernoLeitura_RotaGravadaReabreComALeitura()
+            Const limpa As String = "DELETE FROM `leitmensal` WHERE `unid_id` = 990038; DELETE FROM `uc_faturamento` WHERE `id` = 990038"
+            repositorioBase.Executar(limpa)
+            repositorioBase.Executar("INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `conta`, `grupo`, `ta`, `clas`, `nome`, `rota`, `sequencia`, `situacao`, `diavenc`, `const`, `ultleit`) " &
+                                     "VALUES (990038, 990038, 710001, '938', '01', '000001', 'B', '01B100', '9100', 'LEITURA TESTE', '0938', '010', 'L', 10, 1, 2000)")
+            p.Caixas.Resposta = DialogResult.Yes
+            Try
+                Dim tela = Caderno()
+                p.Ui(Sub()
+                         Item(Of AxMSFlexGridLib.AxMSFlexGrid)(tela, "mfgLeitura").set_TextMatrix(1, 9, "2300")
+                         Clicar(tela, "cmdGravar")
+                         tela.Close()
+                     End Sub)
+                tela = Caderno()
+                Dim linha = p.Ui(Function()
+                                     Using tela
+                                         Dim grade = Item(Of AxMSFlexGridLib.AxMSFlexGrid)(tela, "mfgLeitura")
+                                         Return Enumerable.Range(1, 9).Select(Function(c) grade.get_TextMatrix(1, c)).ToArray()
+                                     End Using
+                                 End Function)
+                Assert.Equal({"938", "01", "000001", "LEITURA TESTE", "2000", "2300"}, linha.Take(4).Concat(linha.Skip(7)))
+            Finally
+                p.Caixas.Resposta = DialogResult.None
+                p.Fechar()
+                repositorioBase.Executar(limpa)
+            End Try
+        End Sub
+
+        ' Permissões: operador's profile, loaded, shows every menu item as its row stores it.
+        <Fact>
+        Public Sub Permissoes_PerfilDoOperadorMostradoComoGuardado()
+            Dim guardado = String.Join(";", repositorioBase.ConsultarTabela("SELECT CONCAT(`name`, '|', `habilitado` <> 0) FROM `permissao_menu_det` WHERE `id_permissao` = 1 AND `id_sistema` = 1").
+                                            Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))).OrderBy(Function(n) n, StringComparer.Ordinal))
+            p.Menu("mnuFerramentas_Controle_Permissoes")
+            Dim tela = p.Tela("frmCadastroPermissaoMenu")
+            Dim mostrado = p.Ui(Function()
+                                    Using tela
+                                        Dim codigo = Item(Of TextBox)(tela, "txtCodigo")
+                                        codigo.Text = "1"
+                                        Disparar(codigo, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                                        Return String.Join(";", Nos(Item(Of TreeView)(tela, "tvPermissoes").Nodes).Select(Function(n) n.Name.ToUpper() & "|" & If(n.Checked, 1, 0)).
+                                                                OrderBy(Function(n) n, StringComparer.Ordinal))
+                                    End Using
+                                End Function)
+            Assert.Equal(guardado, mostrado)
+        End Sub
+
+        ' Tabela de Metas: 2027 is made from the shipped targets of 2026 and found again as typed.
+        <Fact>
+        Public Sub TabelaMetas_AnoNovoFeitoDoAnterior()
+            Const limpa As String = "DELETE FROM `ic_referencia` WHERE `ano` = 2027"
+            repositorioBase.Executar(limpa)
+            Try
+                p.Menu("mnuCadastros_IndicadoresContinuidade_TabelaMetasDICFICDMIC")
+                Dim tela = p.Tela("frmCadastroMetasIndicadores")
+                Dim caixas = {"txtDecAnual", "txtFecAnual", "txtDecTri", "txtDecMes", "txtFecTri", "txtFecMes"}
+                Dim lidas = p.Ui(Function()
+                                     Using tela
+                                         Item(Of TextBox)(tela, "txtAno").Text = "2027"
+                                         For Each c In caixas.Zip({"13", "9", "3,5", "1,2", "2,5", "0,8"}, Function(caixa, valor) New With {caixa, valor})
+                                             Item(Of TextBox)(tela, c.caixa).Text = c.valor
+                                         Next
+                                         Clicar(tela, "cmdSalvar")
+                                         Clicar(tela, "cmdNovo")
+                                         Clicar(tela, "cmdBusca")
+                                         Return caixas.Select(Function(c) Item(Of TextBox)(tela, c).Text).ToArray()
+                                     End Using
+                                 End Function)
+                Assert.Equal({"13,00", "9,00", "3,50", "1,20", "2,50", "0,80"}, lidas)
+            Finally
+                repositorioBase.Executar(limpa)
+            End Try
+        End Sub
+
+        ' Importar Indicadores: a line of the import's layout for a unit of 127 V in the urban region is stored with the
+        ' limits of its voltage and region (table 2 at the shipped 2026 targets DEC 12 and FEC 8).
+        <Fact>
+        Public Sub ImportarIndicadores_GravaComOsLimitesDaTensaoERegiao()
+            Const limpa As String = "DELETE FROM `indicador` WHERE `zona` = '001' AND `livro` = '93' AND `conta` = '000038'; DELETE FROM `uc_faturamento` WHERE `id` = 990039"
+            repositorioBase.Executar(limpa)
+            repositorioBase.Executar("INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `conta`, `grupo`, `nome`, `situacao`, `tensao`, `regiao`) " &
+                                     "VALUES (990039, 990039, 710001, '001', '93', '000038', 'B', 'INDICADOR TESTE', 'L', '127', 'U')")
+            Dim arquivo = Path.Combine(Path.GetTempPath(), "indicadores_teste.csv")
+            File.WriteAllText(arquivo, "ID;ENTIDADE;DIC;FIC;DMIC;LOCALIZACAO;GRUPO;TENSAO;MES_REF;RESULTADO" & vbCrLf & "1;930038;7,5;3;4,2;U;B;;11/2026;NORMAL" & vbCrLf)
+            Try
+                p.Menu("mnuCadastros_IndicadoresContinuidade_ImportarIndicadores")
+                Dim tela = p.Tela("frmIndicadorContinuidade")
+                p.Ui(Sub()
+                         Using tela
+                             Item(Of TextBox)(tela, "txtArq").Text = arquivo
+                             Item(Of TextBox)(tela, "txtDec").Text = "1,5"
+                             Item(Of TextBox)(tela, "txtFec").Text = "1,2"
+                             Item(Of TextBox)(tela, "txtMesAnoInd").Text = "11/2026"
+                             Item(Of CheckBox)(tela, "chkGrupoB").Checked = True
+                             Clicar(tela, "cmdProcessar")
+                         End Using
+                     End Sub)
+                Dim linha = repositorioBase.ConsultarTabela("SELECT `tensao`, `regiao`, `mdic`, `mfic`, `mdmic`, `rfic` FROM `indicador` WHERE `zona` = '001' AND `livro` = '93' AND `conta` = '000038'").Rows(0)
+                Assert.Equal({"BT", "U"}, {linha(0), linha(1)})
+                Assert.Equal({11.3333D, 4.6667D, 6.8D, 3D}, linha.ItemArray.Skip(2).Select(Function(v) CDec(v)))
+            Finally
+                repositorioBase.Executar(limpa)
+                File.Delete(arquivo)
+            End Try
+        End Sub
+
+        ' Iluminação Pública: a band saved, then opened again and saved with only its value changed.
+        <Fact>
+        Public Sub IluminacaoPublica_FaixaAlteradaSoNoValor()
+            Const limpa As String = "DELETE FROM `cip` WHERE `cidade` = 9938; DELETE FROM `munic` WHERE `codnum` = 9938"
+            repositorioBase.Executar(limpa)
+            repositorioBase.Executar("INSERT INTO `munic` (`cod`, `codnum`, `coduf`, `nome`, `zona`) VALUES ('359938', 9938, 35, 'CIDADE LUZ TESTE', '938')")
+            Try
+                p.Menu("mnuCadastros_Auxiliares_IluminacaoPublica")
+                Dim tela = p.Tela("frmCadastroIluminacaoPublica")
+                p.Ui(Sub()
+                         Using tela
+                             Dim cidade = Item(Of ComboBox)(tela, "cMunicip")
+                             cidade.SelectedIndex = cidade.FindStringExact("CIDADE LUZ TESTE")
+                             Item(Of ComboBox)(tela, "cData").Text = "01/05/2027"
+                             Clicar(tela, "BtNovo")
+                             Item(Of ComboBox)(tela, "cClasse").SelectedIndex = 3
+                             Item(Of TextBox)(tela, "tFaixaIni").Text = "0"
+                             Item(Of TextBox)(tela, "tFaixaFim").Text = "100"
+                             Item(Of TextBox)(tela, "tValor").Text = "5,50"
+                             Clicar(tela, "cmdSalvar")
+                             Item(Of ComboBox)(tela, "cData").Text = "01/05/2027"
+                             Clicar(tela, "BtBusca")
+                             Disparar(Item(Of ListView)(tela, "lvwIluminacaoPublicas"), "OnDoubleClick", EventArgs.Empty)
+                             Item(Of TextBox)(tela, "tValor").Text = "6,00"
+                             Clicar(tela, "cmdSalvar")
+                         End Using
+                     End Sub)
+                Assert.Equal("0|100|6.000000", Linhas("SELECT `faixa_ini`, `faixa_fim`, `valor` FROM `cip` WHERE `cidade` = 9938").Replace(",", "."))
+            Finally
+                repositorioBase.Executar(limpa)
+            End Try
+        End Sub
+
+        ' Tarifas (new screen): the shipped date found shows B1's total (TUSD + TE) and, saved again, keeps its rows.
+        <Fact>
+        Public Sub Tarifas_DataGuardadaSalvaDeNovoMantemAsTarifas()
+            Const b1 As String = "SELECT `num`, `descri`, `limitkwh`, `valor`, `valor_base_economica` FROM `tarifa` WHERE `num` LIKE '01B101%' AND `referencia` = '2026-01-01' ORDER BY `num`"
+            Dim antes = Linhas(b1)
+            p.Menu("mnuCadastros_Auxiliares_NovaTarifas")
+            Dim tela = p.Tela("frmCadastroNovaTarifas")
+            p.Caixas.Resposta = DialogResult.Yes
+            Try
+                Dim total = p.Ui(Function()
+                                     Using tela
+                                         Item(Of ComboBox)(tela, "cmbData").Text = "01/01/2026"
+                                         Clicar(tela, "cmdLocalizar")
+                                         Dim mostrado = Item(Of AxMSFlexGridLib.AxMSFlexGrid)(tela, "mfgGrupoBCN").get_TextMatrix(3, 3)
+                                         Clicar(tela, "cmdSalvar")
+                                         Return mostrado
+                                     End Using
+                                 End Function)
+                Assert.Equal("800,00", total)
+                Assert.Equal(antes, Linhas(b1))
+            Finally
+                p.Caixas.Resposta = DialogResult.None
+            End Try
+        End Sub
+    End Class
+End Class
