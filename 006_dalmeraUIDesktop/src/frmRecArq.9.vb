@@ -87,12 +87,12 @@ Partial Friend Class frmRecArq
                                 If strValor > 0 Then
                                     'valor e referencia
                                     strEmiss = .TextMatrix(i, 2)
-                                    ' Guiche rows carry an original due date in column 3, which
-                                    ' shifts launch date through account one column right of the
-                                    ' Debitos/Boleto layout. Status (10), difference (12), control
-                                    ' (14) and year (15) sit in the same place in both.
+                                    ' Guiche rows carry the credit date in column 3, which shifts
+                                    ' the due date through account one column right of the
+                                    ' Debitos/Boleto layout. Payment date (2), status (10),
+                                    ' difference (12), control (14) and year (15) sit alike in both.
                                     strVenctoORI = .TextMatrix(i, 3)
-                                    strLanc = .TextMatrix(i, 4)
+                                    strLanc = .TextMatrix(i, 2)
                                     strValOrig = .TextMatrix(i, 5)
                                     dblJuros = .TextMatrix(i, 6)
                                     strBanco = Trim(.TextMatrix(i, 7))
@@ -205,7 +205,7 @@ Partial Friend Class frmRecArq
                                         strEmiss = .TextMatrix(i, 2)
                                     End If
 
-                                    strLanc = .TextMatrix(i, 3)
+                                    strLanc = .TextMatrix(i, 2)
                                     strValOrig = .TextMatrix(i, 4)
                                     dblJuros = .TextMatrix(i, 5)
                                     strBanco = Trim(.TextMatrix(i, 6))

@@ -256,7 +256,9 @@ Public Class ArquivosArrecadacaoTests
         p.Ui(Sub() Programa.Aberta("frmViewRelatorios").Close())
         p.Esperar(Function() File.Exists(Path.Combine(destino, "baixados", "BX" & Date.Now.ToString("ddMMyyyy") & "-arr104.ret")))
         p.Ui(Sub() tela.Close())
-        Assert.Equal("P", repositorioBase.ConsultarTabela("SELECT `flgst` FROM `nf` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)(0))
+        ' Settled on the day the G record says it was paid (not its credit day nor the invoice's due date).
+        Dim paga = repositorioBase.ConsultarTabela("SELECT `flgst`, `datapag` FROM `nf` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)
+        Assert.Equal({"P", "18/04/2026"}, {paga("flgst").ToString(), CDate(paga("datapag")).ToString("dd/MM/yyyy")})
         Assert.Equal("Baixada", repositorioBase.ConsultarTabela("SELECT `avisos` FROM `bxarqbco_arr_itens` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)(0))
     End Sub
 
