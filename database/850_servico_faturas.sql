@@ -2,7 +2,7 @@
 -- the settings in which it keeps its progress, and two invoices it has not sent yet. Re-runnable.
 USE `fatf_pritavex`;
 
--- The last invoice number sent to the site per group (the seed's invoices, below 850000, count as sent) and the date
+-- The last invoice number sent to the site per group (the seed's invoices below 850000 count as sent) and the date
 -- from which paid invoices are sent (dd/MM/yyyy, as the service stores it).
 REPLACE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `descricao`, `acesso`) VALUES
   ('ultima.nf.grupo.a.site', 'STRING', '850000', '0', 'Última fatura do grupo A enviada ao site', 0),

@@ -34,9 +34,11 @@ Public Class ServicoFaturasTests
         SetConfig("ultima.nf.grupo.a.site", "STRING", CStr(ultima))
         SetConfig("ultima.nf.grupo.b.site", "STRING", CStr(ultima))
         SetConfig("data.servico.enviar.faturas.pagas.site", "STRING", Date.Today.AddDays(-2).ToShortDateString())
-        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `zona`, `livro`, `conta`, `grupo`, `codclas`, `flgst`, `datapag`) VALUES " &
-                                 "(@a, '12/2026', '085', '01', '000001', 'A', '2100', '', NULL), (@b, '12/2026', '085', '01', '000002', 'B', '9100', 'P', @pago)",
-                                 New With {.a = ultima + 1, .b = ultima + 2, .pago = Date.Today.AddDays(-1)})
+        ' Group B's higher number on an earlier route (none): the progress is the highest number sent, not the last route's.
+        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `zona`, `livro`, `conta`, `grupo`, `codclas`, `flgst`, `datapag`, `rota`) VALUES " &
+                                 "(@a, '12/2026', '085', '01', '000001', 'A', '2100', '', NULL, NULL), (@b, '12/2026', '085', '01', '000002', 'B', '9100', 'P', @pago, '0850'), " &
+                                 "(@c, '12/2026', '085', '01', '000002', 'B', '9100', '', NULL, NULL)",
+                                 New With {.a = ultima + 1, .b = ultima + 2, .c = ultima + 3, .pago = Date.Today.AddDays(-1)})
         For Each fila In Filas : Retirar(fila) : Next
 
         Dim servico As New classWindowsServiceProcessamentoFaturas
@@ -44,10 +46,10 @@ Public Class ServicoFaturasTests
         servico.EnviarFaturasPagas()
 
         Assert.Equal({ultima + 1}, Retirar(Filas(0)))
-        Assert.Equal({ultima + 2}, Retirar(Filas(1)))
+        Assert.Equal({ultima + 2, ultima + 3}, Retirar(Filas(1)))
         Assert.Single(Retirar(Filas(2)), Function(n) n = ultima + 2)
         Assert.Equal(CStr(ultima + 1), GetConfig("ultima.nf.grupo.a.site"))
-        Assert.Equal(CStr(ultima + 2), GetConfig("ultima.nf.grupo.b.site"))
+        Assert.Equal(CStr(ultima + 3), GetConfig("ultima.nf.grupo.b.site"))
         Assert.Equal(Date.Today.ToShortDateString(), GetConfig("data.servico.enviar.faturas.pagas.site"))
 
         servico.EnviarFaturas()

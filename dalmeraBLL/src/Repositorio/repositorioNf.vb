@@ -418,12 +418,17 @@ Namespace Repositorio
 
         ''' <summary>Invoices (group A callers) with unit, consumer, class and PIX; TA holds the conditions.</summary>
         Public Function SelectOthersTables_7(obj As entidadeNf) As List(Of entidadeNf)
-            Return Notas(obj.TA)
+            Return Notas(obj.TA, OrdemApos(obj.TA))
         End Function
 
         ''' <summary>Invoices (group B callers) with unit, consumer, class and PIX; TA holds the conditions.</summary>
         Public Function SelectOthersTables_8(obj As entidadeNf) As List(Of entidadeNf)
-            Return Notas(obj.TA)
+            Return Notas(obj.TA, OrdemApos(obj.TA))
+        End Function
+
+        ''' <summary>The invoices after a number (the publishing service's "FATURAS.NUMNF > " the last one sent) in number order, whose last is the next start; the others in route order (the prints).</summary>
+        Private Shared Function OrdemApos(onde As String) As String
+            Return If(InStr(onde, "FATURAS.NUMNF > ") > 0, " ORDER BY FATURAS.`numnf`", OrdemNotas)
         End Function
 
         ''' <summary>Paid (FLGST) invoices, between DATAINICIAL and DATAFINAL when set; MICRO_GERACAO 1: micro-generators only (MICRO_GERACAO_CONVENIO_SEFAZ when set).</summary>
