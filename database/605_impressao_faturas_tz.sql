@@ -591,7 +591,9 @@ CREATE TABLE `temp_fatura_nf3e_a` (
 DROP TABLE IF EXISTS `temp_fatura_nf3e_b`;
 CREATE TABLE `temp_fatura_nf3e_b` (
   `id` INT NOT NULL AUTO_INCREMENT,
+  `chavenf3e` VARCHAR(44) NULL,
   `data_aut_sefaz` DATETIME NULL,
+  `xml_proc_nf3e` LONGTEXT NULL,
   `numnf` BIGINT NULL,
   `enviadonf3e` TINYINT(1) NULL,
   `anomes_fat` TEXT NULL,

@@ -216,7 +216,7 @@ Partial Public Class frmExportaNF3E
                 strJsonDadosSefaz = strRetNFSe
                 strQuery = ""
 
-                strQuery += " UPDATE `TEMP_FATURA_NF3E_A` " & vbCrLf
+                strQuery += " UPDATE `TEMP_FATURA_NF3E_" & If(opbGrupoA.Checked, "A", "B") & "` " & vbCrLf
                 strQuery += String.Format(" SET `ENVIADONF3E` = {0} ", If(blRetorno, "1", "0")) & vbCrLf
                 ' An authorized NF3e keeps the whole reply (its key and protocol), which the consult,
                 ' cancel and substitute screens read from JSONDADOSSEFAZ; a rejection keeps its message.

@@ -23,6 +23,7 @@ Partial Public Class frmSubstituirNF3e
 
     Private Sub ExportarXMLNF3eGrupoB(ByVal caminho As String, ByVal nomeArquivo As String, ByVal retorno As entidadeTempFaturaNF3EB)
         Using exporta As New frmExportaNF3E
+            exporta.opbGrupoB.Checked = True
             exporta.ExportaXMLNF3eNader(caminho, nomeArquivo, CStr(retorno.NUMNF), CStr(retorno.ANOMES_FAT))
         End Using
     End Sub

@@ -21,8 +21,9 @@ Public Class FaturamentoTests
     End Sub
 
     Private Shared Sub Limpar()
-        repositorioBase.Executar("DELETE FROM `nf3e_item` WHERE `numnf` IN (SELECT `numnf` FROM `nf` WHERE `unid_id` = 830003 UNION SELECT `numnf` FROM `nftransicao` WHERE `unid_id` = 830003)")
+        repositorioBase.Executar("DELETE FROM `nf3e_item` WHERE `numnf` IN (SELECT `numnf` FROM `nf` WHERE `unid_id` IN (830001, 830003) UNION SELECT `numnf` FROM `nftransicao` WHERE `unid_id` = 830003)")
         repositorioBase.Executar("DELETE FROM `temp_fatura_nf3e_a` WHERE `zona` = '083' OR `numnf` = 830901")
+        repositorioBase.Executar("DELETE FROM `temp_fatura_nf3e_b` WHERE `zona` = '083'")
         For Each tabela In {"nftransicao", "nf", "leitmensal", "uc_faturamento"}
             repositorioBase.Executar("DELETE FROM `" & tabela & "` WHERE `unid_id` IN (830001, 830003)")
         Next
@@ -278,9 +279,26 @@ Public Class FaturamentoTests
         Limpar()
     End Sub
 
-    ' NF3e Enviar of the month's group A invoices to the authorization stand-in (started here unless one runs, then
-    ' Nothing): the invoice numnf is authorized.
-    Private Function Autorizar(pasta As String, numnf As String) As NF3eAutorizador.Autorizador
+    ' The group B invoice of Processamento, its route closed, with its NF3e item given as input (no code of the program
+    ' writes one for group B: Grupo A's saved item copied as the 250 kWh x 0,80), is authorized from NF3e Enviar (Grupo
+    ' B), the reply kept in the group B table.
+    <Fact>
+    Public Sub NF3e_FaturaGrupoBAutorizadaNaTabelaDoGrupo()
+        Processar()
+        FinalizarRota(830001)
+        Dim numnf = CStr(repositorioBase.ConsultarTabela("SELECT `numnf` FROM `nf` WHERE `unid_id` = 830001").Rows(0)(0))
+        SalvarFaturaGrupoA()
+        repositorioBase.Executar("CREATE TEMPORARY TABLE `t_item_b` SELECT i.* FROM `nf3e_item` i JOIN `nftransicao` n ON n.`numnf` = i.`numnf` WHERE n.`unid_id` = 830003 AND i.`n_item` = 1; " &
+                                 "UPDATE `t_item_b` SET `id` = 0, `numnf` = @numnf, `prod_c_prod` = '0302020090', `prod_x_prod` = 'CONSUMO', `prod_q_faturada` = 250, `prod_v_item` = 0.8, " &
+                                 "`prod_v_prod` = 200, `valor_item` = 200; INSERT INTO `nf3e_item` SELECT * FROM `t_item_b`; DROP TEMPORARY TABLE `t_item_b`", New With {numnf})
+        Dim autorizador = Autorizar(IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "nf3e_teste")).FullName, numnf, "B")
+        If autorizador IsNot Nothing Then autorizador.Parar()
+        Limpar()
+    End Sub
+
+    ' NF3e Enviar of the month's invoices of the group (A unless told) to the authorization stand-in (started here unless
+    ' one runs, then Nothing): the invoice numnf is authorized, the reply in its group's table.
+    Private Function Autorizar(pasta As String, numnf As String, Optional grupo As String = "A") As NF3eAutorizador.Autorizador
         Dim autorizador As New NF3eAutorizador.Autorizador(Configuration.ConfigurationManager.AppSettings(dalmera.SuiteClient.NSSuite.ChaveUrl))
         Try
             autorizador.Iniciar()
@@ -291,11 +309,11 @@ Public Class FaturamentoTests
         Dim envio = p.Tela("frmExportaNF3E")
         p.Ui(Sub()
                  Programa.Controle(envio, "txtDiretorio").Text = pasta
-                 CType(Programa.Controle(envio, "opbGrupoA"), RadioButton).Checked = True
+                 CType(Programa.Controle(envio, "opbGrupo" & grupo), RadioButton).Checked = True
              End Sub)
         Clicar(envio, "btn_Exportar")
         p.Ui(Sub() envio.Close())
-        Dim nf3e = repositorioBase.ConsultarTabela("SELECT `enviadonf3e`, `jsondadossefaz` FROM `temp_fatura_nf3e_a` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)
+        Dim nf3e = repositorioBase.ConsultarTabela("SELECT `enviadonf3e`, `jsondadossefaz` FROM `temp_fatura_nf3e_" & grupo & "` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)
         Assert.True(CBool(nf3e("enviadonf3e")))
         Assert.Contains("Autorizado", CStr(nf3e("jsondadossefaz")))
         Return autorizador
