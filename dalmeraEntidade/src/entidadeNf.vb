@@ -1,8 +1,9 @@
 ''' <summary>
 ''' An invoice: a row of `nf` (and of `nftransicao`, its copy before it is closed). A field left Nothing is no filter;
 ''' DATAVENC is a Date (011 hands it on as one), unset while it holds Date.MinValue; NUMNF is a Double (the billing
-''' hands an unset one on as 0), unset while it holds 0. VALORLIQ, ANOMES_FAT, DATAEM, DATAAPR and DATAPROXLEIT are Object:
-''' callers write a row's value, text or a number, and read them with IsDBNull or as text.
+''' hands an unset one on as 0), unset while it holds 0. VALORLIQ, ANOMES_FAT, DATAEM, DATAAPR, DATAPROXLEIT and AGRUPA
+''' (Fatura Avulsa writes "" for a unit with no grouping) are Object: callers write a row's value, text or a number, and read
+''' them with IsDBNull or as text.
 ''' Some methods take SQL text in TA (a WHERE fragment), FLGMEDFAT or AGENCIA (an operator); DATAINICIAL and DATAFINAL
 ''' carry a period, MESANOINI and MESANOFIM a yyyyMM range. The nested entities hold the joined rows of the unit,
 ''' the consumer, the class, the PIX of the invoice and its voltage-level refund, where a method joins them.
@@ -71,7 +72,7 @@ Public Class entidadeNf
     Public Property CADERNO As String
     Public Property CADERNO_SEQUENCIA As String
     Public Property ROTA_QUATRO As String
-    Public Property AGRUPA As Integer?
+    Public Property AGRUPA As Object
     Public Property AGRUPA_CADERNO As String
     Public Property AGRUPA_ROTA As String
     Public Property AGRUPA_SEQUENCIA As String

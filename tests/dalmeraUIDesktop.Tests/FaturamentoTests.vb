@@ -174,6 +174,26 @@ Public Class FaturamentoTests
         Limpar()
     End Sub
 
+    ' Fatura Avulsa with every field empty finds no unit, which it says; of the unit with no grouping (agrupa NULL) it bills
+    ' the readings typed at the tariff.
+    <Fact>
+    Public Sub FaturaAvulsa_FaturaAUnidadeSemAgrupamento()
+        repositorioBase.Executar("UPDATE `uc_faturamento` SET `agrupa` = NULL WHERE `id` = 830001")
+        Dim avisos = p.Caixas.Textos.Count
+        p.Menu("mnuLeiturasFaturamento_GrupoB_FaturaAvulsa")
+        Dim tela = p.Tela("frmFaturaAvulsa")
+        Try
+            Clicar(tela, "cmdProcessar")
+            Preencher(tela, "txtZona=083", "txtLivro=01", "txtConta=000001", "txtMesano=11/2026", "txtLeitAnt=3000", "txtLeitAtu=3250", "txtConsumo=250")
+            Clicar(tela, "cmdProcessar")
+        Finally
+            p.Ui(Sub() tela.Close())
+        End Try
+        Assert.Contains("Não existe esse consumidor! ", p.Caixas.Textos.Skip(avisos))
+        Assert.Equal(200D, CDec(repositorioBase.ConsultarTabela("SELECT `valortot` FROM `nftransicao` WHERE `unid_id` = 830001").Rows(0)(0)))
+        Limpar()
+    End Sub
+
     ' Cálculo de Nível de Tensão, the unit found through its search: its service order is listed with the dates and
     ' verdict of the order's voltage report.
     <Fact>

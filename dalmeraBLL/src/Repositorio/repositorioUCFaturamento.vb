@@ -98,8 +98,9 @@ Namespace Repositorio
             Return Consultar(Of entidadeUCFaturamento)("SELECT UPPER(MD5(@HISTORICO)) AS `historico`", New With {obj.HISTORICO})
         End Function
 
+        ''' <summary>The unit of the account ZONA, LIVRO, CONTA in GRUPO, the four matched as given (a blank account is none).</summary>
         Public Function Select_11(obj As entidadeUCFaturamento) As List(Of entidadeUCFaturamento)
-            Return Filtrar(obj, {"ZONA", "LIVRO", "CONTA", "GRUPO"})
+            Return Consultar(Of entidadeUCFaturamento)("SELECT * FROM `" & Tabela & "` WHERE `zona` = @ZONA AND `livro` = @LIVRO AND `conta` = @CONTA AND `grupo` = @GRUPO", New With {obj.ZONA, obj.LIVRO, obj.CONTA, obj.GRUPO})
         End Function
 
         Public Function Select_12(obj As entidadeUCFaturamento) As List(Of entidadeUCFaturamento)
