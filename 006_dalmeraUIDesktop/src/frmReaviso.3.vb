@@ -62,7 +62,7 @@ Partial Class frmReaviso
 
                     ordimp = .TextMatrix(i, 15)
 
-                    dataprazo = IIf(.TextMatrix(i, 16) = "00/00/0000", Date.FromOADate(0), .TextMatrix(i, 16))
+                    dataprazo = IIf(.TextMatrix(i, 16) = "00/00/0000", #1/1/1900#, .TextMatrix(i, 16))
 
                     datareav = dtpReaviso.Value
 

@@ -86,6 +86,9 @@ Namespace CrystalDecisions.Windows.Forms
             grade.AllowUserToAddRows = False
             grade.AllowUserToDeleteRows = False
             grade.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
+            ' Its own binding context binds the table at once: Mono binds a grid only when its tab is first shown, so
+            ' the tabs not shown yet held no rows.
+            grade.BindingContext = New BindingContext()
             grade.DataSource = tabela
             Dim pagina As New TabPage(titulo)
             pagina.Controls.Add(grade)

@@ -158,26 +158,36 @@ Public Class ArquivosArrecadacaoTests
         Assert.Equal({"P", "10/12/2026", "756"}, {paga("flgst").ToString(), CDate(paga("datapag")).ToString("dd/MM/yyyy"), paga("banarrec").ToString()})
     End Sub
 
-    ' A notice with no deadline is written as VB6 wrote the date 0.
+    ' A notice with no deadline is written with the date its invoice's empty deadline was read as (01/01/1900, shown
+    ' 00/00/0000). Imprimir's viewer shows the notice in its REL_REAVISO tab.
     <Fact>
     Public Sub Reaviso_GravaOReavisoDaFaturaVencida()
         Dim numnf = Fatura("06/2026", #6/15/2026#, 77.7D)
         p.Menu("mnuAtendimentoComercial_ReavisoCorte_Reaviso")
         Dim tela = p.Tela("frmReaviso")
         p.Ui(Sub()
-                 Using tela
-                     C(Of RadioButton)(tela, "opbIndividual").Checked = True
-                     C(Of TextBox)(tela, "txtZona").Text = "071"
-                     C(Of TextBox)(tela, "txtLivro").Text = "01"
-                     C(Of TextBox)(tela, "txtConta").Text = "000001"
-                     C(Of DateTimePicker)(tela, "dtpVecto").Value = #6/30/2026#
-                     C(Of DateTimePicker)(tela, "dtpReaviso").Value = #7/1/2026#
-                     C(Of Button)(tela, "cmdFiltrar").PerformClick()
-                     C(Of Button)(tela, "cmdProcessar").PerformClick()
-                 End Using
+                 C(Of RadioButton)(tela, "opbIndividual").Checked = True
+                 C(Of TextBox)(tela, "txtZona").Text = "071"
+                 C(Of TextBox)(tela, "txtLivro").Text = "01"
+                 C(Of TextBox)(tela, "txtConta").Text = "000001"
+                 C(Of DateTimePicker)(tela, "dtpVecto").Value = #6/30/2026#
+                 C(Of DateTimePicker)(tela, "dtpReaviso").Value = #7/1/2026#
+                 C(Of Button)(tela, "cmdFiltrar").PerformClick()
+                 C(Of Button)(tela, "cmdProcessar").PerformClick()
              End Sub)
+        p.Post(Sub() C(Of Button)(tela, "cmdImprimir").PerformClick())
+        Dim visor = p.Tela("frmViewRelatorios")
+        Dim notas = p.Ui(Function()
+                             Dim abas = Programa.Controle(visor, "CRViewer").Controls.OfType(Of TabControl)().Single()
+                             Dim grade = CType(abas.TabPages.Cast(Of TabPage)().Single(Function(a) a.Text = "REL_REAVISO").Controls(0), DataGridView)
+                             Dim numeros = grade.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("NUMNF").Value)).ToList()
+                             visor.Close()
+                             Return numeros
+                         End Function)
+        p.Ui(Sub() tela.Close())
+        Assert.Contains(CStr(numnf), notas)
         Dim reaviso = repositorioBase.ConsultarTabela("SELECT `sit`, `datareav`, `prazoreav`, `dataprazo` FROM `concorte` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)
-        Assert.Equal({"R", "01/07/2026", "16/07/2026", "30/12/1899"}, {reaviso("sit"), CDate(reaviso("datareav")).ToString("dd/MM/yyyy"),
+        Assert.Equal({"R", "01/07/2026", "16/07/2026", "01/01/1900"}, {reaviso("sit"), CDate(reaviso("datareav")).ToString("dd/MM/yyyy"),
                      CDate(reaviso("prazoreav")).ToString("dd/MM/yyyy"), CDate(reaviso("dataprazo")).ToString("dd/MM/yyyy")})
     End Sub
 
