@@ -191,6 +191,7 @@ namespace dalmera.Util.API
             objBoletoH.CPFCNPJ = objNf.entidadeUCFATURAMENTO.CPF_CNPJ;
             objBoletoH.NOME = objNf.entidadeUCFATURAMENTO.NOME;
             objBoletoH.ENDERECO = objNf.entidadeUCFATURAMENTO.END;
+            objBoletoH.NUMERO = objNf.entidadeUCFATURAMENTO.NUMERO;
             objBoletoH.BAIRRO = objNf.entidadeUCFATURAMENTO.BAIRRO;
             objBoletoH.CIDADE = objNf.entidadeUCFATURAMENTO.CIDADE;
             objBoletoH.CEP = objNf.entidadeUCFATURAMENTO.CEP;

@@ -130,6 +130,29 @@ namespace dalmeraUtilAPI.Tests
             }
         }
 
+        /// <summary>The invoice of an account of its own (071.01.000087) charged at Bradesco (237) is registered there.</summary>
+        [Fact]
+        public void GerarPixOuBoletoHibridoRegistraOBoletoBradesco()
+        {
+            const string apagar = "DELETE FROM `nfpix` WHERE `numnf` = 710087; DELETE FROM `nf` WHERE `numnf` = 710087; DELETE FROM `uc_faturamento` WHERE `id` = 710087";
+            repositorioBase.Executar(apagar);
+            repositorioBase.Executar("INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `conta`, `grupo`, `ta`, `nome`, `cpf_cnpj`, `end`, `numero`, " +
+                                     "`bairro`, `cidade`, `uf`, `cep`) VALUES (710087, 710087, 710087, '071', '01', '000087', 'B', '01B100', 'JOSE SETE', '52998224725', " +
+                                     "'AVENIDA DOS IPES', '807', 'JARDIM', 'PRITAVEX', 'SP', '13000087')");
+            repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `grupo`, `ta`, " +
+                                     "`valortot`, `valorliq`, `flgst`, `datavenc`, `banco_fatur`, `cpf_cnpj`) VALUES (710087, '12/2026', 202612, 202612, '071', '01', " +
+                                     "'000087', 710087, 710087, 'B', '01B100', 72.35, 72.35, '', '2026-12-28', '237', '52998224725')");
+            try
+            {
+                Assert.True(controller.GerarPixOuBoletoHibrido("PRITAVEX", "B", "071", "01", "000087", "122026"));
+                Assert.Equal("237", Convert.ToString(Assert.Single(Pix(710087).Rows.Cast<DataRow>())["banarrec"]));
+            }
+            finally
+            {
+                repositorioBase.Executar(apagar);
+            }
+        }
+
         [Fact]
         public void GerarPixOuBoletoHibridoRecusaUmBancoSemRegistro()
         {
