@@ -62,7 +62,11 @@ namespace BancoStandIn
                     dados["valor_pago"] = achado.ValorPago;
                     dados["data_hora_pagamento"] = achado.DataSituacao.ToString("yyyy-MM-dd HH:mm:ss");
                 }
-                return new Resposta(200, new JObject { ["dados_cadastrais"] = dados });
+                return new Resposta(200, new JObject
+                {
+                    ["dados_cadastrais"] = dados,
+                    ["dados_complementares"] = new JObject { ["nosso_numero"] = Convert.ToInt64(achado.NossoNumero), ["codigo_barras"] = achado.CodigoBarras, ["linha_digitavel"] = achado.LinhaDigitavel },
+                });
             }
             if (p.Partes.Length == 8 && p.Partes[2] == "v2" && p.Partes[7] == "baixar" && p.Metodo == "POST")
             {

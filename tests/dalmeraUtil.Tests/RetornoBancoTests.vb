@@ -206,6 +206,27 @@ Public Class RetornoBancoTests
         Assert.Equal(80.25D, CDec(Arrecadacoes(numnf).Rows(0)("valor")))
     End Sub
 
+    ' The nightly job's Caixa return: the slip registered at Caixa and paid there comes back in the bank's consult of its
+    ' nosso número, and its invoice is paid.
+    <Fact>
+    Public Sub BoletoCaixaPagoLiquidaAFatura()
+        Dim numnf As Double = NovoNumero()
+        NovaFatura(numnf, 33.33, Date.Today.AddDays(10))
+        Dim caixa As New regraNegocioCaixaEconomica
+        Dim incluido = caixa.IncluirBoleto(BancoFixture.Config("URL.BOLETO.CAIXAECONOMICA"), caixa.GerarToken(BancoFixture.Config("URL.TOKEN.CAIXAECONOMICA"),
+                                           BancoFixture.Config("CLIENTID.CAIXAECONOMICA"), BancoFixture.Config("CLIENTSECRET.CAIXAECONOMICA"), BancoFixture.Config("SCOPE.CAIXAECONOMICA")),
+                                           BancoFixture.Config("APIKEY.CAIXAECONOMICA"), 112233, "12345678000190", CStr(numnf), NovoBoleto(numnf, 33.33, Date.Today.AddDays(10)))
+        repositorioBase.Executar("INSERT INTO `nfpix` SET `numnf` = @numnf, `mesano` = @mesano, `nossonumero` = @nossoNumero, `banident` = 'CAIXA ECONOMICA', `banarrec` = 104",
+                                 New With {numnf, .mesano = MesAno, .nossoNumero = incluido.NOSSONUMERO})
+        Pagar($"{{""banco"": ""caixa"", ""nossoNumero"": ""{incluido.NOSSONUMERO}""}}")
+
+        Dim retorno As New classGlobalRetornoBanco
+        Dim log As New classGlobalLogServico
+        retorno.ImportacaoArquivoRetornoCaixaEconomica(retorno.RetornoCaixaEconomica(0, 0, log), 0, log)
+
+        Assert.Equal("P", Convert.ToString(Fatura(numnf)("flgst")))
+    End Sub
+
     ' The PIX return as the return screen runs it: the charge paid at Sicoob is listed by date and its invoice
     ' of the same month is paid.
     <Fact>
