@@ -46,6 +46,7 @@ Namespace AxMSFlexGridLib
         Private _col As Integer
         Private _rowSel As Integer
         Private _colSel As Integer
+        Private _soFixas As Boolean
         Private _topRow As Integer = 1
         Private _leftCol As Integer = 1
         Private _redraw As Boolean = True
@@ -182,6 +183,13 @@ Namespace AxMSFlexGridLib
         Private Sub AjustarPosicoes()
             Dim ultimaLinha = Math.Max(0, linhas.Count - 1)
             Dim ultimaColuna = Math.Max(0, colunas.Count - 1)
+            ' A grid left with its fixed rows only (Rows = FixedRows, to fill it again) starts on its first non-fixed
+            ' row once it has one, as MSFlexGrid does, not on the header.
+            If _soFixas AndAlso linhas.Count > _fixedRows Then
+                _row = _fixedRows
+                _rowSel = _fixedRows
+            End If
+            _soFixas = linhas.Count <= _fixedRows
             _row = Math.Min(_row, ultimaLinha)
             _rowSel = Math.Min(_rowSel, ultimaLinha)
             _col = Math.Min(_col, ultimaColuna)

@@ -1,0 +1,40 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports dalmera.BLL.Repositorio
+Imports Xunit
+
+' Conta/Código/Classe (frmCadastroCodigoClasse) from its menu item, on an item code of the test's own (9040000001).
+<Collection("Programa")>
+Public Class ContaCodigoClasseTests
+    Private ReadOnly p As Programa
+
+    Public Sub New(p As Programa)
+        Me.p = p
+    End Sub
+
+    ' The code's accounts listed (Enter in the code) and Excluir with no row clicked: the grid's current row is its first
+    ' account, as MSFlexGrid starts on the first row below the header, so that account alone goes.
+    <Fact>
+    Public Sub Excluir_SemLinhaClicadaApagaAPrimeiraConta()
+        Const apagar As String = "DELETE FROM `codigo_conta` WHERE `codigo` = '9040000001'; DELETE FROM `codigos` WHERE `num` = '9040000001'"
+        repositorioBase.Executar(apagar)
+        repositorioBase.Executar("INSERT INTO `codigos` (`num`, `descri`) VALUES ('9040000001', 'TESTE CONTA CODIGO'); " &
+                                 "INSERT INTO `codigo_conta` (`codigo`, `tipo`, `descricao`, `conta`) VALUES ('9040000001', 'CLASSE', 'PRIMEIRA', '1.1.1.01.001'), " &
+                                 "('9040000001', 'CLASSE', 'SEGUNDA', '1.1.1.01.002')")
+        Try
+            p.Menu("mnuCadastros_Auxiliares_CadastroClasseCodigos")
+            Dim tela = p.Tela("frmCadastroCodigoClasse")
+            p.Ui(Sub()
+                     Using tela
+                         Dim codigo = Programa.Controle(tela, "txtCodigo")
+                         codigo.Text = "9040000001"
+                         codigo.GetType().GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(codigo, {New KeyEventArgs(Keys.Enter)})
+                         CType(Programa.Controle(tela, "cmdExcluir"), Button).PerformClick()
+                     End Using
+                 End Sub)
+            Assert.Equal({"SEGUNDA"}, repositorioBase.ConsultarTabela("SELECT `descricao` FROM `codigo_conta` WHERE `codigo` = '9040000001'").Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))))
+        Finally
+            repositorioBase.Executar(apagar)
+        End Try
+    End Sub
+End Class
