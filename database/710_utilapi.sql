@@ -144,10 +144,10 @@ REPLACE INTO `bancos` (`ban_id`, `nrbco`, `nmbco`, `tpmovto`, `grupo`, `ativo`) 
 DELETE FROM `nf` WHERE `numnf` = 710001;
 INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, `grupo`, `ta`,
   `itensserv`, `valortot`, `valorliq`, `flgst`, `codclas`, `dataleit`, `dataleitant`, `datavenc`, `dataem`, `uf`, `fase`, `banco_fatur`,
-  `agencia`, `conta_corrente`, `cfop`, `cpf_cnpj`, `dias`)
+  `agencia`, `conta_corrente`, `cfop`, `cpf_cnpj`, `dias`, `caderno`, `rota_quatro`)
   VALUES (710001, '12/2026', 202612, 202612, '071', '01', '000001', 710001, 710001, '0710', 'B', '01B100',
   '0302010009?150$;9902010010?123.45$12/2026;', 123.45, 123.45, '', '9100', '2026-12-01', '2026-11-01', '2026-12-28', '2026-12-05', 'SP', 'M', '756',
-  '', '', '5.258', '12345678909', 30);
+  '', '', '5.258', '12345678909', 30, '0710', '0710');
 UPDATE `nf` SET `num_med` = '710001' WHERE `numnf` = 710001;
 -- The unit's reading of the billing month (`mes.ano.faturamento`, 11/2026), read and ready to bill (status 5).
 DELETE FROM `leitmensal` WHERE `unid_id` = 710001;
@@ -161,11 +161,13 @@ DELETE FROM `tarifa` WHERE `num` = '01B1011101';
 INSERT INTO `tarifa` (`num`, `referencia`, `limitkwh`, `descri`, `valor`, `datanova`, `valor_base_economica`, `valor_sem_subsidio`, `un`)
   VALUES ('01B1011101', '2026-01-01', '999999', 'CONSUMO B1', 800, '01/01/2026', 800, 800, 'MWh');
 
--- A second invoice of the unit, account 071.01.000002, charged at a bank that 011 does not register slips with (341).
+-- A second invoice of the unit, account 071.01.000002, charged at a bank that 011 does not register slips with (341):
+-- 100 kWh at the tariff above, its items as billing writes them.
 DELETE FROM `nf` WHERE `numnf` = 710002;
 INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, `grupo`,
-  `valortot`, `valorliq`, `flgst`, `datavenc`, `banco_fatur`, `uf`, `ta`)
-  VALUES (710002, '12/2026', 202612, 202612, '071', '01', '000002', 710001, 710001, '0710', 'B', 80.10, 80.10, '', '2026-12-28', '341', 'SP', '01B100');
+  `valortot`, `valorliq`, `flgst`, `datavenc`, `banco_fatur`, `uf`, `ta`, `itensserv`, `caderno`, `rota_quatro`)
+  VALUES (710002, '12/2026', 202612, 202612, '071', '01', '000002', 710001, 710001, '0710', 'B', 80.00, 80.00, '', '2026-12-28', '341', 'SP', '01B100',
+  '0302010080?100;0302020080?80$ ( 100 x 0,80000 ) ;0302010090?100;0302020090?80$ ( 100 x 0,80000 ) ;0302020009?80;', '0710', '0710');
 DELETE FROM `nfpix` WHERE `numnf` IN (710001, 710002);
 
 CREATE DATABASE IF NOT EXISTS `solvilio_pritavex`;

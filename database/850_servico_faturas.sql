@@ -17,8 +17,8 @@ INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `cont
   (850002, 850002, 850002, '085', '01', '000002', 'B', 'JOAO DA SILVA', '0850', '020', 0, 0);
 DELETE FROM `nf` WHERE `numnf` IN (850001, 850002);
 INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, `grupo`, `ta`,
-  `itensserv`, `valortot`, `valorliq`, `flgst`, `codclas`, `dataleit`, `dataleitant`, `datavenc`, `datapag`) VALUES
+  `itensserv`, `valortot`, `valorliq`, `flgst`, `codclas`, `dataleit`, `dataleitant`, `datavenc`, `datapag`, `caderno`, `rota_quatro`) VALUES
   (850001, '12/2026', 202612, 202612, '085', '01', '000001', 850001, 850001, '0850', 'A', '01A400',
-   '0302010016?300$;0302010008?12000$;', 4321.00, 4321.00, '', '2100', '2026-12-01', '2026-11-01', '2026-12-28', NULL),
+   '0302010016?300$;0302010008?12000$;', 4321.00, 4321.00, '', '2100', '2026-12-01', '2026-11-01', '2026-12-28', '0000-00-00', '0850', '0850'),
   (850002, '12/2026', 202612, 202612, '085', '01', '000002', 850002, 850002, '0850', 'B', '01B100',
-   '030201009?150$;030202009?123.45$;', 123.45, 123.45, 'P', '9100', '2026-12-01', '2026-11-01', '2026-12-28', CURDATE() - INTERVAL 1 DAY);
+   '030201009?150$;030202009?123.45$;', 123.45, 123.45, 'P', '9100', '2026-12-01', '2026-11-01', '2026-12-28', CURDATE() - INTERVAL 1 DAY, '0850', '0850');

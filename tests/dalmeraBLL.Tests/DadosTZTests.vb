@@ -89,22 +89,22 @@ Public Class ItensImpressaoTests
     Public Sub ItensDaNotaSaemComDescricaoDoCodigo()
         repositorioBase.Executar("DELETE FROM `nf` WHERE `numnf` = 990201")
         repositorioBase.Executar("DELETE FROM `temp_item_fatura` WHERE `numnf` = 990201")
-        repositorioBase.Executar("DELETE FROM `codigos` WHERE `num` = '9902010010'")
+        repositorioBase.Executar("DELETE FROM `codigos` WHERE `num` = '9902019999'")
         Try
-            repositorioBase.Executar("INSERT INTO `codigos` SET `num` = '9902010010', `descri` = 'CONSUMO TESTE', `codclass` = '1'")
+            repositorioBase.Executar("INSERT INTO `codigos` SET `num` = '9902019999', `descri` = 'CONSUMO TESTE', `codclass` = '1'")
             Call New repositorioNf().Insert(New entidadeNf With {.NUMNF = 990201, .MESANO = "11/2026", .MESANO_REF = 202611, .ANOMES_FAT = 202611, .ZONA = "099", .LIVRO = "01",
-                                                                 .CONTA = "000009", .GRUPO = "B", .TA = "01B100", .ITENSSERV = "9902010010?12.34$11/2026;"})
+                                                                 .CONTA = "000009", .GRUPO = "B", .TA = "01B100", .ITENSSERV = "9902019999?12.34$11/2026;"})
             Dim rep As New repositorioTempItemFatura
             rep.Execute(New entidadeTempItemFatura With {.NUMNF = 990201, .MESANO = "11/2026", .ANOMES_FAT = 202611})
             Dim item = rep.Select_1(New entidadeTempItemFatura With {.NUMNF = 990201, .MESANO = "11/2026"}).Rows(0)
             Assert.Equal("CONSUMO TESTE", item("DESCR"))
-            Assert.Equal("9902010010", item("CODITEM"))
+            Assert.Equal("9902019999", item("CODITEM"))
             Assert.Equal(12.34D, CDec(item("VALOR_ITEM")))
             Assert.Equal("01B100", item("TA"))
         Finally
             repositorioBase.Executar("DELETE FROM `nf` WHERE `numnf` = 990201")
             repositorioBase.Executar("DELETE FROM `temp_item_fatura` WHERE `numnf` = 990201")
-            repositorioBase.Executar("DELETE FROM `codigos` WHERE `num` = '9902010010'")
+            repositorioBase.Executar("DELETE FROM `codigos` WHERE `num` = '9902019999'")
         End Try
     End Sub
 End Class

@@ -203,6 +203,8 @@ Public Class RetornoBancoTests
         Assert.Equal("P", nf("flgst"))
         Assert.Equal(Date.Today, CDate(nf("datapag")))
         Assert.Equal("BANCO DO BRASIL", nf("banident"))
+        ' The paying bank is recorded as the seeded Banco do Brasil row (ban_id 1, database/840).
+        Assert.Equal(1, CInt(nf("banarrec")))
         Assert.Equal(80.25D, CDec(Arrecadacoes(numnf).Rows(0)("valor")))
     End Sub
 

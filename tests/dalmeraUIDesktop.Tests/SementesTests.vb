@@ -1,0 +1,138 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports dalmera.BLL.Repositorio
+Imports Xunit
+
+' Reports and exports from their menu items on the rows database/ seeds (issue 39): the invoices as billing writes
+' them (route, items, the unpaid zero date) and the codes, SIASE fields and delinquency indicators the screens read.
+<Collection("Programa")>
+Public Class SementesTests
+    Implements IDisposable
+    Private ReadOnly p As Programa
+
+    Public Sub New(p As Programa)
+        Me.p = p
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        p.Fechar()
+    End Sub
+
+    Private Shared Function C(Of T As Control)(tela As Form, nome As String) As T
+        Return CType(Programa.Controle(tela, nome), T)
+    End Function
+
+    Private Shared Function Pasta() As String
+        Return Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "i39")).FullName
+    End Function
+
+    ' Gráfica lists the routes of the month's group B invoices and writes each under its route.
+    <Fact>
+    Public Sub Grafica_GeraOArquivoDasFaturasSemeadas()
+        Dim arquivo = Path.Combine(Pasta(), "grafica_12_2026.txt")
+        File.Delete(arquivo)
+        p.Menu("mnuMovimentacaoArquivos_Grafica")
+        Dim tela = p.Tela("frmEnvioGrafica")
+        p.Ui(Sub()
+                 Using tela
+                     C(Of CheckBox)(tela, "chkNfTrans").Checked = False
+                     C(Of DateTimePicker)(tela, "dtpMesAno").Value = #12/1/2026#
+                     C(Of Button)(tela, "cmdBuscar").PerformClick()
+                     C(Of TextBox)(tela, "txtArquivo").Text = arquivo
+                     C(Of Button)(tela, "cmdGerar").PerformClick()
+                 End Using
+             End Sub)
+        Assert.Contains(File.ReadAllLines(arquivo), Function(l) l.StartsWith("0710") AndAlso l.Contains(" 710001 "))
+    End Sub
+
+    ' A payment whose items are those of the seeded 710002 is summed by class, its codes being registered.
+    <Fact>
+    Public Sub Recebimentos98Antigo_SomaOsItensDaFaturaSemeada()
+        Const limpa As String = "DELETE FROM `nf` WHERE `numnf` = 939001"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, `grupo`, `ta`, " &
+                                 "`codclas`, `itensserv`, `valortot`, `valorliq`, `flgst`, `datavenc`, `datapag`, `banarrec`) " &
+                                 "SELECT 939001, '05/2030', 203005, 203005, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, `grupo`, `ta`, '9100', `itensserv`, " &
+                                 "`valortot`, `valorliq`, 'P', '2030-06-10', '2030-06-05', 756 FROM `nf` WHERE `numnf` = 710002")
+        Try
+            Dim caixas = p.Caixas.Textos.Count
+            p.Menu("mnuRelatorio_Arrecadacao_Recebimentos")
+            Dim tela = p.Tela("FrmRecebimentos")
+            Dim imprimir = p.Ui(Function()
+                                    C(Of DateTimePicker)(tela, "dtpIni").Value = #6/1/2030#
+                                    C(Of DateTimePicker)(tela, "dtpFim").Value = #6/30/2030#
+                                    C(Of RadioButton)(tela, "opbGrupoAB").Checked = True
+                                    Return C(Of Button)(tela, "cmdImprimir")
+                                End Function)
+            Dim tabelas = p.Relatorio(imprimir)
+            Assert.DoesNotContain(p.Caixas.Textos.Skip(caixas), Function(t) t.Contains("tabela Codigos"))
+            ' One residential payment: 100 kWh billed, R$ 80,00.
+            Assert.Contains(tabelas(0).Rows.Cast(Of DataRow)(), Function(r) $"{r("GRUPO101")} {r("GRUPO102")} {r("GRUPO103")} {r("GRUPO120")}" = "Residencial 1 100,00 80,00")
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
+
+    ' Serviços Taxados lists the classes it reads (the eighth, residential) and, with no period ("Geral"), reads the
+    ' items of every invoice, the seeded ones too.
+    <Fact>
+    Public Sub ServicosTaxados_AbreEAnalisaGeral()
+        Dim caixas = p.Caixas.Textos.Count
+        p.Menu("mnuRelatorio_Servicos_ServicosTaxados")
+        Dim tela = p.Tela("frmImpFat")
+        p.Post(Sub() C(Of Button)(tela, "cmdVisual").PerformClick())
+        p.Esperar(Function() p.Caixas.Textos.Count > caixas OrElse Programa.Aberta("frmViewRelatorios") IsNot Nothing)
+        Assert.DoesNotContain(p.Caixas.Textos.Skip(caixas), Function(t) t.Contains("Rotina:"))
+    End Sub
+
+    ' SIASE's file starts with the names of its 130 fields; Inadimplência's XML has an indicator a class and month.
+    <Fact>
+    Public Sub Exportacoes_CabecalhoSiaseEIndicadoresInadimplencia()
+        Dim arquivo = Path.Combine(Pasta(), "siase_122026.csv")
+        File.Delete(arquivo)
+        p.Menu("mnuRelatorio_Fechamento_Samp945")
+        Dim samp = p.Tela("frmRelSampNovo")
+        p.Ui(Sub() C(Of Button)(samp, "cmdSiase").PerformClick())
+        Dim siase = p.Tela("frmGerarDadosSiase")
+        p.Ui(Sub()
+                 C(Of DateTimePicker)(siase, "dtpMesAno").Value = #12/1/2026#
+                 C(Of TextBox)(siase, "txtArquivo").Text = arquivo
+                 C(Of Button)(siase, "cmdExporta").PerformClick()
+                 siase.Close()
+                 samp.Close()
+             End Sub)
+        Dim cabecalho = File.ReadLines(arquivo).First().Split(";"c)
+        Assert.Equal({130, "TIPO_REGISTRO", "NUMERO_NOTA"}, {cabecalho.Length, cabecalho(0), cabecalho(26)})
+
+        Dim destino = Path.Combine(Pasta(), "inadimplencia")
+        If Directory.Exists(destino) Then Directory.Delete(destino, True)
+        Directory.CreateDirectory(destino)
+        p.Menu("mnuRelatorio_Outros_Inadimplencia")
+        Dim tela = p.Tela("frmRelInadimplencia")
+        Dim nome = p.Ui(Function()
+                            C(Of RadioButton)(tela, "opbXML").Checked = True
+                            C(Of TextBox)(tela, "txtDir").Text = destino
+                            C(Of Button)(tela, "cmdExporta").PerformClick()
+                            Dim arquivoXml = C(Of TextBox)(tela, "txtArquivo").Text
+                            tela.Close()
+                            Return arquivoXml
+                        End Function)
+        Assert.Contains("<sigla_indice>INADRES01</sigla_indice>", File.ReadAllText(Path.Combine(destino, nome)))
+    End Sub
+
+    ' The seeded open invoice 850001 is unpaid as the program writes it: no "already paid" warning.
+    <Fact>
+    Public Sub ArrecadacaoManual_FaturaSemeadaEmAberto()
+        p.Menu("MenuArrecadacaoManual")
+        Dim tela = p.Tela("frmRecMan")
+        Dim avisos = p.Caixas.Textos.Count
+        p.Ui(Sub()
+                 C(Of TextBox)(tela, "txtFatura").Text = "850001"
+                 C(Of TextBox)(tela, "txtMesAno").Text = "12/2026"
+                 C(Of Button)(tela, "cmdReceber").PerformClick()
+             End Sub)
+        Assert.DoesNotContain(p.Caixas.Textos.Skip(avisos), Function(t) t.StartsWith("Esta fatura já foi paga"))
+        Assert.Equal("4.321,00", p.Ui(Function() C(Of TextBox)(tela, "txtValor").Text))
+    End Sub
+End Class
