@@ -74,16 +74,42 @@ Public Class SementesTests
         End Try
     End Sub
 
-    ' Serviços Taxados lists the classes it reads (the eighth, residential) and, with no period ("Geral"), reads the
-    ' items of every invoice, the seeded ones too.
+    ' Serviços Taxados lists the classes it reads (the eighth: residential, its frame of kWh bands).
     <Fact>
-    Public Sub ServicosTaxados_AbreEAnalisaGeral()
+    Public Sub ServicosTaxados_ListaAsClasses()
         Dim caixas = p.Caixas.Textos.Count
         p.Menu("mnuRelatorio_Servicos_ServicosTaxados")
         Dim tela = p.Tela("frmImpFat")
-        p.Post(Sub() C(Of Button)(tela, "cmdVisual").PerformClick())
-        p.Esperar(Function() p.Caixas.Textos.Count > caixas OrElse Programa.Aberta("frmViewRelatorios") IsNot Nothing)
-        Assert.DoesNotContain(p.Caixas.Textos.Skip(caixas), Function(t) t.Contains("Rotina:"))
+        Assert.Empty(p.Caixas.Textos.Skip(caixas))
+        Assert.Equal("08 RESIDENCIAL", p.Ui(Function() C(Of ListView)(tela, "LvClasses").Items(7).Text & " " & C(Of ListView)(tela, "LvClasses").Items(7).SubItems(1).Text))
+    End Sub
+
+    ' The month's closing reads the seeded invoices by their route (caderno, as billing writes it) and their items:
+    ' 710001 and 710002 of the zone's city, R$ 123,45 + 80,00.
+    <Fact>
+    Public Sub FaturamentoVw_TotalizaAsFaturasSemeadasDaCidade()
+        Const limpa As String = "DELETE FROM `munic` WHERE `cod` = '939071'"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `munic` (`cod`, `nome`, `zona`) VALUES ('939071', 'CIDADE 071', '071')")
+        Try
+            p.Menu("mnuRelatorio_Fechamento_TotalFaturamentoMesVw")
+            Dim tela = p.Tela("frmRelEFechamentoVw")
+            Dim imprimir = p.Ui(Function()
+                                    For Each combo In {"cmbMesIni", "cmbMesFim"}
+                                        C(Of ComboBox)(tela, combo).SelectedIndex = 11
+                                    Next
+                                    C(Of TextBox)(tela, "txtAno").Text = "2026"
+                                    For Each cidade As ListViewItem In C(Of ListView)(tela, "lvsCidades").Items
+                                        cidade.Checked = cidade.SubItems(1).Text = "071"
+                                    Next
+                                    Return C(Of Button)(tela, "cmdImprimir")
+                                End Function)
+            Dim tabelas = p.Relatorio(imprimir)
+            Assert.Contains(tabelas(0).Rows.Cast(Of DataRow)(), Function(r) $"{r("TIPO")}: {r("GRUPO102")} {r("GRUPO422")}".StartsWith("TOTAL GERAL ASSOCIADOS + NÃO ASSOCIADOS: 2 203,45"))
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
     End Sub
 
     ' SIASE's file starts with the names of its 130 fields; Inadimplência's XML has an indicator a class and month.

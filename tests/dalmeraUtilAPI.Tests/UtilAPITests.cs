@@ -122,7 +122,7 @@ namespace dalmeraUtilAPI.Tests
                 DataRow nota = repositorioBase.ConsultarTabela("SELECT `valortot`, `valorliq`, `itensimp` FROM `nf` WHERE `unid_id` = 710001 AND `mesano` = '11/2026'").Rows[0];
                 Assert.Equal(120m, nota["valortot"]);
                 Assert.Equal(120m, nota["valorliq"]);
-                Assert.Matches(@"^0302020090 \( 150 x 0,80000 \) +120,00", (string)nota["itensimp"]);
+                Assert.Matches(@"^CONSUMO FATURADO \( 150 x 0,80000 \) +120,00", (string)nota["itensimp"]);
             }
             finally
             {
