@@ -40,15 +40,10 @@ namespace BancoStandIn
                 };
                 boleto.Codificar("104", local + "/caixa/pix/qr/");
                 lista[boleto.NossoNumero] = boleto;
-                return new Resposta(200, new JObject
-                {
-                    ["dados_complementares"] = new JObject
-                    {
-                        ["codigo_barras"] = boleto.CodigoBarras, ["linha_digitavel"] = boleto.LinhaDigitavel,
-                        ["nosso_numero"] = Convert.ToInt64(boleto.NossoNumero), ["qrcode"] = boleto.QrCode,
-                        ["url_qrcode"] = local + "/caixa/pix/qr/" + boleto.TxId,
-                    }
-                });
+                var complementares = Complementares(boleto);
+                complementares["qrcode"] = boleto.QrCode;
+                complementares["url_qrcode"] = local + "/caixa/pix/qr/" + boleto.TxId;
+                return new Resposta(200, new JObject { ["dados_complementares"] = complementares });
             }
             Boleto achado;
             if (p.Partes.Length < 7 || !lista.TryGetValue(p.Partes[6], out achado)) return Erro(404, "Boleto não encontrado");
@@ -65,7 +60,7 @@ namespace BancoStandIn
                 return new Resposta(200, new JObject
                 {
                     ["dados_cadastrais"] = dados,
-                    ["dados_complementares"] = new JObject { ["nosso_numero"] = Convert.ToInt64(achado.NossoNumero), ["codigo_barras"] = achado.CodigoBarras, ["linha_digitavel"] = achado.LinhaDigitavel },
+                    ["dados_complementares"] = Complementares(achado),
                 });
             }
             if (p.Partes.Length == 8 && p.Partes[2] == "v2" && p.Partes[7] == "baixar" && p.Metodo == "POST")
@@ -76,6 +71,12 @@ namespace BancoStandIn
                 return new Resposta(200, new JObject { ["codigo_retorno"] = "0", ["mensagem_retorno"] = "BAIXA EFETUADA" });
             }
             return Erro(404, "Recurso não encontrado");
+        }
+
+        // The slip's nosso número, bar code and line, as the registration's reply and the consult send them.
+        private static JObject Complementares(Boleto b)
+        {
+            return new JObject { ["nosso_numero"] = Convert.ToInt64(b.NossoNumero), ["codigo_barras"] = b.CodigoBarras, ["linha_digitavel"] = b.LinhaDigitavel };
         }
     }
 }
