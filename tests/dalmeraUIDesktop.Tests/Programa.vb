@@ -206,6 +206,10 @@ Public Class Programa
                     Return menu IsNot Nothing AndAlso Abertas().Count = 1 AndAlso Not Carregando() AndAlso
                            Item(CType(Controle(menu, "BarraEstado"), StatusStrip).Items, "labelNomeDatabase").Text = "fatf_PRITAVEX"
                 End Function, 120)
+        ' ModuloGlobal takes the database of its generic registers (gstrDataBase) from vMySqlDataBase once a process, when
+        ' first used: in a new process, after the company is chosen. A run before this one in the same process (a refused
+        ' login of InicioTests) may have used it first, so it gets the chosen company's database, as a new process has it.
+        Ui(Sub() GetType(frmLogin).Assembly.GetType("dalmera.UI.Desktop.ModuloGlobal").GetField("gstrDataBase").SetValue(Nothing, vMySqlDataBase))
         Return Ui(Function() Aberta("frmPrincipal"))
     End Function
 
