@@ -118,15 +118,16 @@ Partial Public Class EventosTelasTests
         End Sub
 
         ' Importar Indicadores: a line of the import's layout for a unit of 127 V in the urban region is stored with the
-        ' limits of its voltage and region (table 2 at the shipped 2026 targets DEC 12 and FEC 8).
+        ' limits of its voltage and region (table 2 at the shipped 2026 targets DEC 12 and FEC 8); the file (a rural unit
+        ' after it) imported again for the same month leaves one row a unit.
         <Fact>
         Public Sub ImportarIndicadores_GravaComOsLimitesDaTensaoERegiao()
-            Const limpa As String = "DELETE FROM `indicador` WHERE `zona` = '001' AND `livro` = '93' AND `conta` = '000038'; DELETE FROM `uc_faturamento` WHERE `id` = 990039"
+            Const limpa As String = "DELETE FROM `indicador` WHERE `zona` = '001' AND `livro` = '93' AND `conta` IN ('000038', '000039'); DELETE FROM `uc_faturamento` WHERE `id` IN (990039, 990040)"
             repositorioBase.Executar(limpa)
             repositorioBase.Executar("INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `conta`, `grupo`, `nome`, `situacao`, `tensao`, `regiao`) " &
-                                     "VALUES (990039, 990039, 710001, '001', '93', '000038', 'B', 'INDICADOR TESTE', 'L', '127', 'U')")
+                                     "VALUES (990039, 990039, 710001, '001', '93', '000038', 'B', 'INDICADOR TESTE', 'L', '127', 'U'), (990040, 990040, 710001, '001', '93', '000039', 'B', 'INDICADOR TESTE R', 'L', '127', 'R')")
             Dim arquivo = Path.Combine(Path.GetTempPath(), "indicadores_teste.csv")
-            File.WriteAllText(arquivo, "ID;ENTIDADE;DIC;FIC;DMIC;LOCALIZACAO;GRUPO;TENSAO;MES_REF;RESULTADO" & vbCrLf & "1;930038;7,5;3;4,2;U;B;;11/2026;NORMAL" & vbCrLf)
+            File.WriteAllText(arquivo, "ID;ENTIDADE;DIC;FIC;DMIC;LOCALIZACAO;GRUPO;TENSAO;MES_REF;RESULTADO" & vbCrLf & "1;930038;7,5;3;4,2;U;B;;11/2026;NORMAL" & vbCrLf & "2;930039;7,5;3;4,2;R;B;;11/2026;NORMAL" & vbCrLf)
             Try
                 p.Menu("mnuCadastros_IndicadoresContinuidade_ImportarIndicadores")
                 Dim tela = p.Tela("frmIndicadorContinuidade")
@@ -138,9 +139,11 @@ Partial Public Class EventosTelasTests
                              Item(Of TextBox)(tela, "txtMesAnoInd").Text = "11/2026"
                              Item(Of CheckBox)(tela, "chkGrupoB").Checked = True
                              Clicar(tela, "cmdProcessar")
+                             Clicar(tela, "cmdProcessar")
                          End Using
                      End Sub)
                 Dim linha = repositorioBase.ConsultarTabela("SELECT `tensao`, `regiao`, `mdic`, `mfic`, `mdmic`, `rfic` FROM `indicador` WHERE `zona` = '001' AND `livro` = '93' AND `conta` = '000038'").Rows(0)
+                Assert.Equal("000038|1;000039|1", Linhas("SELECT `conta`, COUNT(*) FROM `indicador` WHERE `zona` = '001' AND `livro` = '93' GROUP BY `conta` ORDER BY `conta`"))
                 Assert.Equal({"BT", "U"}, {linha(0), linha(1)})
                 Assert.Equal({11.3333D, 4.6667D, 6.8D, 3D}, linha.ItemArray.Skip(2).Select(Function(v) CDec(v)))
             Finally

@@ -57,9 +57,9 @@ Namespace Repositorio
             Atualizar("indicador", obj, "ZONA", "LIVRO", "CONTA", "MESANO", "TIPO")
         End Sub
 
-        ''' <summary>Removes the indicators that match the fields set.</summary>
+        ''' <summary>Removes the unit's indicators of the month (zone, book, account, group, month and type as set; not the region).</summary>
         Public Sub Delete(obj As entidadeIndicador)
-            Excluir("indicador", Chave(obj))
+            Excluir("indicador", New With {obj.ZONA, obj.LIVRO, obj.CONTA, obj.GRUPO, obj.MESANO, obj.TIPO})
         End Sub
 
         Public Sub Delete_1(obj As entidadeIndicador)
