@@ -182,25 +182,29 @@ Partial Public Class EventosTelasTests
             End Try
         End Sub
 
-        ' Tarifas (new screen): the shipped date found shows B1's total (TUSD + TE) and, saved again, keeps its rows.
+        ' Tarifas (new screen): the shipped date found shows B1's total (TUSD + TE); saved again with B1's TE changed, it
+        ' asks first, and answered No keeps its rows.
         <Fact>
         Public Sub Tarifas_DataGuardadaSalvaDeNovoMantemAsTarifas()
             Const b1 As String = "SELECT `num`, `descri`, `limitkwh`, `valor`, `valor_base_economica` FROM `tarifa` WHERE `num` LIKE '01B101%' AND `referencia` = '2026-01-01' ORDER BY `num`"
             Dim antes = Linhas(b1)
             p.Menu("mnuCadastros_Auxiliares_NovaTarifas")
             Dim tela = p.Tela("frmCadastroNovaTarifas")
-            p.Caixas.Resposta = DialogResult.Yes
+            p.Caixas.Resposta = DialogResult.No
             Try
                 Dim total = p.Ui(Function()
                                      Using tela
                                          Item(Of ComboBox)(tela, "cmbData").Text = "01/01/2026"
                                          Clicar(tela, "cmdLocalizar")
-                                         Dim mostrado = Item(Of AxMSFlexGridLib.AxMSFlexGrid)(tela, "mfgGrupoBCN").get_TextMatrix(3, 3)
+                                         Dim grade = Item(Of AxMSFlexGridLib.AxMSFlexGrid)(tela, "mfgGrupoBCN")
+                                         Dim mostrado = grade.get_TextMatrix(3, 3)
+                                         grade.set_TextMatrix(3, 6, "520,00")
                                          Clicar(tela, "cmdSalvar")
                                          Return mostrado
                                      End Using
                                  End Function)
                 Assert.Equal("800,00", total)
+                Assert.Contains("Já existe tarifas cadastrada em 01/01/2026! Deseja continuar mesmo assim?", p.Caixas.Textos)
                 Assert.Equal(antes, Linhas(b1))
             Finally
                 p.Caixas.Resposta = DialogResult.None

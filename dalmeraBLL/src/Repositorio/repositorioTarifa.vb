@@ -54,9 +54,9 @@ Namespace Repositorio
             Return Consultar(Of entidadeTarifa)("SELECT * FROM `tarifa` WHERE 1 = 1 " & obj.NUM & EmVigor & " ORDER BY `num`, `limitkwh`", New With {obj.REFERENCIA})
         End Function
 
-        ''' <summary>One row, one column: how many rows the code NUM has at the date REFERENCIA.</summary>
+        ''' <summary>One row, one column: how many rows the code NUM has at the date REFERENCIA (with an empty NUM, the date's rows).</summary>
         Public Function SelectCount(obj As entidadeTarifa) As DataTable
-            Return Contar("tarifa", New With {obj.NUM, obj.REFERENCIA})
+            Return Contar("tarifa", New With {.NUM = If(obj.NUM = "", Nothing, obj.NUM), obj.REFERENCIA})
         End Function
 
         ''' <summary>The dates of the tariffs (REFERENCIA), latest first, for a list.</summary>
