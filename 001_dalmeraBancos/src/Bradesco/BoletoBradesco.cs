@@ -4,6 +4,7 @@ using dalmera.ENTIDADE;
 using Newtonsoft.Json;
 using RestSharp;
 using System;
+using System.Globalization;
 using System.Security.Cryptography.X509Certificates;
 
 namespace dalmera.Bancos.Bradesco
@@ -71,10 +72,10 @@ namespace dalmera.Bancos.Bradesco
             incluirBoletos.cidtfdTpoVcto = identificadorTipoVencimento;
             incluirBoletos.cindcdEconmMoeda = identificadorMoedaTitulo;
             // Separators are stripped and the digits left-padded to 17, so the value must print
-            // with exactly two decimals. For example, "1234,50" becomes "123450" and then
+            // with exactly two decimals. For example, "1234.50" becomes "123450" and then
             // "00000000000123450". Both amount fields get the same string.
-            incluirBoletos.vnmnalTitloCobr = Convert.ToString(entidadeBoletoHibrido.VALOR).Replace(",", "").Replace(".", "").PadLeft(17, '0');
-            incluirBoletos.qmoedaNegocTitlo = Convert.ToString(entidadeBoletoHibrido.VALOR).Replace(",", "").Replace(".", "").PadLeft(17, '0');
+            incluirBoletos.vnmnalTitloCobr = entidadeBoletoHibrido.VALOR.ToString("F2", CultureInfo.InvariantCulture).Replace(",", "").Replace(".", "").PadLeft(17, '0');
+            incluirBoletos.qmoedaNegocTitlo = entidadeBoletoHibrido.VALOR.ToString("F2", CultureInfo.InvariantCulture).Replace(",", "").Replace(".", "").PadLeft(17, '0');
             incluirBoletos.cespceTitloCobr = codigoEspecieTitulo;
             incluirBoletos.cindcdAceitSacdo = identificadorAceiteDevedorSacado;
             incluirBoletos.ctpoProteTitlo = tipoProtestoAutomaticoTitulo;
