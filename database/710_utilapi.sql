@@ -157,13 +157,17 @@ INSERT INTO `leitmensal` (`zona`, `livro`, `conta`, `rota`, `seq`, `unid_id`, `c
   '2026-10-31', '2026-11-30', '2026-12-01', '2026-12-31', 5, 'L', NULL, '9100', '01B100', 'M', 1, 10, 0, 'MARIA DAS DORES');
 
 -- The energy tariff of the unit's kind (TA 01B1..: the code 01B1011101), R$ 800.00 a MWh from 01/01/2026, with its
--- parts TUSD (01B1011201) and TE (01B1011301) as the Tarifas screen stores a tariff (it shows the total as their sum).
-DELETE FROM `tarifa` WHERE `num` IN ('01B1011101', '01B1011201', '01B1011301');
+-- parts TUSD (01B1011201) and TE (01B1011301) as the Tarifas screen stores a tariff (it shows the total as their sum);
+-- the same under 01B1021101 (01B1021201, 01B1021301), the code Fatura Avulsa's class-9 rule reads for class 9100.
+DELETE FROM `tarifa` WHERE `num` IN ('01B1011101', '01B1011201', '01B1011301', '01B1021101', '01B1021201', '01B1021301');
 INSERT INTO `tarifa` (`num`, `referencia`, `limitkwh`, `descri`, `valor`, `datanova`, `valor_base_economica`, `valor_sem_subsidio`,
   `valor_amarela`, `valor_vermelha`, `valor_tusd_fio_b`)
   VALUES ('01B1011101', '2026-01-01', '999999', 'CONSUMO B1', 800, '01/01/2026', 800, 800, 0, 0, 0),
          ('01B1011201', '2026-01-01', '999999', 'CONSUMO B1 TUSD', 300, '01/01/2026', 300, 300, 0, 0, 0),
-         ('01B1011301', '2026-01-01', '999999', 'CONSUMO B1 TE', 500, '01/01/2026', 500, 500, 0, 0, 0);
+         ('01B1011301', '2026-01-01', '999999', 'CONSUMO B1 TE', 500, '01/01/2026', 500, 500, 0, 0, 0),
+         ('01B1021101', '2026-01-01', '999999', 'CONSUMO B1 RESIDENCIAL', 800, '01/01/2026', 800, 800, 0, 0, 0),
+         ('01B1021201', '2026-01-01', '999999', 'CONSUMO B1 RESIDENCIAL TUSD', 300, '01/01/2026', 300, 300, 0, 0, 0),
+         ('01B1021301', '2026-01-01', '999999', 'CONSUMO B1 RESIDENCIAL TE', 500, '01/01/2026', 500, 500, 0, 0, 0);
 
 -- A second invoice of the unit, account 071.01.000002, charged at a bank that 011 does not register slips with (341):
 -- 100 kWh at the tariff above, its items as billing writes them.

@@ -156,10 +156,12 @@ Public Class FaturamentoTests
         Limpar()
     End Sub
 
-    ' Fatura Avulsa of the unit with its readings typed (3000 to 3250), the low-income setting left empty: the invoice
-    ' bills the 250 kWh at the tariff, and the setting's default is written under the name it is read by.
+    ' Fatura Avulsa of the unit, of the seeded units' class 9100, with its readings typed (3000 to 3250), the low-income
+    ' setting left empty: the invoice bills the 250 kWh at the tariff its class-9 rule reads (01B1021101, R$ 800,00 a MWh),
+    ' and the setting's default is written under the name it is read by.
     <Fact>
     Public Sub FaturaAvulsa_FaturaALeituraDigitada()
+        repositorioBase.Executar("UPDATE `uc_faturamento` SET `clas` = '9100' WHERE `id` = 830001")
         repositorioBase.Executar("DELETE FROM `configuracoes` WHERE `nome` = 'calcular.baixarenda'")
         p.Menu("mnuLeiturasFaturamento_GrupoB_FaturaAvulsa")
         Dim tela = p.Tela("frmFaturaAvulsa")
@@ -170,7 +172,9 @@ Public Class FaturamentoTests
             p.Ui(Sub() tela.Close())
             repositorioBase.Executar("REPLACE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `descricao`, `acesso`) VALUES ('calcular.baixarenda', 'String', 'S', 'S', 'Calcular Baixa Renda (S/N).', 1)")
         End Try
-        Assert.Equal(200D, CDec(repositorioBase.ConsultarTabela("SELECT `valortot` FROM `nftransicao` WHERE `unid_id` = 830001").Rows(0)(0)))
+        Dim fatura = repositorioBase.ConsultarTabela("SELECT `valortot`, `itensserv` FROM `nftransicao` WHERE `unid_id` = 830001").Rows(0)
+        Assert.Equal(200D, CDec(fatura("valortot")))
+        Assert.Contains("0302020090?200$( 250 x 0,80000 ) = 200,00", CStr(fatura("itensserv")))
         Limpar()
     End Sub
 
