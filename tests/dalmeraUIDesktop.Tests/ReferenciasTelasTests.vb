@@ -186,7 +186,7 @@ Partial Public Class EventosTelasTests
         End Sub
 
         ' Tarifas (new screen): the shipped date found shows B1's total (TUSD + TE); saved again with B1's TE changed, it
-        ' asks first, and answered No keeps its rows.
+        ' asks first, and answered No keeps its rows; saved as shown and answered Yes, it keeps them too.
         <Fact>
         Public Sub Tarifas_DataGuardadaSalvaDeNovoMantemAsTarifas()
             Const b1 As String = "SELECT `num`, `descri`, `limitkwh`, `valor`, `valor_base_economica` FROM `tarifa` WHERE `num` LIKE '01B101%' AND `referencia` = '2026-01-01' ORDER BY `num`"
@@ -203,10 +203,14 @@ Partial Public Class EventosTelasTests
                                          Dim mostrado = grade.get_TextMatrix(3, 3)
                                          grade.set_TextMatrix(3, 6, "520,00")
                                          Clicar(tela, "cmdSalvar")
-                                         Return mostrado
+                                         Dim recusado = Linhas(b1)
+                                         p.Caixas.Resposta = DialogResult.Yes
+                                         grade.set_TextMatrix(3, 6, "500,00")
+                                         Clicar(tela, "cmdSalvar")
+                                         Return {mostrado, recusado}
                                      End Using
                                  End Function)
-                Assert.Equal("800,00", total)
+                Assert.Equal({"800,00", antes}, total)
                 Assert.Contains("Já existe tarifas cadastrada em 01/01/2026! Deseja continuar mesmo assim?", p.Caixas.Textos)
                 Assert.Equal(antes, Linhas(b1))
             Finally
