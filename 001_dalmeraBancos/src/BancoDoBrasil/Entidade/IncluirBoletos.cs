@@ -7,7 +7,7 @@ namespace dalmera.Bancos.BancoDoBrasil.Entidade
     public class IBBeneficiarioFinal
     {
         public int tipoInscricao { get; set; }
-        public int numeroInscricao { get; set; }
+        public long numeroInscricao { get; set; }
         public string nome { get; set; }
     }
 
