@@ -1,4 +1,4 @@
--- Base of the data layer (issue 3): the databases that the settings name and the application user.
+-- Base of the data layer: the databases that the settings name and the application user.
 -- table_selteza: users, companies and their database settings; table_fat (fatf_<company>): billing,
 -- with the configuration table; table_lc / table_medicao_lc / table_ctb / table_ctbempresa /
 -- table_dorvolia: the other systems (names as 002's UserSecurityService derives them from fatf_pritavex).

@@ -1,4 +1,4 @@
--- The invoices and their PIX charges (issue 14, N-S): nf, nftransicao (the invoices of a route before it is
+-- The invoices and their PIX charges (N-S): nf, nftransicao (the invoices of a route before it is
 -- closed, the same columns), nfpix and nftransicaopix, and the voltage-level refunds. Columns as the SQL text and
 -- the entities name them. `nf` has no `nome` (the name is the unit's: the reports CREATE TABLE ... AS SELECT *
 -- of nf joined to configuracoes, whose `nome` would be a duplicate), keeps the index names that the SQL hints with

@@ -1,4 +1,4 @@
--- The registers and small tables of issue 14 (N-S) in the billing database: situations, sectors, service lines
+-- The registers and small tables (N-S) in the billing database: situations, sectors, service lines
 -- and their lookups, regions, menu permissions, reading occurrences, reference prices, surcharges, job runs,
 -- benefit numbers, instalments, reserves, reports, month closes, service requests, service orders; the systems
 -- and the activity trail of the login database; the chart of accounts of the accounting database. Tables that

@@ -1,4 +1,4 @@
--- Rows that settlements, reports and exports read and that no screen of theirs writes (issue 39). Re-runnable.
+-- Rows that settlements, reports and exports read and that no screen of theirs writes. Re-runnable.
 USE `fatf_pritavex`;
 
 -- The banks that the bank settings (100_bancos.sql) and the bank stand-in serve, besides Sicoob (756) and Caixa (104)

@@ -1,4 +1,4 @@
--- The registers the readings and billing screens need to run (issue 26): the reading occurrences that Caderno de
+-- The registers the readings and billing screens need to run: the reading occurrences that Caderno de
 -- Leitura lists (frmLeituraManual selects the first of each list on opening) and the month close and reports read;
 -- MEDIA 1: the reading is replaced by the average.
 USE `fatf_pritavex`;
