@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports dalmera.BLL.Repositorio
 Imports Xunit
 
-' Movimentação Arquivos, Arrecadação and Atendimento Comercial (issue 27), each screen from its menu item, on an
+' Movimentação Arquivos, Arrecadação and Atendimento Comercial, each screen from its menu item, on an
 ' invoice of the seeded unit 071.01.000001 that the test writes (its number above the highest of nf).
 <Collection("Programa")>
 Public Class ArquivosArrecadacaoTests
@@ -59,7 +59,7 @@ Public Class ArquivosArrecadacaoTests
     End Function
 
     Private Shared Function Pasta(nome As String) As String
-        Return Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "i27", nome)).FullName
+        Return Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "ArquivosArrecadacaoTests", nome)).FullName
     End Function
 
     ' A unit never cut nor disconnected (no cut date) owes its overdue invoice.

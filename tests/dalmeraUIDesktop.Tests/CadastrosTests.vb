@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports dalmera.BLL.Repositorio
 Imports Xunit
 
-' The registers of Cadastros (issue 25) opened from their menu item in the running program, each given a record and
+' The registers of Cadastros opened from their menu item in the running program, each given a record and
 ' asserting the row written and read back. Rows a screen needs and no screen of the menu writes go in by SQL.
 Partial Public Class EventosTelasTests
 

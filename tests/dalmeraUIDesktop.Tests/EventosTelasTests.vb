@@ -4,7 +4,7 @@ Imports dalmera.BLL.Repositorio
 Imports dalmera.UI.Desktop
 Imports Xunit
 
-' The events the screens join (issue 17) driven as a user does: a click, a check, a key, leaving a box. The
+' The events the screens join driven as a user does: a click, a check, a key, leaving a box. The
 ' controls and handlers are Friend or Private, so they are reached by name; leaving a box raises its Leave the way
 ' the focus does (OnLeave). Caixas answers and keeps the message boxes.
 Public Class EventosTelasTests

@@ -3,7 +3,7 @@ Imports dalmera.BLL.Repositorio
 Imports dalmera.UI.Desktop
 Imports Xunit
 
-' Leituras/Faturamento and NF3e (issue 26) from their menu items, on units of the test's own (083.01.000001, route
+' Leituras/Faturamento and NF3e from their menu items, on units of the test's own (083.01.000001, route
 ' 0830, which the route lists offer as 830) and the seeded B1 energy tariff (01B1011101, R$ 800,00 a MWh,
 ' database/710_utilapi.sql), in the billing month 11/2026.
 <Collection("Programa")>

@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports dalmera.BLL.Repositorio
 Imports Xunit
 
-' The tools of Ferramentas (issue 30) opened from their menu item in the running program.
+' The tools of Ferramentas opened from their menu item in the running program.
 Partial Public Class EventosTelasTests
 
     <Collection("Programa")>

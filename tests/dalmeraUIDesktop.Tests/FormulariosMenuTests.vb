@@ -112,9 +112,9 @@ Public Class FormulariosMenuTests
         "mnuFerramentas_ExportaContabilidade", "mnuFerramentas_Servicos", "SaldoMovimentaçãoToolStripMenuItem",
         "mnuFerramentas_Email", "TestesToolStripMenuItem"}
 
-    ' The screens (or items, where none opens) that still show an error box or end the program, until the issues that
-    ' mend them land: frmCadastroPermissaoMenu's box is uxtheme.dll's SetWindowTheme, which Mono lacks (issue 30 leaves
-    ' it). A screen leaves the list when it opens clean: the test fails while it stays on it.
+    ' The screens (or items, where none opens) that still show an error box or end the program: frmCadastroPermissaoMenu's
+    ' box is uxtheme.dll's SetWindowTheme, which Mono lacks. A screen leaves the list when it opens clean: the test fails
+    ' while it stays on it.
     Private Shared ReadOnly AindaAbremComErro As String() = {"frmCadastroPermissaoMenu"}
 
     ' Clicks the item and waits for its screen, its Load ended (Show returns after Load; ShowDialog once the screen is

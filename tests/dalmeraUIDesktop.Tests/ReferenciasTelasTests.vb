@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports dalmera.BLL.Repositorio
 Imports Xunit
 
-' The screens that read database/'s defaults and seed rows (issue 38), opened from their menu item: what they read back
+' The screens that read database/'s defaults and seed rows, opened from their menu item: what they read back
 ' is what is stored, and what they save keeps it.
 Partial Public Class EventosTelasTests
 

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports dalmera.BLL.Repositorio
 Imports Xunit
 
-' Reports and exports from their menu items on the rows database/ seeds (issue 39): the invoices as billing writes
+' Reports and exports from their menu items on the rows database/ seeds: the invoices as billing writes
 ' them (route, items, the unpaid zero date) and the codes, SIASE fields and delinquency indicators the screens read.
 <Collection("Programa")>
 Public Class SementesTests
@@ -23,7 +23,7 @@ Public Class SementesTests
     End Function
 
     Private Shared Function Pasta() As String
-        Return Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "i39")).FullName
+        Return Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "SementesTests")).FullName
     End Function
 
     ' Gráfica lists the routes of the month's group B invoices and writes each under its route.
