@@ -71,11 +71,12 @@ namespace dalmera.Bancos.Bradesco
             incluirBoletos.dvctoTitloCobr = diaVencimento + "." + mesVencimento + "." + anoVencimento;
             incluirBoletos.cidtfdTpoVcto = identificadorTipoVencimento;
             incluirBoletos.cindcdEconmMoeda = identificadorMoedaTitulo;
-            // Separators are stripped and the digits left-padded to 17, so the value must print
-            // with exactly two decimals. For example, "1234.50" becomes "123450" and then
+            // The value prints with exactly two decimals, its point is stripped and the digits
+            // left-padded to 17. For example, "1234.50" becomes "123450" and then
             // "00000000000123450". Both amount fields get the same string.
-            incluirBoletos.vnmnalTitloCobr = entidadeBoletoHibrido.VALOR.ToString("F2", CultureInfo.InvariantCulture).Replace(",", "").Replace(".", "").PadLeft(17, '0');
-            incluirBoletos.qmoedaNegocTitlo = entidadeBoletoHibrido.VALOR.ToString("F2", CultureInfo.InvariantCulture).Replace(",", "").Replace(".", "").PadLeft(17, '0');
+            string valor = entidadeBoletoHibrido.VALOR.ToString("F2", CultureInfo.InvariantCulture).Replace(".", "").PadLeft(17, '0');
+            incluirBoletos.vnmnalTitloCobr = valor;
+            incluirBoletos.qmoedaNegocTitlo = valor;
             incluirBoletos.cespceTitloCobr = codigoEspecieTitulo;
             incluirBoletos.cindcdAceitSacdo = identificadorAceiteDevedorSacado;
             incluirBoletos.ctpoProteTitlo = tipoProtestoAutomaticoTitulo;
