@@ -125,11 +125,11 @@ namespace dalmera.Bancos.Bradesco
             incluirBoletos.ebairoLogdrSacdo = entidadeBoletoHibrido.BAIRRO.Substring(0, entidadeBoletoHibrido.BAIRRO.Length > 40 ? 40 : entidadeBoletoHibrido.BAIRRO.Length);
             incluirBoletos.imunSacdoTitlo = entidadeBoletoHibrido.CIDADE.Substring(0, entidadeBoletoHibrido.CIDADE.Length > 30 ? 30 : entidadeBoletoHibrido.CIDADE.Length);
             incluirBoletos.csglUfSacdo = entidadeBoletoHibrido.UF.Substring(0, entidadeBoletoHibrido.UF.Length > 2 ? 2 : entidadeBoletoHibrido.UF.Length);
-            // Dots and hyphens are removed first. More than 11 remaining characters means type "2"
+            // Dots, hyphens and slashes are removed first. More than 11 remaining characters means type "2"
             // and keeps the first 14; otherwise it is type "1" and keeps them all. A 12 or 13
             // character value throws in the Substring.
-            incluirBoletos.indCpfCnpjSacdo = entidadeBoletoHibrido.CPFCNPJ.Replace(".", "").Replace("-", "").Length > 11 ? "2" : "1";
-            incluirBoletos.nroCpfCnpjSacdo = entidadeBoletoHibrido.CPFCNPJ.Replace(".", "").Replace("-", "").Substring(0, entidadeBoletoHibrido.CPFCNPJ.Replace(".", "").Replace("-", "").Length > 11 ? 14 : entidadeBoletoHibrido.CPFCNPJ.Replace(".", "").Replace("-", "").Length);
+            incluirBoletos.indCpfCnpjSacdo = entidadeBoletoHibrido.CPFCNPJ.Replace(".", "").Replace("-", "").Replace("/", "").Length > 11 ? "2" : "1";
+            incluirBoletos.nroCpfCnpjSacdo = entidadeBoletoHibrido.CPFCNPJ.Replace(".", "").Replace("-", "").Replace("/", "").Substring(0, entidadeBoletoHibrido.CPFCNPJ.Replace(".", "").Replace("-", "").Replace("/", "").Length > 11 ? 14 : entidadeBoletoHibrido.CPFCNPJ.Replace(".", "").Replace("-", "").Replace("/", "").Length);
             incluirBoletos.renderEletrSacdo = "EMAILSACADO";
             incluirBoletos.cdddFoneSacdo = "000";
             incluirBoletos.cfoneSacdoTitlo = "00000000000";
