@@ -50,6 +50,7 @@ namespace dalmera.Util.API
         public bool GerarPixOuBoletoHibrido(string strEmpresa, string strGrupo, string strZona, string strLivro, string strConta, string strMesAno)
         {
             bool result = false;
+            bool houveFalha = false;
             string strBanco = string.Empty;
             string stringWhere = string.Empty;
             string typeScope = string.Empty;
@@ -97,9 +98,8 @@ namespace dalmera.Util.API
                             objBanco.BAN_ID = Convert.ToInt32(strBanco);
                             objBanco = CarregaDadosBanco(objBanco);
 
-                            // Only codes 756, 001 and 237 are accepted; any other code returns
-                            // false at once and leaves the remaining invoices in the list
-                            // unprocessed.
+                            // Only codes 756, 001 and 237 are accepted; any other code marks a
+                            // failure and moves on to the next invoice in the list.
                             if (strBanco == "756")
                             {
                                 strBanco = "SICOOB";
@@ -114,7 +114,8 @@ namespace dalmera.Util.API
                             }
                             else
                             {
-                                return false;
+                                houveFalha = true;
+                                continue;
                             }
 
                             //----> SICOOB          Códigos de barras/ pix não cob. registrada com vencimento
@@ -152,6 +153,11 @@ namespace dalmera.Util.API
                             {
                                 result = GerarBoletoHibrido(itemNf, strBanco, objBanco, strGrupo, typeScope);
                             }
+
+                            if (!result)
+                            {
+                                houveFalha = true;
+                            }
                         }
                     }
                     else
@@ -161,9 +167,8 @@ namespace dalmera.Util.API
                 }//foreach de lstNf
             }
 
-            // result holds only the outcome of the last invoice processed; an earlier failure is
-            // overwritten by a later success.
-            return result;
+            // A failure on any invoice makes the whole call report false.
+            return result && !houveFalha;
         }
 
         /// <summary>
