@@ -5,7 +5,8 @@ Imports dalmera.BLL.Repositorio
 ''' <summary>
 ''' Cancels an invoice slip or instant-payment charge through a bank API and, on success,
 ''' records the automatic collection entry against that bank. Each method returns the bank's
-''' message or a retry message, and never throws.
+''' message, a retry message, or one that tells to record a cancelled slip's entry by hand,
+''' and never throws.
 ''' </summary>
 Public Class classGlobalBaixaBanco
 
@@ -50,15 +51,19 @@ Public Class classGlobalBaixaBanco
             ' Success means an exact match with this text. Any other message is returned as is
             ' and records nothing.
             If (Resultado = "OK - boleto baixado com sucesso") Then
-                ' The bank number is the key used to load the bank row whose BAN_ID goes into
-                ' the collection entry.
-                objBanco.NRBCO = "756"
-                objBanco = Me.CarregaDadosBanco(objBanco)
-                ' Runs only after the bank has confirmed the cancellation.
-                GravaBaixaArrecadacaoAutomatica(objNf, objBanco.BAN_ID, "SICOOB")
+                Try
+                    ' The bank number is the key used to load the bank row whose BAN_ID goes into
+                    ' the collection entry.
+                    objBanco.NRBCO = "756"
+                    objBanco = Me.CarregaDadosBanco(objBanco)
+                    ' Runs only after the bank has confirmed the cancellation.
+                    GravaBaixaArrecadacaoAutomatica(objNf, objBanco.BAN_ID, "SICOOB")
+                Catch EXGrava As Exception
+                    Resultado = $"Boleto baixado no Sicoob, mas a arrecadação não foi gravada - Não tente novamente, registre a baixa manualmente {EXGrava.Message}"
+                End Try
             End If
         Catch EX As Exception
-            ' Any exception in the block, including one raised while recording, replaces
+            ' Any exception before the bank confirms the cancellation replaces
             ' Resultado with this retry message.
             Resultado = $"Fatura não foi baixada por falha de conexão na api do Sicoob - Tente Novamente {Err.Description}"
         End Try
@@ -101,9 +106,13 @@ Public Class classGlobalBaixaBanco
                                                            UrlBaixarPix, StatusBaixaPix, objPix).MENSAGEM
 
             If (Resultado = "OK - boleto baixado com sucesso") Then
-                objBanco.NRBCO = "756"
-                objBanco = Me.CarregaDadosBanco(objBanco)
-                GravaBaixaArrecadacaoAutomatica(objNf, objBanco.BAN_ID, "SICOOB")
+                Try
+                    objBanco.NRBCO = "756"
+                    objBanco = Me.CarregaDadosBanco(objBanco)
+                    GravaBaixaArrecadacaoAutomatica(objNf, objBanco.BAN_ID, "SICOOB")
+                Catch EXGrava As Exception
+                    Resultado = $"Pix baixado no Sicoob, mas a arrecadação não foi gravada - Não tente novamente, registre a baixa manualmente {EXGrava.Message}"
+                End Try
             End If
         Catch EX As Exception
             Resultado = $"Fatura não foi baixada por falha de conexão na api do Sicoob - Tente Novamente {Err.Description}"
@@ -197,9 +206,13 @@ Public Class classGlobalBaixaBanco
             Resultado = objRegraNegocioBancoDoBrasil.BaixarBoleto(UrlCobranca, Token, GwDevAppKey,
                                                                      NossoNumero, NumeroConvenio).MENSAGEM
             If (Resultado = "OK - boleto baixado com sucesso") Then
-                objBanco.NRBCO = "001"
-                objBanco = Me.CarregaDadosBanco(objBanco)
-                GravaBaixaArrecadacaoAutomatica(objNf, objBanco.BAN_ID, "BANCO DO BRASIL")
+                Try
+                    objBanco.NRBCO = "001"
+                    objBanco = Me.CarregaDadosBanco(objBanco)
+                    GravaBaixaArrecadacaoAutomatica(objNf, objBanco.BAN_ID, "BANCO DO BRASIL")
+                Catch EXGrava As Exception
+                    Resultado = $"Boleto baixado no Banco do Brasil, mas a arrecadação não foi gravada - Não tente novamente, registre a baixa manualmente {EXGrava.Message}"
+                End Try
             End If
         Catch EX As Exception
             Resultado = $"Fatura não foi baixada por falha de conexão na api do Banco do Brasil - Tente Novamente {Err.Description}"
@@ -246,9 +259,13 @@ Public Class classGlobalBaixaBanco
             Resultado = objRegraNegocioCaixaEconomica.BaixarBoleto(UrlBoleto, Token, ApiKey,
                                                                       NumeroBeneficiario, CLng(objBoletoHibrido.NOSSONUMERO)).MENSAGEM
             If (Resultado = "OK - boleto baixado com sucesso") Then
-                objBanco.NRBCO = "104"
-                objBanco = Me.CarregaDadosBanco(objBanco)
-                GravaBaixaArrecadacaoAutomatica(objNf, objBanco.BAN_ID, "CAIXA ECONOMICA")
+                Try
+                    objBanco.NRBCO = "104"
+                    objBanco = Me.CarregaDadosBanco(objBanco)
+                    GravaBaixaArrecadacaoAutomatica(objNf, objBanco.BAN_ID, "CAIXA ECONOMICA")
+                Catch EXGrava As Exception
+                    Resultado = $"Boleto baixado na Caixa Economica, mas a arrecadação não foi gravada - Não tente novamente, registre a baixa manualmente {EXGrava.Message}"
+                End Try
             End If
         Catch EX As Exception
             Resultado = $"Fatura não foi baixada por falha de conexão na api do Caixa Economica - Tente Novamente {Err.Description}"
