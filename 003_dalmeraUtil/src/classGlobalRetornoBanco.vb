@@ -112,7 +112,7 @@ Public Class classGlobalRetornoBanco
                     strClientId,
                     strPathCertificado,
                     strPasswordCertificado,
-                    strUrlSolicitarMovimentacaoCarteiraCobrancaRegistradaBeneficiarioInformado,
+                    strUrlConsultarSituacaoSolicitacaoMovimentacao,
                     intNumeroContrato,
                     objSolicitarMovimentacaoCarteiraCobrancaRegistradaBeneficiarioInformado.CODIGOSOLICITACAO)
 
@@ -828,7 +828,7 @@ Public Class classGlobalRetornoBanco
                 If stringNomeArquivoRetorno.ToString.ToUpper.Contains("JSON_BOLETO_") Then
                     Dim arqBb As entidadeArquivoRetornoBancoDoBrasil = JsonConvert.DeserializeObject(Of entidadeArquivoRetornoBancoDoBrasil)(objJson)
 
-                    classGlobalLog.AdicionarLog($"Quantidade de boletos encontrados: {arqBb.boletos.Count}")
+                    classGlobalLog.AdicionarLog($"Quantidade de boletos encontrados: {If(arqBb Is Nothing OrElse arqBb.boletos Is Nothing, 0, arqBb.boletos.Count)}")
 
                     If arqBb IsNot Nothing AndAlso arqBb.boletos IsNot Nothing AndAlso arqBb.boletos.Count > 0 Then
                         lSaveImportacaoArquivoRetornoBancoDoBrasil(arqBb, "RETORNOBOLETOSBB", intIdServico, classGlobalLog)
