@@ -73,7 +73,7 @@ Public Class classWindowsServiceRetornoBanco
         Dim intIdServico As Integer = 0
         ' SICOOB pix creates one service per date window in ProcessarPixSicoob, so none is
         ' created here and intIdServico stays 0.
-        If banco <> "SICOOB" OrElse typeScope <> "pix" Then
+        If (banco = "SICOOB" AndAlso typeScope = "boletoHibrido") OrElse banco = "BANCO DO BRASIL" OrElse banco = "CAIXA ECONOMICA" Then
             objServicos = CriarServico(banco, typeScope)
             intIdServico = objServicos.ID
             classGlobalLog.AdicionarLog($"Serviço criado com ID: {intIdServico}")
@@ -100,7 +100,7 @@ Public Class classWindowsServiceRetornoBanco
 
         ' Must stay the same condition that created objServicos, because objServicos is
         ' Nothing in the pix case.
-        If banco <> "SICOOB" OrElse typeScope <> "pix" Then
+        If (banco = "SICOOB" AndAlso typeScope = "boletoHibrido") OrElse banco = "BANCO DO BRASIL" OrElse banco = "CAIXA ECONOMICA" Then
             AtualizarServico(objServicos)
             classGlobalLog.AdicionarLog($"Serviço atualizado com ID: {objServicos.ID}")
         End If
