@@ -13,7 +13,7 @@ Public Class AuthHelper
     Private Shared ReadOnly scopes As String() = {"https://graph.microsoft.com/Mail.Send"}
 
     Private Shared ReadOnly tenantIdEmpresa As String = "YOUR_TENANT_ID"
-    Private Shared ReadOnly clientSecretEmpresa As String = "YOUR_CLIENT_SECRET"
+    Private Shared ReadOnly clientSecretEmpresa As String = System.Configuration.ConfigurationManager.AppSettings("clientSecretEmpresa")
     Private Shared ReadOnly scopesEmpresa As String() = {"https://graph.microsoft.com/.default"}
 
     ' Variáveis de cache (opcional)
