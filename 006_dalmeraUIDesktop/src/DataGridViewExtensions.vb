@@ -62,6 +62,9 @@ Module DataGridViewExtensions
     <Extension()>
     Public Function LocalizarProximo(g As DataGridView, colunasParaPesquisar() As DataGridViewColumn, ByVal texto As String) As Boolean
         ' With 10 rows and current row 9, the search starts at row 0.
+        If g.Rows.Count = 0 Then
+            Return False
+        End If
         Dim startIndex As Integer = (g.CurrentRow.Index + 1) Mod g.Rows.Count
         Dim linhas As IEnumerable(Of DataGridViewRow) = g.Rows.Cast(Of DataGridViewRow)().ToList.IterateForward(startIndex)
         Return LocalizarEm(g, colunasParaPesquisar, linhas, texto)
@@ -75,6 +78,9 @@ Module DataGridViewExtensions
     <Extension()>
     Public Function LocalizarAnterior(g As DataGridView, colunasParaPesquisar() As DataGridViewColumn, ByVal texto As String) As Boolean
         ' With 10 rows and current row 0, the search starts at row 9.
+        If g.Rows.Count = 0 Then
+            Return False
+        End If
         Dim startIndex As Integer = g.CurrentRow.Index - 1
         If startIndex < 0 Then
             startIndex = g.Rows.Count - 1
