@@ -78,7 +78,7 @@ Public Class EnvioEmail
 
                 Case AuthType.SmtpSenha
                     ' Send -SMTP
-                    Dim msg = New MailMessage(_email_From, destinatario.Trim, assunto, corpoTexto)
+                    Using msg As New MailMessage(_email_From, destinatario.Trim, assunto, corpoTexto)
 
                     ' Formate o corpo do e-mail como HTML 
                     msg.IsBodyHtml = False
@@ -116,6 +116,7 @@ Public Class EnvioEmail
                     ' Releases the file streams that the attachments keep open on the attached
                     ' files.
                     msg.Attachments.Dispose()
+                    End Using
 
                 Case AuthType.SmtpOAuth2
                     Dim message = New MimeMessage()
@@ -151,7 +152,7 @@ Public Class EnvioEmail
                         ' STARTTLS.
                         Await client.ConnectAsync(Me._email_smtp_Host, Me._email_smtp_Port, MailKit.Security.SecureSocketOptions.StartTls)
                         ' Inclui o token OAuth 
-                        Await client.AuthenticateAsync(New SaslMechanismOAuth2(_email_From, _email_Password_or_OTokenAuth2))
+                        Await client.AuthenticateAsync(New SaslMechanismOAuth2(_email_User, _email_Password_or_OTokenAuth2))
                         Await client.SendAsync(message)
                         ' True sends QUIT before closing the connection.
                         Await client.DisconnectAsync(True)
