@@ -68,9 +68,9 @@ Public Class FrmBarraProgressoGenerica
                 Return
             End If
         Catch ex As Exception
-            ' The exception is swallowed here, so RunWorkerCompleted always sees e.Error as
-            ' Nothing.
+            ' The exception is shown and passed on, so RunWorkerCompleted sees it in e.Error.
             MessageBox.Show(ex.Message, "Erros", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         End Try
     End Sub
 
@@ -82,6 +82,7 @@ Public Class FrmBarraProgressoGenerica
             pgProgresso.Style = ProgressBarStyle.Blocks
             pgProgresso.Value = 0
         ElseIf IsNothing(e.Error) = False Then
+            Me.DialogResult = DialogResult.Abort
             pgProgresso.MarqueeAnimationSpeed = 0
             pgProgresso.Style = ProgressBarStyle.Blocks
             pgProgresso.Value = 0
