@@ -310,7 +310,7 @@ Partial Friend Class FrmEnviarBcos
                             ' value.
                             strNossoNro = strNossoNro.PadLeft(25, "0"c)
                         ElseIf strNrBco = "033" Then
-                            strNossoNro = "0000000000" & VB6.Format(strLivro, "00") & VB6.Format(strConta, "0000") & New String(" ", 7)
+                            strNossoNro = "0000000000" & VB6.Format(strLivro, "00") & VB6.Format(strConta, "000000") & New String(" ", 7)
                         End If
 
                     Else
@@ -320,13 +320,13 @@ Partial Friend Class FrmEnviarBcos
                             strNossoNro = VB6.Format(Trim(strNossoNro), "0000000000000000000000000")
                             'SICOOB
                         ElseIf strNrBco = "237" Then
-                            strNossoNro = VB6.Format(strZona, "000") & VB6.Format(strLivro, "00") & VB6.Format(strConta, "00000")
+                            strNossoNro = VB6.Format(strZona, "000") & VB6.Format(strLivro, "00") & VB6.Format(strConta, "000000")
                             strNossoNro = strNossoNro & New String(" ", 14)
                             'CAIXA
                         ElseIf strNrBco = "104" Then
                             strNossoNro = VB6.Format(strZona, "000") & VB6.Format(strLivro, "00") & VB6.Format(strConta, "000000")
                             strNossoNro = strNossoNro & New String(" ", 14)
-                            strNossoNro = New String("0", 14) & strNossoNro
+                            strNossoNro = New String("0", 14) & Trim(strNossoNro)
                         ElseIf strNrBco = "756" Then
                             ' Only the last 6 characters of the account are used.
                             strNossoNro = VB6.Format(strZona, "000") & VB6.Format(strLivro, "00") & VB6.Format(Microsoft.VisualBasic.Right(strConta, 6), "000000")
@@ -547,9 +547,9 @@ Partial Friend Class FrmEnviarBcos
                 Else
                     strInfo = "Z" & PreparaCampo(Str(intSeq), 0, 6, "0") & PreparaCampo(Str(Convert.ToDouble(FormatNumber(dblTotValor, 2)) * 100), 0, 17, "0") & New String(" ", 126)
                     If strNrBco = 748 Then
-                        strInfo = "Z" & PreparaCampo(Str(intSeq), 0, 6, "0") & PreparaCampo(Str(dblTotValor * 100), 0, 17, "0") & New String(" ", 125)
+                        strInfo = "Z" & PreparaCampo(Str(intSeq), 0, 6, "0") & PreparaCampo(Str(Math.Round(dblTotValor * 100)), 0, 17, "0") & New String(" ", 125)
                     Else
-                        strInfo = "Z" & PreparaCampo(Str(intSeq), 0, 6, "0") & PreparaCampo(Str(dblTotValor * 100), 0, 17, "0") & New String(" ", 126)
+                        strInfo = "Z" & PreparaCampo(Str(intSeq), 0, 6, "0") & PreparaCampo(Str(Math.Round(dblTotValor * 100)), 0, 17, "0") & New String(" ", 126)
                     End If
 
                 End If
@@ -592,6 +592,7 @@ Partial Friend Class FrmEnviarBcos
             Me.Cursor = Cursors.Default
 
         Catch excErro As Exception
+            Me.Cursor = Cursors.Default
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: GerarArquivo" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         Finally
