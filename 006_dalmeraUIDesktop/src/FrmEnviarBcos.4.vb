@@ -40,7 +40,7 @@ Partial Friend Class FrmEnviarBcos
         Try
 
             '/// Verifica consistncia
-            strCampo = VB6.Format(VB.Left(Str(CDbl(pstrCampo)), 12), "000000000000")
+            strCampo = VB6.Format(VB.Left(LTrim(Str(CDbl(pstrCampo))), 12), "000000000000")
             ' The weights run 5, 4, 3, 2 and then 9 down to 2 over the 12 positions. The largest
             ' possible sum is 9 x 58 = 522, which fits in a Short.
             dv1 = Val(Mid(strCampo, 1, 1)) * 5
