@@ -231,10 +231,10 @@ Partial Friend Class FrmEnviarBcos
 
             '*** Repositorio - Consultar Entidade ***
             strsql = ""
-            ' The type is worked out on the stored text, punctuation included. For example,
-            ' "123.456.789-01" has 14 characters and gets '02' here, while the payer type further
-            ' down is taken from the 11 stripped digits and gets '01'.
-            strsql &= " SELECT CASE WHEN LENGTH(c.cpf_cnpj) < 14 THEN '01' ELSE '02' END As strTipoInscricao, "
+            ' The type is worked out on the text left after removing dots, slashes, hyphens and
+            ' backslashes, as the payer type further down is. For example, "123.456.789-01"
+            ' leaves 11 digits and gets '01'.
+            strsql &= " SELECT CASE WHEN LENGTH(REPLACE(REPLACE(REPLACE(REPLACE(c.cpf_cnpj, '.', ''), '/', ''), '-', ''), '\\', '')) < 14 THEN '01' ELSE '02' END As strTipoInscricao, "
             strsql &= "c.cpf_cnpj As strNumeroInscricao, "
             strsql &= "ub.zona As strZona, "
             strsql &= "ub.livro As strLivro,"
@@ -603,7 +603,7 @@ Partial Friend Class FrmEnviarBcos
                 ' on disk even if the update fails.
                 FileClose(ArqHandle)
 
-                MsgBox("Processo Concluído! Arquivo gerado: " & Trim(strDir & "\" & strNomeArquivo), MsgBoxStyle.Information, "Mensagem do Sistema")
+                MsgBox("Processo Concluído! Arquivo gerado: " & Trim(strDir), MsgBoxStyle.Information, "Mensagem do Sistema")
 
                 '*** Atualizar BD com Nro Sequencial de Boletos ***
                 If sFiltraBancos <> "N" Then
