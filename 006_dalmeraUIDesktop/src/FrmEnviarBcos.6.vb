@@ -124,8 +124,8 @@ Partial Friend Class FrmEnviarBcos
             sLinha = sLinha & Space(10)
             sLinha = sLinha & "1"
             sLinha = sLinha & Format(Date.Now, "ddMMyyyy")
-            ' In .NET format strings "hh" is the 12-hour hour, so 15:04:09 is written as 030409.
-            sLinha = sLinha & Format(Date.Now, "hhmmss")
+            ' In .NET format strings "HH" is the 24-hour hour, so 15:04:09 is written as 150409.
+            sLinha = sLinha & Format(Date.Now, "HHmmss")
             ' Str reserves a leading space for the sign of a positive number, so Str(1) is " 1",
             ' not "1".
             sLinha = sLinha & PreparaCampo(Str(lngSequencial), 0, 6, "0") 'SEQUENCIA
@@ -343,8 +343,8 @@ Partial Friend Class FrmEnviarBcos
                         scep = IIf(IsDBNull(row("cepconsumidorEmpresa")), "", row("cepconsumidorEmpresa"))
                         scep = Replace(scep, ".", "")
                         scep = Replace(scep, "-", "")
-                        scep = PreparaCampo(Mid(scep, 1, 5), 0, 5, 0)
                         cep_resto = Strings.Right(scep, 3)
+                        scep = PreparaCampo(Mid(scep, 1, 5), 0, 5, 0)
                     End If
 
                     scpf_cnpjBenef = Replace(scpf_cnpjBenef, ".", "")
@@ -614,6 +614,7 @@ Partial Friend Class FrmEnviarBcos
             Cursor = Cursors.Default
 
         Catch ex As Exception
+            Cursor = Cursors.Default
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: GerarArquivoRemessaBoleto", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         Finally

@@ -553,7 +553,7 @@ Public Class frmEnviaBcosCanceladas
             strTexto1 = strTexto1 & New String(" ", 10)
             strTexto1 = strTexto1 & "1"
             strTexto1 = strTexto1 & Format(Date.Now, "ddMMyyyy")
-            strTexto1 = strTexto1 & Format(Date.Now, "hhmmss")
+            strTexto1 = strTexto1 & Format(Date.Now, "HHmmss")
             strTexto1 = strTexto1 & PreparaCampo(Str(lngSequencial), 0, 6, "0")
             strTexto1 = strTexto1 & "081"
             strTexto1 = strTexto1 & "00000"
