@@ -28,8 +28,8 @@ Partial Friend Class FrmEnviarBcos
         Dim strAux As String = ""
 
         ' Example: 5 March 2024 at 14:07:09 gives "ArquivoRemessaCaixa_050324140709.XML".
-        ' Mid(...,3,2) keeps the last two digits of the four-digit year. This name only appears in
-        ' the completion message; the lines go to NomeArq.
+        ' Mid(...,3,2) keeps the last two digits of the four-digit year. This name is not used
+        ' for the file; the lines go to NomeArq.
         Dim NomeArq2 As Object = "ArquivoRemessaCaixa_" & Today.Day.ToString.PadLeft(2, "0"c) & Today.Month.ToString.PadLeft(2, "0"c) & Mid(Today.Year.ToString.PadLeft(2, "0"c), 3, 2) & TimeOfDay.Hour.ToString.PadLeft(2, "0"c) & TimeOfDay.Minute.ToString.PadLeft(2, "0"c) & TimeOfDay.Second.ToString.PadLeft(2, "0"c) & ".XML"
 
         Dim tb1 As DataTable
@@ -441,10 +441,10 @@ Partial Friend Class FrmEnviarBcos
 
                     ' cep do cliente
                     wCampoCod_Prod_B133 = IIf(IsDBNull(row2("strCEP")) = True, "", row2("strCEP"))
-                    ' Unlike the other fields, the CEP does not pass through PreparaCampo. The
-                    ' line keeps its width only if the stored CEP has 8 digits once the hyphen is
-                    ' removed.
-                    wCampoCod_Prod_B133 = Replace(Trim(wCampoCod_Prod_B133), "-", "")
+                    ' The hyphen and dots are removed and the CEP is fitted to eight digits, so
+                    ' the line keeps its width.
+                    wCampoCod_Prod_B133 = Replace(Replace(Trim(wCampoCod_Prod_B133), "-", ""), ".", "")
+                    wCampoCod_Prod_B133 = PreparaCampo(Mid(wCampoCod_Prod_B133, 1, 8), 0, 8, "0")
                     ' An empty CEP still takes up its eight positions as zeros.
                     If wCampoCod_Prod_B133 = String.Empty Then
                         wCampoCod_Prod_B133 = "00000000"
@@ -549,7 +549,7 @@ Partial Friend Class FrmEnviarBcos
                 ' closes it again inside its own Try, so a second close cannot raise.
                 FileClose(intLinhas)
                 '
-                MsgBox("Processo Concluído! Arquivo gerado: " & Trim(NomeArq & "\" & NomeArq2), MsgBoxStyle.Information, "Mensagem do Sistema")
+                MsgBox("Processo Concluído! Arquivo gerado: " & Trim(NomeArq), MsgBoxStyle.Information, "Mensagem do Sistema")
 
                 ' atualiza o sequencial do boleto quando utliza banco de dados (produção)
                 If sFiltraBancos <> "N" Then
@@ -571,6 +571,7 @@ Partial Friend Class FrmEnviarBcos
 
         Catch ex As Exception
             Cursor = Cursors.Default
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Mensagem do Sistema")
         Finally
             Try
                 FileClose(intLinhas)
