@@ -236,10 +236,9 @@ Partial Class FrmEnviarBcos
 
             strsql = "SELECT "
 
-            ' This length counts whatever is stored, punctuation included, and feeds the first
-            ' detail field. The payer type further down is recomputed from digits only, so a
-            ' punctuated CPF of 14 characters gets '02' here but '01' there.
-            strsql = strsql & "Case When LENGTH(c.cpf_cnpj) < 14 Then '01' Else '02' End As strTipoInscricao, "
+            ' This length counts the stored value with the same punctuation removed as for the
+            ' payer type further down, and feeds the first detail field.
+            strsql = strsql & "Case When LENGTH(REPLACE(REPLACE(REPLACE(REPLACE(c.cpf_cnpj, '.', ''), '/', ''), '-', ''), '\\', '')) < 14 Then '01' Else '02' End As strTipoInscricao, "
             strsql = strsql & "c.cpf_cnpj As strNumeroInscricao, "
             strsql = strsql & "ub.zona As strZona, "
             strsql = strsql & "ub.livro As strLivro,"
@@ -541,7 +540,7 @@ Partial Class FrmEnviarBcos
 
                 FileClose(intArq)
 
-                MsgBox("Processo Concluído! Arquivo gerado: " & Trim(sNomeArquivo & "\" & nome_arquivo), MsgBoxStyle.Information, "Mensagem do Sistema")
+                MsgBox("Processo Concluído! Arquivo gerado: " & Trim(sNomeArquivo), MsgBoxStyle.Information, "Mensagem do Sistema")
 
                 If sFiltraBancos <> "N" Then
 
@@ -564,6 +563,8 @@ Partial Class FrmEnviarBcos
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            If intArq <> 0 Then FileClose(intArq)
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Mensagem do Sistema")
         End Try
 
     End Sub
