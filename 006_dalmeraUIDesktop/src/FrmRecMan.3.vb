@@ -153,12 +153,15 @@ Partial Friend Class frmRecMan
 
                     Next
 
+                Else
+                    MsgBox("Fatura não localizada!", MsgBoxStyle.Exclamation, "Mensagem do Sistema")
+                    Exit Sub
                 End If
 
                 If istrFlgst <> "C" Then   'se não foi cancelada
                     'caso a nota foi localizada
                     If Me.txtValor.Text <> "" And Val(Me.txtValor.Text) > 0 Then
-                        If istrFlgst = "P" Or (datapag <> "01/01/1900" And datapag <> "00:00:00") Then  '// se estiver paga, retorna se ja não está em manual baixa
+                        If istrFlgst = "P" Or (datapag <> "" And datapag <> "01/01/1900" And datapag <> "00:00:00") Then  '// se estiver paga, retorna se ja não está em manual baixa
                             ' This is only a warning. The invoice is still added below, which
                             ' records a second payment for it.
                             MsgBox("Esta fatura já foi paga em " & VB6.Format(datapag, "dd/mm/yyyy") & "!" & vbNewLine & "Se você clicar em baixar será gerado uma duplicidade.", MsgBoxStyle.Exclamation, "Mensagem do Sistema")
@@ -182,7 +185,7 @@ Partial Friend Class frmRecMan
                                 End With
                             Else
                                 '*** coloca itens na grid
-                                AdicionaItensGrid(Me.mfgDados, "BAIXA MANUAL NORMAL", Me.txtMesAno.Text, Me.txtNf.Text, Me.txtValor.Text, Me.txtVenc.Text, Me.dtpPagamento.Value, Me.txtZLC.Text, istrFlgst, "S", IIf(IsNumeric(Me.txtConsId.Text), Me.txtConsId.Text, 0), IIf(IsNumeric(Me.txtUnidId.Text), Me.txtUnidId.Text, 0))
+                                AdicionaItensGrid(Me.mfgDados, "BAIXA MANUAL NORMAL", Me.txtMAno.Text, Me.txtNf.Text, Me.txtValor.Text, Me.txtVenc.Text, Me.dtpPagamento.Value, Me.txtZLC.Text, istrFlgst, "S", IIf(IsNumeric(Me.txtConsId.Text), Me.txtConsId.Text, 0), IIf(IsNumeric(Me.txtUnidId.Text), Me.txtUnidId.Text, 0))
                             End If
                         Else
                             MsgBox("Esta fatura já foi inserida e está na lista!", MsgBoxStyle.Exclamation, "Mensagem do Sistema")
@@ -276,7 +279,7 @@ Partial Friend Class frmRecMan
                     ' The match compares the displayed text of columns 1 and 0. txtNf and column 1
                     ' are both filled from a Double, so they render the number the same way. Row
                     ' 0, the header, is scanned too.
-                    If .get_TextMatrix(intLin - 1, 1) = Me.txtNf.Text And .get_TextMatrix(intLin - 1, 0) = Me.txtMesAno.Text Then
+                    If .get_TextMatrix(intLin - 1, 1) = Me.txtNf.Text And .get_TextMatrix(intLin - 1, 0) = Me.txtMAno.Text Then
                         PesqFatura = True
                         ' Setting the loop variable to .Rows makes Next step past lngTam, so the
                         ' scan stops at the first match.

@@ -431,7 +431,7 @@ Partial Class frmRecMan
 
                 ' The grid description records the reason, the authorisation date as dd/mm/yyyy
                 ' and the login of the current user.
-                AdicionaItensGrid(Me.mfgDados, UCase(cmbMotivoBaixa.Text) & " - AUTORIZADO EM " & VB6.Format(Date.Now, "dd/mm/yyyy") & " POR: " & vUsuario.LOGIN, Me.txtMesAno.Text, Me.txtNf.Text,
+                AdicionaItensGrid(Me.mfgDados, UCase(cmbMotivoBaixa.Text) & " - AUTORIZADO EM " & VB6.Format(Date.Now, "dd/mm/yyyy") & " POR: " & vUsuario.LOGIN, Me.txtMAno.Text, Me.txtNf.Text,
                                   Me.txtValor.Text, Me.txtVenc.Text, Me.dtpPagamento.Value, Me.txtZLC.Text, istrFlgst, "S",
                                   IIf(IsNumeric(Me.txtConsId.Text), Me.txtConsId.Text, 0),
                                   IIf(IsNumeric(Me.txtUnidId.Text), Me.txtUnidId.Text, 0))

@@ -331,7 +331,7 @@ Partial Friend Class frmRecMan
                     ' The row is added with flag S. The reason is uppercased and stamped with
                     ' today's date and the login. Non-numeric ids become 0, and a non-numeric NF,
                     ' value or due date raises the error shown below.
-                    AdicionaItensGrid(mfgDados, UCase(txtMotivo.Text) & " - AUTORIZADO EM " & VB6.Format(Date.Now, "dd/mm/yyyy") & " POR: " & vUsuario.LOGIN, txtMesAno.Text, CDbl(txtNf.Text), CDbl(txtValor.Text), CDate(txtVenc.Text), dtpPagamento.Value, txtZLC.Text, istrFlgst, "S", CInt(IIf(IsNumeric(txtConsId.Text), txtConsId.Text, 0)), CInt(IIf(IsNumeric(txtUnidId.Text), txtUnidId.Text, 0)))
+                    AdicionaItensGrid(mfgDados, UCase(txtMotivo.Text) & " - AUTORIZADO EM " & VB6.Format(Date.Now, "dd/mm/yyyy") & " POR: " & vUsuario.LOGIN, txtMAno.Text, CDbl(txtNf.Text), CDbl(txtValor.Text), CDate(txtVenc.Text), dtpPagamento.Value, txtZLC.Text, istrFlgst, "S", CInt(IIf(IsNumeric(txtConsId.Text), txtConsId.Text, 0)), CInt(IIf(IsNumeric(txtUnidId.Text), txtUnidId.Text, 0)))
 
                 Else
                     MsgBox("Para efetuar esta baixa você deve informar o motivo!", MsgBoxStyle.Exclamation, "Mensagem do Sistema")
