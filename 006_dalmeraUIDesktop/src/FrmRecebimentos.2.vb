@@ -84,7 +84,7 @@ Partial Class FrmRecebimentos
 
             ' A bank index of 0, or no selection (-1), passes 0. Otherwise the item data of the
             ' chosen bank is passed.
-            Call RelatorioPaisagemMontaTabelaRecebimentos(cmbOpcao.SelectedIndex, istrTabela, ProgressBar, lblInfo, lblPerc, Nothing, Nothing, False, 0, 0, 0, 0, 0, 0, 0, 0, 0, "LDCI", 0, dtpIni.Value, dtpFim.Value, chkReserva.CheckState = CheckState.Checked, chkSomenteMiicrogeradoras.CheckState = CheckState.Checked, opbSomenteMGSefaz.Checked, opbSomenteMGNaoSefaz.Checked, sRelatorio, IIf(cmbbancos.SelectedIndex > 0, VB6.GetItemData(cmbbancos, cmbbancos.SelectedIndex), 0), bExportacaoPlanilha)
+            Call RelatorioPaisagemMontaTabelaRecebimentos(cmbOpcao.SelectedIndex, istrTabela, ProgressBar, lblInfo, lblPerc, Nothing, Nothing, False, 0, 0, 0, 0, 0, 0, 0, 0, 0, "LDCI", 0, dtpIni.Value, dtpFim.Value, chkReserva.CheckState = CheckState.Checked, chkSomenteMiicrogeradoras.CheckState = CheckState.Checked, opbSomenteMGSefaz.Checked, opbSomenteMGNaoSefaz.Checked, sRelatorio, If(cmbbancos.SelectedIndex > 0, VB6.GetItemData(cmbbancos, cmbbancos.SelectedIndex), 0), bExportacaoPlanilha)
 
             lblInfo.Text = IIf(chkPlanilha.Checked = True, "Montando Planilha...", " Montando Relatório...")
             lblInfo.Refresh()
@@ -215,6 +215,15 @@ Partial Class FrmRecebimentos
                 ExcelAPP.Quit()
                 MessageBox.Show("Planilha gerada com sucesso !", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 'ENDR: FECHAR PROCESSO
+                Call LigDes(True)
+
+                lEtiqueta.TABLE = istrTabela
+                lEtiquetaItens.TABLE = istrTabela & "_itens"
+                lEtiquetaItensContabilidade.TABLE = istrTabela & "_itensContabilidade"
+
+                lRepositorioEtiqueta.Execute_1(lEtiqueta)
+                lRepositorioEtiquetaItens.Execute_1(lEtiquetaItens)
+                lRepositorioEtiquetaItensContabilidade.Execute_1(lEtiquetaItensContabilidade)
 
             ElseIf chkPlanilha.Checked = False Then
 
@@ -230,8 +239,8 @@ Partial Class FrmRecebimentos
                     lstrTotal = CabecaRel()
 
                     ' d1 counts calendar days between the pickers. With d1 = 0 the loop runs once;
-                    ' with d1 = 2 it runs for i = 0 to 3.
-                    Dim d1 As Integer = DateDiff(DateInterval.Day, dtpIni.Value, dtpFim.Value)
+                    ' with d1 = 2 it runs for i = 0 to 2.
+                    Dim d1 As Integer = DateDiff(DateInterval.Day, dtpIni.Value.Date, dtpFim.Value.Date)
                     Dim dtIniRel, dtFimRel As Date
                     Dim i As Integer
 
@@ -240,7 +249,7 @@ Partial Class FrmRecebimentos
                     ' it.
                     dtFimRel = dtpIni.Value
 
-                    For i = 0 To d1 + IIf(d1 = 0, 0, 1)
+                    For i = 0 To d1
                         dtIniRel = DateAdd(DateInterval.Day, i, dtFimRel)
                         lblInfo.Text = " Imprimindo dia " & dtIniRel
 
@@ -301,6 +310,7 @@ Partial Class FrmRecebimentos
 
 
                     MessageBox.Show("Não há registros para o relatório escolhido! ", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    Cursor = Cursors.Default
                     Exit Sub
                 End If
 
@@ -406,6 +416,24 @@ Partial Class FrmRecebimentos
 
             Exit Sub
         Catch ex As Exception
+            Cursor = Cursors.Default
+            Call LigDes(True)
+            Try
+                If ExcelAPP IsNot Nothing Then
+                    ExcelAPP.Quit()
+                End If
+            Catch
+            End Try
+            Try
+                lEtiqueta.TABLE = istrTabela
+                lEtiquetaItens.TABLE = istrTabela & "_itens"
+                lEtiquetaItensContabilidade.TABLE = istrTabela & "_itensContabilidade"
+                lRepositorioEtiqueta.Execute_1(lEtiqueta)
+                lRepositorioEtiquetaItens.Execute_1(lEtiquetaItens)
+                lRepositorioEtiquetaItensContabilidade.Execute_1(lEtiquetaItensContabilidade)
+            Catch
+            End Try
+            MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End Try
 
