@@ -45,7 +45,7 @@ Partial Class FrmRecebimentos
         Dim lioneEmpresa As New dalmera.BLL.Repositorio.repositorioEmpresa
         Dim ldtPeri2 As Object
 
-        ' Any exception ends all remaining passes without a message. The three tables keep
+        ' Any exception ends all remaining passes and shows its message. The three tables keep
         ' whatever rows were added before it.
         Try
 
@@ -359,7 +359,7 @@ Partial Class FrmRecebimentos
             Next
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Sub
