@@ -78,7 +78,7 @@ Partial Class FrmRecebimentos
             ' Both header strings must be non-empty. larrCabecalho needs at least 3 items and
             ' larrCabecalho_1 at least 20, because every row below indexes them directly.
             If lstrCabecalho <> "" Then larrCabecalho = lstrCabecalho.Split("|")
-            lstrDtImpresso = Format(adteFaixa, "dd/mm/yyyy")
+            lstrDtImpresso = Format(adteFaixa, "dd/MM/yyyy")
             If lstrCabecalho_1 <> "" Then larrCabecalho_1 = lstrCabecalho_1.Split("|")
             ' One heading row per distinct bank paid on this date, written before any class rows.
             lstrSQL = "SELECT distinct(banco) as idbanco, NMBANCO  FROM " + istrTabela + "  WHERE datapag = '" + Format(adteFaixa, "yyyy-MM-dd") + "'"
@@ -239,9 +239,9 @@ Partial Class FrmRecebimentos
                 'ABRIMOS MAIS UM BLOCO PARA REGISTRO CONTABIL
                 lintNumRegistros = 7
                 lblnItemOK = False
-                ' DISTINCT covers city and zone together, so a zone shared by several cities is
-                ' listed once per city and gets one step per occurrence.
-                lstrSQL = "SELECT distinct a.cidade, b.zona FROM CIP a inner join MUNIC b on (a.cidade = b.cod) "
+                ' DISTINCT covers the zone alone, so a zone shared by several cities is listed
+                ' once and gets a single step.
+                lstrSQL = "SELECT distinct b.zona FROM CIP a inner join MUNIC b on (a.cidade = b.cod) "
                 lentTempReceitItensZenroZa.TABLE = lstrSQL
                 ldtblDados = lrepTempReceitItensZenroZa.Execute_2(lentTempReceitItensZenroZa)
                 lstrCidadeZona = ""

@@ -115,7 +115,7 @@ Partial Friend Class FrmRecebimentos
                 strCabec = lstrCabecalho.Split("|")
             End If
 
-            strPeriodo = Format(adteFaixa, "dd/mm/yyyy")
+            strPeriodo = Format(adteFaixa, "dd/MM/yyyy")
 
             'trecho carrega array com os dados do cabeçalho personalizável
 
@@ -336,7 +336,7 @@ Partial Friend Class FrmRecebimentos
                 Dim taxas_ath As Boolean = False
 
                 'aqui ele pega obngrupo com zona reais
-                sSQL = "SELECT distinct a.cidade, b.zona FROM CIP a inner join MUNIC b on (a.cidade = b.cod) "
+                sSQL = "SELECT distinct b.zona FROM CIP a inner join MUNIC b on (a.cidade = b.cod) "
 
                 tEntTempRecBtos_Itens_contabilidade.TABLE = sSQL
 
