@@ -117,6 +117,7 @@ Partial Friend Class FrmRecebimentos
             End If
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
 
@@ -125,7 +126,7 @@ Partial Friend Class FrmRecebimentos
             NomeArquivo()
             cmdArquivo.Enabled = True
         Else
-            cmdArquivo.Enabled = True
+            cmdArquivo.Enabled = (cmbOpcao.SelectedIndex = 1)
         End If
     End Sub
 
