@@ -78,7 +78,7 @@ Partial Friend Class FrmRecebimentos
             'Laço externo para capturar os cabeçalhos de lote
             Dim flgCaixa As Boolean = False
 
-            strSQL = "SELECT distinct a.cidade, b.zona " &
+            strSQL = "SELECT distinct b.zona " &
                      "FROM CIP a " &
                      "inner join MUNIC b on (a.cidade = b.cod) "
 
@@ -90,8 +90,7 @@ Partial Friend Class FrmRecebimentos
             strNomeZona = ""
             If dt_ItensLote.Rows.Count > 0 Then
                 For Each dr As DataRow In dt_ItensLote.Rows
-                    ' Each distinct city and zone row adds one entry, so a zone with several
-                    ' cities appears more than once. A null zone adds an empty entry.
+                    ' Each distinct zone row adds one entry. A null zone adds an empty entry.
                     strNomeZona = strNomeZona & IIf(IsDBNull(dr.Item("zona")) = True, "", dr.Item("zona")) & ";"
                 Next
             Else
@@ -174,6 +173,7 @@ Partial Friend Class FrmRecebimentos
                         ExcelPlanilha.Cells(intLinha, 8).value = "R"
 
                         intNro = 0
+                        dblTotal_Diferenca = 0
 
                         For lintCount = 2 To lintParc
                             ' This is reset every pass so that only zone passes advance intNro.
