@@ -23,9 +23,9 @@ Partial Class FrmRecebimentos
             lstrExt = "xlsx"
 
             If chk_exportacaoDiversos.Checked Then
-                istrNmArq = "Exportação_" & "Arrecadação_" & gstrEmpresa_Sigla & "_" & VB6.Format(dtpIni.Value, "MMYYYY") & "_" & Format(Now, "ddmmyyyyhhmmss")
+                istrNmArq = "Exportação_" & "Arrecadação_" & gstrEmpresa_Sigla & "_" & VB6.Format(dtpIni.Value, "MMYYYY") & "_" & Format(Now, "ddMMyyyyHHmmss")
             Else
-                istrNmArq = "Contabilização_" & "Arrecadação_" & gstrEmpresa_Sigla & "_" & VB6.Format(dtpIni.Value, "MMYYYY") & "_" & Format(Now, "ddmmyyyyhhmmss")
+                istrNmArq = "Contabilização_" & "Arrecadação_" & gstrEmpresa_Sigla & "_" & VB6.Format(dtpIni.Value, "MMYYYY") & "_" & Format(Now, "ddMMyyyyHHmmss")
             End If
 
 

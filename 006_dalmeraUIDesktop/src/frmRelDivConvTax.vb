@@ -232,7 +232,7 @@ Public Class frmRelDivConvTax
 
             Dim Extensao As String = "xlsx"
             Dim Ret As String
-            istrNmArq = "Exportação_Convênios_" & gstrEmpresa_Sigla & "_" & Format(Now, "ddmmyyyyhhmmss")
+            istrNmArq = "Exportação_Convênios_" & gstrEmpresa_Sigla & "_" & Format(Now, "ddMMyyyyHHmmss")
             Ret = StrReverse(txtArquivo.Text)
             txtArquivo.Text = StrReverse(Mid(Ret, InStr(Ret, "\"))) & istrNmArq & "." & Extensao
             Application.DoEvents()
