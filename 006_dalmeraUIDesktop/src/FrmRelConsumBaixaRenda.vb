@@ -216,7 +216,7 @@ Friend Class FrmRelConsumBaixaRenda
                     Next
                 End If
 
-                ds.Tables.Add(dtAux)
+                ds.Tables.Add(dTable)
 
                 ' The report binds to its data by this table name.
                 ds.Tables(0).TableName = "REL_CONSUMIDORES_BAIXA_RENDA"

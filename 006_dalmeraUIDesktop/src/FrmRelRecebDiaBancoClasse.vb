@@ -372,7 +372,6 @@ Friend Class FrmRelRecebDiaBancoClasse
         Dim dc1 As DataColumn
         Dim ds1 As DataSet
         Dim strQuery As String
-        Dim bytImagem() As Byte
         Dim objEmpresa As New entidadeEmpresa
         Dim repositorioEmpresa As New repositorioEmpresa
 
@@ -467,12 +466,12 @@ Friend Class FrmRelRecebDiaBancoClasse
                                     row("REVERSOIMPORTE"),
                                     row("TOTAL"),
                                     row("NCONS"),
-                                    bytImagem)
+                                    LImagem)
 
                     Next
                 End If
 
-                ds1.Tables.Add(dtAux)
+                ds1.Tables.Add(dt1)
                 ' This name must match the table the report definition binds to.
                 ds1.Tables(0).TableName = "REL_RECEBIMENTO_DIA_BANCO_CLASSE"
 

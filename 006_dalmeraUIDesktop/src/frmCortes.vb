@@ -944,7 +944,7 @@ Friend Class frmCortes
                     Next
                 End If
 
-                ds_aux2.Tables.Add(dtTable)
+                ds_aux2.Tables.Add(dtTable_aux2)
                 ds_aux2.Tables(0).TableName = "REL_CORTES"
 
             End If

@@ -196,7 +196,7 @@ Partial Class frmRecMan
 
                 End If
 
-                ds.Tables.Add(dt2)
+                ds.Tables.Add(dt3)
                 ' The table name must match the one the report was designed against, or the report
                 ' finds no data.
                 ds.Tables(0).TableName = "REL_RECEBIMENTO_MANUAL"
