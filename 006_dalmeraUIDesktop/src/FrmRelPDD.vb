@@ -209,6 +209,8 @@ Friend Class FrmRelPDD
                                 strClasse = "P. Púb. Federal"
                             ElseIf Strings.Left(strClasse1, 2) = "64" Then
                                 strClasse = "Iluminação Púb."
+                            Else
+                                strClasse = "Indefinido"
                             End If
 
                         Case "7"    'Servico Publico
@@ -407,6 +409,15 @@ Friend Class FrmRelPDD
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: FrmRelPDD_FormClosed", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Keeps the window open while a run is in progress (the close button is then disabled).
+    ''' </summary>
+    Private Sub FrmRelPDD_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+        If e.CloseReason = CloseReason.UserClosing AndAlso Not cmdFechar.Enabled Then
+            e.Cancel = True
+        End If
     End Sub
 
     ''' <summary>
