@@ -119,7 +119,7 @@ Friend Class FrmRelRecebDiaBanco
             cmdFechar.Enabled = False
 
             ' SelecionaNFs runs the same Select_15 query as MontaTabela only to check for
-            ' invoices. On an exception it returns False, the Boolean default.
+            ' invoices. An exception there is passed on to the Catch below.
             If SelecionaNFs() Then
 
                 lstrCabecalho = CabecaRel()
@@ -159,9 +159,12 @@ Friend Class FrmRelRecebDiaBanco
                 ds_Relatorio.Tables.Item(0).TableName = "REL_ARRECADACAO_RECEBIMENTO_DIA_BANCO"
 
                 ' SelecionaNFs found invoices, but the report build can still add no rows, for
-                ' example after an exception in RelBancoDiario.
+                ' example when the summary query returns nothing.
                 If ds_Relatorio.Tables.Item(0).Rows.Count = 0 Then
                     MessageBox.Show("Não há registros para o relatório escolhido! ", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    cmdImprimir.Enabled = True
+                    cmdFechar.Enabled = True
+                    Me.Cursor = Cursors.Default
                     Exit Sub
                 End If
 
@@ -204,6 +207,11 @@ Friend Class FrmRelRecebDiaBanco
             Me.Cursor = Cursors.Default
 
         Catch excep As Exception
+
+            Me.Cursor = Cursors.Default
+            cmdImprimir.Enabled = True
+            cmdFechar.Enabled = True
+            Throw
 
         End Try
     End Sub
@@ -257,6 +265,8 @@ Friend Class FrmRelRecebDiaBanco
             End If
 
         Catch excep As Exception
+
+            Throw
 
         End Try
     End Function
@@ -602,6 +612,7 @@ Friend Class FrmRelRecebDiaBanco
             lstrSQL = lstrSQL & "       SUM(TOTAL)     AS TOTAL "
             lstrSQL = lstrSQL & "  FROM " & istrTabela & " "
             lstrSQL = lstrSQL & " GROUP BY DATAPAG, BANCO "
+            lstrSQL = lstrSQL & " ORDER BY DATAPAG, BANCO "
             MontaSQL = lstrSQL
 
         Catch excep As Exception
@@ -679,7 +690,7 @@ Friend Class FrmRelRecebDiaBanco
             lEntTempRecbtosDiaBanco.TABLE = lstrSQL
             lrstControle2 = lRepTempRecbtosDiaBanco.Execute_2(lEntTempRecbtosDiaBanco)
 
-            If lrstControle2.Columns.Count > 0 Then
+            If lrstControle2.Rows.Count > 0 Then
 
                 BarraProgresso(ProgressBar, lblPerc, lblInfo, 0, lrstControle2.Columns.Count, "")
 
@@ -843,6 +854,7 @@ Friend Class FrmRelRecebDiaBanco
 
         Catch excep As Exception
 
+            Throw
 
         End Try
 
