@@ -6,7 +6,7 @@ Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 
 ''' <summary>
 ''' This form builds a temporary per-invoice table from the paid invoices in a range, collapses it
-''' by day, bank and class into a shared AUX table, and prints that table.
+''' by day, bank and class into a per-session AUX table, and prints that table.
 ''' </summary>
 Friend Class FrmRelRecebDiaBancoClasse
 	Dim istrTabela As String
@@ -65,8 +65,8 @@ Friend Class FrmRelRecebDiaBancoClasse
             ' digits of the login. This lets the name be joined into DDL unquoted. For example,
             ' "PC-01" and "user.1" give temp_recbtos_bancos_classePC01user1.
             Dim vNomeComputador As String = System.Text.RegularExpressions.Regex.Replace(My.Computer.Name, "[^a-zA-Z0-9]", "")
-            ' This table is separate per machine and login. AUX_RECEBIMENTO_DIA_BANCO_CLASSE has a
-            ' fixed name and is shared by every session.
+            ' This table is separate per machine and login, and so is the AUX table named from
+            ' it.
             istrTabela = "temp_recbtos_bancos_classe" & vNomeComputador & System.Text.RegularExpressions.Regex.Replace(vUsuario.LOGIN.ToLower, "[^a-z0-9]", "")
             dtpIni.Value = VB6.Format(Date.Now, "dd/mm/yyyy")
             ' The end date is built as a day/month/year string, so the conversion to a date relies
@@ -84,9 +84,8 @@ Friend Class FrmRelRecebDiaBancoClasse
         Try
             objExecAtualizaBancoDados.QUERY_NAME = "drop table if exists " & istrTabela
             repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
-            ' Dropping the shared AUX table also removes it for any other session that is using
-            ' it.
-            objExecAtualizaBancoDados.QUERY_NAME = "drop table if exists AUX_RECEBIMENTO_DIA_BANCO_CLASSE"
+            ' The AUX table belongs to this session only.
+            objExecAtualizaBancoDados.QUERY_NAME = "drop table if exists " & istrTabela & "_aux"
             repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
             objExecAtualizaBancoDados.QUERY_NAME = "drop table if exists " & istrTabela & "_itens"
             repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
@@ -102,9 +101,13 @@ Friend Class FrmRelRecebDiaBancoClasse
             Dim vQuery As String = ""
             ' The AUX table is cleared before the range check, so a rejected range still leaves it
             ' empty.
-            vQuery = "DELETE FROM AUX_RECEBIMENTO_DIA_BANCO_CLASSE"
+            vQuery = "DELETE FROM " & istrTabela & "_aux"
 
             objExecAtualizaBancoDados.QUERY_NAME = vQuery
+            repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
+            objExecAtualizaBancoDados.QUERY_NAME = "DELETE FROM " & istrTabela
+            repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
+            objExecAtualizaBancoDados.QUERY_NAME = "DELETE FROM " & istrTabela & "_itens"
             repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
             If DateTime.Compare(dtpIni.Value, dtpFim.Value) > 0 Then
@@ -228,7 +231,7 @@ Friend Class FrmRelRecebDiaBancoClasse
                     ' SET assigns by column name, so the order here need not follow the CREATE
                     ' TABLE. Numbers are concatenated with the current culture's format and stored
                     ' as text.
-                    strComando = "INSERT INTO AUX_RECEBIMENTO_DIA_BANCO_CLASSE SET "
+                    strComando = "INSERT INTO " & istrTabela & "_aux SET "
                     strComando = strComando & "NCONS = '" & intNumNf & "' ,"
                     strComando = strComando & "TIPO = '" & datepag & "' ,"
                     strComando = strComando & "DATAPAG = '" & datepag & "',"
@@ -420,7 +423,7 @@ Friend Class FrmRelRecebDiaBancoClasse
                 ds1 = New DataSet
 
                 strQuery = ""
-                strQuery = "SELECT * FROM AUX_RECEBIMENTO_DIA_BANCO_CLASSE "
+                strQuery = "SELECT * FROM " & istrTabela & "_aux "
 
                 objAtualizaBancoDados.QUERY_NAME = strQuery
                 ' Rows come back in table order. The grouping order was set when
@@ -560,11 +563,11 @@ Friend Class FrmRelRecebDiaBancoClasse
             repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
 
-            objExecAtualizaBancoDados.QUERY_NAME = "drop table if exists AUX_RECEBIMENTO_DIA_BANCO_CLASSE"
+            objExecAtualizaBancoDados.QUERY_NAME = "drop table if exists " & istrTabela & "_aux"
             repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
             strComandoSQL = ""
-            strComandoSQL = "create table AUX_RECEBIMENTO_DIA_BANCO_CLASSE ("
+            strComandoSQL = "create table " & istrTabela & "_aux ("
             strComandoSQL = strComandoSQL & "NCONS VARCHAR(20),"
             strComandoSQL = strComandoSQL & "TIPO VARCHAR(20),"
             strComandoSQL = strComandoSQL & "DATAPAG VARCHAR(20),"
@@ -1255,8 +1258,8 @@ Friend Class FrmRelRecebDiaBancoClasse
                     repositorioExecAtualizaBancoDados.Consultar(objExecAtualizaBancoDados)
                 End If
 
-                ' bValidacao is a form field. It is set only on these two paths, so an exception
-                ' before this point leaves the value from the previous run in place.
+                ' bValidacao is a form field. It is set on these two paths and cleared in the
+                ' Catch below.
                 bValidacao = True
             Else
 
@@ -1265,6 +1268,7 @@ Friend Class FrmRelRecebDiaBancoClasse
             End If
 
         Catch excp As Exception
+            bValidacao = False
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - " & "Rotina: RelatorioPaisagemMontaTabela_MG", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
