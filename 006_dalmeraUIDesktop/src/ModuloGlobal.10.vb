@@ -53,7 +53,7 @@ Partial Module ModuloGlobal
             fRetornaIBGE = sCAMPO
 
         Catch ex As Exception
-
+            MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: fRetornaIBGE", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
