@@ -242,8 +242,8 @@ Partial Module ModuloGlobal
         consulta += " " & sTabela & ".`datapag` AS `data_pagamento`," & vbCrLf
         consulta += " `BUSCAVALORITEM`(" & sTabela & ".`itensserv`,'0302022011') AS `reverso_fora_de__ponta`," & vbCrLf
         consulta += " `BUSCAVALORITEM`(" & sTabela & ".`itensserv`,'0302010190') AS `kwh_faturado__ponta`," & vbCrLf
-        consulta += " `BUSCAVALORITEM`(" & sTabela & ".`itensserv`,'0302010390') AS `kwh_faturado__Intermediaria`," & vbCrLf
-        consulta += " `BUSCAVALORITEM`(" & sTabela & ".`itensserv`,'0302010290') AS `kwh_faturado__fora_ponta`," & vbCrLf
+        consulta += " `BUSCAVALORITEM`(" & sTabela & ".`itensserv`,'0302010290') AS `kwh_faturado__Intermediaria`," & vbCrLf
+        consulta += " `BUSCAVALORITEM`(" & sTabela & ".`itensserv`,'0302010390') AS `kwh_faturado__fora_ponta`," & vbCrLf
         consulta += " `BUSCAVALORITEM`(" & sTabela & ".`itensserv`,'0302010123') AS `dif_demanda_contr_fora_ponta`," & vbCrLf
         consulta += " 0 as Leitura_Anterior, " & vbCrLf
         consulta += " 0 as Leitura_Atual, " & vbCrLf
