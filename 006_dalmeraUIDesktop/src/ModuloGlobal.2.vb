@@ -90,7 +90,7 @@ Partial Module ModuloGlobal
         ' swapped for a dot, e.g. 12,5 becomes 12.5.
         strSQL += "           (`tipo` = 'F' AND (" & Replace(adblQtdConsumo, ",", ".") & " BETWEEN `faixa_ini` AND `faixa_fim`)) "
         strSQL += "          ) "
-        strSQL += "      AND " & Replace(adblQtdConsumo, ",", ".") & " BETWEEN `faixa_ini` AND `faixa_fim` "
+        strSQL += "      AND " & Replace(adblQtdConsumo, ",", ".") & " >= `faixa_ini` "
         ' Among matches, the most recent rule dated on or before the reading wins. LIMIT returns
         ' at most one row, so the loop below runs at most once.
         strSQL += " ORDER BY `grupo` ASC, `data` DESC, faixa_fim DESC , faixa_ini DESC LIMIT 0, 1 "
