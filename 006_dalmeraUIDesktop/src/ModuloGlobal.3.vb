@@ -54,8 +54,7 @@ Partial Module ModuloGlobal
 
         Dim intI As Integer
 
-        ' Any error is swallowed and the function returns 0, because the function name is then
-        ' never assigned.
+        ' Any error is passed on to the caller.
         Try
 
             ' Flag type 3 counts only when its date falls after the previous reading and on or
@@ -190,7 +189,7 @@ Partial Module ModuloGlobal
                     End If
 
                     'Se bandeira atual diferente da anterior calcula proporcional...
-                    dteDia = adteLeitAnterior
+                    dteDia = DateAdd("d", 1, adteLeitAnterior)
 
                     ' A flag that started the day after the previous reading gives 0 previous
                     ' days, so the result is simply ValorAux.
@@ -199,7 +198,7 @@ Partial Module ModuloGlobal
                     ElseIf intNrDiasBAM = 0 And intNrDiasBVM >= 1 Then
                         dblRet = dblMedia * intNrDiasBVM
                     Else
-                        ' In the example, days 1 to 9 add the previous value and days 10 to 19
+                        ' In the example, days 2 to 9 add the previous value and days 10 to 20
                         ' add the current value. That is 19 values, which matches the divisor.
                         While dteDia < dteVigencia
                             'Calcula a tarifa média partindo da data de leitura anterior...
@@ -210,7 +209,7 @@ Partial Module ModuloGlobal
                             dteDia = DateAdd("d", 1, dteDia)
                         End While
 
-                        While dteDia >= dteVigencia And dteDia < adteLeitAtual
+                        While dteDia >= dteVigencia And dteDia <= adteLeitAtual
                             'Calcula a tarifa média partindo da data de leitura anterior...
                             dblRet = dblRet + ValorAux
                             dteDia = DateAdd("d", 1, dteDia)
@@ -231,7 +230,7 @@ Partial Module ModuloGlobal
             TarifaProporcionalBandeira = Convert.ToDouble(Format(dblRet, "#,##0.00"))
 
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Function
@@ -359,8 +358,8 @@ Partial Module ModuloGlobal
 
         Catch ex As Exception
 
-            ' Returns 0 on any error, since the result was never assigned.
-            Exit Function
+            ' Any error is passed on to the caller.
+            Throw
 
         End Try
 
