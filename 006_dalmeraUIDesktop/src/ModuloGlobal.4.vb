@@ -140,14 +140,14 @@ Partial Module ModuloGlobal
                                     ' calcula qtd de dias de atraso no mes de vencimento
                                     ' numero de dias do mes - dia do vencimento
                                     ' ============================================================
-                                    If CDbl(Right(CStr(adblMesAtual), 2)) = adteVCTo.Month And Month(adteEmissao) <> Month(adteVCTo) Then
+                                    If adblMesAtual = CDbl(Format(adteVCTo, "yyyyMM")) And adblMesFim <> CDbl(Format(adteVCTo, "yyyyMM")) Then
                                         atbVcto(1, ai) = DateTime.DaysInMonth(CInt(Left(CStr(adblMesAtual), 4)), CInt(Right(CStr(adblMesAtual), 2))) - (adteVCTo.Day())
                                         atbEmissao(1, ai) = DateTime.DaysInMonth(CInt(Left(CStr(adblMesAtual), 4)), CInt(Right(CStr(adblMesAtual), 2))) - (adteVCTo.Day())
-                                    ElseIf CDbl(Right(CStr(adblMesAtual), 2)) = adteVCTo.Month And Month(adteEmissao) = Month(adteVCTo) Then
+                                    ElseIf adblMesAtual = CDbl(Format(adteVCTo, "yyyyMM")) And adblMesFim = CDbl(Format(adteVCTo, "yyyyMM")) Then
                                         atbVcto(1, ai) = adteEmissao.Day - adteVCTo.Day
                                         atbEmissao(1, ai) = adteEmissao.Day - adteVCTo.Day
                                     Else
-                                        If CDbl(Right(CStr(adblMesAtual), 2)) = adteEmissao.Month Then
+                                        If adblMesAtual = adblMesFim Then
                                             atbVcto(1, ai) = adteEmissao.Day
                                             atbEmissao(1, ai) = adteEmissao.Day
                                         Else
@@ -262,7 +262,7 @@ Partial Module ModuloGlobal
                                         If ano = 12 Then
                                             astrMesAnoFatur = "01/" & CStr(mes + 1)
                                         Else
-                                            astrMesAnoFatur = CStr(ano + 1) & "/" & CStr(mes)
+                                            astrMesAnoFatur = (ano + 1).ToString("00") & "/" & CStr(mes)
                                         End If
 
                                     Else
@@ -305,7 +305,7 @@ Partial Module ModuloGlobal
                 End If
             End With
         Catch lEx As Exception
-
+            Throw
         End Try
     End Sub
 
