@@ -170,6 +170,7 @@ Partial Module ModuloGlobal
 
             BuscaConsumo = lngConsumoT
         Catch ex As Exception
+            Throw
         End Try
 
     End Function
@@ -288,6 +289,7 @@ Partial Module ModuloGlobal
             strSQL = "SELECT * "
             strSQL &= "  FROM `tarifas_composicao` "
             strSQL &= " WHERE referencia <= '" & VB6.Format(adteReferencia, "yyyy-MM-dd") & "' "
+            strSQL &= " ORDER BY referencia DESC "
             strSQL &= " LIMIT 0, 1"
 
             entidade.QUERY_NAME = strSQL
@@ -331,6 +333,7 @@ Partial Module ModuloGlobal
             entidade.QUERY_NAME = sql
             repositorio.Execute(entidade)
         Catch ex As Exception
+            Throw
         End Try
 
     End Sub
@@ -362,6 +365,7 @@ Partial Module ModuloGlobal
             entidade.QUERY_NAME = sql
             repositorio.Execute(entidade)
         Catch ex As Exception
+            Throw
         End Try
 
     End Sub
@@ -506,7 +510,7 @@ ProcessEnd:
                     Else
                         ' Tens and units are joined with " e ". Example: 45 gives Quarenta e
                         ' Cinco.
-                        getDecimal = arr(number \ 10 - 2) & " e " & getDecimal(number Mod 10) & " "
+                        getDecimal = arr(number \ 10 - 2) & " e " & getDecimal(number Mod 10)
                     End If
                 Case Else
                     getDecimal = ""
