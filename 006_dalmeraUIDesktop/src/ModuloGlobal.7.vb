@@ -52,7 +52,7 @@ Partial Module ModuloGlobal
             conAtualizaBancoDados.Execute(objCon)
 
         Catch ex As Exception
-            Exit Sub
+            MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: AtualizaSituacaoUnidadeLC" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
@@ -312,15 +312,13 @@ Partial Module ModuloGlobal
                     ctrl_form_LimpaCamposPadrao(afrmAux)
                     MsgBox("Registro eliminado!", vbInformation, "Mensagem do Sistema")
 
-                    If MsgBox("Deseja desativar este registro!", vbYesNo + vbDefaultButton2, "Mensagem do Sistema") = vbYes Then
+                ElseIf MsgBox("Deseja desativar este registro!", vbYesNo + vbDefaultButton2, "Mensagem do Sistema") = vbYes Then
 
-                        strSQL = "UPDATE " & astrTabela & " SET `ativo` = 0 WHERE " & strWhere
+                    strSQL = "UPDATE " & astrTabela & " SET `ativo` = 0 WHERE " & strWhere
 
-                        ' executa QUERY
-                        objCon.QUERY_NAME = strSQL
-                        conAtualizaBancoDados.Execute(objCon)
-
-                    End If
+                    ' executa QUERY
+                    objCon.QUERY_NAME = strSQL
+                    conAtualizaBancoDados.Execute(objCon)
 
                 End If
 
@@ -403,6 +401,7 @@ Partial Module ModuloGlobal
                                 ' rindo cada campo da tabela carregado na SQL
                                 I = 0
                                 For Each column As DataColumn In conCamposTabela.Columns
+                                    I = column.Ordinal
 
                                     For Each ControlName In afrmAux.Controls
 
