@@ -521,7 +521,7 @@ Partial Module ModuloGlobal
                 Dim sNumCliente = GetConfig("numero.cliente.banco.sicoob")
                 Dim strLinhaDigNocodbarra, arLinhadigitavel
                 ' strVencimento must convert to a Date. If the call fails it returns Nothing,
-                ' Split then yields one empty element, and index 2 throws into the empty Catch,
+                ' Split then yields one empty element, and index 2 throws into the Catch,
                 ' leaving the ByRef outputs unchanged.
                 strLinhaDigNocodbarra = fRetornaNossoNumeroLinhaDigitavelCodBarras(sNumCooperativa, sNumCliente, "01", "01", 1, strVencimento, adblValor)
 
@@ -551,6 +551,7 @@ Partial Module ModuloGlobal
             End If
 
         Catch ex As Exception
+            MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: MontaCodBarras" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 End Module
