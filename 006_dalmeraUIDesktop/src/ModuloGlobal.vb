@@ -200,9 +200,9 @@ Partial Module ModuloGlobal
         ' Backslash is escaped before the quote so the escape characters are not doubled.
         lStrSql = lStrSql & "  WHERE num = '" & Replace(Replace(lStrCodigo, "\", "\\"), "'", "\'") & "'"
         ' A date equal to 01/01/1900 counts as not supplied. A current reading date takes the
-        ' newest referencia, and a previous reading date takes the oldest.
+        ' newest referencia, and a previous reading date alone takes the oldest.
         If ldtDataLeituraAtual <> CDate("01/01/1900") Then lStrSql = lStrSql & " ORDER BY referencia Desc "
-        If ldtDataLeituraAnter <> CDate("01/01/1900") Then lStrSql = lStrSql & " ORDER BY referencia "
+        If ldtDataLeituraAnter <> CDate("01/01/1900") And ldtDataLeituraAtual = CDate("01/01/1900") Then lStrSql = lStrSql & " ORDER BY referencia "
         lStrSql = lStrSql & " LIMIT 1"
 
         Try
@@ -316,7 +316,7 @@ Partial Module ModuloGlobal
                     ' A null limit becomes 0, so that row only fits zero consumption in the
                     ' branches that test the limit.
                     lDblConsumoLimite = IIf(IsDBNull(rowAliquota.Item("limitkwh")) = True, 0, rowAliquota.Item("limitkwh"))
-                    lDblAliquota = CDbl(Replace(IIf(IsDBNull(rowAliquota.Item("valor")) = True, 0, rowAliquota.Item("valor")), ",", "."))
+                    lDblAliquota = Val(Replace(IIf(IsDBNull(rowAliquota.Item("valor")) = True, 0, rowAliquota.Item("valor")), ",", "."))
 
                     ' Classes with no Case here, such as 65, match nothing. The function then
                     ' returns 0, which is also the result when no row fits or any error is caught.

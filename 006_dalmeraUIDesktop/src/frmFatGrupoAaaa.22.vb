@@ -42,7 +42,7 @@ Partial Public Class frmFatGrupoAaaa
                 For Each row As DataRow In rst.Rows
                     lstrNum_ICMS = IIf(IsDBNull(row("num")) = True, "", row("num"))
                     ldblLimitKwh_ICMS = IIf(IsDBNull(row("limitkwh")) = True, 9999999, row("limitkwh"))
-                    ldblValor_ICMS = Replace(IIf(IsDBNull(row("valor")) = True, 0, row("valor")), ",", ".")
+                    ldblValor_ICMS = Val(Replace(IIf(IsDBNull(row("valor")) = True, 0, row("valor")), ",", "."))
 
                     If lstrNum_ICMS = "40" & astrUf & "A00001" Or lstrNum_ICMS = "40" & astrUf & "A00012" Then
                         'Aliquota de ICMS Energia eletrica Grupo A Rural ou Agropecuario 0,00%- r$0,25/dia

@@ -68,7 +68,7 @@ Partial Public Class frmFaturamentoGrupoA
                     ' A null limit is treated as 9999999 kWh, which in effect removes the
                     ' consumption ceiling.
                     dblLimitKwh = IIf(IsDBNull(objRegistro("limitkwh")), 9999999, objRegistro("limitkwh"))
-                    dblValor = Replace(IIf(IsDBNull(objRegistro("valor")), 0, objRegistro("valor")), ",", ".")
+                    dblValor = Val(Replace(IIf(IsDBNull(objRegistro("valor")), 0, objRegistro("valor")), ",", "."))
 
                     If strCodigo = "40" & astrUf & "A00001" Or strCodigo = "40" & astrUf & "A00012" Then
                         If Mid(Trim(astrClasse), 1, 1) = "5" Then
