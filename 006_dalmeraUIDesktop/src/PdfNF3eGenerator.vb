@@ -374,11 +374,11 @@ Public Class PdfNF3eGenerator
         Dim yLeituras As Double = top + hAviso + 4
         DesenharLeiturasDireita(rightX, yLeituras, rightW)
 
-        ' The left box stretches to the bottom of the readings box, so both columns end at the
-        ' same height.
-        Caixa(ML, yDest, leftW, (yLeituras + 28) - yDest)
+        ' The left box stretches at least to the bottom of the readings box, and further when the
+        ' recipient data needs more height.
+        Caixa(ML, yDest, leftW, Math.Max(hDest, (yLeituras + 28) - yDest))
 
-        _y = yLeituras + 28 + 5
+        _y = Math.Max(yLeituras + 28, yDest + hDest) + 5
     End Sub
 
     Private Sub DesenharLeiturasDireita(xPos As Double, y0 As Double, largura As Double)
@@ -1557,11 +1557,12 @@ Public Class PdfNF3eGenerator
     End Function
 
     Private Sub BlocoMensagens()
-        ' The block uses 58 + 4 + 16 = 78 pt; reserving 80 keeps it whole.
-        Garantir(80)
+        ' The box is at least 58 pt and grows with the wrapped text. The block uses h + 4 + 16
+        ' pt; reserving h + 22 keeps it whole.
+        Dim h As Double = Math.Max(58, 16 + Quebrar(Desc(_inf, "infCpl"), FSmall, 547.28).Count * FSmall.Height)
+        Garantir(h + 22)
 
         Dim y0 As Double = _y
-        Dim h As Double = 58
         Caixa(ML, y0, CW, h)
         Texto("Mensagens:", 24, y0 + 3, 100, FSmallBold, _corBrush)
 
