@@ -387,6 +387,14 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 
         Catch ex As Exception
 
+            If strLocalProjeto.ToUpper = "FORM" Then
+                MsgBox("Erro ao buscar os dados: " & ex.Message, MsgBoxStyle.Critical)
+                frmVerifContaGBNovo.LigDesBotoes(False, False, False, False, True, True, False)
+                frmVerifContaGBNovo.LigDesCampo(True, False)
+            Else
+                Throw
+            End If
+
         End Try
 
     End Sub
