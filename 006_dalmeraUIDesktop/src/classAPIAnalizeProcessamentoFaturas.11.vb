@@ -184,7 +184,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 					strEnderInstal = Trim(IIf(IsDBNull(objUcFaturante.CODEND), "", objUcFaturante.CODEND))
 					strCodCidade = Trim(IIf(IsDBNull(objUcFaturante.CODCIDADE), "", objUcFaturante.CODCIDADE))
 					strCidadeInstal = Trim(IIf(IsDBNull(objUcFaturante.CIDADE), gstrEmpresa_Cidade, objUcFaturante.CIDADE))
-					strUfInstal = Trim(IIf(IsDBNull(objUcFaturante.UF), gstrEmpresa_Cidade, objUcFaturante.UF))
+					strUfInstal = Trim(IIf(IsDBNull(objUcFaturante.UF), gstrEmpresa_UF, objUcFaturante.UF))
 					strRota = Trim(IIf(IsDBNull(objUcFaturante.ROTA), "", objUcFaturante.ROTA))
 					strIsento = Trim(IIf(IsDBNull(objUcFaturante.ISENTO), "N", objUcFaturante.ISENTO))
 					strIlum = Trim(IIf(IsDBNull(objUcFaturante.ILUM), "N", objUcFaturante.ILUM))
@@ -230,7 +230,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 						   "FROM `microgeracao_distribuida` `mgd` " &
 						   "LEFT JOIN `uc_faturamento` `ucg` ON `ucg`.`id` = `mgd`.`unid_id` AND `ucg`.`cons_id` = `mgd`.`cons_id` " &
 						   "LEFT JOIN `uc_faturamento` `ucv` ON `ucv`.`id` = `mgd`.`unid_id_d` AND `ucv`.`cons_id` = `mgd`.`cons_id_d` " &
-						   "WHERE COALESCE(`ucv`.`situacao`, IF(`mgd`.`supridora`, 'S', NULL), 'I') AND " &
+						   "WHERE COALESCE(`ucv`.`situacao`, IF(`mgd`.`supridora`, 'S', NULL), 'I') NOT IN ('I', 'D') AND " &
 						   "`mgd`.`unid_id_d` = {0} AND " &
 						   "`mgd`.`cons_id_d` = {1} AND " &
 						   "`mgd`.`cons_id` = IF(`mgd`.`supridora`, '', IF(`ucg`.`pessoa` = 'J' AND `ucv`.`pessoa` = 'J' AND MID(`ucg`.`cpf_cnpj`, 1, 10) = MID(`ucv`.`cpf_cnpj`, 1, 10), `mgd`.`cons_id`, {2}))", intUnidade, intConsumidor, intConsumidor))
@@ -331,7 +331,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 			If (aintTipoFaturamento = 0) Then
 				If (stringLocalProjeto.ToUpper = "API") Then
 					'Inicio Correio
-					If (intAgrupamentoNF = stringCodigoAgrupamentoCorreio AndAlso stringAgrupaCobrarCorreio = "S" AndAlso strIsentoTaxaCorreio) Then
+					If (intAgrupamentoNF = stringCodigoAgrupamentoCorreio AndAlso stringAgrupaCobrarCorreio = "S" AndAlso strIsentoTaxaCorreio = 0) Then
 						InsereCorreio(astrZona, astrLivro, astrConta, intConsumidor, intUnidade, astrMesAnoCanc)
 					End If
 				ElseIf (stringLocalProjeto.ToUpper = "FORM") Then
@@ -621,15 +621,24 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 
 					objEntidadeNFTransicao.NUMNF = frmVerifContaGBNovo.idblNumNf
 
-					objEntidadeNFTransicao.MESANO_REF = CInt(Right(frmVerifContaGBNovo.istrMesAnoFat, 4) & Left(frmVerifContaGBNovo.istrMesAnoFat, 2))
+					objEntidadeNFTransicao.MESANO_REF = CInt(Right(stringMesAnoFaturamento, 4) & Left(stringMesAnoFaturamento, 2))
 					rsNF = objRepositorioNFTransicao.SelectCount_2(objEntidadeNFTransicao)
+
+					If Not rsNF.Rows.Count = 0 Then
+						frmVerifContaGBNovo.idblNumNf = frmVerifContaGBNovo.idblNumNf + 1
+						If gstrEmpresa_UF = "SC" Then
+							frmVerifContaGBNovo.idblNsuNr = frmVerifContaGBNovo.idblNsuNr + 1
+						Else
+							frmVerifContaGBNovo.idblNsuNr = 0
+						End If
+					End If
 
 					strInserirNota = "INSERT"
 				End If
 				objEntidadeNFTransicao.NUMNF = frmVerifContaGBNovo.idblNumNf
 				objEntidadeNFTransicao.NSU = IIf(frmVerifContaGBNovo.idblNsuNr < 1, 0, frmVerifContaGBNovo.idblNsuNr)
-				objEntidadeNFTransicao.MESANO = frmVerifContaGBNovo.istrMesAnoFat
-				objEntidadeNFTransicao.MESANO_REF = CInt(Right(frmVerifContaGBNovo.istrMesAnoFat, 4) & Left(frmVerifContaGBNovo.istrMesAnoFat, 2))
+				objEntidadeNFTransicao.MESANO = stringMesAnoFaturamento
+				objEntidadeNFTransicao.MESANO_REF = CInt(Right(stringMesAnoFaturamento, 4) & Left(stringMesAnoFaturamento, 2))
 				objEntidadeNFTransicao.ANOMES_FAT = intAnoMes
 				objEntidadeNFTransicao.CODCLAS = strClassRef
 				objEntidadeNFTransicao.DATAVENC = dteVctoReal
@@ -1222,7 +1231,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 			End If
 
 		Catch ex As Exception
-
+			Throw
 		End Try
 
 	End Sub
