@@ -67,6 +67,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                     If strMesAnoCanc = "" Then
                         dtmData_ini = CDate("01/" & Format(frmVerifContaGBNovo.dtp_Faturamento_Normal_Data_Faturamento.Value, "MM/yyyy"))
                     Else
+                        dtmData_ini = CDate("01/" & strMesAnoCanc)
                     End If
                 End If
             End If
@@ -127,7 +128,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
             End If
 
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub
@@ -357,7 +358,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 
             ldblModBCICMSTE = Arredondar(adblVlrTar * alngLimite_0, 5)
             If adblConAliq_1 > 0 Then
-                ldblModBCICMSTE2 = Arredondar(adblVlrTar * alngLimite_0 / ldblAliqICMSLimite_1, 5)
+                ldblModBCICMSTE2 = Arredondar(adblVlrTar / ldblAliqICMSLimite_1, 5)
             Else
                 ldblModBCICMSTE2 = 0
             End If
@@ -381,10 +382,10 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                 ldblModBCPisCof = Arredondar(ldblVlrFat / ldblCS_TE, 5)
             Else
                 If alngLimite_0 <> 0 Then
-                    ldblModBCPisCof = Arredondar(adblVlrTar / alngLimite_0, 5)
+                    ldblModBCPisCof = Arredondar(adblVlrTar * alngLimite_0, 5)
                 End If
                 If alngLimite_1 <> 0 Then
-                    ldblModBCPisCof2 = Arredondar(adblVlrTar / alngLimite_1, 5)
+                    ldblModBCPisCof2 = Arredondar(adblVlrTar * alngLimite_1, 5)
                 End If
 
             End If
