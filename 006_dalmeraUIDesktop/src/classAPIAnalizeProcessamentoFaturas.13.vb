@@ -73,7 +73,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                     Else
                         ' Passing 9999999 as consumption selects the rate of the highest band for
                         ' the second base.
-                        ldblAliqICMS1 = Aliquota_ICMS(astrUf, 9999999, astrClasse, Me.frmVerifContaGBNovo.dtp_Faturamento_Normal_Data_Faturamento.Value, astrIsentoICMS, If(gstrEmpresa_Sigla = "PRITAVEX", "", astrIERural))
+                        ldblAliqICMS1 = Aliquota_ICMS(astrUf, 9999999, astrClasse, If(stringLocalProjeto.ToUpper = "API", dateFaturamento, Me.frmVerifContaGBNovo.dtp_Faturamento_Normal_Data_Faturamento.Value), astrIsentoICMS, If(gstrEmpresa_Sigla = "PRITAVEX", "", astrIERural))
                         ldblICMS = Arredondar(ldblTotalBICMS1 * (ldblAliqICMS1 / 100), 2)
                     End If
                 End If
@@ -99,7 +99,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                     ldblICMS2 = Arredondar(ldblTotalBICMS * (ldblAliqICMS / 100), 2)
                     If ldblTotalBICMS1 = 0 Then
                     Else
-                        ldblAliqICMS1 = Aliquota_ICMS(astrUf, 9999999, astrClasse, Me.frmVerifContaGBNovo.dtp_Faturamento_Normal_Data_Faturamento.Value, astrIsentoICMS, If(gstrEmpresa_Sigla = "PRITAVEX", "", astrIERural))
+                        ldblAliqICMS1 = Aliquota_ICMS(astrUf, 9999999, astrClasse, If(stringLocalProjeto.ToUpper = "API", dateFaturamento, Me.frmVerifContaGBNovo.dtp_Faturamento_Normal_Data_Faturamento.Value), astrIsentoICMS, If(gstrEmpresa_Sigla = "PRITAVEX", "", astrIERural))
                         ldblICMS = Arredondar(ldblTotalBICMS1 * (ldblAliqICMS1 / 100), 2)
                     End If
                 End If
