@@ -141,8 +141,8 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
         ' Both GD II rates are copied from the fields at entry and scaled in place further down.
         Dim dblTeNovoGS As Double = CType(idblTarifaSCEE_GDII_te, Double)
 
-        ' Any exception ends the method with no rethrow. Grid lines added before it stay on the
-        ' invoice.
+        ' Any exception ends the method and is rethrown to the caller. Grid lines added before it
+        ' stay on the invoice.
         Try
 
             ' Only these totals are reset per call. doubleTotalNota and doubleTotalValorBaseCip
@@ -267,6 +267,10 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 
                 dblTarifaSemDesconto = 0
                 For Each entTarifa As entidadeTarifa In dtTestTrueDown
+
+                    ' The GD II rates start from the fields on every row.
+                    dblTusdNovoGS = CType(idblTarifaSCEE_GDII_tusd, Double)
+                    dblTeNovoGS = CType(idblTarifaSCEE_GDII_te, Double)
 
                     strTarifa = Trim(IIf(IsDBNull(entTarifa.NUM), "", entTarifa.NUM))
 
@@ -626,8 +630,8 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                                                 dblVlrTotalTEP = adblConsumoLido - dblConsumoR50
                                                 dblVlrTotalTUSDP = adblConsumoLido - dblConsumoR50
                                                 ' The GD II rates are multiplied in place. Every
-                                                ' later use in this call, including later band rows
-                                                ' and the grid texts, sees the reduced rate.
+                                                ' later use in this row, including the grid texts,
+                                                ' sees the reduced rate.
                                                 dblTusdNovoGS = dblTusdNovoGS * idblDescontoGD_tusd
                                                 dblTotalNovaTar = Arredondar(dblVlrTotalTEP * dblTusdNovoGS, 2) * -1
                                                 dblTeNovoGS = dblTeNovoGS * idblDescontoGD_te
@@ -1068,7 +1072,9 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                                 End If
                             ElseIf Left(astrClasse, 1) = "9" And Right(astrClasse, 1) = "1" Then
                                 If dblConsumoAcumTarBranca >= lngLimRes Then
-                                    BaseCalculo(astrClasse, astrUf, astrIsentoICMS, "", dblVlrTarEnergAtual, dblVlrTarEnergAnter - dblVlrTarTusdP, lngLimRes, lngLimRes + 1.0, dblValorBaseTUSDPTE, intConsumoAcumTusdPTE, 0, 0, alngMatricula, dblValorBaseTUSDPTE, dblValorBaseTUSDP, doubleValorSubvTar, 0, dblConsumoC, False)
+                                    intConsumoAcumTusdPTE = CInt(dblConsumoAcumTarBranca - lngLimRes)
+                                    iintDescontoLimite = lngLimRes
+                                    BaseCalculo(astrClasse, astrUf, astrIsentoICMS, "", dblVlrTarEnergAtual, dblVlrTarEnergAnter - dblVlrTarTusdP, lngLimRes, lngLimRes + 1.0, iintDescontoLimite, intConsumoAcumTusdPTE, 0, 0, alngMatricula, dblValorBaseTUSDPTE, dblValorBaseTUSDP, doubleValorSubvTar, 0, dblConsumoC, False)
                                 Else
                                     iintDescontoLimite = CInt(dblConsumoC - intConsumoAcumTusdPTE)
                                     BaseCalculo(astrClasse, astrUf, astrIsentoICMS, "", dblVlrTarEnergAtual, dblVlrTarEnergAnter - dblVlrTarTusdP, dblConsumoAcumTarBranca, 0, iintDescontoLimite, 0, 0, 0, alngMatricula, dblValorBaseTUSDPTE, dblValorBaseTUSDP, doubleValorSubvTar, 0, dblConsumoC, False)
@@ -1504,6 +1510,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 
             End If
         Catch ex As Exception
+            Throw
         End Try
 
     End Sub
