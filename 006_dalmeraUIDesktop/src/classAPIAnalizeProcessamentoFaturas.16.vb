@@ -106,8 +106,8 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
         Dim objTarifaBLL As New BLL.Repositorio.repositorioTarifa
         ' Local copies of the GD II tariffs. The multiplications by idblDescontoGD_tusd and
         ' idblDescontoGD_te further down change only these locals, so the instance fields keep
-        ' their values between calls. Within one call, every band that reaches one of those
-        ' branches multiplies the already scaled value again.
+        ' their values between calls. Each band starts again from the instance values before
+        ' the discount is applied.
         Dim idblTarifaSCEE_GDII_tusd As Double = Me.idblTarifaSCEE_GDII_tusd
         Dim idblTarifaSCEE_GDII_te As Double = Me.idblTarifaSCEE_GDII_te
         Dim strNovoCalculo As String = "N"
@@ -262,6 +262,8 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                         '
                         ldblVlrTUSD = TarifaProporcional(dataLeituraAnterior, dataLeituraAtual, strNumTarifa, 3, "", 0) / 1000
                         ldblIrrigante = 0
+                        idblTarifaSCEE_GDII_tusd = Me.idblTarifaSCEE_GDII_tusd
+                        idblTarifaSCEE_GDII_te = Me.idblTarifaSCEE_GDII_te
 
                         If stringLocalProjeto.ToUpper = "API" Then
                             ' Only "API" and "FORM" set the flag value. Any other
@@ -330,6 +332,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 
                             ' Values are truncated, not rounded. Example: 123 kWh at 0.01750 is
                             ' 2.1525, which becomes 2.15.
+                            dblTotalSemDesconto = Truncate(dblQtdReversoMes * ldblVlrTUSD, 2)
                             dblTotalCusto = Truncate(dblQtdReversoMes * (CAPTURA_Bandeira - ldblIrrigante), 2)
                             strObs = " ( " & dblQtdReversoMes & " x " & Format(CAPTURA_Bandeira, "#,#####0.00000") & " ) "
                             '
@@ -821,7 +824,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 
                                 End If
 
-                            ElseIf Left(astrClasse, 1) = "62" Then
+                            ElseIf Left(astrClasse, 2) = "62" Then
 
                                 If primeiraCondicao = False Then
 
