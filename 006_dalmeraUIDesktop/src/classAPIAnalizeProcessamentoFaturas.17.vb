@@ -484,7 +484,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
             End If
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
