@@ -626,7 +626,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                     ' A second ICMS base exists only when more than one band is configured,
                     ' otherwise it is 0.
                     If aliqIcmsFaixas.Length > 1 Then
-                        doubleTotalBICMS1 = CDbl(lstItensFat.Where(Function(x) x.aliq_icms = aliqIcmsFaixas(1)).Sum(Function(x) x.base_icms))
+                        doubleTotalBICMS1 = CDbl(lstItensFat.Where(Function(x) x.aliq_icms <> aliqIcmsFaixas(0)).Sum(Function(x) x.base_icms))
                     Else
                         doubleTotalBICMS1 = 0
                     End If
@@ -636,7 +636,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                     decBaseICMS = CDec(Arredondar(doubleTotalBICMS + doubleTotalBICMS1, 2))
                     AdicionaGridItem("0302020035", CDbl(decBaseICMS), "", "N", "N")
                 Else
-                    doubleTotalBICMS = CDbl(lstItensFat.Where(Function(x) x.aliq_icms = aliqIcmsFaixas(0)).Sum(Function(x) x.base_icms))
+                    doubleTotalBICMS = CDbl(lstItensFat.Sum(Function(x) x.base_icms))
 
                     decBaseICMS = CDec(Arredondar(doubleTotalBICMS, 2))
                     AdicionaGridItem("0302020035", CDbl(decBaseICMS), "", "N", "N")
@@ -661,6 +661,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
             End If
 
         Catch ex As Exception
+            Throw
         End Try
 
     End Sub
