@@ -387,7 +387,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
         Next
 
         Dim lstitensFaturados As New List(Of entidadeItensFaturados)
-        ' Exceptions raised inside this block are caught and dropped. A failure part-way leaves
+        ' Exceptions raised inside this block are passed on to the caller. A failure part-way leaves
         ' whatever grid rows, saved record and totals were added up to that point.
         Try
             ' Read consumption above the sum of the band readings is added to off-peak. For
@@ -832,6 +832,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
             End If
 
         Catch ex As Exception
+            Throw
         End Try
 
     End Sub
