@@ -167,7 +167,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                 ' The temporary table name comes from the clock, so each run writes to its own
                 ' table.
                 strMesAnoFaturamento = CStr(GetConfig("mes.ano.faturamento", Nothing, Nothing, ""))
-                strTableTemporary = "temp_fatb33_" & DateTime.Now.ToString("yyyymmddHHMMSS")
+                strTableTemporary = "temp_fatb33_" & DateTime.Now.ToString("yyyyMMddHHmmss")
                 ' These shared fields are reset here, so a reading typed in an earlier call is not
                 ' reused. The API due-day check at 549 compares against dateVencimento.Day.
                 stringLeituraAtual = String.Empty
@@ -350,6 +350,10 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                         For Each rw1 As entidadeUCFaturamento In dtConUC
                             dblKWHReversoAtu = 0
                             dblConsumoConexao = 0
+                            dblRedutorCC = 0
+                            dblKWHReverso = 0
+                            dblMediCo_VlrComp_TA = 0
+                            dblCustoConexao = 0
                             intMicroGeracao = CShort(IIf(IsDBNull(rw1.MICRO_GERACAO), 0, rw1.MICRO_GERACAO))
                             bMicroGeracaoDistribuida = CBool(GetValorTabela("", "", "", "", "", String.Format("SELECT COUNT(`mgd`.`cons_id`) > 0 FROM `microgeracao_distribuida` `mgd` LEFT JOIN `uc_faturamento` `ucg` ON `ucg`.`id` = `mgd`.`unid_id` AND `ucg`.`cons_id` = `mgd`.`cons_id` LEFT JOIN `uc_faturamento` `ucv` ON `ucv`.`id` = `mgd`.`unid_id_d` AND `ucv`.`cons_id` = `mgd`.`cons_id_d` WHERE COALESCE(`ucv`.`situacao`, IF(`mgd`.`supridora`, 'S', NULL), 'I') NOT IN ('I', 'D') AND `mgd`.`unid_id_d` = {0} AND `mgd`.`cons_id_d` = {1} AND `mgd`.`cons_id` = IF(`mgd`.`supridora`, '', IF(`ucg`.`pessoa` = 'J' AND `ucv`.`pessoa` = 'J' AND MID(`ucg`.`cpf_cnpj`, 1, 10) = MID(`ucv`.`cpf_cnpj`, 1, 10), `mgd`.`cons_id`, {2}))", intNF, intCodigoCliente, intCodigoCliente)))
                             If bMicroGeracaoDistribuida Then
@@ -506,7 +510,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                             ' 27 to 33.
                             entidadeNF.MESANO_REF = CInt(Format(DateAdd("M", -1, dataFaturamento), "yyyyMM"))
                             dt1 = repositorioNF.SelectCount_2(entidadeNF)
-                            If dt1(0)(0) = 0 Then strMsg = 1
+                            If dt1.Rows(0)(0) = 0 Then strMsg = 1
 
                             If strMsg = 1 Then
                                 ' Without an invoice for the previous month, an interval of 15 to
@@ -950,8 +954,8 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                                                 ' dblRedutorCC is the excess of
                                                 ' dblConsumoFaturadoConexao over the phase minimum.
                                                 ' It is set only when consumption exceeds the
-                                                ' injected amount, and it is not reset between
-                                                ' readings.
+                                                ' injected amount, and it is reset to 0 for each
+                                                ' unit.
                                                 If dblConsumoFaturado > dblConsumoConexao Then
                                                     Select Case Left(Trim(stringFase), 1)
                                                         Case "M"
@@ -1657,8 +1661,14 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
             AnalizarFaturaNormal = True
 
         Catch ex As Exception
-            ' The exception is not reported. In FORM the wait cursor and the buttons disabled at
-            ' 178 and 179 stay as they were, and any readings already saved stay saved.
+            ' In FORM the exception is shown, the cursor is restored and the buttons and fields
+            ' are enabled again. Any readings already saved stay saved.
+            If UCase(strLocalProjeto) = "FORM" Then
+                frmVerifContaGBNovo.Cursor = Cursors.Default
+                frmVerifContaGBNovo.LigDesBotoes(True, False, False, False, True, True, True)
+                frmVerifContaGBNovo.LigDesCampo(True, True)
+                MessageBox.Show(ex.Message, "Informação", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End If
             AnalizarFaturaNormal = False
         End Try
     End Function

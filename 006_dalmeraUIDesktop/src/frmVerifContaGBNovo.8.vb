@@ -80,7 +80,7 @@ Partial Public Class frmVerifContaGBNovo
         Try
             istrMesAnoFat = GetConfig("mes.ano.faturamento", Nothing, Nothing, "")
             gFormularioParaLog = Me.Text
-            istrTabela = "temp_fatb33_" & DateTime.Now.ToString("yyyymmddHHMMSS")
+            istrTabela = "temp_fatb33_" & DateTime.Now.ToString("yyyyMMddHHmmss")
             sCriaTabelaAuxiliares()
             PreencheRotas()
             LigDesBotoes(False, False, False, False, True, True, False)
