@@ -199,7 +199,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                 ' skips the rural split.
                 intFaixaAteConsumo = CDbl(IIf(IsNumeric(IIf(IsDBNull(objCollRegTarifa(0).LIMITKWH), "0", objCollRegTarifa(0).LIMITKWH)), IIf(IsDBNull(objCollRegTarifa(0).LIMITKWH), "0", objCollRegTarifa(0).LIMITKWH), 0))
                 ldblVlrTarIlumPubAtual = Arredondar(TarifaProporcional(dataLeituraAnterior, dataLeituraAtual, strNumTar, 3, "", 0) / 1000, 5)
-                ldblVlrTarIlumPubAnter = Arredondar(TarifaProporcional(dataLeituraAnterior, dataLeituraAtual, strNumTar, 3, "", 0) / 1000, 5)
+                ldblVlrTarIlumPubAnter = Arredondar(TarifaProporcionalAntiga(dataLeituraAnterior, dataLeituraAtual, strNumTar, 3, "", 0) / 1000, 5)
 
                 If adblTotalKwh > 0 Then
                     vtgConsumoKwhP = TarifaProporcional(dataLeituraAnterior, dataLeituraAtual, strNumTar, 3, "", 0) / 1000
@@ -527,7 +527,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
             End If
 
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub
