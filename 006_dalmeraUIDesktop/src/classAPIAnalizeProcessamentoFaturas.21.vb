@@ -107,7 +107,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 
     ''' <summary>
     ''' Bills pending fees for the unit and adds each one to the total. Any exception is
-    ''' discarded, so rows already added stay on the grid.
+    ''' passed to the caller, and rows already added stay on the grid.
     ''' </summary>
     Public Sub CobrarTaxasb(ByVal astrZona As String, ByVal astrLivro As String, ByVal astrConta As String, ByVal alngConsId As Integer, ByVal alngUnidId As Integer)
         Dim dblValor As Double
@@ -156,15 +156,14 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                     End If
 
                     doubleTotalNota = doubleTotalNota + dblValor
-                Next
 
                 If stringLocalProjeto.ToUpper = "FORM" Then
                     ' Lets the form repaint. The service has no message loop, so this runs
                     ' only for "FORM".
                     System.Windows.Forms.Application.DoEvents()
                 End If
-                ' A single update runs after the loop. It sets REF to "Pago" and CODIGO to the
-                ' last row's code.
+                ' An update runs for each row. It sets REF to "Pago" and CODIGO to that row's
+                ' code.
                 If strCodigo <> String.Empty Then
                     entidadeTaxas.REF = "Pago"
                     entidadeTaxas.ZONA = astrZona
@@ -183,9 +182,10 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 
                     repositorioTaxas.Update_2(entidadeTaxas)
                 End If
+                Next
             End If
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub
@@ -313,7 +313,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
             End If
 
         Catch ex As Exception
-
+            Throw
         End Try
 
 
@@ -351,8 +351,8 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                 If astrCidade = "" Then
                     lngCidade = 0
                 Else
-                    ' A non-numeric city throws here, and the method exits without adding a
-                    ' line.
+                    ' A non-numeric city throws here, and the error reaches the caller without
+                    ' a line added.
                     lngCidade = CInt(astrCidade)
                 End If
 
@@ -424,6 +424,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                 End If
             Else
                 'Rotina com novo c·lculo de ilumPub entra em funÁıes
+                If astrCidade <> "" Then lngCidade = CInt(astrCidade)
                 dblTotalIlum = CalculaIluminacaoPublica(lngCidade, astrClas, adblConsumo, doubleTotalValorBaseCip, adteLeitura, doubleTarCons_B1, doubleTarCons_B4, "B")
             End If
 
@@ -433,7 +434,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
             End If
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 

@@ -138,8 +138,8 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 
         Try
 
-            ' An empty city maps to 0. A non-numeric city or class raises, which the Catch
-            ' swallows, so no charge is added.
+            ' An empty city maps to 0. A non-numeric city or class raises, and the error reaches
+            ' the caller with no charge added.
             If astrCidade = "" Then
                 intCidade = 0
             Else
