@@ -23,7 +23,8 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
     ''' Adds retention items chosen by the first two digits of aintClasse. Class 63 gets four
     ''' withholdings; 61, 62, 64 and 72 get only the 1.2% one. Each is rounded to 2 places on its
     ''' own, so a base of 1000.00 gives 6.50 + 30.00 + 10.00 + 12.00 = 58.50. An exception stops the
-    ''' remaining items, and those already added stay.
+    ''' remaining items, and those already added stay; in FORM it reaches the caller. API mode has no
+    ''' form grid, so it adds nothing.
     ''' </summary>
     Public Sub CalculaRetencao(ByVal aintClasse As Integer)
 
@@ -93,6 +94,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
             End If
 
         Catch ex As Exception
+            If stringLocalProjeto.ToUpper = "FORM" Then Throw
         End Try
 
 
@@ -100,7 +102,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 
     ''' <summary>
     ''' Sums col1 × col4 × col12 × col13 over every row from 0. An empty or non-numeric cell makes
-    ''' CDbl throw, and the caller then adds no retention.
+    ''' CDbl throw, and the caller then adds no retention and passes the error on.
     ''' </summary>
     Private Function CalcularBaseRetencoes(grid As AxMSFlexGridLib.AxMSFlexGrid) As Double
 
@@ -140,6 +142,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
             AdicionaGridItem("0802020040", vlrCBS, "", "N", "N")
 
         Catch ex As Exception
+            If stringLocalProjeto.ToUpper = "FORM" Then Throw
         End Try
 
     End Sub
@@ -331,8 +334,8 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
             If stringLocalProjeto.ToUpper = "API" Then
                 ' The date is built as the text "01/M/yyyy" and converted with the current
                 ' culture, so it needs a day-first culture. If stringLocalProjeto is neither API
-                ' nor FORM, the date stays at its default. If it is Nothing, the Catch ends the
-                ' method with nothing charged.
+                ' nor FORM, the date stays at its default. If it is Nothing, the error reaches the
+                ' caller with nothing charged.
                 dtFaturaMeGeraCM = "01/" & Me.dateFaturamento.Month.ToString & "/" & Me.dateFaturamento.Year.ToString
             ElseIf stringLocalProjeto.ToUpper = "FORM" Then
                 dtFaturaMeGeraCM = "01/" & Me.frmVerifContaGBNovo.dtp_Faturamento_Normal_Data_Faturamento.Value.Month.ToString & "/" & Me.frmVerifContaGBNovo.dtp_Faturamento_Normal_Data_Faturamento.Value.Year.ToString
@@ -387,6 +390,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
             End If
 
         Catch ex As Exception
+            Throw
         End Try
 
     End Sub
@@ -472,18 +476,18 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                     Else
 
                         For Each razRow As DataRow In dataTableCalcular.Rows
-                            StringItemsGrade = StringItemsGrade & razRow("0") & "?"
+                            StringItemsGrade = StringItemsGrade & razRow("1") & "?"
                             ' Grid values use ',' as the decimal sign and '.' for thousands. Val
                             ' reads only '.', so "1.234,56" becomes "1234.56" and then 1234.56.
-                            StringItemsGrade = StringItemsGrade & Replace(Replace(razRow("1"), ".", ""), ",", ".")
-                            If Len(Trim(razRow("2"))) > 0 Then
-                                StringItemsGrade = StringItemsGrade & "$" & razRow("2") & ";"
+                            StringItemsGrade = StringItemsGrade & Replace(Replace(razRow("2"), ".", ""), ",", ".")
+                            If Len(Trim(razRow("3"))) > 0 Then
+                                StringItemsGrade = StringItemsGrade & "$" & razRow("3") & ";"
                             Else
                                 StringItemsGrade = StringItemsGrade & ";"
                             End If
 
-                            DoubleValor = Val(Replace(Replace(razRow("1"), ".", ""), ",", "."))
-                            DoubleValorItemGrade = DoubleValorItemGrade + RefazTotal(razRow("0"), DoubleValor, razRow("5"))
+                            DoubleValor = Val(Replace(Replace(razRow("2"), ".", ""), ",", "."))
+                            DoubleValorItemGrade = DoubleValorItemGrade + RefazTotal(razRow("1"), DoubleValor, razRow("6"))
 
                         Next
 
