@@ -121,10 +121,10 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 
                         For Each dataRowPercorrer As DataRow In dataTableCalcular.Rows
                             ' Each item is written as code?value, then either $extra; or just ;
-                            ' when the value column is blank.
+                            ' when the reference column is blank.
                             stringItensParaLancar = stringItensParaLancar & dataRowPercorrer.Item("1") & "?"
                             stringItensParaLancar = stringItensParaLancar & Replace(Replace(dataRowPercorrer.Item("2"), ".", ""), ",", ".")
-                            If Len(Trim(dataRowPercorrer.Item("2"))) > 0 Then
+                            If Len(Trim(dataRowPercorrer.Item("3"))) > 0 Then
                                 stringItensParaLancar = stringItensParaLancar & "$" & dataRowPercorrer.Item("3") & ";"
                             Else
                                 stringItensParaLancar = stringItensParaLancar & ";"
@@ -295,19 +295,19 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                     Else
 
                         For Each dataRowPercorrer As DataRow In dataTableCalcular.Rows
-                            stringItensParaLancar = stringItensParaLancar & dataRowPercorrer.Item("0") & "?"
-                            stringItensParaLancar = stringItensParaLancar & Replace(Replace(dataRowPercorrer.Item("1"), ".", ""), ",", ".")
-                            If Len(Trim(dataRowPercorrer.Item("2"))) > 0 Then
-                                stringItensParaLancar = stringItensParaLancar & "$" & dataRowPercorrer.Item("2") & ";"
+                            stringItensParaLancar = stringItensParaLancar & dataRowPercorrer.Item("1") & "?"
+                            stringItensParaLancar = stringItensParaLancar & Replace(Replace(dataRowPercorrer.Item("2"), ".", ""), ",", ".")
+                            If Len(Trim(dataRowPercorrer.Item("3"))) > 0 Then
+                                stringItensParaLancar = stringItensParaLancar & "$" & dataRowPercorrer.Item("3") & ";"
                             Else
                                 stringItensParaLancar = stringItensParaLancar & ";"
                             End If
-                            doubleValor = Val(Replace(Replace(dataRowPercorrer.Item("1"), ".", ""), ",", "."))
+                            doubleValor = Val(Replace(Replace(dataRowPercorrer.Item("2"), ".", ""), ",", "."))
                             ' Values are made positive before RefazTotal, which sets the sign
                             ' again by code.
                             If doubleValor < 0 Then doubleValor = doubleValor * (-1)
-                            ' Columns "0", "1", "2" and "5" are read here.
-                            doubleTotalItens = doubleTotalItens + RefazTotal(dataRowPercorrer.Item("0"), doubleValor, dataRowPercorrer.Item("5"))
+                            ' Columns "1", "2", "3" and "6" are read here.
+                            doubleTotalItens = doubleTotalItens + RefazTotal(dataRowPercorrer.Item("1"), doubleValor, dataRowPercorrer.Item("6"))
                         Next
 
                     End If
