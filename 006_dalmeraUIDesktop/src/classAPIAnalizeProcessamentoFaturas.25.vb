@@ -120,8 +120,8 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                 stringComposicao = stringComposicao & "0302090008?" & Replace(Arredondar(doubleVlrTributosPisCof, 2), ",", ".") & ";"
 
             End If
-        Catch lexError As Exception
-            ' Any failure returns the same empty string as a bill with no components.
+        Catch lexError As InvalidCastException
+            ' Text that cannot be converted returns the same empty string as a bill with no components.
             stringComposicao = String.Empty
         End Try
 

@@ -17,8 +17,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
     ''' Builds the invoice from one of two sources chosen by stringLocalProjeto: "API" reads
     ''' dataTableCalcular and "FORM" reads the form's item grid. It computes the total, rounding,
     ''' net value, hash, barcode and tax breakdown text, then saves either the invoice or its
-    ''' transition record. Exceptions are caught and not rethrown, so the caller gets no signal when
-    ''' a step fails.
+    ''' transition record. Exceptions are passed to the caller.
     ''' </summary>
     Public Sub MontarItensNF(ByVal alngUnidId As Integer, ByVal astrZona As String, ByVal astrLivro As String,
                              ByVal astrConta As String, ByVal astrCpfCnpj As String, ByVal astrClasse As String, ByVal astrGruTar As String,
@@ -363,7 +362,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
             End If
 
         Catch ex As Exception
-            ' nao faz nada
+            Throw
         End Try
     End Sub
 
