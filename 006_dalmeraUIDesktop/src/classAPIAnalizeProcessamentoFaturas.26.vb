@@ -118,15 +118,16 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 
                 If stringLocalProjeto.ToUpper = "API" Then
                     If dataTableCalcular.Rows.Count <> 0 Then
-                        For Each itemDataTable As DataRow In dataTableCalcular.Rows
-                            stringItensServ &= itemDataTable("0") & "?"
-                            stringItensServ &= Replace(Replace(itemDataTable("1"), ".", ""), ",", ".")
-                            If Len(Trim(itemDataTable("2"))) > 0 Then
-                                stringItensServ &= "$" & itemDataTable("2") & ";"
+                        Dim ultimaLinha As DataRow = dataTableCalcular.Rows(dataTableCalcular.Rows.Count - 1)
+                        If Convert.ToString(ultimaLinha("1")) = "0302990041" Then
+                            stringItensServ &= ultimaLinha("1") & "?"
+                            stringItensServ &= Replace(Replace(ultimaLinha("2"), ".", ""), ",", ".")
+                            If Len(Trim(ultimaLinha("3"))) > 0 Then
+                                stringItensServ &= "$" & ultimaLinha("3") & ";"
                             Else
                                 stringItensServ &= ";"
                             End If
-                        Next
+                        End If
                     End If
                 ElseIf stringLocalProjeto.ToUpper = "FORM" Then
 
@@ -163,14 +164,18 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
             End If
 
             ' codigo hash
-            If stringLocalProjeto.ToUpper = "FORM" Then
-                ' The hash input is built only in "FORM" mode. Its fixed-width fields are:
+            If stringLocalProjeto.ToUpper = "FORM" Or stringLocalProjeto.ToUpper = "API" Then
+                ' The hash input is built in both modes. Its fixed-width fields are:
                 ' document 14, invoice number 9, then net, ICMS base and ICMS value at 12 each.
                 ' Each amount is rounded to 2 places, formatted as "standard", and stripped of ","
                 ' and ".", which leaves whole cents. For example, 1,234.56 becomes 123456. Str
                 ' adds a leading space to positive numbers before PreparaCampo receives them.
                 stringCodigoHash = PreparaCampo(astrCpfCnpj, 0, 14, 0)
-                stringCodigoHash &= PreparaCampo(Str(frmVerifContaGBNovo.idblNumNf), 0, 9, "0")
+                If stringLocalProjeto.ToUpper = "API" Then
+                    stringCodigoHash &= PreparaCampo(Str(doubleNumeroNF), 0, 9, "0")
+                Else
+                    stringCodigoHash &= PreparaCampo(Str(frmVerifContaGBNovo.idblNumNf), 0, 9, "0")
+                End If
                 stringCodigoHash &= PreparaCampo(Str(CDbl(Replace(Replace((Format(Arredondar(doubleTotalLiquido, 2), "standard")), ",", ""), ".", ""))), 0, 12, "0")
                 stringCodigoHash &= PreparaCampo(Str(CDbl(Replace(Replace((Format(Arredondar(doubleBaseICMS, 2), "standard")), ",", ""), ".", ""))), 0, 12, "0")
                 stringCodigoHash &= PreparaCampo(Str(CDbl(Replace(Replace((Format(Arredondar(doubleValorICMS, 2), "standard")), ",", ""), ".", ""))), 0, 12, "0")
