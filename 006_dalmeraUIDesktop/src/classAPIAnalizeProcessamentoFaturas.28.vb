@@ -67,7 +67,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
             If Me.stringLocalProjeto.ToUpper = "API" Then
                 ldblICMS_0 = Aliquota_ICMS(astrUf, adblConAliq_0, astrClasse, Me.dateFaturamento, astrIsentoICMS, "")
             ElseIf Me.stringLocalProjeto.ToUpper = "FORM" Then
-                ldblICMS_0 = Aliquota_ICMS(astrUf, alngLimite_0, astrClasse, Me.frmVerifContaGBNovo.dtp_Faturamento_Normal_Data_Faturamento.Value, astrIsentoICMS, "")
+                ldblICMS_0 = Aliquota_ICMS(astrUf, adblConAliq_0, astrClasse, Me.frmVerifContaGBNovo.dtp_Faturamento_Normal_Data_Faturamento.Value, astrIsentoICMS, "")
             End If
 
             If adblConAliq_1 > 0 Then
@@ -140,11 +140,11 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                 ldblLimBPisCof_2 = alngLimite_1 * adblVlrTar / (ldblBasePIS_1)
             Else
                 If alngLimite_0 <> 0 Then
-                    ldblLimBPisCof_1 = Arredondar(adblVlrTar / alngLimite_0, 5)
+                    ldblLimBPisCof_1 = Arredondar(adblVlrTar * alngLimite_0, 5)
                 End If
 
                 If alngLimite_1 <> 0 Then
-                    ldblLimBPisCof_2 = Arredondar(adblVlrTar / alngLimite_1, 5)
+                    ldblLimBPisCof_2 = Arredondar(adblVlrTar * alngLimite_1, 5)
                 End If
             End If
 
@@ -207,7 +207,11 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                 ' quantity 9999999. This gives ldblDiv_1 a value for the toll division further
                 ' down.
                 If adblConAliq_1 <= 0 And pedagio <> 0 Then
-                    ldblICMS_1 = Aliquota_ICMS(astrUf, 9999999, astrClasse, Me.frmVerifContaGBNovo.dtp_Faturamento_Normal_Data_Faturamento.Value, astrIsentoICMS, "")
+                    If Me.stringLocalProjeto.ToUpper = "API" Then
+                        ldblICMS_1 = Aliquota_ICMS(astrUf, 9999999, astrClasse, Me.dateFaturamento, astrIsentoICMS, "")
+                    ElseIf Me.stringLocalProjeto.ToUpper = "FORM" Then
+                        ldblICMS_1 = Aliquota_ICMS(astrUf, 9999999, astrClasse, Me.frmVerifContaGBNovo.dtp_Faturamento_Normal_Data_Faturamento.Value, astrIsentoICMS, "")
+                    End If
                     ldblDiv_1 = Truncate(1 - (ldblICMS_1 / 100), 11)
                 End If
 
@@ -247,13 +251,17 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                 If Left(astrClasse, 1) = "9" And Right(astrClasse, 1) <> "1" Then
                     If adblLimiteFinal >= alngLimiteClasse Then
                         Me.doubleTotalBICMS += (ldblLimBPisCof_1 + ldblVlrSubMenosPIS_1) / ldblDiv_0
-                        Me.doubleTotalBICMS1 += (ldblLimBPisCof_2 + ldblVlrSubMenosPIS_2) / ldblDiv_1
+                        If ldblDiv_1 <> 0 Then
+                            Me.doubleTotalBICMS1 += (ldblLimBPisCof_2 + ldblVlrSubMenosPIS_2) / ldblDiv_1
+                        End If
 
                         Me.doubleTotalBICMSPISCOFINS += (ldblLimBPisCof_1 + ldblVlrSubMenosPIS_COF_Arre)
                         Me.doubleTotalBICMSPISCOFINS += (ldblLimBPisCof_2 + ldblVlrSubMenosPIS_COF_Arre_2)
                     Else
                         Me.doubleTotalBICMS += (ldblLimBPisCof_1 + ldblVlrSubMenosPIS_1) / ldblDiv_0
-                        Me.doubleTotalBICMS1 += (ldblLimBPisCof_2 + ldblVlrSubMenosPIS_2) / ldblDiv_1
+                        If ldblDiv_1 <> 0 Then
+                            Me.doubleTotalBICMS1 += (ldblLimBPisCof_2 + ldblVlrSubMenosPIS_2) / ldblDiv_1
+                        End If
 
                         Me.doubleTotalBICMSPISCOFINS += (ldblLimBPisCof_1 + ldblVlrSubMenosPIS_COF_Arre)
                         Me.doubleTotalBICMSPISCOFINS += (ldblLimBPisCof_2 + ldblVlrSubMenosPIS_COF_Arre_2)
