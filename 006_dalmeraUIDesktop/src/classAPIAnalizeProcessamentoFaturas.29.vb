@@ -141,8 +141,9 @@ tarifa_homolagada As Double, tarifa_compensacao As Double, ByRef custo_disponibi
         ' TE ratio converting source-period kWh into this period's kWh: 0.2 / 0.4 = 0.5, so 100
         ' kWh injected off-peak cover 50 kWh at peak. A zero tarifa_te_posto throws.
         Dim tarifa_convertida As Decimal = tarifa_te_posto_alternativo / tarifa_te_posto
-        ' Integer assignment rounds the converted amount.
-        Dim disp_convertida As Integer = injetado_lido_posto_alternativo * tarifa_convertida
+        ' The converted amount is rounded down (and the source kWh below up), once the last-digit
+        ' error of the Decimal division is rounded off: 6 kWh at 0.1 / 0.3 give 2, not 1.
+        Dim disp_convertida As Integer = Math.Floor(Math.Round(injetado_lido_posto_alternativo * tarifa_convertida, 10))
         Dim injutil = 0
         Dim subtraido As Integer = 0
         While kwh_lido_posto > 0 And disp_convertida > 0 And valor_fatura > valor_minimo
@@ -162,7 +163,7 @@ tarifa_homolagada As Double, tarifa_compensacao As Double, ByRef custo_disponibi
         End If
         ' Converts back to source kWh (50 / 0.5 = 100) so the source balance and the total drop by
         ' what was really spent.
-        subtraido = injutil / tarifa_convertida
+        subtraido = Math.Ceiling(Math.Round(injutil / tarifa_convertida, 10))
         ' inj_utilizado is counted in this period's kWh, while inj_total is counted in source kWh.
         inj_utilizado += injutil
         inj_total += subtraido
