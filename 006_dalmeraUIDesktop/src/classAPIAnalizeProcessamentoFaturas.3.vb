@@ -60,6 +60,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
         Dim stringUnidades_lidas As Integer
         Dim boolEncontrouUnidadeConsumidorizada As Boolean = False
         Dim boolExisteArrecadacao, boolExisteFaturamento As Boolean
+        Dim boolAlgumaFaturada, boolAlgumaArrecadacao As Boolean
         Dim dateMesFaturamento As DateTime
         Dim dataTableExameFaturamento As Object
         Dim entidadeArrecadacao As New entidadeLeitmensal
@@ -112,7 +113,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                 End If
                 stringCalculaCodigoRegraEspecial = Trim(GetConfig("calcula.codigo.regra.especial", Nothing, Nothing, ""))
                 If stringCalculaCodigoRegraEspecial = "N" Then
-                    SetConfig("calcula.codigo.regra.especial", "N", True, "Calculo de regras especiais para itens dos diversos (S/N).", "", 0)
+                    SetConfig("calcula.codigo.regra.especial", "STRING", "N", False, "Calculo de regras especiais para itens dos diversos (S/N).", 0)
                     stringCalculaCodigoRegraEspecial = "N"
                 ElseIf stringCalculaCodigoRegraEspecial = "" Then
                     SetConfig("calcula.codigo.regra.especial", "STRING", "N", "", "", 0)
@@ -298,6 +299,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                         'VERIFICA AS UNIDADE CONSUMIDORAS JÁ FATURADAS COM BOLETO E NÃO PAGAS NA ARRECADAÇÃO
 
                         boolExisteArrecadacao = VerificaExisteArrecad(integerConsId, integerUnidId, strMesAnoFaturamento, "A")
+                        If boolExisteArrecadacao Then boolAlgumaArrecadacao = True
 
                         ' In API mode, a unit already in collection is skipped unless billing is
                         ' by zone/book/account, where it is billed again. In FORM mode it is
@@ -328,10 +330,12 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 
                         Else
                             ' The mobile check runs only when the unit has nothing in collection.
-                            ' It writes to the form's notice list and reads its individual-account
-                            ' option in both modes, including API.
+                            ' In API mode such a unit is skipped. Otherwise it writes to the form's
+                            ' notice list and reads its individual-account option.
                             boolExisteFaturamento = VerificaMobile(integerConsId, integerUnidId, strMesAnoFaturamento, "A")
-                            If boolExisteFaturamento = True Then
+                            If boolExisteFaturamento = True And strLocalProjeto.ToUpper = "API" Then
+                                boolEncontrouUnidadeConsumidorizada = False
+                            ElseIf boolExisteFaturamento = True Then
                                 frmVerifContaGBNovo.SetAvisos("[" & stringZona1 & "." & _
                                                                     stringLivro1 & "." & _
                                                                     stringConta1 & "] " & "Possui fatura mobile em processamento." & _
@@ -345,7 +349,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                             End If
                         End If
 
-                        If boolEncontrouUnidadeConsumidorizada Then
+                        If boolEncontrouUnidadeConsumidorizada AndAlso Trim(IIf(IsDBNull(row.CLASSE), "", row.CLASSE)) <> "" Then
 
                             stringRota1 = Trim(IIf(IsDBNull(row.ROTA), "00000000", row.ROTA))
                             stringClasse = Trim(IIf(IsDBNull(row.CLASSE), "", row.CLASSE))
@@ -357,9 +361,8 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 
 
                             If strLocalProjeto.ToUpper = "API" Then
-                                ' CInt on the class fails for an empty class, and a null CLASSE
-                                ' becomes "". That exception ends the whole run through the Catch,
-                                ' and no later rows are billed.
+                                ' Rows with a null or empty class are skipped above, so the class
+                                ' is not empty here.
                                 integerBanderiaVigente = BuscaBandeira(CDate("01/" & strMesAnoFaturamento), dateBandeira, CInt(stringClasse))
                             ElseIf strLocalProjeto.ToUpper = "FORM" Then
                                 frmVerifContaGBNovo.iintBanderiaVigente = BuscaBandeira(CDate("01/" & strMesAnoFaturamento), frmVerifContaGBNovo.idteBandeira,
@@ -383,7 +386,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                             ' and ends the run.
                             integerDiaVenc = IIf(IsDBNull(row.DIAVENC), 0, row.DIAVENC)
 
-                            ' Substring(0, 1) also throws on an empty class. Classes starting with
+                            ' The class is not empty here. Classes starting with
                             ' 6 or 7 base the due date on DT_VECTOPP. All other classes base it on
                             ' DT_VCTO.
                             boolMigrouFora = stringClasse.Substring(0, 1) = "6" OrElse stringClasse.Substring(0, 1) = "7"
@@ -406,7 +409,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                             ' give 6000. Equal readings still bill the residue times the constant.
                             ' A lower current reading keeps the stored CONSUMO instead.
                             If doubleLeituraAnterior <= doubleLeituraAtual Then
-                                doubleConsumoMedido = (doubleLeituraAtual - doubleLeituraAnterior + doubleResiduo) * row.CONST
+                                doubleConsumoMedido = (doubleLeituraAtual - doubleLeituraAnterior + doubleResiduo) * doubleConstante
                             Else
                                 doubleConsumoMedido = doubleConsumo
                             End If
@@ -496,6 +499,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                             doubleLeitReversoAntPTA, doubleLeitReversoPTA, doubleResiduoPTR, doubleConsumoPTR, doubleLeitReversoAntINTA, _
                             doubleLeitReversoINTA, doubleResiduoINTR, doubleConsumoINTR, doubleLeitReversoAntFPTA, doubleLeitReversoFPTA, _
                             doubleResiduoFPTR, doubleConsumoFPTR, False)
+                            boolAlgumaFaturada = True
 
                         End If
                     End If
@@ -514,15 +518,14 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                 Next
 
                 If strLocalProjeto.ToUpper = "FORM" Then
-                    ' Both flags hold the values left by the last row of the loop, not a total
-                    ' over the run. Which summary lines appear therefore depends only on how the
-                    ' final unit was handled. The closing banner is always written.
-                    If boolExisteArrecadacao = False And boolEncontrouUnidadeConsumidorizada = True Then
+                    ' Both flags cover the whole run: whether any unit was billed and whether any
+                    ' unit had an invoice in collection. The closing banner is always written.
+                    If boolAlgumaArrecadacao = False And boolAlgumaFaturada = True Then
                         frmVerifContaGBNovo.SetAvisos("Notas Fiscais Transitorias gravadas com sucesso ")
                         frmVerifContaGBNovo.SetAvisos("Último número da Nota Fiscal " & frmVerifContaGBNovo.idblNumNf)
 
 
-                    ElseIf boolExisteArrecadacao = True And boolEncontrouUnidadeConsumidorizada = True Then
+                    ElseIf boolAlgumaArrecadacao = True And boolAlgumaFaturada = True Then
                         frmVerifContaGBNovo.SetAvisos("Algumas faturas não foram gravadas, possui arrecadação")
                         frmVerifContaGBNovo.SetAvisos("Notas Fiscais Transitorias gravadas com sucesso ")
                         frmVerifContaGBNovo.SetAvisos("Último número da Nota Fiscal " & frmVerifContaGBNovo.idblNumNf)
