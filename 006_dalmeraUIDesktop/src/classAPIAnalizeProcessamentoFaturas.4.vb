@@ -66,7 +66,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 
                 stringCalculaCodigoRegraEspecial = Trim(GetConfig("calcula.codigo.regra.especial"))
                 If stringCalculaCodigoRegraEspecial = "N" Then
-                    SetConfig("calcula.codigo.regra.especial", "N", True, "Calculo de regras especiais para itens dos diversos (S/N).")
+                    SetConfig("calcula.codigo.regra.especial", "STRING", "N", True, "Calculo de regras especiais para itens dos diversos (S/N).")
                     stringCalculaCodigoRegraEspecial = "N"
                 ElseIf stringCalculaCodigoRegraEspecial = "" Then
                     SetConfig("calcula.codigo.regra.especial", "STRING", "N", "")
@@ -408,9 +408,9 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                             ' plus residue is counted: previous 9990, current 20, residue 0,
                             ' CONST 1 gives 20.
                             If LEIT_ANT <= LEIT_ATUAL Then
-                                DDEMANDAATUAL = (LEIT_ATUAL - LEIT_ANT + RESIDUO) * itemLeitmensalLoop.CONST
+                                DDEMANDAATUAL = (LEIT_ATUAL - LEIT_ANT + RESIDUO) * [CONST]
                             Else
-                                DDEMANDAATUAL = (LEIT_ATUAL + RESIDUO) * itemLeitmensalLoop.CONST
+                                DDEMANDAATUAL = (LEIT_ATUAL + RESIDUO) * [CONST]
                             End If
 
                             ' Reverse energy is passed as this month's reverse kWh plus the
