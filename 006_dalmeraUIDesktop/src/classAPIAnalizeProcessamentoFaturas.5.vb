@@ -183,6 +183,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                 If strLocalProjeto.ToUpper = "API" Then
 
                     Refaturamento = False
+                    Exit Function
 
                 ElseIf strLocalProjeto.ToUpper = "FORM" Then
 
@@ -202,6 +203,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                     If strLocalProjeto.ToUpper = "API" Then
 
                         Refaturamento = False
+                        Exit Function
 
                     ElseIf strLocalProjeto.ToUpper = "FORM" Then
 
@@ -365,7 +367,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 
             End If
 
-            ' If the invoice was not found, was not cancelled or an error came earlier, the
+            ' In FORM mode, if the invoice was not found or was not cancelled, the
             ' month-end defaults are used here.
             If strLocalProjeto.ToUpper = "API" Then
 
