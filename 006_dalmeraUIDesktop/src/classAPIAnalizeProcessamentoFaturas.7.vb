@@ -28,13 +28,12 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 
             ldtbDados = lobjRepo.Select_1(lobjEnt)
 
-            ' Any matching row means a link exists. An error leaves the function returning
-            ' False.
+            ' Any matching row means a link exists. An error is passed to the caller.
             If ldtbDados.Count <> 0 Then
                 VerificaSeExisteMicroGeracaoDistribuida = True
             End If
         Catch ex As Exception
-            Exit Function
+            Throw
         End Try
         Return VerificaSeExisteMicroGeracaoDistribuida
     End Function
@@ -154,13 +153,13 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 
         Catch ex As Exception
             MediaMensal = 0
-            Exit Function
+            Throw
         End Try
     End Function
 
     ''' <summary>
     ''' The result is rounded to whole units and returned as Integer. Any error, including an
-    ''' overflow in that conversion, returns 0.
+    ''' overflow in that conversion, is passed to the caller.
     ''' </summary>
     Public Function CalConsumoN(ByVal adblLeiAnt As Double, ByVal adblLeitAtual As Double, ByVal adblConstante As Double, ByVal aintGeraMedia As Short, ByVal astrZona As String, ByVal astrLivro As String, ByVal astrConta As String, ByVal alngConsId As Integer, ByVal alngUnidId As Integer, ByVal adblResiduo As Double, Optional ByRef adblPerdas As Double = 0, Optional aintTarifaBranca As Short = 0) As Integer
 
@@ -245,7 +244,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 
         Catch ex As Exception
             CalConsumoN = 0
-            Exit Function
+            Throw
         End Try
     End Function
 
@@ -257,10 +256,10 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
         Try
 
             If adblLeitAtual - adblLeitAnt < 0 Then
-                ' Unlike CalConsumoN, a previous reading of 1 or 2 digits has no case here, so
-                ' dblLeitAtual stays 0.
+                ' As in CalConsumoN, a previous reading of 1 to 3 digits is treated as a 999
+                ' meter.
                 Select Case Len(CStr(adblLeitAnt))
-                    Case 3 : dblLeitAtual = 999 + adblLeitAtual + 1
+                    Case 1, 2, 3 : dblLeitAtual = 999 + adblLeitAtual + 1
                     Case 4 : dblLeitAtual = 9999 + adblLeitAtual + 1
                     Case 5 : dblLeitAtual = 99999 + adblLeitAtual + 1
                     Case 6 : dblLeitAtual = 999999 + adblLeitAtual + 1
@@ -420,7 +419,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 
 
             ' The movement is written after the compensation. An error here leaves the
-            ' compensation already saved, because the Catch only exits.
+            ' compensation already saved and is passed to the caller.
             lobjEntGDMov.ZONA = astrZona
             lobjEntGDMov.LIVRO = astrLivro
             lobjEntGDMov.CONTA = astrConta
@@ -470,7 +469,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 
 
         Catch ex As Exception
-            Exit Sub
+            Throw
         End Try
 
     End Sub
