@@ -136,7 +136,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
             End With
 
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub
@@ -306,7 +306,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                 objAtualizaBancoDados.QUERY_NAME = strSql
                 dtVOGrupoSup = RepositorioAtualizaBancoDados.Consultar(objAtualizaBancoDados)
 
-                dblGeradorTotal = dtVOGrupoSup.Rows(0)("percentual_distribuicao")
+                dblGeradorTotal = IIf(IsDBNull(dtVOGrupoSup.Rows(0)("percentual_distribuicao")), 0, dtVOGrupoSup.Rows(0)("percentual_distribuicao"))
 
                 If (dblPercentual = 0) Or (dblGeradorTotal = 0) Then
                     dblReverso += 0
@@ -476,7 +476,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
             Return dblSaldoAnteriorKWh
 
         Catch ex As Exception
-            Return 0
+            Throw
         End Try
 
     End Function
