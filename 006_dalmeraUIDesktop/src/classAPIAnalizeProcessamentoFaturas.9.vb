@@ -35,7 +35,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
             ChecaNis = blnRetorno
 
         Catch exp As Exception
-            ChecaNis = False
+            Throw
         End Try
 
     End Function
@@ -76,12 +76,12 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 
                 ' Only the first matching row is read: "S" in desconto_social gives class 9110,
                 ' anything else gives 9105.
-                astrClasse = If(dt(0)("desconto_social") = "S", "9110", "9105")
+                astrClasse = If(dt.Rows(0)("desconto_social").ToString = "S", "9110", "9105")
 
                 blnRetorno = True
 
                 ' Set only on a match. When nothing matches it keeps the ID from an earlier call.
-                strCodigoTabelaNis = dt(0)("id").ToString
+                strCodigoTabelaNis = dt.Rows(0)("id").ToString
 
             Else
                 blnRetorno = False
@@ -89,8 +89,8 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 
 
         Catch ex As Exception
-            ' Any exception is reported as False, the same as having no registration.
-            blnRetorno = False
+            ' Any exception is passed on to the caller.
+            Throw
         End Try
 
         Return blnRetorno
