@@ -21,10 +21,10 @@ Partial Public Class classAPIGerarFaturas
                               astrLivro As String,
                               astrConta As String,
                               astrMesAno As String)
-        ' Deletes the stored consumption history for the unit first. It then rebuilds slots 0 to
-        ' 11 from the invoices Select_7 returns and inserts them in one call. When Select_7
-        ' returns nothing, no insert follows, so the unit is left with no history. Any exception,
-        ' including one raised after the delete, goes to the Catch below.
+        ' Rebuilds slots 0 to 11 from the invoices Select_7 returns, then deletes the stored
+        ' consumption history for the unit and inserts the slots in one call. When Select_7
+        ' returns nothing, the history is deleted and no insert follows, so the unit is left with
+        ' no history. Any exception goes to the Catch below.
         Try
             Dim lentCon As New entidadeConsumos
 
@@ -34,9 +34,13 @@ Partial Public Class classAPIGerarFaturas
             lentCon.LIVRO = IIf(String.IsNullOrEmpty(astrLivro) = True, String.Empty, astrLivro)
             lentCon.CONTA = IIf(String.IsNullOrEmpty(astrConta) = True, String.Empty, astrConta)
             lentCon.UNID_ID = alngUnidId
-            ' The delete key is zone, book, account and unit only. CONS_ID is not set on the
-            ' entity until the loop.
-            lDelete(lentCon)
+            ' The delete key is zone, book, account and unit only. It is kept on a separate
+            ' entity, so the CONS_ID set in the loop does not reach it.
+            Dim lentDel As New entidadeConsumos
+            lentDel.ZONA = lentCon.ZONA
+            lentDel.LIVRO = lentCon.LIVRO
+            lentDel.CONTA = lentCon.CONTA
+            lentDel.UNID_ID = lentCon.UNID_ID
             '-----------------------------------------------------------------
             Dim lintItens As Int16
 
@@ -62,8 +66,8 @@ Partial Public Class classAPIGerarFaturas
             ' order and Count are used.
             Dim col1 = lreptNF.Select_7(lentNF)
 
-            ' When the result is empty, nothing below runs, so no insert replaces the history
-            ' deleted above.
+            ' When the result is empty, only the delete in the Else below runs, so no insert
+            ' replaces the deleted history.
             If col1.Count <> 0 Then
 
                 ' With N invoices, the loop fills slots 12-N to 11, and this block blanks slots 0
@@ -745,7 +749,7 @@ Partial Public Class classAPIGerarFaturas
 
                     lentCon.UNID_ID = alngUnidId
                     ' CONS_ID is set only here. It is therefore on the entity for the insert, but
-                    ' it was not there for the earlier delete.
+                    ' not on the separate entity used for the delete.
                     lentCon.CONS_ID = alngConsId
 
                     If lintItens = 0 Then
@@ -998,7 +1002,10 @@ Partial Public Class classAPIGerarFaturas
 
                 ' There is a single insert for all twelve slots, reached only when at least one
                 ' invoice was returned.
+                lDelete(lentDel)
                 lInsert(lentCon)
+            Else
+                lDelete(lentDel)
             End If
 
         Catch ex As Exception

@@ -29,16 +29,15 @@ Partial Public Class frmExportaNF3E
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Rebuilds the bill history of one consumer unit. It deletes the stored record, reads the
-    ''' unit's bills through Select_7, and inserts one record whose slots 0 to 11 hold one bill
-    ''' each. Errors are shown in a message box and not rethrown, so the caller cannot tell a failed
+    ''' Rebuilds the bill history of one consumer unit. It reads the unit's bills through
+    ''' Select_7, then deletes the stored record and inserts one record whose slots 0 to 11 hold
+    ''' one bill each. Errors are shown in a message box and not rethrown, so the caller cannot tell a failed
     ''' rebuild from a successful one.
     ''' </summary>
     Private Sub RefazConsumos(alngConsId As Integer, alngUnidId As Integer, astrZona As String, astrLivro As String, astrConta As String, astrMesAno As String)
 
-        ' Any exception after lDelete reaches the Catch with the old record already deleted and
-        ' the new one not yet inserted. The unit then has no history record until a later run
-        ' succeeds.
+        ' An exception while the slots are filled reaches the Catch before lDelete, so the old
+        ' record stays.
         Try
             ' This holds the text the item lookup returns, which may not be numeric. Each slot
             ' assignment below branches on IsNumeric for that reason.
@@ -71,10 +70,9 @@ Partial Public Class frmExportaNF3E
             ldtbConsumo.CONTA = IIf(String.IsNullOrEmpty(astrConta), String.Empty, astrConta)
             ldtbConsumo.UNID_ID = alngUnidId
 
-            ' This runs before the query, so the old record is deleted even when Select_7 returns
-            ' no rows and nothing is inserted. The delete key is ZONA, LIVRO, CONTA and UNID_ID
-            ' only, because CONS_ID is not assigned until the loop.
-            Call lDelete(ldtbConsumo)
+            ' The delete key is ZONA, LIVRO, CONTA and UNID_ID only. It is kept on a separate
+            ' entity, so the CONS_ID and slots set in the loop do not reach it.
+            Dim ldtbExcluir As New entidadeConsumos With {.ZONA = ldtbConsumo.ZONA, .LIVRO = ldtbConsumo.LIVRO, .CONTA = ldtbConsumo.CONTA, .UNID_ID = ldtbConsumo.UNID_ID}
 
             ' The counter runs down from 12. Each row decrements it before use, so the first row
             ' lands in slot 11 and the twelfth row lands in slot 0.
@@ -92,8 +90,8 @@ Partial Public Class frmExportaNF3E
             ' and the twelfth to slot 0. Returning the rows in another order moves bills between
             ' slots.
             ldtbResultado = lrepNF.Select_7(lentNF)
-            ' With zero rows, both the blanking and lInsert are skipped, and the unit is left with
-            ' no history record.
+            ' With zero rows, the blanking and lInsert are skipped, only the delete in the Else
+            ' below runs, and the unit is left with no history record.
             If ldtbResultado.Count <> 0 Then
                  ' Each branch blanks exactly the slots the loop will not reach. N rows fill slots
                  ' 11 down to 12 - N, so slots 0 to 11 - N get the defaults. For example, three
@@ -831,7 +829,7 @@ Partial Public Class frmExportaNF3E
                         lvlrBandeira = 0
                     End If
 
-                    ' These are the same key values set before lDelete, so the inserted record
+                    ' These are the same key values as the delete's, so the inserted record
                     ' carries the key that was deleted. CONS_ID is set only here, which is enough
                     ' because lInsert runs only when at least one row exists.
                     ldtbConsumo.ZONA = IIf(String.IsNullOrEmpty(astrZona), String.Empty, astrZona)
@@ -861,7 +859,7 @@ Partial Public Class frmExportaNF3E
                         ldtbConsumo.DATAPAG0 = IIf(String.IsNullOrEmpty(lstrDataPag), String.Empty, lstrDataPag)
                         ldtbConsumo.VALOR0 = llngValorTotal
                         ' CInt throws if the last two characters are not digits. That exception
-                        ' goes to the Catch after lDelete has run, and nothing is inserted.
+                        ' goes to the Catch before lDelete runs, and nothing is inserted.
                         ldtbConsumo.OCORRENCIA0 = CInt(Microsoft.VisualBasic.Right(lstrMesAnoItem, 2))
                         ' A filled slot stores the number from the lookup here, while blank slots
                         ' hold a single space.
@@ -1030,8 +1028,10 @@ Partial Public Class frmExportaNF3E
 
                 ' A single insert writes all twelve slots together. It runs only when Select_7
                 ' returned rows.
+                Call lDelete(ldtbExcluir)
                 Call lInsert(ldtbConsumo)
-
+            Else
+                Call lDelete(ldtbExcluir)
             End If
 
         Catch ex As Exception
