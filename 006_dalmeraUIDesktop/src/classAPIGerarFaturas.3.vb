@@ -88,7 +88,7 @@ Partial Public Class classAPIGerarFaturas
 
     ''' <summary>
     ''' Reports the highest and lowest values of item 030201008 across past invoices, together with
-    ''' the current value, and a three-record average rounded to whole units. The month outputs are
+    ''' the current value, and an average of up to three records rounded to whole units. The month outputs are
     ''' never assigned here.
     ''' </summary>
     Private Sub MaiorMenorMediaConsumos(ByVal alngUnidId As Integer, ByVal alngConsId As Integer,
@@ -136,9 +136,9 @@ Partial Public Class classAPIGerarFaturas
                     End If
                 Next
                 ' The sum holds only the first three records in the order Select_6 returns them,
-                ' but it is always divided by 3. For example, two records of 90 and 120 give 210 /
-                ' 3 = 70.
-                adblMedia = Arredondar(dblSomatoria / 3, 0)
+                ' and it is divided by the number of records summed. For example, two records of
+                ' 90 and 120 give 210 / 2 = 105.
+                adblMedia = Arredondar(dblSomatoria / Math.Min(shtContador, 3), 0)
             End If
 
         Catch ex As Exception

@@ -155,9 +155,9 @@ Partial Friend Class frmEnvioGrafica
                 dt = Nothing
             End If
 
-            ' Always divided by 3, even with fewer rows: bases 150, 120 and 90 give 120, while a
-            ' single bill of 150 gives 50.
-            lngMedia = Arredondar(lngSomente / 3, 0)
+            ' Divided by the number of rows summed: bases 150, 120 and 90 give 120, and a single
+            ' bill of 150 gives 150.
+            lngMedia = Arredondar(lngSomente / Math.Max(Math.Min(lngQtd - 1, 3), 1), 0)
             adblMaior = lngMaior
             adblMenor = lngMenor
             adblMedia = lngMedia

@@ -189,9 +189,9 @@ Partial Public Class frmExportaNF3E
                     End If
                 Next
 
-                ' Always divides by 3, e.g. 120 + 90 + 150 gives 120. With only two rows, 100 +
-                ' 110 gives 70.
-                adblMedia = Arredondar(dblSoma / 3, 0)
+                ' Divides by the number of rows summed, e.g. 120 + 90 + 150 gives 120. With only
+                ' two rows, 100 + 110 gives 105.
+                adblMedia = Arredondar(dblSoma / Math.Min(intCont, 3), 0)
 
             End If
 
