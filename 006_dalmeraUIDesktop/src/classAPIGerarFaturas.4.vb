@@ -117,7 +117,7 @@ Partial Public Class classAPIGerarFaturas
                     strrow = strrow & "    AND FATURAS.CONTA = """ & istrConta & """ " & vbCrLf
                     ' istrAnoMes must be MM/yyyy. Right 4 and Left 2 rebuild it as yyyyMM, so
                     ' "03/2024" becomes 202403. An empty astrMesAno makes CInt("") throw, and the
-                    ' run ends in the Catch with a message box.
+                    ' run ends in the Catch, which passes the exception on to the caller.
                     strrow = strrow & "    AND FATURAS.anomes_fat = """ & CInt(Right(istrAnoMes, 4) & Left(istrAnoMes, 2)) & """ " & vbCrLf
 
                 ElseIf strLocalProjeto.ToUpper = "FORM" Then
@@ -333,27 +333,27 @@ Partial Public Class classAPIGerarFaturas
                         If Me.frmImpFaturas.opbFatura.Checked Then
                             If Me.frmImpFaturas.opbAvulsa.Checked Then
                                 If dblNumNf > 0 Then
-                                    strrow = strrow & " AND FATURAS.MESANO = '" & istrAnoMes & "' OR  FATURAS.CANCELADA_MESANO = '" & istrAnoMes & "'   AND FATURAS.NUMNF = " & dblNumNf & vbCrLf
+                                    strrow = strrow & " AND (FATURAS.MESANO = '" & istrAnoMes & "' OR  FATURAS.CANCELADA_MESANO = '" & istrAnoMes & "')   AND FATURAS.NUMNF = " & dblNumNf & vbCrLf
                                 End If
                             Else
                                 If dblNumNFInicial > 0 And dblNumNFFinal > 0 Then
-                                    strrow = strrow & " AND FATURAS.MESANO = '" & istrAnoMes & "' OR  FATURAS.CANCELADA_MESANO = '" & istrAnoMes & "'   AND FATURAS.NUMNF BETWEEN " & dblNumNFInicial & " AND " & dblNumNFFinal & vbCrLf
+                                    strrow = strrow & " AND (FATURAS.MESANO = '" & istrAnoMes & "' OR  FATURAS.CANCELADA_MESANO = '" & istrAnoMes & "')   AND FATURAS.NUMNF BETWEEN " & dblNumNFInicial & " AND " & dblNumNFFinal & vbCrLf
                                 End If
                             End If
                         ElseIf Me.frmImpFaturas.opbZLC.Checked Or aIdentificacao <> "" Then
                             If Len(Trim(istrZona)) > 0 And Len(Trim(istrLivro)) > 0 And Len(Trim(istrConta)) > 0 Then
-                                strrow = strrow & "  AND FATURAS.MESANO = '" & istrAnoMes & "' OR  FATURAS.CANCELADA_MESANO = '" & istrAnoMes & "'  AND FATURAS.ZONA = '" & istrZona & "' " & " AND FATURAS.LIVRO = '" & istrLivro & "' AND FATURAS.CONTA = '" & istrConta & "'" & vbCrLf
+                                strrow = strrow & "  AND (FATURAS.MESANO = '" & istrAnoMes & "' OR  FATURAS.CANCELADA_MESANO = '" & istrAnoMes & "')  AND FATURAS.ZONA = '" & istrZona & "' " & " AND FATURAS.LIVRO = '" & istrLivro & "' AND FATURAS.CONTA = '" & istrConta & "'" & vbCrLf
                             End If
 
                             If Len(Trim(aNumNF)) > 0 Then
-                                strrow = strrow & " AND FATURAS.MESANO = '" & istrAnoMes & "' OR  FATURAS.CANCELADA_MESANO = '" & istrAnoMes & "'  AND FATURAS.NUMNF = """ & lValidaNumerico(aNumNF) & """ " & vbCrLf
+                                strrow = strrow & " AND (FATURAS.MESANO = '" & istrAnoMes & "' OR  FATURAS.CANCELADA_MESANO = '" & istrAnoMes & "')  AND FATURAS.NUMNF = """ & lValidaNumerico(aNumNF) & """ " & vbCrLf
                             End If
 
                             If Me.frmImpFaturas.chkOpcional.CheckState = CheckState.Checked Then
-                                strrow = strrow & "  AND FATURAS.MESANO = '" & istrAnoMes & "' OR  FATURAS.CANCELADA_MESANO = '" & istrAnoMes & "'  AND FATURAS.MESANO_REF BETWEEN " & VB6.Format(Me.frmImpFaturas.dtpAnoMesIni.Value, "yyyyMM") & " AND " & VB6.Format(Me.frmImpFaturas.dtpAnoMesFim.Value, "yyyyMM") & " "
+                                strrow = strrow & "  AND (FATURAS.MESANO = '" & istrAnoMes & "' OR  FATURAS.CANCELADA_MESANO = '" & istrAnoMes & "')  AND FATURAS.MESANO_REF BETWEEN " & VB6.Format(Me.frmImpFaturas.dtpAnoMesIni.Value, "yyyyMM") & " AND " & VB6.Format(Me.frmImpFaturas.dtpAnoMesFim.Value, "yyyyMM") & " "
                             End If
                         Else
-                            strrow = strrow & " AND FATURAS.MESANO = '" & istrAnoMes & "' OR  FATURAS.CANCELADA_MESANO = '" & istrAnoMes & "' "
+                            strrow = strrow & " AND (FATURAS.MESANO = '" & istrAnoMes & "' OR  FATURAS.CANCELADA_MESANO = '" & istrAnoMes & "') "
                         End If
                     End If
 
@@ -553,6 +553,12 @@ Partial Public Class classAPIGerarFaturas
                             Dim strMensagemBandeira As String = Trim(IIf(IsDBNull(itemCollection.MENSAGEM_BANDEIRA) = True, "", itemCollection.MENSAGEM_BANDEIRA))
                             Dim intLivreVerde As Short = IIf(IsDBNull(itemCollection.LIVRE_VERDE) = True, 0, itemCollection.LIVRE_VERDE)
                             Dim intParcialCativo As Short = IIf(IsDBNull(itemCollection.PARCIALMENTE_CATIVO) = True, 0, itemCollection.PARCIALMENTE_CATIVO)
+                            'MENSAGEM CODIGO DE BARRAS
+                            istrMsgFatura = fRetornaMensagem(istrAnoMes)
+                            If Len(Trim(istrMsgFatura)) = 0 Or istrMsgFatura = "-1" Then
+                                istrMsgFatura = ""
+                            End If
+                            strMsgIndividual = istrMsgFatura
                             If aintSegVia = 1 Then
                                 strMsgIndividual = "SEGUNDA VIA" & vbCrLf & IIf(iintTid > 0, "NSU: " & VB6.Format(iintTid, "0000000000") & vbCrLf, "") & istrMsgFatura
                             ElseIf aintSegVia = 2 Then
@@ -983,13 +989,6 @@ Partial Public Class classAPIGerarFaturas
                             ' CLng truncates nothing here only if the invoice number is whole;
                             ' dblNumNf is passed as a Long.
                             Dim decursoPrazo As String = fRetornaDecursoPrazo(CLng(dblNumNf), strAnoMes)
-
-                            'MENSAGEM CODIGO DE BARRAS
-                            istrMsgFatura = fRetornaMensagem(istrAnoMes)
-                            If Len(Trim(istrMsgFatura)) = 0 Or istrMsgFatura = "-1" Then
-                                istrMsgFatura = ""
-                            End If
-                            strMsgIndividual = istrMsgFatura
 
                             ' et, et2 and et4 are single objects reused for every invoice. Any
                             ' field this loop does not assign keeps the value left by the previous
@@ -1646,8 +1645,8 @@ Partial Public Class classAPIGerarFaturas
                             Dim dblKWhRevFP As Double = BuscaVlrItem(strItensServ, "0302012011")
                             Dim dblGKWhRevP As Double = BuscaVlrItem(strItensServ, "0302013010")
                             Dim dblGKWhRevFP As Double = BuscaVlrItem(strItensServ, "0302013011")
-                            Dim dblKWhRecP As Double = 20
-                            Dim dblKWhRecFP As Double = 20
+                            Dim dblKWhRecP As Double = 0
+                            Dim dblKWhRecFP As Double = 0
                             Dim dblKWhEnviar As Double = 0
                             Dim dblKWhSaldo As Double = 0
                             Dim dblDemMedP As Double = BuscaVlrItem(strItensServ, "0302010019")
@@ -2158,9 +2157,12 @@ Partial Public Class classAPIGerarFaturas
 
         Catch ex As Exception
             ' Every error ends here. Temporary rows under the current istrUsuarioGeradorFatura are
-            ' removed and a message box is shown. No exception reaches the caller, including in
-            ' the API path.
+            ' removed. In the API path the exception is then passed on to the caller; otherwise a
+            ' message box is shown.
             lDeleteTempAll(istrUsuarioGeradorFatura)
+            If strLocalProjeto.ToUpper = "API" Then
+                Throw
+            End If
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: GeraFaturaGrupoA" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
@@ -2169,7 +2171,7 @@ Partial Public Class classAPIGerarFaturas
     ''' <summary>
     ''' Returns valor unchanged. Nothing and empty text pass. Any other non-numeric text throws
     ''' ArgumentException naming the value, which the Catch of GeraFaturaGrupoA turns into a message
-    ''' box.
+    ''' box, or passes on to the caller in API mode.
     ''' </summary>
     Private Shared Function lValidaNumerico(valor As String) As String
         If Not String.IsNullOrEmpty(valor) AndAlso Not IsNumeric(valor) Then
