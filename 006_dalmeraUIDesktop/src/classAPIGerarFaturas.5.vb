@@ -460,12 +460,12 @@ Partial Public Class classAPIGerarFaturas
                         If Me.frmImpFaturas.opbFatura.Checked = True Then
                             If Me.frmImpFaturas.opbAvulsa.Checked = True Then
                                 If dblNumNf > 0 Then
-                                    strAux = strAux & " AND FATURAS.MESANO = '" & strMesAno & "' OR  FATURAS.CANCELADA_MESANO = '" & strMesAno & "'  " & " AND FATURAS.NUMNF = " & dblNumNf & vbNewLine
+                                    strAux = strAux & " AND (FATURAS.MESANO = '" & strMesAno & "' OR  FATURAS.CANCELADA_MESANO = '" & strMesAno & "')  " & " AND FATURAS.NUMNF = " & dblNumNf & vbNewLine
                                 End If
                             Else
 
                                 If dblNumNfIni > 0 And dblNumNfFim > 0 Then
-                                    strAux = strAux & " AND FATURAS.MESANO = '" & strMesAno & "' OR  FATURAS.CANCELADA_MESANO = '" & strMesAno & "'  " & " AND FATURAS.NUMNF BETWEEN " & dblNumNfIni & " AND " & dblNumNfFim & vbNewLine
+                                    strAux = strAux & " AND (FATURAS.MESANO = '" & strMesAno & "' OR  FATURAS.CANCELADA_MESANO = '" & strMesAno & "')  " & " AND FATURAS.NUMNF BETWEEN " & dblNumNfIni & " AND " & dblNumNfFim & vbNewLine
                                 End If
 
                             End If
@@ -474,21 +474,21 @@ Partial Public Class classAPIGerarFaturas
 
                             If Len(Trim(strZonaFiltro)) > 0 And Len(Trim(strLivroFiltro)) > 0 And Len(Trim(strContaFiltro)) Then
 
-                                strAux = strAux & "  AND FATURAS.MESANO = '" & strMesAno & "' OR  FATURAS.CANCELADA_MESANO = '" & strMesAno & "'  AND FATURAS.ZONA = '" & strZonaFiltro & "'  AND FATURAS.LIVRO = '" & strLivroFiltro & "' AND FATURAS.CONTA = '" & strContaFiltro & "'" & vbNewLine
+                                strAux = strAux & "  AND (FATURAS.MESANO = '" & strMesAno & "' OR  FATURAS.CANCELADA_MESANO = '" & strMesAno & "')  AND FATURAS.ZONA = '" & strZonaFiltro & "'  AND FATURAS.LIVRO = '" & strLivroFiltro & "' AND FATURAS.CONTA = '" & strContaFiltro & "'" & vbNewLine
                             End If
 
                             If Len(Trim(aNumNF)) > 0 Then
-                                strAux = strAux & " AND FATURAS.MESANO = '" & strMesAno & "' OR  FATURAS.CANCELADA_MESANO = '" & strMesAno & "'  AND FATURAS.NUMNF = " & Chr(34) & aNumNF & Chr(34) & " " & vbNewLine
+                                strAux = strAux & " AND (FATURAS.MESANO = '" & strMesAno & "' OR  FATURAS.CANCELADA_MESANO = '" & strMesAno & "')  AND FATURAS.NUMNF = " & Chr(34) & aNumNF & Chr(34) & " " & vbNewLine
                             End If
 
                             If Me.frmImpFaturas.chkOpcional.CheckState = CheckState.Checked Then
 
-                                strAux = strAux & "  AND FATURAS.MESANO = '" & strMesAno & "' OR  FATURAS.CANCELADA_MESANO = '" & strMesAno & "'  AND FATURAS.MESANO_REF BETWEEN " & VB6.Format(Me.frmImpFaturas.dtpAnoMesIni.Value, "yyyyMM") & " AND " & VB6.Format(Me.frmImpFaturas.dtpAnoMesFim.Value, "yyyyMM") & " "
+                                strAux = strAux & "  AND (FATURAS.MESANO = '" & strMesAno & "' OR  FATURAS.CANCELADA_MESANO = '" & strMesAno & "')  AND FATURAS.MESANO_REF BETWEEN " & VB6.Format(Me.frmImpFaturas.dtpAnoMesIni.Value, "yyyyMM") & " AND " & VB6.Format(Me.frmImpFaturas.dtpAnoMesFim.Value, "yyyyMM") & " "
                             End If
 
                         Else
 
-                            strAux = strAux & " AND FATURAS.MESANO = '" & strMesAno & "' OR  FATURAS.CANCELADA_MESANO = '" & strMesAno & "' "
+                            strAux = strAux & " AND (FATURAS.MESANO = '" & strMesAno & "' OR  FATURAS.CANCELADA_MESANO = '" & strMesAno & "') "
 
                         End If
                     End If
@@ -682,7 +682,7 @@ Partial Public Class classAPIGerarFaturas
 
                             If strLocalProjeto.ToUpper = "API" Then
 
-                                msgRevCadastral = Trim(GetMsgBaixaRenda(CInt(VB6.Format(Date.Now.ToShortDateString, "yyyyMM")), strZonaFiltro, strLivroFiltro, strContaFiltro, datDataUltimoLancamento))
+                                msgRevCadastral = Trim(GetMsgBaixaRenda(CInt(VB6.Format(Date.Now.ToShortDateString, "yyyyMM")), strZonaFat, strLivroFat, strContaFat, datDataUltimoLancamento))
 
                                 If (CDbl(Left(strCodClas, 2)) >= 51 And CDbl(Left(strCodClas, 2)) <= 57) Or CDbl(Left(strCodClas, 2)) = 72 Then
                                     msgRevCadastral = Trim(GetMsgRevCadastral(CInt(VB6.Format(Date.Now.ToShortDateString, "yyyyMM")), strZonaFat, strLivroFat, strContaFat, datDataUltimoLancamento))
@@ -690,7 +690,7 @@ Partial Public Class classAPIGerarFaturas
 
                             ElseIf strLocalProjeto.ToUpper = "FORM" Then
 
-                                msgRevCadastral = Trim(GetMsgBaixaRenda(CInt(VB6.Format(Me.frmImpFaturas.dtpMesAno.Value, "yyyyMM")), strZonaFiltro, strLivroFiltro, strContaFiltro, datDataUltimoLancamento))
+                                msgRevCadastral = Trim(GetMsgBaixaRenda(CInt(VB6.Format(Me.frmImpFaturas.dtpMesAno.Value, "yyyyMM")), strZonaFat, strLivroFat, strContaFat, datDataUltimoLancamento))
 
                                 If (CDbl(Left(strCodClas, 2)) >= 51 And CDbl(Left(strCodClas, 2)) <= 57) Or CDbl(Left(strCodClas, 2)) = 72 Then
                                     msgRevCadastral = Trim(GetMsgRevCadastral(CInt(VB6.Format(Me.frmImpFaturas.dtpMesAno.Value, "yyyyMM")), strZonaFat, strLivroFat, strContaFat, datDataUltimoLancamento))
@@ -1628,6 +1628,7 @@ Partial Public Class classAPIGerarFaturas
                             dblValorLiquido = IIf(IsDBNull(rs.VALORLIQ), 0, rs.VALORLIQ)
                             strCodClas = VB6.Format(IIf(IsDBNull(rs.CODCLAS), "0", rs.CODCLAS), "0000")
 
+                            intTipoClasse = BuscaBandeira(CDate("01/" & strMesAno), datDataEmissaoBandeira, CInt(strCodClas))
 
                             datDataVenc = IIf(IsDBNull(rs.DATAVENC), "1900-01-01", rs.DATAVENC)
 
@@ -1685,7 +1686,7 @@ Partial Public Class classAPIGerarFaturas
 
                             If strLocalProjeto.ToUpper = "API" Then
 
-                                msgRevCadastral = Trim(GetMsgBaixaRenda(CInt(VB6.Format(Date.Now.ToShortDateString, "yyyyMM")), strZonaFiltro, strLivroFiltro, strContaFiltro, datDataUltimoLancamento))
+                                msgRevCadastral = Trim(GetMsgBaixaRenda(CInt(VB6.Format(Date.Now.ToShortDateString, "yyyyMM")), strZonaFat, strLivroFat, strContaFat, datDataUltimoLancamento))
 
                                 If (CDbl(Left(strCodClas, 2)) >= 51 And CDbl(Left(strCodClas, 2)) <= 57) Or CDbl(Left(strCodClas, 2)) = 72 Then
                                     msgRevCadastral = Trim(GetMsgRevCadastral(CInt(VB6.Format(Date.Now.ToShortDateString, "yyyyMM")), strZonaFat, strLivroFat, strContaFat, datDataUltimoLancamento))
@@ -1693,7 +1694,7 @@ Partial Public Class classAPIGerarFaturas
 
                             ElseIf strLocalProjeto.ToUpper = "FORM" Then
 
-                                msgRevCadastral = Trim(GetMsgBaixaRenda(CInt(VB6.Format(Me.frmImpFaturas.dtpMesAno.Value, "yyyyMM")), strZonaFiltro, strLivroFiltro, strContaFiltro, datDataUltimoLancamento))
+                                msgRevCadastral = Trim(GetMsgBaixaRenda(CInt(VB6.Format(Me.frmImpFaturas.dtpMesAno.Value, "yyyyMM")), strZonaFat, strLivroFat, strContaFat, datDataUltimoLancamento))
 
 
                                 If (CDbl(Left(strCodClas, 2)) >= 51 And CDbl(Left(strCodClas, 2)) <= 57) Or CDbl(Left(strCodClas, 2)) = 72 Then
@@ -1882,7 +1883,7 @@ Partial Public Class classAPIGerarFaturas
 
                             End If
 
-                            If microgeracao = 1 Then
+                            If dblMicroGeracao = 1 Then
 
 
                                 entGDCompensacao.ZONA = strZonaFat
@@ -2454,6 +2455,9 @@ Partial Public Class classAPIGerarFaturas
 
             Call lDeleteTempAll(istrUsuarioGeradorFatura)
 
+            If strLocalProjeto.ToUpper = "API" Then
+                Throw
+            End If
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: GeraFaturaGrupoB", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Hand)
 
         End Try
