@@ -18,8 +18,7 @@ Partial Public Class classAPIGerarFaturas
     ''' <summary>
     ''' Fills the temporary group B bill rows of one user and month with company data, bank slip
     ''' fields and the PIX text. It then converts the table to the API entity. If no rows match, a
-    ''' new empty entity is returned. Any exception is swallowed, and the caller gets the entity as
-    ''' it stood when the failure happened.
+    ''' new empty entity is returned. Any exception is passed on to the caller.
     ''' </summary>
     Public Function lPrintAPIGrupoB(ByVal strUsuarioAPI As String, ByVal strMesAno As String) As entidadeTempFaturaAPIB
         Dim objPIX As New BLL.RegraNegocio.regraNegocioPIX
@@ -118,7 +117,7 @@ Partial Public Class classAPIGerarFaturas
                     row("EMPRESAFAX") = GetConfig("empresa.fax")
                     row("EMPRESAFONE") = GetConfig("empresa.fone")
                     row("EMPRESAEMAIL") = GetConfig("empresa.email")
-                    row("EMPRESASITE") = gstrEmpresa_Fone
+                    row("EMPRESASITE") = GetConfig("empresa.site")
 
                     ' An empty barcode or "0" means no slip number can be taken from it. Such a
                     ' row gets the configured fixed nosso número instead. Both branches fill the
@@ -133,8 +132,7 @@ Partial Public Class classAPIGerarFaturas
                             ' Mid is 1-based, so this takes characters 35 through 41 of the
                             ' barcode string. A barcode shorter than 41 characters yields a
                             ' shorter slice. A slice with non-digits makes CLng throw, and the
-                            ' catch then ends the whole method with whatever has been built so
-                            ' far.
+                            ' exception then ends the whole method.
                             codigoBanco = CLng(Mid(codbarra, 35, 7))
                         Else
                             ' Characters 36 through 42. The numeric value drops leading zeros
@@ -188,19 +186,20 @@ Partial Public Class classAPIGerarFaturas
                 collecao = objRepositorio.ConvertDataTableToEntity(mytable)
 
                 If collecao.Count <> 0 Then
+                    Dim objConsumoLigado = objEntidade.entidadeConsumos
                     For Each objEntidadeCollecao In collecao
                         objEntidade = objEntidadeCollecao
                     Next objEntidadeCollecao
+                    objEntidade.entidadeConsumos = objConsumoLigado
                 End If
 
             End If
 
         Catch ex As Exception
-
+            Throw
         End Try
 
-        ' If no rows were found, or the query failed, this is still the new instance created at
-        ' the top.
+        ' If no rows were found, this is still the new instance created at the top.
         Return objEntidade
 
     End Function
@@ -210,7 +209,7 @@ Partial Public Class classAPIGerarFaturas
     ''' <summary>
     ''' Group A counterpart of lPrintAPIGrupoB. It reads the group A temporary table and generates
     ''' each PIX code from the row total instead of reading a stored one. It does not link
-    ''' consumption records. Exceptions are swallowed in the same way.
+    ''' consumption records. Exceptions are passed on in the same way.
     ''' </summary>
     Public Function lPrintAPIGrupoA(ByVal strUsuarioAPI As String, ByVal strMesAno As String) As entidadeTempFaturaAPIA
         Dim objPIX As New BLL.RegraNegocio.regraNegocioPIX
@@ -298,7 +297,7 @@ Partial Public Class classAPIGerarFaturas
                     row("EMPRESAFAX") = GetConfig("empresa.fax")
                     row("EMPRESAFONE") = GetConfig("empresa.fone")
                     row("EMPRESAEMAIL") = GetConfig("empresa.email")
-                    row("EMPRESASITE") = gstrEmpresa_Fone
+                    row("EMPRESASITE") = GetConfig("empresa.site")
 
                     ' Same slip rules as group B, applied to the CODBARRA column.
                     If codbarra <> "" And codbarra <> "0" Then
@@ -342,10 +341,10 @@ Partial Public Class classAPIGerarFaturas
             End If
 
         Catch ex As Exception
-
+            Throw
         End Try
 
-        ' On no rows or any failure this is the empty instance created at the top.
+        ' On no rows this is the empty instance created at the top.
         Return objEntidadeAPI
 
     End Function

@@ -184,7 +184,7 @@ Partial Class frmFaturaporEmail
                         ldrFATURAEMPRESA.Item("EMPRESAFAX") = GetConfig("empresa.fax", Nothing, Nothing, "")
                         ldrFATURAEMPRESA.Item("EMPRESAFONE") = GetConfig("empresa.fone", Nothing, Nothing, "")
                         ldrFATURAEMPRESA.Item("EMPRESAEMAIL") = GetConfig("empresa.email", Nothing, Nothing, "")
-                        ldrFATURAEMPRESA.Item("EMPRESASITE") = gstrEmpresa_Fone
+                        ldrFATURAEMPRESA.Item("EMPRESASITE") = GetConfig("empresa.site", Nothing, Nothing, "")
 
                         'CARREGAR A BASE DE ITENS DE FATURA
                         Dim vNumNF = ldrFATURAEMPRESA.Item("NUMNF")
@@ -355,7 +355,7 @@ Partial Class frmFaturaporEmail
                         ldrFATURAEMPRESA.Item("EMPRESAFAX") = GetConfig("empresa.fax", Nothing, Nothing, "")
                         ldrFATURAEMPRESA.Item("EMPRESAFONE") = GetConfig("empresa.fone", Nothing, Nothing, "")
                         ldrFATURAEMPRESA.Item("EMPRESAEMAIL") = GetConfig("empresa.email", Nothing, Nothing, "")
-                        ldrFATURAEMPRESA.Item("EMPRESASITE") = gstrEmpresa_Fone
+                        ldrFATURAEMPRESA.Item("EMPRESASITE") = GetConfig("empresa.site", Nothing, Nothing, "")
 
                         'CARREGAR A BASE DE ITENS DE FATURA
                         Dim vNumNF = ldrFATURAEMPRESA.Item("NUMNF")
@@ -507,7 +507,7 @@ Partial Class frmFaturaporEmail
                         ldrFATURAEMPRESA.Item("EMPRESAFAX") = GetConfig("empresa.fax", Nothing, Nothing, "")
                         ldrFATURAEMPRESA.Item("EMPRESAFONE") = GetConfig("empresa.fone", Nothing, Nothing, "")
                         ldrFATURAEMPRESA.Item("EMPRESAEMAIL") = GetConfig("empresa.email", Nothing, Nothing, "")
-                        ldrFATURAEMPRESA.Item("EMPRESASITE") = gstrEmpresa_Fone
+                        ldrFATURAEMPRESA.Item("EMPRESASITE") = GetConfig("empresa.site", Nothing, Nothing, "")
 
                         'CARREGAR A BASE DE ITENS DE FATURA
                         Dim vNumNF = ldrFATURAEMPRESA.Item("NUMNF")
@@ -659,7 +659,7 @@ Partial Class frmFaturaporEmail
                         ldrFATURAEMPRESA.Item("EMPRESAFAX") = GetConfig("empresa.fax", Nothing, Nothing, "")
                         ldrFATURAEMPRESA.Item("EMPRESAFONE") = GetConfig("empresa.fone", Nothing, Nothing, "")
                         ldrFATURAEMPRESA.Item("EMPRESAEMAIL") = GetConfig("empresa.email", Nothing, Nothing, "")
-                        ldrFATURAEMPRESA.Item("EMPRESASITE") = gstrEmpresa_Fone
+                        ldrFATURAEMPRESA.Item("EMPRESASITE") = GetConfig("empresa.site", Nothing, Nothing, "")
 
                         'CARREGAR A BASE DE ITENS DE FATURA
                         Dim vNumNF = ldrFATURAEMPRESA.Item("NUMNF")
@@ -818,7 +818,7 @@ Partial Class frmFaturaporEmail
                         ldrFATURAEMPRESA.Item("EMPRESAFAX") = GetConfig("empresa.fax", Nothing, Nothing, "")
                         ldrFATURAEMPRESA.Item("EMPRESAFONE") = GetConfig("empresa.fone", Nothing, Nothing, "")
                         ldrFATURAEMPRESA.Item("EMPRESAEMAIL") = GetConfig("empresa.email", Nothing, Nothing, "")
-                        ldrFATURAEMPRESA.Item("EMPRESASITE") = gstrEmpresa_Fone
+                        ldrFATURAEMPRESA.Item("EMPRESASITE") = GetConfig("empresa.site", Nothing, Nothing, "")
 
                         'CARREGAR A BASE DE ITENS DE FATURA
                         Dim vNumNF = ldrFATURAEMPRESA.Item("NUMNF")
@@ -970,7 +970,7 @@ Partial Class frmFaturaporEmail
                         ldrFATURAEMPRESA.Item("EMPRESAFAX") = GetConfig("empresa.fax", Nothing, Nothing, "")
                         ldrFATURAEMPRESA.Item("EMPRESAFONE") = GetConfig("empresa.fone", Nothing, Nothing, "")
                         ldrFATURAEMPRESA.Item("EMPRESAEMAIL") = GetConfig("empresa.email", Nothing, Nothing, "")
-                        ldrFATURAEMPRESA.Item("EMPRESASITE") = gstrEmpresa_Fone
+                        ldrFATURAEMPRESA.Item("EMPRESASITE") = GetConfig("empresa.site", Nothing, Nothing, "")
 
                         'CARREGAR A BASE DE ITENS DE FATURA
                         Dim vNumNF = ldrFATURAEMPRESA.Item("NUMNF")
@@ -1110,7 +1110,7 @@ Partial Class frmFaturaporEmail
                         ldrFATURAEMPRESA.Item("EMPRESAFAX") = GetConfig("empresa.fax", Nothing, Nothing, "")
                         ldrFATURAEMPRESA.Item("EMPRESAFONE") = GetConfig("empresa.fone", Nothing, Nothing, "")
                         ldrFATURAEMPRESA.Item("EMPRESAEMAIL") = GetConfig("empresa.email", Nothing, Nothing, "")
-                        ldrFATURAEMPRESA.Item("EMPRESASITE") = gstrEmpresa_Fone
+                        ldrFATURAEMPRESA.Item("EMPRESASITE") = GetConfig("empresa.site", Nothing, Nothing, "")
                     Next
                 End If
 
@@ -1222,7 +1222,7 @@ Partial Class frmFaturaporEmail
                         ldrFATURAEMPRESA.Item("EMPRESAFAX") = GetConfig("empresa.fax", Nothing, Nothing, "")
                         ldrFATURAEMPRESA.Item("EMPRESAFONE") = GetConfig("empresa.fone", Nothing, Nothing, "")
                         ldrFATURAEMPRESA.Item("EMPRESAEMAIL") = GetConfig("empresa.email", Nothing, Nothing, "")
-                        ldrFATURAEMPRESA.Item("EMPRESASITE") = gstrEmpresa_Fone
+                        ldrFATURAEMPRESA.Item("EMPRESASITE") = GetConfig("empresa.site", Nothing, Nothing, "")
                     Next
                 End If
 
@@ -1421,7 +1421,7 @@ Partial Class frmFaturaporEmail
                         ldrFATURAEMPRESA.Item("EMPRESAFAX") = GetConfig("empresa.fax", Nothing, Nothing, "")
                         ldrFATURAEMPRESA.Item("EMPRESAFONE") = GetConfig("empresa.fone", Nothing, Nothing, "")
                         ldrFATURAEMPRESA.Item("EMPRESAEMAIL") = GetConfig("empresa.email", Nothing, Nothing, "")
-                        ldrFATURAEMPRESA.Item("EMPRESASITE") = gstrEmpresa_Fone
+                        ldrFATURAEMPRESA.Item("EMPRESASITE") = GetConfig("empresa.site", Nothing, Nothing, "")
 
                         Dim vNumNFPritavex = ldrFATURAEMPRESA.Item("NUMNF")
                         ' FaturaBanco is called once per invoice row. Each call replaces the

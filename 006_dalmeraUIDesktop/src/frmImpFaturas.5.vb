@@ -164,7 +164,7 @@ Partial Public Class frmImpFaturas
                         linha.Item("EMPRESAFAX") = GetConfig("empresa.fax", Nothing, Nothing, "")
                         linha.Item("EMPRESAFONE") = GetConfig("empresa.fone", Nothing, Nothing, "")
                         linha.Item("EMPRESAEMAIL") = GetConfig("empresa.email", Nothing, Nothing, "")
-                        linha.Item("EMPRESASITE") = gstrEmpresa_Fone
+                        linha.Item("EMPRESASITE") = GetConfig("empresa.site", Nothing, Nothing, "")
                         ' TIPOGD defaults to a single space, so an invoice with no GD record
                         ' shows a blank instead of a null.
                         linha.Item("TIPOGD") = " "
@@ -357,7 +357,7 @@ Partial Public Class frmImpFaturas
                         linha.Item("EMPRESAFAX") = GetConfig("empresa.fax", Nothing, Nothing, "")
                         linha.Item("EMPRESAFONE") = GetConfig("empresa.fone", Nothing, Nothing, "")
                         linha.Item("EMPRESAEMAIL") = GetConfig("empresa.email", Nothing, Nothing, "")
-                        linha.Item("EMPRESASITE") = gstrEmpresa_Fone
+                        linha.Item("EMPRESASITE") = GetConfig("empresa.site", Nothing, Nothing, "")
                         linha.Item("TIPOGD") = " "
 
                         entidade_gd.CONS_ID = linha.Item("CONS_ID")
@@ -541,7 +541,7 @@ Partial Public Class frmImpFaturas
                         linha.Item("EMPRESAFAX") = GetConfig("empresa.fax", Nothing, Nothing, "")
                         linha.Item("EMPRESAFONE") = GetConfig("empresa.fone", Nothing, Nothing, "")
                         linha.Item("EMPRESAEMAIL") = GetConfig("empresa.email", Nothing, Nothing, "")
-                        linha.Item("EMPRESASITE") = gstrEmpresa_Fone
+                        linha.Item("EMPRESASITE") = GetConfig("empresa.site", Nothing, Nothing, "")
                         linha.Item("TIPOGD") = " "
 
                         entidade_gd.CONS_ID = linha.Item("CONS_ID")
@@ -699,7 +699,7 @@ Partial Public Class frmImpFaturas
                         linha.Item("EMPRESAFAX") = GetConfig("empresa.fax", Nothing, Nothing, "")
                         linha.Item("EMPRESAFONE") = GetConfig("empresa.fone", Nothing, Nothing, "")
                         linha.Item("EMPRESAEMAIL") = GetConfig("empresa.email", Nothing, Nothing, "")
-                        linha.Item("EMPRESASITE") = gstrEmpresa_Fone
+                        linha.Item("EMPRESASITE") = GetConfig("empresa.site", Nothing, Nothing, "")
                         linha.Item("TIPOGD") = " "
 
                         entidade_gd.CONS_ID = linha.Item("CONS_ID")
@@ -864,7 +864,7 @@ Partial Public Class frmImpFaturas
                         linha.Item("EMPRESAFAX") = GetConfig("empresa.fax", Nothing, Nothing, "")
                         linha.Item("EMPRESAFONE") = GetConfig("empresa.fone", Nothing, Nothing, "")
                         linha.Item("EMPRESAEMAIL") = GetConfig("empresa.email", Nothing, Nothing, "")
-                        linha.Item("EMPRESASITE") = gstrEmpresa_Fone
+                        linha.Item("EMPRESASITE") = GetConfig("empresa.site", Nothing, Nothing, "")
                         linha.Item("TIPOGD") = " "
 
                         entidade_gd.CONS_ID = linha.Item("CONS_ID")
@@ -1022,7 +1022,7 @@ Partial Public Class frmImpFaturas
                         linha.Item("EMPRESAFAX") = GetConfig("empresa.fax", Nothing, Nothing, "")
                         linha.Item("EMPRESAFONE") = GetConfig("empresa.fone", Nothing, Nothing, "")
                         linha.Item("EMPRESAEMAIL") = GetConfig("empresa.email", Nothing, Nothing, "")
-                        linha.Item("EMPRESASITE") = gstrEmpresa_Fone
+                        linha.Item("EMPRESASITE") = GetConfig("empresa.site", Nothing, Nothing, "")
                         linha.Item("TIPOGD") = " "
 
                         entidade_gd.CONS_ID = linha.Item("CONS_ID")
@@ -1186,7 +1186,7 @@ Partial Public Class frmImpFaturas
                         linha.Item("EMPRESAFAX") = GetConfig("empresa.fax", Nothing, Nothing, "")
                         linha.Item("EMPRESAFONE") = GetConfig("empresa.fone", Nothing, Nothing, "")
                         linha.Item("EMPRESAEMAIL") = GetConfig("empresa.email", Nothing, Nothing, "")
-                        linha.Item("EMPRESASITE") = gstrEmpresa_Fone
+                        linha.Item("EMPRESASITE") = GetConfig("empresa.site", Nothing, Nothing, "")
                         linha.Item("TIPOGD") = " "
 
                         entidade_gd.CONS_ID = linha.Item("CONS_ID")
@@ -1347,7 +1347,7 @@ Partial Public Class frmImpFaturas
                         linha.Item("EMPRESAFAX") = GetConfig("empresa.fax", Nothing, Nothing, "")
                         linha.Item("EMPRESAFONE") = GetConfig("empresa.fone", Nothing, Nothing, "")
                         linha.Item("EMPRESAEMAIL") = GetConfig("empresa.email", Nothing, Nothing, "")
-                        linha.Item("EMPRESASITE") = gstrEmpresa_Fone
+                        linha.Item("EMPRESASITE") = GetConfig("empresa.site", Nothing, Nothing, "")
                         linha.Item("TIPOGD") = " "
 
                         entidade_gd.CONS_ID = linha.Item("CONS_ID")
@@ -1521,7 +1521,7 @@ Partial Public Class frmImpFaturas
                         linha.Item("EMPRESAFAX") = GetConfig("empresa.fax", Nothing, Nothing, "")
                         linha.Item("EMPRESAFONE") = GetConfig("empresa.fone", Nothing, Nothing, "")
                         linha.Item("EMPRESAEMAIL") = GetConfig("empresa.email", Nothing, Nothing, "")
-                        linha.Item("EMPRESASITE") = gstrEmpresa_Fone
+                        linha.Item("EMPRESASITE") = GetConfig("empresa.site", Nothing, Nothing, "")
                         linha.Item("TIPOGD") = " "
 
                         entidade_gd.CONS_ID = linha.Item("CONS_ID")
@@ -1679,7 +1679,7 @@ Partial Public Class frmImpFaturas
                         linha.Item("EMPRESAFAX") = GetConfig("empresa.fax", Nothing, Nothing, "")
                         linha.Item("EMPRESAFONE") = GetConfig("empresa.fone", Nothing, Nothing, "")
                         linha.Item("EMPRESAEMAIL") = GetConfig("empresa.email", Nothing, Nothing, "")
-                        linha.Item("EMPRESASITE") = gstrEmpresa_Fone
+                        linha.Item("EMPRESASITE") = GetConfig("empresa.site", Nothing, Nothing, "")
                         linha.Item("TIPOGD") = " "
 
                         entidade_gd.CONS_ID = linha.Item("CONS_ID")
@@ -1842,7 +1842,7 @@ Partial Public Class frmImpFaturas
                         linha.Item("EMPRESAFAX") = GetConfig("empresa.fax", Nothing, Nothing, "")
                         linha.Item("EMPRESAFONE") = GetConfig("empresa.fone", Nothing, Nothing, "")
                         linha.Item("EMPRESAEMAIL") = GetConfig("empresa.email", Nothing, Nothing, "")
-                        linha.Item("EMPRESASITE") = gstrEmpresa_Fone
+                        linha.Item("EMPRESASITE") = GetConfig("empresa.site", Nothing, Nothing, "")
                         linha.Item("TIPOGD") = " "
 
                         entidade_gd.CONS_ID = linha.Item("CONS_ID")
@@ -1999,7 +1999,7 @@ Partial Public Class frmImpFaturas
                         linha.Item("EMPRESAFAX") = GetConfig("empresa.fax", Nothing, Nothing, "")
                         linha.Item("EMPRESAFONE") = GetConfig("empresa.fone", Nothing, Nothing, "")
                         linha.Item("EMPRESAEMAIL") = GetConfig("empresa.email", Nothing, Nothing, "")
-                        linha.Item("EMPRESASITE") = gstrEmpresa_Fone
+                        linha.Item("EMPRESASITE") = GetConfig("empresa.site", Nothing, Nothing, "")
                         linha.Item("TIPOGD") = " "
 
                         entidade_gd.CONS_ID = linha.Item("CONS_ID")
@@ -2152,7 +2152,7 @@ Partial Public Class frmImpFaturas
                         linha.Item("EMPRESAFAX") = GetConfig("empresa.fax", Nothing, Nothing, "")
                         linha.Item("EMPRESAFONE") = GetConfig("empresa.fone", Nothing, Nothing, "")
                         linha.Item("EMPRESAEMAIL") = GetConfig("empresa.email", Nothing, Nothing, "")
-                        linha.Item("EMPRESASITE") = gstrEmpresa_Fone
+                        linha.Item("EMPRESASITE") = GetConfig("empresa.site", Nothing, Nothing, "")
                         linha.Item("TIPOGD") = " "
 
                         entidade_gd.CONS_ID = linha.Item("CONS_ID")
@@ -2253,7 +2253,7 @@ Partial Public Class frmImpFaturas
                         linha.Item("EMPRESAFAX") = GetConfig("empresa.fax", Nothing, Nothing, "")
                         linha.Item("EMPRESAFONE") = GetConfig("empresa.fone", Nothing, Nothing, "")
                         linha.Item("EMPRESAEMAIL") = GetConfig("empresa.email", Nothing, Nothing, "")
-                        linha.Item("EMPRESASITE") = gstrEmpresa_Fone
+                        linha.Item("EMPRESASITE") = GetConfig("empresa.site", Nothing, Nothing, "")
                         linha.Item("TIPOGD") = " "
 
                         entidade_gd.CONS_ID = linha.Item("CONS_ID")
@@ -2380,7 +2380,7 @@ Partial Public Class frmImpFaturas
                         linha.Item("EMPRESAFAX") = GetConfig("empresa.fax", Nothing, Nothing, "")
                         linha.Item("EMPRESAFONE") = GetConfig("empresa.fone", Nothing, Nothing, "")
                         linha.Item("EMPRESAEMAIL") = GetConfig("empresa.email", Nothing, Nothing, "")
-                        linha.Item("EMPRESASITE") = gstrEmpresa_Fone
+                        linha.Item("EMPRESASITE") = GetConfig("empresa.site", Nothing, Nothing, "")
                         linha.Item("TIPOGD") = " "
 
                         entidade_gd.CONS_ID = linha.Item("CONS_ID")
@@ -2537,7 +2537,7 @@ Partial Public Class frmImpFaturas
                         linha.Item("EMPRESAFAX") = GetConfig("empresa.fax", Nothing, Nothing, "")
                         linha.Item("EMPRESAFONE") = GetConfig("empresa.fone", Nothing, Nothing, "")
                         linha.Item("EMPRESAEMAIL") = GetConfig("empresa.email", Nothing, Nothing, "")
-                        linha.Item("EMPRESASITE") = gstrEmpresa_Fone
+                        linha.Item("EMPRESASITE") = GetConfig("empresa.site", Nothing, Nothing, "")
                         linha.Item("TIPOGD") = " "
 
                         entidade_gd.CONS_ID = linha.Item("CONS_ID")
@@ -2649,7 +2649,7 @@ Partial Public Class frmImpFaturas
                         linha.Item("EMPRESAFAX") = GetConfig("empresa.fax", Nothing, Nothing, "")
                         linha.Item("EMPRESAFONE") = GetConfig("empresa.fone", Nothing, Nothing, "")
                         linha.Item("EMPRESAEMAIL") = GetConfig("empresa.email", Nothing, Nothing, "")
-                        linha.Item("EMPRESASITE") = gstrEmpresa_Fone
+                        linha.Item("EMPRESASITE") = GetConfig("empresa.site", Nothing, Nothing, "")
                         linha.Item("TIPOGD") = " "
 
                         entidade_gd.CONS_ID = linha.Item("CONS_ID")
@@ -2783,7 +2783,7 @@ Partial Public Class frmImpFaturas
                         linha.Item("EMPRESAFAX") = GetConfig("empresa.fax", Nothing, Nothing, "")
                         linha.Item("EMPRESAFONE") = GetConfig("empresa.fone", Nothing, Nothing, "")
                         linha.Item("EMPRESAEMAIL") = GetConfig("empresa.email", Nothing, Nothing, "")
-                        linha.Item("EMPRESASITE") = gstrEmpresa_Fone
+                        linha.Item("EMPRESASITE") = GetConfig("empresa.site", Nothing, Nothing, "")
                         linha.Item("TIPOGD") = " "
 
                         entidade_gd.CONS_ID = linha.Item("CONS_ID")
