@@ -211,6 +211,7 @@ Partial Public Class classAPIGerarFaturas
                     Using objGraphics As Object = System.Drawing.Graphics.FromImage(BMP)
                         objGraphics.Clear(System.Drawing.Color.White)
                     End Using
+                    BMP.Dispose()
 
                     ' All five branches make the same Interleaved 2 of 5 call at 1030x400. A
                     ' change for one agency or for second copies belongs only in its own branch.
@@ -237,6 +238,7 @@ Partial Public Class classAPIGerarFaturas
                     ' GetBuffer returns the stream's whole internal array, which can be longer
                     ' than the BMP written. The BMP header holds the real size.
                     objFaturaAImagePixBarras.IMAGEBARRAS = ms.GetBuffer
+                    BMP.Dispose()
                 End Using
 
                 GC.Collect()
@@ -384,6 +386,7 @@ Partial Public Class classAPIGerarFaturas
                     Using objGraphics As Object = System.Drawing.Graphics.FromImage(BMP)
                         objGraphics.Clear(System.Drawing.Color.White)
                     End Using
+                    BMP.Dispose()
 
                     If String.IsNullOrWhiteSpace(objTempFatura.AGENC) Then
                         BMP = Barcode.Encode(BarcodeLib.TYPE.Interleaved2of5 _
@@ -404,6 +407,7 @@ Partial Public Class classAPIGerarFaturas
 
                     BMP.Save(ms, Imaging.ImageFormat.Bmp)
                     objFaturaBImagePixBarras.IMAGEBARRAS = ms.GetBuffer
+                    BMP.Dispose()
 
                 End Using
 
@@ -498,7 +502,7 @@ Partial Public Class classAPIGerarFaturas
 
                     ' The parentheses stop the OR terms from binding with the other AND conditions
                     ' this clause is appended to.
-                    vClasse = " AND (" & vClasse & ") "
+                    If vClasse <> String.Empty Then vClasse = " AND (" & vClasse & ") "
                 End If
 
             End With
