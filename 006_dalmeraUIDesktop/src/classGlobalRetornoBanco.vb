@@ -72,7 +72,7 @@ Public Class classGlobalRetornoBanco
                     'Consultar Retorno
 
                     strToken = regraNegocioSicoob.GerarToken(strUrlToken, strClientId, strPathCertificado, strPasswordCertificado, strPathCertificadoTrustedServer)
-                    objRetornoConsultarSituacaoSolicitacaoMovimentacaoSicoob = regraNegocioSicoob.ConsultarSituacaoSolicitacaoMovimentacao(strToken, strClientId, strPathCertificado, strPasswordCertificado, strUrlSolicitarMovimentacaoCarteiraCobrancaRegistradaBeneficiarioInformado, numeroContrato, objRetornoSolicitarMovimentacao.CODIGOSOLICITACAO)
+                    objRetornoConsultarSituacaoSolicitacaoMovimentacaoSicoob = regraNegocioSicoob.ConsultarSituacaoSolicitacaoMovimentacao(strToken, strClientId, strPathCertificado, strPasswordCertificado, strUrlConsultarSituacaoSolicitacaoMovimentacao, numeroContrato, objRetornoSolicitarMovimentacao.CODIGOSOLICITACAO)
 
                     ' A non-blank MENSAGEM means the bank has no files to hand over for this
                     ' request, so nothing is downloaded.
@@ -205,7 +205,7 @@ Public Class classGlobalRetornoBanco
                                         strTipoArquivo = "BAIX"
                                     End If
 
-                                    If vcsvObjectos.Count > 0 Then
+                                    If vcsvObjectos IsNot Nothing AndAlso vcsvObjectos.Count > 0 Then
                                         lSaveImportacaoArquivoRetornoSicoob(vcsvObjectos, strTipoArquivo)
                                     End If
 
