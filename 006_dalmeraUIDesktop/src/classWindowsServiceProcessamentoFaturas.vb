@@ -540,8 +540,8 @@ Public Class classWindowsServiceProcessamentoFaturas
                     entTempFAtA.LEITANT_REVERSO_FP = nfLeitReversoAntFP
                     entTempFAtA.LEIT_REVERSO_FP = nfLeitReversoAtualFP
 
-                    entTempFAtA.LEITANT_KWH_RES = nfLeitResidAtual
-                    entTempFAtA.LEIT_KWH_RES = nfLeitResidAnt
+                    entTempFAtA.LEITANT_KWH_RES = nfLeitResidAnt
+                    entTempFAtA.LEIT_KWH_RES = nfLeitResidAtual
 
                     entTempFAtA.CONSMEDIDOP = nfConsMedidoP
                     entTempFAtA.CONSMEDIDOFP = nfConsMedidoFP
@@ -645,7 +645,7 @@ Public Class classWindowsServiceProcessamentoFaturas
                     entTempFAtA.LIVRE_VERDE = livreVerde
                     entTempFAtA.PARC_CATIVO = parcCativo
 
-                    entTempFAtA.MENSAGEM = IIf(String.IsNullOrEmpty(strMensagemFatura), " ", strMensagemFatura)
+                    entTempFAtA.MENSAGEM = IIf(String.IsNullOrEmpty(strMensagem), " ", strMensagem)
 
                     entTempFAtA.ITENSIMP = IIf(String.IsNullOrEmpty(StrITENSIMP), " ", StrITENSIMP)
                     entTempFAtA.SEQUENCIA = intSEQUENCIA
@@ -665,7 +665,7 @@ Public Class classWindowsServiceProcessamentoFaturas
             End If
 
         Catch ex As Exception
-
+            System.Diagnostics.Trace.TraceError("GeraFaturaGrupoA: " & ex.ToString())
         End Try
 
 
@@ -1119,8 +1119,8 @@ Public Class classWindowsServiceProcessamentoFaturas
                     entFAt.MICRO_GERACAO = micro_geracao
                     entFAt.LEIT_IRRIGANTE_ATUAL = nfLeitAtualIrrig
                     entFAt.LEIT_IRRIGANTE_ANTERIOR = nfLeitAnterIrrig
-                    entFAt.KWH_IRRIGANTE_FATURADO = nfKwhIrrigLid
-                    entFAt.KWH_IRRIGANTE_LIDO = nfKwhIrrigFat
+                    entFAt.KWH_IRRIGANTE_FATURADO = nfKwhIrrigFat
+                    entFAt.KWH_IRRIGANTE_LIDO = nfKwhIrrigLid
                     entFAt.IRRIGACAO_AQUICULTURA = irrigacao_aquicultura
 
                     entFAt.TARIFA_BRANCA = nfTarifaBranca
@@ -1200,7 +1200,7 @@ Public Class classWindowsServiceProcessamentoFaturas
                     End If
 
 
-                    entFAt.MENSAGEM = IIf(String.IsNullOrEmpty(strMensagemFatura), " ", strMensagemFatura)
+                    entFAt.MENSAGEM = IIf(String.IsNullOrEmpty(strMensagem), " ", strMensagem)
 
                     entFAt.ITENSIMP = IIf(String.IsNullOrEmpty(StrITENSIMP), " ", StrITENSIMP)
 
@@ -1226,7 +1226,7 @@ Public Class classWindowsServiceProcessamentoFaturas
 
             End If
         Catch ex As Exception
-
+            System.Diagnostics.Trace.TraceError("GeraFaturaGrupoB: " & ex.ToString())
         End Try
 
 
