@@ -61,10 +61,9 @@ Public Class clsImportadorMelreLia
             ' Combine hash codes of properties
             Dim hash As Integer = 17
             For Each key In properties.Keys
-                ' The multiply is done in Long because an Integer multiply that overflows throws
-                ' in VB. Mod Integer.MaxValue brings the result back into Integer range before
-                ' CInt.
-                hash = CInt((CLng(hash) * 23 + If(properties(key) Is Nothing, 0, properties(key).GetHashCode())) Mod Integer.MaxValue)
+                ' XOR does not depend on the order in which the keys were added, and it cannot
+                ' overflow.
+                hash = hash Xor If(properties(key) Is Nothing, 0, properties(key).GetHashCode())
             Next
             Return hash
         End Function
