@@ -160,8 +160,8 @@ Public Class clsImpressaoFaturas_v2
 
     Public Function ImprimeFaturaApi() As Byte()
 
+        Dim crReportFatura As ReportDocument = Nothing
         Try
-            Dim crReportFatura As New ReportDocument()
 
             crReportFatura = New rptFaturaPadrao
 
@@ -189,6 +189,8 @@ Public Class clsImpressaoFaturas_v2
 
             crReportFatura.Subreports.Item("verso_fatura_alneto").SetDataSource(Retorna_DataSet("dt_Verso_Fatura"))
 
+            crReportFatura.Subreports.Item("verso_fatura_norsavel").SetDataSource(Retorna_DataSet("dt_Verso_Fatura"))
+
             Using relatorio_stream As Stream = crReportFatura.ExportToStream(ExportFormatType.PortableDocFormat)
                 Using ms As New MemoryStream()
                     relatorio_stream.CopyTo(ms)
@@ -203,6 +205,8 @@ Public Class clsImpressaoFaturas_v2
 
         Catch ex As Exception
             Throw New Exception("Erro ao gerar PDF da fatura.", ex)
+        Finally
+            If crReportFatura IsNot Nothing Then crReportFatura.Dispose()
         End Try
     End Function
 
@@ -340,8 +344,8 @@ Public Class clsImpressaoFaturas_v2
                     strSql = strSql & "        DATE_FORMAT(STR_TO_DATE(`nf`.`dataem`, '%Y-%m-%d'), '%d/%m/%Y') AS `data_emissao`, " & vbCrLf
                     strSql = strSql & "        DATE_FORMAT(STR_TO_DATE(`nf`.`datavenc`, '%Y-%m-%d'), '%d/%m/%Y') AS `data_vencimento`, " & vbCrLf
                     strSql = strSql & "        @conta_consumo := IF(`configuracoes`.`valor` = 'True', IF(`nfpix`.`pixleitura` IS NULL, 'S', 'S'), 'N') AS `codigo_barras_consumo`, " & vbCrLf
-                    strSql = strSql & "        IF(@conta_consumo = 'S', `nf`.`codbarra`,  `nf`.`codbarra_imagem`) AS `codigo_barras`," & vbCrLf
-                    strSql = strSql & "        IF(@conta_consumo = 'S', `nf`.`codbarra_imagem`,  `nf`.`codbarra`) AS `linha_digitavel`, " & vbCrLf
+                    strSql = strSql & "        IF(IF(`configuracoes`.`valor` = 'True', IF(`nfpix`.`pixleitura` IS NULL, 'S', 'S'), 'N') = 'S', `nf`.`codbarra`,  `nf`.`codbarra_imagem`) AS `codigo_barras`," & vbCrLf
+                    strSql = strSql & "        IF(IF(`configuracoes`.`valor` = 'True', IF(`nfpix`.`pixleitura` IS NULL, 'S', 'S'), 'N') = 'S', `nf`.`codbarra_imagem`,  `nf`.`codbarra`) AS `linha_digitavel`, " & vbCrLf
                     strSql = strSql & "        `nf`.`dvcodbarra` AS `dv`, " & vbCrLf
                     strSql = strSql & "        `bancos`.`nrbco` AS `numero_banco`, " & vbCrLf
                     strSql = strSql & "        `bancos`.`carteira` AS `carteira`, " & vbCrLf
@@ -1172,7 +1176,8 @@ Public Class clsImpressaoFaturas_v2
 
         Catch ex As Exception
 
-            MessageBox.Show("Ocorreu o Erro:    " & Err.Description & " - Rotina: lprint", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            If Environment.UserInteractive Then MessageBox.Show("Ocorreu o Erro:    " & Err.Description & " - Rotina: lprint", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
 
         End Try
 
