@@ -153,7 +153,7 @@ Partial Friend Class frmConvenios
                 End If
                 ' The table is renamed because the report binds its data to the table named
                 ' REL_AUTORIZACAO_DEBITOS.
-                ds.Tables.Add(rs)
+                ds.Tables.Add(x)
                 ds.Tables(0).TableName = "REL_AUTORIZACAO_DEBITOS"
                 ' With no rows, the user is told and the viewer is never opened.
                 If ds.Tables(0).Rows.Count = 0 Then
