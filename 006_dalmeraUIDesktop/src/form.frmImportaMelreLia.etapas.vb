@@ -623,7 +623,7 @@ Partial Class frmImportaMelreLia
                     strSQL = strSQL & "dem_contr_ponta = " & Replace(dblDemandaPonta, ",", ".") & ", "
 
 
-                    strSQL = strSQL & "demanda_contr = " & Replace(dblDemandaPonta, ",", ".") & ", "
+                    strSQL = strSQL & "demanda_contr = " & Replace(dblDemandaContratada, ",", ".") & ", "
 
                     strSQL = strSQL & "res694 = 'N', "
                     strSQL = strSQL & "isento = 'N', "
@@ -675,7 +675,7 @@ Partial Class frmImportaMelreLia
                     objExecAtualizaBancoDados.QUERY_NAME = "INSERT INTO `uc_faturamento` SET " & strSQL
                     repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
-                    lblRegEtapa(4).Text = VB6.Format(CDbl(IIf(IsNumeric(lblRegEtapa(4).Text), lblRegEtapa(4).Text, 0)) + dblAno, "#0")
+                    lblRegEtapa(4).Text = VB6.Format(CDbl(IIf(IsNumeric(lblRegEtapa(4).Text), lblRegEtapa(4).Text, 0)) + 1, "#0")
 
 
                     'consulto o id da inserção da unidade consumidora
