@@ -98,6 +98,7 @@ Friend Class frmAnaliseLeituraMedia
 			
 		Catch excep As System.Exception
 			MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+			Call LigDes(True)
 		End Try
 	End Sub
 	
@@ -277,6 +278,9 @@ Friend Class frmAnaliseLeituraMedia
                     liinConsReg = IIf(IsDBNull((lentEntidNota.CONS_ID)), 0, (lentEntidNota.CONS_ID))
 
                     lintCont = 1 '-020
+                    ReDim lstrItens(12)
+                    ReDim ldblValUnit(12)
+                    ReDim lstrMotivo(12)
                     '------------------------------------------------------------------------------------------------------
                     ' Analisar as notas fiscais de serviço de comunicação para uc que estão sem a nota fiscal de consumo
                     '------------------------------------------------------------------------------------------------------
@@ -454,6 +458,8 @@ Friend Class frmAnaliseLeituraMedia
 			End With
 
 		Catch excep As System.Exception
+			mshDados.Redraw = True
+			MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
 		End Try
 	End Sub
 End Class
