@@ -179,10 +179,10 @@ Friend Class frmArquivoDevec
 
                     strGrupo = Trim(IIf(IsDBNull(row("Grupo")), "", row("Grupo")))
                     strUF = Trim(IIf(IsDBNull(row("zona")), "", row("zona")))
-                    ' Every "0" character is removed from the zone, wherever it appears, so "01"
-                    ' becomes "1" and "10" also becomes "1". The result then leads the consumer
+                    ' Leading "0" characters are removed from the zone, so "01" becomes "1" while
+                    ' "10" stays "10". The result then leads the consumer
                     ' unit key, followed by livro and conta.
-                    strUF = Replace(strUF, 0, "")
+                    strUF = strUF.TrimStart("0"c)
                     strUnidConsumidora = strUF & Trim(IIf(IsDBNull(row("livro")), "", row("livro"))) & Trim(IIf(IsDBNull(row("conta")), "", row("conta")))
 
                     ' Peak and off-peak are added as numbers, with null read as 0, and then turned
@@ -306,13 +306,16 @@ Friend Class frmArquivoDevec
             ' Inside Catch, Err is filled from the caught exception, so Err.Description holds its
             ' message.
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: sGeraArquivo", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            If intArquivo <> 0 Then FileClose(intArquivo)
 
+        Finally
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
     Private Sub cbSalvarArq_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbSalvarArq.Click
         Try
-            Me.fbdBanco.ShowDialog()
+            If Me.fbdBanco.ShowDialog() <> DialogResult.OK Then Exit Sub
             Me.txtDir.Text = Me.fbdBanco.SelectedPath & "\" & IIf(strNomeArquivo = "", strNomeArquivoSecundario, strNomeArquivo)
 
             Me.txt_dir_pme.Text = Me.fbdBanco.SelectedPath & "\" & IIf(strNomeArquivo = "", strNomeArquivoSecundario_pme, strNomeArquivo)
