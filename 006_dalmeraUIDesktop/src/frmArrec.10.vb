@@ -230,6 +230,7 @@ Partial Friend Class frmArrec
             End With
 
         Catch ex As Exception
+            msfgReclam.Redraw = True
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: EncheGridRC" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
