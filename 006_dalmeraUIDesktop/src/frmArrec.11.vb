@@ -20,15 +20,16 @@ Partial Friend Class frmArrec
         Dim S_Exibe_Faturados As String = "S"
         Dim S_Exibe_Faturados_A As String = "S"
         Dim S_Exibe_Pagas As String = "S"
-        ' Built before the Try, so a failure while reading the month combo or the average is not
+        ' Built inside the Try, so a failure while reading the month combo or the average is
         ' caught by this routine's handler.
-        Dim sMsgMedia As String = "Media Apurada(" & VB6.GetItemString(cmbMeses, cmbMeses.SelectedIndex) & "): " & Format(txtMedia.Text, "#0.0") & " kWh"
+        Dim sMsgMedia As String
         Dim letras As String = "a"
         Dim sTextoRuraleflul As String
         Dim i As Integer
 
         Try
 
+            sMsgMedia = "Media Apurada(" & VB6.GetItemString(cmbMeses, cmbMeses.SelectedIndex) & "): " & Format(txtMedia.Text, "#0.0") & " kWh"
             Dim RelatorioConsumidor As New ReportDocument
 
             If vNomeRPT = "rptExtratoArrec" Then
@@ -184,28 +185,28 @@ Partial Friend Class frmArrec
 
 
                 'MONTANDO TABELA
-                dsRelExtrato.Tables.Add(Rs_Rel_Extrato)
+                dsRelExtrato.Tables.Add(dt_Extrato)
                 ' The rename uses a position, so it only hits the right table because the tables
                 ' are added in this order. Moving one Add shifts every rename after it.
                 dsRelExtrato.Tables(0).TableName = "REL_EXTRATO"
 
-                dsRelExtrato.Tables.Add(RsSobra)
+                dsRelExtrato.Tables.Add(dt_Aberto)
                 dsRelExtrato.Tables(1).TableName = "REL_EXTRATO_FATURAS_ABERTO"
 
-                dsRelExtrato.Tables.Add(RsCodBarra)
+                dsRelExtrato.Tables.Add(dt_Reserva)
                 dsRelExtrato.Tables(2).TableName = "REL_EXTRATO_FATURAS_RESERVA"
 
-                dsRelExtrato.Tables.Add(RsVerso)
+                dsRelExtrato.Tables.Add(dt_Pago)
                 dsRelExtrato.Tables(3).TableName = "REL_EXTRATO_ULTIMAS_FATURAS"
 
                 ' Only the table name differs between the groups. The table always lands at index
                 ' 4 and must carry the name that matches the query chosen above.
                 If UCase(istrGrupo) = "B" Then ''baixa
-                    dsRelExtrato.Tables.Add(Rs_Rel_Consumo)
+                    dsRelExtrato.Tables.Add(dt_Faturado)
                     dsRelExtrato.Tables(4).TableName = "REL_EXTRATO_CONSUMO_FATURADOS"
 
                 Else
-                    dsRelExtrato.Tables.Add(Rs_Rel_Consumo)
+                    dsRelExtrato.Tables.Add(dt_Faturado_A)
                     dsRelExtrato.Tables(4).TableName = "REL_EXTRATO_CONSUMO_FATURADOS_A"
 
                 End If
@@ -500,7 +501,7 @@ Partial Friend Class frmArrec
         ' to the first or last unit. For example, "next" from the last unit returns the first
         ' unit.
         If xId = "" Then
-            xId = Proximo_Anterior(0, indice)
+            xId = If(id_atual = 0, 0, Proximo_Anterior(0, indice))
         End If
 
         Return xId
