@@ -157,7 +157,7 @@ Partial Friend Class frmArrec
             If Len(Trim$(txtIdent.Text)) > 0 Then
                 ' NIS registration needs a CPF/CNPJ. When the field is empty, the first tab is
                 ' shown and the field is focused for input.
-                If Trim$(Len(txtCpfCnpjU.Text)) = 0 Then
+                If Len(Trim$(txtCpfCnpjU.Text)) = 0 Then
                     MsgBox("Você precisa cadastrar o CPF/CNPJ da unidade consumidora para ter acesso ao cadastro de NIS.", MsgBoxStyle.Information + MsgBoxStyle.ApplicationModal, "Mensagem do Sistema")
                     SSTab1.SelectedIndex = 0
                     txtCpfCnpjU.Focus()
