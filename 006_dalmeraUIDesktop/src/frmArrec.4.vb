@@ -58,9 +58,9 @@ Partial Friend Class frmArrec
                                            "Tem certeza que deseja dar prazo mesmo assim?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes
                         End If
 
-                        ' This second prompt runs after the delinquency prompt and sets blnOK on
-                        ' its own.
-                        If strDtPgto <> "" Then
+                        ' This second prompt runs after the delinquency prompt, and only when
+                        ' that prompt was accepted or not shown.
+                        If blnOK = True And strDtPgto <> "" Then
                             If IsDate(strDtPgto) = True Then
                                 blnOK = MsgBox("Já foi dado o prazo até " & VB6.Format(strDtPgto, "dd/mm/yyyy") & " para esta fatura" & vbCrLf & _
                                                 "Tem certeza que deseja dar outro prazo mesmo assim?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes
@@ -77,6 +77,7 @@ Partial Friend Class frmArrec
 
                             ' pdatPrazoConcedido is compared with 01/01/1900 to choose the status
                             ' text shown in the deadline panel.
+                            pdatPrazoConcedido = CDate(IIf(strDtPgto <> "", strDtPgto, "01/01/1900"))
                             If pdatPrazoConcedido = CDate("01/01/1900") Then
                                 Me.labelStatusPrazo.Text = "Status: prazo não definido."
                             Else
