@@ -590,7 +590,7 @@ Partial Friend Class frmArrec
                                 .Col = 0
                                 .ColSel = .Cols - 1
                                 .CellForeColor = ColorTranslator.FromOle(&HFF0000)
-                            ElseIf dtv < DATA_COMP Then
+                            ElseIf dtv < DATA_COMP.Date Then
                                 .Row = .Rows - 1
                                 .Col = 0
                                 .ColSel = .Cols - 1
@@ -704,7 +704,7 @@ Partial Friend Class frmArrec
                                 .Col = 0
                                 .ColSel = .Cols - 1
                                 .CellForeColor = ColorTranslator.FromOle(&HFF0000)
-                            ElseIf dtv < DATA_COMP Then
+                            ElseIf dtv < DATA_COMP.Date Then
                                 .Row = .Rows - 1
                                 .Col = 0
                                 .ColSel = .Cols - 1
@@ -808,7 +808,7 @@ Partial Friend Class frmArrec
                         '-- CASO A DATA DO PAGAMENTO SEJA MAIOR QUE A DATA DE VENCIMENTO IRA TOTALIZAR QUANTOS PAGARAM EM ATRASO
                         If dtp > dtv Then
                             VENCIMENTOS_VENCIDOS_NAO_PAGOS = VENCIMENTOS_VENCIDOS_NAO_PAGOS + 1
-                        Else
+                        ElseIf strSituatC <> "CANCELADO" Then
                             VENCIMENTOS_A_VENCER_PAGOS = VENCIMENTOS_A_VENCER_PAGOS + 1
                         End If
 
@@ -1019,6 +1019,7 @@ Partial Friend Class frmArrec
                         End If
                         Call cmbMeses_SelectedIndexChanged(cmbMeses, New System.EventArgs())
                     Else
+                        .Items.Clear()
                         .Items.Add(CStr(1))
                         .SelectedIndex = 0
                     End If
@@ -1055,6 +1056,13 @@ Partial Friend Class frmArrec
 
             Return (ilngUnidId > 0)
         Catch excErro As System.Exception
+            Me.Cursor = System.Windows.Forms.Cursors.Default
+            fmeAguarde.Enabled = False
+            fmeAguarde.Visible = False
+            mfgAbertas.Redraw = True
+            mfgReserva.Redraw = True
+            mfgPagas.Redraw = True
+            mfgConsumos.Redraw = True
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: BuscaUnidadeConsumidora", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
