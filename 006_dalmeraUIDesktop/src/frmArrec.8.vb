@@ -63,6 +63,7 @@ Partial Friend Class frmArrec
                     For Each dr As DataRow In dt.Rows
                         sValorTaxa = Replace(IIf(IsDBNull(dr.Item("valor")), 0, dr.Item("valor")), ".", ",")
                         strCodTaxa = IIf(IsDBNull(dr.Item("num")), "", dr.Item("num"))
+                        Exit For
                     Next
                 End If
                 dt = Nothing
@@ -91,7 +92,7 @@ Partial Friend Class frmArrec
                 ' Repeated reprints are not charged again.
                 If dt2.Rows.Count > 0 Then
                     MsgBox("Já existe uma taxa de segunda via para esta fatura! Não será cobrando novamente!", MsgBoxStyle.Information, "Mensagem do Sistema")
-                Else
+                ElseIf Len(strCodTaxa) > 0 Then
                     strSql = ""
                     strSql = strSql & "INSERT INTO `taxas` SET " & vbNewLine
                     strSql = strSql & "            `zona`    = '" & Replace(strZona, "'", "''") & "', " & vbNewLine
@@ -263,8 +264,8 @@ Partial Friend Class frmArrec
                         strSituacao = "Cortado"
                     End If
                     ' The overdue check runs after the status mapping and so overrides it.
-                    If dtePrazo < Date.Now Then
-                        strSituacao = "Venc(" & DateDiff(DateInterval.Day, dtePrazo, Date.Now) & ")"
+                    If dtePrazo < Date.Today Then
+                        strSituacao = "Venc(" & DateDiff(DateInterval.Day, dtePrazo, Date.Today) & ")"
                     End If
                 Next
 
@@ -296,7 +297,7 @@ Partial Friend Class frmArrec
 
         Try
             ' Only for classes whose code starts with 5.
-            If Strings.Left(txtClasse.Text, 1) = 5 Then
+            If Strings.Left(txtClasse.Text, 1) = "5" Then
 
                 ' The certificate is issued once. After the update the flag is set to "S", so
                 ' later double-clicks do nothing.
