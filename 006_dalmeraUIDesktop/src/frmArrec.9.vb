@@ -230,6 +230,7 @@ Partial Friend Class frmArrec
 
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: EncheGridSS" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            msfgSolServ.Redraw = True
         End Try
 
     End Sub
