@@ -196,7 +196,7 @@ Friend Class frmAtualizaLeituras
 
                 With Me.mfgDados
                     ' Formata merge das linhas de dados
-                    For indice = 5 To .Rows - 1
+                    For indice = 4 To .Rows - 1
                         ' Only the tick and hidden columns are set to merge and centre in the data
                         ' rows.
                         For Col = 9 To 21
