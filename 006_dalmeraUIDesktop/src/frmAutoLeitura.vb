@@ -234,10 +234,10 @@ Friend Class frmAutoLeitura
         Dim objAutoLeitura As New dalmera.ENTIDADE.entidadeAutoLeitura
         Try
             If ValidaForm() = True Then
-                ' With history present, Yes means update the loaded reading (vCodigo) and No
-                ' offers an insert instead. With an empty list, only an insert is offered. The
-                ' vNew set by a double-click is always overwritten here.
-                If lvwAutoLeitura.Items.Count > 0 Then
+                ' With history present and a reading loaded by a double-click, Yes means update
+                ' the loaded reading (vCodigo) and No offers an insert instead. Otherwise, only an
+                ' insert is offered. The vNew set by a double-click is always overwritten here.
+                If lvwAutoLeitura.Items.Count > 0 AndAlso btnExcluir.Enabled Then
                     vResp = MessageBox.Show("Esta operação não possui retorno!" & vbCrLf & vbCrLf & "Tem certeza de que deseja alterar este registro?", "Confirmação de alteração", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                     If vResp = vbYes Then
                         vNew = False
@@ -554,6 +554,10 @@ Friend Class frmAutoLeitura
             End If
             Exit Sub
         Catch ex As Exception
+            vConsId = 0
+            vUnidId = 0
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            txtZona.Focus()
             Exit Sub
         End Try
     End Sub
