@@ -37,9 +37,12 @@ Friend Class frmBackup
 			' Collapse the doubled backslashes used in the stored setting back to single ones. The
 			' longest runs go first: "C:\\\\Bkp" becomes "C:\Bkp", whereas replacing "\\" first
 			' would leave "C:\\Bkp".
+			Dim blnRede As Boolean = (Strings.Left(stdir, 2) = "\\")
 			stdir = Replace(stdir, "\\\\", "\")
 			stdir = Replace(stdir, "\\\", "\")
 			stdir = Replace(stdir, "\\", "\")
+			' A network share path keeps its two leading backslashes.
+			If blnRede AndAlso Strings.Left(stdir, 2) <> "\\" Then stdir = "\" & stdir
 			
 			txtDir.Text = stdir
 			
