@@ -113,6 +113,8 @@ Friend Class frmBaixaReavisos
             cmdFechar.Enabled = True
             cmdProcessa.Enabled = True
         Catch excecao As Exception
+            cmdFechar.Enabled = True
+            cmdProcessa.Enabled = True
             MessageBox.Show("Ocorreu o Erro: " & Err.Description, "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End Try
