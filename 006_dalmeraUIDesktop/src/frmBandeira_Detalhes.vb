@@ -18,6 +18,7 @@ Public Class frmBandeira_Detalhes
     Private mensagem As String = String.Empty
     Private mensagemTecnica As String = String.Empty
     Private _Id As Integer?
+    Private salvoComSucesso As Boolean
 #Region "Propriedades"
     Public Property Id As Integer?
         Get
@@ -96,6 +97,7 @@ Public Class frmBandeira_Detalhes
         Me.Close()
     End Sub
     Private Sub btnSalvar_Click(sender As Object, e As EventArgs) Handles btnSalvar.Click
+        salvoComSucesso = False
         ' The Id being set chooses update over insert, the same way the Load handler chooses edit
         ' mode.
         If Me.Id IsNot Nothing Then
@@ -125,6 +127,9 @@ Public Class frmBandeira_Detalhes
             If resultDialog = DialogResult.Yes Then
                 lCreate()
             End If
+        End If
+        If Not salvoComSucesso Then
+            Return
         End If
         Me.DialogResult = DialogResult.OK
         Me.Close()
@@ -185,6 +190,7 @@ Public Class frmBandeira_Detalhes
                 Me.facadeFormulario,
                 Convert.ToString(Env.GetInstance().SiglaEmpresa),
                 dto)
+        salvoComSucesso = CBool(vResult.Result)
 
         MessageBox.Show($"{vResult.Message}",
                         "Informação",
@@ -215,6 +221,7 @@ Public Class frmBandeira_Detalhes
                 Me.facadeFormulario,
                 Convert.ToString(Env.GetInstance().SiglaEmpresa),
                 dto)
+        salvoComSucesso = CBool(vResult.Result)
 
         MessageBox.Show($"{vResult.Message}",
                         "Informação",

@@ -17,6 +17,7 @@ Public Class frmTipoBandeira_Detalhes
     Dim mensagemForm As EMensagemForm
     Dim mensagem As String = String.Empty
     Dim mensagemTecnica As String = String.Empty
+    Dim salvoComSucesso As Boolean
     ''' <summary>
     ''' Set this before the form is shown. A value opens the form in edit mode and makes Salvar
     ''' update; Nothing means insert.
@@ -107,6 +108,7 @@ Public Class frmTipoBandeira_Detalhes
     End Sub
 
     Private Sub btnSalvar_Click(sender As Object, e As EventArgs) Handles btnSalvar.Click
+        salvoComSucesso = False
 
         'CASO EDITAR
         If Id.HasValue Then
@@ -143,6 +145,9 @@ Public Class frmTipoBandeira_Detalhes
             If resultDialog = Windows.Forms.DialogResult.Yes Then
                 lCreate()
             End If
+        End If
+        If Not salvoComSucesso Then
+            Return
         End If
 
         Me.DialogResult = Windows.Forms.DialogResult.OK
@@ -219,6 +224,7 @@ Public Class frmTipoBandeira_Detalhes
         Dim qResult = FacadeFactory.CrudFacadeFactory.Create(facadeFormulario,
                                                              Convert.ToString(Env.GetInstance.SiglaEmpresa),
                                                              dto)
+        salvoComSucesso = qResult.Result
 
         'Exibir mensagem
         MessageBox.Show($"{qResult.Message}", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -261,6 +267,7 @@ Public Class frmTipoBandeira_Detalhes
         Dim qResult = FacadeFactory.CrudFacadeFactory.Update(facadeFormulario,
                                                              Convert.ToString(Env.GetInstance.SiglaEmpresa),
                                                              dto)
+        salvoComSucesso = qResult.Result
 
         'Exibir mensagem
         MessageBox.Show($"{qResult.Message}", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
