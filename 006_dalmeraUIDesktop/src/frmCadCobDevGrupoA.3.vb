@@ -19,7 +19,7 @@ Partial Friend Class frmCadCobDevGrupoA
         Dim objEntidadeBD As entidadeAtualizaBancoDados = New entidadeAtualizaBancoDados()
         Dim objRepositorioBD As repositorioAtualizaBancoDados = New repositorioAtualizaBancoDados()
         Try
-            ' A positive id means the last search found a saved correction for this invoice.
+            ' A positive id means the last search found, or the last save inserted, a correction.
             If idblId > 0 Then
                 lstrSQL = "UPDATE "
             Else
@@ -65,6 +65,10 @@ Partial Friend Class frmCadCobDevGrupoA
             ' Consultar is used for the write too. The success message shows only if it raises no
             ' exception.
             objRepositorioBD.Consultar(objEntidadeBD)
+            If idblId <= 0 Then
+                ' After an insert, the new row's id is kept, so a further save updates that row.
+                idblId = getLastInsertID("cobranca_devolucao_grupo_a")
+            End If
             MessageBox.Show("Registro salvo com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
 			MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
