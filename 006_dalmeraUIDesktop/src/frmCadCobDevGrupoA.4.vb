@@ -44,12 +44,12 @@ Partial Friend Class frmCadCobDevGrupoA
     End Sub
 
     ''' <summary>
-    ''' Every field below is set only when vfrmOld already holds a form. The caller is then disabled
+    ''' Every field below is set only when a calling form is passed. The caller is then disabled
     ''' until FormClosed re-enables it.
     ''' </summary>
     Public Sub SetaParametros(ByRef afrmQuemChama As System.Windows.Forms.Form, ByVal astrZona As String, ByVal astrLivro As String, ByVal astrConta As String, ByVal alngUnidId As Integer, ByVal alngConsId As Object, ByVal astrGrupo As String, ByVal astrGrTar As String, ByVal astrNome As String, ByVal aintBanderiaVigente As Short, ByVal adteBandeira As Date)
         Try
-            If Not vfrmOld Is Nothing Then
+            If Not afrmQuemChama Is Nothing Then
                 vfrmOld = afrmQuemChama
                 txtZona.Text = astrZona
                 txtLivro.Text = astrLivro
@@ -129,6 +129,7 @@ Partial Friend Class frmCadCobDevGrupoA
             End If
 
         Catch excep As System.Exception
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
