@@ -356,7 +356,7 @@ Friend Class frmCadNis
 
                     ' An empty or null UF falls back to gstrEmpresa_UF. If SetUf finds no match,
                     ' the previous selection stays.
-                    SetUf(UCase(Trim(CStr(IIf(IsDBNull(dtRow3("uf_nascimento")) Or dtRow3("uf_nascimento") = "", gstrEmpresa_UF, dtRow3("uf_nascimento"))))))
+                    SetUf(UCase(Trim(CStr(IIf(IsDBNull(dtRow3("uf_nascimento")) OrElse dtRow3("uf_nascimento") = "", gstrEmpresa_UF, dtRow3("uf_nascimento"))))))
 
                     txtNomeNis.Text = Trim(CStr(IIf(IsDBNull(dtRow3("nome_nis")), "", dtRow3("nome_nis"))))
                     txtCpfNis.Text = Trim(CStr(IIf(IsDBNull(dtRow3("cpf_nis")), "", dtRow3("cpf_nis"))))
@@ -523,7 +523,7 @@ Friend Class frmCadNis
             strSql = strSql & "  FROM `nis` "
             strSql = strSql & " WHERE `nis`.`cpf` = " & Chr(34) & SqlTexto(Str_Retira(lblNumCpf.Text, ".-/ ", "")) & Chr(34) & " "
             strSql = strSql & "   AND `nis`.`unid_id` = " & CInt(lblUnidId.Text)
-            strSql = strSql & "   AND `nis`.`nis` = '" & SqlTexto(txtNis.Text) & "' "
+            strSql = strSql & "   AND `nis`.`nis` = '" & SqlTexto(strNis) & "' "
 
             objAtualizaBancoDados.QUERY_NAME = strSql
             dt = repositorioAtualizaBancoDados.Consultar(objAtualizaBancoDados)
@@ -546,7 +546,9 @@ continuar:
                     ' consumer CPF.
                     If ValidaNisCpf(astrMsgAux, strNis) Then
                         MsgBox(astrMsgAux, MsgBoxStyle.Exclamation, "Mensagem do Sistema")
-                        DesativaNis(lngUnidIdNis)
+                        For Each dtRowCpf As DataRow In dt.Rows
+                            DesativaNis(CStr(dtRowCpf("cpf")))
+                        Next
                     End If
 
                     ' A new row starts with event 'I', and both data_cadastro and data_alteracao
@@ -587,7 +589,8 @@ continuar:
 
                     ' A transfer needs the two unit ids to differ and the user to confirm. If the
                     ' user declines, the field UPDATE below can still run.
-                    If CInt(lblUnidId.Text) <> CInt(lblUnidIdNis.Text) Then
+                    Dim blnOutraUnidade As Boolean = CInt(lblUnidId.Text) <> CInt(lblUnidIdNis.Text)
+                    If blnOutraUnidade Then
                         If MsgBox("Deseja transferir o NIS para esta Unidade Consumidora " & lblZonaUC.Text & "." & lblLivroUC.Text & "." & lblContaUC.Text & "?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Mensagem do Sistema") = MsgBoxResult.Yes Then
                             strSql = ""
                             strSql = strSql & "UPDATE `nis` " & vbCrLf
@@ -608,6 +611,7 @@ continuar:
 
                             AtualizaHistoricoUnidade(CInt(lblUnidId.Text), "B", "[" & VB6.Format(dteXAux, "dd/mm/yyyy") & "]: TRANSF. NIS: " & strNis & " DE " & lblZonaNis.Text & "." & lblLivroNis.Text & "." & lblContaNis.Text)
                             AtualizaHistoricoUnidade(CInt(lblUnidIdNis.Text), "B", "[" & VB6.Format(dteXAux, "dd/mm/yyyy") & "]: TRANSF. NIS: " & strNis & " PARA " & lblZonaUC.Text & "." & lblLivroUC.Text & "." & lblContaUC.Text)
+                            lblUnidIdNis.Text = lblUnidId.Text
                         End If
                     End If
 
@@ -643,9 +647,14 @@ continuar:
                         strSql = strSql & "       `bpc`             = " & Chr(34) & IIf(chkBPC.CheckState = System.Windows.Forms.CheckState.Checked, "S", "N") & Chr(34) & ", "
                         strSql = strSql & "       `ap_saude`        = " & Chr(34) & IIf(chkApSaude.CheckState = System.Windows.Forms.CheckState.Checked, "S", "N") & Chr(34) & " "
                         ' There is no event filter here. Every row with this consumer CPF in the
-                        ' unit the NIS was loaded from is rewritten and set to 'A', including
-                        ' deactivated rows.
-                        strSql = strSql & " WHERE `nis`.`cpf` = " & Chr(34) & SqlTexto(Str_Retira(lblNumCpf.Text, ".-/ ", "")) & Chr(34) & " " & vbCrLf
+                        ' unit the NIS is in is rewritten and set to 'A', including deactivated
+                        ' rows. When the NIS came from another unit, transferred or not, only its
+                        ' rows with the loaded NIS number in the unit it is now in are rewritten.
+                        If blnOutraUnidade Then
+                            strSql = strSql & " WHERE `nis`.`nis` = " & Chr(34) & SqlTexto(VB6.Format(Trim(istrNis), "00000000000")) & Chr(34) & " " & vbCrLf
+                        Else
+                            strSql = strSql & " WHERE `nis`.`cpf` = " & Chr(34) & SqlTexto(Str_Retira(lblNumCpf.Text, ".-/ ", "")) & Chr(34) & " " & vbCrLf
+                        End If
                         strSql = strSql & "   AND `nis`.`unid_id` = " & CInt(lblUnidIdNis.Text)
 
                         objExecAtualizaBancoDados.QUERY_NAME = strSql
@@ -809,7 +818,7 @@ continuar:
                     lblContaNis.Text = Trim(CStr(IIf(IsDBNull(dtRow("conta")), "", dtRow("conta"))))
                     lblCodEvento.Text = Trim(CStr(IIf(IsDBNull(dtRow("evento")), "", dtRow("evento"))))
                     lblCodEvento.Text = CStr(IIf(lblCodEvento.Text = "I", "Incluído", IIf(lblCodEvento.Text = "A", "Alterado", "Desativado")))
-                    SetUf(UCase(Trim(CStr(IIf(IsDBNull(dtRow("uf_nascimento")) Or dtRow("uf_nascimento") = "", gstrEmpresa_UF, dtRow("uf_nascimento"))))))
+                    SetUf(UCase(Trim(CStr(IIf(IsDBNull(dtRow("uf_nascimento")) OrElse dtRow("uf_nascimento") = "", gstrEmpresa_UF, dtRow("uf_nascimento"))))))
                     txtNomeNis.Text = Trim(CStr(IIf(IsDBNull(dtRow("nome_nis")), "", dtRow("nome_nis"))))
                     txtCpfNis.Text = Trim(CStr(IIf(IsDBNull(dtRow("cpf_nis")), "", dtRow("cpf_nis"))))
                     txtCpfNis.Text = FormataCPF(txtCpfNis.Text)
