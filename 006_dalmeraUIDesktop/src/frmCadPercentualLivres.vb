@@ -25,8 +25,6 @@ Friend Class frmCadPercentualLivres
     Private vResp As Short
     Private Sub frmCadPercentualLivres_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Try
-            ilngConsId = 0
-            ilngUnidId = 0
             ibytModo = 0
             'Habilitar os campos principais
 
@@ -47,7 +45,9 @@ Friend Class frmCadPercentualLivres
             cmbDecricao.Items.Add("DESC.REAL.ENERG.")
 
 
+            ' SetaParametros may have loaded a unit before this form was shown.
             MontaGrid()
+            PreencheGrid()
             habDesabTudo(False)
         Catch ex As Exception
             MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -631,7 +631,7 @@ Friend Class frmCadPercentualLivres
                               ByVal astrGrupo As String)
 
         Try
-            If Not vfrmOld Is Nothing Then
+            If vfrmOld Is Nothing Then
                 vfrmOld = afrmQuemChama
                 SetaCodigo(alngUnidId, astrZona, astrLivro, astrConta, astrGrupo)
                 vfrmOld.Enabled = False
@@ -652,6 +652,8 @@ Friend Class frmCadPercentualLivres
 
         Try
             txtNome.Text = ""
+            ilngUnidId = 0
+            ilngConsId = 0
             strSql = ""
             strSql = strSql & "SELECT cons_id, unid_id, nome, ta " & vbCrLf
             strSql = strSql & "  FROM uc_faturamento" & vbCrLf
@@ -684,6 +686,7 @@ Friend Class frmCadPercentualLivres
             PreencheGrid()
             habDesabTudo(False)
         Catch ex As Exception
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

@@ -329,6 +329,8 @@ Partial Friend Class frmCadPrecoMedioLivre
         Try
 
             txtNome.Text = ""
+            ilngUnidId = 0
+            ilngConsId = 0
 
             strQuery = ""
             strQuery = strQuery & "SELECT `cons_id`, `unid_id`, `nome`, `ta`, cpf_cnpj, id " & vbNewLine
@@ -358,8 +360,7 @@ Partial Friend Class frmCadPrecoMedioLivre
             Else
                 MessageBox.Show("Este consumidor não é Livre.", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
-            ' The grid is rebuilt and filled even when no unit matched. In that case the ids kept
-            ' from the previous load are used.
+            ' The grid is rebuilt and filled even when no unit matched. In that case the ids are 0.
             MontaGrid()
             PreencherGrid()
 
