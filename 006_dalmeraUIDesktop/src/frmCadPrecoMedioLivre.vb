@@ -238,7 +238,7 @@ Partial Friend Class frmCadPrecoMedioLivre
 
                         If bExiste = True Then
 
-                            strQuery = strQuery & " WHERE `referencia` = " & CInt(VB6.Format(dtpMesAno.Value, "YYYYMM")) & " "
+                            strQuery = strQuery & " WHERE `referencia` = " & lngReferencia & " "
                             strQuery = strQuery & "   AND `cons_id` = " & lngConsId & ""
                             strQuery = strQuery & "   AND `unid_id` = " & lngUnidId & ""
 
@@ -427,7 +427,7 @@ Partial Friend Class frmCadPrecoMedioLivre
             strQuery = strQuery & "       `precomediolivre`.`preco_medio_mwh`, "
             strQuery = strQuery & "       `UC`.`nome`, "
             strQuery = strQuery & "       `UC`.`cons_id`, "
-            strQuery = strQuery & "       `UC`.`unid_id` "
+            strQuery = strQuery & "       `UC`.`id` `unid_id` "
             strQuery = strQuery & "  FROM `uc_faturamento` UC"
             ' precomediolivre.unid_id is matched against uc_faturamento.id, the same value kept in
             ' ilngUnidId.
