@@ -131,12 +131,12 @@ Public Class frmCadUniGrupos_Detalhes
     End Function
 
     ''' <summary>
-    ''' This runs on every close in edit mode, including the one after a save. Answering No keeps
+    ''' This runs on every close in edit mode, except the one after a save. Answering No keeps
     ''' the form open.
     ''' </summary>
     Private Sub frmCadUniGrupos_Detalhes_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
 
-        If row Is Nothing Then Exit Sub
+        If row Is Nothing OrElse Me.DialogResult = DialogResult.OK Then Exit Sub
 
         Dim resp = MessageBox.Show("Deseja cancelar a edição do grupo?", "Atenção", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If resp <> DialogResult.Yes Then
