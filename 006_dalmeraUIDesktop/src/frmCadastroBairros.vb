@@ -105,13 +105,13 @@ Friend Class frmCadastroBairros
 	Private Sub cmdSalvar_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSalvar.Click
 		
         Try
-            ' The form returns to browse mode before the insert runs, so a failed insert also
-            ' leaves the entered fields disabled.
-            LigDes(True)
-            cmdSair.Text = "&Fechar"
+            ' The form returns to browse mode only after a successful insert, so a failed insert
+            ' leaves the entered fields open for correction.
             ' lInsert returns False only when it caught an exception, and it has already shown its
             ' own error box.
             If lInsert() Then
+                LigDes(True)
+                cmdSair.Text = "&Fechar"
                 MessageBox.Show("Bairro criado com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 lAtualizaList()
                 ' After reloading, the first row is loaded into the fields, not the one just

@@ -100,11 +100,11 @@ Friend Class frmCadastroDistritos
     Private Sub cmdSalvar_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSalvar.Click
         Dim vCod As String
         Try
-            ' The form returns to browse mode before the insert, so it stays there whether the
-            ' insert succeeds or fails.
-            Call LigDes(True)
-            cmdSair.Text = "&Fechar"
+            ' The form returns to browse mode only after a successful insert, so a failed insert
+            ' leaves the entered fields open for correction.
             If lInsert() = True Then
+                Call LigDes(True)
+                cmdSair.Text = "&Fechar"
                 MessageBox.Show("Distrito criado com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Call lAtualizaList()
                 ' After the reload the focused item is the first row, not necessarily the new

@@ -108,9 +108,9 @@ Friend Partial Class frmCadastroLogradouros
         Try
 
 
-            LigDes(True)
-            cmdSair.Text = "&Fechar"
             If lInsert() Then
+                LigDes(True)
+                cmdSair.Text = "&Fechar"
                 MessageBox.Show("Logradouro criado com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 ' Only set when another form opened this one through SetaParametros. That form is
                 ' handed vfrmCodigo after a successful insert.
