@@ -241,9 +241,8 @@ Partial Friend Class frmCadastroBancos
                     txtDddTel.Text = VB6.Format(Trim(IIf(String.IsNullOrEmpty(xItem.SubItems(8).Text), "0", xItem.SubItems(8).Text)), "00")
                     txtTelefone.Text = VB6.Format(Trim(IIf(String.IsNullOrEmpty(xItem.SubItems(9).Text), "0", xItem.SubItems(9).Text)), "00000000")
                     txtConvenio.Text = Trim(IIf(String.IsNullOrEmpty(xItem.SubItems(11).Text), "", xItem.SubItems(11).Text))
-                    ' This value is not trimmed, so an empty sequence arrives here as the
-                    ' one-space placeholder.
-                    txtSequencial.Text = IIf(String.IsNullOrEmpty(xItem.SubItems(12).Text), "", xItem.SubItems(12).Text)
+                    ' This value is trimmed, so an empty sequence arrives here as empty text.
+                    txtSequencial.Text = Trim(IIf(String.IsNullOrEmpty(xItem.SubItems(12).Text), "", xItem.SubItems(12).Text))
                     txtNmArquivo.Text = Trim(IIf(String.IsNullOrEmpty(xItem.SubItems(13).Text), "", xItem.SubItems(13).Text))
                     txtNmArqExtensao.Text = Trim(IIf(String.IsNullOrEmpty(xItem.SubItems(14).Text), "", xItem.SubItems(14).Text))
                     strTpMovto = Trim(IIf(String.IsNullOrEmpty(xItem.SubItems(15).Text), "N", xItem.SubItems(15).Text))
@@ -253,10 +252,9 @@ Partial Friend Class frmCadastroBancos
                     strComercio = Trim(IIf(String.IsNullOrEmpty(xItem.SubItems(21).Text), "N", xItem.SubItems(21).Text))
                     strContabiliza = Trim(IIf(String.IsNullOrEmpty(xItem.SubItems(22).Text), "N", xItem.SubItems(22).Text))
 
-                    ' These two IDs are not trimmed either, so an empty ID stays a single
-                    ' space.
-                    txtcoddeb.Text = IIf(String.IsNullOrEmpty(xItem.SubItems(23).Text), "", xItem.SubItems(23).Text)    'Codigo Conta Débito
-                    txtcodcred.Text = IIf(String.IsNullOrEmpty(xItem.SubItems(24).Text), "", xItem.SubItems(24).Text)   'Codigo Conta Credito
+                    ' These two IDs are trimmed too, so an empty ID arrives as empty text.
+                    txtcoddeb.Text = Trim(IIf(String.IsNullOrEmpty(xItem.SubItems(23).Text), "", xItem.SubItems(23).Text))    'Codigo Conta Débito
+                    txtcodcred.Text = Trim(IIf(String.IsNullOrEmpty(xItem.SubItems(24).Text), "", xItem.SubItems(24).Text))   'Codigo Conta Credito
 
                     ' Writes one character of the account mask into each txtB04 box, so "9.99"
                     ' fills boxes 0 to 3. Boxes past the mask length keep their old text. A
@@ -272,13 +270,13 @@ Partial Friend Class frmCadastroBancos
                     strDebito = Replace(strDebito, ".", "")
                     mskContaDebito.Text = strDebito
 
-                    ' Only an ID of exactly "0" triggers a lookup of the ID from the account
-                    ' text. A blank ID is left as it is.
-                    If txtcoddeb.Text = "0" And Trim(strDebito) <> "" Then
+                    ' An ID of "0" or a blank ID triggers a lookup of the ID from the account
+                    ' text.
+                    If (txtcoddeb.Text = "0" Or txtcoddeb.Text = "") And Trim(strDebito) <> "" Then
                         txtcoddeb.Text = RetornaConta(strDebito)
                     End If
 
-                    If txtcodcred.Text = "0" And Trim(strCredito) <> "" Then
+                    If (txtcodcred.Text = "0" Or txtcodcred.Text = "") And Trim(strCredito) <> "" Then
                         txtcodcred.Text = RetornaConta(strCredito)
                     End If
 
