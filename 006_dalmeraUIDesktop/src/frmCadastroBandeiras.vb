@@ -335,6 +335,7 @@ Partial Friend Class frmCadastroBandeiras
 		Try
 			txtId.Text = "0"
 			txtIdTipoBandeira.Text = String.Empty
+			txtDsTipoBandeira.Text = String.Empty
 			dtpVigencia.Value = Date.Now
 			txtValor.Text = "0,00"
 			lblSituacao.Text = String.Empty
@@ -366,7 +367,7 @@ Partial Friend Class frmCadastroBandeiras
 
 	''' <summary>
 	''' The table name is compared case-insensitively; any other name does nothing. Only alngId_A is
-	''' used. An empty result shows a message, and errors are swallowed.
+	''' used. An empty result or an error shows a message.
 	''' </summary>
 	Public Sub SetaCodigo(ByVal astrTabela As String, ByVal alngId_A As Integer, Optional ByVal alngId_B As Integer = 0, Optional ByVal alngId_C As Integer = 0, Optional ByVal alngId_D As Integer = 0)
 		Dim objcol As Object
@@ -447,7 +448,8 @@ Partial Friend Class frmCadastroBandeiras
 
 			Exit Sub
 
-		Catch
+		Catch ex As Exception
+			MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Stop)
 		End Try
 	End Sub
 
@@ -459,7 +461,7 @@ Partial Friend Class frmCadastroBandeiras
 		Dim objRepositorioBandeira As New repositorioBandeira
 
 		Try
-			objBandeira.IDTIPO_BANDEIRA = Convert.ToInt32(Trim(CStr(IIf(String.IsNullOrEmpty(txtIdTipoBandeira.Text), "0", txtIdTipoBandeira.Text))))
+			objBandeira.IDTIPO_BANDEIRA = Convert.ToInt32(Replace(Trim(CStr(IIf(String.IsNullOrEmpty(txtIdTipoBandeira.Text), "0", txtIdTipoBandeira.Text))), ".", ""))
 			' DateTime is never empty as a string under Option Strict Off, so this always takes
 			' the picker value and round-trips it through text with the current culture.
 			objBandeira.VIGENCIA = Convert.ToDateTime(Trim(CStr(IIf(String.IsNullOrEmpty(dtpVigencia.Value), Date.Now.ToShortDateString, dtpVigencia.Value))))
@@ -486,7 +488,7 @@ Partial Friend Class frmCadastroBandeiras
 		Try
 
 			objBandeira.ID = Convert.ToInt32(Trim(CStr(IIf(String.IsNullOrEmpty(txtId.Text), "0", txtId.Text))))
-			objBandeira.IDTIPO_BANDEIRA = Convert.ToInt32(Trim(CStr(IIf(String.IsNullOrEmpty(txtIdTipoBandeira.Text), "0", txtIdTipoBandeira.Text))))
+			objBandeira.IDTIPO_BANDEIRA = Convert.ToInt32(Replace(Trim(CStr(IIf(String.IsNullOrEmpty(txtIdTipoBandeira.Text), "0", txtIdTipoBandeira.Text))), ".", ""))
 			objBandeira.VIGENCIA = Convert.ToDateTime(Trim(CStr(IIf(String.IsNullOrEmpty(dtpVigencia.Value), Date.Now.ToShortDateString, dtpVigencia.Value))))
 			objBandeira.VALOR = Convert.ToDouble(Trim(CStr(IIf(String.IsNullOrEmpty(txtValor.Text), "0", txtValor.Text))))
 
