@@ -152,7 +152,8 @@ Friend Class frmCadastroBobinaCorrente
                     If Me.lUpdate() Then
                         MessageBox.Show("Bobina de Corrente atualizada com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         ' Confirma se atualizou
-                        oObject = factoryBobinaCorrente.SelectMax(objBobinaCorrente)
+                        objBobinaCorrente.ID = CInt(txtId.Text)
+                        oObject = factoryBobinaCorrente.Select(objBobinaCorrente)
                         For Each objBobinaCorrente In oObject
                             txtId.Text = CStr(CInt(IIf(IsDBNull(objBobinaCorrente.ID), 0, objBobinaCorrente.ID)))
                         Next
@@ -274,6 +275,7 @@ Friend Class frmCadastroBobinaCorrente
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 	
