@@ -109,8 +109,9 @@ TrataErro:
                     Else
                         MessageBox.Show("Bobina de Tensão excluído com sucesso!", "Confirmação de Exclusão", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         ' Reuses the Load handler to clear the fields after the delete. vNew is
-                        ' not touched, so the next save still follows the old mode.
+                        ' set, so the next save inserts a new record.
                         Call frmCadBobinaTensao_Load(Me, New System.EventArgs())
+                        vNew = True
 
                     End If
 
@@ -235,7 +236,7 @@ TrataErro:
     End Sub
 
     ''' <summary>
-    ''' Errors here and in the helpers below are dropped silently because their handlers are empty.
+    ''' Errors here and in most helpers below are dropped silently because their handlers are empty.
     ''' </summary>
     Private Sub lNew()
         On Error GoTo TrataErro
@@ -303,9 +304,9 @@ TrataErro:
 
             If objBobinaTensao.Count > 0 Then
                 For Each lclsBobinaTensao In objBobinaTensao
-                    ' The ID is shown with group separators, so 1234 appears as "1,234" in the
+                    ' The ID is shown without group separators, so 1234 appears as "1234" in the
                     ' current culture.
-                    txtId.Text = Format(Convert.ToInt64(IIf(IsDBNull(lclsBobinaTensao.ID), 0, lclsBobinaTensao.ID)), "#,##0")
+                    txtId.Text = Format(Convert.ToInt64(IIf(IsDBNull(lclsBobinaTensao.ID), 0, lclsBobinaTensao.ID)), "0")
                     txtDescricao.Text = Trim(CStr(IIf(IsDBNull(lclsBobinaTensao.DESCRICAO), "", lclsBobinaTensao.DESCRICAO)))
                     ' A null situation is shown as "Ativo". A null user ID is passed to
                     ' BuscaNomeUsuario as 0.
@@ -327,6 +328,7 @@ TrataErro:
         Exit Sub
 
 TrataErro:
+        MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Sub
 
     Private Function lInsert() As Boolean

@@ -227,10 +227,9 @@ Friend Class frmCadastroDisjuntor
                 ' If more than one row matches, only the last row's values remain on screen.
                 If lista.Count > 0 Then
                     For Each pDisjuntor As ENTIDADE.entidadeDisjuntor In lista
-                        ' Shows the ID with digit grouping, so 1234 appears as "1,234" under a
-                        ' culture that groups with commas. Any later parse of txtId.Text reads
-                        ' this formatted text.
-                        Me.txtId.Text = Format(Convert.ToInt64(IIf(IsDBNull(pDisjuntor.ID), 0, pDisjuntor.ID)), "#,##0")
+                        ' The ID is shown without group separators, so 1234 stays "1234" and the
+                        ' conversions in Salvar and Excluir read it back.
+                        Me.txtId.Text = Format(Convert.ToInt64(IIf(IsDBNull(pDisjuntor.ID), 0, pDisjuntor.ID)), "0")
                         Me.txtDescricao.Text = Trim(CStr(IIf(IsDBNull(pDisjuntor.DESCRICAO), "", pDisjuntor.DESCRICAO)))
                         ' A null status is shown as "Ativo", and a null user ID is looked up as 0.
                         Me.lblSituacao.Text = "Situação: " & Trim(CStr(IIf(IsDBNull(pDisjuntor.SITUACAO), "Ativo", pDisjuntor.SITUACAO))) & "  -  último acesso: " & BuscaNomeUsuario(CInt(IIf(IsDBNull(pDisjuntor.IDUSUARIOS), 0, pDisjuntor.IDUSUARIOS)))

@@ -533,10 +533,10 @@ Friend Class frmCadastroSetoresDet
                     ' is shown. With none, the message below appears and the fields keep what they
                     ' had.
                     For Each objSetoresDet In objsObjeto
-                        ' IDs are shown with culture group separators, e.g. 1234 as "1,234" under
-                        ' en-US. A null ID shows as 0.
-                        txtId.Text = Format(Convert.ToInt64(IIf(IsDBNull(objSetoresDet.ID), 0, objSetoresDet.ID)), "#,##0")
-                        txtIdSetoresGru.Text = Format(Convert.ToInt64(IIf(IsDBNull(objSetoresDet.IDSETORES_GRU), 0, objSetoresDet.IDSETORES_GRU)), "#,##0")
+                        ' The ID is shown without group separators, so 1234 stays "1234" and the
+                        ' conversions in Salvar and Excluir read it back. A null ID shows as 0.
+                        txtId.Text = Format(Convert.ToInt64(IIf(IsDBNull(objSetoresDet.ID), 0, objSetoresDet.ID)), "0")
+                        txtIdSetoresGru.Text = Format(Convert.ToInt64(IIf(IsDBNull(objSetoresDet.IDSETORES_GRU), 0, objSetoresDet.IDSETORES_GRU)), "0")
                         txtDescricao.Text = Trim$(IIf(IsDBNull(objSetoresDet.DESCRICAO), "", objSetoresDet.DESCRICAO))
                         ' A null situation shows as "Ativo", and a null user ID is passed to
                         ' BuscaNomeUsuario as 0.
@@ -562,7 +562,7 @@ Friend Class frmCadastroSetoresDet
                 objsObjeto = oRepSetoresGru.Select(objSetoresGru)
                 If objsObjeto.Count > 0 Then
                     For Each objSetoresGru In objsObjeto
-                        txtIdSetoresGru.Text = Format(Convert.ToInt64(IIf(IsDBNull(objSetoresGru.ID), 0, objSetoresGru.ID)), "#,##0")
+                        txtIdSetoresGru.Text = Format(Convert.ToInt64(IIf(IsDBNull(objSetoresGru.ID), 0, objSetoresGru.ID)), "0")
                         txtDsSetoresGru.Text = Trim$(IIf(IsDBNull(objSetoresGru.DESCRICAO), "", objSetoresGru.DESCRICAO))
                     Next
 

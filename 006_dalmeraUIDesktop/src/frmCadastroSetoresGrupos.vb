@@ -280,9 +280,9 @@ Partial Friend Class frmCadastroSetoresGrupos
 				
 				If (objLista.Count > 0) Then
 					For Each item As entidadeSetoresGru In objLista
-						' With "#,##0", an ID of 1234 is shown as "1,234" under a culture that
-						' uses a comma as the group separator.
-						txtId.Text = Format(Convert.ToInt64(IIf(IsDBNull(item.ID), 0, item.ID)), "#,##0")
+						' The ID is shown without group separators, so 1234 stays "1234" and the
+						' conversions in Salvar and Excluir read it back.
+						txtId.Text = Format(Convert.ToInt64(IIf(IsDBNull(item.ID), 0, item.ID)), "0")
 						txtDescricao.Text = Trim(IIf(IsDBNull(item.DESCRICAO), "", item.DESCRICAO))
 						' A null SITUACAO shows as "Ativo", and a null IDUSUARIOS is passed as 0.
 						lblSituacao.Text = "Situação: " & Trim(IIf(IsDBNull(item.SITUACAO), "Ativo", item.SITUACAO)) & "  -  último acesso: " & BuscaNomeUsuario(IIf(IsDBNull(item.IDUSUARIOS), 0, item.IDUSUARIOS))

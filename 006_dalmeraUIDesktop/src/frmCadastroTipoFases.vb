@@ -261,10 +261,9 @@ Friend Class frmCadastroTipoFases
 
                 If xC.Count > 0 Then
                     For Each ContaCtaRedObj As entidadeTipoFase In xC
-                        ' The ID is shown with group separators, so 1234 appears as "1,234" (or
-                        ' "1.234", depending on the culture). Zero still shows as "0", which is
-                        ' the value the button handlers test for.
-                        txtId.Text = Format(Convert.ToInt64(IIf(IsDBNull(ContaCtaRedObj.ID), 0, ContaCtaRedObj.ID)), "#,##0")
+                        ' The ID is shown without group separators, so 1234 stays "1234" and the
+                        ' conversions in Salvar and Excluir read it back.
+                        txtId.Text = Format(Convert.ToInt64(IIf(IsDBNull(ContaCtaRedObj.ID), 0, ContaCtaRedObj.ID)), "0")
                         txtDescricao.Text = Trim(IIf(IsDBNull(ContaCtaRedObj.DESCRICAO), "", ContaCtaRedObj.DESCRICAO))
                         ' A null status is shown as "Ativo", and a null user is looked up as 0.
                         lblSituacao.Text = "Situação: " & Trim(IIf(IsDBNull(ContaCtaRedObj.SITUACAO), "Ativo", ContaCtaRedObj.SITUACAO)) & "  -  último acesso: " & BuscaNomeUsuario(IIf(IsDBNull(ContaCtaRedObj.IDUSUARIOS), 0, ContaCtaRedObj.IDUSUARIOS))

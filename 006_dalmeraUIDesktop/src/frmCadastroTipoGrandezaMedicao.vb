@@ -268,9 +268,9 @@ Friend Class frmCadastroTipoGrandezaMedicao
                 ' When no record is found, the fields keep what they showed before.
                 If oDs.Count > 0 Then
                     For Each objItem As entidadeTipoGrandezaMedida In oDs
-                        ' The id is shown with group separators in the current culture, for
-                        ' example 12345 becomes "12,345" under en-US or "12.345" under pt-BR.
-                        txtId.Text = Format(Convert.ToInt64(IIf(IsDBNull(objItem.ID), 0, objItem.ID)), "#,##0")
+                        ' The ID is shown without group separators, so 1234 stays "1234" and the
+                        ' conversions in Salvar and Excluir read it back.
+                        txtId.Text = Format(Convert.ToInt64(IIf(IsDBNull(objItem.ID), 0, objItem.ID)), "0")
                         txtDescricao.Text = Trim(IIf(IsDBNull(objItem.DESCRICAO), "", objItem.DESCRICAO))
                         ' A missing situation is shown as "Ativo", and a missing user id passes 0
                         ' to BuscaNomeUsuario.

@@ -350,10 +350,9 @@ Friend Class frmCadastroTipoMedidor
 				If vResult.Count > 0 Then
 					'
 					For Each itemTipoMedidor As dalmera.ENTIDADE.entidadeTipoMedidor In vResult
-						' IDs are shown with group separators, so 1234 becomes "1,234" under a
-						' comma culture. The literal "0" checks in Salvar and Excluir still work
-						' because zero formats as "0".
-						txtId.Text = Format(Convert.ToInt64(IIf(IsDBNull(itemTipoMedidor.ID), 0, itemTipoMedidor.ID)), "#,##0")
+						' The ID is shown without group separators, so 1234 stays "1234" and the
+						' conversions in Salvar and Excluir read it back.
+						txtId.Text = Format(Convert.ToInt64(IIf(IsDBNull(itemTipoMedidor.ID), 0, itemTipoMedidor.ID)), "0")
 						txtDescricao.Text = Trim(IIf(IsDBNull(itemTipoMedidor.DESCRICAO), "", itemTipoMedidor.DESCRICAO))
 						' A null SITUACAO is shown as "Ativo", and a null user ID is looked up as
 						' 0.

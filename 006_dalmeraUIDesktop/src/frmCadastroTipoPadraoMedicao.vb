@@ -391,9 +391,9 @@ Friend Class frmCadastroTipoPadraoMedicao
 
                     For Each objItem As entidadeTipoPadraoMedicao In rs
 
-                        ' The ID is shown with thousands grouping in the current culture's
-                        ' separator, so 1234 appears as "1,234" when the separator is a comma.
-                        txtId.Text = Format(Convert.ToInt64(IIf(IsDBNull(objItem.ID), 0, objItem.ID)), "#,##0")
+                        ' The ID is shown without group separators, so 1234 stays "1234" and the
+                        ' conversions in Salvar and Excluir read it back.
+                        txtId.Text = Format(Convert.ToInt64(IIf(IsDBNull(objItem.ID), 0, objItem.ID)), "0")
                         txtDescricao.Text = Trim(IIf(IsDBNull(objItem.DESCRICAO), "", objItem.DESCRICAO))
 
                         ' A null SITUACAO is shown as "Ativo", and a null user ID is looked up as
