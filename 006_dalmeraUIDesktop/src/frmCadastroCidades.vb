@@ -98,6 +98,8 @@ Friend Class frmCadastroCidades
                     Call lEdit(lvwCidades.FocusedItem.Text.Trim)
                 Else
                     MessageBox.Show("Cidade não pode ser criada!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    Call LigDes(False)
+                    cmdSair.Text = "&Cancelar"
                     Exit Sub
                 End If
             Else
