@@ -444,10 +444,11 @@ Friend Class frmCadastroClasses
     '   ------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------
     Private Sub lClear()
         Try
-            ' Only the code and description are cleared. The two account boxes keep whatever text
-            ' they held.
+            ' The code, the description and the two account boxes are cleared.
             txtCodigo.Text = String.Empty
             txtDescricao.Text = String.Empty
+            mskConta_Faturamento.Text = String.Empty
+            mskConta_Faturamento_parc.Text = String.Empty
             txtCodigo.Focus()
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: lClear", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
