@@ -17,7 +17,7 @@ Friend Class frmCadastroClassificacaoGrupos
     ''' </summary>
     Private vResp As Short
     ''' <summary>
-    ''' True after Novo; SetaCodigo sets it to False once a record is loaded. It selects insert or
+    ''' True after Novo or a delete; SetaCodigo sets it to False once a record is loaded. It selects insert or
     ''' update in cmdSalvar_Click.
     ''' </summary>
     Private vNew As Boolean
@@ -152,10 +152,10 @@ Friend Class frmCadastroClassificacaoGrupos
                         MessageBox.Show("Classificação de Grupos excluído com sucesso!", _
                                         "Confirmação de Exclusão", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
-                        ' Load only clears the fields; vNew keeps its value. If vNew is False,
-                        ' Salvar with id "0" matches neither branch and does nothing until Novo is
-                        ' pressed.
+                        ' Load only clears the fields, so vNew is set here so that Salvar with id
+                        ' "0" inserts a new record.
                         frmCadClassificacaoGrupos_Load(Me, New System.EventArgs())
+                        vNew = True
                     End If
 
                 ElseIf vResp = DialogResult.Cancel Then
@@ -360,7 +360,9 @@ Friend Class frmCadastroClassificacaoGrupos
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show("Ocorreu um Erro Inesperado. " & _
+                            "Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", _
+                            "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
