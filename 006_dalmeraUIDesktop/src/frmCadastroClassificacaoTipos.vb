@@ -553,17 +553,8 @@ Friend Class frmCadastroClassificacaoTipos
                     If lUpdate() Then
                         MessageBox.Show("Classificação de Tipos atualizada com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
-                        objAtendComClaDet.IDATEND_COM_CLA_GRU = CInt(txtIdAtendComClaGru.Text)
-
-                        ' As in the insert branch, the record reloaded after the update is the one
-                        ' whose ID SelectMax returns for the group, not necessarily the ID that
-                        ' was edited.
-                        Dim lista_ As Object = objRepositorioAtendComClaDet.SelectMax(objAtendComClaDet)
-
-                        For Each objAtendComClaDet_B As entidadeAtendComClaDet In lista_
-                            txtId.Text = CInt(IIf(IsDBNull(objAtendComClaDet_B.ID), 0, objAtendComClaDet_B.ID))
-                        Next
-
+                        ' Unlike the insert branch, the record reloaded after the update is the
+                        ' one that was edited, not the ID that SelectMax returns for the group.
                         Call SetaCodigo("atend_com_cla_det", CInt(txtId.Text), CInt(txtIdAtendComClaGru.Text))
                     Else
                         MessageBox.Show("Classificação de Tipos não pode ser atualizada!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -702,7 +693,7 @@ Friend Class frmCadastroClassificacaoTipos
 
     ''' <summary>
     ''' Looks up a record and fills the form with it. The table name is matched case-insensitively,
-    ''' and an alngId_A of zero or less does nothing. Any exception is swallowed without a message.
+    ''' and an alngId_A of zero or less does nothing. Any exception shows the generic error message.
     ''' </summary>
     Public Sub SetaCodigo(ByVal astrTabela As String, ByVal alngId_A As Integer, Optional ByVal alngId_B As Integer = 0, Optional ByVal alngId_C As Integer = 0, Optional ByVal alngId_D As Integer = 0)
         Dim objAtendComClaDet As entidadeAtendComClaDet = New entidadeAtendComClaDet
@@ -734,14 +725,13 @@ Friend Class frmCadastroClassificacaoTipos
                             txtIdAtendComClaGru.Text = CInt(IIf(IsDBNull(objAtendComClaDet_B.IDATEND_COM_CLA_GRU), 0, objAtendComClaDet_B.IDATEND_COM_CLA_GRU))
                             txtDescricao.Text = Trim(IIf(IsDBNull(objAtendComClaDet_B.DESCRICAO), "", objAtendComClaDet_B.DESCRICAO))
 
-                            ' CInt rounds fractional hours to whole numbers, with halves going to
-                            ' the even number. For example, 12,5 loads as 12 and 13,5 loads as 14.
+                            ' CDbl keeps fractional hours. For example, 12,5 loads as 12,5.
                             ' The "#,##0.00" display only comes back after the box's Leave handler
                             ' runs.
-                            txtPrazoHorasUrbano.Text = CInt(IIf(IsDBNull(objAtendComClaDet_B.PRAZO_HORAS_URBANO), 0, objAtendComClaDet_B.PRAZO_HORAS_URBANO))
-                            txtPrazoHorasNaoUrbano.Text = CInt(IIf(IsDBNull(objAtendComClaDet_B.PRAZO_HORAS_NAO_URBANO), 0, objAtendComClaDet_B.PRAZO_HORAS_NAO_URBANO))
-                            txtPrazoHorasUrgenteUrbano.Text = CInt(IIf(IsDBNull(objAtendComClaDet_B.PRAZO_HORAS_URGENTE_URBANO), 0, objAtendComClaDet_B.PRAZO_HORAS_URGENTE_URBANO))
-                            txtPrazoHorasUrgenteNaoUrbano.Text = CInt(IIf(IsDBNull(objAtendComClaDet_B.PRAZO_HORAS_URGENTE_NAO_URBANO), 0, objAtendComClaDet_B.PRAZO_HORAS_URGENTE_NAO_URBANO))
+                            txtPrazoHorasUrbano.Text = CDbl(IIf(IsDBNull(objAtendComClaDet_B.PRAZO_HORAS_URBANO), 0, objAtendComClaDet_B.PRAZO_HORAS_URBANO))
+                            txtPrazoHorasNaoUrbano.Text = CDbl(IIf(IsDBNull(objAtendComClaDet_B.PRAZO_HORAS_NAO_URBANO), 0, objAtendComClaDet_B.PRAZO_HORAS_NAO_URBANO))
+                            txtPrazoHorasUrgenteUrbano.Text = CDbl(IIf(IsDBNull(objAtendComClaDet_B.PRAZO_HORAS_URGENTE_URBANO), 0, objAtendComClaDet_B.PRAZO_HORAS_URGENTE_URBANO))
+                            txtPrazoHorasUrgenteNaoUrbano.Text = CDbl(IIf(IsDBNull(objAtendComClaDet_B.PRAZO_HORAS_URGENTE_NAO_URBANO), 0, objAtendComClaDet_B.PRAZO_HORAS_URGENTE_NAO_URBANO))
                             ' DIAS_HORAS_UTEIS is stored as 0 or 1 and maps straight onto the
                             ' CheckState values.
                             chkDiasHorasUteis.CheckState = CShort(IIf(IsDBNull(objAtendComClaDet_B.DIAS_HORAS_UTEIS), 0, objAtendComClaDet_B.DIAS_HORAS_UTEIS))
@@ -761,8 +751,13 @@ Friend Class frmCadastroClassificacaoTipos
                             vstrRegraSituacao = Trim(IIf(IsDBNull(objAtendComClaDet_B.REGRA_SITUACAO), "L", objAtendComClaDet_B.REGRA_SITUACAO))
                             ' A CheckState of 1 is Checked and 0 is Unchecked. Each assignment
                             ' fires that box's CheckStateChanged handler, which reads the other
-                            ' four boxes as they stand at that moment. The other four may still
-                            ' hold the previous record's values.
+                            ' four boxes as they stand at that moment. All five are first set to
+                            ' Checked, so the previous record's values cannot force a box back.
+                            chkSituacaoLigado.CheckState = System.Windows.Forms.CheckState.Checked
+                            chkSituacaoCortado.CheckState = System.Windows.Forms.CheckState.Checked
+                            chkSituacaoDesligado.CheckState = System.Windows.Forms.CheckState.Checked
+                            chkSituacaoDesativado.CheckState = System.Windows.Forms.CheckState.Checked
+                            chkSituacaoNaoLigado.CheckState = System.Windows.Forms.CheckState.Checked
                             chkSituacaoLigado.CheckState = IIf(InStr(1, vstrRegraSituacao, "L") > 0, 1, 0)
                             chkSituacaoCortado.CheckState = IIf(InStr(1, vstrRegraSituacao, "C") > 0, 1, 0)
                             chkSituacaoDesligado.CheckState = IIf(InStr(1, vstrRegraSituacao, "D") > 0, 1, 0)
@@ -811,7 +806,7 @@ Friend Class frmCadastroClassificacaoTipos
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Sub
