@@ -130,8 +130,8 @@ Friend Class frmCadastroComposicaoTarifa
                     ' editor exactly over the cell.
                     txtPercentual.SetBounds(CInt(VB6.TwipsToPixelsX(.CellLeft + VB6.PixelsToTwipsX(.Left))), CInt(VB6.TwipsToPixelsY(.CellTop + VB6.PixelsToTwipsY(.Top))), CInt(VB6.TwipsToPixelsX(.CellWidth)), CInt(VB6.TwipsToPixelsY(.CellHeight)))
                     txtPercentual.Visible = True
-                    txtPercentual.Focus()
                     txtPercentual.Text = .TextMatrix(.Row, .Col)
+                    txtPercentual.Focus()
 
                 End With
             End If
@@ -558,6 +558,7 @@ Friend Class frmCadastroComposicaoTarifa
         Try
             PreencherTarifaComposicao(Me.cmbData)
         Catch
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
