@@ -41,7 +41,7 @@ Partial Friend Class frmCadastroConsumidor
 
                         ' For a lookup by code, the id is taken from the first row and kept for
                         ' the later rows.
-                        If alngId = 0 Then
+                        If alngId <= 0 Then
                             alngId = IIf(IsDBNull(lrdrCnae.ID), "0", lrdrCnae.ID)
                         End If
 
