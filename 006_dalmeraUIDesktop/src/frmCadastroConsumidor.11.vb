@@ -617,7 +617,7 @@ Partial Class frmCadastroConsumidor
                             ' Only a stored 1 checks the test period box. The period pickers are
                             ' set only when the box is checked; otherwise they keep their earlier
                             ' values.
-                            chkPeriodoTeste.CheckState = IIf(CShort(IIf(IsDBNull(als.PERIODO_TESTE) = True, "N", als.PERIODO_TESTE)) = 1, 1, 0)
+                            chkPeriodoTeste.CheckState = IIf(CShort(IIf(IsDBNull(als.PERIODO_TESTE) = True, 0, als.PERIODO_TESTE)) = 1, 1, 0)
 
                             If chkPeriodoTeste.CheckState = CheckState.Checked Then
                                 dtpPTesteMesAnoIni.Value = CDate(IIf(IsDBNull(als.INI_PERIODO_TESTE) = True, "1900-01-01", als.INI_PERIODO_TESTE))
@@ -755,7 +755,7 @@ Partial Class frmCadastroConsumidor
                         ' Irrigation hours are loaded only for irrigating units. Otherwise the
                         ' boxes are emptied, but their Enabled state is left as it was.
                         If bolIrr Then
-                            txtIrr_hr_ini.Text = IIf(IsDBNull(als.IRR_HR_INI) = True, "21: 30", als.IRR_HR_INI)
+                            txtIrr_hr_ini.Text = IIf(IsDBNull(als.IRR_HR_INI) = True, "21:30", als.IRR_HR_INI)
                             txtIrr_hr_fim.Text = IIf(IsDBNull(als.IRR_HR_FIM) = True, "06:00", als.IRR_HR_FIM)
                             txtIrr_hr_ini.Enabled = True
                             txtIrr_hr_fim.Enabled = True
