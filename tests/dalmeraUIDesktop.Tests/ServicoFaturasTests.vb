@@ -13,19 +13,24 @@ Public Class ServicoFaturasTests
 
     ' Takes every message off the queue and returns the NUMNF of each.
     Private Shared Function Retirar(fila As String) As List(Of Double)
+        Return RetirarMensagens(fila).Select(Function(m) CDbl(m("NUMNF"))).ToList()
+    End Function
+
+    ' Takes every message off the queue and returns each one whole.
+    Private Shared Function RetirarMensagens(fila As String) As List(Of JObject)
         Dim s = ConfigurationManager.AppSettings
         Dim fabrica As New ConnectionFactory With {.HostName = s("rabbitmq.host"), .Port = CInt(s("rabbitmq.port")), .UserName = s("rabbitmq.user"),
                                                    .Password = s("rabbitmq.password"), .VirtualHost = s("rabbitmq.vhost")}
-        Dim numeros As New List(Of Double)
+        Dim mensagens As New List(Of JObject)
         Using conexao = fabrica.CreateConnection(), canal = conexao.CreateModel()
             canal.QueueDeclare(fila, True, False, False, Nothing)
             Dim mensagem = canal.BasicGet(fila, True)
             While mensagem IsNot Nothing
-                numeros.Add(CDbl(JObject.Parse(Encoding.UTF8.GetString(mensagem.Body.ToArray()))("NUMNF")))
+                mensagens.Add(JObject.Parse(Encoding.UTF8.GetString(mensagem.Body.ToArray())))
                 mensagem = canal.BasicGet(fila, True)
             End While
         End Using
-        Return numeros
+        Return mensagens
     End Function
 
     <Fact>
@@ -58,5 +63,23 @@ Public Class ServicoFaturasTests
         Assert.Empty(Retirar(Filas(0)))
         Assert.Empty(Retirar(Filas(1)))
         Assert.DoesNotContain(ultima + 2, Retirar(Filas(2)))
+    End Sub
+
+    <Fact>
+    Public Sub AFaturaLevaAMensagemConfigurada()
+        Dim ultima As Double = CDbl(repositorioBase.ConsultarTabela("SELECT IFNULL(MAX(`numnf`), 0) FROM `nf`").Rows(0)(0))
+        SetConfig("ultima.nf.grupo.a.site", "STRING", CStr(ultima))
+        SetConfig("ultima.nf.grupo.b.site", "STRING", CStr(ultima))
+        SetConfig("fatura.mensagem", "String", "LEITURA NO DIA 10", "", "Mensagem padrão da fatura.")
+        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `zona`, `livro`, `conta`, `grupo`, `codclas`, `flgst`) VALUES (@b, '12/2026', '085', '01', '000002', 'B', '9100', '')",
+                                 New With {.b = ultima + 1})
+        For Each fila In Filas : Retirar(fila) : Next
+        Try
+            Call New classWindowsServiceProcessamentoFaturas().EnviarFaturas()
+
+            Assert.Equal("LEITURA NO DIA 10", CStr(Assert.Single(RetirarMensagens(Filas(1)))("MENSAGEM")))
+        Finally
+            SetConfig("fatura.mensagem", "String", "", "", "Mensagem padrão da fatura.")
+        End Try
     End Sub
 End Class
