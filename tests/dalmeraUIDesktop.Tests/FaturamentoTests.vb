@@ -90,6 +90,16 @@ Public Class FaturamentoTests
         Limpar()
     End Sub
 
+    ' The next number of ultimo.nr.fiscal already taken in the month by another invoice: the new invoice takes the one after.
+    <Fact>
+    Public Sub ProcessamentoFaturas_PulaONumeroJaUsadoNoMes()
+        Dim usado = CLng(repositorioBase.ConsultarTabela("SELECT `valor` FROM `configuracoes` WHERE `nome` = 'ultimo.nr.fiscal'").Rows(0)(0)) + 1
+        repositorioBase.Executar("INSERT INTO `nftransicao` (`numnf`, `mesano`, `mesano_ref`, `unid_id`, `grupo`) VALUES (@usado, '11/2026', 202611, 830003, 'B')", New With {usado})
+        Processar()
+        Assert.Equal(usado + 1, CLng(repositorioBase.ConsultarTabela("SELECT `numnf` FROM `nftransicao` WHERE `unid_id` = 830001").Rows(0)(0)))
+        Limpar()
+    End Sub
+
     ' Fatura Final of the unit (its menu item): found by zona, livro and conta, its reading of the month billed at the tariff.
     <Fact>
     Public Sub FaturaFinal_CalculaAFaturaDaLeituraDoMes()
