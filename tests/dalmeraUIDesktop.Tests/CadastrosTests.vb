@@ -99,6 +99,25 @@ Partial Public Class EventosTelasTests
         End Sub
 
         <Fact>
+        Public Sub BobinaCorrente_SalvarMantemNaTelaORegistroAlterado()
+            repositorioBase.Executar("DELETE FROM `bobina_corrente` WHERE `descricao` LIKE 'BOBINA T%'")
+            repositorioBase.Executar("INSERT INTO `bobina_corrente` (`descricao`) VALUES ('BOBINA T1'), ('BOBINA T2')")
+            Dim primeira = CInt(Valor("SELECT MIN(`id`) FROM `bobina_corrente` WHERE `descricao` LIKE 'BOBINA T%'"))
+            p.Menu("mnuCadastros_Medicao_Auxiliar_BobinaCorrente")
+            Dim tela As Object = p.Tela("frmCadastroBobinaCorrente")
+            p.Ui(Sub()
+                     Using CType(tela, Form)
+                         tela.SetaCodigo("bobina_corrente", primeira)
+                         Item(Of TextBox)(tela, "txtDescricao").Text = "BOBINA T1 ALTERADA"
+                         Clicar(tela, "cmdSalvar")
+                         ' The record just saved stays on screen, so a further save changes it again.
+                         Assert.Equal(primeira & "|BOBINA T1 ALTERADA", Item(Of TextBox)(tela, "txtId").Text & "|" & Item(Of TextBox)(tela, "txtDescricao").Text)
+                     End Using
+                 End Sub)
+            repositorioBase.Executar("DELETE FROM `bobina_corrente` WHERE `descricao` LIKE 'BOBINA T%'")
+        End Sub
+
+        <Fact>
         Public Sub Tensao_GravaOValorQueASaidaDoCampoAgrupa()
             repositorioBase.Executar("DELETE FROM `tensao` WHERE `sigla` = 'MT-T'")
             p.Menu("mnuCadastros_Auxiliares_Tensao")
