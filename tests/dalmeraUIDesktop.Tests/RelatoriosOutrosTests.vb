@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports dalmera.BLL.Repositorio
 Imports Xunit
 
-' Relatórios > Outros opened from their menu items in the running program, reading what a report was handed:
+' Relatórios > Outros (and one of Arrecadação) opened from their menu items in the running program, reading what a report was handed:
 ' the Crystal stand-in keeps a copy of its data source (the viewer's rpt).
 <Collection("Programa")>
 Public Class RelatoriosOutrosTests
@@ -63,6 +63,31 @@ Public Class RelatoriosOutrosTests
                                   End Function)
             Dim linha = Relatorio(visualizar).Rows.Cast(Of DataRow)().Single()
             Assert.Equal("9040000098 VISTORIA 40", $"{linha("CODIGO")} {linha("DESCRICAO")} {linha("VALOR")}")
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
+
+    ' Arrecadação > Recebimentos por Dia/Banco/Classe printed twice from one window counts each payment once.
+    <Fact>
+    Public Sub RecebimentosDiaBancoClasse_ImprimirDeNovoNaoSomaDuasVezes()
+        Const limpa As String = "DELETE FROM `nf` WHERE `numnf` IN (9051, 9052)"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `flgst`, `datapag`, `banarrec`, `codclas`, `grupo`, `valortot`, `itensserv`) VALUES " &
+            "(9051, '06/2031', 'P', '2031-07-10', 756, '9100', 'B', 100, ''), (9052, '06/2031', 'P', '2031-07-10', 756, '9100', 'B', 50, '')")
+        Try
+            p.Menu("mnuRelatorio_Arrecadacao_RecebimentosDiaBancoClasse")
+            Dim tela = p.Tela("FrmRelRecebDiaBancoClasse")
+            Dim imprimir = p.Ui(Function()
+                                    CType(Programa.Controle(tela, "dtpIni"), DateTimePicker).Value = #7/1/2031#
+                                    CType(Programa.Controle(tela, "dtpFim"), DateTimePicker).Value = #7/31/2031#
+                                    Return CType(Programa.Controle(tela, "cmdImprimir"), Button)
+                                End Function)
+            For vez As Integer = 1 To 2
+                Dim linha = p.Relatorio(imprimir).Single(Function(t) t.TableName = "REL_RECEBIMENTO_DIA_BANCO_CLASSE").Rows.Cast(Of DataRow)().Single()
+                Assert.Equal("2 150", $"{linha("NCONS")} {linha("TOTAL")}")
+            Next
             p.Ui(Sub() tela.Close())
         Finally
             repositorioBase.Executar(limpa)
