@@ -216,6 +216,33 @@ Partial Public Class EventosTelasTests
                      End Using
                  End Sub)
         End Sub
+
+        ' Classificação de Tipos: a type that is not its group's last, with a deadline of 12,5 hours, loaded, edited and
+        ' saved: the screen keeps that type and the stored hours stay as they were.
+        <Fact>
+        Public Sub ClassificacaoTipos_SalvarMantemOTipoEditadoESuasHoras()
+            Const apagar As String = "DELETE FROM `atend_com_cla_det` WHERE `idatend_com_cla_gru` = 9901; DELETE FROM `atend_com_cla_gru` WHERE `id` = 9901"
+            repositorioBase.Executar(apagar)
+            repositorioBase.Executar("INSERT INTO `atend_com_cla_gru` (`id`, `descricao`) VALUES (9901, 'GRUPO T'); " &
+                                     "INSERT INTO `atend_com_cla_det` (`id`, `idatend_com_cla_gru`, `descricao`, `prazo_horas_urbano`, `prazo_horas_nao_urbano`, " &
+                                     "`prazo_horas_urgente_urbano`, `prazo_horas_urgente_nao_urbano`, `dias_horas_uteis`, `nivel_gravidade`, `regra_situacao`) VALUES " &
+                                     "(99011, 9901, 'TIPO UM', 12.5, 24, 4, 8, 0, 1, 'L'), (99012, 9901, 'TIPO DOIS', 6, 6, 2, 2, 0, 1, 'C')")
+            Try
+                p.Menu("mnuCadastros_Comercial_Classificacao_Tipos")
+                Dim tela = p.Tela("frmCadastroClassificacaoTipos")
+                p.Ui(Sub()
+                         Using tela
+                             CObj(tela).SetaCodigo("atend_com_cla_det", 99011, 9901)
+                             Item(Of TextBox)(tela, "txtDescricao").Text = "TIPO UM EDITADO"
+                             Clicar(tela, "cmdSalvar")
+                             Assert.Equal("99011", Item(Of TextBox)(tela, "txtId").Text)
+                         End Using
+                     End Sub)
+                Assert.Equal(12.5, CDbl(Valor("SELECT `prazo_horas_urbano` FROM `atend_com_cla_det` WHERE `id` = 99011")))
+            Finally
+                repositorioBase.Executar(apagar)
+            End Try
+        End Sub
     End Class
 
 End Class
