@@ -37,4 +37,32 @@ Public Class ContaCodigoClasseTests
             repositorioBase.Executar(apagar)
         End Try
     End Sub
+
+    ' A digitable account for a code whose description has an apostrophe: the description goes into the insert as text.
+    <Fact>
+    Public Sub Atualizar_GravaAContaDeUmCodigoComApostrofoNaDescricao()
+        Const apagar As String = "DELETE FROM `codigo_conta` WHERE `codigo` = '9040000002'; DELETE FROM `codigos` WHERE `num` = '9040000002'"
+        repositorioBase.Executar(apagar)
+        repositorioBase.Executar("INSERT INTO `codigos` (`num`, `descri`) VALUES ('9040000002', 'CAIXA D''AGUA')")
+        Try
+            p.Menu("mnuCadastros_Auxiliares_CadastroClasseCodigos")
+            Dim tela = p.Tela("frmCadastroCodigoClasse")
+            p.Ui(Sub()
+                     Using tela
+                         Dim codigo = Programa.Controle(tela, "txtCodigo")
+                         codigo.Text = "9040000002"
+                         codigo.GetType().GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(codigo, {New KeyEventArgs(Keys.Enter)})
+                         Dim digitavel = CType(Programa.Controle(tela, "opbDigitavel"), RadioButton)
+                         digitavel.Checked = True
+                         digitavel.GetType().GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(digitavel, {EventArgs.Empty})
+                         Programa.Controle(tela, "mskDigitavel").Text = "1.1.1.01.009"
+                         CType(Programa.Controle(tela, "cmdatualizar"), Button).PerformClick()
+                     End Using
+                 End Sub)
+            Dim conta = repositorioBase.ConsultarTabela("SELECT `descricao`, `conta` FROM `codigo_conta` WHERE `codigo` = '9040000002'").Rows.Cast(Of DataRow)().Single()
+            Assert.Equal("CAIXA D'AGUA|1.1.1.01.009", conta(0) & "|" & conta(1))
+        Finally
+            repositorioBase.Executar(apagar)
+        End Try
+    End Sub
 End Class
