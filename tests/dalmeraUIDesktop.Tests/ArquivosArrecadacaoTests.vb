@@ -158,6 +158,38 @@ Public Class ArquivosArrecadacaoTests
         Assert.Equal({"P", "10/12/2026", "756"}, {paga("flgst").ToString(), CDate(paga("datapag")).ToString("dd/MM/yyyy"), paga("banarrec").ToString()})
     End Sub
 
+    ' Read by its bar code (month/year typed nowhere), the invoice is listed and settled under the month/year it has.
+    <Fact>
+    Public Sub ArrecadacaoManual_PeloCodigoDeBarrasBaixaAFatura()
+        Dim numnf = Fatura("07/2026", #7/20/2026#, 45.67D)
+        ' PRITAVEX's layout: the invoice number in positions 20-28, month and year in 29-32.
+        Dim barra = New String("8"c, 19) & numnf.ToString("000000000") & "0726" & New String("0"c, 12)
+        Dim banco = repositorioBase.ConsultarTabela("SELECT `tpmovto`, `nrag` FROM `bancos` WHERE `ban_id` = 756").Rows(0)
+        repositorioBase.Executar("UPDATE `bancos` SET `tpmovto` = 'D', `nrag` = IFNULL(`nrag`, '3069') WHERE `ban_id` = 756")
+        Try
+            p.Menu("MenuArrecadacaoManual")
+            Dim tela = p.Tela("frmRecMan")
+            p.Ui(Sub()
+                     Dim bancos = C(Of ComboBox)(tela, "cmbBancos")
+                     bancos.SelectedIndex = bancos.Items.Cast(Of Object)().ToList().FindIndex(Function(b) bancos.GetItemText(b).StartsWith("756"))
+                     C(Of DateTimePicker)(tela, "dtpPagamento").Value = #12/10/2026#
+                     C(Of RadioButton)(tela, "opbCodBarras").Checked = True
+                     C(Of TextBox)(tela, "txtBarra").Text = barra
+                     C(Of Button)(tela, "cmdReceber").PerformClick()
+                     Dim motivo = C(Of TextBox)(tela, "txtMotivo")
+                     motivo.Text = "pago no caixa"
+                     GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(motivo, {New KeyPressEventArgs(ChrW(13))})
+                 End Sub)
+            p.Post(Sub() C(Of Button)(tela, "cmdSalvar").PerformClick())
+            p.Esperar(Function() Programa.Aberta("frmViewRelatorios") IsNot Nothing)
+            p.Ui(Sub() Programa.Aberta("frmViewRelatorios").Close())
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar("UPDATE `bancos` SET `tpmovto` = @tpmovto, `nrag` = @nrag WHERE `ban_id` = 756", New With {.tpmovto = banco("tpmovto"), .nrag = banco("nrag")})
+        End Try
+        Assert.Equal("P", repositorioBase.ConsultarTabela("SELECT `flgst` FROM `nf` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)("flgst").ToString())
+    End Sub
+
     ' A notice with no deadline is written with the date its invoice's empty deadline was read as (01/01/1900, shown
     ' 00/00/0000). Imprimir's viewer shows the notice in its REL_REAVISO tab.
     <Fact>
