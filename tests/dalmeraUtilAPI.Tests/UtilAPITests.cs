@@ -130,6 +130,13 @@ namespace dalmeraUtilAPI.Tests
             }
         }
 
+        /// <summary>Rebilling an invoice number that the month has not is refused, not recalculated with defaults.</summary>
+        [Fact]
+        public void RefaturamentoRecusaUmaFaturaQueNaoExiste()
+        {
+            Assert.False(controller.Refaturamento("API", "12/2026", "", 0, 719999));
+        }
+
         /// <summary>The invoice of an account of its own (071.01.000087) charged at Bradesco (237) is registered there.</summary>
         [Fact]
         public void GerarPixOuBoletoHibridoRegistraOBoletoBradesco()
