@@ -118,6 +118,26 @@ Public Class FaturamentoTests
         Limpar()
     End Sub
 
+    ' Fatura Final of a reading whose multiplier (const) is empty: the invoice is still calculated.
+    <Fact>
+    Public Sub FaturaFinal_CalculaALeituraSemConstante()
+        Ler()
+        repositorioBase.Executar("UPDATE `leitmensal` SET `const` = NULL WHERE `unid_id` = 830001")
+        Dim avisos = p.Caixas.Textos.Count
+        p.Menu("FaturaFinalToolStripMenuItem")
+        Dim tela = p.Tela("frmVerifContaGBNovo")
+        Try
+            Preencher(tela, "txt_Fatura_Final_Zona=083", "txt_Fatura_Final_Livro=01", "txt_Fatura_Final_Conta=000001")
+            Clicar(tela, "btn_Fatura_Final_Busca_Nota_Fiscal")
+            Clicar(tela, "btn_Fatura_Final_Calcular")
+        Finally
+            p.Ui(Sub() tela.Close())
+        End Try
+        Assert.Contains("Fatura Final calculada com sucesso.", p.Caixas.Textos.Skip(avisos))
+        Assert.Equal(1, repositorioBase.ConsultarTabela("SELECT `valortot` FROM `nftransicao` WHERE `unid_id` = 830001").Rows.Count)
+        Limpar()
+    End Sub
+
     ' Refaturamento de Canceladas: the unit's cancelled invoice 830101 of 11/2026 (3000 to 3250) found by number and month,
     ' its current reading retyped as 3230; the new invoice bills the 230 kWh at the tariff and names the cancelled one.
     <Fact>
