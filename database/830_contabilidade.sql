@@ -1,6 +1,7 @@
 -- The accounting system's journal (database of integracao.bd.contab, ctb_pritavex), as Exporta Contabilidade
 -- (frmExportaContabilidade) writes it: the month's batch (`lote`, status A open, F closed), one journal entry a line
--- (`diario`) and its account line (`diario_det`, id_diario the entry's id). Re-runnable.
+-- (`diario`) and its account line (`diario_det`, id_diario the entry's id); the month's balance of an account (`saldo`,
+-- tipo R), which the Recebimentos report reads for its accounting summary. Re-runnable.
 USE `ctb_pritavex`;
 
 CREATE TABLE IF NOT EXISTS `lote` (
@@ -46,5 +47,14 @@ CREATE TABLE IF NOT EXISTS `diario_det` (
   `id_historico_padrao`        INT           NULL,
   `descricao_historico_padrao` VARCHAR(100)  NULL,
   `deb_cred`                   CHAR(1)       NULL,
+  PRIMARY KEY (`id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE IF NOT EXISTS `saldo` (
+  `id`              INT           NOT NULL AUTO_INCREMENT,
+  `anomes`          INT           NULL,
+  `conta_formatada` VARCHAR(30)   NULL,
+  `tipo`            CHAR(1)       NULL,
+  `saldo_atual`     DECIMAL(15,2) NULL,
   PRIMARY KEY (`id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
