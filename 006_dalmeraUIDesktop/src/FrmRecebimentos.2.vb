@@ -16,14 +16,6 @@ Partial Class FrmRecebimentos
     ''' </summary>
     Private Sub lPrint()
 
-        Dim lEtiquetaItens = New entidadeTempRecbtosItens
-        Dim lRepositorioEtiquetaItens = New repositorioTempRecbtosItens
-        Dim lEtiqueta = New entidadeTempRecbtos
-        Dim lRepositorioEtiqueta = New repositorioTempRecbtos
-
-        Dim lEtiquetaItensContabilidade = New entidadeTempRecbtosItensContabilidade
-        Dim lRepositorioEtiquetaItensContabilidade = New repositorioTempRecbtosItensContabilidade
-
         Dim lstrTotal As String
         Dim cryRpt2 As New ReportDocument
 
@@ -217,13 +209,7 @@ Partial Class FrmRecebimentos
                 'ENDR: FECHAR PROCESSO
                 Call LigDes(True)
 
-                lEtiqueta.TABLE = istrTabela
-                lEtiquetaItens.TABLE = istrTabela & "_itens"
-                lEtiquetaItensContabilidade.TABLE = istrTabela & "_itensContabilidade"
-
-                lRepositorioEtiqueta.Execute_1(lEtiqueta)
-                lRepositorioEtiquetaItens.Execute_1(lEtiquetaItens)
-                lRepositorioEtiquetaItensContabilidade.Execute_1(lEtiquetaItensContabilidade)
+                Call ApagaTabelasTemporarias()
 
             ElseIf chkPlanilha.Checked = False Then
 
@@ -299,14 +285,9 @@ Partial Class FrmRecebimentos
                 If ds_Relatorio.Tables(0).Rows.Count = 0 Then
                     Call LigDes(True)
 
-                    ' Execute_1 runs on the temporary tables before the message, because Exit Sub
+                    ' The work tables are dropped before the message, because Exit Sub
                     ' skips the later calls.
-                    lEtiqueta.TABLE = istrTabela
-                    lEtiquetaItens.TABLE = istrTabela & "_itens"
-                    lEtiquetaItensContabilidade.TABLE = istrTabela & "_itensContabilidade"
-                    lRepositorioEtiqueta.Execute_1(lEtiqueta)
-                    lRepositorioEtiquetaItens.Execute_1(lEtiquetaItens)
-                    lRepositorioEtiquetaItensContabilidade.Execute_1(lEtiquetaItensContabilidade)
+                    Call ApagaTabelasTemporarias()
 
 
                     MessageBox.Show("Não há registros para o relatório escolhido! ", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -339,7 +320,7 @@ Partial Class FrmRecebimentos
                 End If
 
 
-                ' ShowDialog blocks, so Execute_1 on the temporary tables runs only after the
+                ' ShowDialog blocks, so the work tables are dropped only after the
                 ' viewer is closed.
                 frmViewRelatorios.rpt = cryRpt2
                 frmViewRelatorios.CRViewer.Zoom(150)
@@ -347,13 +328,7 @@ Partial Class FrmRecebimentos
                 frmViewRelatorios.ShowDialog()
                 Call LigDes(True)
 
-                lEtiqueta.TABLE = istrTabela
-                lEtiquetaItens.TABLE = istrTabela & "_itens"
-                lEtiquetaItensContabilidade.TABLE = istrTabela & "_itensContabilidade"
-
-                lRepositorioEtiqueta.Execute_1(lEtiqueta)
-                lRepositorioEtiquetaItens.Execute_1(lEtiquetaItens)
-                lRepositorioEtiquetaItensContabilidade.Execute_1(lEtiquetaItensContabilidade)
+                Call ApagaTabelasTemporarias()
 
             Else
 
@@ -401,13 +376,7 @@ Partial Class FrmRecebimentos
                 lblInfo.Text = ""
                 lblInfo.Refresh()
 
-                lEtiqueta.TABLE = istrTabela
-                lEtiquetaItens.TABLE = istrTabela & "_itens"
-                lEtiquetaItensContabilidade.TABLE = istrTabela & "_itensContabilidade"
-
-                lRepositorioEtiqueta.Execute_1(lEtiqueta)
-                lRepositorioEtiquetaItens.Execute_1(lEtiquetaItens)
-                lRepositorioEtiquetaItensContabilidade.Execute_1(lEtiquetaItensContabilidade)
+                Call ApagaTabelasTemporarias()
 
             End If
 
@@ -425,18 +394,33 @@ Partial Class FrmRecebimentos
             Catch
             End Try
             Try
-                lEtiqueta.TABLE = istrTabela
-                lEtiquetaItens.TABLE = istrTabela & "_itens"
-                lEtiquetaItensContabilidade.TABLE = istrTabela & "_itensContabilidade"
-                lRepositorioEtiqueta.Execute_1(lEtiqueta)
-                lRepositorioEtiquetaItens.Execute_1(lEtiquetaItens)
-                lRepositorioEtiquetaItensContabilidade.Execute_1(lEtiquetaItensContabilidade)
+                Call ApagaTabelasTemporarias()
             Catch
             End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End Try
 
+    End Sub
+
+    ''' <summary>
+    ''' Drops the run's three work tables: istrTabela, istrTabela_itens and
+    ''' istrTabela_itensContabilidade. lPrint calls it at the end of each of its paths and after
+    ''' an error, and closing the form calls it for the last run.
+    ''' </summary>
+    Private Sub ApagaTabelasTemporarias()
+
+        Dim lEtiqueta = New entidadeTempRecbtos
+        Dim lEtiquetaItens = New entidadeTempRecbtosItens
+        Dim lEtiquetaItensContabilidade = New entidadeTempRecbtosItensContabilidade
+
+        lEtiqueta.TABLE = istrTabela
+        lEtiquetaItens.TABLE = istrTabela & "_itens"
+        lEtiquetaItensContabilidade.TABLE = istrTabela & "_itensContabilidade"
+
+        Call New repositorioTempRecbtos().Execute_1(lEtiqueta)
+        Call New repositorioTempRecbtosItens().Execute_1(lEtiquetaItens)
+        Call New repositorioTempRecbtosItensContabilidade().Execute_1(lEtiquetaItensContabilidade)
     End Sub
 
 End Class

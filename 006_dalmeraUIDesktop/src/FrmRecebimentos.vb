@@ -95,30 +95,13 @@ Partial Friend Class FrmRecebimentos
 
 	Private Sub FrmRecebimentos_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 		Try
-			Dim entTempRecbtosItens = New ENTIDADE.entidadeTempRecbtosItens()
-			Dim repTempRecbtosItens = New BLL.Repositorio.repositorioTempRecbtosItens()
-
-			Dim entTempRecbtos = New ENTIDADE.entidadeTempRecbtos()
-			Dim repTempRecbtos = New BLL.Repositorio.repositorioTempRecbtos()
-
-			Dim entTempRecbtosItensContabilidade =
-				New ENTIDADE.entidadeTempRecbtosItensContabilidade()
-			Dim repTempRecbtosItensContabilidade =
-				New BLL.Repositorio.repositorioTempRecbtosItensContabilidade()
-
 			' If istrTabela was never assigned, the fallback name still yields the three table
 			' names, e.g. "Semtabela", "Semtabela_itens" and "Semtabela_itensContabilidade".
 			If IsNothing(istrTabela) Then
 				istrTabela = "Semtabela"
 			End If
 
-			entTempRecbtos.TABLE = istrTabela
-			entTempRecbtosItens.TABLE = istrTabela & "_itens"
-			entTempRecbtosItensContabilidade.TABLE = istrTabela & "_itensContabilidade"
-
-			repTempRecbtos.Execute_1(entTempRecbtos)
-			repTempRecbtosItens.Execute_1(entTempRecbtosItens)
-			repTempRecbtosItensContabilidade.Execute_1(entTempRecbtosItensContabilidade)
+			Call ApagaTabelasTemporarias()
 
 			Dim tabela As String = ""
 			' IF EXISTS lets closing succeed even when this table was never created.
