@@ -51,16 +51,8 @@ Public Class classGlobalBaixaBanco
             ' Success means an exact match with this text. Any other message is returned as is
             ' and records nothing.
             If (Resultado = "OK - boleto baixado com sucesso") Then
-                Try
-                    ' The bank number is the key used to load the bank row whose BAN_ID goes into
-                    ' the collection entry.
-                    objBanco.NRBCO = "756"
-                    objBanco = Me.CarregaDadosBanco(objBanco)
-                    ' Runs only after the bank has confirmed the cancellation.
-                    GravaBaixaArrecadacaoAutomatica(objNf, objBanco.BAN_ID, "SICOOB")
-                Catch EXGrava As Exception
-                    Resultado = $"Boleto baixado no Sicoob, mas a arrecadação não foi gravada - Não tente novamente, registre a baixa manualmente {EXGrava.Message}"
-                End Try
+                ' Runs only after the bank has confirmed the cancellation.
+                Resultado = GravaBaixaConfirmada(objNf, objBanco, "756", "SICOOB", Resultado, "Boleto baixado no Sicoob")
             End If
         Catch EX As Exception
             ' Any exception before the bank confirms the cancellation replaces
@@ -106,13 +98,8 @@ Public Class classGlobalBaixaBanco
                                                            UrlBaixarPix, StatusBaixaPix, objPix).MENSAGEM
 
             If (Resultado = "OK - boleto baixado com sucesso") Then
-                Try
-                    objBanco.NRBCO = "756"
-                    objBanco = Me.CarregaDadosBanco(objBanco)
-                    GravaBaixaArrecadacaoAutomatica(objNf, objBanco.BAN_ID, "SICOOB")
-                Catch EXGrava As Exception
-                    Resultado = $"Pix baixado no Sicoob, mas a arrecadação não foi gravada - Não tente novamente, registre a baixa manualmente {EXGrava.Message}"
-                End Try
+                ' Runs only after the bank has confirmed the cancellation.
+                Resultado = GravaBaixaConfirmada(objNf, objBanco, "756", "SICOOB", Resultado, "Pix baixado no Sicoob")
             End If
         Catch EX As Exception
             Resultado = $"Fatura não foi baixada por falha de conexão na api do Sicoob - Tente Novamente {Err.Description}"
@@ -206,13 +193,8 @@ Public Class classGlobalBaixaBanco
             Resultado = objRegraNegocioBancoDoBrasil.BaixarBoleto(UrlCobranca, Token, GwDevAppKey,
                                                                      NossoNumero, NumeroConvenio).MENSAGEM
             If (Resultado = "OK - boleto baixado com sucesso") Then
-                Try
-                    objBanco.NRBCO = "001"
-                    objBanco = Me.CarregaDadosBanco(objBanco)
-                    GravaBaixaArrecadacaoAutomatica(objNf, objBanco.BAN_ID, "BANCO DO BRASIL")
-                Catch EXGrava As Exception
-                    Resultado = $"Boleto baixado no Banco do Brasil, mas a arrecadação não foi gravada - Não tente novamente, registre a baixa manualmente {EXGrava.Message}"
-                End Try
+                ' Runs only after the bank has confirmed the cancellation.
+                Resultado = GravaBaixaConfirmada(objNf, objBanco, "001", "BANCO DO BRASIL", Resultado, "Boleto baixado no Banco do Brasil")
             End If
         Catch EX As Exception
             Resultado = $"Fatura não foi baixada por falha de conexão na api do Banco do Brasil - Tente Novamente {Err.Description}"
@@ -259,13 +241,8 @@ Public Class classGlobalBaixaBanco
             Resultado = objRegraNegocioCaixaEconomica.BaixarBoleto(UrlBoleto, Token, ApiKey,
                                                                       NumeroBeneficiario, CLng(objBoletoHibrido.NOSSONUMERO)).MENSAGEM
             If (Resultado = "OK - boleto baixado com sucesso") Then
-                Try
-                    objBanco.NRBCO = "104"
-                    objBanco = Me.CarregaDadosBanco(objBanco)
-                    GravaBaixaArrecadacaoAutomatica(objNf, objBanco.BAN_ID, "CAIXA ECONOMICA")
-                Catch EXGrava As Exception
-                    Resultado = $"Boleto baixado na Caixa Economica, mas a arrecadação não foi gravada - Não tente novamente, registre a baixa manualmente {EXGrava.Message}"
-                End Try
+                ' Runs only after the bank has confirmed the cancellation.
+                Resultado = GravaBaixaConfirmada(objNf, objBanco, "104", "CAIXA ECONOMICA", Resultado, "Boleto baixado na Caixa Economica")
             End If
         Catch EX As Exception
             Resultado = $"Fatura não foi baixada por falha de conexão na api do Caixa Economica - Tente Novamente {Err.Description}"
@@ -275,6 +252,26 @@ Public Class classGlobalBaixaBanco
     End Function
 
 #End Region
+
+    ''' <summary>
+    ''' Records the collection entry of a cancellation that the bank has confirmed, against the
+    ''' bank row loaded by its number. The slip is cancelled by then, so a failure here returns a
+    ''' message that says not to retry but to record the entry by hand (strBaixado says what was
+    ''' cancelled where); otherwise the bank's message strResultado comes back.
+    ''' </summary>
+    Private Function GravaBaixaConfirmada(ByRef objNf As entidadeNf, ByRef objBanco As entidadeBanco, ByVal strNrBco As String,
+                                          ByVal strNomeBanco As String, ByVal strResultado As String, ByVal strBaixado As String) As String
+        Try
+            ' The bank number is the key used to load the bank row whose BAN_ID goes into the
+            ' collection entry.
+            objBanco.NRBCO = strNrBco
+            objBanco = Me.CarregaDadosBanco(objBanco)
+            GravaBaixaArrecadacaoAutomatica(objNf, objBanco.BAN_ID, strNomeBanco)
+            Return strResultado
+        Catch EXGrava As Exception
+            Return $"{strBaixado}, mas a arrecadação não foi gravada - Não tente novamente, registre a baixa manualmente {EXGrava.Message}"
+        End Try
+    End Function
 
     ''' <summary>
     ''' Records the service run first, so its ID can be stored with the collection entry.
