@@ -41,7 +41,7 @@ Partial Friend Class frmCadastroConsumidor
                 If txtCpfC.Enabled Then
                     txtCpfC.Focus()
                 End If
-                lblnOK = True
+                lblnOK = False
 
                 'VERIFICA SE FALTOU INFORMAR O CNPJ DO CONSUMIDOR
             ElseIf opbJuridicaC.Checked And Len(Trim(txtCgcC.Text)) < 1 Then
@@ -50,7 +50,7 @@ Partial Friend Class frmCadastroConsumidor
                 If txtCgcC.Enabled Then
                     txtCgcC.Focus()
                 End If
-                lblnOK = True
+                lblnOK = False
             End If
 
             VerifCons = lblnOK
@@ -204,7 +204,7 @@ Partial Friend Class frmCadastroConsumidor
                 End If
                 lblnOK = False
                 'VERIFICA SE O NUMERO DA ZONA É VÁLIDO
-            ElseIf Trim(txtZonaU.Text) <> "" And txtZonaU.Text <> "999" Then
+            ElseIf Trim(txtZonaU.Text) <> "" And txtZonaU.Text <> "999" AndAlso Not (ValidaZona(txtZonaU.Text)) Then
                 If Not (ValidaZona(txtZonaU.Text)) Then
                     MessageBox.Show("A zona informada não pertence ao(s) município(s)!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     lblnOK = False
@@ -343,7 +343,7 @@ Partial Friend Class frmCadastroConsumidor
                 End If
                 lblnOK = False
                 'VERIFICA SE FALTOU INFORMAR A TARIFA DE CONSUMO DA UNIDADE CONSUMIDORA
-            ElseIf cmbTarifaGrAU.SelectedIndex < 0 Or cmbTarifaGrBU.SelectedIndex < 0 Then
+            ElseIf (opbGrupoA.Checked And cmbTarifaGrAU.SelectedIndex < 0) Or (opbGrupoB.Checked And cmbTarifaGrBU.SelectedIndex < 0) Then
                 If opbGrupoA.Checked Then
                     If cmbTarifaGrAU.SelectedIndex < 0 Then
                         MessageBox.Show("Faltou selecionar a tarifa da unidade consumidora", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -384,7 +384,7 @@ Partial Friend Class frmCadastroConsumidor
                     End If
 
                     If ldblVal1 > 0 Then
-                        lblnOK = (ldblVal1 >= 500)
+                        lblnOK = lblnOK And (ldblVal1 >= 500)
                     End If
 
                     If lblnOK Then
@@ -501,10 +501,10 @@ Partial Friend Class frmCadastroConsumidor
 
             'VERIFICA SE EXISTE ALGUMA UNIDADE CONSUMIDORA CADASTRADA COM A ZONA ,LIVRO E CONTA CADASTRADOS PARA ESTA
             If txtZonaU.Text <> "999" And txtLivroU.Text <> "99" And txtContaU.Text <> "999999" _
-                Or txtZonaU.Text <> "" And txtLivroU.Text <> "" And txtContaU.Text <> "" Then
+                And txtZonaU.Text <> "" And txtLivroU.Text <> "" And txtContaU.Text <> "" Then
 
-                ' VB evaluates And before Or. The query runs when the zone, book and account
-                ' differ from "999", "99" and "999999" respectively, or when all three are
+                ' All six conditions must hold. The query runs when the zone, book and account
+                ' differ from "999", "99" and "999999" respectively, and when all three are
                 ' non-empty.
                 entidadeUC.ZONA = txtZonaU.Text
                 entidadeUC.LIVRO = txtLivroU.Text
