@@ -286,6 +286,7 @@ Partial Friend Class frmCadastroConsumidor
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "KWH_RES_P" Then objEntidadeUC.KWH_RES_P = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "KWH_RES_I" Then objEntidadeUC.KWH_RES_I = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "KWH_RES_FP" Then objEntidadeUC.KWH_RES_FP = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
+                        If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "KWH_RES_FP" Then intResiduo = i
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "CONST_KWH_P" Then objEntidadeUC.CONST_KWH_P = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "CONST_KWH_I" Then objEntidadeUC.CONST_KWH_I = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "CONST_KWH_FP" Then objEntidadeUC.CONST_KWH_FP = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
@@ -304,9 +305,11 @@ Partial Friend Class frmCadastroConsumidor
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "ULTLEIT_REVERSO_P" Then objEntidadeUC.ULTLEIT_REVERSO_P = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "ULTLEIT_REVERSO_I" Then objEntidadeUC.ULTLEIT_REVERSO_I = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "ULTLEIT_REVERSO_FP" Then objEntidadeUC.ULTLEIT_REVERSO_FP = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
+                        If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "ULTLEIT_REVERSO_FP" Then intLeiRev = i
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "KWH_REVERSO_RES_P" Then objEntidadeUC.KWH_REVERSO_RES_P = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "KWH_REVERSO_RES_I" Then objEntidadeUC.KWH_REVERSO_RES_I = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "KWH_REVERSO_RES_FP" Then objEntidadeUC.KWH_REVERSO_RES_FP = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
+                        If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "KWH_REVERSO_RES_FP" Then intKWHRev = i
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "ULT_LEIT_IRRIGANTE_P" Then objEntidadeUC.ULT_LEIT_IRRIGANTE_P = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "ULT_LEIT_IRRIGANTE_I" Then objEntidadeUC.ULT_LEIT_IRRIGANTE_I = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "ULT_LEIT_IRRIGANTE_FP" Then objEntidadeUC.ULT_LEIT_IRRIGANTE_FP = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
@@ -319,6 +322,7 @@ Partial Friend Class frmCadastroConsumidor
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "ULT_LEIT_CORTE_P" Then objEntidadeUC.ULT_LEIT_CORTE_P = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "ULT_LEIT_CORTE_I" Then objEntidadeUC.ULT_LEIT_CORTE_I = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "ULT_LEIT_CORTE_FP" Then objEntidadeUC.ULT_LEIT_CORTE_FP = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
+                        If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "ULT_LEIT_CORTE_FP" Then intLeiCorte = i
 
                     End If
                 Next
@@ -397,8 +401,7 @@ Partial Friend Class frmCadastroConsumidor
             objEntidadeUC.NUMERO = Strings.Left(UCase(Trim(Me.txtNumeroU.Text)), 10)
             Me.txtComplementU.Text = Replace(Me.txtComplementU.Text, "'", "\'")
             objEntidadeUC.COMPLEMENT = Strings.Left(UCase(Trim(Me.txtComplementU.Text)), 100)
-            Me.txtLoteU.Text = Replace(Me.txtLoteU.Text, "'", "\'")
-            objEntidadeUC.LOTE = Strings.Left(UCase(Trim(Me.txtLoteU.Text)), 6)
+            objEntidadeUC.LOTE = Replace(Strings.Left(UCase(Trim(Me.txtLoteU.Text)), 6), "'", "\'")
             Me.txtQuadraU.Text = Replace(Me.txtQuadraU.Text, "'", "\'")
             objEntidadeUC.QUADRA = Strings.Left(UCase(Trim(Me.txtQuadraU.Text)), 6)
 
@@ -453,26 +456,16 @@ Partial Friend Class frmCadastroConsumidor
                 ' Without a separate delivery address, the delivery fields copy the unit's own
                 ' address and address code.
                 objEntidadeUC.CODEND_ENTREGA = Strings.Left(vEndCodUC, 15)
-                Me.txtUfU.Text = Replace(Me.txtUfU.Text, "'", "\'")
                 objEntidadeUC.UF_ENTREGA = Strings.Left(UCase(Trim(Me.txtUfU.Text)), 2)
-                Me.txtCepU.Text = Replace(Me.txtCepU.Text, "'", "\'")
                 Me.txtCepU.Text = Str_Retira(Me.txtCepU.Text, ".-/ ", "")
                 objEntidadeUC.CEP_ENTREGA = Strings.Left(Me.txtCepU.Text, 10)
-                Me.txtCidadeU.Text = Replace(Me.txtCidadeU.Text, "'", "\'")
                 objEntidadeUC.CID_ENTREGA = Strings.Left(UCase(Trim(Me.txtCidadeU.Text)), 60)
-                Me.txtDistritoU.Text = Replace(Me.txtDistritoU.Text, "'", "\'")
                 objEntidadeUC.DIS_ENTREGA = Strings.Left(UCase(Trim(Me.txtDistritoU.Text)), 60)
-                Me.txtBairroU.Text = Replace(Me.txtBairroU.Text, "'", "\'")
                 objEntidadeUC.BAI_ENTREGA = Strings.Left(UCase(Trim(Me.txtBairroU.Text)), 60)
-                Me.txtEndU.Text = Replace(Me.txtEndU.Text, "'", "\'")
                 objEntidadeUC.END_ENTREGA = Strings.Left(UCase(Trim(Me.txtEndU.Text)), 60)
-                Me.txtNumeroU.Text = Replace(Me.txtNumeroU.Text, "'", "\'")
                 objEntidadeUC.NUM_ENTREGA = Strings.Left(UCase(Trim(Me.txtNumeroU.Text)), 10)
-                Me.txtComplementU.Text = Replace(Me.txtComplementU.Text, "'", "\'")
                 objEntidadeUC.COMPL_ENTREGA = Strings.Left(UCase(Trim(Me.txtComplementU.Text)), 100)
-                Me.txtLoteU.Text = Replace(Me.txtLoteU.Text, "'", "\'")
-                objEntidadeUC.LOT_ENTREGA = Strings.Left(UCase(Trim(Me.txtLoteU.Text)), 6)
-                Me.txtQuadraU.Text = Replace(Me.txtQuadraU.Text, "'", "\'")
+                objEntidadeUC.LOT_ENTREGA = objEntidadeUC.LOTE
                 objEntidadeUC.QUA_ENTREGA = Strings.Left(UCase(Trim(Me.txtQuadraU.Text)), 6)
             End If
 
@@ -624,6 +617,7 @@ Partial Friend Class frmCadastroConsumidor
                 For Each EntidadeConsumidor As dalmera.ENTIDADE.entidadeUCFaturamento In objRepositorioUC.SelectMax(objEntidadeUC)
                     Me.txtUnidIDU.Text = CInt(IIf(IsDBNull(EntidadeConsumidor.ID) = True, 0, EntidadeConsumidor.ID))
                 Next
+                objEntidadeUC.ID = CInt(IIf(IsNumeric(Me.txtUnidIDU.Text), Me.txtUnidIDU.Text, 0))
 
                 ' This runs after the row is already inserted. It converts the consumer number
                 ' without the numeric check used at 100, so a non-numeric value raises here and
