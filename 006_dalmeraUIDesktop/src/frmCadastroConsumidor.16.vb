@@ -6,7 +6,7 @@ Partial Friend Class frmCadastroConsumidor
     Inherits System.Windows.Forms.Form
 
     Private Sub lPrint()
-        Dim objReportDocument As New CrystalDecisions.CrystalReports.Engine.ReportDocument
+        Dim objReportDocument As CrystalDecisions.CrystalReports.Engine.ReportDocument = Nothing
 
         Dim objDataSet As DataSet
         Dim bytEmpresa As Byte()
@@ -50,6 +50,8 @@ Partial Friend Class frmCadastroConsumidor
                 frmViewRelatorios.CRViewer.Zoom(100)
                 frmViewRelatorios.Text = "Termo de Fornecimento de Energia Elétrica"
                 frmViewRelatorios.ShowDialog()
+                objReportDocument.Close()
+                objReportDocument.Dispose()
 
             End If
         Catch ex As Exception
@@ -204,13 +206,13 @@ Partial Friend Class frmCadastroConsumidor
 
             strSQL = ""
             strSQL = strSQL & "UPDATE `" & gstrBDCMelreLia & "`.`uc` "
-            strSQL = strSQL & "   SET `rota` = '" & objUCFaturamento.ROTA & "', "
-            strSQL = strSQL & "       `sequencia` = '" & objUCFaturamento.SEQUENCIA & "', "
+            strSQL = strSQL & "   SET `rota` = '" & lEscapaSql(objUCFaturamento.ROTA) & "', "
+            strSQL = strSQL & "       `sequencia` = '" & lEscapaSql(objUCFaturamento.SEQUENCIA) & "', "
             strSQL = strSQL & "       `alta_tensao` = '" & IIf(objUCFaturamento.ALTA_TENSAO = "N", 0, 1) & "', "
-            strSQL = strSQL & "       `id_classe` = '" & objUCFaturamento.CLAS & "', "
-            strSQL = strSQL & "       `descricao_classe` = (SELECT `descricao` FROM `" & gstrBDCMelreLia & "`.`classe` WHERE `id` = " & objUCFaturamento.CLAS & "), "
-            strSQL = strSQL & "       `id_banco` = (SELECT `id` FROM `" & gstrBDCMelreLia & "`.`banco` WHERE `id_fatwin` = " & objUCFaturamento.BANCO & "), "
-            strSQL = strSQL & "       `descricao_banco` = (SELECT `descricao` FROM `" & gstrBDCMelreLia & "`.`banco` WHERE `id_fatwin` = " & objUCFaturamento.BANCO & "), "
+            strSQL = strSQL & "       `id_classe` = '" & lEscapaSql(IDClasse) & "', "
+            strSQL = strSQL & "       `descricao_classe` = '" & lEscapaSql(strDescClasse) & "', "
+            strSQL = strSQL & "       `id_banco` = (SELECT `id` FROM `" & gstrBDCMelreLia & "`.`banco` WHERE `id_fatwin` = '" & lEscapaSql(objUCFaturamento.BANCO) & "'), "
+            strSQL = strSQL & "       `descricao_banco` = (SELECT `descricao` FROM `" & gstrBDCMelreLia & "`.`banco` WHERE `id_fatwin` = '" & lEscapaSql(objUCFaturamento.BANCO) & "'), "
             strSQL = strSQL & "       `isento_taxa_correio` = " & objUCFaturamento.ISENTO_TAXA_CORREIO & " "
             strSQL = strSQL & " WHERE `unid_id_fatwin` = " & objUCFaturamento.ID & " "
 
@@ -224,6 +226,9 @@ Partial Friend Class frmCadastroConsumidor
             Return False
         End Try
 
+    End Function
+    Private Function lEscapaSql(ByVal valor As Object) As String
+        Return Convert.ToString(valor).Replace("\", "\\").Replace("'", "''")
     End Function
     Private Function lUpdateGDTipo(ByRef objentidadeGDTipo As entidadeGDTipo) As Boolean
 
