@@ -156,9 +156,9 @@ Partial Friend Class frmCadastroConsumidor
 				End If
 				.Text = VB6.Format(.Text, "00:00")
 				' The hour and minute substrings are compared with numbers through late-bound
-				' conversion. Hour 24 passes, because only values above 24 fail, and "00:00"
-				' always fails. The text is kept as it is and focus goes back to the field.
-				If Mid(.Text, 1, 2) > 24 Or Mid(.Text, 4, 2) > 59 Or .Text = "00:00" Then
+				' conversion. Hour 24 passes only as "24:00", and "00:00" always fails. The text
+				' is kept as it is and focus goes back to the field.
+				If Mid(.Text, 1, 2) > 24 Or (Mid(.Text, 1, 2) = 24 And Mid(.Text, 4, 2) > 0) Or Mid(.Text, 4, 2) > 59 Or .Text = "00:00" Then
 					MessageBox.Show("Hora inválida. ", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
 					.Focus()
 				End If
@@ -184,7 +184,7 @@ Partial Friend Class frmCadastroConsumidor
 			With Me.txtIrr_hr_ini
 				' Same rules as txtIrr_hr_fim_Leave: the limit goes back to 5, blank becomes
 				' "00:00" and is rejected, 2 digits get "00" added, 3 digits get "0" added, hour
-				' 24 passes.
+				' 24 passes only as "24:00".
 				.MaxLength = 5
 				If .Text = "" Then
 					.Text = "00:00"
@@ -197,7 +197,7 @@ Partial Friend Class frmCadastroConsumidor
 					.Text = .Text & "0"
 				End If
 				.Text = VB6.Format(.Text, "00:00")
-				If Mid(.Text, 1, 2) > 24 Or Mid(.Text, 4, 2) > 59 Or .Text = "00:00" Then
+				If Mid(.Text, 1, 2) > 24 Or (Mid(.Text, 1, 2) = 24 And Mid(.Text, 4, 2) > 0) Or Mid(.Text, 4, 2) > 59 Or .Text = "00:00" Then
 					MessageBox.Show("Hora inválida. ", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
 					.Focus()
 				End If
