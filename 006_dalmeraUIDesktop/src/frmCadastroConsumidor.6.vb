@@ -22,16 +22,16 @@ Partial Friend Class frmCadastroConsumidor
             ' Short compares correctly against either enum.
             vResp = MessageBox.Show("Esta operação não possui retorno!" & vbCrLf & vbCrLf & "Tem certeza de que deseja excluir este registro?", "Confirmação de Exclusão", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
             If vResp = MsgBoxResult.Yes Then
+                ' A blank ID and an ID of "0" both count as "no unit selected", so the delete
+                ' is never attempted for either.
+                If Trim(txtUnidIDU.Text) = "" Or Trim(txtUnidIDU.Text) = "0" Then
+                    MessageBox.Show("Não foi selecionada ou não existe Unidade Consumidora cadastrada para o Consumidor selecionado, Favor verifique !", "Confirmação de Exclusão", MessageBoxButtons.OK, MessageBoxIcon.Question)
+                    Exit Sub
+                End If
                 ' A False result means the unit has no dependent records. The group is "A" when
                 ' opbGrupoA is checked and "B" otherwise, so an unchecked option is always treated
                 ' as group B.
                 If VerificaDependenciasZLC(CInt(txtConsRegC.Text), CInt(txtUnidIDU.Text), txtZonaU.Text, txtLivroU.Text, txtContaU.Text, CStr(IIf(opbGrupoA.Checked, "A", "B"))) = False Then
-                    ' A blank ID and an ID of "0" both count as "no unit selected", so the delete
-                    ' is never attempted for either.
-                    If Trim(txtUnidIDU.Text) = "" Or Trim(txtUnidIDU.Text) = "0" Then
-                        MessageBox.Show("Não foi selecionada ou não existe Unidade Consumidora cadastrada para o Consumidor selecionado, Favor verifique !", "Confirmação de Exclusão", MessageBoxButtons.OK, MessageBoxIcon.Question)
-                        Exit Sub
-                    End If
                     objUnidade.ID = CLng(txtUnidIDU.Text)
                     If lDelete(objUnidade) = False Then
                         MessageBox.Show("Unidade não pode ser excluída!", "Confirmação de Exclusão", MessageBoxButtons.OK, MessageBoxIcon.Information)
