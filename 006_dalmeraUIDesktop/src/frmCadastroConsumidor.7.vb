@@ -57,19 +57,18 @@ Partial Friend Class frmCadastroConsumidor
                     'Leituras e fator de potencia
                     Case "txtDemandaContrU", "txtDemandaContrPU", "txtDemandaContrFPU", "txtDemandaAnteriorContrU", "txtDemandaAnteriorContrPU",
                         "txtDemandaAnteriorContrFPU", "txtPerdasU"
-                        ' Empty or non-numeric text makes FormatNumber throw, so the Catch below
-                        ' reports it and the text stays as typed. -1 uses the culture's default
-                        ' number of decimal digits.
-                        Microsoft.VisualBasic.Compatibility.VB6.Support.GetActiveControl.Text = FormatNumber(Microsoft.VisualBasic.Compatibility.VB6.Support.GetActiveControl.Text, -1)
+                        ' Empty or non-numeric text is not formatted and stays as typed. -1 uses
+                        ' the culture's default number of decimal digits.
+                        If IsNumeric(Microsoft.VisualBasic.Compatibility.VB6.Support.GetActiveControl.Text) Then Microsoft.VisualBasic.Compatibility.VB6.Support.GetActiveControl.Text = FormatNumber(Microsoft.VisualBasic.Compatibility.VB6.Support.GetActiveControl.Text, -1)
 
                     Case "txtConstanteU", "txtConstKvarhU", "txtGACConstkWhU", "txtGACConstkWU", "txtGACConstkVArhU", "txtGAHConstkWhPU",
                         "txtGAHConstkWhFPU", "txtGAHConstkWPU", "txtGAHConstkWFPU", "txtGAHConstkVArhPU", "txtGAHConstkVArhFPU"
                         ' Meter constants keep five decimals, so "40" becomes "40.00000" with the
                         ' current culture's separators.
-                        Microsoft.VisualBasic.Compatibility.VB6.Support.GetActiveControl.Text = FormatNumber(Microsoft.VisualBasic.Compatibility.VB6.Support.GetActiveControl.Text, 5)
+                        If IsNumeric(Microsoft.VisualBasic.Compatibility.VB6.Support.GetActiveControl.Text) Then Microsoft.VisualBasic.Compatibility.VB6.Support.GetActiveControl.Text = FormatNumber(Microsoft.VisualBasic.Compatibility.VB6.Support.GetActiveControl.Text, 5)
 
                     Case "txtComprimento"
-                        Microsoft.VisualBasic.Compatibility.VB6.Support.GetActiveControl.Text = FormatNumber(Microsoft.VisualBasic.Compatibility.VB6.Support.GetActiveControl.Text, 2)
+                        If IsNumeric(Microsoft.VisualBasic.Compatibility.VB6.Support.GetActiveControl.Text) Then Microsoft.VisualBasic.Compatibility.VB6.Support.GetActiveControl.Text = FormatNumber(Microsoft.VisualBasic.Compatibility.VB6.Support.GetActiveControl.Text, 2)
                 End Select 'Microsoft.VisualBasic.Compatibility.VB6.Support.GetActiveControl.Name
             End If 'If KeyCode = 13
         Catch ex As Exception
