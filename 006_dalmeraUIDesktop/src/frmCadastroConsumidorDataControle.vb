@@ -207,6 +207,7 @@ Partial Class frmCadastroConsumidorDataControle
                 AddListItem(mItem, objUnidadeConsumidoraDatasControle)
             Next objUnidadeConsumidoraDatasControle
         Catch excpt As Exception
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -300,9 +301,9 @@ Partial Class frmCadastroConsumidorDataControle
         Dim xItem As ListViewItem
         Try
             For Each xItem In lvwControleDatas.Items
-                If xItem.Name = Items Then
+                If xItem.Name = Items AndAlso xItem Is lvwControleDatas.FocusedItem Then
                     ' An empty date falls back to today and empty ids fall back to 0. Only the
-                    ' entry whose key equals the focused item's Name is read.
+                    ' focused entry, whose key equals the given Name, is read.
                     vDtMovto = Convert.ToDateTime(Trim(IIf(String.IsNullOrEmpty(xItem.SubItems(2).Text), DateTime.Now.ToShortDateString, xItem.SubItems(2).Text)))
                     ' Subitem indices 0, 2, 13 and 14 follow the order AddListItem adds values: 0
                     ' DS_TIPOS, 1 DS_VIGENCIA, 2 DT_MOVTO, 3 ZONA up to 12 DS_CLASSE, 13 ID_TIPOS,
@@ -392,7 +393,7 @@ Partial Class frmCadastroConsumidorDataControle
                     End If
                 Next xmItem
             End If
-            If cmbTipos.Items.Count >= 0 Then cmbTipos.SelectedIndex = 0
+            If cmbTipos.Items.Count > 0 Then cmbTipos.SelectedIndex = 0
         Catch excpt As Exception
         End Try
     End Sub
