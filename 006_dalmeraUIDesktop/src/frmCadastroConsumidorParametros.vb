@@ -4,7 +4,7 @@ Friend Class frmCadastroConsumidorParametros
     Private Sub frmCadConsumidorParametros_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Try
             If Not (vfrmOld Is Nothing) Then
-                vfrmOld.Enabled = True
+                vfrmOld.Enabled = False
             End If
 
         Catch ex As Exception
