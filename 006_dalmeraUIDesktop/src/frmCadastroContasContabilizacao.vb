@@ -719,9 +719,9 @@ Public Class frmCadastroContasContabilizacao
         Dim dt As DataTable
 
         '1- FORMATANDO PARA O EXCEL
-        Dim objExcelApplication As Excel.Application
-        Dim objExcelWorkbook As Excel.Workbook
-        Dim objExcelWorksheet As Excel.Worksheet
+        Dim objExcelApplication As Excel.Application = Nothing
+        Dim objExcelWorkbook As Excel.Workbook = Nothing
+        Dim objExcelWorksheet As Excel.Worksheet = Nothing
         Dim strArquivoNome As String = String.Empty
 
         Dim vMissing_Value As Object = System.Reflection.Missing.Value
@@ -892,13 +892,13 @@ Public Class frmCadastroContasContabilizacao
                             'CONTA ASSOCIADO DEBITO
                             nLinha = 0
                             ' Four passes run over the same rows in a fixed order: member debit,
-                            ' member credit, non-member debit, non-member credit. Every row
-                            ' appears in each pass whose account is set, whatever its ASSOCIADO
-                            ' value, and column 9 shows which it is.
+                            ' member credit, non-member debit, non-member credit. A row appears
+                            ' only in the passes matching its ASSOCIADO value whose account is
+                            ' set, and column 9 shows which it is.
                             For Each dr As DataRow In dt.Rows
 
                                 ' A row with no linked account for this section is left out.
-                                If IIf(IsDBNull(dr("CONTA_A_DEBITO")), "", dr("CONTA_A_DEBITO")) <> "" Then
+                                If dr("ASSOCIADO").ToString = "S" AndAlso IIf(IsDBNull(dr("CONTA_A_DEBITO")), "", dr("CONTA_A_DEBITO")) <> "" Then
 
                                     ' nLinha acts as a flag, so each section writes its label row
                                     ' once, before its first data row. A section with no rows gets
@@ -947,7 +947,7 @@ Public Class frmCadastroContasContabilizacao
                             nLinha = 0
                             For Each dr As DataRow In dt.Rows
 
-                                If IIf(IsDBNull(dr("CONTA_A_CREDITO")), "", dr("CONTA_A_CREDITO")) <> "" Then
+                                If dr("ASSOCIADO").ToString = "S" AndAlso IIf(IsDBNull(dr("CONTA_A_CREDITO")), "", dr("CONTA_A_CREDITO")) <> "" Then
                                     If nLinha = 0 Then
 
                                         nCont = nCont + 1
@@ -990,7 +990,7 @@ Public Class frmCadastroContasContabilizacao
                             nLinha = 0
                             For Each dr As DataRow In dt.Rows
 
-                                If IIf(IsDBNull(dr("CONTA_NA_DEBITO")), "", dr("CONTA_NA_DEBITO")) <> "" Then
+                                If dr("ASSOCIADO").ToString <> "S" AndAlso IIf(IsDBNull(dr("CONTA_NA_DEBITO")), "", dr("CONTA_NA_DEBITO")) <> "" Then
                                     If nLinha = 0 Then
 
                                         nCont = nCont + 1
@@ -1034,7 +1034,7 @@ Public Class frmCadastroContasContabilizacao
                             nLinha = 0
                             For Each dr As DataRow In dt.Rows
 
-                                If IIf(IsDBNull(dr("CONTA_NA_CREDITO")), "", dr("CONTA_NA_CREDITO")) <> "" Then
+                                If dr("ASSOCIADO").ToString <> "S" AndAlso IIf(IsDBNull(dr("CONTA_NA_CREDITO")), "", dr("CONTA_NA_CREDITO")) <> "" Then
                                     If nLinha = 0 Then
 
                                         nCont = nCont + 1
@@ -1076,7 +1076,7 @@ Public Class frmCadastroContasContabilizacao
                             With objExcelWorksheet.Range("A1:I" & nCont)
                                 'Change border
                                 With .Borders(Excel.XlBordersIndex.xlEdgeLeft)
-                                    .LineStyle = Excel.XlLineStyle.xlDouble
+                                    .LineStyle = Excel.XlLineStyle.xlContinuous
                                     .ColorIndex = 0
                                     .TintAndShade = 0
                                     .Weight = Excel.XlBorderWeight.xlThin
@@ -1161,6 +1161,21 @@ Public Class frmCadastroContasContabilizacao
 
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: ExportarArquivoExcel" & vbNullString, "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Try
+                If objExcelWorkbook IsNot Nothing Then objExcelWorkbook.Close(False)
+            Catch
+            End Try
+            Try
+                If objExcelApplication IsNot Nothing Then objExcelApplication.Quit()
+            Catch
+            End Try
+            If ExisteTabela("tabExportarContabilizacaoTemp_" & vUsuario.LOGIN) Then
+                ExcluirTabela("tabExportarContabilizacaoTemp_" & vUsuario.LOGIN)
+            End If
+        Finally
+            If objExcelWorksheet IsNot Nothing AndAlso System.Runtime.InteropServices.Marshal.IsComObject(objExcelWorksheet) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(objExcelWorksheet)
+            If objExcelWorkbook IsNot Nothing AndAlso System.Runtime.InteropServices.Marshal.IsComObject(objExcelWorkbook) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(objExcelWorkbook)
+            If objExcelApplication IsNot Nothing AndAlso System.Runtime.InteropServices.Marshal.IsComObject(objExcelApplication) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(objExcelApplication)
         End Try
     End Sub
 
@@ -1221,7 +1236,7 @@ Public Class frmCadastroContasContabilizacao
             sql += "             WHEN LEFT(nf.`codclas`, 1) = '8' THEN '13' " & vbNewLine
             sql += "             WHEN nf.`codclas` = '9101' THEN '02' " & vbNewLine
             sql += "             WHEN nf.`codclas` = '9105' THEN '01' " & vbNewLine
-            sql += "             ELSE '14 - Indefinido' " & vbNewLine
+            sql += "             ELSE '14' " & vbNewLine
             sql += "             END) " & vbNewLine
             sql += "END AS `cod_classe`, " & vbNewLine
 
@@ -1278,7 +1293,7 @@ Public Class frmCadastroContasContabilizacao
             sql += "             WHEN LEFT(nf.`codclas`, 1) = '8' THEN '13' " & vbNewLine
             sql += "             WHEN nf.`codclas` = '9101' THEN '02' " & vbNewLine
             sql += "             WHEN nf.`codclas` = '9105' THEN '01' " & vbNewLine
-            sql += "             ELSE '14 - Indefinido' " & vbNewLine
+            sql += "             ELSE '14' " & vbNewLine
             sql += "             END) " & vbNewLine
             sql += "END " & vbNewLine
             ' cod_classe is two-digit and zero-padded, so text order equals numeric order.
@@ -1307,7 +1322,7 @@ Public Class frmCadastroContasContabilizacao
 
             Qry = "Select * "
             Qry = Qry + "From information_schema.tables "
-            Qry = Qry + ("Where table_name = '" & varNomeTabela & "'")
+            Qry = Qry + ("Where table_name = '" & varNomeTabela & "' And table_schema = DATABASE()")
 
             ENT.QUERY_NAME = Qry
 
