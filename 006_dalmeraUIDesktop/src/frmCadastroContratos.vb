@@ -177,8 +177,8 @@ Friend Class frmCadastroContratos
     Private Sub btEditar_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btEditar.Click
         Try
             ' This enables the fields without loading a row. The update then uses the *Old keys
-            ' from the last double-clicked row, and with no reference held it falls back to
-            ' DateTime.Now as the old reference.
+            ' from the last double-clicked row, and with no reference held the update fails
+            ' and reports the error.
             lEdit()
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: btEditar_Click", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -252,12 +252,17 @@ Friend Class frmCadastroContratos
                 ' The dialog offers Yes, No and Cancel. No and Cancel both end the click without
                 ' deleting anything.
                 If vResp = vbYes Then
+                    If lvwContratos.SelectedItems.Count > 0 Then
+                        Dim item As String = lvwContratos.SelectedItems(0).Name.Trim
+                        PreencherValoresList(item)
+                    End If
                     objContrato.CONS_ID = Convert.ToInt32(vConsIdOld)
                     objContrato.UNID_ID = Convert.ToInt32(vUnidIdOld)
 
-                    ' After SetaCodigo, or after a save, vReferenciaOld is empty and
+                    ' The selected row's key is loaded first. With no row selected after
+                    ' SetaCodigo, or after a save, vReferenciaOld is empty and
                     ' Convert.ToDateTime raises FormatException. The catch below then shows the
-                    ' error, so a delete needs a row that has been double-clicked first.
+                    ' error, so a delete needs a selected or double-clicked row.
                     objContrato.REFERENCIA = Convert.ToDateTime(vReferenciaOld)
                     objContrato.CODIGO = vCodOld
 
@@ -522,7 +527,10 @@ Friend Class frmCadastroContratos
             rst = objUCrep.SelectOthersTables_2(objUC)
 
             ' When several rows match, the last one wins. When none match, the loop body never
-            ' runs and the name, TA and ids keep their previous values.
+            ' runs, the name and ids stay empty and the TA keeps its previous value.
+            txtNome.Text = String.Empty
+            vUnidIdOld = String.Empty
+            vConsIdOld = String.Empty
             For Each tmp As entidadeUCFaturamento In rst
                 txtNome.Text = IIf(IsDBNull(tmp.NOME), " ", tmp.NOME)
                 vUnidIdOld = IIf(IsDBNull(tmp.ID), 0, tmp.ID)
@@ -643,7 +651,7 @@ Friend Class frmCadastroContratos
             ' new values, so they never change in an update.
             objContrato.CONS_ID_OLD = Convert.ToInt32(Trim(IIf(String.IsNullOrEmpty(vConsIdOld), " ", vConsIdOld)))
             objContrato.UNID_ID_OLD = Convert.ToInt32(Trim(IIf(String.IsNullOrEmpty(vUnidIdOld), " ", vUnidIdOld)))
-            objContrato.REFERENCIA_OLD = Convert.ToDateTime(Trim(IIf(String.IsNullOrEmpty(vReferenciaOld), DateTime.Now, vReferenciaOld)))
+            objContrato.REFERENCIA_OLD = Convert.ToDateTime(Trim(vReferenciaOld))
             objContrato.CODIGO_OLD = Trim(IIf(String.IsNullOrEmpty(vCodOld), " ", vCodOld))
 
             objrepContrato.Update(objContrato)
