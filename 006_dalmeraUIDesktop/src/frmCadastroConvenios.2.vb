@@ -233,11 +233,11 @@ Partial Friend Class frmCadastroConvenios
             vresultCreditoArrec = False
             vresultDebitoArrec = False
             vresultDebitoFat = False
-            ' Enter looks up only numeric text. Any key pressed while the box is blank clears the
-            ' masked field instead, so F3 opens the search only when the box already holds text.
+            ' Enter looks up only numeric text. Any key other than F3 pressed while the box is blank
+            ' clears the masked field instead, so F3 opens the search whether or not the box holds text.
             If IsNumeric(txtCredAssoc.Text) And e.KeyCode = Keys.Enter And Trim(txtCredAssoc.Text) <> "" Then
                 LocalizarContaDeb(txtCredAssoc.Text)
-            ElseIf Trim(txtCredAssoc.Text) = "" Then
+            ElseIf Trim(txtCredAssoc.Text) = "" And e.KeyCode <> Keys.F3 Then
                 mskCCAssociado.Text = ""
             ElseIf e.KeyCode = Keys.F3 Then
                 ' The search shows PLANO_CONTAS rows filtered by GRAU = 7 AND TIPO = 'A', newest

@@ -133,7 +133,7 @@ Partial Friend Class frmCadastroConvenios
                 ' Only the code is passed. Within this handler, the flags set above are the only
                 ' record of which of the five fields was edited.
                 Call LocalizarContaDeb(CDbl(txtCredArrec.Text))
-            ElseIf Trim(txtCredArrec.Text) = "" Then
+            ElseIf Trim(txtCredArrec.Text) = "" And e.KeyCode <> Keys.F3 Then
                 mskCCArrecadacao.Text = String.Empty
             ElseIf e.KeyCode = Keys.F3 Then
                 ' The search is limited to rows matching GRAU = 7 AND TIPO = 'A', ordered by ID
@@ -158,7 +158,7 @@ Partial Friend Class frmCadastroConvenios
             vresultDebitoFat = False
             If IsNumeric(txtCredNAssoc.Text) And e.KeyCode = Keys.Enter And Trim(txtCredNAssoc.Text) <> "" Then
                 Call LocalizarContaDeb(CDbl(txtCredNAssoc.Text))
-            ElseIf Trim(txtCredNAssoc.Text) = "" Then
+            ElseIf Trim(txtCredNAssoc.Text) = "" And e.KeyCode <> Keys.F3 Then
                 mskCCNaoAssociado.Text = String.Empty
             ElseIf e.KeyCode = Keys.F3 Then
                 frmPesquisaSimples.SetParametros("PLANO_CONTAS", "Plano Conta", Me, String.Empty, "GRAU = 7 AND TIPO = 'A'", "ID DESC", String.Empty)
@@ -178,7 +178,7 @@ Partial Friend Class frmCadastroConvenios
             vresultDebitoFat = False
             If IsNumeric(txtDebArrec.Text) And e.KeyCode = Keys.Enter And Trim(txtDebArrec.Text) <> "" Then
                 Call LocalizarContaDeb(CDbl(txtDebArrec.Text))
-            ElseIf Trim(txtDebArrec.Text) = "" Then
+            ElseIf Trim(txtDebArrec.Text) = "" And e.KeyCode <> Keys.F3 Then
                 mskCDArrecadacao.Text = String.Empty
             ElseIf e.KeyCode = Keys.F3 Then
                 frmPesquisaSimples.SetParametros("PLANO_CONTAS", "Plano Conta", Me, String.Empty, "GRAU = 7 AND TIPO = 'A'", "ID DESC", String.Empty)
@@ -198,7 +198,7 @@ Partial Friend Class frmCadastroConvenios
             vresultDebitoFat = True
             If IsNumeric(txtDebFat.Text) And e.KeyCode = Keys.Enter And Trim(txtDebFat.Text) <> "" Then
                 Call LocalizarContaDeb(CDbl(txtDebFat.Text))
-            ElseIf Trim(txtDebFat.Text) = "" Then
+            ElseIf Trim(txtDebFat.Text) = "" And e.KeyCode <> Keys.F3 Then
                 mskCDFaturamento.Text = String.Empty
             ElseIf e.KeyCode = Keys.F3 Then
                 frmPesquisaSimples.SetParametros("PLANO_CONTAS", "Plano Conta", Me, String.Empty, "GRAU = 7 AND TIPO = 'A'", "ID DESC", String.Empty)
