@@ -122,9 +122,9 @@ Partial Friend Class frmCadastroConvenios
             txtDescricao.SelectionStart = 0
             txtDescricao.SelectionLength = Len(txtDescricao.Text)
 
-            ' The focused row's Name is used as the record key. An empty list loads nothing and
-            ' leaves the cleared edit state as it is.
-            If lvwConvenios.Items.Count > 0 Then
+            ' The focused row's Name is used as the record key. An empty list or no focused row
+            ' loads nothing and leaves the cleared edit state as it is.
+            If lvwConvenios.Items.Count > 0 AndAlso lvwConvenios.FocusedItem IsNot Nothing Then
                 lEdit(lvwConvenios.FocusedItem.Name.Trim)
             End If
         Catch ex As Exception
