@@ -379,12 +379,12 @@ Partial Friend Class frmCadastroConvenios
             vobjCodigo.CTA_DEB_ARRE = Trim(IIf(String.IsNullOrEmpty(mskCDArrecadacao.Text), " ", Replace(mskCDArrecadacao.Text, "", ".")))
             vobjCodigo.CTA_DEB_FAT = Trim(IIf(String.IsNullOrEmpty(mskCDFaturamento.Text), " ", Replace(mskCDFaturamento.Text, "", ".")))
 
-            ' An empty ID box gives 0. Any other text is passed on as typed, after trimming.
-            vobjCodigo.ID_CTA_CRED_REC_ASS = Trim(IIf(String.IsNullOrEmpty(txtCredAssoc.Text), 0, Replace(txtCredAssoc.Text, "", ".")))
-            vobjCodigo.ID_CTA_CRED_REC_NASS = Trim(IIf(String.IsNullOrEmpty(txtCredNAssoc.Text), 0, Replace(txtCredNAssoc.Text, "", ".")))
-            vobjCodigo.ID_CTA_CRE_ARRE = Trim(IIf(String.IsNullOrEmpty(txtCredArrec.Text), 0, Replace(txtCredArrec.Text, "", ".")))
-            vobjCodigo.ID_CTA_DEB_ARRE = Trim(IIf(String.IsNullOrEmpty(txtDebArrec.Text), 0, Replace(txtDebArrec.Text, "", ".")))
-            vobjCodigo.ID_CTA_DEB_FAT = Trim(IIf(String.IsNullOrEmpty(txtDebFat.Text), 0, Replace(txtDebFat.Text, "", ".")))
+            ' An empty ID box gives 0. Any other text is passed on without dots, after trimming.
+            vobjCodigo.ID_CTA_CRED_REC_ASS = Trim(IIf(String.IsNullOrEmpty(txtCredAssoc.Text), 0, Replace(txtCredAssoc.Text, ".", "")))
+            vobjCodigo.ID_CTA_CRED_REC_NASS = Trim(IIf(String.IsNullOrEmpty(txtCredNAssoc.Text), 0, Replace(txtCredNAssoc.Text, ".", "")))
+            vobjCodigo.ID_CTA_CRE_ARRE = Trim(IIf(String.IsNullOrEmpty(txtCredArrec.Text), 0, Replace(txtCredArrec.Text, ".", "")))
+            vobjCodigo.ID_CTA_DEB_ARRE = Trim(IIf(String.IsNullOrEmpty(txtDebArrec.Text), 0, Replace(txtDebArrec.Text, ".", "")))
+            vobjCodigo.ID_CTA_DEB_FAT = Trim(IIf(String.IsNullOrEmpty(txtDebFat.Text), 0, Replace(txtDebFat.Text, ".", "")))
 
             vobjCodigo.NUM = Trim(IIf(String.IsNullOrEmpty(txtCodigo.Text), " ", txtCodigo.Text))
             vobjCodigo.DESCRI = Trim(IIf(String.IsNullOrEmpty(txtDescricao.Text), " ", txtDescricao.Text))
