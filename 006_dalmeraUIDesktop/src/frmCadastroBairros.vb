@@ -151,7 +151,7 @@ Friend Class frmCadastroBairros
                                 Else
                                     MessageBox.Show("Bairro excluído com sucesso!", "Confirmação de Exclusão", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                     lAtualizaList()
-                                    lEdit(lvwBairros.FocusedItem.Text.Trim)
+                                    If lvwBairros.Items.Count > 0 Then lEdit(lvwBairros.FocusedItem.Text.Trim)
                                 End If
                             Else
                                 MessageBox.Show("Este código esta sendo usado por " & vMsg & " e por isso não pode ser excluído!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -366,8 +366,8 @@ Friend Class frmCadastroBairros
             fmeDados.Enabled = Not ablnAux
             cmdNovo.Enabled = ablnAux
             cmdSalvar.Enabled = Not ablnAux
-            ' Delete stays disabled while the list has one row or none.
-            cmdExcluir.Enabled = ablnAux And (lvwBairros.Items.Count > 1)
+            ' Delete stays disabled while the list is empty.
+            cmdExcluir.Enabled = ablnAux And (lvwBairros.Items.Count > 0)
         Catch excep As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: LigDes", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

@@ -145,7 +145,7 @@ Friend Class frmCadastroCidades
                                 Else
                                     MessageBox.Show("Cidade excluída com sucesso!", "Confirmação de Exclusão", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                     Call lAtualizaList()
-                                    Call lEdit(lvwCidades.FocusedItem.Text.Trim)
+                                    If lvwCidades.Items.Count > 0 Then Call lEdit(lvwCidades.FocusedItem.Text.Trim)
                                 End If
                             Else
                                 MessageBox.Show("Este código esta sendo usado por " & vMsg & " e por isso não pode ser excluído!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -332,8 +332,8 @@ Friend Class frmCadastroCidades
             Me.fmeDados.Enabled = Not ablnAux
             Me.cmdNovo.Enabled = ablnAux
             Me.cmdSalvar.Enabled = Not ablnAux
-            ' Excluir is enabled only while more than one city is listed.
-            Me.cmdExcluir.Enabled = ablnAux And lvwCidades.Items.Count > 1
+            ' Excluir is enabled only while at least one city is listed.
+            Me.cmdExcluir.Enabled = ablnAux And lvwCidades.Items.Count > 0
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: LigDes", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

@@ -144,8 +144,10 @@ Friend Class frmCadastroDistritos
                                 Else
                                     MessageBox.Show("Distrito excluído com sucesso!", "Confirmação de Exclusão", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                     Call lAtualizaList()
-                                    vCod = lvwDistritos.FocusedItem.Text.Trim()
-                                    Call lEdit(vCod)
+                                    If lvwDistritos.Items.Count > 0 Then
+                                        vCod = lvwDistritos.FocusedItem.Text.Trim()
+                                        Call lEdit(vCod)
+                                    End If
                                 End If
                             Else
                                 MessageBox.Show("Este código esta sendo usado por " & vMsg & " e por isso não pode ser excluído!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -342,8 +344,8 @@ Friend Class frmCadastroDistritos
             fmeDados.Enabled = Not ablnAux
             cmdNovo.Enabled = ablnAux
             cmdSalvar.Enabled = Not ablnAux
-            ' Excluir is enabled only while more than one district is listed.
-            cmdExcluir.Enabled = ablnAux And lvwDistritos.Items.Count > 1
+            ' Excluir is enabled only while at least one district is listed.
+            cmdExcluir.Enabled = ablnAux And lvwDistritos.Items.Count > 0
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: LigDes" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

@@ -395,7 +395,7 @@ Friend Partial Class frmCadastroLogradouros
 	''' <summary>
 	''' True is browse mode: the list and Novo are enabled, while the data frame and Salvar are
 	''' disabled. False is the reverse. Excluir is enabled only in browse mode and only while the
-	''' list holds more than one row.
+	''' list holds at least one row.
 	''' </summary>
 	Private Sub LigDes(ByVal ablnAux As Boolean)
 		Try
@@ -403,7 +403,7 @@ Friend Partial Class frmCadastroLogradouros
 			fmeDados.Enabled = Not ablnAux
 			cmdNovo.Enabled = ablnAux
 			cmdSalvar.Enabled = Not ablnAux
-			cmdExcluir.Enabled = ablnAux And (lvwLogradouros.Items.Count > 1)
+			cmdExcluir.Enabled = ablnAux And (lvwLogradouros.Items.Count > 0)
 		Catch excp As Exception
 			MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: LigDes" & vbNullString, "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
 		End Try
