@@ -539,9 +539,7 @@ Friend Class frmCadastroEquipamentosCargas
     Public Sub SetaEquipCarga(ByRef afrmQuemChama As Form)
 
         Try
-            If Not vfrmOld Is Nothing Then
-                vfrmOld = afrmQuemChama
-            End If
+            vfrmOld = afrmQuemChama
         Catch excpt As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description  & " - Rotina: SetaEquipCarga" , "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
