@@ -198,6 +198,7 @@ Friend Class frmCadastroExecutores
             End With
 
         Catch ex As Exception
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
