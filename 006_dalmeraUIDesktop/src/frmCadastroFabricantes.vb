@@ -135,7 +135,8 @@ Partial Friend Class frmCadastroFabricantes
                 If txtId.Text <> "0" Then
                     If lUpdate() = True Then
                         MessageBox.Show("Fabricante atualizada com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                        tblFabricante = repFabricante.SelectMax(objFabricante)
+                        objFabricante.ID = CInt(Trim(txtId.Text))
+                        tblFabricante = repFabricante.Select(objFabricante)
                         For Each lngfabricantes As entidadeFabricante In tblFabricante
                             txtId.Text = CInt(IIf(IsDBNull(lngfabricantes.ID), 0, lngfabricantes.ID))
                         Next
@@ -256,7 +257,8 @@ Partial Friend Class frmCadastroFabricantes
                     MessageBox.Show("Não foi possível encontrar o registro!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
             End If
-        Catch
+        Catch excecao As Exception
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
