@@ -109,11 +109,11 @@ Friend Class frmCadastroFeriados
 
     Private Sub cmdCancelaCopia_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCancelaCopia.Click
         Try
-            ' With one row or none, Edit, Delete and Copy stay disabled and focus goes back to the
-            ' type combo.
-            LigDesBotoes(True, CBool(lvwFeriados.Items.Count > 1), CBool(lvwFeriados.Items.Count > 1), True)
+            ' With no rows, Edit, Delete and Copy stay disabled and focus goes back to the type
+            ' combo.
+            LigDesBotoes(True, CBool(lvwFeriados.Items.Count > 0), CBool(lvwFeriados.Items.Count > 0), True)
             LigDesCamposCopia(False)
-            If lvwFeriados.Items.Count > 1 Then
+            If lvwFeriados.Items.Count > 0 Then
                 lvwFeriados.HideSelection = True
             Else
                 cmbTipoFeriado.Focus()
@@ -141,11 +141,10 @@ Friend Class frmCadastroFeriados
 
     Private Sub cmdCancelar_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCancelar.Click
         Try
-            ' Same button rule as after a copy: Edit, Delete and Copy need more than one listed
-            ' row.
-            LigDesBotoes(True, CBool(lvwFeriados.Items.Count > 1), CBool(lvwFeriados.Items.Count > 1), True)
+            ' Edit, Delete and Copy need at least one listed row.
+            LigDesBotoes(True, CBool(lvwFeriados.Items.Count > 0), CBool(lvwFeriados.Items.Count > 0), True)
             LigDesCampos(False)
-            If lvwFeriados.Items.Count > 1 Then
+            If lvwFeriados.Items.Count > 0 Then
                 lvwFeriados.HideSelection = True
             Else
                 cmbTipoFeriado.Focus()
@@ -355,11 +354,12 @@ Friend Class frmCadastroFeriados
     Public Sub CarregarGrid(ByRef objFeriado As entidadeFeriado)
         Try
             PrepararListView()
-            ' Errors while loading are swallowed, so the list may stay empty or partly filled.
+            ' Errors while loading are reported, and the list may stay empty or partly filled.
             For Each objItemFeriado As entidadeFeriado In New repositorioFeriado().Select(objFeriado)
                 AddListItem(mItem, objItemFeriado)
             Next
         Catch ex As Exception
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -405,10 +405,10 @@ Friend Class frmCadastroFeriados
                 End If
             Next
 
-            LigDesBotoes(True, CBool(lvwFeriados.Items.Count > 1), CBool(lvwFeriados.Items.Count > 1), True)
-            ' With one row or none, this switches to new-date mode, which clears the date and
-            ' description just filled in.
-            If lvwFeriados.Items.Count <= 1 Then cmdNovaData_Click(Me.cmdNovaData, New System.EventArgs())
+            LigDesBotoes(True, CBool(lvwFeriados.Items.Count > 0), CBool(lvwFeriados.Items.Count > 0), True)
+            ' With no rows, this switches to new-date mode, which clears the date and
+            ' description.
+            If lvwFeriados.Items.Count = 0 Then cmdNovaData_Click(Me.cmdNovaData, New System.EventArgs())
 
             objItem = Nothing
         Catch ex As Exception
