@@ -98,6 +98,11 @@ Public Class frmCadastroGeracaoOutrasDetalhes
                 Return False
             End If
         Next
+        If Not IsNumeric(txtAlocacao.Text) Then
+            MessageBox.Show("Valor inválido no campo " & txtAlocacao.Tag, "Atenção", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            txtAlocacao.Focus()
+            Return False
+        End If
         Return True
     End Function
 
