@@ -44,6 +44,7 @@ Friend Class frmCadastroIluminacaoPublica
             lAtualizaList()
 
         Catch ex As Exception
+            MessageBox.Show("Erro ao carregar a tela: " & ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
@@ -221,9 +222,8 @@ Friend Class frmCadastroIluminacaoPublica
                 If lvwIluminacaoPublicas.Items.Count > 0 Then
                     vCodOld = lvwIluminacaoPublicas.FocusedItem.Name.Trim
                 Else
-                    ' Under Option Strict Off the 0 is stored as "0", so Delete receives ID 0 when
-                    ' the list is empty.
-                    vCodOld = 0
+                    ' Nothing is deleted when the list is empty.
+                    Exit Sub
                 End If
 
                 dados.ID = Convert.ToInt32(vCodOld)
@@ -250,6 +250,7 @@ Friend Class frmCadastroIluminacaoPublica
         Try
             framePesquisa.Enabled = True
             frameDados1.Visible = False
+            vCodOld = String.Empty
         Catch ex As Exception
         End Try
     End Sub
@@ -345,8 +346,8 @@ Friend Class frmCadastroIluminacaoPublica
         Dim dados As ENTIDADE.entidadeIluminacaoPublica = New ENTIDADE.entidadeIluminacaoPublica
 
         Try
-            ' A non-empty vCodOld is sent as the ID. It is emptied only by lClear and after a
-            ' delete; closing the panel with cmdFecharFrame leaves it set.
+            ' A non-empty vCodOld is sent as the ID. It is emptied by lClear, after a delete,
+            ' and when the panel is closed with cmdFecharFrame.
             If vCodOld <> String.Empty Then
                 dados.ID = Convert.ToInt32(vCodOld)
             Else
@@ -423,6 +424,7 @@ Friend Class frmCadastroIluminacaoPublica
             Next
 
         Catch ex As Exception
+            MessageBox.Show("Erro ao carregar a listagem: " & ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
