@@ -299,9 +299,9 @@ Friend Class frmCadastroIndiceCM
                 If ItemSelected.Name = vCodigo Then
                     vCodOld = IIf(String.IsNullOrEmpty(ItemSelected.Text), "0", ItemSelected.Text)
                     txtCodigo.Text = vCodOld
-                    ' IIf evaluates both arguments before choosing. FormatNumber here uses the
-                    ' regional default decimals, not the six that txtValor_Leave applies.
-                    txtValor.Text = FormatNumber(Convert.ToDouble(IIf(String.IsNullOrEmpty(ItemSelected.SubItems(2).Text), "0", ItemSelected.SubItems(2).Text)))
+                    ' IIf evaluates both arguments before choosing. FormatNumber here applies the
+                    ' same six decimals that txtValor_Leave applies.
+                    txtValor.Text = FormatNumber(Convert.ToDouble(IIf(String.IsNullOrEmpty(ItemSelected.SubItems(2).Text), "0", ItemSelected.SubItems(2).Text)), 6)
                     ' Format returns text, so the picker receives a "dd/MM/yyyy" string that is
                     ' converted back to a date under the current culture, dropping any time of
                     ' day.
@@ -309,8 +309,10 @@ Friend Class frmCadastroIndiceCM
                     ' Kept as text and parsed back with Convert.ToDateTime in lUpdate and
                     ' btExcluir_Click, so both ends depend on the same culture.
                     vDataOld = Convert.ToString(txtData.Value)
-                    ' Any type other than the exact text "IGP-M" selects index 0.
+                    ' Any type other than the exact text "IGP-M" or "INPC" selects index 0.
                     If IIf(String.IsNullOrEmpty(ItemSelected.SubItems(1).Text), " ", ItemSelected.SubItems(1).Text) = "IGP-M" Then
+                        cmbTipo.SelectedIndex = 2
+                    ElseIf IIf(String.IsNullOrEmpty(ItemSelected.SubItems(1).Text), " ", ItemSelected.SubItems(1).Text) = "INPC" Then
                         cmbTipo.SelectedIndex = 1
                     Else
                         cmbTipo.SelectedIndex = 0
