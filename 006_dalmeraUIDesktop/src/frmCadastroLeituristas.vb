@@ -123,7 +123,7 @@ Public Class frmCadastroLeituristas
         Dim vLeiturista As New entidadeLeiturista
         Try
             ' Only Yes deletes; No and Cancel both leave the record untouched.
-            If Trim(txtCodigoPrincipal.Text) <> "0" Then
+            If Trim(txtCodigoPrincipal.Text) <> "0" AndAlso Trim(txtCodigoPrincipal.Text) <> String.Empty Then
                 vResp = MessageBox.Show("Esta operação não possui retorno!" & vbNewLine & vbNewLine &
                 "Tem certeza de que deseja excluir este registro?", "Confirmação de Exclusão", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                 If vResp = vbYes Then
@@ -142,6 +142,8 @@ Public Class frmCadastroLeituristas
                 Else
                     Exit Sub
                 End If
+            ElseIf Trim(txtCodigoPrincipal.Text) = String.Empty Then
+                MessageBox.Show("Não foi possível encontrar o registro!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         Catch ex As Exception
             MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
