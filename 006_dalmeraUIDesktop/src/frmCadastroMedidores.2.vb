@@ -11,7 +11,7 @@ Partial Friend Class frmCadastroMedidores
 
     ''' <summary>
     ''' Runs the four setup calls in order. An exception in any of them skips the calls after it,
-    ''' and the form still opens once the generic error box is closed.
+    ''' and is passed on to the caller once the generic error box is closed.
     ''' </summary>
     Private Sub frmCadMedidores_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Try
@@ -22,12 +22,13 @@ Partial Friend Class frmCadastroMedidores
             LigDesBotoes(True, False, False, True, False, False, True)
 
         Catch ex As Exception
-            ' The exception is swallowed here and only the generic message is shown, so nothing
-            ' above this form learns that setup failed.
+            ' The generic message is shown and the exception is passed on, so the code above this
+            ' form learns that setup failed.
             MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", _
                         "Fatal - Erro", _
                         MessageBoxButtons.OK, _
                         MessageBoxIcon.Error)
+            Throw
         End Try
 
     End Sub
