@@ -247,9 +247,8 @@ Partial Friend Class frmCadastroMedidores
                             vNew = False
                             lClear()
 
-                            ' FormatNumber with 0 decimals shows the id as a whole number with
-                            ' group separators. A null id shows as 0.
-                            txtId.Text = FormatNumber(CInt(IIf(IsDBNull(objeto.ID), 0, objeto.ID)), 0)
+                            ' The id is shown as plain digits, without group separators. A null id shows as 0.
+                            txtId.Text = CStr(CInt(IIf(IsDBNull(objeto.ID), 0, objeto.ID)))
 
                             txtNumero.Text = Trim(IIf(IsDBNull(objeto.NUMERO), "", objeto.NUMERO))
 
@@ -376,7 +375,7 @@ Partial Friend Class frmCadastroMedidores
 
             End If
         Catch ex As Exception
-
+            Call MessageBox.Show("Não foi possível carregar o registro: " & ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
