@@ -19,6 +19,7 @@ Partial Friend Class frmCadastroMedidores
         Dim objRows As DataRow
         Dim objItem As ListViewItem
         Dim intCntFor As Integer
+        Dim blnAtualizando As Boolean = False
         Try
             linha = 0
             ' A blank or non-numeric meter id is sent as 0 rather than left empty.
@@ -30,6 +31,7 @@ Partial Friend Class frmCadastroMedidores
                 ' Redraw stays suspended until EndUpdate, which avoids a repaint for every added
                 ' row.
                 .BeginUpdate()
+                blnAtualizando = True
 
                 'Cria as colunas na grade
                 If .Columns.Count <> objResultado.Columns.Count Then
@@ -64,9 +66,12 @@ Partial Friend Class frmCadastroMedidores
                 lvwHistorico.AutoResizeColumns(ColumnHeaderAutoResizeStyle.HeaderSize)
 
                 .EndUpdate()
+                blnAtualizando = False
             End With
 
         Catch ex As Exception
+            If blnAtualizando Then Me.lvwHistorico.EndUpdate()
+            MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -165,6 +170,7 @@ Partial Friend Class frmCadastroMedidores
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
