@@ -52,7 +52,7 @@ Friend Class frmCadastroMensagens
 	End Sub
 	Private Sub txtMes_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtMes.Enter
 		Try
-			With txtDia
+			With txtMes
 				.SelectionStart = 0
 				.SelectionLength = Len(.Text)
 			End With
@@ -240,6 +240,7 @@ Friend Class frmCadastroMensagens
 
             Next
         Catch ex As Exception
+            MessageBox.Show("Ocorreu o Erro: " & ex.Message & " - Rotina: CarregarGrid", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Sub
