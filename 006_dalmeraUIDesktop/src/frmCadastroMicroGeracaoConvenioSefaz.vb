@@ -243,7 +243,8 @@ Friend Class frmCadastroMicroGeracaoConvenioSefaz
                     If lUpdate() = True Then
                         MessageBox.Show("Micro Geração Convenio Sefaz atualizada com sucesso!",
                                 "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                        Dim selectCollOneParam = repMicrogeracaoConvenioSefaz.SelectMax(objMicrogeracaoConvenioSefaz)
+                        objMicrogeracaoConvenioSefaz.ID = CInt(txtId.Text)
+                        Dim selectCollOneParam = repMicrogeracaoConvenioSefaz.Select(objMicrogeracaoConvenioSefaz)
                         For Each objMicrogeracaoConvenioSefaz In selectCollOneParam
                             txtId.Text = CInt(IIf(IsDBNull(objMicrogeracaoConvenioSefaz.ID), 0, objMicrogeracaoConvenioSefaz.ID))
                         Next
@@ -395,9 +396,8 @@ Friend Class frmCadastroMicroGeracaoConvenioSefaz
                         txtZona.Text = Trim(IIf(IsDBNull(objMicrogeracaoConvenioSefaz.ZONA), "", objMicrogeracaoConvenioSefaz.ZONA))
                         txtLivro.Text = Trim(IIf(IsDBNull(objMicrogeracaoConvenioSefaz.LIVRO), "", objMicrogeracaoConvenioSefaz.LIVRO))
                         txtConta.Text = Trim(IIf(IsDBNull(objMicrogeracaoConvenioSefaz.CONTA), "", objMicrogeracaoConvenioSefaz.CONTA))
-                        ' The name is looked up with vUnid_Id from SetaParametros, not with the
-                        ' loaded record's UNID_ID.
-                        txtNome.Text = GetValorTabela("uc_faturamento", "nome", "id = " & vUnid_Id, "", "", "")
+                        ' The name is looked up with the loaded record's UNID_ID.
+                        txtNome.Text = GetValorTabela("uc_faturamento", "nome", "id = " & CInt(IIf(IsDBNull(objMicrogeracaoConvenioSefaz.UNID_ID), 0, objMicrogeracaoConvenioSefaz.UNID_ID)), "", "", "")
                         ' Marks the loaded record as existing, so the next Save updates it instead
                         ' of inserting.
                         vNew = False
@@ -420,7 +420,7 @@ Friend Class frmCadastroMicroGeracaoConvenioSefaz
                             txtLivro.Text = Trim(IIf(IsDBNull(entUCFaturamento.LIVRO), "", entUCFaturamento.LIVRO))
                             txtConta.Text = Trim(IIf(IsDBNull(entUCFaturamento.CONTA), "", entUCFaturamento.CONTA))
                             txtNome.Text = Trim(IIf(IsDBNull(entUCFaturamento.NOME), "", entUCFaturamento.NOME))
-                            vNew = False
+                            vNew = (Trim(txtId.Text) = "0")
                             ' Novo and Excluir are disabled while the form shows the caller's unit
                             ' header.
                             cmdNovo.Enabled = False
