@@ -275,9 +275,9 @@ Partial Friend Class frmCadastroMicroGeracaoDistribuida
                 End If
             Else
                 If chkSupridora.Checked Then
-                    If Not VerificaGrid(txtZonaD.Text, txtLivroD.Text, txtContaD.Text, txtGrupoD.Text, vConsIdD, vUnidIdD, sMsgRet, IIf(IsNumeric(txtValor.Text), txtValor.Text, 0)) Then
+                    If Not VerificaGrid(txtZonaD.Text, txtLivroD.Text, txtContaD.Text, txtGrupoD.Text, 0, 0, sMsgRet, IIf(IsNumeric(txtValor.Text), txtValor.Text, 0)) Then
                         If (IsNumeric(txtValor.Text)) Then
-                            Call AddGridItem(0, txtZonaD.Text, txtLivroD.Text, txtContaD.Text, txtGrupoD.Text, vConsIdD, vUnidIdD, txtValor.Text, txtNomeD.Text, txtClasseIdD.Text, txtClasseDsD.Text, If(chkSupridora.Checked, 1, 0))
+                            Call AddGridItem(0, txtZonaD.Text, txtLivroD.Text, txtContaD.Text, txtGrupoD.Text, 0, 0, txtValor.Text, txtNomeD.Text, txtClasseIdD.Text, txtClasseDsD.Text, If(chkSupridora.Checked, 1, 0))
                             cmdLocalizaZlcD.Focus()
                         Else
                             MessageBox.Show("Você deve informar o percentual!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -406,7 +406,7 @@ Partial Friend Class frmCadastroMicroGeracaoDistribuida
                     Dim strGrupoD As String = IIf(IsDBNull(objMicrogeracaoDistribuida.GRUPO_D), "B", objMicrogeracaoDistribuida.GRUPO_D)
                     Dim intConsIdD As Integer = IIf(IsDBNull(objMicrogeracaoDistribuida.CONS_ID_D), 0, objMicrogeracaoDistribuida.CONS_ID_D)
                     Dim intUnidIdD As Integer = IIf(IsDBNull(objMicrogeracaoDistribuida.UNID_ID_D), 0, objMicrogeracaoDistribuida.UNID_ID_D)
-                    Dim dblValor As Double = IIf(IsDBNull(objMicrogeracaoDistribuida.VALOR), "", objMicrogeracaoDistribuida.VALOR)
+                    Dim dblValor As Double = IIf(IsDBNull(objMicrogeracaoDistribuida.VALOR), 0, objMicrogeracaoDistribuida.VALOR)
                     Dim strNomeD As String = IIf(IsDBNull(objMicrogeracaoDistribuida.NOME_D), "", objMicrogeracaoDistribuida.NOME_D)
                     Dim strIdClasse As String = IIf(IsDBNull(objMicrogeracaoDistribuida.ID_CLASSE_D), "", objMicrogeracaoDistribuida.ID_CLASSE_D)
                     Dim strDsClasse As String = IIf(IsDBNull(objMicrogeracaoDistribuida.DESCRICAO_CLASSE_D), "", objMicrogeracaoDistribuida.DESCRICAO_CLASSE_D)
@@ -554,7 +554,7 @@ Partial Friend Class frmCadastroMicroGeracaoDistribuida
                     .Redraw = False
                     .set_TextMatrix(1, 0, 0)
                     For intRow = 1 To .Rows - 1
-                        .set_TextMatrix(intRow, 0, CDbl(.get_TextMatrix(intRow, 0)) + 1)
+                        .set_TextMatrix(intRow, 0, intRow)
                     Next intRow
                     .Redraw = True
                 End If
@@ -714,9 +714,9 @@ Partial Friend Class frmCadastroMicroGeracaoDistribuida
                     objMicrogeracaoDistribuida.CONS_ID_D = Convert.ToInt32(Trim(IIf(String.IsNullOrEmpty(Replace(.get_TextMatrix(lngRowAux, 5), ".", "")), "0", Replace(.get_TextMatrix(lngRowAux, 5), ".", ""))))
                     objMicrogeracaoDistribuida.UNID_ID_D = Convert.ToInt32(Trim(IIf(String.IsNullOrEmpty(Replace(.get_TextMatrix(lngRowAux, 6), ".", "")), "0", Replace(.get_TextMatrix(lngRowAux, 6), ".", ""))))
                     objMicrogeracaoDistribuida.GRUPO_D = Trim(IIf(String.IsNullOrEmpty(.get_TextMatrix(lngRowAux, 7)), " ", Replace(Trim(.get_TextMatrix(lngRowAux, 7)), "'", "\'")))
-                    objMicrogeracaoDistribuida.NOME_D = Trim(IIf(String.IsNullOrEmpty(Replace(.get_TextMatrix(lngRowAux, 8), ".", "")), " ", Replace(.get_TextMatrix(lngRowAux, 8), ".", "")))
+                    objMicrogeracaoDistribuida.NOME_D = Trim(IIf(String.IsNullOrEmpty(.get_TextMatrix(lngRowAux, 8)), " ", .get_TextMatrix(lngRowAux, 8)))
                     objMicrogeracaoDistribuida.ID_CLASSE_D = Convert.ToInt32(Trim(IIf(String.IsNullOrEmpty(.get_TextMatrix(lngRowAux, 9)), "0", .get_TextMatrix(lngRowAux, 9))))
-                    objMicrogeracaoDistribuida.DESCRICAO_CLASSE_D = Trim(IIf(String.IsNullOrEmpty(Replace(.get_TextMatrix(lngRowAux, 10), ".", "")), " ", Replace(.get_TextMatrix(lngRowAux, 10), ".", "")))
+                    objMicrogeracaoDistribuida.DESCRICAO_CLASSE_D = Trim(IIf(String.IsNullOrEmpty(.get_TextMatrix(lngRowAux, 10)), " ", .get_TextMatrix(lngRowAux, 10)))
                     objMicrogeracaoDistribuida.SUPRIDORA = Trim(IIf(String.IsNullOrEmpty(Replace(.get_TextMatrix(lngRowAux, 11), ".", "")), " ", Replace(.get_TextMatrix(lngRowAux, 11), ".", "")))
 
                     ' Each beneficiary row also gets one GD tipo record. It is keyed by the
