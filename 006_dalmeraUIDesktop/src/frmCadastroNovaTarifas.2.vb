@@ -478,9 +478,10 @@ Partial Friend Class frmCadastroNovaTarifas
             SetaVariaveis()
 
         Catch ex As Exception
-            ' Only a fixed message is shown. The exception text is not, so the user cannot tell
-            ' which step failed.
-            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+            ' The fixed message is followed by the exception text, and the form is closed,
+            ' since its grids are not ready.
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! " & ex.Message, "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+            Me.Close()
 
         End Try
 
