@@ -254,6 +254,8 @@ Partial Friend Class frmCadastroNovaTarifas
             LigDes(True)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            LigDes(True)
+            Me.Cursor = Cursors.Default
             MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -308,6 +310,8 @@ Partial Friend Class frmCadastroNovaTarifas
             LigDes(True)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            LigDes(True)
+            Me.Cursor = Cursors.Default
             MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
