@@ -19,7 +19,7 @@ Partial Class frmCadastroNovaTarifas
                 ' consumption brackets.
                 .Rows = 7
 
-                .FixedRows = 6
+                .FixedRows = 3
                 ' Columns 0 to 3 are fixed, covering the two label columns plus both TUSD+TE
                 ' columns. Only columns 4 to 16 lie outside the fixed area.
                 .FixedCols = 4
@@ -272,9 +272,9 @@ Partial Class frmCadastroNovaTarifas
                 .MergeRow(0) = True
                 .MergeRow(1) = True
 
-                ' Places the cursor on the first cell outside the fixed area, given six fixed rows
+                ' Places the cursor on the first cell outside the fixed area, given three fixed rows
                 ' and four fixed columns.
-                .Row = 6 : .Col = 4
+                .Row = 3 : .Col = 4
 
             End With
         Catch ex As Exception
@@ -556,8 +556,8 @@ Partial Class frmCadastroNovaTarifas
 
     ''' <summary>
     ''' Returns True only when cmbData holds a date and the count is above zero. Non-date text
-    ''' leaves the Boolean default False, the same answer as not found. So does any exception raised
-    ''' before the result is assigned.
+    ''' leaves the Boolean default False, the same answer as not found. An exception raised during
+    ''' the check is passed on to the caller.
     ''' </summary>
     Private Function VerificaSeExiste(Optional ByVal astrCod As String = "") As Boolean
         Dim blnExiste As Boolean
@@ -592,6 +592,7 @@ Partial Class frmCadastroNovaTarifas
 
             VerificaSeExiste = blnExiste
         Catch ex As Exception
+            Throw
         End Try
     End Function
 
