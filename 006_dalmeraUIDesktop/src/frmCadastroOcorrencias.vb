@@ -46,7 +46,9 @@ Friend Class frmCadastroOcorrencias
 		Try
 			If lvwOcorrencias.Items.Count > 0 Then
 				cmdNovo.Enabled = True
+				cmdEditar.Enabled = True
 				cmdSalvar.Enabled = False
+				cmdExcluir.Enabled = True
 				vNew = False
 				
 				' Each item's Name is its code (see AddListItem), so the focused item's Name
@@ -142,15 +144,21 @@ Friend Class frmCadastroOcorrencias
 				' The first cell of the count result is the number of rows already using this
 				' code. Only zero allows the insert.
 				If Convert.ToInt32(dt.Rows(0).ItemArray(0).ToString()) = 0 Then
-					' And does not short-circuit in VB, so the code-table insert still runs when
-					' the occurrence insert returns False. Either one failing reports failure.
-					If lInsert() And lInsert_1() Then
+					' AndAlso skips the code-table insert when the occurrence insert returns False,
+					' and an occurrence row left without its code-table row is deleted again.
+					' Either one failing reports failure.
+					Dim vOk As Boolean = lInsert()
+					If vOk AndAlso lInsert_1() Then
 						MessageBox.Show("Ocorrencia criada com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
 						lClear()
 						' Calling Load again resets the buttons and reselects the first row after
 						' a save.
 						frmCadOcorrencias_Load(Me, New System.EventArgs())
 					Else
+						If vOk Then
+							objOcorrencia.COD = Trim(txtCodigo.Text)
+							lDelete(objOcorrencia)
+						End If
 						MessageBox.Show("Ocorrencia não pode ser criada!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
 						Exit Sub
 					End If
@@ -237,10 +245,11 @@ Friend Class frmCadastroOcorrencias
 				objOcorrencia.DESCRICAO = "NENHUMA"
 				objOcorrencia.MEDIA = 0
 				' The default "00"/"NENHUMA" row goes through the entity overload, which calls
-				' only the occurrence repository. The reload that follows lists it and ends the
-				' recursion.
-				lInsert_1(objOcorrencia)
-				lAtualizaList()
+				' only the occurrence repository. The reload that follows a successful insert
+				' lists it and ends the recursion.
+				If lInsert_1(objOcorrencia) Then
+					lAtualizaList()
+				End If
 			End If
 			
 		Catch excp As Exception
