@@ -110,6 +110,8 @@ Public Class frmCadastroPercentualDescontoLivre
             livro = CType(0, String)
             conta = CType(0, String)
             txtConsumidor.Text = ""
+            dgvDados.DataSource = Nothing
+            dgvDados.Columns.Clear()
             MessageBox.Show("Unidade Consumidora não localizada!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If

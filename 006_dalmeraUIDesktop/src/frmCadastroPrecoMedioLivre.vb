@@ -137,6 +137,8 @@ Public Class frmCadastroPrecoMedioLivre
             livro = ""
             conta = ""
             txtConsumidor.Text = ""
+            dgvDados.DataSource = Nothing
+            dgvDados.Columns.Clear()
 
             MessageBox.Show("Unidade Consumidora não localizada!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
