@@ -101,6 +101,13 @@ Public Class frmCadastroPercentualDescontoLivreDetalhes
             End If
         Next
 
+        Dim valorNumerico As Double
+        If Not Double.TryParse(txtValor.Text, valorNumerico) Then
+            MessageBox.Show("Valor inválido no campo " & txtValor.Tag, "Campo Obrigatório", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            txtValor.Focus()
+            Return False
+        End If
+
         Return True
     End Function
 
