@@ -214,8 +214,9 @@ Public Class frmCadastroPercentualDescontoLivre
         If e.RowIndex >= 0 Then
             Select Case Me.dgvDados.Columns(e.ColumnIndex).Name
                 Case "Editar"
-                    Dim frm As New frmCadastroPercentualDescontoLivreDetalhes(dgvDados.Rows(e.RowIndex))
-                    resp = frm.ShowDialog(Me)
+                    Using frm As New frmCadastroPercentualDescontoLivreDetalhes(dgvDados.Rows(e.RowIndex))
+                        resp = frm.ShowDialog(Me)
+                    End Using
                 Case "Excluir"
                     resp = MessageBox.Show("Deseja realmente excluir o cadastro do desconto selecionado?", "Atenção", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
 
@@ -239,8 +240,9 @@ Public Class frmCadastroPercentualDescontoLivre
             Exit Sub
         End If
         Dim resp As DialogResult
-        Dim frm As New frmCadastroPercentualDescontoLivreDetalhes(cons_id, unid_id, zona, livro, conta)
-        resp = frm.ShowDialog(Me)
+        Using frm As New frmCadastroPercentualDescontoLivreDetalhes(cons_id, unid_id, zona, livro, conta)
+            resp = frm.ShowDialog(Me)
+        End Using
         If (resp = Windows.Forms.DialogResult.Yes Or resp = Windows.Forms.DialogResult.OK) Then
             Call CarregaDados()
         End If

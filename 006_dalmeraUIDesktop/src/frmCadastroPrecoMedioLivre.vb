@@ -230,8 +230,9 @@ Public Class frmCadastroPrecoMedioLivre
             Select Case dgvDados.Columns(e.ColumnIndex).Name
                 Case "Editar"
 
-                    Dim frmDetalhes = New frmCadastroPrecoMedioLivreDetalhes(dgvDados.Rows(e.RowIndex))
-                    dialogResult = frmDetalhes.ShowDialog(Me)
+                    Using frmDetalhes = New frmCadastroPrecoMedioLivreDetalhes(dgvDados.Rows(e.RowIndex))
+                        dialogResult = frmDetalhes.ShowDialog(Me)
+                    End Using
 
                 Case "Excluir"
 
@@ -264,8 +265,10 @@ Public Class frmCadastroPrecoMedioLivre
 
         Else
 
-            Dim frmDetalhes = New frmCadastroPrecoMedioLivreDetalhes(cons_id, unid_id)
-            Dim dialogResult = frmDetalhes.ShowDialog(Me)
+            Dim dialogResult As DialogResult
+            Using frmDetalhes = New frmCadastroPrecoMedioLivreDetalhes(cons_id, unid_id)
+                dialogResult = frmDetalhes.ShowDialog(Me)
+            End Using
 
             If dialogResult = DialogResult.Yes Or dialogResult = DialogResult.OK Then CarregaDados()
 
