@@ -88,6 +88,13 @@ Public Class frmCadastroPrecoMedioLivreDetalhes
             End If
         Next
 
+        Dim valorPreco As Double
+        If Not Double.TryParse(txtPrecoMedio.Text, valorPreco) Then
+            MessageBox.Show("O campo " & txtPrecoMedio.Tag & " deve conter um valor numérico válido.", "Valor Inválido", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            txtPrecoMedio.Focus()
+            Return False
+        End If
+
         Return True
 
     End Function
