@@ -87,9 +87,9 @@ Friend Class frmCadastroPrecosMae
 
 				If vResp = MsgBoxResult.Yes Then
 
-					' The month deleted is the one in dtpData, which a double-click fills from the
-					' row.
-					objdel.REFERENCIA = Convert.ToDateTime(dtpData.Value)
+					' The month deleted is the one in the focused row, parsed back from its
+					' text.
+					objdel.REFERENCIA = Convert.ToDateTime(lvwPrecosMae.FocusedItem.Text)
 
 					If Not lDelete(objdel) Then
 
@@ -384,12 +384,13 @@ Friend Class frmCadastroPrecosMae
 
 	''' <summary>
 	''' Enables the fields for whatever they hold now, normally the row loaded by a double-click,
-	''' and marks the next save as an update.
+	''' and marks the next save as an update of the month they hold now.
 	''' </summary>
 	Private Sub lEdit()
 
 		Try
 			vNew = False
+			vCodOld = dtpData.Value
 			Call habDesabTudo(True)
 			dtpData.Focus()
 		Catch ex As Exception
@@ -437,7 +438,7 @@ Friend Class frmCadastroPrecosMae
 		Dim repupdate As New repositorioPrecoMae
 
 		Try
-			objupdate.REFERENCIA_OLD = Convert.ToDateTime(Trim(IIf(String.IsNullOrEmpty(dtpData.Value), Date.Now, dtpData.Value)))
+			objupdate.REFERENCIA_OLD = Convert.ToDateTime(Trim(vCodOld))
 			objupdate.REFERENCIA = Convert.ToDateTime(Trim(IIf(String.IsNullOrEmpty(dtpData.Value), Date.Now, dtpData.Value)))
 			objupdate.VALORMENOR = Convert.ToDouble(Trim(IIf(String.IsNullOrEmpty(txtValorMenor.Text), "0", txtValorMenor.Text)))
 			objupdate.VALORMAIOR = Convert.ToDouble(Trim(IIf(String.IsNullOrEmpty(txtValorMaior.Text), "0", txtValorMaior.Text)))
