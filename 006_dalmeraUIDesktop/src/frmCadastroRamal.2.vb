@@ -36,10 +36,9 @@ Partial Friend Class frmCadastroRamal
             ' Removal happens only while the list holds more than two items. With two or fewer, a
             ' double-click does nothing.
             If lvwUnidadesConsumidoras.Items.Count > 2 Then
-                ' The focused item's Name must hold that item's own index as digits, because CInt
-                ' turns it into the position to remove. If no item has focus, or the Name is not
-                ' numeric, the exception ends in the catch below and nothing is removed.
-                lvwUnidadesConsumidoras.Items.RemoveAt(CInt(lvwUnidadesConsumidoras.FocusedItem.Name.Trim))
+                ' The focused item's current Index gives the position to remove. If no item has
+                ' focus, the exception ends in the catch below and nothing is removed.
+                lvwUnidadesConsumidoras.Items.RemoveAt(lvwUnidadesConsumidoras.FocusedItem.Index)
             End If
         Catch ex As Exception
             MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
