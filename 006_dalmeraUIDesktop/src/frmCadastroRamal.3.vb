@@ -213,9 +213,6 @@ Partial Friend Class frmCadastroRamal
                     If Not txtId.Text = "0" Then
                         If lUpdate() Then
                             MessageBox.Show("Ramal atualizada com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                            For Each vEntidade In CType(vRepositorio.SelectMax(vEntidade), IEnumerable)
-                                txtId.Text = CInt(IIf(IsDBNull(vEntidade.ID), 0, vEntidade.ID))
-                            Next
                             Call lInsert_1()
                             Call SetaCodigo("ramal", CInt(txtId.Text), 0, 0, 0)
                         Else
@@ -308,13 +305,14 @@ Partial Friend Class frmCadastroRamal
             vfocusedItem = lvwUnidadesConsumidoras.FocusedItem.Name.Trim()
 
             For Each objItem In lvwUnidadesConsumidoras.Items
-                If objItem.Name = vfocusedItem Then
+                If objItem Is lvwUnidadesConsumidoras.FocusedItem Then
                     ' Column 8 ("BancoDados") holds "N" for rows added on this screen and "S" for
                     ' rows loaded by AddListItem, so only rows that are not yet saved can be
                     ' removed here.
                     If objItem.SubItems(8).Text = "N" Then
-                        lvwUnidadesConsumidoras.Items.RemoveAt(vfocusedItem)
+                        lvwUnidadesConsumidoras.Items.Remove(objItem)
                     End If
+                    Exit For
                 End If
             Next
 
@@ -447,8 +445,8 @@ Partial Friend Class frmCadastroRamal
     End Sub
 
     ''' <summary>
-    ''' The item's Name and Text are both the record ID, and the removal handler matches rows by
-    ''' Name. Every branch adds exactly one subitem, so column indices stay aligned, and empty
+    ''' The item's Name and Text are both the record ID, and the removal handler matches the
+    ''' focused row. Every branch adds exactly one subitem, so column indices stay aligned, and empty
     ''' values are shown as a single space.
     ''' </summary>
     Private Sub AddListItem(ByRef xItem As ListViewItem, ByRef objRamalUnidadeConsumidora As entidadeRamalUnidadeConsumidora)
