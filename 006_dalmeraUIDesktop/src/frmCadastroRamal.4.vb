@@ -136,9 +136,9 @@ Partial Friend Class frmCadastroRamal
             VerificaUnidadeConsumidoraOutrosRamais = qtdValida > 0
 
         Catch ex As Exception
-            ' Any failure, including in Select_1, reads the same as "not live on another
-            ' connection".
-            Return False
+            ' Any failure, including in Select_1, is passed on to the caller rather than
+            ' read as "not live on another connection".
+            Throw
         End Try
 
     End Function
