@@ -231,8 +231,8 @@ Friend Class frmCadastroRegiao
     End Sub
 
     ''' <summary>
-    ''' The empty entity is passed to Select as the filter. Any failure is swallowed and leaves the
-    ''' list filled only up to that point.
+    ''' The empty entity is passed to Select as the filter. Any failure shows the generic error and
+    ''' leaves the list filled only up to that point.
     ''' </summary>
     Public Sub CarregarGrid(ByRef objRegiao As entidadeRegiao)
         ' Carregar ListView
@@ -245,7 +245,8 @@ Friend Class frmCadastroRegiao
                 AddListItem(mItem, itemRegiao)
             Next itemRegiao
 
-        Catch
+        Catch ex As Exception
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error) 'Exibe erro genérico
         End Try
     End Sub
 
