@@ -132,6 +132,7 @@ Friend Class frmCadastroRota
                 lswRota.Items(0).EnsureVisible()
             End If
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
@@ -557,6 +558,7 @@ Friend Class frmCadastroRota
             End If
 
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
