@@ -139,7 +139,7 @@ Partial Friend Class frmCadastroRamal
                 ' does nothing.
                 If vResp = MsgBoxResult.Yes Then
 
-                    vEntidade.ID = Convert.ToInt32(txtId.Text)
+                    vEntidade.ID = Integer.Parse(txtId.Text, System.Globalization.NumberStyles.Integer Or System.Globalization.NumberStyles.AllowThousands)
 
                     ' Only when lDelete returns False is the user offered deactivation of the same
                     ' record instead. The entity carries only its ID.

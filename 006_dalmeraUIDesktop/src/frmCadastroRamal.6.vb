@@ -65,13 +65,13 @@ Partial Friend Class frmCadastroRamal
                 ' than 9 subitems throws, and the method returns False.
                 If IIf(String.IsNullOrEmpty(itm.SubItems(8).Text), " ", itm.SubItems(8).Text) = "N" Then
 
-                    objRamalUnidadeConsumidora.IDUNIDADE_CONSUMIDORA = Convert.ToInt32(Trim(IIf(String.IsNullOrEmpty(itm.SubItems(3).Text), "0", itm.SubItems(3).Text)))
+                    objRamalUnidadeConsumidora.IDUNIDADE_CONSUMIDORA = Integer.Parse(Trim(IIf(String.IsNullOrEmpty(itm.SubItems(3).Text), "0", itm.SubItems(3).Text)), System.Globalization.NumberStyles.Integer Or System.Globalization.NumberStyles.AllowThousands)
                     ' txtId must already hold the drop's ID. If it is empty, the units are linked
                     ' to drop 0.
-                    objRamalUnidadeConsumidora.IDRAMAL = Convert.ToInt32(Trim(IIf(String.IsNullOrEmpty(txtId.Text), "0", txtId.Text)))
+                    objRamalUnidadeConsumidora.IDRAMAL = Integer.Parse(Trim(IIf(String.IsNullOrEmpty(txtId.Text), "0", txtId.Text)), System.Globalization.NumberStyles.Integer Or System.Globalization.NumberStyles.AllowThousands)
 
                     objRamalUnidadeConsumidora.LANCAMENTO = Date.Now
-                    objRamalUnidadeConsumidora.IDTIPO_PADRAO_MEDICAO = Convert.ToInt32(Trim(IIf(String.IsNullOrEmpty(itm.SubItems(10).Text), "0", itm.SubItems(10).Text)))
+                    objRamalUnidadeConsumidora.IDTIPO_PADRAO_MEDICAO = Integer.Parse(Trim(IIf(String.IsNullOrEmpty(itm.SubItems(10).Text), "0", itm.SubItems(10).Text)), System.Globalization.NumberStyles.Integer Or System.Globalization.NumberStyles.AllowThousands)
 
                     objRamalUnidadeConsumidora.IDSITUACAO = Convert.ToInt32(Trim(IIf(String.IsNullOrEmpty(itm.SubItems(11).Text), "0", itm.SubItems(11).Text)))
 
@@ -104,7 +104,7 @@ Partial Friend Class frmCadastroRamal
 
         Try
 
-            objRamal.ID = Convert.ToInt32(Trim(IIf(String.IsNullOrEmpty(txtId.Text), "0", txtId.Text)))
+            objRamal.ID = Integer.Parse(Trim(IIf(String.IsNullOrEmpty(txtId.Text), "0", txtId.Text)), System.Globalization.NumberStyles.Integer Or System.Globalization.NumberStyles.AllowThousands)
             objRamal.DESCRICAO = Trim(IIf(String.IsNullOrEmpty(txtDescricao.Text), " ", Replace(Trim(txtDescricao.Text), "'", "\'")))
             objRamal.IDRAMAL_FORMACAO = Convert.ToInt32(Trim(IIf(String.IsNullOrEmpty(txtIdRamalFormacao.Text), "0", txtIdRamalFormacao.Text)))
             objRamal.IDRAMAL_ISOLACAO = Convert.ToInt32(Trim(IIf(String.IsNullOrEmpty(txtIdRamalIsolacao.Text), "0", txtIdRamalIsolacao.Text)))

@@ -218,7 +218,7 @@ Friend Class frmCadastroSetoresDet
                     '==========================================================================
                     'Chamar rotina para excluir os dados do setor
                     '--------------------------------------------------------------------------   
-                    objSetoresDet.ID = Convert.ToInt32(txtId.Text)
+                    objSetoresDet.ID = Integer.Parse(txtId.Text, System.Globalization.NumberStyles.Integer Or System.Globalization.NumberStyles.AllowThousands)
 
                     ' A failed delete shows up only as an exception inside lDelete. The user is
                     ' then offered deactivation instead, using an entity that carries only the ID.
@@ -314,11 +314,6 @@ Friend Class frmCadastroSetoresDet
                         'Atualiza o cadastro desse registro com os devidos dados (SÓ O CÓDIGO)
                         '----------------------------------------------------
                         '----------------------------------------------------------------------------------
-                        objsObjeto = oRep.SelectMax(objSetoresDet)
-
-                        For Each objSetoresDet In objsObjeto
-                            txtId.Text = CInt(IIf(IsDBNull(objSetoresDet.ID), 0, objSetoresDet.ID))
-                        Next
                         Call SetaCodigo("setores_det", txtId.Text)
                     Else
                         MessageBox.Show("Setor não pode ser atualizada!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -591,7 +586,7 @@ Friend Class frmCadastroSetoresDet
             '----------------------------------------------------
             'Limpa espaços desnecessárias
             '----------------------------------------------------
-            objSetoresDet.IDSETORES_GRU = Convert.ToInt32(Trim(IIf(String.IsNullOrEmpty(txtIdSetoresGru.Text), "0", txtIdSetoresGru.Text)))
+            objSetoresDet.IDSETORES_GRU = Integer.Parse(Trim(IIf(String.IsNullOrEmpty(txtIdSetoresGru.Text), "0", txtIdSetoresGru.Text)), System.Globalization.NumberStyles.Integer Or System.Globalization.NumberStyles.AllowThousands)
             ' Single quotes are escaped before reaching the repository, e.g. D'AGUA becomes
             ' D\'AGUA. An empty box picks " ", which the outer Trim reduces to an empty string.
             objSetoresDet.DESCRICAO = Trim(IIf(String.IsNullOrEmpty(txtDescricao.Text), " ", Replace(Trim(txtDescricao.Text), "'", "\'")))
@@ -622,8 +617,8 @@ Friend Class frmCadastroSetoresDet
         Dim objSetoresDet As New entidadeSetoresDet
         Dim oRep As New repositorioSetoresDet
         Try
-            objSetoresDet.ID = Convert.ToInt32(Trim(IIf(String.IsNullOrEmpty(txtId.Text), "0", txtId.Text)))
-            objSetoresDet.IDSETORES_GRU = Convert.ToInt32(Trim(IIf(String.IsNullOrEmpty(txtIdSetoresGru.Text), "0", txtIdSetoresGru.Text)))
+            objSetoresDet.ID = Integer.Parse(Trim(IIf(String.IsNullOrEmpty(txtId.Text), "0", txtId.Text)), System.Globalization.NumberStyles.Integer Or System.Globalization.NumberStyles.AllowThousands)
+            objSetoresDet.IDSETORES_GRU = Integer.Parse(Trim(IIf(String.IsNullOrEmpty(txtIdSetoresGru.Text), "0", txtIdSetoresGru.Text)), System.Globalization.NumberStyles.Integer Or System.Globalization.NumberStyles.AllowThousands)
             objSetoresDet.DESCRICAO = Trim(IIf(String.IsNullOrEmpty(txtDescricao.Text), " ", Replace(Trim(txtDescricao.Text), "'", "\'")))
             ' Update always writes "Ativo", whatever situation the record held, so saving an
             ' existing sector stores it as active.
