@@ -282,8 +282,9 @@ Friend Class frmCadastroSetoresUsuarios
 					If lUpdate() = True Then
 						MessageBox.Show("Setor Usuário atualizada com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
 						
-						'********** Select Max ID da tabela acima
-						objResult = iSetoresUsu.SelectMax(objSetoresUsu)
+						'********** Seleção do registro atualizado pelo ID
+						objSetoresUsu.ID = CInt(txtId.Text)
+						objResult = iSetoresUsu.Select(objSetoresUsu)
 						
 						For Each objSetoresUsu In objResult
 							txtId.Text = CInt(IIf(IsDBNull(objSetoresUsu.ID), 0, objSetoresUsu.ID))
