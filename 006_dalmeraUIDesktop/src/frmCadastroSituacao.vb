@@ -153,12 +153,6 @@ Partial Friend Class frmCadastroSituacao
 					If lUpdate() Then
 						MessageBox.Show("Situação atualizada com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information) 
 						
-						Dim objSituacoes = objmSituacao.SelectMax(objSituacao)
-						
-						For Each objSituacao In objSituacoes
-							txtId.Text = CStr(CInt(IIf(IsDBNull(objSituacao.ID), 0, objSituacao.ID)))
-						Next
-						
 						SetaCodigo("situacao", CInt(txtId.Text))
 				
 					Else
@@ -302,6 +296,7 @@ Partial Friend Class frmCadastroSituacao
 			End If
 			
 		Catch excecao As Exception
+			MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error) 
 			
 		End Try
 	End Sub
