@@ -126,7 +126,7 @@ Friend Class frmCadastroTarifas
 
 	Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOk.Click
 
-		vCodigo = Me.lvwTarifas.FocusedItem.Name.Trim()
+		vCodigo = vCodOld
 		Try
 			If Me.lvwTarifas.Items.Count > 0 Then
 				Dim mItem As System.Windows.Forms.ListViewItem
@@ -406,7 +406,7 @@ Friend Class frmCadastroTarifas
         Try
             objTarifa.NUM = Trim(CType(IIf(String.IsNullOrEmpty(vCodOld), " ", vCodOld), String))
             objTarifa.DESCRI = Trim(CType(IIf(String.IsNullOrEmpty(vDescricaoOld), " ", vDescricaoOld), String))
-            objTarifa.LIMITKWH = Trim(CType(IIf(Trim(CType(String.IsNullOrEmpty(vLimitOld), String)) = String.Empty, "NULL", vLimitOld), String))
+            objTarifa.LIMITKWH = Trim(CType(IIf(Trim(vLimitOld) = String.Empty, "NULL", vLimitOld), String))
             ' DATANOVA holds the date as dd/MM/yyyy text, while REFERENCIA holds it as a DateTime.
             ' An empty combo falls back to today in both.
             objTarifa.DATANOVA = Trim(CType(IIf(String.IsNullOrEmpty(cmbData.Text), System.DateTime.Now.ToShortDateString(), Format$(System.Convert.ToDateTime(cmbData.Text), "dd/MM/yyyy")), String))
@@ -429,7 +429,7 @@ Friend Class frmCadastroTarifas
         Try
             objTarifa.NUM = Trim(CType(IIf(String.IsNullOrEmpty(vCodOld), " ", vCodOld), String))
             objTarifa.DESCRI = Trim(CType(IIf(String.IsNullOrEmpty(vDescricaoOld), " ", vDescricaoOld), String))
-            objTarifa.LIMITKWH = Trim(CType(IIf(Trim(CType(String.IsNullOrEmpty(vLimitOld), String)) = String.Empty, "NULL", vLimitOld), String))
+            objTarifa.LIMITKWH = Trim(CType(IIf(Trim(vLimitOld) = String.Empty, "NULL", vLimitOld), String))
             objTarifa.DATANOVA = Trim(CType(IIf(String.IsNullOrEmpty(Me.cmbData.Text), System.DateTime.Now.ToShortDateString(), Format$(System.Convert.ToDateTime(Me.cmbData.Text), "dd/MM/yyyy")), String))
             objTarifa.REFERENCIA = Convert.ToDateTime(Trim(CType(IIf(String.IsNullOrEmpty(Me.cmbData.Text), System.DateTime.Now, Me.cmbData.Text), String)))
             objTarifa.VALOR = Convert.ToDouble(Trim(CType(IIf(String.IsNullOrEmpty(vValorOld), "0", vValorOld), String)))
