@@ -293,6 +293,7 @@ Friend Class frmCadastroTensao
 				Call AddListItem(mItem, tensao)
 			Next
 		Catch ex As Exception
+			MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
 			Exit Sub
 		End Try
 	End Sub
@@ -364,8 +365,8 @@ Friend Class frmCadastroTensao
 			vNew = True
             Call lClear()
 
+            Call LigDesFrame(False)
             If bRegistros Then
-                Call LigDesFrame(False)
                 cmdNovo.Top = 4
                 cmdSair.Top = 4
             End If
