@@ -141,12 +141,6 @@ Partial Friend Class frmCadastroTipoBandeira
                     'atualiza registro
                     If lUpdate() = True Then
                         MessageBox.Show("Tipo Bandeira atualizada com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                        'localiza codigo maximo
-                        locRS = objTipoBandeiraDB.SelectMax(objTipoBandeira)
-
-                        For Each ItemX In locRS
-                            txtId.Text = CInt(IIf(IsDBNull((ItemX.Id)) = True, 0, ItemX.Id))
-                        Next ItemX
                         SetaCodigo("tipo_bandeira", txtId.Text)
                     Else
                         MessageBox.Show("Tipo Bandeira não pode ser atualizada!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -250,8 +244,8 @@ Partial Friend Class frmCadastroTipoBandeira
 
                 objTipoBandeira.Id = alngId_A
                 locRS = objTipoBandeiraBD.Select(objTipoBandeira)
-                ' No rows shows a message. Any exception while loading is swallowed without
-                ' notice.
+                ' No rows shows a message. Any exception while loading shows an error and clears
+                ' the form.
                 If locRS.Count > 0 Then
                     For Each ItemX As entidadeTipoBandeira In locRS
                         txtId.Text = Convert.ToInt64(IIf(IsDBNull((ItemX.Id)) = True, 0, ItemX.Id))
@@ -272,7 +266,9 @@ Partial Friend Class frmCadastroTipoBandeira
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            vNew = False
+            lClear()
         End Try
     End Sub
 
