@@ -149,8 +149,9 @@ Friend Class frmCadastroTipoGrandezaMedicao
                 If txtId.Text <> "0" Then ' verifica se o código é diferente de 0 
                     If lUpdate() = True Then ' atualiza o registro
                         Call MessageBox.Show("Tipo de Grandeza de Medição atualizada com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                        ' pesquisa o maior
-                        oDs = objTipoGrandezaMedidaBLL.SelectMax(objTipoGrandezaMedida)
+                        ' pesquisa o registro atualizado
+                        objTipoGrandezaMedida.ID = CInt(txtId.Text)
+                        oDs = objTipoGrandezaMedidaBLL.Select(objTipoGrandezaMedida)
                         For Each objItem As entidadeTipoGrandezaMedida In oDs
                             txtId.Text = CInt(IIf(IsDBNull(objItem.ID), 0, objItem.ID))
                         Next
@@ -285,6 +286,7 @@ Friend Class frmCadastroTipoGrandezaMedicao
             End If
         Catch ex As Exception
             ' se aconteceu algo trate a exceção se necessário
+            Call MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
