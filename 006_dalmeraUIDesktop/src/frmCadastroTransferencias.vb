@@ -6,8 +6,8 @@ Friend Class frmCadastroTransferencias
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' The picker is built up front here. The search buttons rebuild it only after
-    ''' SetaCamposEndereco has cleared it.
+    ''' The picker is built up front here. The search buttons rebuild it after
+    ''' SetaCamposEndereco has cleared it or after it was closed.
     ''' </summary>
     Private Sub frmManEndUc_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 
@@ -26,7 +26,7 @@ Friend Class frmCadastroTransferencias
 
         Try
 
-            If vfrmNew Is Nothing Then
+            If vfrmNew Is Nothing OrElse vfrmNew.IsDisposed Then
                 vfrmNew = New frmPreencherEnderecos()
             End If
 
@@ -51,7 +51,7 @@ Friend Class frmCadastroTransferencias
         Try
 
 
-            If vfrmNew Is Nothing Then
+            If vfrmNew Is Nothing OrElse vfrmNew.IsDisposed Then
                 vfrmNew = New frmPreencherEnderecos()
             End If
 
@@ -82,8 +82,8 @@ Friend Class frmCadastroTransferencias
     End Sub
     ''' <summary>
     ''' Runs three passes in order: units by main address, units by delivery address, then
-    ''' consumers. Nothing here checks that both addresses were picked, so an empty code reaches the
-    ''' queries as is. An exception stops every later pass, and nothing here undoes the updates
+    ''' consumers. Nothing runs unless both address codes were picked. An exception stops every
+    ''' later pass, and nothing here undoes the updates
     ''' already sent.
     ''' </summary>
     Private Sub cmdProcessar_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdProcessar.Click
@@ -98,6 +98,11 @@ Friend Class frmCadastroTransferencias
 
 
         Try
+
+            If String.IsNullOrEmpty(txtCodOrg.Text) OrElse String.IsNullOrEmpty(txtCodDes.Text) Then
+                MessageBox.Show("Selecione os endereços de origem e destino.", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Exit Sub
+            End If
 
             'Primeiro Começa Pelas UCs Origem.
             lblInfo.Text = " Buscando os endereços das unidades consumidoras... "
