@@ -331,7 +331,8 @@ Friend Class frmCadastroTributos
             ' because lUpdate reuses the loaded code and would ignore a new type.
             If vNew = True Then
                 cmbTipo.Enabled = forma
-
+            Else
+                cmbTipo.Enabled = False
             End If
             txtNome.Enabled = forma
             txtUnidade.Enabled = forma
@@ -358,6 +359,8 @@ Friend Class frmCadastroTributos
 	
 	Private Sub lClear()
 		Try
+			vCodOld = System.String.Empty
+			vDataOld = System.String.Empty
 			txtNome.Text = System.String.Empty
 			txtUnidade.Text = System.String.Empty
 			' Matches the default value set for txtValor in the designer.
@@ -373,6 +376,10 @@ Friend Class frmCadastroTributos
     ''' </summary>
     Private Sub lEdit()
         Try
+            If Len(Trim(vCodOld)) < 1 Then
+                MessageBox.Show("É necessário selecionar um tributo!", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Exit Sub
+            End If
             vNew = False
             Call habDesabTudo(True)
             txtData.Focus()
