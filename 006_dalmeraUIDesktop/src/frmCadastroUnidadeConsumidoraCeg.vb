@@ -28,11 +28,13 @@ Friend Class frmCadastroUnidadeConsumidoraCeg
 
         Try
 
+            txtDescricao_Clas.Text = String.Empty
+
             If IsNumeric(txtClas.Text) Then
                 ' Skips the lookup for class "0" and for non-numeric text.
                 If Trim(txtClas.Text) <> "0" Then
-                    ' The description is fetched only while empty, so changing the class after one
-                    ' is shown keeps the old description.
+                    ' The description is cleared above on every class change, so it is always
+                    ' fetched again for the new class.
                     If Trim(txtDescricao_Clas.Text) = String.Empty Then
                         txtDescricao_Clas.Text = GetValorTabela("classe", "descricao", "codigo = '" & txtClas.Text & "'", "", "", "")
                     End If
@@ -165,6 +167,7 @@ Friend Class frmCadastroUnidadeConsumidoraCeg
 
                     Else
                         MessageBox.Show("Unidade Consumidora Ceg excluído com sucesso!", "Confirmação de Exclusão", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        lNew()
                     End If
 
                 ElseIf vResp = MsgBoxResult.Cancel Then
@@ -230,10 +233,6 @@ Friend Class frmCadastroUnidadeConsumidoraCeg
 
                     MessageBox.Show("Unidade Consumidora Ceg atualizada com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
-                    For Each objUnidadeConsumidoraCeg In objRepUnidadeConsumidoraCeg.SelectMax(objUnidadeConsumidoraCeg)
-                        txtId.Text = CInt(IIf(IsDBNull(objUnidadeConsumidoraCeg.ID), 0, objUnidadeConsumidoraCeg.ID))
-                    Next
-
                     SetaCodigo("unidade_consumidora_ceg", txtId.Text)
 
                 End If
@@ -298,6 +297,7 @@ Friend Class frmCadastroUnidadeConsumidoraCeg
             vNew = True
             ' lClear leaves txtId, the account fields and chkAtivo as they are. cmdSalvar still
             ' inserts only when txtId is "0".
+            txtId.Text = "0"
             lClear()
 
         Catch
