@@ -169,7 +169,7 @@ Public Class frmCadastroUsuarios
                 Exit Sub
             End If
             'verifica se é inserção ou alteração
-            If vNew = True Then
+            If vNew = True OrElse txtCodigoPrincipal.Text = String.Empty Then
                 'caso seja inserção vamos gerar um novo código
                 'verifica se o login digitado já existe
                 If txtCodigoPrincipal.Text = String.Empty Then
@@ -234,14 +234,13 @@ Public Class frmCadastroUsuarios
                                 lngCodigoInserido = CInt(IIf((IsDBNull(objUsuarioResult.ID)), 0, objUsuarioResult.ID))
                                 txtCodigo.Text = lngCodigoInserido
                             Next
-                            'inserir várias empresas
-                            objUsuarioEmpresa.ID_USUARIO = CInt(txtCodigo.Text)
-                            objUsuarioEmpresa.ID_SISTEMA = vintIdSistema
-                            objRepositorioUsuarioEmpresa.Delete(objUsuarioEmpresa)
+                            'inserir várias empresas (regrava só as empresas da lista)
                             For dr = 0 To lvEmpresas.Items.Count - 1
                                 objUsuarioEmpresa.ID_USUARIO = CInt(txtCodigo.Text)
                                 objUsuarioEmpresa.ID_SISTEMA = vintIdSistema
                                 objUsuarioEmpresa.EMPRESA = lvEmpresas.Items(dr).Text
+                                objUsuarioEmpresa.ID_PERMISSAO = Nothing
+                                objRepositorioUsuarioEmpresa.Delete(objUsuarioEmpresa)
                                 objUsuarioEmpresa.ID_PERMISSAO = lvEmpresas.Items(dr).Checked
                                 objRepositorioUsuarioEmpresa.Insert(objUsuarioEmpresa)
                             Next
@@ -393,6 +392,7 @@ Public Class frmCadastroUsuarios
                 Call AddListItem(mItem, objEmpresaResult)
             Next
         Catch ex As Exception
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -520,6 +520,8 @@ Public Class frmCadastroUsuarios
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Call lClear()
         End Try
     End Sub
 
