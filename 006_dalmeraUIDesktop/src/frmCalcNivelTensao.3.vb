@@ -112,12 +112,15 @@ Partial Friend Class frmCalcNivelTensao
 
 			' IIf evaluates both branches, and any text that is not numeric, including empty text,
 			' is saved as a value of 0.
-			objEntidadeConvenios.VALOR = CDbl(Replace(CDbl(IIf(IsNumeric(txtValorRessarcimento.Text), txtValorRessarcimento.Text, 0)), ",", "."))
+			objEntidadeConvenios.VALOR = CDbl(IIf(IsNumeric(txtValorRessarcimento.Text), txtValorRessarcimento.Text, 0))
 			objEntidadeConvenios.DT_INI = VB6.Format(dtpIni.Value, "YYYY-MM-DD")
 			objEntidadeConvenios.DT_FIM = VB6.Format(dtpFim.Value, "YYYY-MM-DD")
 			objEntidadeConvenios.REF = txtReferencia.Text
 			objEntidadeConvenios.SIT = "NOVO"
 			objEntidadeConvenios.DT_CADASTRO = VB6.Format(Date.Now, "YYYY-MM-DD")
+
+			Dim lintTensao As Integer = CInt(txtTensao.Text)
+			Dim lintKei As Integer = CInt(txtKei.Text)
 
 			' The refund detail is written only after the agreement insert succeeds; if that
 			' insert fails, neither the detail nor the success message follows.
@@ -137,10 +140,10 @@ Partial Friend Class frmCalcNivelTensao
 					.SITUACAO = txtSituacao.Text
 					.REGIAO = txtRegiao.Text
 					.FASE = txtFase.Text
-					' A non-numeric Tensao or Kei text throws here, after the agreement row was
-					' already inserted, and ends in the generic error message.
-					.TENSAO = CInt(txtTensao.Text)
-					.KEI = CInt(txtKei.Text)
+					' Tensao and Kei were converted before the agreement insert, so non-numeric
+					' text ends in the generic error message before any row is written.
+					.TENSAO = lintTensao
+					.KEI = lintKei
 					.TIPO_TENSAO = txtTipoTensao.Text
 					.NOME = txtNome.Text
 					.NV_SEQUENCIA_OS = CInt(idblNvSequenciaOs)
@@ -166,27 +169,27 @@ Partial Friend Class frmCalcNivelTensao
 					.NF_NUMNF = idblNumNf
 					.NF_MESANO = istrMesAno
 					.NF_MESANO_REF = ilngAnoMes
-					.NF_QTD_KWH_P = CDec(Replace(idblQtdKwhP, ",", "."))
-					.NF_QTD_KWH_FP = CDec(Replace(idblQtdKwhFP, ",", "."))
+					.NF_QTD_KWH_P = CDec(idblQtdKwhP)
+					.NF_QTD_KWH_FP = CDec(idblQtdKwhFP)
 					.NF_LEIT_ATUAL = VB6.Format(idteLAtual, "yyyy-MM-dd hh:mm:ss")
 					.NF_LEIT_ANTERIOR = VB6.Format(idteLAnterior, "yyyy-MM-dd hh:mm:ss")
 					.NF_DIAS = iintDias
-					.NF_KWH_DIARIO_P = CDec(Replace(idblkWhDiarioP, ",", "."))
-					.NF_KWH_DIARIO_FP = CDec(Replace(idblkWhDiarioFP, ",", "."))
-					.RE_MEDIDO_P = CDec(Replace(idblMedidoP, ",", "."))
-					.RE_MEDIDO_FP = CDec(Replace(idblMedidoFP, ",", "."))
+					.NF_KWH_DIARIO_P = CDec(idblkWhDiarioP)
+					.NF_KWH_DIARIO_FP = CDec(idblkWhDiarioFP)
+					.RE_MEDIDO_P = CDec(idblMedidoP)
+					.RE_MEDIDO_FP = CDec(idblMedidoFP)
 					.RE_DIAS = iintReDias
-					.RE_VALOR_BASE = CDec(Replace(idblValorBase, ",", "."))
+					.RE_VALOR_BASE = CDec(idblValorBase)
 					.RE_HORAS = iintHoras
-					.RE_EUSD = CDec(Replace(idblEusd, ",", "."))
-					.RE_DRP = CDec(Replace(idblDrp, ",", "."))
-					.RE_DRPM = CDec(Replace(idblDrpm, ",", "."))
+					.RE_EUSD = CDec(idblEusd)
+					.RE_DRP = CDec(idblDrp)
+					.RE_DRPM = CDec(idblDrpm)
 					.RE_K1 = iintK1
-					.RE_DRC = CDec(Replace(idblDrc, ",", "."))
-					.RE_DRCM = CDec(Replace(idblDrcm, ",", "."))
+					.RE_DRC = CDec(idblDrc)
+					.RE_DRCM = CDec(idblDrcm)
 					.RE_K2 = iintK2
-					.RE_PARCIAL = CDec(Replace(idblParcial, ",", "."))
-					.RE_CREDITO = CDec(Replace(idblCredito, ",", "."))
+					.RE_PARCIAL = CDec(idblParcial)
+					.RE_CREDITO = CDec(idblCredito)
 					.GERADO = True
 					.PROCESSADO = VB6.Format(Date.Now, "yyyy-MM-dd hh:mm:ss")
 
@@ -284,7 +287,7 @@ Partial Friend Class frmCalcNivelTensao
 	Private Sub lAtualizaListFaturasEnergia()
 		Dim objEntidadeNf As New entidadeNf
 
-		' Any error in this load is swallowed with no message, and the list keeps whatever the
+		' Any error in this load shows the generic error message, and the list keeps whatever the
 		' loader left in it.
 		Try
 
@@ -316,6 +319,7 @@ Partial Friend Class frmCalcNivelTensao
 			End If
 
 		Catch ex As Exception
+			MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
 		End Try
 
 	End Sub
@@ -356,6 +360,7 @@ Partial Friend Class frmCalcNivelTensao
 			End If
 
 		Catch ex As Exception
+			MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
 		End Try
 
 	End Sub
