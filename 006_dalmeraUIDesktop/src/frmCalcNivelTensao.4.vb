@@ -5,7 +5,7 @@ Partial Friend Class frmCalcNivelTensao
     Inherits System.Windows.Forms.Form
 
     Public Sub CarregarGridFaturasEnergia(ByRef objNf As entidadeNf)
-        ' Errors while preparing or loading are discarded, so the grid keeps only rows added
+        ' Errors while preparing or loading are shown to the user; the grid keeps only rows added
         ' before the failure.
         Try
             PrepararListViewFaturasEnergia()
@@ -13,7 +13,7 @@ Partial Friend Class frmCalcNivelTensao
                 AddListItemFaturasEnergia(mItem, itens)
             Next
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message, Me.Text, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -25,7 +25,7 @@ Partial Friend Class frmCalcNivelTensao
                 AddListItemNivelTensao(mItem, itens)
             Next
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message, Me.Text, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
         End Try
     End Sub
 
