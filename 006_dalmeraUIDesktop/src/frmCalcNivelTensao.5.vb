@@ -7,8 +7,8 @@ Partial Friend Class frmCalcNivelTensao
 #Region "TELA DE CALCULO DE FATURA QUANDO É A PRIMEIRA MEDIÇÃO"
     ''' <summary>
     ''' Adds one invoice as a row in lvwFaturasEnergia and returns that row through xItem. The
-    ''' subitems are added in a fixed order that must match the list's columns. Any exception stops
-    ''' the row at the column reached and is discarded.
+    ''' subitems are added in a fixed order that must match the list's columns. If an exception
+    ''' occurs, a partly built row is removed from the list and the error is shown.
     ''' </summary>
     Private Sub AddListItemFaturasEnergia(ByRef xItem As ListViewItem, ByRef objNf As entidadeNf)
         Dim kei As Short
@@ -22,6 +22,7 @@ Partial Friend Class frmCalcNivelTensao
         Dim reGerado As Boolean
         Dim reProcessado As Date
         Dim mesAno As String
+        Dim itemNovo As ListViewItem = Nothing
         Try
             ' A null invoice number is shown as "0", and null text fields become empty strings, so
             ' the later Format and arithmetic calls get a value.
@@ -67,6 +68,7 @@ Partial Friend Class frmCalcNivelTensao
             reProcessado = IIf(IsDBNull(objNf.entidadeRESSARCIMENTONIVELTENSAO.PROCESSADO), "1900-01-01 00: 00:00", objNf.entidadeRESSARCIMENTONIVELTENSAO.PROCESSADO)
 
             xItem = lvwFaturasEnergia.Items.Add(objNf.MESANO.ToString, objNf.MESANO.ToString, String.Empty)
+            itemNovo = xItem
             xItem.SubItems.Add(Format(KW, "#,###0"))
             xItem.SubItems.Add(Format(KWT, "#,###0"))
             xItem.SubItems.Add(Format(dtleitatual, "dd/MM/yyyy"))
@@ -185,7 +187,7 @@ Partial Friend Class frmCalcNivelTensao
             ' The 1900 fallback date means no processing date is stored, so the column is left
             ' blank.
             If reProcessado <> "1900-01-01 00:00:00" Then
-                xItem.SubItems.Add(Format(reProcessado, "dd/MM/yyyy hh:mm:ss"))
+                xItem.SubItems.Add(Format(reProcessado, "dd/MM/yyyy HH:mm:ss"))
             Else
                 xItem.SubItems.Add(String.Empty)
             End If
@@ -195,6 +197,8 @@ Partial Friend Class frmCalcNivelTensao
             xItem.SubItems.Add(laProcendente)
 
         Catch ex As Exception
+            If itemNovo IsNot Nothing Then itemNovo.Remove()
+            MsgBox("Erro ao montar a linha da fatura: " & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
