@@ -12,8 +12,8 @@ Partial Friend Class frmCalcNivelTensao
     ''' </summary>
     Private Sub AddListItemNivelTensao(ByRef xItem As ListViewItem, ByRef objOs As entidadeOs)
         ' If anything throws before the Items.Add call, no row is added. If it throws after, the
-        ' row stays with only the columns added so far. In both cases the error is dropped
-        ' silently.
+        ' partly built row is removed. In both cases the error is shown.
+        Dim itemNovo As ListViewItem = Nothing
         Try
             ' Every DBNull falls back to a placeholder: 0 for numbers, "" for text, 1 January 1900
             ' for dates. IIf evaluates both branches, so objOs and its entidadeLAUDOTENSAO,
@@ -80,6 +80,7 @@ Partial Friend Class frmCalcNivelTensao
             ' The status is used as both the item key and the first column's text. The image key
             ' is left empty.
             xItem = Me.lvwNivelTensao.Items.Add(strStatus, strStatus, String.Empty)
+            itemNovo = xItem
             xItem.SubItems.Add(strSubStatus)
             xItem.SubItems.Add(dSeqOs)
             xItem.SubItems.Add(lAno)
@@ -307,10 +308,11 @@ Partial Friend Class frmCalcNivelTensao
 
                     xItem.SubItems.Add(String.Empty)
                     xItem.SubItems.Add(String.Empty)
-                    xItem.SubItems.Add(String.Empty)
             End Select
 
         Catch excpt As Exception
+            If itemNovo IsNot Nothing Then itemNovo.Remove()
+            MsgBox("Erro ao montar a linha da ordem de serviço: " & excpt.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 #End Region
