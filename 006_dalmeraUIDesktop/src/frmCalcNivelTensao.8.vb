@@ -93,7 +93,8 @@ Partial Friend Class frmCalcNivelTensao
       LigDes(True)
 
     Catch ex As Exception
-
+      VB.MsgBox(ex.Message, VB.MsgBoxStyle.Critical)
+      LigDes(True)
     End Try
 
   End Sub
@@ -128,7 +129,9 @@ Partial Friend Class frmCalcNivelTensao
       End If
 
     Catch ex As Exception
-
+      txtKei.Text = String.Empty
+      txtTipoTensao.Text = String.Empty
+      Throw
     End Try
 
   End Sub
@@ -169,8 +172,8 @@ Partial Friend Class frmCalcNivelTensao
         dblValor = 0
         Select Case astrGrupo
           Case "B"
-            ' A class whose first character is not a digit throws here; the exception is swallowed
-            ' and the function returns 0.
+            ' A class whose first character is not a digit throws here; the exception is passed
+            ' to the caller.
             Select Case CShort(VB.Left(astrClasse, 1))
               Case Is < 4
                 lvntTarefas = "01B31012"
@@ -284,7 +287,7 @@ Partial Friend Class frmCalcNivelTensao
       CalcValorMedido = Arredondar(dblValorTot, 2)
 
     Catch ex As Exception
-
+      Throw
     End Try
 
   End Function
