@@ -2155,7 +2155,7 @@ Partial Class frmCalculoFaturaComplementar
 		'
 		Me.cmdGradeIncluirTributacao.BackColor = System.Drawing.SystemColors.Control
 		Me.cmdGradeIncluirTributacao.Cursor = System.Windows.Forms.Cursors.Default
-		Me.cmdGradeIncluirTributacao.DialogResult = System.Windows.Forms.DialogResult.Cancel
+		Me.cmdGradeIncluirTributacao.DialogResult = System.Windows.Forms.DialogResult.None
 		Me.cmdGradeIncluirTributacao.ForeColor = System.Drawing.SystemColors.ControlText
 		Me.cmdGradeIncluirTributacao.Location = New System.Drawing.Point(877, 167)
 		Me.cmdGradeIncluirTributacao.Name = "cmdGradeIncluirTributacao"
@@ -3106,7 +3106,7 @@ Partial Class frmCalculoFaturaComplementar
 		Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
 		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
 		Me.BackColor = System.Drawing.SystemColors.Control
-		Me.CancelButton = Me.cmdGradeIncluirTributacao
+		Me.CancelButton = Me.cmdFechar
 		Me.ClientSize = New System.Drawing.Size(1017, 608)
 		Me.ControlBox = False
 		Me.Controls.Add(Me.mfgGradeItensFaturados)
