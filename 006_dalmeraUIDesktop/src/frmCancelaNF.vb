@@ -162,12 +162,18 @@ Friend Class frmCancelaNF
 					objNf.GRUPO = Convert.ToString(Me.txtTa.Text.Substring(0, Me.txtTa.Text.Length - 1))
 					objNf.ANOMES_CANCELAMENTO = DateTime.ParseExact(GetConfig("mes.ano.faturamento", Nothing, Nothing, ""), "MM/yyyy", InvariantCulture).ToString("yyyyMM")
 
-					lUpdate(objNf)
+					If lUpdate(objNf) = False Then
+						MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+						Exit Sub
+					End If
 
 					objConcorte.SIT = "X"
 					objConcorte.NUMNF = Me.txtNumNf.Text
 					objConcorte.MESANO = VB6.Format(Me.dtpMesAno.Value, "mm/yyyy")
-					lUpdate(objConcorte)
+					If lUpdate(objConcorte) = False Then
+						MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+						Exit Sub
+					End If
 
 					SetLogNF("Cancelar NF", txtZona.Text, txtLivro.Text, txtConta.Text, vUsuario.LOGIN, objNf.NUMNF, Me.txtVlrLiq.Text, VB6.Format(Me.dtpMesAno.Value, "yyyymm"), Me.txtGrupo.Text, "Fatura Cancelada", "C", Date.Now)
 
@@ -506,6 +512,8 @@ Friend Class frmCancelaNF
 				If lUpdate(objTempFaturaNF3EA) <> True Then
 					Return False
 				End If
+			Else
+				Return False
 			End If
 
 			Return True
@@ -691,6 +699,10 @@ Friend Class frmCancelaNF
 		Dim hasDefineConfig = IIf(objRetConfig.Count <> 0, True, False)
 
 		Dim contaAtualizarSicoob = If(hasDefineConfig = True, Trim(GetConfig(tagBaixaAutomatico, Nothing, Nothing, "")), "N")
+
+		If contaAtualizarSicoob <> "S" Then
+			Exit Sub
+		End If
 
 		Dim objEntConsole As New ENTIDADE.entidadePix
 		objEntConsole.TXID = objNfPix.NOSSONUMERO
