@@ -96,8 +96,8 @@ Public Class frmCancelarNF3E
                 lblInfo.Text = " "
                 lblInfo.Refresh()
 
-                ' The missing-file check comes first. Any reply other than the exact out-of-term
-                ' text falls through to the success message.
+                ' The missing-file check comes first. Only a reply with the success text shows the
+                ' success message.
                 If Not bTemArquivo Then
                     MsgBox("Arquivo XML não localizado.", vbExclamation + vbOKOnly, "Faturamento")
 
@@ -105,9 +105,11 @@ Public Class frmCancelarNF3E
 
                     MsgBox("Vedado cancelamento de NF3e fora do prazo. Utilize a opção de substituição!", vbExclamation + vbOKOnly, "Faturamento")
 
-                Else
+                ElseIf iConsultaNF3e = 2 Then
 
                     MsgBox("Arquivo XML Cancelado com sucesso.", vbInformation, "Faturamento")
+                Else
+                    MsgBox("Arquivo XML não cancelado.", vbExclamation + vbOKOnly, "Faturamento")
                 End If
             End If
 
@@ -333,6 +335,7 @@ Public Class frmCancelarNF3E
             objentidadeTempFaturaNF3EA.ENVIADONF3E = 1
             objentidadeTempFaturaNF3EA.REENVIADONF3E = True
 
+            bTemArquivo = False
             objentidadeTempFaturaNF3EA.NUMNF = Convert.ToDouble(notaFiscal)
 
             objDadosJson = objrepositorioTempFaturaNF3EA.Select_3(objentidadeTempFaturaNF3EA)
@@ -394,6 +397,7 @@ Public Class frmCancelarNF3E
             objentidadeTempFaturaNF3EB.ENVIADONF3E = True
             objentidadeTempFaturaNF3EB.REENVIADONF3E = True
 
+            bTemArquivo = False
             objentidadeTempFaturaNF3EB.NUMNF = Convert.ToDouble(notaFiscal)
 
             objDadosJson = objrepositorioTempFaturaNF3EB.Select_3(objentidadeTempFaturaNF3EB)
@@ -451,6 +455,7 @@ Public Class frmCancelarNF3E
             ' characters and strips "{". For example, {"status":200,"motivo":"ok","xml":"..."}
             ' becomes "status":200,"motivo":"ok". The stored reply must therefore hold at least
             ' two characters before that point, or Remove raises.
+            iConsultaNF3e = 0
             strJson = objTempFaturaNF3EA.JSONDADOSSEFAZ.Replace("xml", "[").Split("[")(0).Remove(objTempFaturaNF3EA.JSONDADOSSEFAZ.Replace("xml", "[").Split("[")(0).Length - 2).Replace("{", "")
 
             ' Each key:value pair is taken to be one comma-separated item, so a value that itself
@@ -522,6 +527,7 @@ Public Class frmCancelarNF3E
 
                 ' lUpdate_1 returns False instead of raising, and that result is not read here.
                 lUpdate_1(objTempFaturaNF3EA)
+                iConsultaNF3e = 2
 
             ElseIf istrMensagemRetornoNF3e Like "Vedado cancelamento de NF3e com data/hora de autorização anterior ao prazo permitido" Then
 
@@ -547,6 +553,7 @@ Public Class frmCancelarNF3E
 
             ' Same trimming as group A: everything from the first "xml" or "[" is cut off, then
             ' the last two characters and every "{" are removed.
+            iConsultaNF3e = 0
             strJson = objTempFaturaNF3EB.JSONDADOSSEFAZ.Replace("xml", "[").Split("[")(0).Remove(objTempFaturaNF3EB.JSONDADOSSEFAZ.Replace("xml", "[").Split("[")(0).Length - 2).Replace("{", "")
 
             Dim arrJson() As String = strJson.Split(",")
@@ -601,6 +608,7 @@ Public Class frmCancelarNF3E
                 objTempFaturaNF3EB.JSONDADOSSEFAZ = istrMensagemRetornoNF3e
 
                 lUpdate_1(objTempFaturaNF3EB)
+                iConsultaNF3e = 2
 
             ElseIf istrMensagemRetornoNF3e Like "Vedado cancelamento de NF3e com data/hora de autorização anterior ao prazo permitido" Then
 
