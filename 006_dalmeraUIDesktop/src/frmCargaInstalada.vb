@@ -183,10 +183,10 @@ Friend Class frmCargaInstalada
             For Each objItem In lvwCargasInstaladas.Items
                 If objItem.Name = vCodigo Then
                     objItem.SubItems(2).Text = txtQtd.Text
-                    lngQtd = IIf(Trim(objItem.SubItems(2).Text) = "", 0, objItem.SubItems(2).Text)
-                    ' A blank power (a single space) or a non-numeric quantity throws on
-                    ' conversion. The error is swallowed, so that row adds nothing, even though
-                    ' the typed text is already in subitem 2.
+                    If Not Integer.TryParse(objItem.SubItems(2).Text, lngQtd) Then objItem.SubItems(2).Text = "0"
+                    ' A blank power (a single space) throws on conversion. The error is
+                    ' swallowed, so that row adds nothing, even though the quantity is
+                    ' already in subitem 2.
                     dblValor = objItem.SubItems(1).Text
                     If IsNumeric(lngQtd) Then
                         gdblCarga = gdblCarga + (dblValor * lngQtd)
@@ -267,11 +267,12 @@ Friend Class frmCargaInstalada
                     Exit Sub
                 End If
 
-                ' The quantity and code columns must hold integers. A blank or non-numeric value
-                ' throws when assigned, which ends the save silently at that row. The delete has
-                ' already run by then, and rows inserted before it remain.
+                ' A blank or non-numeric quantity is saved as 0. The code column must hold an
+                ' integer; a blank or non-numeric code throws when assigned, which ends the save
+                ' silently at that row. The delete has already run by then, and rows inserted
+                ' before it remain.
                 For Each objProprietario In lvwCargasInstaladas.Items
-                    glngQtd = IIf(String.IsNullOrEmpty(objProprietario.SubItems(2).Text), " ", objProprietario.SubItems(2).Text)
+                    If Not Integer.TryParse(objProprietario.SubItems(2).Text, glngQtd) Then glngQtd = 0
                     glngCodEquipamento = IIf(String.IsNullOrEmpty(objProprietario.SubItems(3).Text), " ", objProprietario.SubItems(3).Text)
 
                     ' An insert that fails ends the loop and leaves gblnGravou False.
