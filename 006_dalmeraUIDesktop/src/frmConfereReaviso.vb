@@ -112,8 +112,8 @@ Friend Class frmConfereReaviso
                     MsgBox("Código de barra inválido!", MsgBoxStyle.Information, "Mensagem do Sistema")
                     .Focus()
                 Else
-                    ' Leaving an empty barcode box resets the keys. This is the only place
-                    ' idblNumNf goes back to zero.
+                    ' Leaving an empty barcode box resets the keys. SetaCodigo also sets
+                    ' idblNumNf back to zero.
                     istrZona = ""
                     istrLivro = ""
                     istrConta = ""
@@ -459,6 +459,8 @@ Friend Class frmConfereReaviso
             istrConta = astrConta
             ilngUnidId = alngUnidId
             istrGrupo = astrGrupo
+            idblNumNf = 0
+            istrMesAno = ""
             Call cmdBuscar_Click(cmdBuscar, New System.EventArgs())
             ' The radio button is set after the search. BuscaUnidade reads the group from the
             ' radio buttons, not from istrGrupo.
