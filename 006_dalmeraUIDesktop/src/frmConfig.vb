@@ -223,12 +223,13 @@ Friend Class frmConfig
             ' The first row is selected and focused so that a double-click or Enter has a
             ' FocusedItem to act on.
             If lvwConfig.Items.Count = 0 Then Exit Sub
-            lvwConfig.Focus()
+            If Not txtLocalizar.Focused Then lvwConfig.Focus()
             lvwConfig.Items(0).Selected = True
             lvwConfig.FocusedItem = lvwConfig.Items(0)
             lvwConfig.Items(0).EnsureVisible()
 
         Catch ex As Exception
+            Throw
         End Try
 
     End Sub
@@ -260,6 +261,7 @@ Friend Class frmConfig
             Next
 
         Catch ex As Exception
+            Throw
         End Try
 
     End Sub
@@ -385,19 +387,11 @@ Friend Class frmConfig
 
             Dim vtxt As String
             vtxt = Trim(txtValor.Text)
-            ' InStr returns the position of the backslash, and any non-zero position counts as
-            ' True.
-            If InStr(1, vtxt, Chr(92)) Then
-                ' Every backslash is doubled, for example C:\dados becomes C:\\dados. The result
-                ' is written back into txtValor, so the box shows the doubled text even if the
-                ' save then fails.
-                txtValor.Text = Replace(vtxt, Chr(92), Chr(92) & Chr(92))
-            End If
 
             objConfiguracoes.NOME = Trim(IIf(String.IsNullOrEmpty(labelParametro.Text), " ", labelParametro.Text))
             objConfiguracoes.TIPO = Trim(IIf(String.IsNullOrEmpty(txtTipo.Text), " ", txtTipo.Text))
             ' A single space shown for an empty value is removed by Trim before saving.
-            objConfiguracoes.VALOR = Trim(IIf(String.IsNullOrEmpty(txtValor.Text), " ", txtValor.Text))
+            objConfiguracoes.VALOR = Trim(IIf(String.IsNullOrEmpty(vtxt), " ", vtxt))
             objConfiguracoes.DESCRICAO = Trim(IIf(String.IsNullOrEmpty(txtComentario.Text), " ", txtComentario.Text))
 
             ' 1 and 0 match the ATIVO and INATIVO rendering in AddListItem.
