@@ -214,7 +214,7 @@ Public Class frmConfiguracaoEmail
                 MessageBox.Show("Falha ao enviar o e-mail.", "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
         Catch ex As Exception
-
+            MessageBox.Show("Erro ao enviar e-mail de teste: " & ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 End Class
