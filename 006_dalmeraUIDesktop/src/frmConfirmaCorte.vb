@@ -284,6 +284,7 @@ Partial Friend Class frmConfirmaCorte
         Try
             If CInt(lblRegMax.Text) > 0 Then
                 If CInt(lblRegAtu.Text) < CInt(lblRegMax.Text) Then
+                    lblRegAtu.Text = lblRegMax.Text
                 End If
             End If
             VerificaSalvar()
@@ -552,6 +553,18 @@ Partial Friend Class frmConfirmaCorte
             lblSituacao.Text = ""
             txtLeitura.Text = ""
             chkDisjuntor.CheckState = CheckState.Unchecked
+            lblNumNf.Text = ""
+            lblMesAno.Text = ""
+            lblDtReaviso.Text = ""
+            lblDtPrazo.Text = ""
+            lblDtEntrega.Text = ""
+            lblSitReaviso.Text = ""
+            lblEstadoReaviso.Text = ""
+            lblDtVecto.Text = ""
+            lblValor.Text = ""
+            lblDtPagto.Text = ""
+            lblPedidoPrazo.Text = ""
+            msfReaviso.Rows = 1
             ilngConsId = 0
             ilngUnidId = 0
         Catch ex As Exception
@@ -606,6 +619,7 @@ Partial Friend Class frmConfirmaCorte
                     lblRegMin.Text = 1
                     lblRegMax.Text = dt.Rows.Count
                     lblRegAtu.Text = 1
+                    msfReaviso.Rows = 1
                     For Each Row As DataRow In dt.Rows
                         lngNumNf = IIf(IsDBNull(Row.Item("numnf")), "", Row.Item("numnf"))
                         strMesAno = IIf(IsDBNull(Row.Item("mesano")), "", Row.Item("mesano"))
@@ -614,7 +628,7 @@ Partial Friend Class frmConfirmaCorte
                         strDtEntrega = IIf(IsDBNull(Row.Item("dataentrega")), "", Row.Item("dataentrega"))
                         strSit = IIf(IsDBNull(Row.Item("sit")), "", Row.Item("sit"))
                         strDtVecto = IIf(IsDBNull(Row.Item("datavenc")), "", Row.Item("datavenc"))
-                        dblValor = IIf(IsDBNull(Row.Item("valor")), "", Row.Item("valor"))
+                        dblValor = IIf(IsDBNull(Row.Item("valor")), 0, Row.Item("valor"))
                         strDtPagto = IIf(IsDBNull(Row.Item("datapag")), "", Row.Item("datapag"))
                         strDtPrazo = IIf(IsDBNull(Row.Item("dataprazo")), "", Row.Item("dataprazo"))
                         ' Column order must match the headers in MontaGrid and the indices read in
@@ -622,6 +636,7 @@ Partial Friend Class frmConfirmaCorte
                         ' prazoreav, 5 dataentrega, 6 dataprazo, 7 datavenc, 8 datapag, 9 valor.
                         With msfReaviso
                             .FillStyle = MSFlexGridLib.FillStyleSettings.flexFillSingle
+                            .Rows = .Rows + 1
                             .set_TextMatrix(.Rows - 1, 0, lngNumNf)
                             .set_TextMatrix(.Rows - 1, 1, strMesAno)
                             .set_TextMatrix(.Rows - 1, 2, strSit)
