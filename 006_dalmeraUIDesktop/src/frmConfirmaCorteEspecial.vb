@@ -80,6 +80,7 @@ Friend Class frmConfirmaCorteEspecial
             dt = repositorioAtualizaBancoDados.Consultar(objAtualizaBancoDados)
 
             If dt.Rows.Count > 0 Then
+                cmdSalvar.Enabled = True
                 ' If several units share the identifier, each row overwrites the labels and
                 ' reloads the grid, so the last row wins. The loop keeps enumerating this table
                 ' even though BuscaDados assigns a new one to dt.
@@ -199,9 +200,8 @@ Err_cmdProc_Click:
 		On Error GoTo Err_cmdSalvar_Click
 		
         ' The picker starts at the payment date, which is also the upper limit here. When the
-        ' payment date was null, the grid shows 01/01/1900, so every cut date is later and the
-        ' save is refused.
-        If dtpCorte.Value > CDate(lblDtPagto.Text) Then
+        ' payment date was null, the grid shows 01/01/1900 and the save is refused.
+        If dtpCorte.Value > CDate(lblDtPagto.Text) Or CDate(lblDtPagto.Text) = CDate("01/01/1900") Then
 			MsgBox("A data do corte não pode ser superior a data de pagamento!!!", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Mensagem do Sistema")
 			Exit Sub
 		End If 
@@ -229,6 +229,7 @@ Err_cmdProc_Click:
         Call AtualizaSituacaoUnidadeLC(ilngUnidId, istrGrupo, "C", dtpCorte.Value, "OS", "N")
 
         MsgBox("Unidade consumidora cortada com sucesso!", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Mensagem do Sistema")
+        LigDes(True)
         'Atualiza grid com dados
         cmdBuscar_Click(cmdBuscar, New System.EventArgs())
 		
@@ -742,8 +743,6 @@ Err_LigDes:
 		ilngUnidId = alngUnidId
 		istrGrupo = astrGrupo
 		
-		Call cmdBuscar_Click(cmdBuscar, New System.EventArgs())
-		
 		' Checking an option raises its CheckedChanged handler, which also sets istrGrupo. A group
 		' other than "A" or "B" leaves the options as they are.
 		If astrGrupo = "A" Then
@@ -751,6 +750,8 @@ Err_LigDes:
 		ElseIf astrGrupo = "B" Then 
 			optGrupoB.Checked = True
 		End If 
+		
+		Call cmdBuscar_Click(cmdBuscar, New System.EventArgs())
 		
 		
 		Exit Sub
