@@ -548,6 +548,20 @@ Friend Class frmConfirmaEntrega
             lblCpfCnpj.Text = ""
             lblRgIe.Text = ""
             lblSituacao.Text = ""
+            lblNumNf.Text = ""
+            lblMesAno.Text = ""
+            lblDtReaviso.Text = ""
+            lblDtPrazo.Text = ""
+            lblDtEntrega.Text = ""
+            lblSitReaviso.Text = ""
+            lblEstadoReaviso.Text = ""
+            lblDtVecto.Text = ""
+            lblValor.Text = ""
+            lblDtPagto.Text = ""
+            lblClasse.Text = ""
+            lblPedidoPrazo.Text = ""
+            lblNomeReaviso.Text = ""
+            msfReaviso.Rows = 1
             ilngConsId = 0
             ilngUnidId = 0
         Catch ex As Exception
@@ -618,7 +632,7 @@ Friend Class frmConfirmaEntrega
                         strDataEntrega = IIf(IsDBNull(row("dataentrega")), "", row("dataentrega"))
                         strSit = IIf(IsDBNull(row("sit")), "", row("sit"))
                         strDataVenc = IIf(IsDBNull(row("datavenc")), "", row("datavenc"))
-                        dblValor = IIf(IsDBNull(row("valor")), "", row("valor"))
+                        dblValor = IIf(IsDBNull(row("valor")), 0, row("valor"))
                         strDataPag = IIf(IsDBNull(row("datapag")), "", row("datapag"))
                         strCodClas = IIf(IsDBNull(row("codclas")), "", row("codclas"))
                         strDataPrazo = IIf(IsDBNull(row("dataprazo")), "", row("dataprazo"))
@@ -628,6 +642,7 @@ Friend Class frmConfirmaEntrega
                         ' read in msfReaviso_ClickEvent.
                         With msfReaviso
                             .FillStyle = MSFlexGridLib.FillStyleSettings.flexFillSingle
+                            .Rows = .Rows + 1
                             .set_TextMatrix(.Rows - 1, 0, strNome)
                             .set_TextMatrix(.Rows - 1, 1, ilngNumnf)
                             .set_TextMatrix(.Rows - 1, 2, strMesano)
@@ -639,6 +654,7 @@ Friend Class frmConfirmaEntrega
                             .set_TextMatrix(.Rows - 1, 8, VB6.Format(strDataVenc, "dd/mm/yyyy"))
                             .set_TextMatrix(.Rows - 1, 9, VB6.Format(strDataPag, "dd/mm/yyyy"))
                             .set_TextMatrix(.Rows - 1, 10, dblValor)
+                            .set_TextMatrix(.Rows - 1, 11, strCodClas)
                         End With
 
                     Next
@@ -761,7 +777,7 @@ Friend Class frmConfirmaEntrega
     Private Sub MontaGrid()
         Try
             With msfReaviso
-                .Cols = 11
+                .Cols = 12
                 .Redraw = False
 
                 .set_ColWidth(0, 3000)
@@ -775,6 +791,7 @@ Friend Class frmConfirmaEntrega
                 .set_ColWidth(8, 1000)
                 .set_ColWidth(9, 1000)
                 .set_ColWidth(10, 1000)
+                .set_ColWidth(11, 0)
 
                 .set_TextMatrix(0, 0, "Nome")
                 .set_TextMatrix(0, 1, "Fatura")
@@ -816,6 +833,7 @@ Friend Class frmConfirmaEntrega
                 strDataVencto = .get_TextMatrix(.RowSel, 8)
                 strDataPagto = .get_TextMatrix(.RowSel, 9)
                 strValor = .get_TextMatrix(.RowSel, 10)
+                strClasse = .get_TextMatrix(.RowSel, 11)
 
                 lblNumNf.Text = strFatura
                 ' Column 2 holds the month/year, not a status.
