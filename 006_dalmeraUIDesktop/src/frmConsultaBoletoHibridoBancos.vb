@@ -275,8 +275,9 @@ Public Class frmConsultaBoletoHibridoBancos
 					' reach Maximum.
 					If colNfPix.Count <> 0 Then
 						For Each objNfPixItem As ENTIDADE.entidadeNfPix In colNfPix
-							' objBanco is reused across slips. Only BAN_ID is reset before each
-							' lookup.
+							' objBanco is a new object for each slip, with only BAN_ID set before
+							' the lookup.
+							objBanco = New ENTIDADE.entidadeBanco
 							objBanco.BAN_ID = objNfPixItem.BANARREC
 
 							objBanco = Me.CarregaDadosBanco(objBanco)
@@ -365,6 +366,7 @@ ProximoRegistro:
 					colNfPix = RnNfPix.Select(objNfPix)
 					If colNfPix.Count <> 0 Then
 						For Each objNfPixItem As ENTIDADE.entidadeNfPix In colNfPix
+							objBanco = New ENTIDADE.entidadeBanco
 							objBanco.BAN_ID = objNfPixItem.BANARREC
 							objBanco = Me.CarregaDadosBanco(objBanco)
 							If objBanco.NRBCO = "756" Then
