@@ -49,6 +49,7 @@ Partial Public Class frmConsultaFaturas
         If keyData = (Keys.Control Or Keys.L) Then
             localizar.Focus()
         End If
+        Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
 
 #Region "CONSULTAR (Faturas)"
