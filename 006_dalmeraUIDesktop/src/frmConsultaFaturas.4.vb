@@ -14,7 +14,7 @@ Partial Public Class frmConsultaFaturas
         Dim entidade = New With {
        .pFiltro = txtFiltroColuna.Text.ToUpperInvariant(),
        .pColuna = CInt(cmbColunas.SelectedItem.ItemData),
-       .pDouble = 0.0
+       .pDouble = If((tipo = "MaiorIgual" OrElse tipo = "MenorIgual") AndAlso IsNumeric(txtFiltroColuna.Text), CDbl(txtFiltroColuna.Text), 0.0)
         }
 
         Dim resultadoLinha As IEnumerable(Of DataGridViewRow)
@@ -53,7 +53,7 @@ Partial Public Class frmConsultaFaturas
                                  .Select(Function(e) e.row)
 
             ' CDbl needs every cell in the chosen column to be numeric text. The comparison is
-            ' against entidade.pDouble, not the typed filter text.
+            ' against entidade.pDouble, the typed filter text read as a number.
             Case "MaiorIgual"
                 resultadoLinha = pLinhasDataGridView _
                                  .Cast(Of DataGridViewRow)() _
@@ -129,14 +129,18 @@ Partial Public Class frmConsultaFaturas
         Dim vCelGran = PictureBox1.CreateGraphics
         Dim vFonte = New Font("Tahoma", 8.25F)
         Dim tamanhoString As Integer = 0
-        Do
-            iCoLuna += 1
-            tamanhoString = vCelGran.MeasureString(vCElCorM.PadRight(10) & stringValor.PadLeft(iCoLuna), vFonte).Width
-            If tamanhoString > tamanhoColuna Then
-                iCoLuna -= 1
-            End If
-        Loop While tamanhoString < tamanhoColuna
-        vCelGran.Dispose()
+        Try
+            Do
+                iCoLuna += 1
+                tamanhoString = vCelGran.MeasureString(vCElCorM.PadRight(10) & stringValor.PadLeft(iCoLuna), vFonte).Width
+                If tamanhoString > tamanhoColuna Then
+                    iCoLuna -= 1
+                End If
+            Loop While tamanhoString < tamanhoColuna
+        Finally
+            vCelGran.Dispose()
+            vFonte.Dispose()
+        End Try
         Return vCElCorM.PadRight(10) & stringValor.PadLeft(iCoLuna)
     End Function
     ''' <summary>
@@ -154,13 +158,13 @@ Partial Public Class frmConsultaFaturas
 
         Dim Empresa As New entidadeEmpresa
         Dim repositorioEmpresa As New repositorioEmpresa
-        ' The configured value is read as "MM/yyyy", so "03/2024" gives "2024" & "03" = "202403".
-        ' A value shorter than 7 characters makes Substring throw, which lands in the Catch below.
-        Dim mesAno = GetConfig("mes.ano.faturamento", Nothing, Nothing, "").ToString.Substring(3, 4) & GetConfig("mes.ano.faturamento", Nothing, Nothing, "").ToString.Substring(0, 2)
-
         Dim vTitulo As String
         Try
-            Dim rptDoc As New CrystalDecisions.CrystalReports.Engine.ReportDocument()
+            ' The configured value is read as "MM/yyyy", so "03/2024" gives "2024" & "03" = "202403".
+            ' A value shorter than 7 characters makes Substring throw, which lands in the Catch below.
+            Dim mesAno = GetConfig("mes.ano.faturamento", Nothing, Nothing, "").ToString.Substring(3, 4) & GetConfig("mes.ano.faturamento", Nothing, Nothing, "").ToString.Substring(0, 2)
+
+            Dim rptDoc As CrystalDecisions.CrystalReports.Engine.ReportDocument = Nothing
             vTitulo = pNomeRelatorio & " (" & dtpMesAnoDe.Text & " até " & dtpMesAnoAte.Text & ")" & pFiltroRelatorio
             If vNomeRPT = "rptRelFaturas_Filtro" Then
                 dt = New DataTable
@@ -236,8 +240,10 @@ Partial Public Class frmConsultaFaturas
                     frmViewRelatorios.rpt = rptDoc
                     frmViewRelatorios.CRViewer.Zoom(100)
                     frmViewRelatorios.Text = "Relatório"
-                    frmViewRelatorios.ShowDialog()
                     frmViewRelatorios.WindowState = FormWindowState.Maximized
+                    frmViewRelatorios.ShowDialog()
+                    rptDoc.Close()
+                    rptDoc.Dispose()
                 Else
                     MessageBox.Show("Não há registros para o relatório escolhido! ", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Exit Sub
@@ -261,10 +267,10 @@ Partial Public Class frmConsultaFaturas
                 MessageBox.Show("Nenhum dado para ser importado!", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             End If
-            ' Opens at the last folder used. An empty path is the only case treated as no
-            ' selection.
+            ' Opens at the last folder used. Cancelling the dialog or an empty path is treated as
+            ' no selection.
             fbdExportar.SelectedPath = pPastaSelecionada
-            fbdExportar.ShowDialog()
+            If fbdExportar.ShowDialog() <> DialogResult.OK Then Exit Sub
 
             If fbdExportar.SelectedPath = "" Then
                 MessageBox.Show("É necessário selecionar uma pasta para salvar o arquivo!", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Warning)
