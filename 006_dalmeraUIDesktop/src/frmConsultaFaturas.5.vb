@@ -41,8 +41,8 @@ Partial Public Class frmConsultaFaturas
             For iRowIndex As Integer = 0 To dgvFaturas.Rows.Count - 1
                 For iColIndex As Integer = 0 To dgvFaturas.Columns.Count - 1
                     ' Every column is written, hidden ones too. A cell whose Value is Nothing
-                    ' throws here and stops the export.
-                    objWorkSheet.Cells(iRowIndex + 2, iColIndex + 1) = dgvFaturas.Rows(iRowIndex).Cells(iColIndex).Value.ToString.Replace("R$", "").Trim
+                    ' is written as an empty string.
+                    objWorkSheet.Cells(iRowIndex + 2, iColIndex + 1) = Convert.ToString(dgvFaturas.Rows(iRowIndex).Cells(iColIndex).Value).Replace("R$", "").Trim
                 Next
             Next
 
