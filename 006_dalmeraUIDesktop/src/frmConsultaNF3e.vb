@@ -167,7 +167,7 @@ Public Class frmConsultaNF3e
 					' becomes "chNF3e":"ABC","dados", and the loop below turns that into ABC. If
 					' the kept text is shorter than two characters, Remove throws and the Catch
 					' ends the whole listing.
-					Dim lStrJson As String = objDr.Item("jsondadossefaz").Replace("xml", "[").Split("[")(0).Remove((objDr.Item("jsondadossefaz").Replace("xml", "[").Split("["))(0).Length - 2).Replace("{", "")
+					Dim lStrJson As String = If(IsDBNull(objDr.Item("jsondadossefaz")), "", objDr.Item("jsondadossefaz").Replace("xml", "[").Split("[")(0).Remove((objDr.Item("jsondadossefaz").Replace("xml", "[").Split("["))(0).Length - 2).Replace("{", ""))
 					Dim lArrJson() = lStrJson.Split(",")
 					Dim lItemJson As String
 					Dim lChNF3e As String = ""
