@@ -34,6 +34,7 @@ Public Class frmConsultaNF3ePendente
             Me.Cursor = Cursors.WaitCursor
 
             lvwNF3ePendente.Items.Clear()
+            lvwNF3ePendente.ListViewItemSorter = Nothing
 
             strSql = ""
             ' Both branches build a UNION of two disjoint halves. The first takes invoices with no
