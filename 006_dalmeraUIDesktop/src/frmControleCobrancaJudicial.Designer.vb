@@ -116,7 +116,7 @@ Partial Class frmControleCobrancaJudicial
 		Me.txtNome.BackColor = System.Drawing.SystemColors.Control
 		Me.txtNome.Cursor = System.Windows.Forms.Cursors.IBeam
 		Me.txtNome.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-		Me.txtNome.ForeColor = System.Drawing.SystemColors.Control
+		Me.txtNome.ForeColor = System.Drawing.SystemColors.WindowText
 		Me.txtNome.Location = New System.Drawing.Point(144, 42)
 		Me.txtNome.MaxLength = 0
 		Me.txtNome.Name = "txtNome"
