@@ -455,7 +455,7 @@ Friend Class frmControleUltrapassagemDevolucao
                     If IIf(String.IsNullOrEmpty(lvItem.SubItems(2).Text), " ", lvItem.SubItems(2).Text) = "CONS.DEVOL.FORA PONTA" Then
                         cmbDecricao.SelectedIndex = 1
                     End If
-                    If IIf(String.IsNullOrEmpty(lvItem.SubItems(2).Text), " ", lvItem.SubItems(2).Text) = "CONS.DEVOL.FORA PONTA" Then
+                    If IIf(String.IsNullOrEmpty(lvItem.SubItems(1).Text), " ", lvItem.SubItems(1).Text) = "0302010043" Then
                         cmbDecricao.SelectedIndex = 2
                     End If
                     If IIf(String.IsNullOrEmpty(lvItem.SubItems(2).Text), " ", lvItem.SubItems(2).Text) = "CONS.ULTRAP.FORA PONTA" Then
