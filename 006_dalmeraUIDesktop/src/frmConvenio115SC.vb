@@ -271,9 +271,10 @@ Partial Friend Class frmConvenio115SC
                         strSql = ""
                         strSql = strSql & "SELECT `zona`, `livro`, `conta`, `cons_id`, `unid_id`,`uf` "
                         strSql = strSql & "  FROM `uc_faturamento` "
+                        uf = ""
                         ' The unit is matched by id and by the padded zona, livro and conta, so
-                        ' the stored values must use the same padding. uf is not cleared per
-                        ' invoice; when no row matches, the previous invoice's value is written,
+                        ' the stored values must use the same padding. uf is cleared per
+                        ' invoice; when no row matches, it is written blank,
                         ' and when several rows match, the last one wins.
                         strSql = strSql & " WHERE `id` = " & uni_id
                         strSql = strSql & "   AND `zona`    = '" & EscapaSql(Zona) & "' "
@@ -291,8 +292,10 @@ Partial Friend Class frmConvenio115SC
                         strSql = ""
                         strSql = strSql & "SELECT `consreg`, `nome`, `cgc`, `insc` "
                         strSql = strSql & "  FROM `consum` "
-                        ' inscricao and nome are not cleared per invoice either, so a missing
-                        ' consum row repeats the previous invoice's values.
+                        inscricao = ""
+                        nome = ""
+                        ' inscricao and nome are cleared per invoice too, so a missing
+                        ' consum row leaves them blank.
                         strSql = strSql & " WHERE `consreg` = " & lngUnidade
                         objRepOrigem.QUERY_NAME = strSql
                         dttAux = objRepConsultaOrigem.Consultar(objRepOrigem)
@@ -448,6 +451,7 @@ Partial Friend Class frmConvenio115SC
                 MsgBox("Preenchimento do arquivo Mestre é obrigatório.", vbInformation, "Mensagem do Sistema")
             End If
         Catch ex As Exception
+            If intArquivo > 0 Then FileClose(intArquivo)
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdGerarMestre_Click" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -529,9 +533,21 @@ Partial Friend Class frmConvenio115SC
                         strTrabalho = strTrabalho & "SELECT `zona`, `livro`, `conta`, `cons_id`, `unid_id`, "
                         strTrabalho = strTrabalho & "       `uf`, `cep`, `cidade`, `bairro`, `end`, `numero`, `complement`, `quadra`, `lote` "
                         strTrabalho = strTrabalho & "  FROM `uc_faturamento` "
+                        strUF = ""
+                        strEndCep = ""
+                        strCid = ""
+                        strEndBairro = ""
+                        strEnd = ""
+                        strNumero = ""
+                        strQuadra = ""
+                        strLote = ""
+                        strEndCom = ""
+                        strEmpresa = ""
+                        strFone = ""
+                        strEndLot = ""
                         ' intZona holds unid_id and is matched against uc_faturamento.id. The
-                        ' address and phone variables are not cleared per invoice, so a missing
-                        ' row repeats the previous invoice's values.
+                        ' address and phone variables are cleared per invoice, so a missing
+                        ' row leaves them blank.
                         strTrabalho = strTrabalho & " WHERE `id` = " & intZona
                         strTrabalho = strTrabalho & "   AND `zona`    = '" & EscapaSql(Zona) & "' "
                         strTrabalho = strTrabalho & "   AND `livro`   = '" & EscapaSql(Livro) & "' "
@@ -618,6 +634,7 @@ Partial Friend Class frmConvenio115SC
                 MsgBox("Preenchimento do arquivo de Cadastro é obrigatório.", vbInformation, "Mensagem do Sistema")
             End If
         Catch ex As Exception
+            If intArquivoCadastro > 0 Then FileClose(intArquivoCadastro)
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdGerarCadastro_Click" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -924,6 +941,7 @@ Partial Friend Class frmConvenio115SC
                 txtItens.Focus()
             End If
         Catch ex As Exception
+            If intArquivoItens > 0 Then FileClose(intArquivoItens)
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdGerarItens_Click" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
