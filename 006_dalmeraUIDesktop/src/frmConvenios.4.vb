@@ -313,9 +313,9 @@ Partial Friend Class frmConvenios
 
                         ' A flag of P is shown as FATURADA and X as ANTECIPAÇÃO/BAIXA MANUAL. Any
                         ' other value leaves the status column blank.
-                        If dr("flg") = "P" Then
+                        If Not IsDBNull(dr("flg")) AndAlso dr("flg") = "P" Then
                             strFlg = "FATURADA"
-                        ElseIf dr("flg") = "X" Then
+                        ElseIf Not IsDBNull(dr("flg")) AndAlso dr("flg") = "X" Then
                             strFlg = "ANTECIPAÇÃO/BAIXA MANUAL"
                         Else
                             strFlg = ""
@@ -414,6 +414,7 @@ Partial Friend Class frmConvenios
         Catch ex As Exception
             ' Inside a Catch block, Err holds the caught exception, so Err.Description is that
             ' exception's message. The routine name is added to tell this error apart from others.
+            Me.Cursor = System.Windows.Forms.Cursors.Default
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: BuscaDados", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
