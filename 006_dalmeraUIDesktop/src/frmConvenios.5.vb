@@ -192,12 +192,13 @@ Partial Friend Class frmConvenios
 							.TextMatrix(.RowSel, 4) = VB6.Format(dtConvIni.Value, "dd/mm/yyyy")
 							.TextMatrix(.RowSel, 5) = VB6.Format(dtConvFim.Value, "dd/mm/yyyy")
 							' Column 8 holds the stored record id. Above zero means the row
-							' already exists, so it becomes "Alterado" with the change date in
-							' column 10. Otherwise it is "Novo" with the insert date in column 9.
-							' An empty or non-numeric id, or one above 32767, makes CShort throw
+							' already exists, so it becomes "Alterado", unless it is already
+							' "Cancelado" or "Removido", with the change date in column 10.
+							' Otherwise it is "Novo" with the insert date in column 9.
+							' An empty or non-numeric id makes CLng throw
 							' into the Catch.
-							If CShort(.TextMatrix(.RowSel, 8)) > 0 Then
-								.TextMatrix(.RowSel, 6) = "Alterado"
+							If CLng(.TextMatrix(.RowSel, 8)) > 0 Then
+								If .TextMatrix(.RowSel, 6) <> "Cancelado" And .TextMatrix(.RowSel, 6) <> "Removido" Then .TextMatrix(.RowSel, 6) = "Alterado"
 								.TextMatrix(.RowSel, 10) = VB6.Format(Now, "dd/mm/yyyy")
 							Else
 								.TextMatrix(.RowSel, 6) = "Novo"
@@ -224,8 +225,8 @@ Partial Friend Class frmConvenios
 							.TextMatrix(.RowSel, 4) = VB6.Format(dtDivIni.Value, "dd/mm/yyyy")
 							.TextMatrix(.RowSel, 5) = VB6.Format(dtDivFim.Value, "dd/mm/yyyy")
 							
-							If CShort(.TextMatrix(.RowSel, 8)) > 0 Then
-								.TextMatrix(.RowSel, 6) = "Alterado"
+							If CLng(.TextMatrix(.RowSel, 8)) > 0 Then
+								If .TextMatrix(.RowSel, 6) <> "Cancelado" And .TextMatrix(.RowSel, 6) <> "Removido" Then .TextMatrix(.RowSel, 6) = "Alterado"
 								.TextMatrix(.RowSel, 10) = VB6.Format(Now, "dd/mm/yyyy")
 							Else
 								.TextMatrix(.RowSel, 6) = "Novo"
@@ -251,8 +252,8 @@ Partial Friend Class frmConvenios
 							.TextMatrix(.RowSel, 4) = VB6.Format(dtTaxIni.Value, "dd/mm/yyyy")
 							.TextMatrix(.RowSel, 5) = VB6.Format(dtTaxFim.Value, "dd/mm/yyyy")
 							
-							If CShort(.TextMatrix(.RowSel, 8)) > 0 Then
-								.TextMatrix(.RowSel, 6) = "Alterado"
+							If CLng(.TextMatrix(.RowSel, 8)) > 0 Then
+								If .TextMatrix(.RowSel, 6) <> "Cancelado" And .TextMatrix(.RowSel, 6) <> "Removido" Then .TextMatrix(.RowSel, 6) = "Alterado"
 								.TextMatrix(.RowSel, 10) = VB6.Format(Now, "dd/mm/yyyy")
 							Else
 								.TextMatrix(.RowSel, 6) = "Novo"
@@ -318,7 +319,7 @@ Partial Friend Class frmConvenios
 								' A stored row is only marked "Cancelado" with the date in column
 								' 11 and stays in the grid. An unsaved row cannot be cancelled,
 								' only removed through cmdDel_Click, which asks nothing further.
-								If CShort(.TextMatrix(.RowSel, 8)) > 0 Then
+								If CLng(.TextMatrix(.RowSel, 8)) > 0 Then
 									'Gravar em banco, já foi gravado registro"TextMatrix(.RowSel, 8)" = iId
 									If MsgBox("Confirma cancelar " & Microsoft.VisualBasic.Right(sConv, 1) & " " & sConv & "? esta operação não poderá ser estornada!", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, "Mensagem do Sistema") = MsgBoxResult.Yes Then
 										.TextMatrix(.RowSel, 6) = "Cancelado"
@@ -348,7 +349,7 @@ Partial Friend Class frmConvenios
 					ElseIf cmdAlt.Text = "&Alterar" Then 	 'Cancelar
 						If .RowSel > 0 Then
 							If .Rows > 1 Then
-								If CShort(.TextMatrix(.RowSel, 8)) > 0 Then
+								If CLng(.TextMatrix(.RowSel, 8)) > 0 Then
 									'Gravar em banco, já foi gravado registro"TextMatrix(.RowSel, 8)" = iId
 									If MsgBox("Confirma cancelar " & Microsoft.VisualBasic.Right(sConv, 1) & " " & sConv & "? esta operação não poderá ser estornada!", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, "Mensagem do Sistema") = MsgBoxResult.Yes Then
 										.TextMatrix(.RowSel, 6) = "Cancelado"
@@ -378,7 +379,7 @@ Partial Friend Class frmConvenios
 					ElseIf cmdAlt.Text = "&Alterar" Then 	 'Cancelar
 						If .RowSel > 0 Then
 							If .Rows > 1 Then
-								If CShort(.TextMatrix(.RowSel, 8)) > 0 Then
+								If CLng(.TextMatrix(.RowSel, 8)) > 0 Then
 									'Gravar em banco, já foi gravado registro"TextMatrix(.RowSel, 8)" = iId
 									If MsgBox("Confirma cancelar " & Microsoft.VisualBasic.Right(sConv, 1) & " " & sConv & "? esta operação não poderá ser estornada!", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, "Mensagem do Sistema") = MsgBoxResult.Yes Then
 										.TextMatrix(.RowSel, 6) = "Cancelado"
@@ -413,11 +414,11 @@ Partial Friend Class frmConvenios
 							' Subtracts the row's value from the amount shown in this tab's
 							' txtValor, e.g. 1500 − 200 leaves 1300 in Standard format. If either
 							' text fails CDbl, the Catch runs before the row is touched.
-							txtValor((iInd)).Text = VB6.Format(CDbl(txtValor((iInd)).Text) - CDbl(.TextMatrix(.RowSel, 3)), "Standard")
+							If .TextMatrix(.RowSel, 6) <> "Removido" Then txtValor((iInd)).Text = VB6.Format(CDbl(txtValor((iInd)).Text) - CDbl(.TextMatrix(.RowSel, 3)), "Standard")
 							' Stored rows stay in the grid marked "Removido", with the removal
 							' date in column 12 taken from gDtBcoDados rather than Now, so the row
 							' count is unchanged. Unsaved rows are dropped outright.
-							If CShort(.TextMatrix(.RowSel, 8)) > 0 Then
+							If CLng(.TextMatrix(.RowSel, 8)) > 0 Then
 								.TextMatrix(.RowSel, 6) = "Removido"
 								.TextMatrix(.RowSel, 12) = VB6.Format(gDtBcoDados, "dd/mm/yyyy")
 							Else
@@ -435,8 +436,8 @@ Partial Friend Class frmConvenios
 				With msfDiv
 					If .RowSel > 0 Then
 						If .Rows >= 2 Then
-							txtValor((iInd)).Text = VB6.Format(CDbl(txtValor((iInd)).Text) - CDbl(.TextMatrix(.RowSel, 3)), "Standard")
-							If CShort(.TextMatrix(.RowSel, 8)) > 0 Then
+							If .TextMatrix(.RowSel, 6) <> "Removido" Then txtValor((iInd)).Text = VB6.Format(CDbl(txtValor((iInd)).Text) - CDbl(.TextMatrix(.RowSel, 3)), "Standard")
+							If CLng(.TextMatrix(.RowSel, 8)) > 0 Then
 								.TextMatrix(.RowSel, 6) = "Removido"
 								.TextMatrix(.RowSel, 12) = VB6.Format(gDtBcoDados, "dd/mm/yyyy")
 							Else
@@ -454,8 +455,8 @@ Partial Friend Class frmConvenios
 				With msftax
 					If .RowSel > 0 Then
 						If .Rows >= 2 Then
-							txtValor((iInd)).Text = VB6.Format(CDbl(txtValor((iInd)).Text) - CDbl(.TextMatrix(.RowSel, 3)), "Standard")
-							If CShort(.TextMatrix(.RowSel, 8)) > 0 Then
+							If .TextMatrix(.RowSel, 6) <> "Removido" Then txtValor((iInd)).Text = VB6.Format(CDbl(txtValor((iInd)).Text) - CDbl(.TextMatrix(.RowSel, 3)), "Standard")
+							If CLng(.TextMatrix(.RowSel, 8)) > 0 Then
 								.TextMatrix(.RowSel, 6) = "Removido"
 								.TextMatrix(.RowSel, 12) = VB6.Format(gDtBcoDados, "dd/mm/yyyy")
 							Else
