@@ -14,6 +14,9 @@ Partial Friend Class frmConvenios
             ' same steps against its own grid and date pickers, so a change to one branch usually
             ' belongs in all three.
             ind = sstConvDivTaxas.SelectedIndex
+            ' The tab caption lowercased less its last letter, whose own last letter is the article:
+            ' "Taxas" gives "taxa", so the prompt reads "cancelar a taxa".
+            strTXT = LCase(Strings.Left(sstConvDivTaxas.TabPages(ind).Text, Len(sstConvDivTaxas.TabPages(ind).Text) - 1))
             If ind = 0 Then
                 ' In edit mode this button discards the edit. Fields are cleared and the buttons
                 ' re-enabled without writing to the grid row, and LigaDesTab gets True to undo the
@@ -199,14 +202,6 @@ Partial Friend Class frmConvenios
                                 If v_status = "PAGO" Then
                                 Else
                                     'REGISTRO LIBERADO PARA EDICAO
-                                    If CInt(.get_TextMatrix(.RowSel, 8)) > 0 Then
-                                        ' A saved row is marked "Alterado" and dated in column 12
-                                        ' as soon as editing starts, before the user confirms.
-                                        ' Cancelling or aborting the edit later does not restore
-                                        ' these two cells here.
-                                        .set_TextMatrix(.RowSel, 6, "Alterado")
-                                        .set_TextMatrix(.RowSel, 12, VB6.Format(DateTime.Now, "dd/mm/yyyy"))
-                                    End If
                                     cmbCodigos(ind).Text = .get_TextMatrix(.RowSel, 1) & " - " & .get_TextMatrix(.RowSel, 2)
                                     txtValor(ind).Text = .get_TextMatrix(.RowSel, 3)
                                     ' The cell text, written as dd/mm/yyyy, is converted to a date
@@ -260,11 +255,12 @@ Partial Friend Class frmConvenios
                             .set_TextMatrix(.RowSel, 3, VB6.Format(txtValor(ind).Text, "Standard"))
                             .set_TextMatrix(.RowSel, 4, VB6.Format(dtConvIni.Value, "dd/mm/yyyy"))
                             .set_TextMatrix(.RowSel, 5, VB6.Format(dtConvFim.Value, "dd/mm/yyyy"))
-                            ' Saved rows get status "Alterado", the change date in column 10 and
-                            ' the reason in column 17. New rows get "Novo" and the date in column
-                            ' 9, and the reason typed for them is not stored.
+                            ' Saved rows get status "Alterado" (a cancelled or removed row keeps its
+                            ' status), the change date in column 10 and the reason in column 17. New
+                            ' rows get "Novo" and the date in column 9, and the reason typed for them
+                            ' is not stored.
                             If CInt(.get_TextMatrix(.RowSel, 8)) > 0 Then
-                                .set_TextMatrix(.RowSel, 6, "Alterado")
+                                If .get_TextMatrix(.RowSel, 6) <> "Cancelado" And .get_TextMatrix(.RowSel, 6) <> "Removido" Then .set_TextMatrix(.RowSel, 6, "Alterado")
                                 .set_TextMatrix(.RowSel, 10, VB6.Format(Date.Now, "dd/mm/yyyy"))
                                 .set_TextMatrix(.RowSel, 17, gstrSmotivo)
                                 gstrSmotivo = ""
@@ -302,12 +298,6 @@ Partial Friend Class frmConvenios
                                 If v_status = "PAGO" Then
                                 Else
                                     'REGISTRO LIBERADO PARA EDICAO
-                                    If CInt(.get_TextMatrix(.RowSel, 8)) > 0 Then
-                                        ' As on the first tab, a saved row is marked and dated in
-                                        ' column 12 before the user confirms the edit.
-                                        .set_TextMatrix(.RowSel, 6, "Alterado")
-                                        .set_TextMatrix(.RowSel, 12, VB6.Format(DateTime.Now, "dd/mm/yyyy"))
-                                    End If
                                     cmbCodigos(ind).Text = .get_TextMatrix(.RowSel, 1) & " - " & .get_TextMatrix(.RowSel, 2)
                                     txtValor(ind).Text = .get_TextMatrix(.RowSel, 3)
                                     dtDivIni.Value = .get_TextMatrix(.RowSel, 4)
@@ -351,7 +341,7 @@ Partial Friend Class frmConvenios
                             ' Saved rows store the reason in column 17. New rows only get "Novo"
                             ' and the date in column 9.
                             If CInt(.get_TextMatrix(.RowSel, 8)) > 0 Then
-                                .set_TextMatrix(.RowSel, 6, "Alterado")
+                                If .get_TextMatrix(.RowSel, 6) <> "Cancelado" And .get_TextMatrix(.RowSel, 6) <> "Removido" Then .set_TextMatrix(.RowSel, 6, "Alterado")
                                 .set_TextMatrix(.RowSel, 10, VB6.Format(Date.Now, "dd/mm/yyyy"))
                                 .set_TextMatrix(.RowSel, 17, gstrSmotivo)
                                 gstrSmotivo = ""
@@ -384,12 +374,6 @@ Partial Friend Class frmConvenios
                                 If v_status = "PAGO" Then
                                 Else
                                     'REGISTRO LIBERADO PARA EDICAO
-                                    If CInt(.get_TextMatrix(.RowSel, 8)) > 0 Then
-                                        ' As on the first tab, a saved row is marked and dated in
-                                        ' column 12 before the user confirms the edit.
-                                        .set_TextMatrix(.RowSel, 6, "Alterado")
-                                        .set_TextMatrix(.RowSel, 12, VB6.Format(DateTime.Now, "dd/mm/yyyy"))
-                                    End If
                                     cmbCodigos(ind).Text = .get_TextMatrix(.RowSel, 1) & " - " & .get_TextMatrix(.RowSel, 2)
                                     txtValor(ind).Text = .get_TextMatrix(.RowSel, 3)
                                     dtTaxIni.Value = .get_TextMatrix(.RowSel, 4)
@@ -433,7 +417,7 @@ Partial Friend Class frmConvenios
                             ' Saved rows store the reason in column 17. New rows only get "Novo"
                             ' and the date in column 9.
                             If CInt(.get_TextMatrix(.RowSel, 8)) > 0 Then
-                                .set_TextMatrix(.RowSel, 6, "Alterado")
+                                If .get_TextMatrix(.RowSel, 6) <> "Cancelado" And .get_TextMatrix(.RowSel, 6) <> "Removido" Then .set_TextMatrix(.RowSel, 6, "Alterado")
                                 .set_TextMatrix(.RowSel, 10, VB6.Format(Date.Now, "dd/mm/yyyy"))
                                 .set_TextMatrix(.RowSel, 17, gstrSmotivo)
                                 gstrSmotivo = ""
