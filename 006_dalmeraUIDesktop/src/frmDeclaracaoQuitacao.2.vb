@@ -348,11 +348,9 @@ Partial Friend Class frmDeclaracaoQuitacao
 
                                         Call JaExisteGrade_Quitacao(0, iConsId, sZona, sLivro, sConta, 0, "")
                                         If bQuitacao Then IsDebSub = True
-                                        ' This takes the last four characters of mesano as the
-                                        ' year, while the check at 338 uses the due-date year.
-                                        ' The two keys match only if mesano ends in the
-                                        ' invoice's due year.
-                                        Call JaExisteGrade_Quitacao(1, iConsId, sZona, sLivro, sConta, 0, Microsoft.VisualBasic.Right(sMesAno, 4))
+                                        ' This uses the due-date year, the same key as the
+                                        ' year rows added to lsvDia below.
+                                        Call JaExisteGrade_Quitacao(1, iConsId, sZona, sLivro, sConta, 0, Year(DataVenc))
                                         If bQuitacao Then
                                             IsDebSub = True
                                         Else
