@@ -6,6 +6,8 @@ Imports System.ComponentModel
 Partial Friend Class frmDeclaracaoQuitacao
     Inherits System.Windows.Forms.Form
 
+    Private mblnMarcandoRotas As Boolean
+
     Private Sub ValidaDadosGrade()
         Try
             Dim lintCont1 As Integer
@@ -89,7 +91,7 @@ Partial Friend Class frmDeclaracaoQuitacao
 
             With lsvFaturas
                 lintUltReg = .Items.Count - 1
-                For lintCont = 0 To lintUltReg
+                For lintCont = lintUltReg To 0 Step -1
                     llngIdC = CType(.Items.Item(lintCont).SubItems(1).Text, Integer)
                     lstrZon = .Items.Item(lintCont).SubItems(2).Text
                     lstrLiv = .Items.Item(lintCont).SubItems(3).Text
@@ -103,8 +105,6 @@ Partial Friend Class frmDeclaracaoQuitacao
                                 MontaGrande(0)
                             End If
                         End If
-
-                        lintCont = lintUltReg
                     End If
                 Next
             End With
@@ -160,24 +160,28 @@ Partial Friend Class frmDeclaracaoQuitacao
             With lsvRotas
                 Dim lintI As Short
 
+                If mblnMarcandoRotas Then Exit Sub
+                mblnMarcandoRotas = True
                 If item.Text = "Todas as rotas" Then
-                    If .Items(1).Checked = True Then
+                    If e.NewValue = CheckState.Checked Then
                         For lintI = 1 To .Items.Count - 1
                             .Items(lintI).Checked = True
                         Next
-                    ElseIf .Items(1).Checked = False Then
+                    ElseIf e.NewValue = CheckState.Unchecked Then
                         For lintI = 1 To .Items.Count - 1
                             .Items(lintI).Checked = False
                         Next
                     End If
                 Else
-                    If item.Checked = False Then
-                        .Items(1).Checked = False
+                    If e.NewValue = CheckState.Unchecked Then
+                        .Items(0).Checked = False
                     End If
                 End If
+                mblnMarcandoRotas = False
             End With
 
         Catch ex As Exception
+            mblnMarcandoRotas = False
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: lsvRotas_ItemCheck", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
