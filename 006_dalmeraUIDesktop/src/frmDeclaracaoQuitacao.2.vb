@@ -58,12 +58,11 @@ Partial Friend Class frmDeclaracaoQuitacao
                 With lsvRotas
 
                     If .Items.Count > 0 Then
-                        ' The route filter is built only when the item at index 1 is
-                        ' unchecked. Items 0 and 1 never add a route, because the loop starts
-                        ' at 2.
-                        If .Items(1).Checked = False Then
+                        ' The route filter is built only when "Todas as rotas", at index 0,
+                        ' is unchecked; the routes follow it from index 1.
+                        If .Items(0).Checked = False Then
 
-                            For i = 2 To .Items.Count - 1
+                            For i = 1 To .Items.Count - 1
 
                                 If .Items.Item(i).Checked = True Then
 

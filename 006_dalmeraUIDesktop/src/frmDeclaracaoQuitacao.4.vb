@@ -26,12 +26,12 @@ Partial Class frmDeclaracaoQuitacao
         Try
             'Limpar Tabela Temporaria
             strSql = ""
-            strSql = strSql & "DELETE FROM `AUX_REL_DECLARACAO_DEBITO` "
+            strSql = strSql & "DELETE FROM `AUX_REL_DECLARACAO_DEBITO` WHERE NM_USUARIO = '" & My.Computer.Name & "' "
             entidadeLocal.QUERY_NAME = strSql
             repositorioLocal.Execute(entidadeLocal)
 
             strSql = ""
-            strSql = strSql & "DELETE FROM `AUX_REL_DECLARACAO_DEBITO_FATURAS` "
+            strSql = strSql & "DELETE FROM `AUX_REL_DECLARACAO_DEBITO_FATURAS` WHERE NM_USUARIO = '" & My.Computer.Name & "' "
             entidadeLocal.QUERY_NAME = strSql
             repositorioLocal.Execute(entidadeLocal)
 
@@ -43,8 +43,8 @@ Partial Class frmDeclaracaoQuitacao
             If chkRota.CheckState = CheckState.Checked Then
                 With lsvRotas
                     If .Items.Count > 0 Then
-                        If .Items.Item(1).Checked = False Then
-                            For IRota = 2 To .Items.Count - 1
+                        If .Items.Item(0).Checked = False Then
+                            For IRota = 1 To .Items.Count - 1
                                 If .Items.Item(IRota).Checked = True Then
                                     pStringRota = pStringRota & Chr(34) & SqlTexto(.Items.Item(IRota).Text) & Chr(34) & ","
                                 End If
@@ -142,7 +142,15 @@ Partial Class frmDeclaracaoQuitacao
             strSql = strSql & "               AND `uc_faturamento`.`livro` = `declaracao_debito_faturas`.`livro` "
             strSql = strSql & "               AND `uc_faturamento`.`conta` = `declaracao_debito_faturas`.`conta` )"
 
-            strSql = strSql & pFiltroRota
+            If Len(pFiltroRota) > 0 Then
+                strSql = strSql & " AND EXISTS(SELECT * FROM `declaracao_debito` "
+                strSql = strSql & "             WHERE `declaracao_debito`.`cons_id` = `declaracao_debito_faturas`.`cons_id` "
+                strSql = strSql & "               AND `declaracao_debito`.`zona` = `declaracao_debito_faturas`.`zona` "
+                strSql = strSql & "               AND `declaracao_debito`.`livro` = `declaracao_debito_faturas`.`livro` "
+                strSql = strSql & "               AND `declaracao_debito`.`conta` = `declaracao_debito_faturas`.`conta` "
+                strSql = strSql & "               AND `declaracao_debito`.`ano` = `declaracao_debito_faturas`.`ano` "
+                strSql = strSql & pFiltroRota & ")"
+            End If
 
             objAtualizaBancoDados.QUERY_NAME = strSql
             repositorioAtualizaBancoDados.Execute(objAtualizaBancoDados)
