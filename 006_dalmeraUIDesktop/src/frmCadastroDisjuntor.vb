@@ -121,7 +121,8 @@ Friend Class frmCadastroDisjuntor
                 If txtId.Text <> "0" Then
                     If lUpdate() Then
                         MessageBox.Show("Disjuntor atualizada com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                        lista = objRepositorio.SelectMax(objDisjuntor)
+                        objDisjuntor.ID = CInt(txtId.Text)
+                        lista = objRepositorio.Select(objDisjuntor)
                         For Each pDisjuntor As ENTIDADE.entidadeDisjuntor In lista
                             txtId.Text = CInt(IIf(IsDBNull(pDisjuntor.ID), 0, pDisjuntor.ID))
                         Next
