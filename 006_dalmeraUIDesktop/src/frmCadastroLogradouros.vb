@@ -101,8 +101,8 @@ Friend Partial Class frmCadastroLogradouros
         End Try
     End Sub
     ''' <summary>
-    ''' The form goes back to browse mode before the insert is tried, so a failed save leaves the
-    ''' typed values in a disabled frame.
+    ''' The form goes back to browse mode only after a successful insert, so a failed save leaves
+    ''' the typed values editable for another try.
     ''' </summary>
     Private Sub cmdSalvar_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSalvar.Click
         Try
@@ -151,8 +151,10 @@ Friend Partial Class frmCadastroLogradouros
                                 MessageBox.Show("Logradouro excluído com sucesso!", "Confirmação de Exclusão", MessageBoxButtons.OK, MessageBoxIcon.Information)
                             End If
                             lAtualizaList()
-                            Dim x As String = lvwLogradouros.FocusedItem.Text.Trim
-                            lEdit(x)
+                            If lvwLogradouros.Items.Count > 0 Then
+                                Dim x As String = lvwLogradouros.FocusedItem.Text.Trim
+                                lEdit(x)
+                            End If
                         Else
                             ' vMsg is filled by the usage check and names what holds the code.
                             MessageBox.Show("Este código esta sendo usado por " & vMsg & " e por isso não pode ser excluído!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
