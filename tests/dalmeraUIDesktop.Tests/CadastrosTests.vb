@@ -243,6 +243,64 @@ Partial Public Class EventosTelasTests
                 repositorioBase.Executar(apagar)
             End Try
         End Sub
+
+        ' Contas de Contabilização: a month with a member's and a non-member's invoice of one class, exported to Excel:
+        ' each total is booked only in the accounts of its own kind (member or non-member), not in both.
+        <Fact>
+        Public Sub ContasContabilizacao_ExportaCadaTotalSoNasContasDoSeuTipo()
+            Const limpa As String = "DELETE FROM `nf` WHERE `anomes_fat` = 209911; DELETE FROM `contas_contabil` WHERE `id_tipo_servico` = '02'"
+            Dim pasta = IO.Path.Combine(IO.Path.GetTempPath(), "contabil" & Guid.NewGuid().ToString("N"))
+            IO.Directory.CreateDirectory(pasta)
+            repositorioBase.Executar(limpa)
+            repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `anomes_fat`, `ta`, `codclas`, `valortot`, `matricula`) VALUES " &
+                                     "(9911001, 209911, 'B1', '9101', 100, '123'), (9911002, 209911, 'B1', '9101', 40, NULL); " &
+                                     "INSERT INTO `contas_contabil` (`id_tipo_servico`, `tabela_tipo_servico`, `conta_associados_debito`, `conta_associados_credito`, " &
+                                     "`conta_nassociados_debito`, `conta_nassociados_credito`) VALUES ('02', '01', '1.1.1', '3.1.1', '1.1.2', '3.1.2')")
+            Try
+                p.Menu("mnuCadastros_Auxiliares_CadContasContabilizacao")
+                Dim tela = p.Tela("frmCadastroContasContabilizacao")
+                p.Ui(Sub()
+                         Using tela
+                             Item(Of DateTimePicker)(tela, "dtpMesAno").Value = New Date(2099, 11, 15)
+                             Item(Of TextBox)(tela, "txtArquivo").Text = pasta
+                             Clicar(tela, "btExportarExcel")
+                         End Using
+                     End Sub)
+                Using arquivo = IO.File.OpenRead(IO.Directory.GetFiles(pasta).Single()), planilha As New ClosedXML.Excel.XLWorkbook(arquivo)
+                    ' Account | debit | credit of each booked line (the section label lines have no account).
+                    Dim lancamentos = planilha.Worksheet("DADOS").RowsUsed().Skip(5).Where(Function(r) r.Cell(2).GetString() <> "").
+                                      Select(Function(r) r.Cell(2).GetString() & "|" & r.Cell(7).GetString() & "|" & r.Cell(8).GetString())
+                    Assert.Equal({"1.1.1|100|", "3.1.1||100", "1.1.2|40|", "3.1.2||40"}, lancamentos)
+                End Using
+            Finally
+                repositorioBase.Executar(limpa)
+                IO.Directory.Delete(pasta, True)
+            End Try
+        End Sub
+
+        ' Correção Monetária: an IGP-M index opened from the list, Editar and Salvar: it is stored as IGP-M still.
+        <Fact>
+        Public Sub IndiceCM_SalvarMantemOTipoIGPMDoIndiceAberto()
+            Const limpa As String = "DELETE FROM `indicecm` WHERE `mesano` = '2099-10-01'"
+            repositorioBase.Executar(limpa)
+            repositorioBase.Executar("INSERT INTO `indicecm` (`indice`, `vlrindice`, `mesano`) VALUES ('IGP-M', 1.2345, '2099-10-01')")
+            Try
+                p.Menu("mnuCadastros_Auxiliares_CorrecaoMonetaria")
+                Dim tela = p.Tela("frmCadastroIndiceCM")
+                p.Ui(Sub()
+                         Using tela
+                             Dim lista = Item(Of ListView)(tela, "lvwCorrecaoMonetaria")
+                             lista.FocusedItem = lista.Items.Cast(Of ListViewItem)().Single(Function(i) i.SubItems(3).Text.StartsWith("01/10/2099"))
+                             Disparar(lista, "OnDoubleClick", EventArgs.Empty)
+                             Clicar(tela, "btEditar")
+                             Clicar(tela, "btSalvar")
+                         End Using
+                     End Sub)
+                Assert.Equal("IGP-M", CStr(Valor("SELECT `indice` FROM `indicecm` WHERE `mesano` = '2099-10-01'")))
+            Finally
+                repositorioBase.Executar(limpa)
+            End Try
+        End Sub
     End Class
 
 End Class
