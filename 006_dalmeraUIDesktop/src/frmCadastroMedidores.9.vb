@@ -42,8 +42,8 @@ Partial Friend Class frmCadastroMedidores
                 objUc.CONST_CONS_P = Convert.ToDouble(Trim(IIf(String.IsNullOrEmpty(txtConstKWhP.Text), "0", txtConstKWhP.Text)))
                 ' Const KWh Inclusos FP
                 objUc.CONST_CONS_FP = Convert.ToDouble(Trim(IIf(String.IsNullOrEmpty(txtConstKWhFP.Text), "0", txtConstKWhFP.Text)))
-                ' Const kW Maximo P
-                objUc.CONST_DEMANDA = Convert.ToDouble(Trim(IIf(String.IsNullOrEmpty(txtConstKWP.Text), "0", txtConstKWP.Text)))
+                ' Const kW Maximo P: when given it takes the place of the kW constant (as in frmImportaMelreLia)
+                If Convert.ToDouble(Trim(IIf(String.IsNullOrEmpty(txtConstKWP.Text), "0", txtConstKWP.Text))) > 0 Then objUc.CONST_DEMANDA = Convert.ToDouble(Trim(txtConstKWP.Text))
                 ' Const kW Maximo FP
                 objUc.CONST_DEMANDA_FP = Convert.ToDouble(Trim(IIf(String.IsNullOrEmpty(txtConstKWFP.Text), "0", txtConstKWFP.Text)))
                 ' Const KVArh Inclusos P
