@@ -98,6 +98,28 @@ Partial Public Class EventosTelasTests
             repositorioBase.Executar("DELETE FROM `medidores` WHERE `numero` = 'TESTE-9901'; DELETE FROM `disjuntor` WHERE `id` = 991; DELETE FROM `tipo_padrao_medicao` WHERE `id` = 992")
         End Sub
 
+        ' An edited meter that is not the last one stays on screen, and only its own unit takes its data.
+        <Fact>
+        Public Sub Medidor_SalvarAlteracaoMantemOMedidorESuaUnidade()
+            Const limpa As String = "DELETE FROM `medidores` WHERE `id` IN (901, 902); DELETE FROM `uc_faturamento` WHERE `id` IN (995101, 995102)"
+            repositorioBase.Executar(limpa)
+            repositorioBase.Executar("INSERT INTO `medidores` (`id`, `fabricacao`, `numero`, `const_kwh`, `idsituacao`) VALUES (901, '2020-01-01', '90001', 1, 7), (902, '2020-01-01', '90002', 1, 7); " &
+                                     "INSERT INTO `uc_faturamento` (`id`, `grupo`, `nome`, `idmedidor`, `eletr`) VALUES (995101, 'A', 'UNIDADE 90001', 901, '90001'), (995102, 'A', 'UNIDADE 90002', 902, '90002')")
+            p.Menu("mnuCadastros_Medicao_Medidor")
+            Dim tela As Object = p.Tela("frmCadastroMedidores")
+            Dim mostrado = p.Ui(Function()
+                                    Using CType(tela, Form)
+                                        tela.SetaCodigo("medidores", 901)
+                                        Item(Of TextBox)(tela, "txtModelo").Text = "MODELO NOVO"
+                                        Clicar(tela, "cmdSalvar")
+                                        Return Item(Of TextBox)(tela, "txtId").Text
+                                    End Using
+                                End Function)
+            Assert.Equal("901", mostrado)
+            Assert.Equal("90002", CStr(Valor("SELECT `eletr` FROM `uc_faturamento` WHERE `id` = 995102")))
+            repositorioBase.Executar(limpa)
+        End Sub
+
         <Fact>
         Public Sub BobinaCorrente_SalvarMantemNaTelaORegistroAlterado()
             repositorioBase.Executar("DELETE FROM `bobina_corrente` WHERE `descricao` LIKE 'BOBINA T%'")
