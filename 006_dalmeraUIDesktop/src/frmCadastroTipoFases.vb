@@ -144,12 +144,6 @@ Friend Class frmCadastroTipoFases
                     If lUpdate() Then
                         MessageBox.Show("Tipo de Fases atualizada com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
-                        'fazer consulta no banco
-                        dt = ObjBLL.SelectMax(ObXA)
-                        For Each ent As entidadeTipoFase In dt
-                            txtId.Text = CInt(IIf(IsDBNull(ent.ID), 0, ent.ID))
-                        Next
-
                         SetaCodigo("tipo_fases", txtId.Text)
                     Else
                         MessageBox.Show("Tipo de Fases não pode ser atualizada!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
