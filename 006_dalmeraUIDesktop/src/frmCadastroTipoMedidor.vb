@@ -196,12 +196,6 @@ Friend Class frmCadastroTipoMedidor
 						'
 						Call MessageBox.Show("Tipo de Medidor atualizada com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
 						'
-						vResult = repositorioTipoMedidor.SelectMax(objTipoMedidor)
-						'
-						For Each itemTipoMedidor As dalmera.ENTIDADE.entidadeTipoMedidor In vResult
-							txtId.Text = CInt(IIf(IsDBNull(itemTipoMedidor.ID), 0, itemTipoMedidor.ID))
-						Next
-						'
 						SetaCodigo("tipo_medidor", txtId.Text)
 						'
 					Else
