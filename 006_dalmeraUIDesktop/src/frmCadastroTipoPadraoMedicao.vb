@@ -216,12 +216,6 @@ Friend Class frmCadastroTipoPadraoMedicao
 
                         MessageBox.Show("Tipo de Padrão da Medição atualizada com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
-                        Dim retorno = objRepositorioTipoPadraoMedicao.SelectMax(objTipoPadraoMedicao)
-                        For Each objItem As entidadeTipoPadraoMedicao In retorno
-
-                            txtId.Text = CInt(IIf(IsDBNull(objItem.ID), 0, objItem.ID))
-
-                        Next
                         Call SetaCodigo("tipo_padrao_medicao", txtId.Text, 0)
 
                     Else
@@ -418,7 +412,7 @@ Friend Class frmCadastroTipoPadraoMedicao
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
