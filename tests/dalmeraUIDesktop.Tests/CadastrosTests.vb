@@ -78,6 +78,25 @@ Partial Public Class EventosTelasTests
         End Sub
 
         <Fact>
+        Public Sub Transferencias_SemOrigemEscolhidaNaoMudaAsUnidades()
+            repositorioBase.Executar("REPLACE INTO `uc_faturamento` (`id`, `zona`, `livro`, `conta`, `nome`, `codend`, `end`) VALUES (995003, '995', '01', '000003', 'UNIDADE NAO TRANSFERIDA', '359901010010001', 'RUA ORIGEM')")
+            p.Menu("mnuCadastros_Enderecos_Transferencias")
+            Dim tela As Object = p.Tela("frmCadastroTransferencias")
+            p.Ui(Sub()
+                     Using CType(tela, Form)
+                         ' Only the destination is picked: its boxes as the picker fills them.
+                         dalmera.UI.Desktop.vfrmCodigo = "Des"
+                         dalmera.UI.Desktop.vfrmNew = New Form()
+                         tela.SetaCamposEndereco("SP", "CIDADE TESTE", "SEDE TESTE", "BAIRRO TESTE", "RUA DESTINO", "13500-002", "359901010010002")
+                         Clicar(tela, "cmdProcessar")
+                     End Using
+                 End Sub)
+            Dim unidade = repositorioBase.ConsultarTabela("SELECT `codend`, `end` FROM `uc_faturamento` WHERE `id` = 995003").Rows(0)
+            repositorioBase.Executar("DELETE FROM `uc_faturamento` WHERE `id` = 995003")
+            Assert.Equal({"359901010010001", "RUA ORIGEM"}, {CStr(unidade(0)), CStr(unidade(1))})
+        End Sub
+
+        <Fact>
         Public Sub Medidor_GravaODisjuntorEOPadraoDeMedicao()
             repositorioBase.Executar("REPLACE INTO `disjuntor` (`id`, `descricao`) VALUES (991, 'DJ TESTE'); REPLACE INTO `tipo_padrao_medicao` (`id`, `descricao`) VALUES (992, 'PADRAO TESTE'); " &
                                      "DELETE FROM `medidores` WHERE `numero` = 'TESTE-9901'")
