@@ -40,5 +40,25 @@ Partial Public Class EventosTelasTests
                 repositorioBase.Executar("DELETE `d`, `m` FROM `permissao_menu` `m` LEFT JOIN `permissao_menu_det` `d` USING (`id_permissao`) WHERE `m`.`descricao` = 'PERFIL DE TESTE'")
             End Try
         End Sub
+
+        ' Saving a user rewrites only the companies the screen lists (the current one): a link to another company stays.
+        <Fact>
+        Public Sub Usuarios_SalvarMantemAsOutrasEmpresasDoUsuario()
+            repositorioBase.Executar("REPLACE INTO `selteza`.`usuario_empresa` (`id_usuario`, `empresa`, `id_sistema`, `id_permissao`) VALUES (900, 'outra', 1, 1)")
+            Try
+                p.Menu("mnuFerramentas_Controle_Usuarios")
+                Dim tela As Object = p.Tela("frmCadastroUsuarios")
+                p.Ui(Sub()
+                         Using CType(tela, Form)
+                             tela.SetaCodigo("usuarios", 900)
+                             Item(Of ToolStripButton)(tela, "btSalvar").PerformClick()
+                         End Using
+                     End Sub)
+                Assert.Equal(1L, CLng(repositorioBase.ConsultarTabela("SELECT COUNT(*) FROM `selteza`.`usuario_empresa` WHERE `id_usuario` = 900 AND `empresa` = 'outra'").Rows(0)(0)))
+            Finally
+                repositorioBase.Executar("DELETE FROM `selteza`.`usuario_empresa` WHERE `id_usuario` = 900; " &
+                                         "INSERT INTO `selteza`.`usuario_empresa` (`id_usuario`, `empresa`, `id_sistema`, `id_permissao`) VALUES (900, 'pritavex', 1, 1)")
+            End Try
+        End Sub
     End Class
 End Class
