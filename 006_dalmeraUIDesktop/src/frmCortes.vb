@@ -144,7 +144,7 @@ Friend Class frmCortes
             Call MontaGrid()
             Me.DTPPrazoReaviso.Value = Date.Now
             Call LigDes(True)
-            ' The work table is recreated on every load and dropped again in FormClosed.
+            ' The work table is made when missing; FormClosed clears this workstation's rows.
             Call sCriaTabelaAuxiliar()
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: " & "frmCortes_Load", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -172,7 +172,7 @@ Friend Class frmCortes
                         Next intAux
                     End If
                 Else
-                    If oItem.Checked = False Then
+                    If eventArgs.NewValue = System.Windows.Forms.CheckState.Unchecked And .Items.Item(0).Text = "Todas" Then
                         .Items.Item(0).Checked = False
                     End If
                 End If
@@ -767,7 +767,7 @@ Friend Class frmCortes
                         For Each drW As DataRow In dt.Rows
                             sDataVenc = IIf(IsDBNull(drW("datavenc")), "", drW("datavenc"))
                             sDataVenc = Strings.Left(sDataVenc, 5) + " a " + sVenc
-                            dblValor += IIf(IsDBNull(drW("valor")), "0", drW("valor"))
+                            dblValor += Val(CStr(IIf(IsDBNull(drW("valor")), "0", drW("valor"))))
                         Next
 
                         sAux = ""
@@ -981,17 +981,12 @@ Friend Class frmCortes
     End Sub
 
     ''' <summary>
-    ''' Drops and recreates AUX_REL_CORTES. Every column is text, and NM_USUARIO (varchar(20)) holds
+    ''' Creates AUX_REL_CORTES when missing. Every column is text, and NM_USUARIO (varchar(20)) holds
     ''' the workstation name that keeps each station's rows apart.
     ''' </summary>
     Private Sub sCriaTabelaAuxiliar()
         Try
             Dim strSQL As String
-
-            strSQL = ""
-            strSQL = "DROP TABLE IF EXISTS `AUX_REL_CORTES`"
-            objExecAtualizaBancoDados.QUERY_NAME = strSQL
-            repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
             strSQL = ""
             strSQL = strSQL & "CREATE TABLE IF NOT EXISTS `AUX_REL_CORTES` (" + vbCrLf
@@ -1141,14 +1136,14 @@ Friend Class frmCortes
 
 
     ''' <summary>
-    ''' Drops the work table when the form closes.
+    ''' Clears this workstation's rows from the work table when the form closes.
     ''' </summary>
     Private Sub frmCortes_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
         Try
             Dim strSQL As String
 
             strSQL = ""
-            strSQL = "DROP TABLE IF EXISTS `AUX_REL_CORTES`"
+            strSQL = "DELETE FROM `AUX_REL_CORTES` WHERE `NM_USUARIO` = """ & My.Computer.Name & """"
             objExecAtualizaBancoDados.QUERY_NAME = strSQL
             repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
