@@ -331,6 +331,34 @@ Public Class ArquivosArrecadacaoTests
         Assert.Equal(#4/8/2026#, CDate(repositorioBase.ConsultarTabela("SELECT `datacorte` FROM `concorte` WHERE `regnum` = @regnum", New With {regnum}).Rows(0)(0)))
     End Sub
 
+    ' Each overdue delivered notice of a unit is listed, and the cut is registered by the one picked (here the newest).
+    <Fact>
+    Public Sub RegistrarCorte_CortaPeloReavisoEscolhido()
+        Dim antiga = Fatura("10/2026", #10/15/2026#, 11.11D), nova = Fatura("11/2026", #11/15/2026#, 22.22D)
+        For Each n In {antiga, nova}
+            repositorioBase.Executar("INSERT INTO `concorte` (`cons_id`, `unid_id`, `zona`, `livro`, `conta`, `numnf`, `mesano`, `valor`, `datareav`, " &
+                                     "`prazoreav`, `dataentrega`, `sit`, `ta`) VALUES (710001, 710001, '071', '01', '000001', @n, @mesano, 1, @reav, @prazo, @reav, 'E', '01B100')",
+                                     New With {n, .mesano = If(n = nova, "11/2026", "10/2026"), .reav = Date.Today.AddDays(If(n = nova, -20, -40)), .prazo = Date.Today.AddDays(If(n = nova, -5, -25))})
+        Next
+        p.Menu("mnuAtendimentoComercial_ReavisoCorte_RegistrarCorte")
+        Dim tela = p.Tela("frmConfirmaCorte")
+        p.Caixas.Resposta = DialogResult.Yes
+        p.Ui(Sub()
+                 Using tela
+                     C(Of TextBox)(tela, "txtZona").Text = "071"
+                     C(Of TextBox)(tela, "txtLivro").Text = "01"
+                     C(Of TextBox)(tela, "txtConta").Text = "000001"
+                     C(Of Button)(tela, "cmdBuscar").PerformClick()
+                     Dim reavisos As Object = Programa.Controle(tela, "msfReaviso")
+                     reavisos.Row = Enumerable.Range(1, reavisos.Rows - 1).First(Function(r) reavisos.get_TextMatrix(r, 0) = CStr(nova))
+                     GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(reavisos, {EventArgs.Empty})
+                     C(Of Button)(tela, "cmdSalvar").PerformClick()
+                 End Using
+             End Sub)
+        Dim sit = repositorioBase.ConsultarTabela("SELECT `numnf`, `sit` FROM `concorte` WHERE `numnf` IN (@antiga, @nova)", New With {antiga, nova}).Rows.Cast(Of DataRow)()
+        Assert.Equal({"E", "C"}, {sit.Single(Function(r) CLng(r("numnf")) = antiga)("sit"), sit.Single(Function(r) CLng(r("numnf")) = nova)("sit")})
+    End Sub
+
     ' A unit that paid its only invoice of a closed year gets its declaration, with that invoice and its due date as
     ' the first and last of the year.
     <Fact>
