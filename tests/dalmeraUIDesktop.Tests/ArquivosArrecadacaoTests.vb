@@ -359,6 +359,33 @@ Public Class ArquivosArrecadacaoTests
         Assert.Equal({"E", "C"}, {sit.Single(Function(r) CLng(r("numnf")) = antiga)("sit"), sit.Single(Function(r) CLng(r("numnf")) = nova)("sit")})
     End Sub
 
+    ' A low-income (TSEE, class 9105) notice delivered gets the TSEE deadline (30 days), not the normal one (15).
+    <Fact>
+    Public Sub RegistroEntrega_PrazoDoReavisoTsee()
+        Dim numnf = Fatura("10/2026", #10/15/2026#, 33.33D, "01B105", "9105")
+        repositorioBase.Executar("INSERT INTO `concorte` (`cons_id`, `unid_id`, `zona`, `livro`, `conta`, `numnf`, `mesano`, `valor`, `datareav`, " &
+                                 "`prazoreav`, `sit`, `ta`, `codclas`) VALUES (710001, 710001, '071', '01', '000001', @numnf, '10/2026', 33.33, " &
+                                 "'2026-11-20', '2026-12-05', 'R', '01B105', '9105')", New With {numnf})
+        p.Menu("mnuAtendimentoComercial_ReavisoCorte_RegistroEntrega")
+        Dim tela = p.Tela("frmConfirmaEntrega")
+        p.Ui(Sub()
+                 Using tela
+                     ' The identifier typed as a user does (into the zone first), each box left in turn: the account's Leave looks it up.
+                     C(Of TextBox)(tela, "txtZona").Focus()
+                     For Each campo In {"txtZona|071", "txtLivro|01", "txtConta|000001"}.Select(Function(x) x.Split("|"c))
+                         C(Of TextBox)(tela, campo(0)).Text = campo(1)
+                         GetType(Control).GetMethod("OnLeave", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(C(Of TextBox)(tela, campo(0)), {EventArgs.Empty})
+                     Next
+                     Dim reavisos As Object = Programa.Controle(tela, "msfReaviso")
+                     reavisos.Row = Enumerable.Range(1, reavisos.Rows - 1).First(Function(r) reavisos.get_TextMatrix(r, 1) = CStr(numnf))
+                     GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(reavisos, {EventArgs.Empty})
+                     C(Of DateTimePicker)(tela, "dtpEntrega").Value = #11/25/2026#
+                     C(Of Button)(tela, "cmdSalvar").PerformClick()
+                 End Using
+             End Sub)
+        Assert.Equal(#12/25/2026#, CDate(repositorioBase.ConsultarTabela("SELECT `prazoreav` FROM `concorte` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)(0)).Date)
+    End Sub
+
     ' A unit that paid its only invoice of a closed year gets its declaration, with that invoice and its due date as
     ' the first and last of the year.
     <Fact>
