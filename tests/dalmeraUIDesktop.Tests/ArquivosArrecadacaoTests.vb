@@ -415,4 +415,34 @@ Public Class ArquivosArrecadacaoTests
             repositorioBase.Executar(String.Format(apagar, "_faturas"))
         End Try
     End Sub
+
+    ' A unit that still owes an invoice of an earlier year gets no declaration, however many invoices it paid since.
+    <Fact>
+    Public Sub DeclaracaoQuitacaoAnual_QuemDeveAnoAnteriorNaoEDeclarado()
+        Fatura("03/2017", #3/15/2017#, 11.11D)
+        For Each paga In {Fatura("03/2018", #3/15/2018#, 22.22D), Fatura("03/2019", #3/15/2019#, 33.33D)}
+            repositorioBase.Executar("UPDATE `nf` SET `flgst` = 'P', `datapag` = `datavenc` WHERE `numnf` = @paga", New With {paga})
+        Next
+        Dim apagar = "DELETE FROM `declaracao_debito{0}` WHERE `ano` IN (2017, 2018, 2019) AND `zona` = '071' AND `livro` = '01' AND `conta` = '000001'"
+        p.Menu("mnuAtendimentoComercial_DeclaracaoQuitacaoAnualDebitos")
+        Dim tela = p.Tela("frmDeclaracaoQuitacao")
+        Try
+            p.Ui(Sub()
+                     Using tela
+                         C(Of DateTimePicker)(tela, "dtpAno").Value = #6/1/2019#
+                         C(Of CheckBox)(tela, "chkZLC").Checked = True
+                         C(Of TextBox)(tela, "txtZona").Text = "071"
+                         C(Of TextBox)(tela, "txtLivro").Text = "01"
+                         C(Of TextBox)(tela, "txtConta").Text = "000001"
+                         C(Of Button)(tela, "cmdProcessar").PerformClick()
+                     End Using
+                 End Sub)
+            For Each tabela In {"", "_faturas"}
+                Assert.Equal(0L, CLng(repositorioBase.ConsultarTabela(String.Format(apagar, tabela).Replace("DELETE", "SELECT COUNT(*)")).Rows(0)(0)))
+            Next
+        Finally
+            repositorioBase.Executar(String.Format(apagar, ""))
+            repositorioBase.Executar(String.Format(apagar, "_faturas"))
+        End Try
+    End Sub
 End Class
