@@ -463,6 +463,26 @@ Public Class EventosTelasTests
             repositorioBase.Executar("DELETE FROM `consum` WHERE `nome` = @nome", New With {nome})
         End Sub
 
+        <Fact>
+        Public Sub CadastroConsumidor_PessoaFisicaSemCpfNaoEGravada()
+            Const nome As String = "CONSUMIDOR SEM CPF"
+            repositorioBase.Executar("DELETE FROM `consum` WHERE `nome` = @nome", New With {nome})
+            p.Menu("mnuCadastros_UnidadesConsumidoras")
+            Dim tela = p.Tela("frmCadastroConsumidor")
+            p.Ui(Sub()
+                     Using tela
+                         Item(Of RadioButton)(tela, "opbFisicaC").Checked = True
+                         Item(Of TextBox)(tela, "txtNomeC").Text = nome
+                         Item(Of Button)(tela, "cmdSalvarC").Enabled = True
+                         Clicar(tela, "cmdSalvarC")
+                     End Using
+                 End Sub)
+            Assert.Contains("Faltou informar o cpf do consumidor!", p.Caixas.Textos)
+            Dim gravados = repositorioBase.ConsultarTabela("SELECT COUNT(*) FROM `consum` WHERE `nome` = @nome", New With {nome}).Rows(0)(0)
+            repositorioBase.Executar("DELETE FROM `consum` WHERE `nome` = @nome", New With {nome})
+            Assert.Equal(0L, CLng(gravados))
+        End Sub
+
         ' Caderno de Leitura lists the seeded route: the reading period read back from its pickers' text (Custom
         ' format) and the reading grid written past its first columns (its 112 columns from the form's OcxState).
         <Fact>
