@@ -258,6 +258,38 @@ Partial Public Class EventosTelasTests
                  End Sub)
         End Sub
 
+        ' A zone of a city passes its check and the checks after it still run: a unit without a name is not saved.
+        <Fact>
+        Public Sub UnidadesConsumidoras_SemNomeNaZonaDeUmMunicipioNaoEGravada()
+            repositorioBase.Executar("REPLACE INTO `munic` (`cod`, `codnum`, `coduf`, `nome`, `zona`) VALUES ('359971', 9971, 35, 'CIDADE ZONA 071', '071')")
+            Try
+                p.Menu("mnuCadastros_UnidadesConsumidoras")
+                Dim tela = p.Tela("frmCadastroConsumidor")
+                p.Ui(Sub() Clicar(tela, "cmdPesquisaUnidade"))
+                Dim busca = p.Tela("frmLocalizaUnidade")
+                p.Ui(Sub()
+                         Item(Of ComboBox)(busca, "cmbOpcoes").SelectedIndex = 1
+                         Item(Of TextBox)(busca, "txtZona").Text = "071"
+                         Item(Of TextBox)(busca, "txtLivro").Text = "01"
+                         Item(Of TextBox)(busca, "txtConta").Text = "000001"
+                         Clicar(busca, "cmdLocalizar")
+                         Dim lista = Item(Of ListView)(busca, "lvwLocalizaUnidades")
+                         lista.FocusedItem = lista.Items(0)
+                         Disparar(lista, "OnDoubleClick", EventArgs.Empty)
+                     End Sub)
+                p.Ui(Sub()
+                         Using tela
+                             Item(Of TextBox)(tela, "txtNomeU").Text = ""
+                             Disparar(Item(Of Button)(tela, "cmdSalvarU"), "OnClick", EventArgs.Empty)
+                         End Using
+                     End Sub)
+                Assert.Contains("Faltou informar o nome da unidade consumidora!", p.Caixas.Textos)
+                Assert.Equal("MARIA DAS DORES", CStr(Valor("SELECT `nome` FROM `uc_faturamento` WHERE `id` = 710001")))
+            Finally
+                repositorioBase.Executar("DELETE FROM `munic` WHERE `cod` = '359971'")
+            End Try
+        End Sub
+
         ' Classificação de Tipos: a type that is not its group's last, with a deadline of 12,5 hours, loaded, edited and
         ' saved: the screen keeps that type and the stored hours stay as they were.
         <Fact>
