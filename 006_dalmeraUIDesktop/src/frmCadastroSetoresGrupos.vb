@@ -152,10 +152,6 @@ Partial Friend Class frmCadastroSetoresGrupos
 					If lUpdate() Then
 						MessageBox.Show("Setores de Grupos atualizada com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
 						
-						objLista = repSetoresGru.SelectMax(objSetoresGru)
-						For Each item As entidadeSetoresGru In objLista
-							txtId.Text = CInt(IIf(IsDBNull(item.ID), 0, item.ID))
-						Next
 						SetaCodigo("setores_gru", txtId.Text)
 						
 					Else
