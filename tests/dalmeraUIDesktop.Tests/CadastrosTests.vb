@@ -374,6 +374,34 @@ Partial Public Class EventosTelasTests
                 repositorioBase.Executar(limpa)
             End Try
         End Sub
+
+        ' Preços Mae: with the month opened last by a double-click (03/2031) and then another row clicked (01/2031),
+        ' Excluir removes the clicked row.
+        <Fact>
+        Public Sub PrecosMae_ExcluirApagaALinhaSelecionada()
+            Const apagar As String = "DELETE FROM `preco_mae` WHERE YEAR(`referencia`) = 2031"
+            repositorioBase.Executar(apagar)
+            repositorioBase.Executar("INSERT INTO `preco_mae` (`referencia`, `valormenor`, `valormaior`) VALUES ('2031-01-01', 1, 10), ('2031-03-01', 3, 30)")
+            Try
+                p.Menu("mnuCadastros_Auxiliares_PrecosMae")
+                Dim tela = p.Tela("frmCadastroPrecosMae")
+                p.Caixas.Resposta = DialogResult.Yes
+                p.Ui(Sub()
+                         Using tela
+                             Dim lista = Item(Of ListView)(tela, "lvwPrecosMae")
+                             Dim linha = Function(mes As String) lista.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text.StartsWith("01/" & mes))
+                             lista.FocusedItem = linha("03/2031")
+                             Disparar(lista, "OnDoubleClick", EventArgs.Empty)
+                             lista.FocusedItem = linha("01/2031")
+                             Clicar(tela, "btExcluir")
+                         End Using
+                     End Sub)
+                Assert.Equal(3, CInt(Valor("SELECT MONTH(`referencia`) FROM `preco_mae` WHERE YEAR(`referencia`) = 2031")))
+            Finally
+                p.Caixas.Resposta = DialogResult.None
+                repositorioBase.Executar(apagar)
+            End Try
+        End Sub
     End Class
 
 End Class
