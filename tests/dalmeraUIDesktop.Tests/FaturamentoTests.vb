@@ -333,6 +333,37 @@ Public Class FaturamentoTests
         Limpar()
     End Sub
 
+    ' The authorized group A invoice sent to NF3e Cancelar when the authorization stand-in, started again, no longer
+    ' knows it: the cancel is refused, and the screen does not tell it cancelled.
+    <Fact>
+    Public Sub NF3e_CancelamentoRecusadoNaoDizCancelada()
+        SalvarFaturaGrupoA()
+        FinalizarRota(830003)
+        Dim numnf = CStr(repositorioBase.ConsultarTabela("SELECT `numnf` FROM `nf` WHERE `unid_id` = 830003").Rows(0)(0))
+        Dim pasta = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "nf3e_teste")).FullName
+        Dim autorizador = Autorizar(pasta, numnf)
+        If autorizador IsNot Nothing Then autorizador.Parar()
+        autorizador = New NF3eAutorizador.Autorizador(Configuration.ConfigurationManager.AppSettings(dalmera.SuiteClient.NSSuite.ChaveUrl))
+        autorizador.Iniciar()
+        Try
+            Dim antes = p.Caixas.Textos.Count
+            p.Menu("mnuMovimentacaoArquivos_NF3E_Cancelar")
+            Dim cancela = p.Tela("frmCancelarNF3E")
+            p.Ui(Sub()
+                     CType(Programa.Controle(cancela, "opbGrupoA"), RadioButton).Checked = True
+                     Programa.Controle(cancela, "txtArquivo").Text = pasta
+                     Programa.Controle(cancela, "txtNF3E").Text = numnf
+                 End Sub)
+            Clicar(cancela, "cmdCancelar")
+            p.Ui(Sub() cancela.Close())
+            Assert.Equal({"Arquivo XML não cancelado."}, p.Caixas.Textos.Skip(antes))
+            Assert.False(CBool(repositorioBase.ConsultarTabela("SELECT `canceladonf3e` FROM `temp_fatura_nf3e_a` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)(0)))
+        Finally
+            autorizador.Parar()
+        End Try
+        Limpar()
+    End Sub
+
     ' The group B invoice of Processamento, its route closed, with its NF3e item given as input (no code of the program
     ' writes one for group B: Grupo A's saved item copied as the 250 kWh x 0,80), is authorized from NF3e Enviar (Grupo
     ' B), the reply kept in the group B table.
