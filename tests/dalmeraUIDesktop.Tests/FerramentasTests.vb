@@ -60,5 +60,29 @@ Partial Public Class EventosTelasTests
                                          "INSERT INTO `selteza`.`usuario_empresa` (`id_usuario`, `empresa`, `id_sistema`, `id_permissao`) VALUES (900, 'pritavex', 1, 1)")
             End Try
         End Sub
+
+        ' Editor de Configurações: a folder typed with backslashes is saved as typed, and stays so when saved again.
+        <Fact>
+        Public Sub EditorConfiguracoes_GuardaOCaminhoComoDigitado()
+            Const consulta = "SELECT `valor` FROM `configuracoes` WHERE `nome` = 'autoUpdate.caminhoRepositorio'"
+            Dim antes = CStr(repositorioBase.ConsultarTabela(consulta).Rows(0)(0))
+            p.Menu("mnuFerramentas_Utilitarios_EditorConfiguracoes")
+            Dim tela = p.Tela("frmConfig")
+            Try
+                p.Ui(Sub()
+                         Using tela
+                             For Each valor In {"C:\dados\update", Nothing}
+                                 Item(Of TextBox)(tela, "txtLocalizar").Text = "autoUpdate.caminhoRepositorio"
+                                 Disparar(Item(Of ListView)(tela, "lvwConfig"), "OnDoubleClick", EventArgs.Empty)
+                                 If valor IsNot Nothing Then Item(Of TextBox)(tela, "txtValor").Text = valor
+                                 Clicar(tela, "btOk")
+                             Next
+                         End Using
+                     End Sub)
+                Assert.Equal("C:\dados\update", CStr(repositorioBase.ConsultarTabela(consulta).Rows(0)(0)))
+            Finally
+                repositorioBase.Executar("UPDATE `configuracoes` SET `valor` = @antes WHERE `nome` = 'autoUpdate.caminhoRepositorio'", New With {antes})
+            End Try
+        End Sub
     End Class
 End Class
