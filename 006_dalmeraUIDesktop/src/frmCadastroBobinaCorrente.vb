@@ -151,12 +151,6 @@ Friend Class frmCadastroBobinaCorrente
                 If txtId.Text <> "0" Then
                     If Me.lUpdate() Then
                         MessageBox.Show("Bobina de Corrente atualizada com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                        ' Confirma se atualizou
-                        objBobinaCorrente.ID = CInt(txtId.Text)
-                        oObject = factoryBobinaCorrente.Select(objBobinaCorrente)
-                        For Each objBobinaCorrente In oObject
-                            txtId.Text = CStr(CInt(IIf(IsDBNull(objBobinaCorrente.ID), 0, objBobinaCorrente.ID)))
-                        Next
                         Call SetaCodigo("bobina_corrente", CInt(txtId.Text))
                     Else
                         MessageBox.Show("Bobina de Corrente não pode ser atualizada!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)

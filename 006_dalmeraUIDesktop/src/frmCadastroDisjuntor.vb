@@ -121,11 +121,6 @@ Friend Class frmCadastroDisjuntor
                 If txtId.Text <> "0" Then
                     If lUpdate() Then
                         MessageBox.Show("Disjuntor atualizada com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                        objDisjuntor.ID = CInt(txtId.Text)
-                        lista = objRepositorio.Select(objDisjuntor)
-                        For Each pDisjuntor As ENTIDADE.entidadeDisjuntor In lista
-                            txtId.Text = CInt(IIf(IsDBNull(pDisjuntor.ID), 0, pDisjuntor.ID))
-                        Next
                         SetaCodigo("disjuntor", CInt(Me.txtId.Text))
                     Else
                         MessageBox.Show("Disjuntor não pode ser atualizada!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -135,12 +135,6 @@ Partial Friend Class frmCadastroFabricantes
                 If txtId.Text <> "0" Then
                     If lUpdate() = True Then
                         MessageBox.Show("Fabricante atualizada com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                        objFabricante.ID = CInt(Trim(txtId.Text))
-                        tblFabricante = repFabricante.Select(objFabricante)
-                        For Each lngfabricantes As entidadeFabricante In tblFabricante
-                            txtId.Text = CInt(IIf(IsDBNull(lngfabricantes.ID), 0, lngfabricantes.ID))
-                        Next
-
                         SetaCodigo("fabricantes", txtId.Text)
                     Else
                         MessageBox.Show("Fabricante não pode ser atualizada!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -43,14 +43,6 @@ Partial Friend Class frmCadastroMedidores
                             iEfetuado = lUpdate()
                             If iEfetuado = True Then
                                 MessageBox.Show("Medidor atualizada com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                                '''''''''''''''''''''' LOCALIZAR NOME DA TABELA onde o ID é MAX '''''''''''''''''''''''''''''''''''''''''''''''''''
-                                Dim sIdAtual As String = txtId.Text
-                                lMedidor = rMedidor.SelectMax(eMedidor)
-                                For Each eMedidorMax As ENTIDADE.entidadeMedidores In lMedidor
-                                    txtId.Text = CStr(CInt(IIf(IsDBNull(eMedidorMax.ID), 0, eMedidorMax.ID)))
-                                Next eMedidorMax
-                                ' An update keeps the id of the record that was edited.
-                                txtId.Text = sIdAtual
                                 AtualizaUnidadeConsumidora()
 
                                 SetaCodigo("medidores", CInt(txtId.Text), 0, 0, 0)

@@ -243,11 +243,6 @@ Friend Class frmCadastroMicroGeracaoConvenioSefaz
                     If lUpdate() = True Then
                         MessageBox.Show("Micro Geração Convenio Sefaz atualizada com sucesso!",
                                 "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                        objMicrogeracaoConvenioSefaz.ID = CInt(txtId.Text)
-                        Dim selectCollOneParam = repMicrogeracaoConvenioSefaz.Select(objMicrogeracaoConvenioSefaz)
-                        For Each objMicrogeracaoConvenioSefaz In selectCollOneParam
-                            txtId.Text = CInt(IIf(IsDBNull(objMicrogeracaoConvenioSefaz.ID), 0, objMicrogeracaoConvenioSefaz.ID))
-                        Next
                         Call SetaCodigo("micro_geracao_convenio_sefaz", txtId.Text)
                     Else
                         MessageBox.Show("Micro Geração Convenio Sefaz não pode ser atualizada!",

@@ -282,13 +282,6 @@ Friend Class frmCadastroSetoresUsuarios
 					If lUpdate() = True Then
 						MessageBox.Show("Setor Usuário atualizada com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
 						
-						'********** Seleção do registro atualizado pelo ID
-						objSetoresUsu.ID = CInt(txtId.Text)
-						objResult = iSetoresUsu.Select(objSetoresUsu)
-						
-						For Each objSetoresUsu In objResult
-							txtId.Text = CInt(IIf(IsDBNull(objSetoresUsu.ID), 0, objSetoresUsu.ID))
-						Next 
 						Call SetaCodigo("setores_usu", CInt(txtId.Text))
 					Else
 						MessageBox.Show("Setor Usuário não pode ser atualizada!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)

@@ -149,12 +149,6 @@ Friend Class frmCadastroTipoGrandezaMedicao
                 If txtId.Text <> "0" Then ' verifica se o código é diferente de 0 
                     If lUpdate() = True Then ' atualiza o registro
                         Call MessageBox.Show("Tipo de Grandeza de Medição atualizada com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                        ' pesquisa o registro atualizado
-                        objTipoGrandezaMedida.ID = CInt(txtId.Text)
-                        oDs = objTipoGrandezaMedidaBLL.Select(objTipoGrandezaMedida)
-                        For Each objItem As entidadeTipoGrandezaMedida In oDs
-                            txtId.Text = CInt(IIf(IsDBNull(objItem.ID), 0, objItem.ID))
-                        Next
                         ' seta o código no campo
                         SetaCodigo(astrTabela:="tipo_grandeza_medida",
                                    alngId_A:=txtId.Text)
