@@ -71,8 +71,9 @@ Public Class classWindowsServiceRetornoBanco
 
         Dim objServicos As entidadeServicos = Nothing
         Dim intIdServico As Integer = 0
-        ' SICOOB pix creates one service per date window in ProcessarPixSicoob, so none is
-        ' created here and intIdServico stays 0.
+        ' Only SICOOB boletoHibrido, BANCO DO BRASIL and CAIXA create a service here. SICOOB pix
+        ' creates one per date window in ProcessarPixSicoob, so objServicos stays Nothing and
+        ' intIdServico 0.
         If (banco = "SICOOB" AndAlso typeScope = "boletoHibrido") OrElse banco = "BANCO DO BRASIL" OrElse banco = "CAIXA ECONOMICA" Then
             objServicos = CriarServico(banco, typeScope)
             intIdServico = objServicos.ID
@@ -98,9 +99,7 @@ Public Class classWindowsServiceRetornoBanco
 
         End Select
 
-        ' Must stay the same condition that created objServicos, because objServicos is
-        ' Nothing in the pix case.
-        If (banco = "SICOOB" AndAlso typeScope = "boletoHibrido") OrElse banco = "BANCO DO BRASIL" OrElse banco = "CAIXA ECONOMICA" Then
+        If objServicos IsNot Nothing Then
             AtualizarServico(objServicos)
             classGlobalLog.AdicionarLog($"Serviço atualizado com ID: {objServicos.ID}")
         End If

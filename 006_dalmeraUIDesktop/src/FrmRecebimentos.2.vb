@@ -209,8 +209,6 @@ Partial Class FrmRecebimentos
                 'ENDR: FECHAR PROCESSO
                 Call LigDes(True)
 
-                Call ApagaTabelasTemporarias()
-
             ElseIf chkPlanilha.Checked = False Then
 
                 ' Index 0 prints the grand total and 1 prints one summary per day. Any other
@@ -328,8 +326,6 @@ Partial Class FrmRecebimentos
                 frmViewRelatorios.ShowDialog()
                 Call LigDes(True)
 
-                Call ApagaTabelasTemporarias()
-
             Else
 
                 Dim ii As Short
@@ -376,9 +372,9 @@ Partial Class FrmRecebimentos
                 lblInfo.Text = ""
                 lblInfo.Refresh()
 
-                Call ApagaTabelasTemporarias()
-
             End If
+
+            Call ApagaTabelasTemporarias()
 
             Cursor = Cursors.Default
 
