@@ -113,9 +113,6 @@ Public Class EnvioEmail
                         mySmtpClient.Credentials = New System.Net.NetworkCredential(Me._email_User, Me._email_Password_or_OTokenAuth2)
                         Await mySmtpClient.SendMailAsync(msg)
                     End Using
-                    ' Releases the file streams that the attachments keep open on the attached
-                    ' files.
-                    msg.Attachments.Dispose()
                     End Using
 
                 Case AuthType.SmtpOAuth2

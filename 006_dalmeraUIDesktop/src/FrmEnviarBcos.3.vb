@@ -325,7 +325,6 @@ Partial Friend Class FrmEnviarBcos
                             'CAIXA
                         ElseIf strNrBco = "104" Then
                             strNossoNro = VB6.Format(strZona, "000") & VB6.Format(strLivro, "00") & VB6.Format(strConta, "000000")
-                            strNossoNro = strNossoNro & New String(" ", 14)
                             strNossoNro = New String("0", 14) & Trim(strNossoNro)
                         ElseIf strNrBco = "756" Then
                             ' Only the last 6 characters of the account are used.
@@ -545,7 +544,6 @@ Partial Friend Class FrmEnviarBcos
                         strInfo = "Z" & PreparaCampo(Str(intSeq), 0, 6, "0") & PreparaCampo(Str(Convert.ToDouble(FormatNumber(dblTotValor, 2)) * 100), 0, 17, "0") & New String(" ", 126)
                     End If
                 Else
-                    strInfo = "Z" & PreparaCampo(Str(intSeq), 0, 6, "0") & PreparaCampo(Str(Convert.ToDouble(FormatNumber(dblTotValor, 2)) * 100), 0, 17, "0") & New String(" ", 126)
                     If strNrBco = 748 Then
                         strInfo = "Z" & PreparaCampo(Str(intSeq), 0, 6, "0") & PreparaCampo(Str(Math.Round(dblTotValor * 100)), 0, 17, "0") & New String(" ", 125)
                     Else

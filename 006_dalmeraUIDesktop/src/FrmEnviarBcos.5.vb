@@ -25,7 +25,6 @@ Partial Friend Class FrmEnviarBcos
 
         Dim RetWrite As String = String.Empty
         Dim strSqlWher As String = String.Empty
-        Dim strNomeArquivo As String = "ArquivoRemessaCaixa_" & Today.Day.ToString.PadLeft(2, "0") & Today.Month.ToString.PadLeft(2, "0") & Mid(Today.Year.ToString.PadLeft(2, "0"), 3, 2) & TimeOfDay.Hour.ToString.PadLeft(2, "0") & TimeOfDay.Minute.ToString.PadLeft(2, "0") & TimeOfDay.Second.ToString.PadLeft(2, "0") & ".Rem"
         Dim dtTabSeq As DataTable
         Dim EntidadeAtualizaBco As entidadeAtualizaBancoDados = New entidadeAtualizaBancoDados
         Dim RAtualizaBco As repositorioAtualizaBancoDados = New repositorioAtualizaBancoDados

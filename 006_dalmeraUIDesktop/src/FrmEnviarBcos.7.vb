@@ -27,11 +27,6 @@ Partial Friend Class FrmEnviarBcos
         Dim strArquivo As String = ""
         Dim strAux As String = ""
 
-        ' Example: 5 March 2024 at 14:07:09 gives "ArquivoRemessaCaixa_050324140709.XML".
-        ' Mid(...,3,2) keeps the last two digits of the four-digit year. This name is not used
-        ' for the file; the lines go to NomeArq.
-        Dim NomeArq2 As Object = "ArquivoRemessaCaixa_" & Today.Day.ToString.PadLeft(2, "0"c) & Today.Month.ToString.PadLeft(2, "0"c) & Mid(Today.Year.ToString.PadLeft(2, "0"c), 3, 2) & TimeOfDay.Hour.ToString.PadLeft(2, "0"c) & TimeOfDay.Minute.ToString.PadLeft(2, "0"c) & TimeOfDay.Second.ToString.PadLeft(2, "0"c) & ".XML"
-
         Dim tb1 As DataTable
         Dim objetoEntidade As New entidadeAtualizaBancoDados
         Dim objetoAplicao As New repositorioAtualizaBancoDados
@@ -441,14 +436,10 @@ Partial Friend Class FrmEnviarBcos
 
                     ' cep do cliente
                     wCampoCod_Prod_B133 = IIf(IsDBNull(row2("strCEP")) = True, "", row2("strCEP"))
-                    ' The hyphen and dots are removed and the CEP is fitted to eight digits, so
-                    ' the line keeps its width.
+                    ' The hyphen and dots are removed and the CEP is fitted to eight digits (an
+                    ' empty one to eight zeros), so the line keeps its width.
                     wCampoCod_Prod_B133 = Replace(Replace(Trim(wCampoCod_Prod_B133), "-", ""), ".", "")
                     wCampoCod_Prod_B133 = PreparaCampo(Mid(wCampoCod_Prod_B133, 1, 8), 0, 8, "0")
-                    ' An empty CEP still takes up its eight positions as zeros.
-                    If wCampoCod_Prod_B133 = String.Empty Then
-                        wCampoCod_Prod_B133 = "00000000"
-                    End If
 
                     wCampoCod_Prod_B134 = IIf(IsDBNull(row2("strCidade")) = True, "", row2("strCidade"))
                     wCampoCod_Prod_B134 = PreparaCampo(Mid(wCampoCod_Prod_B134, 1, 15), 1, 15, " ")

@@ -14,10 +14,6 @@ Partial Class FrmEnviarBcos
         Dim intArq As Short = 0
         Dim sLinha As String = ""
         Dim sNomeArquivo As String = String.Empty
-        ' Day, month, last two digits of the year, then hour, minute and second, each two digits.
-        ' Day 5, month 3, a year ending in 24 and 14:07:09 give
-        ' "ArquivoRemessaITAU_050324140709.Rem".
-        Dim nome_arquivo As Object = "ArquivoRemessaITAU_" & Today.Day.ToString.PadLeft(2, "0"c) & Today.Month.ToString.PadLeft(2, "0"c) & Mid(Today.Year.ToString.PadLeft(2, "0"c), 3, 2) & TimeOfDay.Hour.ToString.PadLeft(2, "0"c) & TimeOfDay.Minute.ToString.PadLeft(2, "0"c) & TimeOfDay.Second.ToString.PadLeft(2, "0"c) & ".Rem"
         Dim tabela_banco As DataTable
         Dim entidade_banco As New entidadeAtualizaBancoDados
         Dim repositorio_banco As New repositorioAtualizaBancoDados

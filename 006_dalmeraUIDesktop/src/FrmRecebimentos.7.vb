@@ -125,7 +125,7 @@ Partial Friend Class FrmRecebimentos
             ' istrNomClass_Contabilidade_itens and istrCondicao_Contabilidade_itens must hold
             ' entries for every index in this range.
             For intItem = lngI To lngLinRodape - 2
-                ' These are reset for each category. dblTotal_Diferenca is not reset here.
+                ' These are reset for each category. dblTotal_Diferenca is reset below, for each bank and payment date row.
                 dblTotal_ContaDespesa = 0
                 dblTotal_Caixa = 0
                 intInformaProximaLinhaSaque_Tarifas = 0

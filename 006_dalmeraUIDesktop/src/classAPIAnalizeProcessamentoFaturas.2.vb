@@ -1247,7 +1247,6 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                                             ' the three periods minus the reverse must also be
                                             ' below the minimum.
                                             If intMicroGeracao = 1 Then
-                                                dblCustoConexao = 0
                                                 If stringSituacao = "L" Or stringSituacao = "D" Or stringSituacao = "C" Then
                                                     Select Case Left(Trim(stringFase), 1)
                                                         Case "M"

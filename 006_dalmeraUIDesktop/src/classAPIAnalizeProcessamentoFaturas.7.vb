@@ -152,7 +152,6 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
             MediaMensal = dblResult
 
         Catch ex As Exception
-            MediaMensal = 0
             Throw
         End Try
     End Function
@@ -243,7 +242,6 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
             End If
 
         Catch ex As Exception
-            CalConsumoN = 0
             Throw
         End Try
     End Function
@@ -326,8 +324,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
         Dim lobjRepoGDComp As New repositorioGDCompensacao
         Dim lobjEntGDMov As New entidadeGDMovimentacao
         Dim lobjRepoGDMov As New repositorioGDMovimentacao
-        ' Both sums are read before the Try, so a failure here reaches the caller instead of
-        ' being swallowed.
+        ' Both sums are read before the Try; a failure here, like one inside it, reaches the caller.
         Dim vlTransfSupridora As Double = moduleGlobal.GetValorTabela("", "", "", "", "", String.Format(" Select IFNULL(SUM(`valor`), 0) FROM `microgeracao_distribuida` WHERE `unid_id` = '{0}' AND `cons_id` = '{1}' AND `supridora` = True", alngUnidId, alngConsId))
         Dim vlTransfNaoSupridora As Double = moduleGlobal.GetValorTabela("", "", "", "", "", String.Format(" SELECT IFNULL(SUM(`valor`), 0) FROM `microgeracao_distribuida` WHERE `unid_id` = '{0}' AND `cons_id` = '{1}' AND `supridora` = False", alngUnidId, alngConsId))
         Dim totalPontas As Object = vlTransfSupridora + vlTransfNaoSupridora

@@ -85,7 +85,6 @@ Public Class classWindowsServiceProcessamentoFaturas
         Dim bandeira, UnidId As Integer
         Dim rabbitMQ As New regraNegocioRabbitMQ
         Dim nfNumNf As Double
-        Dim strMensagemFatura As String
 
         Dim arrStatus(3) As String
         Dim mestraA4 As Integer = 0
@@ -719,7 +718,6 @@ Public Class classWindowsServiceProcessamentoFaturas
         Dim nfConjugeFatura As Short
         Dim intSEQUENCIAUC As Integer
         Dim ultimoVencto As DateTime
-        Dim strMensagemFatura As String
 
 
         Dim entGDCompensacao As New entidadeGDCompensacao

@@ -495,7 +495,6 @@ Friend Class frmCadNis
 
     Private Sub cmdGravar_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdGravar.Click
         Dim uf As Integer
-        Dim lngUnidIdNis As String
 
         Try
             Dim dteXAux As Date

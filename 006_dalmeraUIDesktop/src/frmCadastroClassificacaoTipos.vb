@@ -738,8 +738,8 @@ Friend Class frmCadastroClassificacaoTipos
 
                             ' The stored severity is the combo index: 0 Baixo, 1 Normal, 2 Alto.
                             ' Null maps to 0 (Baixo), while lClear defaults to 1 (Normal). An
-                            ' index outside 0 to 2 throws, and the empty Catch then leaves the
-                            ' remaining fields of this row unfilled.
+                            ' index outside 0 to 2 throws, and the Catch then shows the error and
+                            ' leaves the remaining fields of this row unfilled.
                             vintPosicaoCombo = IIf(IsDBNull(objAtendComClaDet_B.NIVEL_GRAVIDADE), 0, objAtendComClaDet_B.NIVEL_GRAVIDADE)
                             Me.cmbNivelGravidade.SelectedIndex = vintPosicaoCombo
 

@@ -33,11 +33,7 @@ Friend Class frmCadastroUnidadeConsumidoraCeg
             If IsNumeric(txtClas.Text) Then
                 ' Skips the lookup for class "0" and for non-numeric text.
                 If Trim(txtClas.Text) <> "0" Then
-                    ' The description is cleared above on every class change, so it is always
-                    ' fetched again for the new class.
-                    If Trim(txtDescricao_Clas.Text) = String.Empty Then
-                        txtDescricao_Clas.Text = GetValorTabela("classe", "descricao", "codigo = '" & txtClas.Text & "'", "", "", "")
-                    End If
+                    txtDescricao_Clas.Text = GetValorTabela("classe", "descricao", "codigo = '" & txtClas.Text & "'", "", "", "")
                 End If
             End If
 

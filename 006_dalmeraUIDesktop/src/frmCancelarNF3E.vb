@@ -339,8 +339,6 @@ Public Class frmCancelarNF3E
             objentidadeTempFaturaNF3EA.NUMNF = Convert.ToDouble(notaFiscal)
 
             objDadosJson = objrepositorioTempFaturaNF3EA.Select_3(objentidadeTempFaturaNF3EA)
-            ' Cleared after the query so that this run's outcome is set only by the branch below.
-            bTemArquivo = False
 
             If objDadosJson.Count <> 0 Then
 
@@ -401,7 +399,6 @@ Public Class frmCancelarNF3E
             objentidadeTempFaturaNF3EB.NUMNF = Convert.ToDouble(notaFiscal)
 
             objDadosJson = objrepositorioTempFaturaNF3EB.Select_3(objentidadeTempFaturaNF3EB)
-            bTemArquivo = False
 
             If objDadosJson.Count <> 0 Then
 
@@ -455,6 +452,8 @@ Public Class frmCancelarNF3E
             ' characters and strips "{". For example, {"status":200,"motivo":"ok","xml":"..."}
             ' becomes "status":200,"motivo":"ok". The stored reply must therefore hold at least
             ' two characters before that point, or Remove raises.
+            ' Reset before every call, so with several records only the reply for the last one sets
+            ' the flag that cmdCancelar_Click reads.
             iConsultaNF3e = 0
             strJson = objTempFaturaNF3EA.JSONDADOSSEFAZ.Replace("xml", "[").Split("[")(0).Remove(objTempFaturaNF3EA.JSONDADOSSEFAZ.Replace("xml", "[").Split("[")(0).Length - 2).Replace("{", "")
 
@@ -508,9 +507,6 @@ Public Class frmCancelarNF3E
             ' The reply text alone decides what happens next. The file is written under caminho,
             ' and the reply is also kept in istrMensagemRetornoNF3e.
             istrMensagemRetornoNF3e = NSSuite.cancelarNF3eESalvar("66", objCancelarReqNF3e, objDownloadEventoReqNF3e, caminho, Convert.ToString(gstrEmpresa_CNPJ), False, False)
-            ' Reset after every call, so with several records only the reply for the last one sets
-            ' the flag that cmdCancelar_Click reads.
-            iConsultaNF3e = 0
 
             ' This success text must stay the same as the one AddListItemGrupoA uses to colour
             ' rows green.
@@ -552,7 +548,8 @@ Public Class frmCancelarNF3E
         Try
 
             ' Same trimming as group A: everything from the first "xml" or "[" is cut off, then
-            ' the last two characters and every "{" are removed.
+            ' the last two characters and every "{" are removed. Reset before each call, as in group A;
+            ' only the last record decides the flag.
             iConsultaNF3e = 0
             strJson = objTempFaturaNF3EB.JSONDADOSSEFAZ.Replace("xml", "[").Split("[")(0).Remove(objTempFaturaNF3EB.JSONDADOSSEFAZ.Replace("xml", "[").Split("[")(0).Length - 2).Replace("{", "")
 
@@ -596,8 +593,6 @@ Public Class frmCancelarNF3E
             objDownloadEventoReqNF3e.tpAmb = Convert.ToString(GetConfig("nf3e.tipo.ambiente", Nothing, Nothing, ""))
 
             istrMensagemRetornoNF3e = NSSuite.cancelarNF3eESalvar("66", objCancelarReqNF3e, objDownloadEventoReqNF3e, caminho, Convert.ToString(gstrEmpresa_CNPJ), False, False)
-            ' Reset after each call, as in group A; only the last record decides the flag.
-            iConsultaNF3e = 0
 
             If istrMensagemRetornoNF3e Like "*NF3e cancelado com sucesso*" Then
 

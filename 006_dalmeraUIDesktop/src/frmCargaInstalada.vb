@@ -188,11 +188,7 @@ Friend Class frmCargaInstalada
                     ' swallowed, so that row adds nothing, even though the quantity is
                     ' already in subitem 2.
                     dblValor = objItem.SubItems(1).Text
-                    If IsNumeric(lngQtd) Then
-                        gdblCarga = gdblCarga + (dblValor * lngQtd)
-                    Else
-                        objItem.SubItems(2).Text = "0"
-                    End If
+                    gdblCarga = gdblCarga + (dblValor * lngQtd)
                 End If
             Next
             objItem = Nothing
