@@ -171,7 +171,7 @@ Public Class frmCadastroCodigoClasse
 
                 If txtCodigo.Text <> "" Then
                     'verifica se o codigo ja esta cadastrado
-                    sSQL = "SELECT * FROM codigos WHERE num = '" & fSqlTexto(txtCodigo.Text) & "'"
+                    sSQL = "SELECT * FROM codigos WHERE num = '" & SetStringMySql(txtCodigo.Text) & "'"
                     objAtualizaBancoDados.QUERY_NAME = sSQL
                     dt = repositorioAtualizaBancoDados.Consultar(objAtualizaBancoDados)
 
@@ -184,16 +184,16 @@ Public Class frmCadastroCodigoClasse
                     If opbDigitavel.Checked = True Then
 
                         If chkAtrelarClasse.Checked = True Then
-                            sSQL &= "SELECT * FROM Codigo_Conta WHERE codigo = '" & fSqlTexto(txtCodigo.Text) &
+                            sSQL &= "SELECT * FROM Codigo_Conta WHERE codigo = '" & SetStringMySql(txtCodigo.Text) &
                                                "' AND conta = '" & Replace(mskDigitavel.Text, ",", ".") &
                                                "' AND cod_item = '" & VB6.GetItemData(cmbClasseDigitavel, cmbClasseDigitavel.SelectedIndex) & "'"
                         Else
-                            sSQL &= "SELECT * FROM Codigo_Conta WHERE codigo = '" & fSqlTexto(txtCodigo.Text) &
+                            sSQL &= "SELECT * FROM Codigo_Conta WHERE codigo = '" & SetStringMySql(txtCodigo.Text) &
                                               "' AND conta = '" & Replace(mskDigitavel.Text, ",", ".") & "'"
                         End If
                     Else
 
-                        sSQL = sSQL & "SELECT * FROM Codigo_Conta WHERE codigo = '" & fSqlTexto(txtCodigo.Text) &
+                        sSQL = sSQL & "SELECT * FROM Codigo_Conta WHERE codigo = '" & SetStringMySql(txtCodigo.Text) &
                                            "' AND conta = '" &
                                            IIf(opbClasse.Checked = True, Replace(mskContaDebito.Text, ",", "."), Replace(mskContaCredito.Text, ",", ".")) & "'"
 
@@ -224,10 +224,10 @@ Public Class frmCadastroCodigoClasse
 
                     sSQL = ""
                     sSQL = sSQL & "insert into Codigo_Conta(codigo,tipo,descricao,conta,cod_item)" & "values ( "
-                    sSQL = sSQL & " '" & fSqlTexto(txtCodigo.Text) & "', "
+                    sSQL = sSQL & " '" & SetStringMySql(txtCodigo.Text) & "', "
                     sSQL = sSQL & " '" & IIf(opbClasse.Checked = True, "Classe", IIf(opbMunic.Checked = True, "Munic", IIf(chkAtrelarClasse.Checked = True, "Digitavel atrelado a" & iClasse, "Digitavel"))) & "', "
 
-                    sSQL = sSQL & " '" & fSqlTexto(IIf(opbClasse.Checked = True,
+                    sSQL = sSQL & " '" & SetStringMySql(IIf(opbClasse.Checked = True,
                                               Replace(cmbClasse.Text, ",", "."), IIf(opbMunic.Checked = True,
                                                                                      Replace(cmbMunicipio.Text, ",", "."), txtdesricao.Text))) & "', "
                     sSQL = sSQL & " '" & IIf(opbClasse.Checked = True,
@@ -565,10 +565,6 @@ Public Class frmCadastroCodigoClasse
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: " & "cmdExcluir_Click", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
-
-    Private Function fSqlTexto(ByVal sValor As String) As String
-        Return Replace(Replace(sValor, "\", "\\"), "'", "''")
-    End Function
 
     Private Sub MontaGrade()
 

@@ -206,13 +206,13 @@ Partial Friend Class frmCadastroConsumidor
 
             strSQL = ""
             strSQL = strSQL & "UPDATE `" & gstrBDCMelreLia & "`.`uc` "
-            strSQL = strSQL & "   SET `rota` = '" & lEscapaSql(objUCFaturamento.ROTA) & "', "
-            strSQL = strSQL & "       `sequencia` = '" & lEscapaSql(objUCFaturamento.SEQUENCIA) & "', "
+            strSQL = strSQL & "   SET `rota` = '" & SetStringMySql(objUCFaturamento.ROTA) & "', "
+            strSQL = strSQL & "       `sequencia` = '" & SetStringMySql(objUCFaturamento.SEQUENCIA) & "', "
             strSQL = strSQL & "       `alta_tensao` = '" & IIf(objUCFaturamento.ALTA_TENSAO = "N", 0, 1) & "', "
-            strSQL = strSQL & "       `id_classe` = '" & lEscapaSql(IDClasse) & "', "
-            strSQL = strSQL & "       `descricao_classe` = '" & lEscapaSql(strDescClasse) & "', "
-            strSQL = strSQL & "       `id_banco` = (SELECT `id` FROM `" & gstrBDCMelreLia & "`.`banco` WHERE `id_fatwin` = '" & lEscapaSql(objUCFaturamento.BANCO) & "'), "
-            strSQL = strSQL & "       `descricao_banco` = (SELECT `descricao` FROM `" & gstrBDCMelreLia & "`.`banco` WHERE `id_fatwin` = '" & lEscapaSql(objUCFaturamento.BANCO) & "'), "
+            strSQL = strSQL & "       `id_classe` = '" & SetStringMySql(IDClasse) & "', "
+            strSQL = strSQL & "       `descricao_classe` = '" & SetStringMySql(strDescClasse) & "', "
+            strSQL = strSQL & "       `id_banco` = (SELECT `id` FROM `" & gstrBDCMelreLia & "`.`banco` WHERE `id_fatwin` = '" & SetStringMySql(objUCFaturamento.BANCO) & "'), "
+            strSQL = strSQL & "       `descricao_banco` = (SELECT `descricao` FROM `" & gstrBDCMelreLia & "`.`banco` WHERE `id_fatwin` = '" & SetStringMySql(objUCFaturamento.BANCO) & "'), "
             strSQL = strSQL & "       `isento_taxa_correio` = " & objUCFaturamento.ISENTO_TAXA_CORREIO & " "
             strSQL = strSQL & " WHERE `unid_id_fatwin` = " & objUCFaturamento.ID & " "
 
@@ -226,9 +226,6 @@ Partial Friend Class frmCadastroConsumidor
             Return False
         End Try
 
-    End Function
-    Private Function lEscapaSql(ByVal valor As Object) As String
-        Return Convert.ToString(valor).Replace("\", "\\").Replace("'", "''")
     End Function
     Private Function lUpdateGDTipo(ByRef objentidadeGDTipo As entidadeGDTipo) As Boolean
 
