@@ -44,10 +44,10 @@ Partial Public Class frmFaturaporEmail
                         ' Select_6 gives them.
                         If lintConta <= 3 Then llngSoma = llngSoma + llngConsumo
                     Next
-                    ' The divisor is fixed at 3. For example, 120, 90 and 150 sum to 360, and 360
-                    ' / 3 gives 120. With no records this line is skipped and adblMedia keeps the
-                    ' caller's value.
-                    adblMedia = Arredondar(llngSoma / 3, 0)
+                    ' Divided by the number of records summed. For example, 120, 90 and 150 sum to
+                    ' 360, and 360 / 3 gives 120; 90 and 120 give 210 / 2 = 105. With no records this
+                    ' line is skipped and adblMedia keeps the caller's value.
+                    adblMedia = Arredondar(llngSoma / Math.Min(lintConta, 3), 0)
                 End If
             End With
         Catch ex As Exception
