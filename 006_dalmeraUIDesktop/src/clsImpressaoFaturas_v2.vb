@@ -344,8 +344,8 @@ Public Class clsImpressaoFaturas_v2
                     strSql = strSql & "        DATE_FORMAT(STR_TO_DATE(`nf`.`dataem`, '%Y-%m-%d'), '%d/%m/%Y') AS `data_emissao`, " & vbCrLf
                     strSql = strSql & "        DATE_FORMAT(STR_TO_DATE(`nf`.`datavenc`, '%Y-%m-%d'), '%d/%m/%Y') AS `data_vencimento`, " & vbCrLf
                     strSql = strSql & "        @conta_consumo := IF(`configuracoes`.`valor` = 'True', IF(`nfpix`.`pixleitura` IS NULL, 'S', 'S'), 'N') AS `codigo_barras_consumo`, " & vbCrLf
-                    strSql = strSql & "        IF(IF(`configuracoes`.`valor` = 'True', IF(`nfpix`.`pixleitura` IS NULL, 'S', 'S'), 'N') = 'S', `nf`.`codbarra`,  `nf`.`codbarra_imagem`) AS `codigo_barras`," & vbCrLf
-                    strSql = strSql & "        IF(IF(`configuracoes`.`valor` = 'True', IF(`nfpix`.`pixleitura` IS NULL, 'S', 'S'), 'N') = 'S', `nf`.`codbarra_imagem`,  `nf`.`codbarra`) AS `linha_digitavel`, " & vbCrLf
+                    strSql = strSql & "        IF(`configuracoes`.`valor` = 'True', `nf`.`codbarra`,  `nf`.`codbarra_imagem`) AS `codigo_barras`," & vbCrLf
+                    strSql = strSql & "        IF(`configuracoes`.`valor` = 'True', `nf`.`codbarra_imagem`,  `nf`.`codbarra`) AS `linha_digitavel`, " & vbCrLf
                     strSql = strSql & "        `nf`.`dvcodbarra` AS `dv`, " & vbCrLf
                     strSql = strSql & "        `bancos`.`nrbco` AS `numero_banco`, " & vbCrLf
                     strSql = strSql & "        `bancos`.`carteira` AS `carteira`, " & vbCrLf

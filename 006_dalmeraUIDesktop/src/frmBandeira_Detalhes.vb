@@ -18,7 +18,6 @@ Public Class frmBandeira_Detalhes
     Private mensagem As String = String.Empty
     Private mensagemTecnica As String = String.Empty
     Private _Id As Integer?
-    Private salvoComSucesso As Boolean
 #Region "Propriedades"
     Public Property Id As Integer?
         Get
@@ -97,7 +96,7 @@ Public Class frmBandeira_Detalhes
         Me.Close()
     End Sub
     Private Sub btnSalvar_Click(sender As Object, e As EventArgs) Handles btnSalvar.Click
-        salvoComSucesso = False
+        Dim salvo As Boolean = False
         ' The Id being set chooses update over insert, the same way the Load handler chooses edit
         ' mode.
         If Me.Id IsNot Nothing Then
@@ -111,7 +110,7 @@ Public Class frmBandeira_Detalhes
                                            "Confirmação de Alteração",
                                            MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If resultDialog = DialogResult.Yes Then
-                lUpdate()
+                salvo = lUpdate()
             End If
         Else
             mensagemForm = EMensagemForm.ModoInclusao
@@ -125,10 +124,10 @@ Public Class frmBandeira_Detalhes
                                            MessageBoxButtons.YesNo, MessageBoxIcon.Question)
 
             If resultDialog = DialogResult.Yes Then
-                lCreate()
+                salvo = lCreate()
             End If
         End If
-        If Not salvoComSucesso Then
+        If Not salvo Then
             Return
         End If
         Me.DialogResult = DialogResult.OK
@@ -177,7 +176,7 @@ Public Class frmBandeira_Detalhes
         cmbTipoBandeira.DisplayMember = "Descricao"
         cmbTipoBandeira.ValueMember = "Id"
     End Sub
-    Private Sub lCreate()
+    Private Function lCreate() As Boolean
         Dim dto As New BandeirasCreateResponseDto() With {
             .IdTipoBandeira = Convert.ToInt32(cmbTipoBandeira.SelectedValue),
             .Vigencia = dtVigencia.Value,
@@ -190,12 +189,12 @@ Public Class frmBandeira_Detalhes
                 Me.facadeFormulario,
                 Convert.ToString(Env.GetInstance().SiglaEmpresa),
                 dto)
-        salvoComSucesso = CBool(vResult.Result)
 
         MessageBox.Show($"{vResult.Message}",
                         "Informação",
                         MessageBoxButtons.OK, MessageBoxIcon.Information)
-    End Sub
+        Return CBool(vResult.Result)
+    End Function
     Private Function lRead(vWhere As String, vOrderBy As String) As Object
         Dim vResult As Object =
             FacadeFactory.CrudFacadeFactory.Read(
@@ -205,7 +204,7 @@ Public Class frmBandeira_Detalhes
 
         Return vResult
     End Function
-    Private Sub lUpdate()
+    Private Function lUpdate() As Boolean
         ' Only reached when Id has a value, because btnSalvar_Click calls lUpdate only in that
         ' case.
         Dim dto As New BandeirasUpdateResponseDto() With {
@@ -221,12 +220,12 @@ Public Class frmBandeira_Detalhes
                 Me.facadeFormulario,
                 Convert.ToString(Env.GetInstance().SiglaEmpresa),
                 dto)
-        salvoComSucesso = CBool(vResult.Result)
 
         MessageBox.Show($"{vResult.Message}",
                         "Informação",
                         MessageBoxButtons.OK, MessageBoxIcon.Information)
-    End Sub
+        Return CBool(vResult.Result)
+    End Function
 #End Region
 
 

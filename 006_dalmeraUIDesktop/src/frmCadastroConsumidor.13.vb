@@ -205,10 +205,8 @@ Partial Friend Class frmCadastroConsumidor
                 lblnOK = False
                 'VERIFICA SE O NUMERO DA ZONA É VÁLIDO
             ElseIf Trim(txtZonaU.Text) <> "" And txtZonaU.Text <> "999" AndAlso Not (ValidaZona(txtZonaU.Text)) Then
-                If Not (ValidaZona(txtZonaU.Text)) Then
-                    MessageBox.Show("A zona informada não pertence ao(s) município(s)!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    lblnOK = False
-                End If
+                MessageBox.Show("A zona informada não pertence ao(s) município(s)!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                lblnOK = False
                 'VERIFICA SE FALTOU INFORMAR O LIVRO DA UNIDADE CONSUMIDORA
             ElseIf txtLivroU.Enabled And Len(Trim(txtLivroU.Text)) < 1 Then
                 MessageBox.Show("Faltou informar o livro da unidade consumidora!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -295,26 +295,20 @@ Partial Friend Class frmCadastroRamal
 
     Private Sub cmdExcluiUnidadeConsumidora_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdExcluiUnidadeConsumidora.Click
 
-        Dim vfocusedItem As String
         Dim objItem As ListViewItem
 
         Try
 
             ' With no focused row, FocusedItem is Nothing, and the Catch below shows the generic
             ' error message.
-            vfocusedItem = lvwUnidadesConsumidoras.FocusedItem.Name.Trim()
+            objItem = lvwUnidadesConsumidoras.FocusedItem
 
-            For Each objItem In lvwUnidadesConsumidoras.Items
-                If objItem Is lvwUnidadesConsumidoras.FocusedItem Then
-                    ' Column 8 ("BancoDados") holds "N" for rows added on this screen and "S" for
-                    ' rows loaded by AddListItem, so only rows that are not yet saved can be
-                    ' removed here.
-                    If objItem.SubItems(8).Text = "N" Then
-                        lvwUnidadesConsumidoras.Items.Remove(objItem)
-                    End If
-                    Exit For
-                End If
-            Next
+            ' Column 8 ("BancoDados") holds "N" for rows added on this screen and "S" for
+            ' rows loaded by AddListItem, so only rows that are not yet saved can be
+            ' removed here.
+            If objItem.SubItems(8).Text = "N" Then
+                lvwUnidadesConsumidoras.Items.Remove(objItem)
+            End If
 
             objItem = Nothing
 

@@ -17,7 +17,6 @@ Public Class frmTipoBandeira_Detalhes
     Dim mensagemForm As EMensagemForm
     Dim mensagem As String = String.Empty
     Dim mensagemTecnica As String = String.Empty
-    Dim salvoComSucesso As Boolean
     ''' <summary>
     ''' Set this before the form is shown. A value opens the form in edit mode and makes Salvar
     ''' update; Nothing means insert.
@@ -108,7 +107,7 @@ Public Class frmTipoBandeira_Detalhes
     End Sub
 
     Private Sub btnSalvar_Click(sender As Object, e As EventArgs) Handles btnSalvar.Click
-        salvoComSucesso = False
+        Dim salvo As Boolean = False
 
         'CASO EDITAR
         If Id.HasValue Then
@@ -125,7 +124,7 @@ Public Class frmTipoBandeira_Detalhes
                                            MessageBoxButtons.YesNo,
                                            MessageBoxIcon.Question)
             If resultDialog = Windows.Forms.DialogResult.Yes Then
-                lUpdate()
+                salvo = lUpdate()
             End If
 
             'CASO INSERIR
@@ -143,10 +142,10 @@ Public Class frmTipoBandeira_Detalhes
                                            MessageBoxButtons.YesNo,
                                            MessageBoxIcon.Question)
             If resultDialog = Windows.Forms.DialogResult.Yes Then
-                lCreate()
+                salvo = lCreate()
             End If
         End If
-        If Not salvoComSucesso Then
+        If Not salvo Then
             Return
         End If
 
@@ -211,7 +210,7 @@ Public Class frmTipoBandeira_Detalhes
     ''' The description is trimmed and uppercased. The user and company codes come from the current
     ''' Env session.
     ''' </summary>
-    Private Sub lCreate()
+    Private Function lCreate() As Boolean
 
         'Definir DTO
         Dim dto = New TipoBandeirasCreateResponseDto With {
@@ -224,15 +223,14 @@ Public Class frmTipoBandeira_Detalhes
         Dim qResult = FacadeFactory.CrudFacadeFactory.Create(facadeFormulario,
                                                              Convert.ToString(Env.GetInstance.SiglaEmpresa),
                                                              dto)
-        salvoComSucesso = qResult.Result
 
         'Exibir mensagem
         MessageBox.Show($"{qResult.Message}", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         'Retorno da query
-        Return
+        Return qResult.Result
 
-    End Sub
+    End Function
 
     ''' <summary>
     ''' Returns Object, so callers read Result, Message and Data through late binding.
@@ -253,7 +251,7 @@ Public Class frmTipoBandeira_Detalhes
     ''' <summary>
     ''' Uses Id.Value, so call this only when Id has a value, as the Salvar handler does.
     ''' </summary>
-    Private Sub lUpdate()
+    Private Function lUpdate() As Boolean
 
         'Definir DTO
         Dim dto = New TipoBandeirasUpdateResponseDto With {
@@ -267,15 +265,14 @@ Public Class frmTipoBandeira_Detalhes
         Dim qResult = FacadeFactory.CrudFacadeFactory.Update(facadeFormulario,
                                                              Convert.ToString(Env.GetInstance.SiglaEmpresa),
                                                              dto)
-        salvoComSucesso = qResult.Result
 
         'Exibir mensagem
         MessageBox.Show($"{qResult.Message}", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         'Retorno da query
-        Return
+        Return qResult.Result
 
-    End Sub
+    End Function
 
 
 #End Region

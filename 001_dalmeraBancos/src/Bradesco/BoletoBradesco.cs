@@ -128,8 +128,9 @@ namespace dalmera.Bancos.Bradesco
             // Dots, hyphens and slashes are removed first. More than 11 remaining characters means type "2"
             // and keeps the first 14; otherwise it is type "1" and keeps them all. A 12 or 13
             // character value throws in the Substring.
-            incluirBoletos.indCpfCnpjSacdo = entidadeBoletoHibrido.CPFCNPJ.Replace(".", "").Replace("-", "").Replace("/", "").Length > 11 ? "2" : "1";
-            incluirBoletos.nroCpfCnpjSacdo = entidadeBoletoHibrido.CPFCNPJ.Replace(".", "").Replace("-", "").Replace("/", "").Substring(0, entidadeBoletoHibrido.CPFCNPJ.Replace(".", "").Replace("-", "").Replace("/", "").Length > 11 ? 14 : entidadeBoletoHibrido.CPFCNPJ.Replace(".", "").Replace("-", "").Replace("/", "").Length);
+            var cpfCnpjSacado = entidadeBoletoHibrido.CPFCNPJ.Replace(".", "").Replace("-", "").Replace("/", "");
+            incluirBoletos.indCpfCnpjSacdo = cpfCnpjSacado.Length > 11 ? "2" : "1";
+            incluirBoletos.nroCpfCnpjSacdo = cpfCnpjSacado.Substring(0, cpfCnpjSacado.Length > 11 ? 14 : cpfCnpjSacado.Length);
             incluirBoletos.renderEletrSacdo = "EMAILSACADO";
             incluirBoletos.cdddFoneSacdo = "000";
             incluirBoletos.cfoneSacdoTitlo = "00000000000";
