@@ -123,11 +123,10 @@ Public Class ArquivosArrecadacaoTests
         Assert.Contains(File.ReadAllLines(arquivo), Function(l) l.StartsWith(numnf & ";09/2026;202609;202609;071;01;000001;MARIA DAS DORES;"))
     End Sub
 
-    ' An unpaid invoice (datapag as the table keeps it) is settled with no "already paid" warning.
-    <Fact>
-    Public Sub ArrecadacaoManual_BaixaAFaturaEmAberto()
-        Dim numnf = Fatura("07/2026", #7/20/2026#, 45.67D)
-        ' The screen lists the banks of movement type D, by number, agency and name (the seed's Sicoob, as it was, after).
+    ' Arrecadação Manual with the seed's Sicoob (listed by the screen as a bank of movement type D, by number, agency
+    ' and name; as it was, after): the invoice that identificar types in is received on 10/12/2026 with a reason and
+    ' saved, which prints the receipt (modal) before the screen can close. Returns the boxes shown before Salvar.
+    Private Function BaixaManual(identificar As Action(Of Form)) As List(Of String)
         Dim banco = repositorioBase.ConsultarTabela("SELECT `tpmovto`, `nrag` FROM `bancos` WHERE `ban_id` = 756").Rows(0)
         repositorioBase.Executar("UPDATE `bancos` SET `tpmovto` = 'D', `nrag` = IFNULL(`nrag`, '3069') WHERE `ban_id` = 756")
         Try
@@ -138,22 +137,32 @@ Public Class ArquivosArrecadacaoTests
                      Dim bancos = C(Of ComboBox)(tela, "cmbBancos")
                      bancos.SelectedIndex = bancos.Items.Cast(Of Object)().ToList().FindIndex(Function(b) bancos.GetItemText(b).StartsWith("756"))
                      C(Of DateTimePicker)(tela, "dtpPagamento").Value = #12/10/2026#
-                     C(Of TextBox)(tela, "txtFatura").Text = CStr(numnf)
-                     C(Of TextBox)(tela, "txtMesAno").Text = "07/2026"
+                     identificar(tela)
                      C(Of Button)(tela, "cmdReceber").PerformClick()
                      Dim motivo = C(Of TextBox)(tela, "txtMotivo")
                      motivo.Text = "pago no caixa"
                      GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(motivo, {New KeyPressEventArgs(ChrW(13))})
                  End Sub)
-            Assert.DoesNotContain(p.Caixas.Textos.Skip(avisos), Function(t) t.StartsWith("Esta fatura já foi paga"))
+            Dim antes = p.Caixas.Textos.Skip(avisos).ToList()
             p.Post(Sub() C(Of Button)(tela, "cmdSalvar").PerformClick())
-            ' Saved, it prints the receipt (modal) before the screen can close.
             p.Esperar(Function() Programa.Aberta("frmViewRelatorios") IsNot Nothing)
             p.Ui(Sub() Programa.Aberta("frmViewRelatorios").Close())
             p.Ui(Sub() tela.Close())
+            Return antes
         Finally
             repositorioBase.Executar("UPDATE `bancos` SET `tpmovto` = @tpmovto, `nrag` = @nrag WHERE `ban_id` = 756", New With {.tpmovto = banco("tpmovto"), .nrag = banco("nrag")})
         End Try
+    End Function
+
+    ' An unpaid invoice (datapag as the table keeps it) is settled with no "already paid" warning.
+    <Fact>
+    Public Sub ArrecadacaoManual_BaixaAFaturaEmAberto()
+        Dim numnf = Fatura("07/2026", #7/20/2026#, 45.67D)
+        Dim avisos = BaixaManual(Sub(tela)
+                                     C(Of TextBox)(tela, "txtFatura").Text = CStr(numnf)
+                                     C(Of TextBox)(tela, "txtMesAno").Text = "07/2026"
+                                 End Sub)
+        Assert.DoesNotContain(avisos, Function(t) t.StartsWith("Esta fatura já foi paga"))
         Dim paga = repositorioBase.ConsultarTabela("SELECT `flgst`, `datapag`, `banarrec` FROM `nf` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)
         Assert.Equal({"P", "10/12/2026", "756"}, {paga("flgst").ToString(), CDate(paga("datapag")).ToString("dd/MM/yyyy"), paga("banarrec").ToString()})
     End Sub
@@ -164,29 +173,10 @@ Public Class ArquivosArrecadacaoTests
         Dim numnf = Fatura("07/2026", #7/20/2026#, 45.67D)
         ' PRITAVEX's layout: the invoice number in positions 20-28, month and year in 29-32.
         Dim barra = New String("8"c, 19) & numnf.ToString("000000000") & "0726" & New String("0"c, 12)
-        Dim banco = repositorioBase.ConsultarTabela("SELECT `tpmovto`, `nrag` FROM `bancos` WHERE `ban_id` = 756").Rows(0)
-        repositorioBase.Executar("UPDATE `bancos` SET `tpmovto` = 'D', `nrag` = IFNULL(`nrag`, '3069') WHERE `ban_id` = 756")
-        Try
-            p.Menu("MenuArrecadacaoManual")
-            Dim tela = p.Tela("frmRecMan")
-            p.Ui(Sub()
-                     Dim bancos = C(Of ComboBox)(tela, "cmbBancos")
-                     bancos.SelectedIndex = bancos.Items.Cast(Of Object)().ToList().FindIndex(Function(b) bancos.GetItemText(b).StartsWith("756"))
-                     C(Of DateTimePicker)(tela, "dtpPagamento").Value = #12/10/2026#
-                     C(Of RadioButton)(tela, "opbCodBarras").Checked = True
-                     C(Of TextBox)(tela, "txtBarra").Text = barra
-                     C(Of Button)(tela, "cmdReceber").PerformClick()
-                     Dim motivo = C(Of TextBox)(tela, "txtMotivo")
-                     motivo.Text = "pago no caixa"
-                     GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(motivo, {New KeyPressEventArgs(ChrW(13))})
-                 End Sub)
-            p.Post(Sub() C(Of Button)(tela, "cmdSalvar").PerformClick())
-            p.Esperar(Function() Programa.Aberta("frmViewRelatorios") IsNot Nothing)
-            p.Ui(Sub() Programa.Aberta("frmViewRelatorios").Close())
-            p.Ui(Sub() tela.Close())
-        Finally
-            repositorioBase.Executar("UPDATE `bancos` SET `tpmovto` = @tpmovto, `nrag` = @nrag WHERE `ban_id` = 756", New With {.tpmovto = banco("tpmovto"), .nrag = banco("nrag")})
-        End Try
+        BaixaManual(Sub(tela)
+                        C(Of RadioButton)(tela, "opbCodBarras").Checked = True
+                        C(Of TextBox)(tela, "txtBarra").Text = barra
+                    End Sub)
         Assert.Equal("P", repositorioBase.ConsultarTabela("SELECT `flgst` FROM `nf` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)("flgst").ToString())
     End Sub
 

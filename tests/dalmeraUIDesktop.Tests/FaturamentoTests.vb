@@ -100,10 +100,8 @@ Public Class FaturamentoTests
         Limpar()
     End Sub
 
-    ' Fatura Final of the unit (its menu item): found by zona, livro and conta, its reading of the month billed at the tariff.
-    <Fact>
-    Public Sub FaturaFinal_CalculaAFaturaDaLeituraDoMes()
-        Ler()
+    ' Fatura Final (its menu item) of unit 083/01/000001, found by zona, livro and conta and calculated.
+    Private Sub FaturaFinal()
         p.Menu("FaturaFinalToolStripMenuItem")
         Dim tela = p.Tela("frmVerifContaGBNovo")
         Try
@@ -113,6 +111,13 @@ Public Class FaturamentoTests
         Finally
             p.Ui(Sub() tela.Close())
         End Try
+    End Sub
+
+    ' Fatura Final of the unit (its menu item): found by zona, livro and conta, its reading of the month billed at the tariff.
+    <Fact>
+    Public Sub FaturaFinal_CalculaAFaturaDaLeituraDoMes()
+        Ler()
+        FaturaFinal()
         Assert.Contains("Fatura Final calculada com sucesso.", p.Caixas.Textos)
         Assert.Equal(200D, CDec(repositorioBase.ConsultarTabela("SELECT `valortot` FROM `nftransicao` WHERE `unid_id` = 830001").Rows(0)(0)))
         Limpar()
@@ -124,15 +129,7 @@ Public Class FaturamentoTests
         Ler()
         repositorioBase.Executar("UPDATE `leitmensal` SET `const` = NULL WHERE `unid_id` = 830001")
         Dim avisos = p.Caixas.Textos.Count
-        p.Menu("FaturaFinalToolStripMenuItem")
-        Dim tela = p.Tela("frmVerifContaGBNovo")
-        Try
-            Preencher(tela, "txt_Fatura_Final_Zona=083", "txt_Fatura_Final_Livro=01", "txt_Fatura_Final_Conta=000001")
-            Clicar(tela, "btn_Fatura_Final_Busca_Nota_Fiscal")
-            Clicar(tela, "btn_Fatura_Final_Calcular")
-        Finally
-            p.Ui(Sub() tela.Close())
-        End Try
+        FaturaFinal()
         Assert.Contains("Fatura Final calculada com sucesso.", p.Caixas.Textos.Skip(avisos))
         Assert.Equal(1, repositorioBase.ConsultarTabela("SELECT `valortot` FROM `nftransicao` WHERE `unid_id` = 830001").Rows.Count)
         Limpar()
@@ -304,6 +301,19 @@ Public Class FaturamentoTests
         Limpar()
     End Sub
 
+    ' NF3e Cancelar (its menu item), group A, for the invoice numnf whose files are in pasta.
+    Private Sub CancelarNF3e(pasta As String, numnf As String)
+        p.Menu("mnuMovimentacaoArquivos_NF3E_Cancelar")
+        Dim cancela = p.Tela("frmCancelarNF3E")
+        p.Ui(Sub()
+                 CType(Programa.Controle(cancela, "opbGrupoA"), RadioButton).Checked = True
+                 Programa.Controle(cancela, "txtArquivo").Text = pasta
+                 Programa.Controle(cancela, "txtNF3E").Text = numnf
+             End Sub)
+        Clicar(cancela, "cmdCancelar")
+        p.Ui(Sub() cancela.Close())
+    End Sub
+
     ' The group A invoice, its route closed, is sent from NF3e Enviar to the authorization stand-in (started here
     ' unless one runs), which authorizes it; NF3e Cancelar then cancels it there.
     <Fact>
@@ -315,15 +325,7 @@ Public Class FaturamentoTests
         Dim autorizador = Autorizar(pasta, numnf)
         Try
             p.Caixas.Resposta = DialogResult.Yes
-            p.Menu("mnuMovimentacaoArquivos_NF3E_Cancelar")
-            Dim cancela = p.Tela("frmCancelarNF3E")
-            p.Ui(Sub()
-                     CType(Programa.Controle(cancela, "opbGrupoA"), RadioButton).Checked = True
-                     Programa.Controle(cancela, "txtArquivo").Text = pasta
-                     Programa.Controle(cancela, "txtNF3E").Text = numnf
-                 End Sub)
-            Clicar(cancela, "cmdCancelar")
-            p.Ui(Sub() cancela.Close())
+            CancelarNF3e(pasta, numnf)
             p.Caixas.Resposta = DialogResult.None
             Assert.Contains("Arquivo XML Cancelado com sucesso", String.Join("|", p.Caixas.Textos))
             Assert.True(CBool(repositorioBase.ConsultarTabela("SELECT `canceladonf3e` FROM `temp_fatura_nf3e_a` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)(0)))
@@ -347,15 +349,7 @@ Public Class FaturamentoTests
         autorizador.Iniciar()
         Try
             Dim antes = p.Caixas.Textos.Count
-            p.Menu("mnuMovimentacaoArquivos_NF3E_Cancelar")
-            Dim cancela = p.Tela("frmCancelarNF3E")
-            p.Ui(Sub()
-                     CType(Programa.Controle(cancela, "opbGrupoA"), RadioButton).Checked = True
-                     Programa.Controle(cancela, "txtArquivo").Text = pasta
-                     Programa.Controle(cancela, "txtNF3E").Text = numnf
-                 End Sub)
-            Clicar(cancela, "cmdCancelar")
-            p.Ui(Sub() cancela.Close())
+            CancelarNF3e(pasta, numnf)
             Assert.Equal({"Arquivo XML não cancelado."}, p.Caixas.Textos.Skip(antes))
             Assert.False(CBool(repositorioBase.ConsultarTabela("SELECT `canceladonf3e` FROM `temp_fatura_nf3e_a` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)(0)))
         Finally
