@@ -128,7 +128,7 @@ Partial Friend Class frmDeclaracaoQuitacao
 		End Try
 	End Sub
 	''' <summary>
-	''' An argument of 0 rebuilds lsvDia and clears lsvFaturas. Any other value rebuilds only
+	''' An argument of 0 rebuilds lsvDia and lsvFaturas. Any other value rebuilds only
 	''' lsvPendentes. Each call empties the items, so earlier results are lost.
 	''' </summary>
 	Private Sub MontaGrande(ByVal aintAux As Short)
@@ -183,16 +183,16 @@ Partial Friend Class frmDeclaracaoQuitacao
                 End If
 				lsvFaturas.Items.Clear()
 				lsvFaturas.Columns.Clear()
-                oCabecalho = lsvDia.Columns.Add("", "MêsAno", CInt(Microsoft.VisualBasic.Compatibility.VB6.Support.TwipsToPixelsX(1900)))
-                oCabecalho = lsvDia.Columns.Add("", "od.Id.", CInt(Microsoft.VisualBasic.Compatibility.VB6.Support.TwipsToPixelsX(3200)))
-                oCabecalho = lsvDia.Columns.Add("", "Zona", CInt(Microsoft.VisualBasic.Compatibility.VB6.Support.TwipsToPixelsX(1100)))
-                oCabecalho = lsvDia.Columns.Add("", "Livro", CInt(Microsoft.VisualBasic.Compatibility.VB6.Support.TwipsToPixelsX(1200)))
-                oCabecalho = lsvDia.Columns.Add("", "Conta", CInt(Microsoft.VisualBasic.Compatibility.VB6.Support.TwipsToPixelsX(2500)))
-                oCabecalho = lsvDia.Columns.Add("", "Numnf", CInt(Microsoft.VisualBasic.Compatibility.VB6.Support.TwipsToPixelsX(1000)))
-                oCabecalho = lsvDia.Columns.Add("", "Valor", CInt(Microsoft.VisualBasic.Compatibility.VB6.Support.TwipsToPixelsX(1000)))
-                oCabecalho = lsvDia.Columns.Add("", "Sit", CInt(Microsoft.VisualBasic.Compatibility.VB6.Support.TwipsToPixelsX(1000)))
-                oCabecalho = lsvDia.Columns.Add("", "Venc", CInt(Microsoft.VisualBasic.Compatibility.VB6.Support.TwipsToPixelsX(1000)))
-                oCabecalho = lsvDia.Columns.Add("", "Pag", CInt(Microsoft.VisualBasic.Compatibility.VB6.Support.TwipsToPixelsX(1000)))
+                oCabecalho = lsvFaturas.Columns.Add("", "MêsAno", CInt(Microsoft.VisualBasic.Compatibility.VB6.Support.TwipsToPixelsX(1900)))
+                oCabecalho = lsvFaturas.Columns.Add("", "od.Id.", CInt(Microsoft.VisualBasic.Compatibility.VB6.Support.TwipsToPixelsX(3200)))
+                oCabecalho = lsvFaturas.Columns.Add("", "Zona", CInt(Microsoft.VisualBasic.Compatibility.VB6.Support.TwipsToPixelsX(1100)))
+                oCabecalho = lsvFaturas.Columns.Add("", "Livro", CInt(Microsoft.VisualBasic.Compatibility.VB6.Support.TwipsToPixelsX(1200)))
+                oCabecalho = lsvFaturas.Columns.Add("", "Conta", CInt(Microsoft.VisualBasic.Compatibility.VB6.Support.TwipsToPixelsX(2500)))
+                oCabecalho = lsvFaturas.Columns.Add("", "Numnf", CInt(Microsoft.VisualBasic.Compatibility.VB6.Support.TwipsToPixelsX(1000)))
+                oCabecalho = lsvFaturas.Columns.Add("", "Valor", CInt(Microsoft.VisualBasic.Compatibility.VB6.Support.TwipsToPixelsX(1000)))
+                oCabecalho = lsvFaturas.Columns.Add("", "Sit", CInt(Microsoft.VisualBasic.Compatibility.VB6.Support.TwipsToPixelsX(1000)))
+                oCabecalho = lsvFaturas.Columns.Add("", "Venc", CInt(Microsoft.VisualBasic.Compatibility.VB6.Support.TwipsToPixelsX(1000)))
+                oCabecalho = lsvFaturas.Columns.Add("", "Pag", CInt(Microsoft.VisualBasic.Compatibility.VB6.Support.TwipsToPixelsX(1000)))
 			Else
                 lsvPendentes.Items.Clear()
                 lsvPendentes.Columns.Clear()
