@@ -281,7 +281,7 @@ Partial Class frmDesFaturamento
                 If Len(Trim(lstrFiltro)) > 0 Then lstrFiltro = " AND MID(`nf`.`rota`, 1, 4) IN ( " & Strings.Left(lstrFiltro, Len(lstrFiltro) - 1) & ") "
 
                 lstrSql = ""
-                lstrSql = lstrSql & "SELECT `nf`.`numnf`,`nf`.`anomes_fat`,`nf`.`mesano`,`nf`.`grupo` "
+                lstrSql = lstrSql & "SELECT `nf`.`numnf`,`nf`.`anomes_fat`,`nf`.`mesano`,`nf`.`grupo`,`nf`.`valorliq`,`nf`.`uf`,`nf`.`zona`,`nf`.`livro`,`nf`.`conta` "
                 lstrSql = lstrSql & "  FROM `nf` "
                 lstrSql = lstrSql & " WHERE `nf`.`anomes_fat` = " & VB6.Format(dtpMesAno.Value, "yyyymm")
                 lstrSql = lstrSql & "   AND `nf`.`flgst` = '' "
@@ -303,25 +303,25 @@ Partial Class frmDesFaturamento
                     ' change the rows being walked here.
                     For Each row As DataRow In dt.Rows
                         ldblNumNf = CDbl(IIf(IsDBNull(row("numnf")), 0, row("numnf")))
-                        ' In route mode a False result neither stops the loop nor skips the bank
-                        ' cancellation below. The success message at the end is shown whatever the
-                        ' results were.
+                        ' In route mode a False result does not stop the loop, but the bank
+                        ' cancellation below is skipped for that invoice. The success message at the
+                        ' end is shown whatever the results were.
                         lblnRet = TransfereFatura(ldblNumNf, llngMesAno)
 
                         objNf.NUMNF = ldblNumNf
-                        objNf.VALORLIQ = ldblValorLiquidoNf
-                        objNf.ZONA = txtZona.Text
-                        objNf.LIVRO = txtLivro.Text
-                        objNf.CONTA = txtConta.Text
-                        objNf.MESANO = Convert.ToString(txtMesAno.Text)
-                        objNf.UF = lstrUfNf
+                        objNf.VALORLIQ = CDbl(IIf(IsDBNull(row("valorliq")), 0, row("valorliq")))
+                        objNf.ZONA = VB6.Format(Trim(CStr(IIf(IsDBNull(row("zona")), "0", row("zona")))), "000")
+                        objNf.LIVRO = VB6.Format(Trim(CStr(IIf(IsDBNull(row("livro")), "0", row("livro")))), "00")
+                        objNf.CONTA = VB6.Format(Trim(CStr(IIf(IsDBNull(row("conta")), "0", row("conta")))), "000000")
+                        objNf.MESANO = Convert.ToString(IIf(IsDBNull(row("mesano")), String.Empty, row("mesano")))
+                        objNf.UF = Trim(CStr(IIf(IsDBNull(row("uf")), "", row("uf"))))
 
                         objNfPix.NUMNF = Convert.ToDouble(IIf(IsDBNull(row("numnf")), 0, row("numnf")))
                         objNfPix.MESANO = Convert.ToString(IIf(IsDBNull(row("mesano")), String.Empty, row("mesano")))
                         objNfPix.GRUPO = Convert.ToString(IIf(IsDBNull(row("grupo")), String.Empty, row("grupo")))
 
                         Dim lstNfPix As Object = repNfPix.Select(objNfPix)
-                        If lstNfPix.Count <> 0 Then
+                        If lblnRet AndAlso lstNfPix.Count <> 0 Then
                             For Each itemPix As dalmera.ENTIDADE.entidadeNfPix In lstNfPix
                                 Select Case itemPix.BANIDENT
                                     Case "SICOOB"
@@ -357,7 +357,7 @@ Partial Class frmDesFaturamento
                 lstrFiltro = MontaFiltroAgrupa()
 
                 lstrSql = ""
-                lstrSql = lstrSql & "SELECT `nf`.`numnf`,`nf`.`anomes_fat`,`nf`.`mesano`,`nf`.`grupo` "
+                lstrSql = lstrSql & "SELECT `nf`.`numnf`,`nf`.`anomes_fat`,`nf`.`mesano`,`nf`.`grupo`,`nf`.`valorliq`,`nf`.`uf`,`nf`.`zona`,`nf`.`livro`,`nf`.`conta` "
                 lstrSql = lstrSql & "  FROM `nf` "
                 lstrSql = lstrSql & " WHERE `nf`.`anomes_fat` = " & VB6.Format(dtpMesAnoAgru.Value, "yyyymm")
                 lstrSql = lstrSql & "   AND `nf`.`flgst` = '' "
@@ -374,19 +374,19 @@ Partial Class frmDesFaturamento
                         lblnRet = TransfereFatura(ldblNumNf, llngMesAno)
 
                         objNf.NUMNF = ldblNumNf
-                        objNf.VALORLIQ = ldblValorLiquidoNf
-                        objNf.ZONA = txtZona.Text
-                        objNf.LIVRO = txtLivro.Text
-                        objNf.CONTA = txtConta.Text
-                        objNf.MESANO = Convert.ToString(txtMesAno.Text)
-                        objNf.UF = lstrUfNf
+                        objNf.VALORLIQ = CDbl(IIf(IsDBNull(row("valorliq")), 0, row("valorliq")))
+                        objNf.ZONA = VB6.Format(Trim(CStr(IIf(IsDBNull(row("zona")), "0", row("zona")))), "000")
+                        objNf.LIVRO = VB6.Format(Trim(CStr(IIf(IsDBNull(row("livro")), "0", row("livro")))), "00")
+                        objNf.CONTA = VB6.Format(Trim(CStr(IIf(IsDBNull(row("conta")), "0", row("conta")))), "000000")
+                        objNf.MESANO = Convert.ToString(IIf(IsDBNull(row("mesano")), String.Empty, row("mesano")))
+                        objNf.UF = Trim(CStr(IIf(IsDBNull(row("uf")), "", row("uf"))))
 
                         objNfPix.NUMNF = Convert.ToDouble(IIf(IsDBNull(row("numnf")), 0, row("numnf")))
                         objNfPix.MESANO = Convert.ToString(IIf(IsDBNull(row("mesano")), String.Empty, row("mesano")))
                         objNfPix.GRUPO = Convert.ToString(IIf(IsDBNull(row("grupo")), String.Empty, row("grupo")))
 
                         Dim lstNfPix As Object = repNfPix.Select(objNfPix)
-                        If lstNfPix.Count <> 0 Then
+                        If lblnRet AndAlso lstNfPix.Count <> 0 Then
                             For Each itemPix As dalmera.ENTIDADE.entidadeNfPix In lstNfPix
                                 Select Case itemPix.BANIDENT
                                     Case "SICOOB"
@@ -405,8 +405,7 @@ Partial Class frmDesFaturamento
                         End If
 
                         ' In grouping mode the loop stops at the first invoice that could not be
-                        ' moved. Its bank cancellations have already run, and the progress step is
-                        ' skipped for it.
+                        ' moved. Its bank cancellations are skipped, and so is the progress step.
                         If Not lblnRet Then
                             Exit For
                         End If
@@ -541,7 +540,7 @@ Partial Class frmDesFaturamento
 
     ''' <summary>
     ''' True when astrTabela has a row for the number and month with empty flgst. On error it shows
-    ''' a message and returns False, the default Boolean value.
+    ''' a message and rethrows, so TransfereFatura moves nothing.
     ''' </summary>
     Private Function VerExisteFatura(ByVal astrTabela As String, ByVal adblNumNf As Double, ByVal alngMesAno As Integer) As Boolean
 
@@ -566,6 +565,7 @@ Partial Class frmDesFaturamento
 
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: VerExisteFatura", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         End Try
 
     End Function
@@ -595,6 +595,7 @@ Partial Class frmDesFaturamento
 
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: VerExisteFaturaNF3e", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         End Try
 
     End Function
@@ -680,8 +681,8 @@ Partial Class frmDesFaturamento
     End Sub
 
     ''' <summary>
-    ''' Fills the route list with distinct route prefixes (the first four characters read as a
-    ''' number) and their group, taken from open invoices of the picker's month. The list is ordered
+    ''' Fills the route list with distinct route prefixes (the first four characters, kept as
+    ''' text) and their group, taken from open invoices of the picker's month. The list is ordered
     ''' by group, then route. Processar is enabled only when at least one route exists.
     ''' </summary>
     Private Sub CarregaRotas()
@@ -703,7 +704,7 @@ Partial Class frmDesFaturamento
             End With
 
             lstrSql = ""
-            lstrSql = lstrSql & "SELECT DISTINCT  cast(LEFT(`nf`.`rota`,4) as decimal) AS `rotaaux`, `grupo` "
+            lstrSql = lstrSql & "SELECT DISTINCT  LEFT(`nf`.`rota`,4) AS `rotaaux`, `grupo` "
             lstrSql = lstrSql & "  FROM `nf` USE INDEX(`keyrota`) "
             lstrSql = lstrSql & " WHERE `nf`.`mesano_ref` = " & VB6.Format(dtpMesAno.Value, "yyyymm")
             lstrSql = lstrSql & "   AND `nf`.`flgst` = '' "
@@ -1026,10 +1027,12 @@ Partial Class frmDesFaturamento
         objPix.TXID = objNfPix.NOSSONUMERO
 
         Dim lstrRetorno As String = String.Empty
-        Select Case lstrBanco
-            Case "SICOOB"
-                lstrRetorno = objBaixaBanco.BaixaSicoob(objPix, objNf, typeScope)
-        End Select
+        If baixaAutomatica = "S" Then
+            Select Case lstrBanco
+                Case "SICOOB"
+                    lstrRetorno = objBaixaBanco.BaixaSicoob(objPix, objNf, typeScope)
+            End Select
+        End If
 
         If lstrRetorno = "OK - boleto baixado com sucesso" Then
             repNfPix.Delete(objNfPix)
