@@ -374,7 +374,14 @@ Public Class frmDesFaturamento_A_IP
                     repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
                     ' Removes the bill from the website database named by vstrBD_Site.
-                    lstrSql = "DELETE FROM " & vstrBD_Site & ".selteza_faturasnet WHERE id_ano_mes = " & alngMesAno & " AND id_numero_fiscal = " & adblNumNf
+                    If gstrEmpresa_Sigla = "PRITAVEX" Then
+                        Dim competencia As DateTime = DateTime.ParseExact(alngMesAno, "yyyyMM", Nothing)
+                        lstrSql = "DELETE FROM " & vstrBD_Site &
+                          ".selteza_faturasnet WHERE mesano = '" & competencia.ToString("MM/yyyy") & "' AND " &
+                          "numnf = " & adblNumNf
+                    Else
+                        lstrSql = "DELETE FROM " & vstrBD_Site & ".selteza_faturasnet WHERE id_ano_mes = " & alngMesAno & " AND id_numero_fiscal = " & adblNumNf
+                    End If
                     objExecAtualizaBancoDados.QUERY_NAME = lstrSql
                     repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
@@ -460,6 +467,7 @@ Public Class frmDesFaturamento_A_IP
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: VerExisteFatura" & "", "Aviso de Erro", _
                              MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         End Try
 
     End Function
@@ -493,6 +501,7 @@ Public Class frmDesFaturamento_A_IP
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: VerExisteFaturaNF3e" & "", "Aviso de Erro", _
                              MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         End Try
 
     End Function
@@ -586,6 +595,7 @@ Public Class frmDesFaturamento_A_IP
         Dim retorno = IIf(list.Count <> 0, True, False)
 
         Dim solicitaBaixaAutomaticoSicoob = If(retorno = True, Trim(GetConfig(lstrConfig, Nothing, Nothing, "")), "N")
+        If solicitaBaixaAutomaticoSicoob <> "S" Then Exit Sub
 
         Dim objBoletoHibrido As New entidadePix
         ' For Pix the stored NOSSONUMERO is the charge TXID.
