@@ -162,8 +162,8 @@ Friend Class frmDevolucao
                     Next
 
 
-                    txtValTot.Text = CStr(.Rows - 1)
                 End If
+                txtValTot.Text = CStr(.Rows - 1)
             End With
 
             System.Windows.Forms.Application.DoEvents()
@@ -313,7 +313,7 @@ Friend Class frmDevolucao
             If (dt.Rows.Count > 0) Then
                 Dim dr As DataRow
                 For Each dr In dt.Rows
-                    LImagem = IIf(IsDBNull(dr("logotipo")) = True, 0, dr("logotipo"))
+                    LImagem = IIf(IsDBNull(dr("logotipo")) = True, Nothing, dr("logotipo"))
                     sNomeEmpresa = IIf(IsDBNull(dr("nome")) = True, "", dr("nome"))
                     sEnderecoEmpresa = IIf(IsDBNull(dr("endereco")) = True, "", dr("endereco"))
                     sCepEmpresa = IIf(IsDBNull(dr("cep")) = True, "", dr("cep"))
@@ -452,7 +452,7 @@ Friend Class frmDevolucao
                 Dim statement As String
                 For intLinha = 1 To .Rows - 1
                     statement = "UPDATE devolucao SET  datadevol = '" & fTextoSql(VB6.Format(.get_TextMatrix(intLinha, 4), "yyyy-MM-dd"))
-                    statement = statement & "',  estado='" & "D" & "' WHERE regnum = '" & fTextoSql(.get_TextMatrix(intLinha, 0)) & "'"
+                    statement = statement & "',  estado='" & IIf(.get_TextMatrix(intLinha, 6) = "N", "N", "D") & "' WHERE regnum = '" & fTextoSql(.get_TextMatrix(intLinha, 0)) & "'"
                     objExecAtualizaBancoDados.QUERY_NAME = statement
                     repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
                 Next
@@ -502,7 +502,7 @@ Friend Class frmDevolucao
             If (dt.Rows.Count > 0) Then
                 Dim dr As DataRow
                 For Each dr In dt.Rows
-                    LImagem = IIf(IsDBNull(dr("logotipo")) = True, 0, dr("logotipo"))
+                    LImagem = IIf(IsDBNull(dr("logotipo")) = True, Nothing, dr("logotipo"))
                 Next
 
             End If
@@ -593,6 +593,7 @@ Friend Class frmDevolucao
             Me.Cursor = Cursors.Default
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             System.Windows.Forms.MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdListagem_Click", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Stop)
         End Try
     End Sub
@@ -634,7 +635,7 @@ Friend Class frmDevolucao
     Private Sub lPrint(ByVal vNomeRPT As String)
 
         Try
-            Dim cryRpt As New CrystalDecisions.CrystalReports.Engine.ReportDocument
+            Dim cryRpt As CrystalDecisions.CrystalReports.Engine.ReportDocument
             Dim Barcode As New BarcodeLib.Barcode
             Dim fn2 As System.Drawing.Font
             Dim Bitmap As System.Drawing.Bitmap
@@ -750,7 +751,7 @@ Friend Class frmDevolucao
                     Next
                 End If
 
-                ods.Tables.Add(dts)
+                ods.Tables.Add(_dtAux_rel_Listagem)
                 ods.Tables(0).TableName = "REL_LISTAGEM_DEVOLUCAO"
 
                 If ods.Tables(0).Rows.Count = 0 Then
@@ -769,6 +770,8 @@ Friend Class frmDevolucao
             frmViewRelatorios.CRViewer.Zoom(100)
             frmViewRelatorios.Text = "Relatório Recebimento Manual"
             frmViewRelatorios.ShowDialog()
+            cryRpt.Close()
+            cryRpt.Dispose()
 
         Catch ex As Exception
             System.Windows.Forms.MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: lPrint", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Stop)
