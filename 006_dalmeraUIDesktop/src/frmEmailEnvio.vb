@@ -417,6 +417,7 @@ Public Class frmEmailEnvio
                 If dtsRelEnvioE.Tables(0).Rows.Count = Nothing Then
                     MessageBox.Show("Não há registros para o relatório escolhido! ", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Else
+                    report.Dispose()
                     report = New rptRelEnvioE
                     'Utilizando o dataSet direto (sem usar o arquivo .xsd)
                     report.SetDataSource(dtsRelEnvioE)
@@ -445,6 +446,11 @@ Public Class frmEmailEnvio
 
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: lPrint" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If report IsNot Nothing Then
+                report.Close()
+                report.Dispose()
+            End If
         End Try
     End Sub
 
