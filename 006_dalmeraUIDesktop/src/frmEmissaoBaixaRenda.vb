@@ -204,8 +204,9 @@ Friend Class frmEmissaoBaixaRenda
             Dim thisButton As System.Windows.Forms.Button
             thisButton = cmdSalvarArq
 
-            fbdressarcimento.ShowDialog()
-            txtDir.Text = fbdressarcimento.SelectedPath & "\"
+            If fbdressarcimento.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+                txtDir.Text = fbdressarcimento.SelectedPath & "\"
+            End If
             thisButton = Nothing
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdSalvarArq_Click", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -448,6 +449,7 @@ Friend Class frmEmissaoBaixaRenda
                     ' Each row's statement is finished by one of the three class branches below,
                     ' which append the tN columns and the closing semicolon. Their class and
                     ' jul2010 conditions exclude each other, so at most one of them matches a row.
+                    ' A row that none of them matches is not written.
                     strMsg = strMsg & "INSERT INTO " & istrTabela & " SET "
                     strMsg = strMsg & " `fase` = '" & strFase & "', "
                     ' The comma-to-dot Replace lets MySQL read the number when the current culture
@@ -525,8 +527,10 @@ Friend Class frmEmissaoBaixaRenda
                         strMsg = strMsg & " `t4_bxvalor` = " & Replace(IIf(strBx0402 = "S", dblMediaValor, 0), ",", ".") & ", "
                         strMsg = strMsg & " `t4_valor` = " & Replace(IIf(strBx0402 = "S", dblResidencial, 0), ",", ".") & "; "
                     End If
-                    objexecatualizabancodados.QUERY_NAME = strMsg
-                    repositorioexecatualizabancodados.Execute(objexecatualizabancodados)
+                    If Strings.Right(strMsg, 2) = "; " Then
+                        objexecatualizabancodados.QUERY_NAME = strMsg
+                        repositorioexecatualizabancodados.Execute(objexecatualizabancodados)
+                    End If
                     Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 1, 0, "")
                 Next item
             End If
@@ -620,7 +624,7 @@ Friend Class frmEmissaoBaixaRenda
                         dblValorT4 = 0
 
                         If dt1.Rows.Count > 0 Then
-                            Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 0, dt.Rows.Count, "")
+                            Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 0, dt1.Rows.Count, "")
                             For Each item As DataRow In dt1.Rows
                                 dblQtdeTotal = dblQtdeTotal + 1
                                 If (IIf(IsDBNull(item("t1_kwhc")), 0, item("t1_kwhc"))) > 0 Then dblQtdeT1 = dblQtdeT1 + 1
@@ -628,19 +632,19 @@ Friend Class frmEmissaoBaixaRenda
                                 If (IIf(IsDBNull(item("t3_kwhc")), 0, item("t3_kwhc"))) > 0 Then dblQtdeT3 = dblQtdeT3 + 1
                                 If (IIf(IsDBNull(item("t4_kwhc")), 0, item("t4_kwhc"))) > 0 Then dblQtdeT4 = dblQtdeT4 + 1
                                 '--- kWh
-                                dblkWhT1 = dblkWhT1 + (IIf(IsDBNull(item("t1_kwhc")), 0, item("t1_kwhc")))
-                                dblkWhT2 = dblkWhT2 + (IIf(IsDBNull(item("t2_kwhc")), 0, item("t2_kwhc")))
-                                dblkWhT3 = dblkWhT3 + (IIf(IsDBNull(item("t3_kwhc")), 0, item("t3_kwhc")))
-                                dblkWhT4 = dblkWhT4 + (IIf(IsDBNull(item("t4_kwhc")), 0, item("t4_kwhc")))
+                                dblkWhT1 = dblkWhT1 + Val(IIf(IsDBNull(item("t1_kwhc")), 0, item("t1_kwhc")))
+                                dblkWhT2 = dblkWhT2 + Val(IIf(IsDBNull(item("t2_kwhc")), 0, item("t2_kwhc")))
+                                dblkWhT3 = dblkWhT3 + Val(IIf(IsDBNull(item("t3_kwhc")), 0, item("t3_kwhc")))
+                                dblkWhT4 = dblkWhT4 + Val(IIf(IsDBNull(item("t4_kwhc")), 0, item("t4_kwhc")))
                                 '--- Valores
-                                dblValorT1 = dblValorT1 + (IIf(IsDBNull(item("t1_valor")), 0, item("t1_valor")))
-                                dblBxValorT1 = dblBxValorT1 + (IIf(IsDBNull(item("t1_bxvalor")), 0, item("t1_bxvalor")))
-                                dblBxValorT2 = dblBxValorT2 + (IIf(IsDBNull(item("t2_bxvalor")), 0, item("t2_bxvalor")))
-                                dblValorT2 = dblValorT2 + (IIf(IsDBNull(item("t2_valor")), 0, item("t2_valor")))
-                                dblBxValorT3 = dblBxValorT3 + (IIf(IsDBNull(item("t3_bxvalor")), 0, item("t3_bxvalor")))
-                                dblValorT3 = dblValorT3 + (IIf(IsDBNull(item("t3_valor")), 0, item("t3_valor")))
-                                dblBxValorT4 = dblBxValorT4 + (IIf(IsDBNull(item("t4_bxvalor")), 0, item("t4_bxvalor")))
-                                dblValorT4 = dblValorT4 + (IIf(IsDBNull(item("t4_valor")), 0, item("t4_valor")))
+                                dblValorT1 = dblValorT1 + Val(IIf(IsDBNull(item("t1_valor")), 0, item("t1_valor")))
+                                dblBxValorT1 = dblBxValorT1 + Val(IIf(IsDBNull(item("t1_bxvalor")), 0, item("t1_bxvalor")))
+                                dblBxValorT2 = dblBxValorT2 + Val(IIf(IsDBNull(item("t2_bxvalor")), 0, item("t2_bxvalor")))
+                                dblValorT2 = dblValorT2 + Val(IIf(IsDBNull(item("t2_valor")), 0, item("t2_valor")))
+                                dblBxValorT3 = dblBxValorT3 + Val(IIf(IsDBNull(item("t3_bxvalor")), 0, item("t3_bxvalor")))
+                                dblValorT3 = dblValorT3 + Val(IIf(IsDBNull(item("t3_valor")), 0, item("t3_valor")))
+                                dblBxValorT4 = dblBxValorT4 + Val(IIf(IsDBNull(item("t4_bxvalor")), 0, item("t4_bxvalor")))
+                                dblValorT4 = dblValorT4 + Val(IIf(IsDBNull(item("t4_valor")), 0, item("t4_valor")))
                                 Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 1, 0, "")
                             Next item
                         End If
@@ -928,16 +932,16 @@ Friend Class frmEmissaoBaixaRenda
                 ' Any phase other than M or B is written as trifasico.
                 strFase = IIf(strFase = "M", "monofasico", IIf(strFase = "B", "bifasico", "trifasico"))
 
-                dblValorAnterior = IIf(IsDBNull(item(aCampo)), 0, item(aCampo))
+                dblValorAnterior = Val(IIf(IsDBNull(item(aCampo)), 0, item(aCampo)))
 
-                dblkWh1 = dblkWh1 + (IIf(IsDBNull(item("totvalr")), 0, item("totvalr")))
-                dblkWh2 = dblkWh2 + (IIf(IsDBNull(item("totbxvalr")), 0, item("totbxvalr")))
+                dblkWh1 = dblkWh1 + Val(IIf(IsDBNull(item("totvalr")), 0, item("totvalr")))
+                dblkWh2 = dblkWh2 + Val(IIf(IsDBNull(item("totbxvalr")), 0, item("totbxvalr")))
 
-                dblR1 = dblR1 + (IIf(IsDBNull(item("t4valr")), 0, item("t4valr")))
-                dblR2 = dblR2 + (IIf(IsDBNull(item("t4bxvalr")), 0, item("t4bxvalr")))
+                dblR1 = dblR1 + Val(IIf(IsDBNull(item("t4valr")), 0, item("t4valr")))
+                dblR2 = dblR2 + Val(IIf(IsDBNull(item("t4bxvalr")), 0, item("t4bxvalr")))
 
-                dblT1Valor = dblT1Valor + (IIf(IsDBNull(item("t1valr")), 0, item("t1valr")))
-                dblT1BxValor = dblT1BxValor + (IIf(IsDBNull(item("t1bxvalr")), 0, item("t1bxvalr")))
+                dblT1Valor = dblT1Valor + Val(IIf(IsDBNull(item("t1valr")), 0, item("t1valr")))
+                dblT1BxValor = dblT1BxValor + Val(IIf(IsDBNull(item("t1bxvalr")), 0, item("t1bxvalr")))
 
                 ' aTipo picks the decimals: 0 for counts, 3 for MWh, 2 for R$.
                 PrintLine(aARQ, strTabulacao & strTabulacao & strTabulacao & strTabulacao & "<" & strFase & ">" & IIf(aTipo = 0, FormatNumber(dblValorAnterior, 0), IIf(aTipo = 1, FormatNumber(dblValorAnterior, 3), FormatNumber(dblValorAnterior, 2))) & "</" & strFase & ">")
@@ -1128,11 +1132,11 @@ Friend Class frmEmissaoBaixaRenda
                     intSomaT4Qtde = intSomaT4Qtde + intT4Qtde
 
                     '--- kWh
-                    dblT1kWh = IIf(IsDBNull(item("t1kwhc")), 0, item("t1kwhc"))
-                    dblTotBxkWh = IIf(IsDBNull(item("totbxkhwc")), 0, item("totbxkhwc"))
-                    dblT2kWh = IIf(IsDBNull(item("t2kwhc")), 0, item("t2kwhc"))
-                    dblT3kWh = IIf(IsDBNull(item("t3kwhc")), 0, item("t3kwhc"))
-                    dblT4kWh = IIf(IsDBNull(item("t4kwhc")), 0, item("t4kwhc"))
+                    dblT1kWh = Val(IIf(IsDBNull(item("t1kwhc")), 0, item("t1kwhc")))
+                    dblTotBxkWh = Val(IIf(IsDBNull(item("totbxkhwc")), 0, item("totbxkhwc")))
+                    dblT2kWh = Val(IIf(IsDBNull(item("t2kwhc")), 0, item("t2kwhc")))
+                    dblT3kWh = Val(IIf(IsDBNull(item("t3kwhc")), 0, item("t3kwhc")))
+                    dblT4kWh = Val(IIf(IsDBNull(item("t4kwhc")), 0, item("t4kwhc")))
 
                     dblSomaT1kWh = dblSomaT1kWh + dblT1kWh
                     dblSomaTotBxkWh = dblSomaTotBxkWh + dblTotBxkWh
@@ -1141,16 +1145,16 @@ Friend Class frmEmissaoBaixaRenda
                     dblSomaT4kWh = dblSomaT4kWh + dblT4kWh
 
                     '--- Valores
-                    dblT1Valr = IIf(IsDBNull(item("t1valr")), 0, item("t1valr"))
-                    dblT1BxValr = IIf(IsDBNull(item("t1bxvalr")), 0, item("t1bxvalr"))
-                    dblTotBxValr = IIf(IsDBNull(item("totbxvalr")), 0, item("totbxvalr"))
-                    dblTotValr = IIf(IsDBNull(item("totvalr")), 0, item("totvalr"))
-                    dblT2BxValr = IIf(IsDBNull(item("t2bxvalr")), 0, item("t2bxvalr"))
-                    dblT2Valr = IIf(IsDBNull(item("t2valr")), 0, item("t2valr"))
-                    dblT3BxValr = IIf(IsDBNull(item("t3bxvalr")), 0, item("t3bxvalr"))
-                    dblT3Valr = IIf(IsDBNull(item("t3valr")), 0, item("t3valr"))
-                    dblT4BxValr = IIf(IsDBNull(item("t4bxvalr")), 0, item("t4bxvalr"))
-                    dblT4Valr = IIf(IsDBNull(item("t4valr")), 0, item("t4valr"))
+                    dblT1Valr = Val(IIf(IsDBNull(item("t1valr")), 0, item("t1valr")))
+                    dblT1BxValr = Val(IIf(IsDBNull(item("t1bxvalr")), 0, item("t1bxvalr")))
+                    dblTotBxValr = Val(IIf(IsDBNull(item("totbxvalr")), 0, item("totbxvalr")))
+                    dblTotValr = Val(IIf(IsDBNull(item("totvalr")), 0, item("totvalr")))
+                    dblT2BxValr = Val(IIf(IsDBNull(item("t2bxvalr")), 0, item("t2bxvalr")))
+                    dblT2Valr = Val(IIf(IsDBNull(item("t2valr")), 0, item("t2valr")))
+                    dblT3BxValr = Val(IIf(IsDBNull(item("t3bxvalr")), 0, item("t3bxvalr")))
+                    dblT3Valr = Val(IIf(IsDBNull(item("t3valr")), 0, item("t3valr")))
+                    dblT4BxValr = Val(IIf(IsDBNull(item("t4bxvalr")), 0, item("t4bxvalr")))
+                    dblT4Valr = Val(IIf(IsDBNull(item("t4valr")), 0, item("t4valr")))
 
                     dblSomaT1Valr = dblSomaT1Valr + dblT1Valr
                     dblSomaT1BxValr = dblSomaT1BxValr + dblT1BxValr
@@ -1243,8 +1247,8 @@ Friend Class frmEmissaoBaixaRenda
     ''' <summary>
     ''' Low-income value of a bill, priced by tiers. Matching tariffs valid on or before the first
     ''' day of the reference month and with a non-zero value are read newest first, then by num and
-    ''' limitkwh. Each row prices the kWh between the previous row's limitkwh and its own, until the
-    ''' consumption is used up.
+    ''' limitkwh. Each row of the newest date prices the kWh between the previous row's limitkwh and
+    ''' its own, until the consumption is used up.
     ''' </summary>
     Private Function BaixaRenda(ByVal adblkWh As Double, ByVal adteLeituraAnterior As Date, ByVal adteLeituraAtual As Date) As Double
         Try
@@ -1262,6 +1266,7 @@ Friend Class frmEmissaoBaixaRenda
             Dim dblLimiteAnterior As Double
             Dim dblTarifa As Double
             Dim dblValor As Double
+            Dim strDataNova As String
 
             Dim strMsg As String
 
@@ -1286,6 +1291,9 @@ Friend Class frmEmissaoBaixaRenda
 
             If dt.Rows.Count > 0 Then
                 For Each item As DataRow In dt.Rows
+                    ' Only the tiers of the newest validity date are used.
+                    If Len(strDataNova) > 0 AndAlso strDataNova <> Trim(IIf(IsDBNull(item("datanova")), "", item("datanova"))) Then Exit For
+                    strDataNova = Trim(IIf(IsDBNull(item("datanova")), "", item("datanova")))
                     strNum = Trim(IIf(IsDBNull(item("num")), "", item("num")))
                     dblLimite = IIf(IsDBNull(item("limitkwh")), 0, item("limitkwh"))
                     ' The figure from TarifaProporcional is divided by 1000 before use, and the
@@ -1349,9 +1357,9 @@ Friend Class frmEmissaoBaixaRenda
                 For Each item As DataRow In dt.Rows
                     strNum = Trim(IIf(IsDBNull(item("num")), "", item("num")))
                     dbTarifa = Arredondar(TarifaProporcional(adteLeituraAnterior, adteLeituraAtual, strNum, 3, "", 0) / 1000, 5)
-                    ' Assigned on every row, so the result comes from the last row in the query's
-                    ' order.
+                    ' The first row, the newest tariff, gives the result.
                     Residencial = adblkWh * dbTarifa
+                    Exit For
                 Next item
             End If
         Catch ex As Exception
@@ -1481,7 +1489,7 @@ Friend Class frmEmissaoBaixaRenda
                     Next
                 End If
 
-                dsImp.Tables.Add(dtFormula)
+                dsImp.Tables.Add(dtRelatorio)
                 ' The report looks its data up by this table name.
                 dsImp.Tables(0).TableName = "REL_PLANILHA_BAIXA_RENDA_TOTAL"
 
@@ -1516,21 +1524,21 @@ Friend Class frmEmissaoBaixaRenda
             ' No IF NOT EXISTS here, so this relies on the DROP in Load.
             strTabela06 = strTabela06 & "CREATE TABLE " & istrTabela & " ( "
             strTabela06 = strTabela06 & "`fase`      varchar(6) default NULL, "
-            ' Every figure is stored as text of at most six characters, e.g. '152.75'. The totals
+            ' Every figure is stored as text, e.g. '152.75'. The totals
             ' step converts them back to numbers.
-            strTabela06 = strTabela06 & "`kwhc`      varchar(6) default '0', "
-            strTabela06 = strTabela06 & "`t1_kwhc`   varchar(6) default NULL, "
-            strTabela06 = strTabela06 & "`t2_kwhc`   varchar(6) default NULL, "
-            strTabela06 = strTabela06 & "`t3_kwhc`   varchar(6) default NULL, "
-            strTabela06 = strTabela06 & "`t4_kwhc`   varchar(6) default NULL, "
-            strTabela06 = strTabela06 & "`t1_valor`  varchar(6) default '0.00', "
-            strTabela06 = strTabela06 & "`t1_bxvalor` varchar(6) default '0.00', "
-            strTabela06 = strTabela06 & "`t2_bxvalor` varchar(6) default '0.00', "
-            strTabela06 = strTabela06 & "`t3_bxvalor` varchar(6) default '0.00', "
-            strTabela06 = strTabela06 & "`t2_valor`  varchar(6) default '0.00', "
-            strTabela06 = strTabela06 & "`t3_valor`  varchar(6) default '0.00', "
-            strTabela06 = strTabela06 & "`t4_bxvalor` varchar(6) default '0.00', "
-            strTabela06 = strTabela06 & "`t4_valor` varchar(6) default '0.00', "
+            strTabela06 = strTabela06 & "`kwhc`      varchar(20) default '0', "
+            strTabela06 = strTabela06 & "`t1_kwhc`   varchar(20) default NULL, "
+            strTabela06 = strTabela06 & "`t2_kwhc`   varchar(20) default NULL, "
+            strTabela06 = strTabela06 & "`t3_kwhc`   varchar(20) default NULL, "
+            strTabela06 = strTabela06 & "`t4_kwhc`   varchar(20) default NULL, "
+            strTabela06 = strTabela06 & "`t1_valor`  varchar(20) default '0.00', "
+            strTabela06 = strTabela06 & "`t1_bxvalor` varchar(20) default '0.00', "
+            strTabela06 = strTabela06 & "`t2_bxvalor` varchar(20) default '0.00', "
+            strTabela06 = strTabela06 & "`t3_bxvalor` varchar(20) default '0.00', "
+            strTabela06 = strTabela06 & "`t2_valor`  varchar(20) default '0.00', "
+            strTabela06 = strTabela06 & "`t3_valor`  varchar(20) default '0.00', "
+            strTabela06 = strTabela06 & "`t4_bxvalor` varchar(20) default '0.00', "
+            strTabela06 = strTabela06 & "`t4_valor` varchar(20) default '0.00', "
             strTabela06 = strTabela06 & "`zona`     varchar(6) default '', "
             strTabela06 = strTabela06 & "`livro`    varchar(6) default '', "
             strTabela06 = strTabela06 & "`conta`    varchar(6) default '', "

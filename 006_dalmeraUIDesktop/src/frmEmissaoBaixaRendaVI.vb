@@ -464,8 +464,11 @@ Friend Class frmEmissaoBaixaRendaVI
 
                     End If
 
-                    objexecatualizacaobancodados.QUERY_NAME = strSql
-                    repositorioexecatualizacaobancodados.Execute(objexecatualizacaobancodados)
+                    ' A row of any other class matches neither branch and is not written.
+                    If Strings.Right(strSql, 4) <> "SET " Then
+                        objexecatualizacaobancodados.QUERY_NAME = strSql
+                        repositorioexecatualizacaobancodados.Execute(objexecatualizacaobancodados)
+                    End If
 
                     Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 1, 0, "")
                     Call Application.DoEvents()
@@ -614,15 +617,15 @@ Friend Class frmEmissaoBaixaRendaVI
                                 dblC_t6 = dblC_t6 + CInt(IIf(IsDBNull(RW("t6_kwhc")), 0, RW("t6_kwhc")))
                                 dblC_t7 = dblC_t7 + CInt(IIf(IsDBNull(RW("t7_kwhc")), 0, RW("t7_kwhc")))
                                 dblC_t8 = dblC_t8 + CInt(IIf(IsDBNull(RW("t8_kwhc")), 0, RW("t8_kwhc")))
-                                dblV_t = dblV_t + CDbl(IIf(IsDBNull(RW("res_valor")), 0, RW("res_valor")))
-                                dblV_t5 = dblV_t5 + CDbl(IIf(IsDBNull(RW("t5_valor")), 0, RW("t5_valor")))
-                                dblV_t6 = dblV_t6 + CDbl(IIf(IsDBNull(RW("t6_valor")), 0, RW("t6_valor")))
-                                dblV_t7 = dblV_t7 + CDbl(IIf(IsDBNull(RW("t7_valor")), 0, RW("t7_valor")))
-                                dblV_t8 = dblV_t8 + CDbl(IIf(IsDBNull(RW("t8_valor")), 0, RW("t8_valor")))
-                                dblBX_t5 = dblBX_t5 + CDbl(IIf(IsDBNull(RW("t5_bxvalor")), 0, RW("t5_bxvalor")))
-                                dblBX_t6 = dblBX_t6 + CDbl(IIf(IsDBNull(RW("t6_bxvalor")), 0, RW("t6_bxvalor")))
-                                dblBX_t7 = dblBX_t7 + CDbl(IIf(IsDBNull(RW("t7_bxvalor")), 0, RW("t7_bxvalor")))
-                                dblBX_t8 = dblBX_t8 + CDbl(IIf(IsDBNull(RW("t8_bxvalor")), 0, RW("t8_bxvalor")))
+                                dblV_t = dblV_t + Val(IIf(IsDBNull(RW("res_valor")), 0, RW("res_valor")))
+                                dblV_t5 = dblV_t5 + Val(IIf(IsDBNull(RW("t5_valor")), 0, RW("t5_valor")))
+                                dblV_t6 = dblV_t6 + Val(IIf(IsDBNull(RW("t6_valor")), 0, RW("t6_valor")))
+                                dblV_t7 = dblV_t7 + Val(IIf(IsDBNull(RW("t7_valor")), 0, RW("t7_valor")))
+                                dblV_t8 = dblV_t8 + Val(IIf(IsDBNull(RW("t8_valor")), 0, RW("t8_valor")))
+                                dblBX_t5 = dblBX_t5 + Val(IIf(IsDBNull(RW("t5_bxvalor")), 0, RW("t5_bxvalor")))
+                                dblBX_t6 = dblBX_t6 + Val(IIf(IsDBNull(RW("t6_bxvalor")), 0, RW("t6_bxvalor")))
+                                dblBX_t7 = dblBX_t7 + Val(IIf(IsDBNull(RW("t7_bxvalor")), 0, RW("t7_bxvalor")))
+                                dblBX_t8 = dblBX_t8 + Val(IIf(IsDBNull(RW("t8_bxvalor")), 0, RW("t8_bxvalor")))
 
                                 Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 1, 0, "")
 
@@ -935,11 +938,11 @@ Friend Class frmEmissaoBaixaRendaVI
                     '*se tem nomes diferentes de mono bi e tri troca x mono bi e tri
                     bxTXT2 = IIf(bxTXT2 = "M", "monofasico", (IIf(bxTXT2 = "B", "bifasico", "trifasico")))
 
-                    bxValor = IIf(IsDBNull(RWC(astrCam)), 0, RWC(astrCam))
+                    bxValor = Val(IIf(IsDBNull(RWC(astrCam)), 0, RWC(astrCam)))
 
                     ' These sums always read totvalr and totbxvalr, whatever astrCam names.
-                    btxValorReducao += IIf(IsDBNull(RWC("totvalr")), 0, RWC("totvalr"))
-                    btxValorAumento += IIf(IsDBNull(RWC("totbxvalr")), 0, RWC("totbxvalr"))
+                    btxValorReducao += Val(IIf(IsDBNull(RWC("totvalr")), 0, RWC("totvalr")))
+                    btxValorAumento += Val(IIf(IsDBNull(RWC("totbxvalr")), 0, RWC("totbxvalr")))
 
                     ' A band element opens on the phase-0 row and closes on the phase-2 row. This
                     ' nests correctly only because the query orders by band and then phase, and
@@ -1158,12 +1161,12 @@ Friend Class frmEmissaoBaixaRendaVI
                     SubUnidConsT8 = SubUnidConsT8 + intT8
 
                     'Pega campos de KWH
-                    dblTotKWH_BxRenda = IIf(IsDBNull(RW("totbxkhwc")), 0, RW("totbxkhwc"))
-                    dblT5_KWH = IIf(IsDBNull(RW("t5kwhc")), 0, RW("t5kwhc"))
-                    dblT6_KWH = IIf(IsDBNull(RW("t6kwhc")), 0, RW("t6kwhc"))
-                    dblT7_KWH = IIf(IsDBNull(RW("t7kwhc")), 0, RW("t7kwhc"))
-                    dblT8_KWH = IIf(IsDBNull(RW("t8kwhc")), 0, RW("t8kwhc"))
-                    dblTotKWH_Residencial = IIf(IsDBNull(RW("reskwhc")), 0, RW("reskwhc"))
+                    dblTotKWH_BxRenda = Val(IIf(IsDBNull(RW("totbxkhwc")), 0, RW("totbxkhwc")))
+                    dblT5_KWH = Val(IIf(IsDBNull(RW("t5kwhc")), 0, RW("t5kwhc")))
+                    dblT6_KWH = Val(IIf(IsDBNull(RW("t6kwhc")), 0, RW("t6kwhc")))
+                    dblT7_KWH = Val(IIf(IsDBNull(RW("t7kwhc")), 0, RW("t7kwhc")))
+                    dblT8_KWH = Val(IIf(IsDBNull(RW("t8kwhc")), 0, RW("t8kwhc")))
+                    dblTotKWH_Residencial = Val(IIf(IsDBNull(RW("reskwhc")), 0, RW("reskwhc")))
 
                     'Acumular KWH
                     dblTot_bxr_kwhc = dblTot_bxr_kwhc + dblTotKWH_BxRenda
@@ -1182,17 +1185,17 @@ Friend Class frmEmissaoBaixaRendaVI
                     dblSub_res_kwhc = dblSub_res_kwhc + dblTotKWH_Residencial
 
                     'Pega campos de valores
-                    dblTotValor_BxRenda = IIf(IsDBNull(RW("totbxvalr")), 0, RW("totbxvalr"))
-                    dblT5_BxValor = IIf(IsDBNull(RW("t5bxvalr")), 0, RW("t5bxvalr"))
-                    dblT6_BxValor = IIf(IsDBNull(RW("t6bxvalr")), 0, RW("t6bxvalr"))
-                    dblT7_BxValor = IIf(IsDBNull(RW("t7bxvalr")), 0, RW("t7bxvalr"))
-                    dblT8_BxValor = IIf(IsDBNull(RW("t8bxvalr")), 0, RW("t8bxvalr"))
-                    dblTotValor = IIf(IsDBNull(RW("totvalr")), 0, RW("totvalr"))
-                    dblT5_Valor = IIf(IsDBNull(RW("t5valr")), 0, RW("t5valr"))
-                    dblT6_Valor = IIf(IsDBNull(RW("t6valr")), 0, RW("t6valr"))
-                    dblT7_Valor = IIf(IsDBNull(RW("t7valr")), 0, RW("t7valr"))
-                    dblT8_Valor = IIf(IsDBNull(RW("t8valr")), 0, RW("t8valr"))
-                    dblTotValor_Residencial = IIf(IsDBNull(RW("resvalr")), 0, RW("resvalr"))
+                    dblTotValor_BxRenda = Val(IIf(IsDBNull(RW("totbxvalr")), 0, RW("totbxvalr")))
+                    dblT5_BxValor = Val(IIf(IsDBNull(RW("t5bxvalr")), 0, RW("t5bxvalr")))
+                    dblT6_BxValor = Val(IIf(IsDBNull(RW("t6bxvalr")), 0, RW("t6bxvalr")))
+                    dblT7_BxValor = Val(IIf(IsDBNull(RW("t7bxvalr")), 0, RW("t7bxvalr")))
+                    dblT8_BxValor = Val(IIf(IsDBNull(RW("t8bxvalr")), 0, RW("t8bxvalr")))
+                    dblTotValor = Val(IIf(IsDBNull(RW("totvalr")), 0, RW("totvalr")))
+                    dblT5_Valor = Val(IIf(IsDBNull(RW("t5valr")), 0, RW("t5valr")))
+                    dblT6_Valor = Val(IIf(IsDBNull(RW("t6valr")), 0, RW("t6valr")))
+                    dblT7_Valor = Val(IIf(IsDBNull(RW("t7valr")), 0, RW("t7valr")))
+                    dblT8_Valor = Val(IIf(IsDBNull(RW("t8valr")), 0, RW("t8valr")))
+                    dblTotValor_Residencial = Val(IIf(IsDBNull(RW("resvalr")), 0, RW("resvalr")))
 
                     'Valor Total
                     dblTot_bxrvalr = dblTot_bxrvalr + dblTotValor_BxRenda
@@ -1448,8 +1451,9 @@ Friend Class frmEmissaoBaixaRendaVI
     ''' <summary>
     ''' Charges a consumption tier by tier using tariff rows whose num starts with 01B10211, whose
     ''' description starts with 'Energia', whose value is non-zero, and which are effective on or
-    ''' before the first day of the selected month. Each row's limitkwh is a cumulative upper bound,
-    ''' and the tier width is the gap from the previous row's limit. With limits 30, 100 and 220, a
+    ''' before the first day of the selected month; only the rows of the newest datanova are used.
+    ''' Each row's limitkwh is a cumulative upper bound, and the tier width is the gap from the
+    ''' previous row's limit. With limits 30, 100 and 220, a
     ''' consumption of 120 is charged as 30 at the first rate, 70 at the second and 20 at the third.
     ''' </summary>
     Private Function BaixaRenda(ByVal adblConsumo As Double, ByVal adteLeiAnter As Date, ByVal adteLeiAtual As Date) As Double
@@ -1457,6 +1461,7 @@ Friend Class frmEmissaoBaixaRendaVI
         Dim cdteLeiAnt As Date
         Dim lim_kwh, lim_kwh_a, valor_kwh, xVal, xValor, xconsumo, valor_kwh_total As Double
         Dim strSql As String
+        Dim strDataNova As String
 
         Try
 
@@ -1484,6 +1489,8 @@ Friend Class frmEmissaoBaixaRendaVI
 
             If dt.Rows.Count > 0 Then
                 For Each RO As DataRow In dt.Rows
+                    If Len(strDataNova) > 0 AndAlso strDataNova <> Trim(IIf(IsDBNull(RO("datanova")), "", RO("datanova"))) Then Exit For
+                    strDataNova = Trim(IIf(IsDBNull(RO("datanova")), "", RO("datanova")))
 
                     lim_kwh = IIf(IsDBNull(RO("limitkwh")), 0, RO("limitkwh"))
                     xVal = lim_kwh - lim_kwh_a
@@ -1515,8 +1522,8 @@ Friend Class frmEmissaoBaixaRendaVI
         End Try
     End Function
     ''' <summary>
-    ''' Flat-rate charge. chk472 chooses which tariff prefix is read. Each row overwrites valor_kwh,
-    ''' so the result is the consumption times the rate of the last row in the ORDER BY.
+    ''' Flat-rate charge. chk472 chooses which tariff prefix is read. The first row in the ORDER BY,
+    ''' the newest tariff, gives the rate.
     ''' </summary>
     Private Function Residencial(ByVal adblConsumo As Double, ByVal adteLeiAnter As Date, ByVal adteLeiAtual As Date) As Double
         Dim xNum As String
@@ -1552,6 +1559,7 @@ Friend Class frmEmissaoBaixaRendaVI
                     xNum = Trim(IIf(IsDBNull(RO("num")), "", RO("num")))
                     valor_kwh = Arredondar(TarifaProporcional(adteLeiAnter, adteLeiAtual, xNum, 3, "", 0) / 1000, 5)
                     valor_kwh = adblConsumo * valor_kwh
+                    Exit For
                 Next
             End If
 
@@ -1770,7 +1778,7 @@ Friend Class frmEmissaoBaixaRendaVI
                     Next
                 End If
 
-                dsRelatorio.Tables.Add(dtConsulta)
+                dsRelatorio.Tables.Add(dtRelatorio)
 
                 ' SetDataSource matches DataSet tables to report tables by name, so this name must
                 ' stay in step with rptPlanilhabxrendaVI.
