@@ -129,7 +129,9 @@ Friend Class frmEmissaoBaixaRendaVI
 
     Private Sub txtDir_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtDir.TextChanged
         With txtDir
-            istrCaminho = .Text
+            ' Text set from code, such as the folder picker, is stored here; typed text is stored
+            ' on Leave.
+            If Not .Focused Then istrCaminho = .Text
         End With
     End Sub
 

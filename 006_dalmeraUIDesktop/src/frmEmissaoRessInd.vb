@@ -88,8 +88,9 @@ Friend Class frmEmissaoRessInd
 
             With txtDir
 
-                ' Every keystroke updates istrCaminho, so the stored path always matches the box.
-                istrCaminho = .Text
+                ' Text set from code, such as the folder picker, is stored here; typed text is
+                ' stored on Leave.
+                If Not .Focused Then istrCaminho = .Text
 
             End With
 
@@ -237,6 +238,7 @@ Friend Class frmEmissaoRessInd
     ''' nine placeholder elements when no row matches, then the closing tag.
     ''' </summary>
     Private Sub GerarXML()
+        Dim Arquivo As Short
         Try
 
 
@@ -254,7 +256,6 @@ Friend Class frmEmissaoRessInd
             Dim mesanoref As String
             Dim indice As Short
             Dim Perc_Ref As String
-            Dim Arquivo As Short
             Dim Nome_Arquivo As String
             Dim vdic As Double
             Dim vfic As Double
@@ -379,11 +380,11 @@ Friend Class frmEmissaoRessInd
 
                     ' FormatNumber follows the regional settings; the replace turns a comma
                     ' decimal into a dot, so 12.5 shown as "12,50" is written as "12.50".
-                    Dados(5) = Replace(FormatNumber(CDbl(IIf(IsDBNull(campo("vcm")), 0, campo("vcm"))), 2, vbUseDefault, vbUseDefault, vbUseDefault), ",", ".")
+                    Dados(5) = Replace(FormatNumber(CDbl(IIf(IsDBNull(campo("vcm")), 0, campo("vcm"))), 2, vbUseDefault, vbUseDefault, TriState.False), ",", ".")
 
-                    Dados(6) = Replace(FormatNumber(CDbl(IIf(IsDBNull(campo("rfic")), 0, campo("rfic"))), 2, vbUseDefault, vbUseDefault, vbUseDefault), ",", ".")
-                    Dados(7) = Replace(FormatNumber(CDbl(IIf(IsDBNull(campo("rdic")), 0, campo("rdic"))), 2, vbUseDefault, vbUseDefault, vbUseDefault), ",", ".")
-                    Dados(8) = Replace(FormatNumber(CDbl(IIf(IsDBNull(campo("rdmic")), 0, campo("rdmic"))), 2, vbUseDefault, vbUseDefault, vbUseDefault), ",", ".")
+                    Dados(6) = Replace(FormatNumber(CDbl(IIf(IsDBNull(campo("rfic")), 0, campo("rfic"))), 2, vbUseDefault, vbUseDefault, TriState.False), ",", ".")
+                    Dados(7) = Replace(FormatNumber(CDbl(IIf(IsDBNull(campo("rdic")), 0, campo("rdic"))), 2, vbUseDefault, vbUseDefault, TriState.False), ",", ".")
+                    Dados(8) = Replace(FormatNumber(CDbl(IIf(IsDBNull(campo("rdmic")), 0, campo("rdmic"))), 2, vbUseDefault, vbUseDefault, TriState.False), ",", ".")
 
                     vdic = IIf(IsDBNull(campo("vdic")), 0, campo("vdic"))
                     vfic = IIf(IsDBNull(campo("vfic")), 0, campo("vfic"))
@@ -393,11 +394,11 @@ Friend Class frmEmissaoRessInd
                     ' their sum; with vdic 0 and vfic 3.2 it is "3.20".
                     Select Case True
                         Case vdic <> 0
-                            Dados(9) = Replace(FormatNumber(vdic, 2, vbUseDefault, vbUseDefault, vbUseDefault), ",", ".")
+                            Dados(9) = Replace(FormatNumber(vdic, 2, vbUseDefault, vbUseDefault, TriState.False), ",", ".")
                         Case vfic <> 0
-                            Dados(9) = Replace(FormatNumber(vfic, 2, vbUseDefault, vbUseDefault, vbUseDefault), ",", ".")
+                            Dados(9) = Replace(FormatNumber(vfic, 2, vbUseDefault, vbUseDefault, TriState.False), ",", ".")
                         Case vdmic <> 0
-                            Dados(9) = Replace(FormatNumber(vdmic, 2, vbUseDefault, vbUseDefault, vbUseDefault), ",", ".")
+                            Dados(9) = Replace(FormatNumber(vdmic, 2, vbUseDefault, vbUseDefault, TriState.False), ",", ".")
                         Case Else
                             Dados(9) = "0.00"
                     End Select
@@ -458,6 +459,7 @@ Friend Class frmEmissaoRessInd
 
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: GerarXML", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            If Arquivo <> 0 Then FileClose(Arquivo)
         End Try
     End Sub
 End Class
