@@ -115,7 +115,8 @@ Friend Class frmEmissaoRessIndTot
     End Sub
 
     ''' <summary>
-    ''' Keeps istrCaminho in step with every edit of the path box.
+    ''' Stores text set from code, such as the folder picker, in istrCaminho; typed text is stored
+    ''' on Leave.
     ''' </summary>
     Private Sub txtDir_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtDir.TextChanged
 
@@ -123,7 +124,7 @@ Friend Class frmEmissaoRessIndTot
 
             With txtDir
 
-                istrCaminho = .Text
+                If Not .Focused Then istrCaminho = .Text
 
             End With
 
@@ -307,12 +308,13 @@ Friend Class frmEmissaoRessIndTot
     ''' </summary>
     Private Sub GerarXML()
 
+        Dim lhdlArq As Short
+
         Try
 
             Dim lUltima As Date
             Dim lintMes As Short
             Dim lstrEmpCon As String
-            Dim lhdlArq As Short
             Dim lstrArquivo As String
             Dim i As Short
             Dim lstrIndica() As String
@@ -691,8 +693,8 @@ Friend Class frmEmissaoRessIndTot
 
                             If lsngValor <> 0 Then
 
-                                lstrResultado(2) = Replace(FormatNumber(lsngValor, 2), ",", ".")
-                                lstrResultado(1) = Replace(FormatNumber(lsngQtde, 0), ",", ".")
+                                lstrResultado(2) = lsngValor.ToString("0.00", System.Globalization.CultureInfo.InvariantCulture)
+                                lstrResultado(1) = lsngQtde.ToString("0", System.Globalization.CultureInfo.InvariantCulture)
 
                             Else
 
@@ -766,6 +768,7 @@ Friend Class frmEmissaoRessIndTot
             MsgBox("Arquivo gerado com sucesso!", MsgBoxStyle.Information, "Mensagem do Sistema")
 
         Catch ex As Exception
+            If lhdlArq > 0 Then FileClose(lhdlArq)
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: GerarXML", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
