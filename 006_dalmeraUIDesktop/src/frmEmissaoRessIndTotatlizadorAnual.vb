@@ -94,7 +94,9 @@ Friend Class frmEmissaoRessIndTotatlizadorAnual
 
         Try
             With txtDir
-                istrCaminho = .Text
+                ' Text set from code, such as the folder picker, is stored here; typed text is
+                ' stored on Leave.
+                If Not .Focused Then istrCaminho = .Text
             End With
 
         Catch excpException As Exception
@@ -253,6 +255,7 @@ Friend Class frmEmissaoRessIndTotatlizadorAnual
     ''' tensions A, M and B, with one query per period and tension.
     ''' </summary>
     Private Sub GerarXML()
+        Dim FileNum As Short
         Try
             '------------------------------------------------------------------------------
             'MODELO DO ARQUIVO - Arq_Ressarc_Indic_Qualidade
@@ -286,7 +289,6 @@ Friend Class frmEmissaoRessIndTotatlizadorAnual
             'que estiveram sem energia, em decorrência de interrupções.
 
 
-            Dim FileNum As Short
             Dim FileName As String
             Dim lLinha(2) As String
             Dim lIndicador(10) As String
@@ -406,14 +408,14 @@ Friend Class frmEmissaoRessIndTotatlizadorAnual
 
                                 ' preenche os campos para as linhas QTUC e PGUC
                                 If lDIC <> 0 Then
-                                    lIndicador(2) = Replace(FormatNumber(lDIC, 2, , , ), ",", ".")
-                                    lIndicador(1) = Replace(FormatNumber(lQTDE, 0, , , ), ",", ".")
+                                    lIndicador(2) = Replace(FormatNumber(lDIC, 2, , , TriState.False), ",", ".")
+                                    lIndicador(1) = Replace(FormatNumber(lQTDE, 0, , , TriState.False), ",", ".")
                                 ElseIf lFIC <> 0 Then
-                                    lIndicador(2) = Replace(FormatNumber(lFIC, 2, , , ), ",", ".")
-                                    lIndicador(1) = Replace(FormatNumber(lQTDE, 0, , , ), ",", ".")
+                                    lIndicador(2) = Replace(FormatNumber(lFIC, 2, , , TriState.False), ",", ".")
+                                    lIndicador(1) = Replace(FormatNumber(lQTDE, 0, , , TriState.False), ",", ".")
                                 ElseIf lDMIC <> 0 Then
-                                    lIndicador(2) = Replace(FormatNumber(lDMIC, 2, , , ), ",", ".")
-                                    lIndicador(1) = Replace(FormatNumber(lQTDE, 0, , , ), ",", ".")
+                                    lIndicador(2) = Replace(FormatNumber(lDMIC, 2, , , TriState.False), ",", ".")
+                                    lIndicador(1) = Replace(FormatNumber(lQTDE, 0, , , TriState.False), ",", ".")
                                 Else
                                     lIndicador(2) = "0.00"
                                 End If
@@ -433,7 +435,7 @@ Friend Class frmEmissaoRessIndTotatlizadorAnual
                                         ' For monthly rows the period is the first two characters
                                         ' of mesanoref, e.g. 03 from 03/yyyy. Quarterly rows use
                                         ' the quarter number, and annual rows always use 01.
-                                        PrintLine(FileNum, vbTab & vbTab & "<periodo_competencia>" & Microsoft.VisualBasic.Left(IIf(iMesAnoR = 1, sMesAno, IIf(iMesAnoR = 2, iPeriodoQuantidade, "01")), 2) & "</periodo_competencia>")
+                                        PrintLine(FileNum, vbTab & vbTab & "<periodo_competencia>" & Microsoft.VisualBasic.Left(IIf(iMesAnoR = 1, sMesAno, IIf(iMesAnoR = 2, VB6.Format(iPeriodoQuantidade, "00"), "01")), 2) & "</periodo_competencia>")
                                         ' mesanoref holds mm/yyyy, as the filter above builds it,
                                         ' so its last four characters are the year.
                                         PrintLine(FileNum, vbTab & vbTab & "<ano_competencia>" & Microsoft.VisualBasic.Right(sMesAno, 4) & "</ano_competencia>")
@@ -473,6 +475,7 @@ Friend Class frmEmissaoRessIndTotatlizadorAnual
             MsgBox("Arquivo gerado com sucesso!", MsgBoxStyle.Information, "Mensagem do Sistema")
 
         Catch excpException As Exception
+            If FileNum > 0 Then FileClose(FileNum)
             MessageBox.Show("Ocorreu o Erro: " + Err.Description + " - Rotina: GerarXML", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
