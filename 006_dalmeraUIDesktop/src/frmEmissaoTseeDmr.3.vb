@@ -223,9 +223,10 @@ Partial Friend Class frmEmissaoTseeDmr
 
                     'Baixa Renda
                     'Faixa 1
+                    If strClasse <> "9105" And strFlgMedFat <> "S" Then
                     If dblVlrItem <= 30 Then
-                        ' These running totals grow for every bill of every class, whatever branch
-                        ' follows. They are the values later copied into mfgTotal row 2.
+                        ' These running totals grow only for bills of other classes that were not
+                        ' re-billed. They are the values later copied into mfgTotal row 2.
                         dblTotalA(1) = dblTotalA(1) + 1
                         dblTotalV(1) = dblTotalV(1) + dblVlrItem
                         dblTotalVRd(1) = dblTotalVRd(1) + dblAlqIcmsBxaRnd
@@ -254,6 +255,7 @@ Partial Friend Class frmEmissaoTseeDmr
                         dblTotalV(5) = dblTotalV(5) + dblVlrItem
                         dblTotalVRd(5) = dblTotalVRd(5) + dblAlqIcmsBxaRnd
 
+                    End If
                     End If
 
                     '-------------------------------------------------------
@@ -306,6 +308,16 @@ Partial Friend Class frmEmissaoTseeDmr
 
                             Next
 
+                        Else
+                            strCodCidade = ""
+                            strCidade = ""
+                            strCep = ""
+                            strEnd = ""
+                            strNumero = ""
+                            strComplement = ""
+                            strBairro = ""
+                            strMunicipio = ""
+                            strCodMunicipio = ""
                         End If
 
                         '-----------------------------------------------------------
@@ -326,6 +338,8 @@ Partial Friend Class frmEmissaoTseeDmr
                             For Each odr5 As DataRow In dt5.Rows
                                 dblMatricula = IIf(IsDBNull(odr5.Item("Matricula")), "0", odr5.Item("Matricula"))
                             Next
+                        Else
+                            dblMatricula = 0
                         End If
 
                         '-------------------------------------------------------
@@ -362,6 +376,15 @@ Partial Friend Class frmEmissaoTseeDmr
 
                             Next
 
+                        Else
+                            blnBpc = False
+                            blnApSaude = False
+                            strNomeNis = ""
+                            strNis = ""
+                            strCodFamiliar = ""
+                            dteCadBpc = "1900-01-01"
+                            dtePCadastro = "1900-01-01"
+                            strCpfNis = ""
                         End If
 
                         '-------------------------------------------------------------------------------------
@@ -575,6 +598,9 @@ Partial Friend Class frmEmissaoTseeDmr
             mfgTotal.Redraw = True
 
         Catch eError As Exception
+            mfgDados.Redraw = True
+            mfgResidencial.Redraw = True
+            mfgTotal.Redraw = True
             ' Err.Description is filled from the caught exception, so it shows the same message as
             ' eError.
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: EncheGrade", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
