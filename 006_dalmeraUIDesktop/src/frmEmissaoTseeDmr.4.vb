@@ -238,7 +238,7 @@ Partial Friend Class frmEmissaoTseeDmr
             If chkMP950.CheckState = System.Windows.Forms.CheckState.Unchecked Then
                 strSQL = strSQL & "     AND `valor` <> 0 "
             End If
-            strSQL = strSQL & "     AND (`datanova` IS NOT NULL OR `datanova` <> '') "
+            strSQL = strSQL & "     AND (`datanova` IS NOT NULL AND `datanova` <> '') "
             ' datanova is day/month/year text, so it is parsed for the sort, and the newest
             ' validity comes first.
             strSQL = strSQL & "ORDER BY STR_TO_DATE(datanova,'%d/%m/%Y') DESC, `num` ASC"
@@ -250,9 +250,9 @@ Partial Friend Class frmEmissaoTseeDmr
                     strNumtar = Trim(IIf(IsDBNull(dr.Item("num")), "", dr.Item("num")))
                     'CONTROLE PARA ATUALIZAÇÃO DO UNABEL TARIFA COM VIGENCIA
                     sglTarifa = Arredondar((TarifaProporcional(adteLeiAnter, adteLeiAtual, strNumtar, 3, "", 0) / 1000), 5)
-                    ' Each row replaces the previous value instead of adding to it, so the result
-                    ' comes from the last row in the sort order.
+                    ' Only the first row in the sort order, the newest validity, sets the result.
                     dblValBai = adblConsumo * sglTarifa
+                    Exit For
 
                 Next
 
@@ -297,7 +297,7 @@ Partial Friend Class frmEmissaoTseeDmr
             If chkMP950.CheckState = System.Windows.Forms.CheckState.Unchecked Then
                 strSQL = strSQL & "     AND `valor` <> 0 "
             End If
-            strSQL = strSQL & "     AND (`datanova` IS NOT NULL OR `datanova` <> '') "
+            strSQL = strSQL & "     AND (`datanova` IS NOT NULL AND `datanova` <> '') "
 
             ' A non-empty astrLimAux limits the query to that one band. Because sglEscala starts
             ' at 0, that band's width is counted from zero.
