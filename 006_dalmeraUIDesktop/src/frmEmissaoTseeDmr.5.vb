@@ -80,7 +80,7 @@ Partial Friend Class frmEmissaoTseeDmr
             If chkMP950.CheckState = CheckState.Unchecked Then
                 strSql = strSql & "     AND `valor` <> 0 "
             End If
-            strSql = strSql & "     AND (`datanova` IS NOT NULL OR `datanova` <> '') "
+            strSql = strSql & "     AND (`datanova` IS NOT NULL AND `datanova` <> '') "
             strSql = strSql & "ORDER BY `referencia` DESC, `num` ASC LIMIT 0, 2 "
 
             objAtualizaBancoDados.QUERY_NAME = strSql
@@ -109,7 +109,7 @@ Partial Friend Class frmEmissaoTseeDmr
             If chkMP950.CheckState = CheckState.Unchecked Then
                 strSql = strSql & "     AND `valor` <> 0 "
             End If
-            strSql = strSql & "     AND (`datanova` IS NOT NULL OR `datanova` <> '') "
+            strSql = strSql & "     AND (`datanova` IS NOT NULL AND `datanova` <> '') "
             ' Backslashes and single quotes are escaped so the limit text stays a single SQL
             ' string literal.
             strSql = strSql & "     AND `limitkwh` = '" & Replace(Replace(astrLimAux, "\", "\\"), "'", "''") & "' "
@@ -149,11 +149,11 @@ Partial Friend Class frmEmissaoTseeDmr
                 iintDtRefTarNovaDCorrido = CInt(adteLeiAtual.ToOADate - dteDtTarAtualLim.ToOADate)
                 iintDtRefTarNovaDNaoCorrido = CInt(dteDtTarAtualLim.ToOADate - adteLeiAnter.ToOADate)
             ElseIf adteLeiAtual <= dteDtTarAtualLim And adteLeiAnter < dteDtTarAtualLim Then
-                iintDtRefTarAtualDCorrido = 0
-                iintDtRefTarAtualDNaoCorrido = 1
+                iintDtRefTarNovaDCorrido = 0
+                iintDtRefTarNovaDNaoCorrido = 1
             Else
-                iintDtRefTarAtualDCorrido = 1
-                iintDtRefTarAtualDNaoCorrido = 0
+                iintDtRefTarNovaDCorrido = 1
+                iintDtRefTarNovaDNaoCorrido = 0
             End If
 
             ' A day-weighted mean of two tariffs. With weights 10 and 20 it is (A × 10 + B × 20) /
