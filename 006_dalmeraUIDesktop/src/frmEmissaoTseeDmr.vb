@@ -37,14 +37,13 @@ Partial Friend Class frmEmissaoTseeDmr
             NomeArquivo()
 
             ' Mostra o controle de selecao de diretorios
-            fbdTsee.ShowDialog()
+            If fbdTsee.ShowDialog() <> DialogResult.OK Then Exit Sub
 
             ' Trata o nome selecionado
-            Dim lstrNome As String = StrReverse(fbdTsee.SelectedPath)
+            Dim lstrNome As String = StrReverse(fbdTsee.SelectedPath.TrimEnd("\"c) & "\")
 
-            ' Keeps everything up to and including the last backslash of the selected path, so
-            ' "C:\Dados\Tsee" gives "C:\Dados\" and "C:\" stays "C:\". An empty or backslash-free
-            ' path makes Mid$ get start 0, which throws and ends in the error message.
+            ' The selected path is ended with a single backslash, so
+            ' "C:\Dados\Tsee" gives "C:\Dados\Tsee\" and "C:\" stays "C:\".
             txtArquivo.Text = StrReverse(Mid$(lstrNome, InStr(lstrNome, "\"))) _
                 & istrNmArq _
                 & "." _
