@@ -8,8 +8,8 @@ Partial Friend Class frmEmissaoTseeDmr
     ''' monthly layout. A blank file name skips all output and shows no message.
     ''' </summary>
     Private Sub cmdExporta_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdExporta.Click
+        Dim fgs As Int16
         Try
-            Dim fgs As Int16
             Dim strCsv As String
             Dim linE, colE As Integer
             Dim wCab As String = "   "
@@ -29,8 +29,8 @@ Partial Friend Class frmEmissaoTseeDmr
                             ' the column loop below.
                             PrintLine(fgs, "cod_uc;cod_ibge_mun;CEP;logradouro;bairro;subclasse;tipo_fat;ref_fatura;consumo_fat;valor_fat_res;valor_fat_bxr;valor_dmr;nome;nis/bpc;data_concessao;nis;bpc;cpf;ref_anterior;codfam;matricula;")
 
-                            ' The loop starts at row 0, so the grid's first row is written as data
-                            ' too.
+                            ' The grid has no header row (Rows is set to 0 before it is
+                            ' filled), so the loop starts at row 0, the first bill.
                             For linE = 0 To .Rows - 1
                                 strCsv = ""
                                 For colE = 0 To .Cols - 1
@@ -115,10 +115,11 @@ Partial Friend Class frmEmissaoTseeDmr
                                     PrintLine(fgs, wCab & wCab & wCab & "<cod_uc>" & .TextMatrix(linE, 0) & "</cod_uc>")
                                     PrintLine(fgs, wCab & wCab & wCab & "<cod_ibge_mun>" & .TextMatrix(linE, 1) & "</cod_ibge_mun>")
                                     PrintLine(fgs, wCab & wCab & wCab & "<CEP>" & .TextMatrix(linE, 2) & "</CEP>")
-                                    ' Only logradouro goes through RemoverCaracter. The other text
+                                    ' Only logradouro goes through RemoverCaracter. Logradouro, bairro
+                                    ' and nome have XML special characters escaped; the other text
                                     ' cells are written as they are in the grid.
-                                    PrintLine(fgs, wCab & wCab & wCab & "<logradouro>" & RemoverCaracter(.TextMatrix(linE, 3), False) & "</logradouro>")
-                                    PrintLine(fgs, wCab & wCab & wCab & "<bairro>" & .TextMatrix(linE, 4) & "</bairro>")
+                                    PrintLine(fgs, wCab & wCab & wCab & "<logradouro>" & System.Security.SecurityElement.Escape(RemoverCaracter(.TextMatrix(linE, 3), False)) & "</logradouro>")
+                                    PrintLine(fgs, wCab & wCab & wCab & "<bairro>" & System.Security.SecurityElement.Escape(.TextMatrix(linE, 4)) & "</bairro>")
                                     PrintLine(fgs, wCab & wCab & wCab & "<subclasse>" & .TextMatrix(linE, 5) & "</subclasse>")
                                     PrintLine(fgs, wCab & wCab & wCab & "<faturas>")
                                     PrintLine(fgs, wCab & wCab & wCab & wCab & "<fatura>")
@@ -145,7 +146,7 @@ Partial Friend Class frmEmissaoTseeDmr
                                     PrintLine(fgs, wCab & wCab & wCab & "</faturas>")
                                     PrintLine(fgs, wCab & wCab & wCab & "<beneficiarios>")
                                     PrintLine(fgs, wCab & wCab & wCab & wCab & "<beneficiario>")
-                                    PrintLine(fgs, wCab & wCab & wCab & wCab & wCab & "<nome>" & .TextMatrix(linE, 11) & "</nome>")
+                                    PrintLine(fgs, wCab & wCab & wCab & wCab & wCab & "<nome>" & System.Security.SecurityElement.Escape(.TextMatrix(linE, 11)) & "</nome>")
                                     ' The identifier tag depends on the competence. Up to November
                                     ' 2016 it is nis. In December 2016 it is codfam, taken from
                                     ' column 18 without checking column 14. From 2017 on it is
@@ -334,6 +335,8 @@ Partial Friend Class frmEmissaoTseeDmr
             End If
             LigDes(True)
         Catch ex As Exception
+            If fgs <> 0 Then FileClose(fgs)
+            LigDes(True)
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdExporta_Click" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
