@@ -96,7 +96,9 @@ Partial Friend Class frmEmissaoTseeDmr_v2
                 For Each dtrUnidadeMultifamiliar As DataRow In dtt.Rows
                     Dim UnidadadeMultifamiliar As Object = New Unidadade_Multi_Familiar
 
-                    PreencherObjeto(UnidadadeMultifamiliar, dtrUnidadeMultifamiliar.Table)
+                    Dim dttLinha As DataTable = dtt.Clone()
+                    dttLinha.ImportRow(dtrUnidadeMultifamiliar)
+                    PreencherObjeto(UnidadadeMultifamiliar, dttLinha)
 
                     XmlMensal.quadro_ii.unidademultifamiliar.Add(UnidadadeMultifamiliar)
                 Next
@@ -149,8 +151,7 @@ Partial Friend Class frmEmissaoTseeDmr_v2
                     Dim coluna As String = faixa.Name.Replace(agrupamento_Ini, "")
                     If Not String.IsNullOrEmpty(coluna) Then
                         ' This default is written when no row matches, so every band property gets
-                        ' a value. The defaults carry a fixed comma separator. Computed sums use
-                        ' the current culture's separator.
+                        ' a value. The defaults and computed sums both carry a comma separator.
                         Dim resultado = If(colunaSoma = "", "0", If(colunaSoma = "mwh_faturado", "0,000", "0,00"))
                         ' Rows are matched on the consumption band named by the property suffix.
                         ' For "rt" the flgmedfat value is ignored, so the residential total counts
@@ -165,7 +166,7 @@ Partial Friend Class frmEmissaoTseeDmr_v2
                                 ' whole number by Convert.ToInt32, is below 57. bpc keeps rows
                                 ' above 57. ind, fam and qui test only the tipo column. For
                                 ' example, 56.6 rounds to 57 and is not counted as bxr.
-                                filtered_dt = filtered_dt_a_enviar.AsEnumerable().Where(Function(row) If(tipo = "bxr", Convert.ToInt32(row("valor_residencial_normal")) < 57 AndAlso row("tipo") = tipo, If(tipo = "ind", row("tipo") = tipo, If(tipo = "fam", row("tipo") = tipo, If(tipo = "qui", row("tipo") = tipo, Convert.ToInt32(row("valor_residencial_normal")) > 57 AndAlso row("tipo") = tipo)))))
+                                filtered_dt = filtered_dt_a_enviar.AsEnumerable().Where(Function(row) If(tipo = "bxr", Not IsDBNull(row("valor_residencial_normal")) AndAlso Convert.ToInt32(row("valor_residencial_normal")) < 57 AndAlso row("tipo") = tipo, If(tipo = "ind", row("tipo") = tipo, If(tipo = "fam", row("tipo") = tipo, If(tipo = "qui", row("tipo") = tipo, Not IsDBNull(row("valor_residencial_normal")) AndAlso Convert.ToInt32(row("valor_residencial_normal")) > 57 AndAlso row("tipo") = tipo)))))
                             End If
                             If filtered_dt.Any() Then
                                 filtered_dt_a_enviar = filtered_dt.CopyToDataTable()
@@ -173,8 +174,8 @@ Partial Friend Class frmEmissaoTseeDmr_v2
                                     resultado = filtered_dt_a_enviar.Rows.Count.ToString
                                 Else
                                     ' Energy is summed to three decimals and money to two. For
-                                    ' example, 0.150 + 0.085 MWh gives "0.235".
-                                    resultado = If(colunaSoma <> "mwh_faturado", filtered_dt_a_enviar.AsEnumerable().Sum(Function(row) Convert.ToDouble(row(colunaSoma))).ToString("0.00"), filtered_dt_a_enviar.AsEnumerable().Sum(Function(row) Convert.ToDouble(row(colunaSoma))).ToString("0.000"))
+                                    ' example, 0.150 + 0.085 MWh gives "0,235".
+                                    resultado = If(colunaSoma <> "mwh_faturado", filtered_dt_a_enviar.AsEnumerable().Sum(Function(row) Convert.ToDouble(row(colunaSoma))).ToString("0.00"), filtered_dt_a_enviar.AsEnumerable().Sum(Function(row) Convert.ToDouble(row(colunaSoma))).ToString("0.000")).Replace(".", ",")
 
                                 End If
                             End If
@@ -216,10 +217,10 @@ Partial Friend Class frmEmissaoTseeDmr_v2
                             If tipoFaturamento = "" Then
                                 ' Without tipoFaturamento the result is the sum of
                                 ' valor_residencial_normal minus vlr_faturado. For example, 60.00
-                                ' - 45.50 on one row gives "14.50".
-                                resultado = filtered_dt_a_enviar.AsEnumerable().Sum(Function(row) Convert.ToDouble(row("valor_residencial_normal")) - Convert.ToDouble(row("vlr_faturado"))).ToString("0.00")
+                                ' - 45.50 on one row gives "14,50".
+                                resultado = filtered_dt_a_enviar.AsEnumerable().Sum(Function(row) Convert.ToDouble(row("valor_residencial_normal")) - Convert.ToDouble(row("vlr_faturado"))).ToString("0.00").Replace(".", ",")
                             Else
-                                resultado = filtered_dt_a_enviar.AsEnumerable().Sum(Function(row) Convert.ToDouble(row("vdmr"))).ToString("0.00")
+                                resultado = filtered_dt_a_enviar.AsEnumerable().Sum(Function(row) Convert.ToDouble(row("vdmr"))).ToString("0.00").Replace(".", ",")
                             End If
                         End If
                         faixa.SetValue(objeto, resultado)
@@ -272,6 +273,7 @@ Partial Friend Class frmEmissaoTseeDmr_v2
         strSQL += vbTab & vbTab & "END AS `faixa_consumo` " & vbCrLf
         strSQL += vbCrLf
         strSQL += "FROM `nf` " & vbCrLf
+        strSQL += "LEFT JOIN (SELECT `nis_ult`.* FROM `nis` AS `nis_ult` INNER JOIN (SELECT MAX(`id`) AS `id` FROM `nis` GROUP BY `unid_id`, `cons_id`) AS `nis_max` ON `nis_ult`.`id` = `nis_max`.`id`) AS `nis` ON `nf`.`unid_id` = `nis`.`unid_id` AND `nf`.`cons_id` = `nis`.`cons_id` AND `nf`.`codclas` = 9105 AND (`nis`.`ativo` = True OR (`nis`.`ativo` = False AND `nis`.`data_desativacao` > '" & UltimoDiaDoMesCorrente & "')) " & vbCrLf
         strSQL += "LEFT JOIN (  " & vbCrLf
         ' valor_residencial_normal is consumption times the day-weighted mean tariff, divided by
         ' 1000, with both steps truncated to two decimals. For example, tariff 700 for 10 days and
@@ -339,7 +341,7 @@ Partial Friend Class frmEmissaoTseeDmr_v2
         strSQL += " FROM `nf`" & vbCrLf
         ' nis is reduced to one row per unid_id and cons_id. It joins only for class 9105 records
         ' that are active, or were deactivated after the month closed.
-        strSQL += " LEFT JOIN (SELECT MAX(`id`) As `id`, `unid_id`, `cons_id`, `indigena`, `quilombola`, `bpc`, `multifamiliar`, `evento`, `data_alteracao` FROM `nis` GROUP BY `unid_id`, `cons_id`) AS `nis` ON `nf`.`unid_id` = `nis`.`unid_id` And `nf`.`cons_id` = `nis`.`cons_id` And `nf`.`codclas` = 9105 AND (`ativo` = True OR (`ativo` = False AND `data_desativacao` > '" & UltimoDiaDoMesCorrente & "') ) " & vbCrLf
+        strSQL += " LEFT JOIN (SELECT `nis_ult`.`id`, `nis_ult`.`unid_id`, `nis_ult`.`cons_id`, `nis_ult`.`indigena`, `nis_ult`.`quilombola`, `nis_ult`.`bpc`, `nis_ult`.`multifamiliar`, `nis_ult`.`evento`, `nis_ult`.`data_alteracao`, `nis_ult`.`ativo`, `nis_ult`.`data_desativacao` FROM `nis` AS `nis_ult` INNER JOIN (SELECT MAX(`id`) AS `id` FROM `nis` GROUP BY `unid_id`, `cons_id`) AS `nis_max` ON `nis_ult`.`id` = `nis_max`.`id`) AS `nis` ON `nf`.`unid_id` = `nis`.`unid_id` And `nf`.`cons_id` = `nis`.`cons_id` And `nf`.`codclas` = 9105 AND (`nis`.`ativo` = True OR (`nis`.`ativo` = False AND `nis`.`data_desativacao` > '" & UltimoDiaDoMesCorrente & "') ) " & vbCrLf
         strSQL += "  WHERE `nf`.`anomes_fat` = " & dtpMesAno.Value.ToString("yyyyMM") & " " & vbCrLf
         strSQL += "    AND `nf`.`grupo` = 'B' " & vbCrLf
         ' Only units flagged multifamiliar are listed in Quadro II.
