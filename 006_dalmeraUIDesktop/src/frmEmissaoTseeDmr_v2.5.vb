@@ -37,9 +37,9 @@ Partial Friend Class frmEmissaoTseeDmr_v2
         query = query & "         (CAST(ROUND(`buscavaloritem`(`nf_cancelada`.`itensserv`, '030201009') * `tarifa_proporcional`, 2) AS DECIMAL(10, 2)) - CAST(ROUND(`buscavaloritem`(`nf_cancelada`.`itensserv`, '030202009'), 2) AS DECIMAL(10, 2))) AS `vdmr` " & vbCrLf
         query = query & " FROM `nf`  " & vbCrLf
         query = query & " LEFT JOIN `nf` AS `nf_cancelada` ON `nf`.`cancelada_numnf` = `nf_cancelada`.`numnf` AND `nf`.`cancelada_mesano` = `nf_cancelada`.`mesano` " & vbCrLf
-        ' Grouping by unit and consumer keeps at most one registration row per consumer, so the
-        ' join cannot repeat an invoice.
-        query = query & " LEFT JOIN (SELECT MAX(`id`) AS `id`, `unid_id`, `cons_id`, `data_cadastro`, MAX(`cod_familiar_fam`) AS `cod_familiar_fam`, MAX(`nis`) AS `nis`, `rani`, `nome_nis`, `cpf_nis`, `bpc`, `indigena`, `quilombola`, `multifamiliar`, `ativo`, `data_alteracao`  FROM `nis` GROUP BY `unid_id`, `cons_id`) AS `nis` ON `nf`.`unid_id` = `nis`.`unid_id` AND `nf`.`cons_id` = `nis`.`cons_id` AND `nf`.`codclas` = 9105 AND (`ativo` = True OR (`ativo` = True AND `data_desativacao` > '" & UltimoDiaDoMesCorrente & "') )   " & vbCrLf
+        ' Ranking by unit and consumer, active first and then latest registration, keeps at most
+        ' one registration row per consumer, so the join cannot repeat an invoice.
+        query = query & " LEFT JOIN (SELECT * FROM `nis` WHERE `id` IN (SELECT `id` FROM (SELECT `id`, ROW_NUMBER() OVER (PARTITION BY `unid_id`, `cons_id` ORDER BY (`ativo` * 1000000000 + UNIX_TIMESTAMP(`data_cadastro`)) DESC) AS `rn` FROM `nis` WHERE (`ativo` = True OR (`ativo` = False AND `data_desativacao` > '" & UltimoDiaDoMesCorrente & "'))) `prioridade` WHERE `rn` = 1)) AS `nis` ON `nf`.`unid_id` = `nis`.`unid_id` AND `nf`.`cons_id` = `nis`.`cons_id` AND `nf`.`codclas` = 9105   " & vbCrLf
         query = query & " LEFT JOIN (    " & vbCrLf
         ' Each tariff's value is weighted by the days it covers, truncated to two places, then
         ' divided by 1000. With 500.00 for 10 days and 600.00 for 20, (5000 + 12000) / 30 =
