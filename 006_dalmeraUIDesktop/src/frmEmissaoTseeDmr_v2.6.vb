@@ -27,7 +27,7 @@ Partial Friend Class frmEmissaoTseeDmr_v2
         strSQL += "        (SUM(CASE WHEN `num` = '01B1021106' THEN (`valor` * `dias_periodo`) END) / SUM(CASE WHEN `num` = '01B1021106' THEN `dias_periodo` END))/1000 AS `tarifa_desconto_social_2`, " & vbCrLf
         ' One residential-tariff segment's days as a percentage of all residential days in the
         ' cycle, e.g. 10 of 30 days gives 33.33.
-        strSQL += "        ROUND(((CASE WHEN `num` = '01B1011101' THEN `dias_periodo` END) / SUM(CASE WHEN `num` = '01B1011101' THEN `dias_periodo` END)) * 100, 2) AS `proporcionalidade` " & vbCrLf
+        strSQL += "        ROUND((MAX(CASE WHEN `num` = '01B1011101' THEN `dias_periodo` END) / SUM(CASE WHEN `num` = '01B1011101' THEN `dias_periodo` END)) * 100, 2) AS `proporcionalidade` " & vbCrLf
         strSQL += " FROM ( " & vbCrLf
         strSQL += "        SELECT `tarifa_inicio`.`num`,    " & vbCrLf
         strSQL += "               `tarifa_inicio`.`valor`,    " & vbCrLf
@@ -322,18 +322,18 @@ Partial Friend Class frmEmissaoTseeDmr_v2
 
                     ' With a negative default such as -10, any value outside -10.5 to -9.5 (5%
                     ' either side) is replaced by the default, written with a comma decimal.
-                    If dblLatitude < (decLatitude * (1.05D)) OrElse dblLatitude > (decLatitude * (0.95D)) Then
+                    If dblLatitude < Math.Min(decLatitude * (1.05D), decLatitude * (0.95D)) OrElse dblLatitude > Math.Max(decLatitude * (1.05D), decLatitude * (0.95D)) Then
                         row("MdaLatitudeUC") = decLatitude.ToString("N6").Replace(".", ",")
                     End If
 
-                    If dblLongitude < (decLongitude * (1.05D)) OrElse dblLongitude > (decLongitude * (0.95D)) Then
+                    If dblLongitude < Math.Min(decLongitude * (1.05D), decLongitude * (0.95D)) OrElse dblLongitude > Math.Max(decLongitude * (1.05D), decLongitude * (0.95D)) Then
                         row("MdaLongitudeUC") = decLongitude.ToString("N6").Replace(".", ",")
                     End If
 
                 End If
 
                 ' An empty neighbourhood gets a fixed placeholder text.
-                If String.IsNullOrEmpty(row("DscBairroUC")) Then
+                If row.IsNull("DscBairroUC") OrElse String.IsNullOrEmpty(row("DscBairroUC")) Then
                     row("DscBairroUC") = "SEM BAIRRO CADASTRADO"
                 End If
 
