@@ -110,7 +110,7 @@ Partial Class frmEmissaoTseeDmr_v2
             dgvConsumidores.DataSource = Nothing
             dgvConsumidores.Hide()
             tlpUltimaLinha.Hide()
-            Me.WindowState = FormWindowState.Minimized
+            Me.WindowState = FormWindowState.Normal
             ' Restores the size and position the form had before the grid was shown.
             Me.Size = MinimumSize
             Me.Location = start_Location
