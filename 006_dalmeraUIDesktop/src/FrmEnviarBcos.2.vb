@@ -58,7 +58,7 @@ Private Sub cbProcessar_Click(ByVal eventSender As System.Object, ByVal eventArg
             ' Critério para montar a QUERY
             strSQL = ""
             ' Routes are grouped by their first four characters as a number, so "0123..." groups
-            ' under 123 and the leading zeros are lost.
+            ' under 123; the list pads it back to "0123", the prefix the send filters compare.
             strSQL = strSQL & "SELECT Distinct cast(LEFT(F.rota,4) as decimal) as rotagrupo, SUM(F.valortot) total, COUNT(*) qtde  "
             strSQL = strSQL & " FROM " & strTabela
 
@@ -110,7 +110,7 @@ Private Sub cbProcessar_Click(ByVal eventSender As System.Object, ByVal eventArg
                     If Not IsDBNull(row.Item("rotagrupo")) Then
                         ' Only the route group is shown. The total and qtde columns returned by
                         ' the query are not added to the item.
-                        lstLista = lvRota.Items.Add(IIf(IsDBNull(row.Item("rotagrupo")), "", row.Item("rotagrupo")))
+                        lstLista = lvRota.Items.Add(VB6.Format(row.Item("rotagrupo"), "0000"))
                     End If
                 Next
                 lvRota.Enabled = True

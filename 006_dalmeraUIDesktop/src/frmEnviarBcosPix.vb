@@ -484,10 +484,10 @@ Friend Class FrmEnviarBcosPix
                 If LVRota.Items.Count Then
                     For i = 0 To LVRota.Items.Count - 1
                         If LVRota.Items(i).Checked Then
-                            ' Each checked route is wrapped in double quotes, with embedded double
-                            ' quotes doubled. The trailing ", " is cut below, so routes 12 and 15
-                            ' give "12", "15".
-                            strCod &= """" & Replace(LVRota.Items(i).Text, """", """""") & """, "
+                            ' Each checked route is padded to four digits and wrapped in double
+                            ' quotes, with embedded double quotes doubled. The trailing ", " is cut
+                            ' below, so routes 12 and 15 give "0012", "0015".
+                            strCod &= """" & Replace(VB6.Format(LVRota.Items(i).Text, "0000"), """", """""") & """, "
                         End If
                     Next i
                     If Len(Trim(strCod)) > 0 Then
@@ -569,6 +569,7 @@ Friend Class FrmEnviarBcosPix
                                 ' An empty or non-numeric BANCO_FATUR makes Convert.ToInt32 throw.
                                 ' The outer Catch then ends the whole run, and rows already
                                 ' gathered in dt are not written to the CSV.
+                                objBanco = New entidadeBanco
                                 objBanco.BAN_ID = Convert.ToInt32(strBanco)
 
                                 objBanco = CarregaDadosBanco(objBanco)
@@ -686,6 +687,7 @@ Friend Class FrmEnviarBcosPix
 
 
                             ' An empty or non-numeric BANCO_FATUR throws here and ends the run.
+                            objBanco = New entidadeBanco
                             objBanco.BAN_ID = Convert.ToInt32(strBanco)
 
                             objBanco = CarregaDadosBanco(objBanco)
@@ -707,6 +709,8 @@ Friend Class FrmEnviarBcosPix
                             If strBanco <> String.Empty Then
                                 ' Group A stores the bank's BAN_ID in BANARREC.
                                 objNfTransicaoPix.BANARREC = objBanco.BAN_ID
+                            Else
+                                objNfTransicaoPix.BANARREC = Nothing
                             End If
 
                             objNfTransicaoPix.BANIDENT = strBanco
@@ -815,7 +819,7 @@ Friend Class FrmEnviarBcosPix
                 If LVRota.Items.Count Then
                     For i = 0 To LVRota.Items.Count - 1
                         If LVRota.Items(i).Checked Then
-                            strCod &= """" & Replace(LVRota.Items(i).Text, """", """""") & """, "
+                            strCod &= """" & Replace(VB6.Format(LVRota.Items(i).Text, "0000"), """", """""") & """, "
                         End If
                     Next i
                     If Len(Trim(strCod)) > 0 Then
@@ -889,6 +893,7 @@ Friend Class FrmEnviarBcosPix
 
                                 ' An empty or non-numeric BANCO_FATUR throws here and ends the run
                                 ' before the CSV is written.
+                                objBanco = New entidadeBanco
                                 objBanco.BAN_ID = Convert.ToInt32(strBanco)
 
                                 objBanco = CarregaDadosBanco(objBanco)
@@ -999,6 +1004,7 @@ Friend Class FrmEnviarBcosPix
 
                             strBanco = "" : strBanco = IIf(IsDBNull(oNota.BANCO_FATUR) = True, String.Empty, oNota.BANCO_FATUR)
 
+                            objBanco = New entidadeBanco
                             objBanco.BAN_ID = Convert.ToInt32(strBanco)
 
                             objBanco = CarregaDadosBanco(objBanco)
@@ -1020,6 +1026,8 @@ Friend Class FrmEnviarBcosPix
                             If strBanco <> String.Empty Then
                                 ' Group B stores the bank's NRBCO in BANARREC.
                                 objNfTransicaoPix.BANARREC = objBanco.NRBCO
+                            Else
+                                objNfTransicaoPix.BANARREC = Nothing
                             End If
 
                             objNfTransicaoPix.BANIDENT = strBanco
