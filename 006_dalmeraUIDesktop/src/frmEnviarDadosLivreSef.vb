@@ -35,6 +35,7 @@ Partial Friend Class frmEnviarDadosLivreSef
         Dim lstrNum_Med As String
         Dim lstrItensServ As String
         Dim lsngVlr_energia As Double
+        Dim nFileNum As Short = 0
 
 
         Dim objFTR As New dalmera.ENTIDADE.entidadeAtualizaBancoDados
@@ -104,7 +105,6 @@ Partial Friend Class frmEnviarDadosLivreSef
                 ' With no matching invoices, no file is opened or written.
                 If dtbConsulta.Rows.Count > 0 Then
 
-                    Dim nFileNum As Short
                     ' FreeFile returns a file number not currently in use. Output mode replaces
                     ' any existing file at this path.
                     nFileNum = FreeFile()
@@ -192,14 +192,18 @@ Partial Friend Class frmEnviarDadosLivreSef
                         Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 1, 0, "")
                     Next
                     FileClose(nFileNum)
-                End If
+                    nFileNum = 0
 
-                MsgBox("Arquivo gerado com sucesso!", MsgBoxStyle.Information, "Mensagem do Sistema")
+                    MsgBox("Arquivo gerado com sucesso!", MsgBoxStyle.Information, "Mensagem do Sistema")
+                Else
+                    MsgBox("Nenhuma fatura encontrada para o período informado!", MsgBoxStyle.Information, "Mensagem do Sistema")
+                End If
 
                 Call LigDes(True)
             End If
 
         Catch ex As Exception
+            If nFileNum <> 0 Then FileClose(nFileNum)
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: " & "cmdExporta_Click", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Call LigDes(True)
         End Try
