@@ -88,8 +88,9 @@ Friend Class frmEnviarNis
 	Private Sub cmdSalvarArq_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSalvarArq.Click
 		Try
 			With cmdSalvarArq
-				fbdNis.ShowDialog()
-				txtDir.Text = fbdNis.SelectedPath
+				If fbdNis.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+					txtDir.Text = fbdNis.SelectedPath
+				End If
 			End With
 		Catch ex As Exception
 			MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: " & "cmdSalvarArq_Click", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -231,7 +232,7 @@ Friend Class frmEnviarNis
 					vtxCNIS_data_nascimento = IIf(IsDBNull(RowUnid("data_nascimento")), "1951-01-01", RowUnid("data_nascimento"))
 					vtxCNIS_UfNasc = Trim(IIf(IsDBNull(RowUnid("uf_nascimento")), "", RowUnid("uf_nascimento")))
 					vtxCNIS_data_cadastro = IIf(IsDBNull(RowUnid("data_cadastro")), "1951-01-01", RowUnid("data_cadastro"))
-					vtxCNIS_data_alteracao = IIf(IsDBNull(RowUnid("data_alteracao")), "0000-00-00", RowUnid("data_alteracao"))
+					vtxCNIS_data_alteracao = IIf(IsDBNull(RowUnid("data_alteracao")), "1951-01-01", RowUnid("data_alteracao"))
 					vtxCNIS_Evento = IIf(IsDBNull(RowUnid("evento")), "", RowUnid("evento"))
 					vtxCNIS_FlgSt_Nis = Trim(IIf(IsDBNull(RowUnid("flgst")), "", RowUnid("flgst")))
 					vtxCNIS_BxRenda = IIf(IsDBNull(RowUnid("bxrenda")), "", RowUnid("bxrenda"))
@@ -282,8 +283,8 @@ Friend Class frmEnviarNis
 
 					vtxCNIS_Evento = PreparaCampo(vtxCNIS_Evento, 1, 1, " ")
 
-					If vtxCNIS_Evento = "D" And (Not (Month(vtxCNIS_data_cadastro) = Month(Me.DTPMesAno.Value)) And Not (Year(vtxCNIS_data_cadastro) = Year(Me.DTPMesAno.Value)) Or
-							Not (Month(vtxCNIS_data_alteracao) = Month(Me.DTPMesAno.Value)) And Not (Year(vtxCNIS_data_alteracao) = Year(Me.DTPMesAno.Value))) Then
+					If vtxCNIS_Evento = "D" And ((Not (Month(vtxCNIS_data_cadastro) = Month(Me.DTPMesAno.Value)) Or Not (Year(vtxCNIS_data_cadastro) = Year(Me.DTPMesAno.Value))) Or
+							(Not (Month(vtxCNIS_data_alteracao) = Month(Me.DTPMesAno.Value)) Or Not (Year(vtxCNIS_data_alteracao) = Year(Me.DTPMesAno.Value)))) Then
 
 					Else
 
@@ -292,8 +293,8 @@ Friend Class frmEnviarNis
 						' year.
 						If vtxCNIS_FlgSt_Nis = "*" Or vtxCNIS_Flg_St <> vCNIS_Flg_St Or (Month(vtxCNIS_data_cadastro) = Month(Me.DTPMesAno.Value) And Year(vtxCNIS_data_cadastro) = Year(Me.DTPMesAno.Value) Or Month(vtxCNIS_data_alteracao) = Month(Me.DTPMesAno.Value) And Year(vtxCNIS_data_alteracao) = Year(Me.DTPMesAno.Value)) Then
 							' The file is opened only on the first record that qualifies, so no
-							' file is created when nothing qualifies. It is closed only when
-							' vFoundAchou is set.
+							' file is created when nothing qualifies. It is closed when
+							' vFoundAchou is set, or when an error occurs.
 							If Not vFoundAchou Then
 								FileOpen(vFileHd, vNisNum4_Num, OpenMode.Output)
 							End If
@@ -369,6 +370,7 @@ Friend Class frmEnviarNis
 
 			Me.Cursor = System.Windows.Forms.Cursors.Default
 		Catch ex As Exception
+			If vFileHd > 0 Then FileClose(vFileHd)
 			MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: " & "GerarArquivo", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
 		End Try
 
