@@ -127,6 +127,7 @@ Friend Class frmEnviarRotaParaLeituraAPP
             End If
 
         Catch ERROR_Renamed As Exception
+            MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: PreencherRotas" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
@@ -205,6 +206,7 @@ Friend Class frmEnviarRotaParaLeituraAPP
         bCheck = Me.chkTodasRotas.Checked
     End Sub
     Private Sub EnviaLeiturasAPP() 'CADASTRO
+        Dim ofrmAguarde As frmAguarde = Nothing
         Try
             Dim lrs As Object
             Dim Entidade = New entidadeUCFaturamento
@@ -273,7 +275,7 @@ Friend Class frmEnviarRotaParaLeituraAPP
                 Exit Sub
             End If
 
-            Dim ofrmAguarde As New frmAguarde
+            ofrmAguarde = New frmAguarde
             ofrmAguarde.Show(Me)
 
 
@@ -427,6 +429,7 @@ Friend Class frmEnviarRotaParaLeituraAPP
             Call CheckAllListView(Me.lsvRotas, False)
 
         Catch ex As Exception
+            If ofrmAguarde IsNot Nothing AndAlso ofrmAguarde.Visible Then ofrmAguarde.Close()
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdProcessar_Click" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -520,10 +523,11 @@ Friend Class frmEnviarRotaParaLeituraAPP
 
                             ' The Base64 field holds UTF-8 base64 text coming in. It is replaced
                             ' with the raw JPEG bytes of the re-encoded image before insertion.
-                            Dim valor As Object = GetImageFromBLOBBase64(Domain_Foto.Base64)
+                            Using valor As Image = GetImageFromBLOBBase64(Domain_Foto.Base64)
                             Using memoryStream As New MemoryStream()
                                 valor.Save(memoryStream, ImageFormat.Jpeg)
                                 Domain_Foto.Base64 = memoryStream.ToArray()
+                            End Using
                             End Using
 
                             Call RepositoryFoto.InsereImagemDoApp(Domain_Foto)
