@@ -274,6 +274,12 @@ Public Class frmEnviarRotasAPP
 
     Private Sub Enviar(linhas As List(Of DataGridViewRow))
 
+        ' CDate parses with the current culture, not the exact dd/MM/yyyy checked in txt_Leave. A
+        ' text it cannot read throws here, before the progress dialog opens.
+        classe.dteEmissao = CDate(txtDataEmissao.Text)
+        classe.dteApresentacao = CDate(txtDataApresentacao.Text)
+        classe.dteProximaLeitura = CDate(txtDataProximaLeitura.Text)
+
         ' The helper form is shown invisibly and out of the taskbar, and is handed to classe. It
         ' is closed only after the progress dialog returns, so it stays alive for the whole run.
         Dim frmEnviarEmBackGround As New frmVerifContaGBNovo
@@ -282,12 +288,6 @@ Public Class frmEnviarRotasAPP
         frmEnviarEmBackGround.ShowInTaskbar = False
         frmEnviarEmBackGround.Show()
         classe.frmVerifContaGBNovo = frmEnviarEmBackGround
-
-        ' CDate parses with the current culture, not the exact dd/MM/yyyy checked in txt_Leave. A
-        ' text it cannot read throws here, before the progress dialog opens.
-        classe.dteEmissao = CDate(txtDataEmissao.Text)
-        classe.dteApresentacao = CDate(txtDataApresentacao.Text)
-        classe.dteProximaLeitura = CDate(txtDataProximaLeitura.Text)
         classe.blnCalcularFatura = chkFaturamentoMobile.Checked
         classe.blnGerarPix = chkGerarPix.Checked
 
@@ -324,6 +324,7 @@ Public Class frmEnviarRotasAPP
             Next
 
         Catch ex As Exception
+            classe.erro = True
 
         End Try
 
@@ -355,6 +356,7 @@ Public Class frmEnviarRotasAPP
             Next
 
         Catch ex As Exception
+            classe.erro = True
 
         End Try
 
@@ -387,6 +389,7 @@ Public Class frmEnviarRotasAPP
             Next
 
         Catch ex As Exception
+            classe.erro = True
 
         End Try
 
