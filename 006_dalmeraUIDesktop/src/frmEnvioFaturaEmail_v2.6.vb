@@ -320,6 +320,7 @@ Partial Public Class frmEnvioFaturaEmail_v2
             AddHandler frmBarraProgresso.FormClosed, AddressOf frmBarraProgresso_FormClosed
 
             frmBarraProgresso.ShowDialog()
+            frmBarraProgresso.Dispose()
 
         Else
 
