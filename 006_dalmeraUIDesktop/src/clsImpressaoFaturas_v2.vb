@@ -236,7 +236,7 @@ Public Class clsImpressaoFaturas_v2
                     strSql = strSql & "        `nf`.`cancelada_numnf`, " & vbCrLf
                     strSql = strSql & "        `nf`.`cancelada_mesano`, " & vbCrLf
                     strSql = strSql & "        COALESCE(`uc_agrupada`.`rota`, `uc_faturamento`.`rota`) AS `rota_agrupada`, " & vbCrLf
-                    strSql = strSql & "        CAST(COALESCE(RPAD(LPAD(`uc_agrupada`.`sequencia`, 3, '0'), 4, '0') + 1, RPAD(LPAD(`uc_faturamento`.`sequencia`, 3, '0'), 4, '0')) AS UNSIGNED) AS `sequencia_agrupada`, " & vbCrLf
+                    strSql = strSql & "        CAST(COALESCE(RPAD(LPAD(`uc_agrupada`.`sequencia`, 4, '0'), 5, '0') + 1, RPAD(LPAD(`uc_faturamento`.`sequencia`, 4, '0'), 5, '0')) AS UNSIGNED) AS `sequencia_agrupada`, " & vbCrLf
                     strSql = strSql & "        REGEXP_REPLACE(GROUP_CONCAT(DISTINCT '|', n, '|', TRIM(REPLACE(SUBSTRING_INDEX(SUBSTRING_INDEX(IF(IFNULL(`nf`.`itensImp`, '') = '',  MontaItensImpA(`nf`.`numnf`, `nf`.`anomes_fat`, `nf`.`mesano`), `nf`.`itensImp`), '\n', `n`), '\n', -1), SUBSTRING_INDEX(SUBSTRING_INDEX(SUBSTRING_INDEX(IF(IFNULL(`nf`.`itensImp`, '') = '',  MontaItensImpA(`nf`.`numnf`, `nf`.`anomes_fat`, `nf`.`mesano`), `nf`.`itensImp`), '\n', `n`), '\n', -1), ' ', -1), '')) ORDER BY `numbers_aux`.`n` SEPARATOR '\n'), '\\|[0-9]+\\|', '') AS `itensDesc`, " & vbCrLf
                     strSql = strSql & "        REGEXP_REPLACE( " & vbCrLf
                     strSql = strSql & "        IF(IFNULL(`nf`.`itensImp`, '') = '', " & vbCrLf

@@ -367,16 +367,18 @@ Partial Friend Class frmEnvioGrafica
 
             With lvsVenc.Items(eventArgs.Index)
 
-                If .Text = "Todos os vencimentos" Then
+                If .Text = "Marcar Todos" Then
                     With lvsVenc
                         Dim intContControle As Short
-                        For intContControle = 1 To .Items.Count - 1
-                            .Items(intContControle).Checked = True
-                        Next
+                        If eventArgs.NewValue = CheckState.Checked Then
+                            For intContControle = 1 To .Items.Count - 1
+                                .Items(intContControle).Checked = True
+                            Next
+                        End If
                     End With
                 Else
-                    If Not .Checked Then
-                        lvsVenc.Items(1).Checked = False
+                    If eventArgs.NewValue <> CheckState.Checked Then
+                        lvsVenc.Items(0).Checked = False
                     End If
                 End If
 
@@ -392,7 +394,7 @@ Partial Friend Class frmEnvioGrafica
 
         Try
 
-            fbdGrafica.ShowDialog()
+            If fbdGrafica.ShowDialog() <> DialogResult.OK Then Exit Sub
             fbdGrafica.Description = "Arquivo de Remessa para Gráfica."
             istrCaminho = fbdGrafica.SelectedPath & "\"
             ' The file name ends with the month and year, for example ARQ_GRAFICA_FAT_MM_yyyy.TXT.
@@ -438,11 +440,11 @@ Partial Friend Class frmEnvioGrafica
             ' A unit with no grouping unit falls back to its own route, so sorting by
             ' rota_agrupada also covers ungrouped bills.
             strFiltroAux += "COALESCE(`uc_agrupada`.`rota`, `uc`.`rota`) AS `rota_agrupada`, " & vbCrLf
-            ' Ranks each bill for sorting. LPAD to 3 then RPAD to 4 with '0' appends a zero digit,
+            ' Ranks each bill for sorting. LPAD to 4 then RPAD to 5 with '0' appends a zero digit,
             ' so sequence 12 becomes 120. A unit in a grouping takes its grouping unit's sequence
-            ' plus 1 (121), so it sorts right after that unit. LPAD cuts sequences longer than 3
-            ' digits to their first three characters.
-            strFiltroAux += "CAST(COALESCE(RPAD(LPAD(`uc_agrupada`.`sequencia`, 3, '0'), 4, '0') + 1, RPAD(LPAD(`uc`.`sequencia`, 3, '0'), 4, '0')) AS UNSIGNED) AS `sequencia_agrupada`, " & vbCrLf
+            ' plus 1 (121), so it sorts right after that unit. LPAD cuts sequences longer than 4
+            ' digits to their first four characters.
+            strFiltroAux += "CAST(COALESCE(RPAD(LPAD(`uc_agrupada`.`sequencia`, 4, '0'), 5, '0') + 1, RPAD(LPAD(`uc`.`sequencia`, 4, '0'), 5, '0')) AS UNSIGNED) AS `sequencia_agrupada`, " & vbCrLf
             strFiltroAux += "`ft`.`caderno` `ft_caderno`, " & vbCrLf
             strFiltroAux += "`ft`.`caderno_sequencia` `ft_caderno_sequencia`, " & vbCrLf
             strFiltroAux += "`ft`.`numnf` `ft_numnf`, " & vbCrLf
