@@ -100,7 +100,7 @@ Partial Friend Class frmEnvioGrafica
                     ' Only the rightmost 10 characters are kept to match the field width of 10, so
                     ' a longer formatted total loses its leftmost digits.
                     lngValorTotTexto = Strings.Right(VB6.Format(lngValorTotal, "#,##0.00"), 10)
-                    strDataPag = IIf(IsDBNull(dr("fh_datapag")), "1951-01-01", dr("fh_datapag"))
+                    strDataPag = IIf(IsDBNull(dr("fh_datapag")), "0001-01-01", dr("fh_datapag"))
                     strDataVenc = IIf(IsDBNull(dr("fh_datavenc")), "1951-01-01", dr("fh_datavenc"))
                     strItensServ = IIf(IsDBNull(dr("fh_itensserv")), "", dr("fh_itensserv"))
 
@@ -247,7 +247,7 @@ Partial Friend Class frmEnvioGrafica
 
                 strMensagem += "Conforme §1º Arts.2 e 4 Lei 12.007/2009 e Art.349 REN.ANEEL-1.000/2021, declaramos quita- "
                 strMensagem += "das e substituídas pela presente declaração as notas fiscais de energia elétrica desta un."
-                strMensagem += "consumidora(exclusivamente vinculadas a este titular), com vencimento de jan à dez de 2023"
+                strMensagem += "consumidora(exclusivamente vinculadas a este titular), com vencimento de " & LCase(Strings.Left(Trim(strDataMenor), 3)) & " à " & LCase(Strings.Left(Trim(strDataMaior), 3)) & " de " & alngAno
                 strMensagem += ", assim como de anos anteriores. Os casos de procedimento irregular(furto de energia ou   "
                 strMensagem += "fraude de qualquer natureza) sujeitos a revisão de consumo, débitos ajuízados ou eventuais"
                 strMensagem += "cobranças previstas nos Arts.589 à 598 REN.ANEEL-1.000/2021, não constam nesta declaração."
