@@ -129,7 +129,7 @@ Partial Friend Class frmEnvioGrafica
               Sql = Sql & IIf(Len(Trim(Sql)) > 0, " OR ", "") & " " & astrTabela & ".`codclas` " & .Items(X).SubItems.Item(1).Text
             End If
           Next 'Proxima classe adicionada
-          Sql = " AND (" & Sql & ") "
+          If Len(Trim(Sql)) > 0 Then Sql = " AND (" & Sql & ") "
         End If
 
       End With
