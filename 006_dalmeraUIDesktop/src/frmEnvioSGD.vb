@@ -90,6 +90,7 @@ Friend Class frmEnvioSGD
 
                     mNumArq = FreeFile()
                     FileOpen(mNumArq, lStrName, OpenMode.Output)
+                    Try
 
                     For Each itemDtbCadastro As DataRow In dtbItensCadastro.Rows
 
@@ -99,9 +100,9 @@ Friend Class frmEnvioSGD
                                             itemDtbCadastro("Livro"))
                         mConta = IIf(IsDBNull(itemDtbCadastro("Conta")), "",
                                             itemDtbCadastro("Conta"))
-                        mNumeroConsumidor = IIf(IsDBNull(itemDtbCadastro("cons_id")), "",
+                        mNumeroConsumidor = IIf(IsDBNull(itemDtbCadastro("cons_id")), 0,
                                             itemDtbCadastro("cons_id"))
-                        mId = IIf(IsDBNull(itemDtbCadastro("id")), "",
+                        mId = IIf(IsDBNull(itemDtbCadastro("id")), 0,
                             itemDtbCadastro("id"))
                         mStrQuery = "SELECT *  FROM nf USE INDEX(keyzona, keylivro, keyconta) "
                         mStrQuery = mStrQuery & "          WHERE nf.zona = """ & mZona & """ "
@@ -291,7 +292,9 @@ Friend Class frmEnvioSGD
                      1, 0, "")
                         System.Windows.Forms.Application.DoEvents()
                     Next itemDtbCadastro
-                    FileClose(mNumArq)
+                    Finally
+                        FileClose(mNumArq)
+                    End Try
                 Else
                     MsgBox("Sem dados para o arquivo de cadastro!", MsgBoxStyle.Information, "Mensagem do Sistema")
                 End If
@@ -346,6 +349,7 @@ Friend Class frmEnvioSGD
                     BarraProgresso(Me.ProgressBar, Me.lblPerc, Me.lblInfo, 0, dtbConsumo.Rows.Count, "")
                     mNumArq = FreeFile()
                     FileOpen(mNumArq, lStrName, OpenMode.Output)
+                    Try
 
 
                     For Each itemDbtConsu As DataRow In dtbConsumo.Rows
@@ -417,7 +421,9 @@ Friend Class frmEnvioSGD
                         BarraProgresso(Me.ProgressBar, Me.lblPerc, Me.lblInfo, 1, 0, "")
                         System.Windows.Forms.Application.DoEvents()
                     Next itemDbtConsu
-                    FileClose(mNumArq)
+                    Finally
+                        FileClose(mNumArq)
+                    End Try
                 Else
                     MsgBox("Não existe dados neste mês!", MsgBoxStyle.Information, "Mensagem do Sistema")
                 End If
@@ -433,7 +439,7 @@ Friend Class frmEnvioSGD
     End Sub
     Private Sub cmdProcuraCliente_Click(sender As Object, e As EventArgs) Handles cmdProcuraCliente.Click
         Try
-            fbdSgd.ShowDialog()
+            If fbdSgd.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
             fbdSgd.Description = "Geração de arquivo SGD"
             txtArqCliente.Text = fbdSgd.SelectedPath & "\SGD.TXT"
         Catch ex As Exception
@@ -443,7 +449,7 @@ Friend Class frmEnvioSGD
     End Sub
     Private Sub cmdProcuraConsumo_Click(sender As Object, e As EventArgs) Handles cmdProcuraConsumo.Click
         Try
-            fbdSgd.ShowDialog()
+            If fbdSgd.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
             fbdSgd.Description = "Geração de arquivo SGD"
             txtArqConsum.Text = fbdSgd.SelectedPath & "\CONSGD.TXT"
         Catch ex As Exception
