@@ -213,6 +213,8 @@ Friend Class frmEstornaBaixas
                         .Items(.Items.Count - 1).SubItems.Add(lngConsId)
                         .Items(.Items.Count - 1).SubItems.Add(lngUnidId)
                     End With
+
+                    Me.txtValTot.Text = VB6.Format(IIf(IsNumeric(Me.txtValTot.Text), Me.txtValTot.Text, 0) + dblValLiq, "#,##0.00")
                 Next
             End If
 
