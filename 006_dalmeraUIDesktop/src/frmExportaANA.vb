@@ -231,6 +231,7 @@ Friend Class frmExportaANA
             NomeArq = ""
             NomeArq = txtDir.Text & VB.IIf(VB.Right(txtDir.Text, 1) = "\", "", "\") & "Consumos_Mensais_" & gstrEmpresa_Sigla & "_" & Year(dtpMesAno.Value) & ".csv"
             FileOpen(iArq, NomeArq, OpenMode.Output)
+            Try
 
             strHeader = ""
             ' This fixed header must keep the same field order as the line built below.
@@ -262,7 +263,9 @@ Friend Class frmExportaANA
                 Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 1, 0, "")
             Next
 
+            Finally
             FileClose(iArq) ' Fecha arquivo read
+            End Try
         End If
 
         ' The text is appended to whatever status the last step left.
