@@ -92,7 +92,7 @@ Public Class frmExportaArquivoDevec
                    Math.Round(Convert.ToDecimal(row("consumo")), 3)
                   )
 
-                Dim coduc As Decimal = row("zona").ToString() + row("livro").ToString() + row("conta").ToString()
+                Dim coduc As String = row("zona").ToString() & row("livro").ToString() & row("conta").ToString()
 
                 ' Monta linha
                 Dim linha As String = String.Format("{0};{1};{2};{3};{4};{5}",

@@ -101,7 +101,7 @@ Public Class ArquivosArrecadacaoTests
                  End Using
              End Sub)
         ' 48 MWh (41.000 + 7.000 kWh), written with the decimals the item sum brings.
-        Assert.Matches("00000000000100;202608;12345678909;7101000001;48(,0+)?;\d", File.ReadAllText(Path.Combine(destino, "DEVEC-00000000000100-202608.txt")))
+        Assert.Matches("00000000000100;202608;12345678909;07101000001;48(,0+)?;\d", File.ReadAllText(Path.Combine(destino, "DEVEC-00000000000100-202608.txt")))
     End Sub
 
     <Fact>
