@@ -117,10 +117,10 @@ Partial Public Class frmExportaContabilidade
                     Else
                         ' Cria o lote
                         strSQL = "INSERT INTO `" & GetConfig("integracao.bd.contab", Nothing, Nothing, "") & "`.`lote` SET "
-                        strSQL &= "id_string = 'FATF', "
+                        strSQL &= "id_string = '" & IIf(GetConfig("modo.Sistema", Nothing, Nothing, "") = "COMPRAS", "COMPRAS", "FATF") & "', "
                         ' Month and year are cut from the number; for example, 202403 gives
                         ' "03/2024".
-                        strSQL &= "descricao = 'INTEGRAÇÃO FATURAMENTO " & Microsoft.VisualBasic.Right(pAnoMes(0), 2) & "/" & Microsoft.VisualBasic.Left(pAnoMes(0), 4) & "', "
+                        strSQL &= "descricao = 'INTEGRAÇÃO FATURAMENTO " & Microsoft.VisualBasic.Right(pAnoMes(x), 2) & "/" & Microsoft.VisualBasic.Left(pAnoMes(x), 4) & "', "
                         strSQL &= "anomes = " & pAnoMes(x) & ", "
                         strSQL &= "status = 'A', "
                         strSQL &= "tipo = 'P', "
