@@ -400,7 +400,15 @@ Partial Public Class frmExportaContabilidade
                                     dblVlr9040000042 = 0
                                     dblVlr9040000043 = 0
                                     dblVlr9040000044 = 0
+                                    dblVlr9040000061 = 0
+                                    dblVlr9040000062 = 0
+                                    dblVlr9040000063 = 0
                                     dblVlr9040000064 = 0
+                                    dblVlrAF1041 = 0
+                                    dblVlrAF17402 = 0
+                                    dblVlrAF17403 = 0
+                                    dblVlrAF17101 = 0
+                                    dblVlrAATA_9401 = 0
                                     dblVlr9040000121 = 0
                                     dblVlr9040000123 = 0
                                     dblVlr9040000124A = 0
@@ -441,6 +449,7 @@ Partial Public Class frmExportaContabilidade
                                     dblVlrAL1651 = 0
                                     dblVlrAL1311 = 0
                                     dblVlrAL156 = 0
+                                    dblVlrAL155 = 0
                                     dblVlrAATarifa4 = 0
                                     dblVlrAATarifa9 = 0
                                     dblVlrAL1652 = 0
@@ -839,7 +848,7 @@ Partial Public Class frmExportaContabilidade
                                             End If
                                         End If
 
-                                        dblVlrAF1061 = BuscaVlrItem(strServExatas, "0302010016")
+                                        dblVlrAF1061 = BuscaVlrItem(strServExatas, "0302010016") * intSinalRes
                                         dblVlrAF1062 = BuscaVlrItem(strServExatas, "0302010017") * intSinalRes
                                         dblVlrAF1063 = BuscaVlrItem(strServExatas, "0302010018") * intSinalRes
                                         dblVlrAF1021 = BuscaVlrItem(strServExatas, "0302020015") * intSinalRes
@@ -988,8 +997,8 @@ Partial Public Class frmExportaContabilidade
                                             dblVlrMG26 = BuscaVlrItem(strServExatas, "0302022011") * intSinalRes
                                         End If
 
-                                        dblVlrAF1061 = BuscaVlrItem(strServExatas, "0302010020")
-                                        dblVlrAF1061 = BuscaVlrItem(strServExatas, "0302010024")
+                                        dblVlrAF1061 = BuscaVlrItem(strServExatas, "0302010020") * intSinalRes
+                                        dblVlrAF1061 = dblVlrAF1061 + BuscaVlrItem(strServExatas, "0302010024") * intSinalRes
                                         dblVlrAF1065 = BuscaVlrItem(strServExatas, "0302010021") * intSinalRes
                                         dblVlrAF1085 = BuscaVlrItem(strServExatas, "0302010025") * intSinalRes
                                         dblVlrAF1001 = BuscaVlrItem(strServExatas, "0302010121") * intSinalRes

@@ -357,6 +357,7 @@ Partial Public Class frmRelEFechamento
                                     dblMulta_Fio_B = 0
                                     dblFioB_Multa_Infracao = 0
                                     dblResidual = 0
+                                    dblFioB_TU_Livre = 0
                                     dblRes_368_baixa_renda = 0
                                     dblFioB_TE2_vaz = 0
                                     dblFioB_TE2_Fora_ponta = 0
@@ -588,9 +589,8 @@ Partial Public Class frmRelEFechamento
                                         End If
 
                                         ' These reads apply to AS, A4 and every B tipo, whichever
-                                        ' inner branch ran. Unlike the others in this group,
-                                        ' dblResidual is not multiplied by the sign.
-                                        dblResidual = BuscaVlrItem(strItensCampo, "0302010016")
+                                        ' inner branch ran.
+                                        dblResidual = BuscaVlrItem(strItensCampo, "0302010016") * sinValor_Positivo_Negativo
                                         dblRes_368_baixa_renda = BuscaVlrItem(strItensCampo, "0302010017") * sinValor_Positivo_Negativo
                                         dblTUSD_Fio_B2_FP_Midia_Tensao_SM = BuscaVlrItem(strItensCampo, "0302010018") * sinValor_Positivo_Negativo
                                         dblRes_Desconto_Tarifario_Baixa_Renda = BuscaVlrItem(strItensCampo, "0302020015") * sinValor_Positivo_Negativo
@@ -772,8 +772,8 @@ Partial Public Class frmRelEFechamento
                                             dblValor_Tusd_Icms_Encargo_Usado_Cofins_Adiantado_KVA_Sefaz = BuscaVlrItem(strItensCampo, "0302022011") * sinValor_Positivo_Negativo
                                         End If
 
-                                        dblResidual = BuscaVlrItem(strItensCampo, "0302010020")
-                                        dblResidual = BuscaVlrItem(strItensCampo, "0302010024")
+                                        dblResidual = BuscaVlrItem(strItensCampo, "0302010020") * sinValor_Positivo_Negativo
+                                        dblResidual = dblResidual + BuscaVlrItem(strItensCampo, "0302010024") * sinValor_Positivo_Negativo
                                         dblTUSD_Fio_B1_PV_Baixa_Tensao_SM = BuscaVlrItem(strItensCampo, "0302010021") * sinValor_Positivo_Negativo
                                         dblTUSD_Fio_B1_FP_Baixa_Tensao_SM = BuscaVlrItem(strItensCampo, "0302010025") * sinValor_Positivo_Negativo
                                         dblTUSD_Fio_B2_PV_Baixa_Tensao_SM = BuscaVlrItem(strItensCampo, "0302010121") * sinValor_Positivo_Negativo
@@ -1499,6 +1499,7 @@ Partial Public Class frmRelEFechamento
                                     dblMulta_Fio_B = 0
                                     dblFioB_Multa_Infracao = 0
                                     dblResidual = 0
+                                    dblFioB_TU_Livre = 0
                                     dblRes_368_baixa_renda = 0
                                     dblFioB_TE2_vaz = 0
                                     dblFioB_TE2_Fora_ponta = 0
@@ -1702,7 +1703,7 @@ Partial Public Class frmRelEFechamento
                                             End If
                                         End If
 
-                                        dblResidual = BuscaVlrItem(strItensCampo, "0302010016")
+                                        dblResidual = BuscaVlrItem(strItensCampo, "0302010016") * sinValor_Positivo_Negativo
                                         dblRes_368_baixa_renda = BuscaVlrItem(strItensCampo, "0302010017") * sinValor_Positivo_Negativo
                                         dblTUSD_Fio_B2_FP_Midia_Tensao_SM = BuscaVlrItem(strItensCampo, "0302010018") * sinValor_Positivo_Negativo
                                         dblRes_Desconto_Tarifario_Baixa_Renda = BuscaVlrItem(strItensCampo, "0302020015") * sinValor_Positivo_Negativo
@@ -1842,8 +1843,8 @@ Partial Public Class frmRelEFechamento
                                             dblValor_Tusd_Icms_Encargo_Usado_Cofins_Adiantado_KVA_Sefaz = BuscaVlrItem(strItensCampo, "0302022011") * sinValor_Positivo_Negativo
                                         End If
 
-                                        dblResidual = BuscaVlrItem(strItensCampo, "0302010020")
-                                        dblResidual = BuscaVlrItem(strItensCampo, "0302010024")
+                                        dblResidual = BuscaVlrItem(strItensCampo, "0302010020") * sinValor_Positivo_Negativo
+                                        dblResidual = dblResidual + BuscaVlrItem(strItensCampo, "0302010024") * sinValor_Positivo_Negativo
                                         dblTUSD_Fio_B1_PV_Baixa_Tensao_SM = BuscaVlrItem(strItensCampo, "0302010021") * sinValor_Positivo_Negativo
                                         dblTUSD_Fio_B1_FP_Baixa_Tensao_SM = BuscaVlrItem(strItensCampo, "0302010025") * sinValor_Positivo_Negativo
                                         dblTUSD_Fio_B2_PV_Baixa_Tensao_SM = BuscaVlrItem(strItensCampo, "0302010121") * sinValor_Positivo_Negativo
