@@ -360,9 +360,9 @@ Partial Public Class frmExportaContabilidade
             ' before posting.
             strSelect = strSelect & "SELECT COUNT(*) ncons, "
 
-            strWhere = " classe > 9100 "
+            strWhere = " classe >= 9100 "
             ' For "B" the full text is "SELECT COUNT(*) ncons, <sums> FROM <tab> WHERE 1 = 1 AND
-            ' LEFT(grupo,1) = 'B' AND  classe > 9100 GROUP BY LEFT(grupo,1) ASC ".
+            ' LEFT(grupo,1) = 'B' AND  classe >= 9100 GROUP BY LEFT(grupo,1) ASC ".
             entidadeEstatis.TABLE = strSelect & strSelect1 & strFrom & strWhere & strGroupByOrderBy
 
             dt = repEstatis.Execute_2(entidadeEstatis)
@@ -2118,15 +2118,14 @@ Partial Public Class frmExportaContabilidade
             lblInfo.Refresh()
 
             strSelect = ""
-            ' This is the same formula as the non-ST total, using ICMSIMPCIRMERSERVST: SUM(icms)
-            ' 1000 and an ST sum of -200 or +200 both give 800. Both total lines sum the same icms
-            ' column.
-            strSelect = strSelect & "SELECT COUNT(*) ncons, " & "(SUM(icms) - CASE WHEN SUM(ICMSIMPCIRMERSERVST) < 0 THEN SUM(ICMSIMPCIRMERSERVST) * -1 ELSE SUM(ICMSIMPCIRMERSERVST)" &
+            ' This is the same formula as the non-ST total, using icms_st and ICMSIMPCIRMERSERVST:
+            ' SUM(icms_st) 1000 and an ST sum of -200 or +200 both give 800. This total sums the
+            ' icms_st column.
+            strSelect = strSelect & "SELECT COUNT(*) ncons, " & "(SUM(icms_st) - CASE WHEN SUM(ICMSIMPCIRMERSERVST) < 0 THEN SUM(ICMSIMPCIRMERSERVST) * -1 ELSE SUM(ICMSIMPCIRMERSERVST)" &
                                                                "END) AS valorFinal  "
 
-            ' The icms > 0 filter is the same as for the non-ST total, so both totals start from
-            ' the same set of rows.
-            strWhere = " icms > 0 "
+            ' Rows with icms_st of zero or less are left out of both sums.
+            strWhere = " icms_st > 0 "
             entidadeEstatis.TABLE = strSelect & strFrom & strWhere & strGroupByOrderBy
 
             dt = repEstatis.Execute_2(entidadeEstatis)
