@@ -175,6 +175,7 @@ Partial Public Class frmExportaContabilidade
     Private Sub sProcessaRegistros()
 
         Dim _database As String = GetConfig("integracao.bd.contab", Nothing, Nothing, "")
+        Dim frm As frmAguarde = Nothing
 
         Try
 
@@ -234,7 +235,7 @@ Partial Public Class frmExportaContabilidade
             repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
 
-            Dim frm As frmAguarde = New frmAguarde()
+            frm = New frmAguarde()
             frm.Show(Me)
 
             Dim vEmpresaAnt As String
@@ -295,6 +296,8 @@ Partial Public Class frmExportaContabilidade
 
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: sProcessaRegistros" + lblInfo.Text, "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Enabled = True
+            If frm IsNot Nothing Then frm.Close()
         End Try
 
 
@@ -350,6 +353,7 @@ Partial Public Class frmExportaContabilidade
 
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: SetCabecalho" + lblInfo.Text, "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         End Try
 
     End Sub
