@@ -16,7 +16,9 @@ Friend Class frmExportaFaturamento
 			If sCarregouForm Then
                 ' Unchecking A forces B on, and checking A also checks B, so at least one of the
                 ' two groups always stays checked.
+                sCarregouForm = False
                 chkGrupoB.CheckState = IIf(chkGrupoA.CheckState = System.Windows.Forms.CheckState.Unchecked, System.Windows.Forms.CheckState.Checked, chkGrupoA.CheckState)
+                sCarregouForm = True
                 NomeArquivo()
 			End If
 			
@@ -30,7 +32,9 @@ Friend Class frmExportaFaturamento
 			If sCarregouForm Then
                 ' Mirror of the A handler: unchecking B forces A on, so both groups are never
                 ' unchecked together.
+                sCarregouForm = False
                 chkGrupoA.CheckState = IIf(chkGrupoB.CheckState = System.Windows.Forms.CheckState.Unchecked, System.Windows.Forms.CheckState.Checked, chkGrupoB.CheckState)
+                sCarregouForm = True
                 NomeArquivo()
 
 			End If
@@ -53,9 +57,9 @@ Friend Class frmExportaFaturamento
 			' PEGAR O PATH ESCOLHIDO PELO USUÁRIO
 			strPath = fbdfaturamento.SelectedPath & "\"
 			
-            ' The "\" appended above makes InStr at least 1, which Mid needs as a start position.
-            ' The result keeps the text from the first backslash on, then adds the file name.
-            txtArquivo.Text = Mid(strPath, InStr(strPath, "\")) & istrNmArq & "." & sExtensao
+            ' The "\" appended above separates the folder from the file name.
+            ' The result keeps the whole chosen folder, then adds the file name.
+            txtArquivo.Text = strPath & istrNmArq & "." & sExtensao
 
 		Catch excecao As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdArquivo_Click", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -241,8 +245,8 @@ Friend Class frmExportaFaturamento
             istrNmArq = "Faturas_" & strNmTipoCobranca & "_" & strNmDtPeriodo
 
             strPathAux = txtArquivo.Text
-            ' txtArquivo always ends in "\" from the branch above, so InStr is never 0 here.
-            txtArquivo.Text = Mid(strPathAux, InStr(strPathAux, "\")) & istrNmArq & "." & sExtensao
+            ' txtArquivo always ends in "\" from the branch above.
+            txtArquivo.Text = strPathAux & istrNmArq & "." & sExtensao
 
             ' Lets the path box repaint before the handler returns.
             System.Windows.Forms.Application.DoEvents()
@@ -375,9 +379,15 @@ Friend Class frmExportaFaturamento
             LigDes(True)
 
             Me.Cursor = Cursors.Default
-            MsgBox("Arquivo gerado com sucesso!", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, "Mensagem do Sistema")
+            If resultado.Rows.Count > 0 Then
+                MsgBox("Arquivo gerado com sucesso!", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, "Mensagem do Sistema")
+            Else
+                MsgBox("Nenhuma fatura encontrada para o filtro informado.", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, "Mensagem do Sistema")
+            End If
 
         Catch excecao As Exception
+            If arquivo <> 0 Then FileClose(arquivo)
+            Me.Cursor = Cursors.Default
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: Exporta", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             LigDes(True)
         End Try
