@@ -80,6 +80,7 @@ Partial Public Class frmExportaNF3E
                 End If 'INT_ZERO
             End If 'astrGrupo = "B"
         Catch ex As Exception
+            Throw
         End Try
     End Sub
     '----------------------------------------------------------------------------------------------------
@@ -146,6 +147,7 @@ Partial Public Class frmExportaNF3E
                 End If 'INT_ZERO
             End If 'astrGrupo = "B"
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
