@@ -1108,8 +1108,8 @@ Partial Public Class classAPIGerarFaturas
                             et.LEIT_REVERSO_FP = dblLeitAtualRespGeracaoFP
                             et.MICRO_GERACAO = microGeracao
 
-                            et.LEITANT_KWH_RES = dblLeitAtualConsumoGeracao
-                            et.LEIT_KWH_RES = dblLeitAnteriorConsumoGeracao
+                            et.LEITANT_KWH_RES = dblLeitAnteriorConsumoGeracao
+                            et.LEIT_KWH_RES = dblLeitAtualConsumoGeracao
 
                             et.CONSMEDIDOP = dblConsMedidoP
                             et.CONSMEDIDOFP = dblConsMedidoFP
@@ -1900,8 +1900,8 @@ Partial Public Class classAPIGerarFaturas
                             et.LEIT_REVERSO_FP = dblLeitAtualRespGeracaoFP
                             et.MICRO_GERACAO = microGeracao
 
-                            et.LEITANT_KWH_RES = dblLeitAtualConsumoGeracao
-                            et.LEIT_KWH_RES = dblLeitAnteriorConsumoGeracao
+                            et.LEITANT_KWH_RES = dblLeitAnteriorConsumoGeracao
+                            et.LEIT_KWH_RES = dblLeitAtualConsumoGeracao
 
                             et.CONSMEDIDOP = dblConsMedidoP
                             et.CONSMEDIDOFP = dblConsMedidoFP

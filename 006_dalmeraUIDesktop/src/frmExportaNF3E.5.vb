@@ -824,8 +824,8 @@ Partial Public Class frmExportaNF3E
                         lobjEntidadeTempFaturaNF3EA.LEITANT_REVERSO_FP = dblLeitAntUFerFP
                         lobjEntidadeTempFaturaNF3EA.LEIT_REVERSO_FP = dblLeitAtualUFerFP
 
-                        lobjEntidadeTempFaturaNF3EA.LEITANT_KWH_RES = dblLeitAtualErP
-                        lobjEntidadeTempFaturaNF3EA.LEIT_KWH_RES = dblLeitAntErP
+                        lobjEntidadeTempFaturaNF3EA.LEITANT_KWH_RES = dblLeitAntErP
+                        lobjEntidadeTempFaturaNF3EA.LEIT_KWH_RES = dblLeitAtualErP
 
                         lobjEntidadeTempFaturaNF3EA.CONSMEDIDOP = dblConsMedidoP
                         lobjEntidadeTempFaturaNF3EA.CONSMEDIDOFP = dblConsMedidoFP
@@ -1030,9 +1030,10 @@ Partial Public Class frmExportaNF3E
                     lblInfo.Text = "Aguarde, limpando dados temporários..."
                     Application.DoEvents()
 
-                    ' Only ENVIADONF3E and the month are reset here. REENVIADONF3E keeps the value
-                    ' it was given for the first query.
+                    ' ENVIADONF3E, REENVIADONF3E and the month are reset here, as in the nf
+                    ' branch.
                     lobjEntidadeTempFaturaNF3EA.ENVIADONF3E = 0
+                    lobjEntidadeTempFaturaNF3EA.REENVIADONF3E = False
                     lobjEntidadeTempFaturaNF3EA.MESANOREF = VB6.Format(dtpMesAno.Value, "yyyyMM")
 
                     'ESTA TABELA É TEMPORÁRIA E USADA SOMENTE UMA VEZ PARA NEGOCIO DE SEGUNDA VIAS QUE DEVEM SER ENVIADAS PARA O FISCO NO FORMATO DA NF3E ANTES DA LIBERAÇÃO DA NOTA.
@@ -1041,6 +1042,8 @@ Partial Public Class frmExportaNF3E
                     lDelete(lobjEntidadeTempFaturaNF3EA)
 
                     lobjEntidadeTempHistFaturaNF3EA.LISTENVIADONF3E = lstrLiberadoNf3e
+
+                    lDelete(lobjEntidadeTempHistFaturaNF3EA)
 
                     lblInfo.Text = "Aguarde, gerando as faturas..."
                     Application.DoEvents()
@@ -1615,8 +1618,8 @@ Partial Public Class frmExportaNF3E
                         lobjEntidadeTempFaturaNF3EA.LEITANT_REVERSO_FP = dblLeitAntUFerFP
                         lobjEntidadeTempFaturaNF3EA.LEIT_REVERSO_FP = dblLeitAtualUFerFP
 
-                        lobjEntidadeTempFaturaNF3EA.LEITANT_KWH_RES = dblLeitAtualErP
-                        lobjEntidadeTempFaturaNF3EA.LEIT_KWH_RES = dblLeitAntErP
+                        lobjEntidadeTempFaturaNF3EA.LEITANT_KWH_RES = dblLeitAntErP
+                        lobjEntidadeTempFaturaNF3EA.LEIT_KWH_RES = dblLeitAtualErP
 
                         lobjEntidadeTempFaturaNF3EA.CONSMEDIDOP = dblConsMedidoP
                         lobjEntidadeTempFaturaNF3EA.CONSMEDIDOFP = dblConsMedidoFP
@@ -1728,8 +1731,9 @@ Partial Public Class frmExportaNF3E
 
                         lobjEntidadeTempFaturaNF3EA.MENSAGEM_BANDEIRA = IIf(String.IsNullOrEmpty(strMsgBandeira), " ", strMsgBandeira)
 
-                        ' lngBandeira is only assigned by BuscaBandeira in the nf branch. On this
-                        ' path it keeps its initial value of 0 for every row.
+                        ' lngBandeira is looked up by BuscaBandeira for each invoice, as in the nf
+                        ' branch.
+                        lngBandeira = BuscaBandeira(CDate("01/" & strMesAnoRef), dtmDataGerV, lstrCodClas)
                         lobjEntidadeTempFaturaNF3EA.BANDEIRA = lngBandeira
 
                         lobjEntidadeTempFaturaNF3EA.FRENTEVERSO = 0
@@ -1756,6 +1760,7 @@ Partial Public Class frmExportaNF3E
                             lobjEntidadeTempHistFaturaNF3EA.MESANO5 = IIf(String.IsNullOrEmpty(istrTabela), " ", istrTabela)
                             lobjEntidadeTempHistFaturaNF3EA.MESANO6 = vUsuario.LOGIN
 
+                            lobjRepositorioTempHistFaturaNF3EA.Execute(lobjEntidadeTempHistFaturaNF3EA)
                         End If
 
                         Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 1, 0, "")

@@ -876,14 +876,15 @@ Partial Public Class frmExportaNF3E
                 End If
 
             ElseIf istrTabela.ToUpper = "NFTRANSICAO" Then
-                ' The transition branch has no lDelete_1 and resets only ENVIADONF3E.
-                ' REENVIADONF3E stays true from the filter setup when lDelete runs.
+                ' The transition branch has no lDelete_1. It resets ENVIADONF3E, REENVIADONF3E and
+                ' the month before lDelete, as the "nf" branch does.
                 objPesqUC_Trans.TA = strSql
                 adtb_NF3eMov = objEntidadeUC_Trans.SelectOthersTables_3(objPesqUC_Trans)
                 If adtb_NF3eMov.Count <> 0 Then
                     Me.lblInfo.Text = "Aguarde, limpando dados temporários..."
                     Application.DoEvents()
                     objDadosNF3e.ENVIADONF3E = False
+                    objDadosNF3e.REENVIADONF3E = False
                     objDadosNF3e.MESANOREF = CInt(VB6.Format(Me.dtpMesAno.Value, "yyyyMM"))
                     lDelete(objDadosNF3e)
 
@@ -904,6 +905,7 @@ Partial Public Class frmExportaNF3E
                         adblValortot = IIf(IsDBNull(objDadosUC_Trans.VALORTOT), 0, objDadosUC_Trans.VALORTOT)
                         adblValorLiq = IIf(IsDBNull(objDadosUC_Trans.VALORLIQ), 0, objDadosUC_Trans.VALORLIQ)
                         astrCodClas = VB6.Format(IIf(IsDBNull(objDadosUC_Trans.CODCLAS), "0", objDadosUC_Trans.CODCLAS), "0000")
+                        aintBandeira = moduleGlobal.BuscaBandeira(CDate("01/" & Mid(astrAnoMesFatura, 5, 2) & "/" & Mid(astrAnoMesFatura, 1, 4)), datDataVigBandeira, astrCodClas)
                         adblDataVenc = IIf(IsDBNull(objDadosUC_Trans.DATAVENC), "1900-01-01", objDadosUC_Trans.DATAVENC)
                         astrBanident = IIf(IsDBNull(objDadosUC_Trans.BANIDENT), "", objDadosUC_Trans.BANIDENT)
                         astrBanco_fatur = IIf(IsDBNull(objDadosUC_Trans.BANCO_FATUR), "", objDadosUC_Trans.BANCO_FATUR)

@@ -912,6 +912,7 @@ Partial Public Class frmExportaNF3E
                         valorliq = IIf(IsDBNull(p.VALORLIQ), 0, p.VALORLIQ)
 
                         codclas = Format(IIf(IsDBNull(p.CODCLAS), "0", p.CODCLAS), "0000")
+                        auxbandeira = BuscaBandeira(CDate("01/" & Mid(strAnoMes, 5, 2) & "/" & Mid(strAnoMes, 1, 4)), aux, codclas)
 
                         datavenc = IIf(IsDBNull(p.DATAVENC), "1900-01-01", p.DATAVENC)
                         banIdent = IIf(IsDBNull(p.BANIDENT), "", p.BANIDENT)
