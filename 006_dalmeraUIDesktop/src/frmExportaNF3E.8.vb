@@ -155,11 +155,13 @@ Partial Public Class frmExportaNF3E
             ' authorisation with a stored proc XML, so a rejected invoice cannot be resent under
             ' the same name until the file is removed.
             xmlfilesfat = New FileStream(caminho & "\" & nomeArquivoXML, FileMode.CreateNew)
-            xmlnfe.Serialize(xmlfilesfat, xmlNf3e)
-
-            ' The file must be closed before the send so that its content is flushed.
-            xmlfilesfat.Close()
-            xmlfilesfat.Dispose()
+            Try
+                xmlnfe.Serialize(xmlfilesfat, xmlNf3e)
+            Finally
+                ' The file must be closed before the send so that its content is flushed.
+                xmlfilesfat.Close()
+                xmlfilesfat.Dispose()
+            End Try
 
             ' The XML sent is re-serialised from the object, not read back from the file written
             ' above.

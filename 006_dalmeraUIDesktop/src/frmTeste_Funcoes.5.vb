@@ -166,9 +166,12 @@ Partial Public Class frmTeste_Funcoes
         ' CreateNew throws if the file already exists, so a second run fails until the earlier
         ' file is removed.
         Dim myFileStream = New FileStream("C:\Users\Usuario\Desktop\NF3e.xml", FileMode.CreateNew)
-        mySerializer.Serialize(myFileStream, nf)
-        myFileStream.Close()
-        myFileStream.Dispose()
+        Try
+            mySerializer.Serialize(myFileStream, nf)
+        Finally
+            myFileStream.Close()
+            myFileStream.Dispose()
+        End Try
 
     End Sub
 
