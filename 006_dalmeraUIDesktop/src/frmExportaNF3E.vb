@@ -108,7 +108,7 @@ Partial Public Class frmExportaNF3E
     ''' <summary>
     ''' Adds the columns the export needs to the temporary invoice tables, one column per block.
     ''' Each block checks information_schema first, so repeated opens only add what is still absent.
-    ''' The Catch is empty, so a failure in one block silently skips every block after it; new
+    ''' A failure in one block is shown to the user and skips every block after it; new
     ''' columns are safest appended at the end.
     ''' </summary>
     Private Sub AtualizarTabela()
@@ -241,6 +241,7 @@ Partial Public Class frmExportaNF3E
 
 
         Catch ex As Exception
+            MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: AtualizarTabela" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 End Class
