@@ -586,7 +586,7 @@ Partial Class frmExportaRelatorios
     Me.GroupBox2.Controls.Add(Me.opt96)
     Me.GroupBox2.Location = New System.Drawing.Point(11, 19)
     Me.GroupBox2.Name = "GroupBox2"
-    Me.GroupBox2.Size = New System.Drawing.Size(185, 159)
+    Me.GroupBox2.Size = New System.Drawing.Size(185, 182)
     Me.GroupBox2.TabIndex = 0
     Me.GroupBox2.TabStop = False
     Me.GroupBox2.Text = "Relatórios"
@@ -616,7 +616,7 @@ Partial Class frmExportaRelatorios
     'optDiversos96
     '
     Me.optDiversos96.AutoSize = True
-    Me.optDiversos96.Location = New System.Drawing.Point(6, 194)
+    Me.optDiversos96.Location = New System.Drawing.Point(6, 157)
     Me.optDiversos96.Name = "optDiversos96"
     Me.optDiversos96.Size = New System.Drawing.Size(159, 17)
     Me.optDiversos96.TabIndex = 6
