@@ -401,7 +401,7 @@ proximo:
                 End If
 
             Else
-                strFiltro = strFiltro & " AND flgst = 'P' or flgst = ''"
+                strFiltro = strFiltro & " AND (flgst = 'P' or flgst = '')"
                 If opbgrupoA.Checked = True Then
                     strFiltro = strFiltro & " AND grupo = 'A'"
                 ElseIf opbgrupoB.Checked = True Then
@@ -926,6 +926,7 @@ proximo:
             End If
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: sExportaDiversos" & vbNullString, "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             If objAguarde IsNot Nothing AndAlso objAguarde.Visible = True Then objAguarde.Close()
         End Try
