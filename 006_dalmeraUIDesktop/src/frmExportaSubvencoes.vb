@@ -743,9 +743,9 @@ Friend Class frmExportaSubvencoes
     ''' This writes one of the two work tables to the path shown in txtArquivo.
     ''' </summary>
     Private Sub cmdExporta_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdExporta.Click
+        Dim loop_x_file As Short
         Try
             Dim strLinha As String
-            Dim loop_x_file As Short
 
             Dim strSQL As String
             Dim bDifLigDesModelos As Boolean
@@ -847,6 +847,8 @@ Friend Class frmExportaSubvencoes
 
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " + Err.Description & " - Rotina: cmdExporta_Click" + "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            If loop_x_file <> 0 Then FileSystem.FileClose(loop_x_file)
+            LigDes(True)
         End Try
     End Sub
 End Class
