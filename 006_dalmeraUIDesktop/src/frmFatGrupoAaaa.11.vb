@@ -397,7 +397,8 @@ Partial Public Class frmFatGrupoAaaa
             Call LigDesBotoes(True)
 
         Catch ex As Exception
-
+            Call LigDesBotoes(True)
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
     End Sub
