@@ -1072,7 +1072,7 @@ Partial Public Class frmFatGrupoAaaa
 
                     End If
 
-                    If dblCativoFp > 0 Then
+                    If dblVlrLivreFp > 0 Then
                         AdicionaGridItem(intLinha, "0302020061", Trim(codTodescri("0302020061")), dblConsumoFp - dblCativoFp, dblVlrLivreFp, "(" & " " & Truncate(dblConsumoFp - dblCativoFp, 6) & " " & "x" & " " & Arredondar(idblTarConsumoLiv_fp, 5) & " " & ")", "S")
                         'monta o ICMS se tiver
                         If CShort(Strings.Left(istrClasse, 1)) = 7 Then dblFatorIcms = 0.85 Else dblFatorIcms = 1
@@ -1109,7 +1109,7 @@ Partial Public Class frmFatGrupoAaaa
                             ' percentage of the old one, plus 30% of the increase. Example with an
                             ' old contract of 400, a new one of 600 and 5%: 600 + 20 + 60 = 680.
                             If dblDemandaLidaP > dblDemContrPAtual + (dblDemContrP * (dblPercUltrapP / 100)) + ((dblDemContrPAtual - dblDemContrP) * 0.3) Then
-                                dblUltrapassagemP = dblDemandaLidaP - dblDemContrFp
+                                dblUltrapassagemP = dblDemandaLidaP - dblDemContrP
                                 dblDemandaFatP = dblDemandaLidaP
                                 dblDifDemandaP = 0
                             Else
@@ -1640,7 +1640,7 @@ Partial Public Class frmFatGrupoAaaa
 
                             dblDemReferencia = IIf((dblDemContrFp > dblDemandaLidaFp), dblDemContrFp, dblDemandaLidaFp)
 
-                            If dblDemandaLidaFp > dblDemReferencia Then
+                            If dblDemReferencia > dblDemandaFatFp Then
                                 dblDemExcedente = IIf(IsNumeric(Me.txtDem_Exc_FP.Text), Me.txtDem_Exc_FP.Text, 0)
                                 dblDemExcedente = dblDemExcedente * dblConstKvarhFp * (1 + (dblFinal / 100))
                                 If dblDemExcedente > dblDemReferencia Then
@@ -1727,7 +1727,7 @@ Partial Public Class frmFatGrupoAaaa
                             End If
                             dblVlrReativoP = Truncate(dblKvarhP * idblTarTe_B1, 2)
 
-                            dblKvarhFp = Virada_Medidor(IIf(IsNumeric(Me.txtKvarh_FP.Text), Me.txtKvarh_FP.Text, 1), ant_kvarh_fp)
+                            dblKvarhFp = Virada_Medidor(IIf(IsNumeric(Me.txtKvarh_FP.Text), Me.txtKvarh_FP.Text, 0), ant_kvarh_fp)
                             If dblConstKvarhFp > 0 Then dblKvarhFp = dblKvarhFp * dblConstKvarhFp
                             If dblFinal > 0 Then
                                 dblKvarhFp = Math.Round(dblKvarhFp * dblFinal + dblKvarhFp, 0)
@@ -1838,7 +1838,7 @@ Partial Public Class frmFatGrupoAaaa
                             dblSomaBase = dblSomaBase + dblVlrReativoDemP
 
 
-                            idbl_Ite_Pic(14) = Arredondar((dblVlrReativoDemP * 0.85), 2)
+                            idbl_Ite_Pic(14) = Arredondar((dblVlrReativoDemP * dblFatorIcms), 2)
                             idbl_Ite_Icm(14) = idbl_Ite_Pic(14)
                             idbl_Bas_Pic(14) = Arredondar(idbl_Ite_Pic(14) / dblAliqPisCofins2, 2)
                             idbl_Bas_Icm(14) = 0
@@ -1851,7 +1851,7 @@ Partial Public Class frmFatGrupoAaaa
                         End If
                         'totaliza fatura
                         dblTotal += dblVlrReativoDemP
-                        Item_Fatura = Trim(Item_Fatura & "0302010027?" & Replace(dblDemExcedente - dblDemReferencia, ",", ".") & ";")
+                        Item_Fatura = Trim(Item_Fatura & "0302010027?" & Replace(dblDemExcP, ",", ".") & ";")
                     End If
                     'fora de ponta
                     If dblVlrReativoDemFp < 0 Then blnErroKvarh = True
@@ -2125,7 +2125,7 @@ Partial Public Class frmFatGrupoAaaa
                         dblRetencoes = dblRetencoes - VB6.Format(dblRetIrpjConsumo, "#,##0.00")
                     End If
                     dblPercIrpjDemanda = 0.048
-                    dblRetIrpjDemanda = Arredondar(dblTotalItens * dblPercIrpjDemanda, 2)
+                    dblRetIrpjDemanda = Arredondar(dblTotalRetDem * dblPercIrpjDemanda, 2)
                     If dblRetIrpjDemanda > 0 Then
                         intLinha = intLinha + 1
                         grid_fatura.Rows = intLinha + 1
@@ -2142,7 +2142,7 @@ Partial Public Class frmFatGrupoAaaa
                     End If
                     'CSLL do Demanda
                     dblPercCsll = 0.01
-                    dblRetCsll = Arredondar(dblTotalItens * dblPercCsll, 2)
+                    dblRetCsll = Arredondar(dblTotalRetDem * dblPercCsll, 2)
                     If dblRetCsll > 0 Then
                         intLinha = intLinha + 1
                         grid_fatura.Rows = intLinha + 1
@@ -2159,7 +2159,7 @@ Partial Public Class frmFatGrupoAaaa
                     End If
 
                     dblPercCofins = 0.03
-                    dblRetCofins = Arredondar(dblTotalItens * dblPercCofins, 2)
+                    dblRetCofins = Arredondar(dblTotalRetDem * dblPercCofins, 2)
                     If dblRetCofins > 0 Then
                         intLinha = intLinha + 1
                         grid_fatura.Rows = intLinha + 1
@@ -2176,7 +2176,7 @@ Partial Public Class frmFatGrupoAaaa
                     End If
 
                     dblPercPis = 0.006500000000000001
-                    dblRetPis = Arredondar(dblTotalItens * dblPercPis, 2)
+                    dblRetPis = Arredondar(dblTotalRetDem * dblPercPis, 2)
                     If dblRetPis > 0 Then
                         intLinha = intLinha + 1
                         grid_fatura.Rows = intLinha + 1
@@ -2364,7 +2364,8 @@ Partial Public Class frmFatGrupoAaaa
 
 
         Catch ex As Exception
-
+            grid_fatura.Redraw = True
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Mensagem do Sistema")
         End Try
 
     End Sub
