@@ -44,6 +44,9 @@ Partial Public Class frmFatGrupoAaaa
             End If
             Valida_Periodo_Teste = lblnPode_Manter
         Catch ex As Exception
+            txt_Msg_Periodo_Teste.Text = "Erro Mês/Ano! Revise."
+            txt_Msg_Periodo_Teste.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF)
+            Valida_Periodo_Teste = False
         End Try
 
     End Function
@@ -396,6 +399,7 @@ Partial Public Class frmFatGrupoAaaa
             ArrumaBaseIcms = lstrItens
 
         Catch ex As Exception
+            ArrumaBaseIcms = astrItens
         End Try
 
     End Function
