@@ -18,7 +18,7 @@ Partial Public Class frmFatGrupoAaaa
     ''' </summary>
     Private Sub CalculaIcmsComercializador(ByRef ldblValorTotal As Double, ByRef aintRowGrid As Int16)
 
-        ' Any exception is swallowed. Rows, totals and Item_Fatura entries already added stay, so
+        ' Any exception is passed on to the caller. Rows, totals and Item_Fatura entries already added stay, so
         ' a failure leaves partial output.
         Try
             Dim ldblValor As Double
@@ -198,6 +198,7 @@ Partial Public Class frmFatGrupoAaaa
             End If
             '--------------------------------------------------------------------------------
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
