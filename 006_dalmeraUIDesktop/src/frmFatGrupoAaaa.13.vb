@@ -1618,7 +1618,7 @@ Partial Public Class frmFatGrupoAaaa
                                 ' The excess reading is scaled by the kvarh constant and by (1 +
                                 ' final / 100). Only the part above the reference is billed, at
                                 ' the demand tariff.
-                                dblDemExcedente = dblDemExcedente * dblConstKvarhP * (1 + (dblFinal / 100))
+                                dblDemExcedente = dblDemExcedente * IIf(dblConstKvarhP > 0, dblConstKvarhP, 1) * (1 + (dblFinal / 100))
                                 If dblDemExcedente > dblDemReferencia Then
                                     dblDemExcP = dblDemExcedente - dblDemReferencia
                                     dblVlrReativoDemP = Truncate(dblDemExcP * idblTarDemanda_p, 2)
@@ -1642,7 +1642,7 @@ Partial Public Class frmFatGrupoAaaa
 
                             If dblDemReferencia > dblDemandaFatFp Then
                                 dblDemExcedente = IIf(IsNumeric(Me.txtDem_Exc_FP.Text), Me.txtDem_Exc_FP.Text, 0)
-                                dblDemExcedente = dblDemExcedente * dblConstKvarhFp * (1 + (dblFinal / 100))
+                                dblDemExcedente = dblDemExcedente * IIf(dblConstKvarhFp > 0, dblConstKvarhFp, 1) * (1 + (dblFinal / 100))
                                 If dblDemExcedente > dblDemReferencia Then
                                     dblDemExcFp = dblDemExcedente - dblDemReferencia
                                     dblVlrReativoDemFp = Truncate(dblDemExcFp * idblTarDemanda_fp, 2)
@@ -1740,7 +1740,7 @@ Partial Public Class frmFatGrupoAaaa
                             dblDemReferencia = IIf((dblDemContrFp > dblDemandaLidaFp), dblDemContrFp, dblDemandaLidaFp)
 
                             dblDemExcedente = IIf(txtDem_Exc_FP.Text = "", "0", txtDem_Exc_FP.Text)
-                            dblDemExcedente = dblDemExcedente * dblConstKvarhFp * (1 + (dblFinal / 100))
+                            dblDemExcedente = dblDemExcedente * IIf(dblConstKvarhFp > 0, dblConstKvarhFp, 1) * (1 + (dblFinal / 100))
 
                             If dblDemExcedente > dblDemReferencia Then
                                 dblDemExcFp = dblDemExcedente - dblDemReferencia

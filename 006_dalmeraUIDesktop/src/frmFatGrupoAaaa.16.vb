@@ -43,6 +43,7 @@ Partial Public Class frmFatGrupoAaaa
             Iluminacao As Double, _
             VperRetencao As Double
         Dim wDiasUltrapassagem As Short
+        Dim LinhaPIS As Short, LinhaCOFINS As Short, LinhaICMS As Short
         Dim Problema_aa As Boolean
 
         Dim muezie As String, muelivr As String, muecont As String, wMunic As String, wCountClass As String, wInsc As String, wUF As String
@@ -148,10 +149,10 @@ Partial Public Class frmFatGrupoAaaa
                 Exit Sub
             End If
 
-            ' Escapes backslash and double quote for the LIKE literal. The first partial name
-            ' match is used.
+            ' Escapes backslash and double quote for the LIKE literal. The shortest matching
+            ' name is used, so an exact match is preferred.
             Dim municSql As String = Replace(Replace(wMunic, "\", "\\"), """", """""")
-            wSql = "SELECT *   FROM `munic`  WHERE nome LIKE ""%" & municSql & "%""  LIMIT 1 "
+            wSql = "SELECT *   FROM `munic`  WHERE nome LIKE ""%" & municSql & "%""  ORDER BY CHAR_LENGTH(nome)  LIMIT 1 "
             entidade.QUERY_NAME = wSql
             dtDados = repositorio.Consultar(entidade)
             Dim wIBGE As Integer
@@ -262,9 +263,9 @@ Partial Public Class frmFatGrupoAaaa
 
 #Region "Inserido Parte Ultrapassada p/ calc. com Tarifa Cheia"
 
-            ' AliqIcms7 and idblAliqICMS2 are set only when the tariff code is exactly 01AS00. The
-            ' split further down tests only the first four characters.
-            If txtTA.Text = "01AS00" Then
+            ' AliqIcms7 and idblAliqICMS2 are set only when the tariff code starts with 01AS, as
+            ' tested by the split further down.
+            If Microsoft.VisualBasic.Left(txtTA.Text, 4) = "01AS" Then
                 idblAliqICMS2 = Busca_Aliquota_ICMS(wUF, kwh15, wCountClass)
                 AliqIcms7 = Truncate(1 - (idblAliqPIS / 100 + idblAliqCofins / 100) / (1 - idblAliqICMS2 / 100), 11)
             End If
@@ -290,10 +291,10 @@ Partial Public Class frmFatGrupoAaaa
                         ' For 01AS, the first kwh15 kWh are grossed up with the full-rate factor
                         ' AliqIcms7 and go into BaseICMS2. The remaining kWh use AliqIcms3 and go
                         ' into BaseICMS.
-                        BaseIcms8 = Truncate(Truncate((ConsPIcms - kwh15) * tarConsumo, 2) / AliqIcms3, 2)
+                        BaseIcms8 = Truncate(Truncate(Math.Max(ConsPIcms - kwh15, 0) * tarConsumo, 2) / AliqIcms3, 2)
 
                         'Alíquota da tarifa cheia
-                        BaseIcms7 = Truncate(Truncate(kwh15 * tarConsumo, 2) / AliqIcms7, 2)
+                        BaseIcms7 = Truncate(Truncate(Math.Min(ConsPIcms, kwh15) * tarConsumo, 2) / AliqIcms7, 2)
 
                     Else
                         BaseIcms8 = Truncate(ValorConsumo / AliqIcms3, 2)
@@ -339,10 +340,10 @@ Partial Public Class frmFatGrupoAaaa
                     BaseIcms8 = Truncate(ValorConsumoSemICMS / AliqIcms3, 2)
                 Else
                     If Microsoft.VisualBasic.Left(txtTA.Text, 4) = "01AS" Then
-                        BaseIcms8 = Truncate(Truncate((ConsPIcms - kwh15) * (tarConsumoBan - tarConsumoSemDesconto), 2) / AliqIcms3, 2)
+                        BaseIcms8 = Truncate(Truncate(Math.Max(ConsPIcms - kwh15, 0) * (tarConsumoBan - tarConsumoSemDesconto), 2) / AliqIcms3, 2)
 
                         'Alíquota da tarifa cheia
-                        BaseIcms7 = Truncate(Truncate(kwh15 * (tarConsumoBan - tarConsumoSemDesconto), 2) / AliqIcms7, 2)
+                        BaseIcms7 = Truncate(Truncate(Math.Min(ConsPIcms, kwh15) * (tarConsumoBan - tarConsumoSemDesconto), 2) / AliqIcms7, 2)
                     Else
                         BaseIcms8 = Truncate(ValorConsumoSemICMS / AliqIcms3, 2)
                     End If
@@ -585,10 +586,9 @@ Partial Public Class frmFatGrupoAaaa
 
                     demanda_modal = IIf(txtDem_Exc_Ponta.Text = "", "0", txtDem_Exc_Ponta.Text)
 
-                    ' The multiplier is always applied here, unlike the other branches. A zero
-                    ' wKvarh_const (null in the table) makes demanda_modal zero, so no reactive
-                    ' demand is charged.
-                    demanda_modal = demanda_modal * wKvarh_const * (1 + wPercAcresc / 100)
+                    ' The constant applies only when positive, as in the other branches.
+                    If wKvarh_const > 0 Then demanda_modal = demanda_modal * wKvarh_const
+                    demanda_modal = demanda_modal * (1 + wPercAcresc / 100)
 
                     If demanda_modal > DemandaReferencia Then
                         Demanda_Reativo = (demanda_modal - DemandaReferencia) * tarDemanda
@@ -713,7 +713,7 @@ Partial Public Class frmFatGrupoAaaa
             ' 1.65% is 16.50.
             Val_PIS = Truncate((BaseICMS + BaseICMS2) * (idblAliqPIS / 100), 2) + Truncate(BaseCalcICMSDmd * (idblAliqPIS / 100), 2)
             If Val_PIS > 0 Then
-                IntCont = IntCont + 1 : grid_fatura.Rows = IntCont + 1 : grid_fatura.Row = IntCont
+                IntCont = IntCont + 1 : grid_fatura.Rows = IntCont + 1 : grid_fatura.Row = IntCont : LinhaPIS = IntCont
                 grid_fatura.Col = 0 : grid_fatura.Text = "0302020029"
                 grid_fatura.Col = 1 : grid_fatura.Text = codTodescri("0302020029") & " ( " & Format(idblAliqPIS, "#,#####0.00000") & "% )"
                 grid_fatura.Col = 2 : grid_fatura.Text = Format(BaseICMS + BaseICMS2, "#,##0.00") : grid_fatura.Col = 3 : grid_fatura.Text = Format(Val_PIS, "#,##0.00")
@@ -724,7 +724,7 @@ Partial Public Class frmFatGrupoAaaa
 
             Val_COFINS = Truncate((BaseICMS + BaseICMS2) * (idblAliqCofins / 100), 2) + Truncate(BaseCalcICMSDmd * (idblAliqCofins / 100), 2)
             If Val_COFINS > 0 Then
-                IntCont = IntCont + 1 : grid_fatura.Rows = IntCont + 1 : grid_fatura.Row = IntCont : grid_fatura.Col = 0 : grid_fatura.Text = "0302020030"
+                IntCont = IntCont + 1 : grid_fatura.Rows = IntCont + 1 : grid_fatura.Row = IntCont : grid_fatura.Col = 0 : grid_fatura.Text = "0302020030" : LinhaCOFINS = IntCont
                 grid_fatura.Col = 1 : grid_fatura.Text = codTodescri("0302020030") & " ( " & Format(idblAliqCofins, "#,#####0.00000") & "% )"
                 grid_fatura.Col = 2 : grid_fatura.Text = Format(BaseICMS + BaseICMS2, "#,##0.00") : grid_fatura.Col = 3 : grid_fatura.Text = Format(Val_COFINS, "#,##0.00")
                 VregNota += Format(Val_COFINS, "#,##0.00")
@@ -735,7 +735,7 @@ Partial Public Class frmFatGrupoAaaa
             ' ICMS is charged only on BaseICMS. BaseICMS2 has its own line for 01AS.
             ICMS = Truncate(BaseICMS * (idblAliqICMS / 100), 2)
             If ICMS > 0 Then
-                IntCont = IntCont + 1 : grid_fatura.Rows = IntCont + 1 : grid_fatura.Row = IntCont : grid_fatura.Col = 0 : grid_fatura.Text = "0302030009"
+                IntCont = IntCont + 1 : grid_fatura.Rows = IntCont + 1 : grid_fatura.Row = IntCont : grid_fatura.Col = 0 : grid_fatura.Text = "0302030009" : LinhaICMS = IntCont
                 grid_fatura.Col = 1 : grid_fatura.Text = codTodescri("0302030009") & " ( " & Format(idblAliqICMS, "#,#####0.00000") & "% )"
                 grid_fatura.Col = 2 : grid_fatura.Text = Format(BaseICMS, "#,##0.00") : grid_fatura.Col = 3 : grid_fatura.Text = Format(ICMS, "#,##0.00") : grid_fatura.Col = 4 : grid_fatura.Text = ""
                 VregNota += Format(ICMS, "#,##0.00")
@@ -767,13 +767,11 @@ Partial Public Class frmFatGrupoAaaa
             Dim diferenca As Double = Truncate(BaseICMS - VregNota - IIf(vAux < 0, vAux * -1, vAux), 2)
             If diferenca <> 0 Then
                 BaseICMS = BaseICMS + (diferenca * -1)
-                ' Rewrites column 2 of the current row and the two rows above it. These are
-                ' whichever rows were added last, so adding or moving a row before this point
-                ' changes which cells are overwritten.
+                ' Rewrites column 2 of the ICMS, COFINS and PIS rows, when each one was added.
                 grid_fatura.Col = 2
-                grid_fatura.set_TextMatrix(grid_fatura.Row - 0, grid_fatura.Col, Format(BaseICMS - BaseICMS2, "#,##0.00"))
-                grid_fatura.set_TextMatrix(grid_fatura.Row - 1, grid_fatura.Col, Format(BaseICMS, "#,##0.00"))
-                grid_fatura.set_TextMatrix(grid_fatura.Row - 2, grid_fatura.Col, Format(BaseICMS, "#,##0.00"))
+                If LinhaICMS > 0 Then grid_fatura.set_TextMatrix(LinhaICMS, grid_fatura.Col, Format(BaseICMS - BaseICMS2, "#,##0.00"))
+                If LinhaCOFINS > 0 Then grid_fatura.set_TextMatrix(LinhaCOFINS, grid_fatura.Col, Format(BaseICMS, "#,##0.00"))
+                If LinhaPIS > 0 Then grid_fatura.set_TextMatrix(LinhaPIS, grid_fatura.Col, Format(BaseICMS, "#,##0.00"))
             End If
 
 
@@ -927,6 +925,8 @@ CALC_FAT:
                 MessageBox.Show("Problema no calculo do reativo, favor verificar!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         Catch ex As Exception
+            grid_fatura.Redraw = True
+            MessageBox.Show("Erro no cálculo da fatura: " & ex.Message, "Informação", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
