@@ -80,9 +80,10 @@ Partial Public Class frmFatGrupoAaaa
                 Next
             End If
 
-            ' Rounded to 2 decimals. Any exception is swallowed and the function returns 0.
+            ' Rounded to 2 decimals. Any exception is passed on to the caller.
             Calc_ILUM = Arredondar(dblVlr_IlumPub, 2)
         Catch ex As Exception
+            Throw
         Finally
         End Try
     End Function
@@ -195,6 +196,7 @@ Partial Public Class frmFatGrupoAaaa
 
             Calc_ILUM_Horo = Arredondar(dblVlr_IlumPub, 2)
         Catch ex As Exception
+            Throw
         Finally
         End Try
     End Function
