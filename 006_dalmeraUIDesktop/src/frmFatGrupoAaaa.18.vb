@@ -249,6 +249,9 @@ Partial Public Class frmFatGrupoAaaa
 
             End If
         Catch ex As Exception
+            lblStatus.Text = " Erro ao gravar a fatura."
+            lblStatus.Refresh()
+            System.Windows.Forms.MessageBox.Show("Erro ao gravar a fatura:" & vbNewLine & ex.Message, "Erro", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
         End Try
     End Sub
 
