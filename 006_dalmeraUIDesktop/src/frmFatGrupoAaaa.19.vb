@@ -39,7 +39,7 @@ Partial Public Class frmFatGrupoAaaa
             lstrSql2 = "("
 
             lstrSql2 = lstrSql2 & Replace(adbl_Id_NumNf, ",", ".") & ","
-            lstrSql2 = lstrSql2 & "'" & astr_Id_MesAno & "',"
+            lstrSql2 = lstrSql2 & "'" & Replace(Replace(astr_Id_MesAno, "\", "\\"), "'", "''") & "',"
             lstrSql2 = lstrSql2 & alng_Id_MesAnoRef & ","
             lstrSql2 = lstrSql2 & alng_Id_AnoMes_Fat & ","
 
@@ -132,7 +132,7 @@ Partial Public Class frmFatGrupoAaaa
 
             drConta = objRepositorio.Consultar(objEntidade)
         Catch ex As Exception
-
+            Throw
         Finally
 
         End Try
@@ -193,7 +193,7 @@ Partial Public Class frmFatGrupoAaaa
 
             strQuery = "SELECT * FROM `nftransicao` " &
                                                     "WHERE cons_id = " & idblConsId & " and unid_id = " & idblUnidId & " AND " &
-                                                            "mesano='" & txtMesAno.Text & "' AND " &
+                                                            "mesano='" & Replace(Replace(txtMesAno.Text, "\", "\\"), "'", "''") & "' AND " &
                                                             "fatura_complementar =0"
 
             objEntidade.QUERY_NAME = strQuery
@@ -261,7 +261,7 @@ Partial Public Class frmFatGrupoAaaa
 
 
                 strQuery = "UPDATE `nftransicao` SET `itensserv` = CONCAT(`itensserv`,'" & strRetorno & "') "
-                strQuery = strQuery & " WHERE `numnf` = " & dblNumNf & " AND `mesano` = '" & txtMesAno.Text & "' "
+                strQuery = strQuery & " WHERE `numnf` = " & dblNumNf & " AND `mesano` = '" & Replace(Replace(txtMesAno.Text, "\", "\\"), "'", "''") & "' "
 
                 objEntidade.QUERY_NAME = strQuery
                 dr = objRepositorio.Consultar(objEntidade)
@@ -269,7 +269,7 @@ Partial Public Class frmFatGrupoAaaa
             End If
 
         Catch ex As Exception
-
+            Throw
         Finally
 
         End Try
@@ -307,7 +307,7 @@ Partial Public Class frmFatGrupoAaaa
             End If
             '---------------------------------------------------------------------------------------
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
