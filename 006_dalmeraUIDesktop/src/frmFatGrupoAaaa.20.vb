@@ -5,9 +5,9 @@ Partial Public Class frmFatGrupoAaaa
 
     ''' <summary>
     ''' When ablnParCat is True, the consumption items are built on the 01AV or 01AA base plus the
-    ''' subclass's own items, with no separate TUSD and TE lines. Any exception stops at that step
-    ''' and is swallowed. Items appended so far stay in Item_Fatura, and fields not yet reached keep
-    ''' their previous values.
+    ''' subclass's own items, with no separate TUSD and TE lines. Any exception stops at that step,
+    ''' restores Item_Fatura to its value on entry and is passed on to the caller. Fields not yet
+    ''' reached keep their previous values.
     ''' </summary>
     Private Sub TarifaHorosazonal(Optional ByVal ablnParCat As Boolean = False)
 
@@ -16,6 +16,7 @@ Partial Public Class frmFatGrupoAaaa
         Dim strSubClasse As String
         Dim dteIniTarifa As Date
         Dim dteFimTarifa As Date
+        Dim strItemFaturaIni As String = Item_Fatura
 
 
         Try
@@ -192,7 +193,8 @@ Partial Public Class frmFatGrupoAaaa
             Item_Fatura = Trim(Item_Fatura & istrItem & "?" & Replace(CStr(idblTarEscassez_Hidrica), ",", ".") & "$;")
 
         Catch ex As Exception
-
+            Item_Fatura = strItemFaturaIni
+            Throw
         End Try
 
 
@@ -209,29 +211,33 @@ Partial Public Class frmFatGrupoAaaa
         Try
             Dim tabLeituras As System.Windows.Forms.TabControl = sstLeituras
 
-            sstLeituras.TabPages(0).Visible = (iintTipoTarifa = 0)
-            sstLeituras.TabPages(1).Visible = (iintTipoTarifa = 3)
-            sstLeituras.TabPages(2).Visible = (iintTipoTarifa = 1 Or iintTipoTarifa = 2)
+            Dim blnGuia0 As Boolean = (iintTipoTarifa = 0)
+            Dim blnGuia1 As Boolean = (iintTipoTarifa = 3)
+            Dim blnGuia2 As Boolean = (iintTipoTarifa = 1 Or iintTipoTarifa = 2)
+
+            sstLeituras.TabPages(0).Visible = blnGuia0
+            sstLeituras.TabPages(1).Visible = blnGuia1
+            sstLeituras.TabPages(2).Visible = blnGuia2
             sstLeituras.TabPages(3).Visible = (Mid(txtTA.Text, 3, 2) = "AL")
 
-            txtLeit_Consumo.Enabled = (tabLeituras.TabPages(0).Visible And iintTipoTarifa = 0)
-            txtLeit_Demanda.Enabled = (tabLeituras.TabPages(0).Visible And iintTipoTarifa = 0)
-            txtLeit_Kvarh.Enabled = (tabLeituras.TabPages(0).Visible And iintTipoTarifa = 0)
+            txtLeit_Consumo.Enabled = (blnGuia0 And iintTipoTarifa = 0)
+            txtLeit_Demanda.Enabled = (blnGuia0 And iintTipoTarifa = 0)
+            txtLeit_Kvarh.Enabled = (blnGuia0 And iintTipoTarifa = 0)
 
-            txtConsumo_p.Enabled = (tabLeituras.TabPages(2).Visible)
-            txtConsumo_FP.Enabled = tabLeituras.TabPages(2).Visible
+            txtConsumo_p.Enabled = (blnGuia2)
+            txtConsumo_FP.Enabled = blnGuia2
             ' Peak demand and exceeded peak demand are enabled only for type 2. Type 1 shows the
             ' tab with both of these fields disabled.
-            txtDemanda_p.Enabled = (tabLeituras.TabPages(2).Visible And iintTipoTarifa = 2)
-            txtDemanda_FP.Enabled = tabLeituras.TabPages(2).Visible
-            txtKvarh_P.Enabled = (tabLeituras.TabPages(2).Visible)
-            txtKvarh_FP.Enabled = (tabLeituras.TabPages(2).Visible)
-            txtDem_Exc_Ponta.Enabled = (tabLeituras.TabPages(2).Visible And iintTipoTarifa = 2)
+            txtDemanda_p.Enabled = (blnGuia2 And iintTipoTarifa = 2)
+            txtDemanda_FP.Enabled = blnGuia2
+            txtKvarh_P.Enabled = (blnGuia2)
+            txtKvarh_FP.Enabled = (blnGuia2)
+            txtDem_Exc_Ponta.Enabled = (blnGuia2 And iintTipoTarifa = 2)
 
-            txt_Auto_Consumo.Enabled = (tabLeituras.TabPages(1).Visible And iintTipoTarifa = 3)
-            txt_Auto_Dem_Supl.Enabled = (tabLeituras.TabPages(1).Visible And iintTipoTarifa = 3)
-            txt_Auto_Deficit_Dem.Enabled = (tabLeituras.TabPages(1).Visible And iintTipoTarifa = 3)
-            txt_Auto_Deficit_Dem_HI.Enabled = (tabLeituras.TabPages(1).Visible And iintTipoTarifa = 3)
+            txt_Auto_Consumo.Enabled = (blnGuia1 And iintTipoTarifa = 3)
+            txt_Auto_Dem_Supl.Enabled = (blnGuia1 And iintTipoTarifa = 3)
+            txt_Auto_Deficit_Dem.Enabled = (blnGuia1 And iintTipoTarifa = 3)
+            txt_Auto_Deficit_Dem_HI.Enabled = (blnGuia1 And iintTipoTarifa = 3)
 
             tabLeituras = Nothing
         Catch ex As Exception
