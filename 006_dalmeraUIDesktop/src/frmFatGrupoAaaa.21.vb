@@ -152,7 +152,7 @@ Partial Public Class frmFatGrupoAaaa
 
                 ' When there is no earlier reading, the last consumption and reverse readings come
                 ' from uc_faturamento, and demand and kvarh start from 0.
-                stSql = "SELECT ult_leit_kwh_p, ult_leit_kwh_fp,ultleit_reverso_p,ultleit_reverso_p  " &
+                stSql = "SELECT ult_leit_kwh_p, ult_leit_kwh_fp,ultleit_reverso_p,ultleit_reverso_fp  " &
                       " FROM `uc_faturamento` " &
                       " WHERE cons_id = " & idblConsId & " " &
                       "   AND unid_id = " & idblUnidId & " "
@@ -173,7 +173,7 @@ Partial Public Class frmFatGrupoAaaa
                         Ant_demanda_ultra_fp = 0
                         Ant_kvarh_fp = 0
                         Ant_reverso_p = IIf(IsDBNull(rsLeituraRow.Item("ultleit_reverso_p")), 0, rsLeituraRow.Item("ultleit_reverso_p"))
-                        Ant_reverso_fp = IIf(IsDBNull(rsLeituraRow.Item("ultleit_reverso_p")), 0, rsLeituraRow.Item("ultleit_reverso_p"))
+                        Ant_reverso_fp = IIf(IsDBNull(rsLeituraRow.Item("ultleit_reverso_fp")), 0, rsLeituraRow.Item("ultleit_reverso_fp"))
 
                     Next
                 End If
@@ -207,14 +207,17 @@ Partial Public Class frmFatGrupoAaaa
                     If rsLeitura.Rows.Count <> 0 Then
                         For Each rsLeituraRow As DataRow In rsLeitura.Rows
                             ldblMaiorLeitura = IIf(IsDBNull(rsLeituraRow.Item("kwp")), 0, rsLeituraRow.Item("kwp"))
-                            ' A value lands in the first slot it exceeds, and earlier values are
-                            ' not moved down. For example, kwp values 100 then 120 leave slot 1 at
-                            ' 120 and slot 2 at 0. The result depends on row order. Index 0 of
+                            ' A value lands in the first slot it exceeds, and the smaller values
+                            ' move down one slot. For example, kwp values 100 then 120 leave slot 1
+                            ' at 120 and slot 2 at 100. Index 0 of
                             ' each array is never used.
                             If ldblMaiorLeitura > dblMaxKwp(1) Then
+                                dblMaxKwp(3) = dblMaxKwp(2)
+                                dblMaxKwp(2) = dblMaxKwp(1)
                                 dblMaxKwp(1) = ldblMaiorLeitura
                             Else
                                 If ldblMaiorLeitura > dblMaxKwp(2) Then
+                                    dblMaxKwp(3) = dblMaxKwp(2)
                                     dblMaxKwp(2) = ldblMaiorLeitura
                                 Else
                                     If ldblMaiorLeitura > dblMaxKwp(3) Then
@@ -224,9 +227,12 @@ Partial Public Class frmFatGrupoAaaa
                             End If
                             ldblMaiorLeitura = IIf(IsDBNull(rsLeituraRow.Item("kwfp")), 0, rsLeituraRow.Item("kwfp"))
                             If ldblMaiorLeitura > dblMaxKwfp(1) Then
+                                dblMaxKwfp(3) = dblMaxKwfp(2)
+                                dblMaxKwfp(2) = dblMaxKwfp(1)
                                 dblMaxKwfp(1) = ldblMaiorLeitura
                             Else
                                 If ldblMaiorLeitura > dblMaxKwfp(2) Then
+                                    dblMaxKwfp(3) = dblMaxKwfp(2)
                                     dblMaxKwfp(2) = ldblMaiorLeitura
                                 Else
                                     If ldblMaiorLeitura > dblMaxKwfp(3) Then
