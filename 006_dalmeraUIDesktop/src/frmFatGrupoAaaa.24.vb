@@ -102,6 +102,9 @@ Partial Public Class frmFatGrupoAaaa
                 adblDados.QUERY_NAME = astrSql
                 adblRegistrosFisc = adblDadosDB.Consultar(adblDados)
 
+                adblConsumoFN = 0 : adblTariConFN = 0 : adblConsumoFFN = 0 : adblTariConFFN = 0 : adblTariBanFN = 0 : adblTariBanFFN = 0
+                adblDemandaPN = 0 : adblTariDemPN = 0 : adblDemandaFN = 0 : adblTariDemFN = 0
+                adblReativoPN = 0 : adblTariReaPN = 0 : adblReativoFN = 0 : adblTariReaFN = 0
                 If (adblRegistrosFisc.Rows.Count <> 0) Then
 
                     ' Every invoice row overwrites the N values, so if several rows match, the
@@ -288,7 +291,7 @@ proxima8:
             Next 'proxima linha de cobrança devolução
             '============================================================================================
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 #End Region
