@@ -65,6 +65,7 @@ Partial Public Class frmFatGrupoAaaa
 		' Em caso de não retornar data válida de faturamento entao retorna mes corrente
 		If txtMesAno.Text = "" Then
 
+			txtMesAno.Text = VB6.Format(Now, "MM/YYYY")
 			' The date text is built day first, so CDate reads it as the last day of the month
 			' only under a day-first culture. The OADate round trip leaves the date unchanged.
 			txtDt_Leit_Atual.Text = DateTime.FromOADate(CDate(UltimoDiaMes(Month(Now), Year(Now)) & "/" & VB6.Format(Now, "MM/YYYY")).ToOADate())
@@ -112,8 +113,7 @@ Partial Public Class frmFatGrupoAaaa
 			SetConfig("resolucao.414.art.104", "String", istrRes414_Art104, istrRes414_Art104, "Aplicar a regra da resolução 414 artigo 104.", 0)
 		End If
 
-		' With an empty txtMesAno this becomes "01/", CDate throws and the Catch shows the generic
-		' error. Every earlier step of the load has already run by then.
+		' txtMesAno holds the configured month or, failing that, the current one.
 		dtpMesAnoConsumo.Value = CDate("01/" & txtMesAno.Text)
 
 
@@ -345,22 +345,25 @@ Partial Public Class frmFatGrupoAaaa
 
     Private Sub cmdGravarFatura_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdGravarFatura.Click
 
-        ' The configured month and the month on screen are converted before the Try, so an empty
-        ' or unparseable value raises out of this handler without the error box.
+        ' The configured month and the month on screen are converted inside the Try, so an empty
+        ' or unparseable value shows the error box.
         Dim strMesAno As String = GetConfig("mes.ano.faturamento", Nothing, Nothing, "")
 
-        Dim vProximoMes As Date = Convert.ToDateTime("01/" & strMesAno)
-        Dim vFaturandoMes As Date = Convert.ToDateTime("01/" & txtMesAno.Text)
+        Dim vProximoMes As Date
+        Dim vFaturandoMes As Date
         Dim vFaturandoMesDiaUltimo As Date
         Dim bGravaFatura As Boolean
         Dim mintValor As Integer
 
-        ' The "yyy" pattern still writes all four digits of a four-digit year, so this rebuilds
-        ' the last day as dd/MM/yyyy, to be read day first like the other dates here.
-        vFaturandoMesDiaUltimo = Convert.ToDateTime(UltimoDiaMes(vFaturandoMes.Month, vFaturandoMes.Year) _
-        & "/" & Format(vFaturandoMes, "MM/yyy"))
-
         Try
+
+            vProximoMes = Convert.ToDateTime("01/" & strMesAno)
+            vFaturandoMes = Convert.ToDateTime("01/" & txtMesAno.Text)
+
+            ' The "yyy" pattern still writes all four digits of a four-digit year, so this rebuilds
+            ' the last day as dd/MM/yyyy, to be read day first like the other dates here.
+            vFaturandoMesDiaUltimo = Convert.ToDateTime(UltimoDiaMes(vFaturandoMes.Month, vFaturandoMes.Year) _
+            & "/" & Format(vFaturandoMes, "MM/yyy"))
 
             ' The save is allowed when the last day of the month on screen is on or after the day
             ' before the configured billing month starts. With mes.ano.faturamento at 05/2024 the
@@ -382,12 +385,14 @@ Partial Public Class frmFatGrupoAaaa
                     '* Desabilita os botões enquanto a fatura é gravada
                     LigDesBotoes(False)
 
-                    ' If Grava_Fatura throws, control goes to the Catch and LigDesBotoes(True)
-                    ' below is not reached, so the buttons stay disabled.
-                    Grava_Fatura()
-
-                    '* Habilita/Desabilita os botões
-                    LigDesBotoes(True)
+                    ' If Grava_Fatura throws, LigDesBotoes(True) below still runs before the
+                    ' Catch, so the buttons are re-enabled.
+                    Try
+                        Grava_Fatura()
+                    Finally
+                        '* Habilita/Desabilita os botões
+                        LigDesBotoes(True)
+                    End Try
                 End If
             Else
 
