@@ -49,6 +49,7 @@ Partial Public Class frmFatGrupoAaaa
                 End If
             End If
         Catch ex As System.Exception
+            LigDesBotoes(True)
             MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -344,6 +345,7 @@ Partial Public Class frmFatGrupoAaaa
             LigDesBotoes(True)
 
         Catch ex As System.Exception
+            LigDesBotoes(True)
             MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
