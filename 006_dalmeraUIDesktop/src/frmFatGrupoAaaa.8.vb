@@ -243,7 +243,8 @@ Partial Public Class frmFatGrupoAaaa
             Application.DoEvents()
 
         Catch myerror As Exception
-
+            mhgDados.Redraw = True
+            MsgBox(myerror.Message, MsgBoxStyle.Critical)
         End Try
 
     End Sub
@@ -268,8 +269,8 @@ Partial Public Class frmFatGrupoAaaa
             ' Only an exact uppercase S counts; a missing code or a null flag gives False.
             Return (strICMS = "S")
         Catch e As Exception
-            ' Nothing converted to Boolean is False, so a failed query reads as not taxed.
-            Return (Nothing)
+            ' A failed query is passed on to the caller.
+            Throw
         End Try
     End Function
 
@@ -293,7 +294,7 @@ Partial Public Class frmFatGrupoAaaa
             End If
             Return (strPisCof = "S")
         Catch e As Exception
-            Return (Nothing)
+            Throw
         End Try
     End Function
 
@@ -366,7 +367,7 @@ Partial Public Class frmFatGrupoAaaa
                         If Mid(strCodigo, 1, 4) = "9070" Then
                             vlrTotal = vlrTotal - dblValor
                         Else
-                            vlrIsentoIcms = vlrIsentoIcms + Replace(dblValor, ".", ",")
+                            vlrIsentoIcms = vlrIsentoIcms + dblValor
                             vlrTotal = vlrTotal + dblValor
 
                         End If
@@ -385,12 +386,13 @@ Partial Public Class frmFatGrupoAaaa
                     strSQL = strSQL & "       , `mesano` = '" & TextoSql(txtMesAno.Text) & "'"
                     strSQL = strSQL & "       , `cons_id` = " & CStr(alngConsId) & ""
                     strSQL = strSQL & "       , `unid_id` = " & CStr(alngUnidId)
-                    ' The filter matches the account only, so every pending surcharge of the
-                    ' account gets flag P, this month, and the consumer and unit passed here,
-                    ' whatever consumer or unit it had before.
+                    ' The filter matches the account, consumer and unit, so only the pending
+                    ' surcharges of the consumer and unit passed here get flag P and this month.
                     strSQL = strSQL & " WHERE `zona`   = '" & TextoSql(astrZona) & "' "
                     strSQL = strSQL & "   AND `livro`  = '" & TextoSql(astrLivro) & "' "
                     strSQL = strSQL & "   AND `conta`  = '" & TextoSql(astrConta) & "' "
+                    strSQL = strSQL & "   AND `cons_id` = " & CStr(alngConsId) & " "
+                    strSQL = strSQL & "   AND `unid_id` = " & CStr(alngUnidId) & " "
                     strSQL = strSQL & "   AND ((`flag` = '' OR `flag` IS NULL) OR (`flag`='P' AND `mesano` = '" & TextoSql(txtMesAno.Text) & "')) "
                     ' *******************************************************************************************
                     ' * Executar query no banco
@@ -401,7 +403,7 @@ Partial Public Class frmFatGrupoAaaa
 
             End If
         Catch e As Exception
-
+            Throw
         End Try
 
     End Sub
@@ -461,7 +463,7 @@ Partial Public Class frmFatGrupoAaaa
                 Next
             End If
         Catch e As Exception
-
+            Throw
         End Try
 
     End Sub
