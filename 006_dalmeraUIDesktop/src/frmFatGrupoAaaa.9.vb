@@ -289,7 +289,7 @@ Partial Public Class frmFatGrupoAaaa
                                             End If
                                         Else
                                             If dblValor <> 0 Then
-                                                dblDemanda_FP_Ant = Truncate((dblDemanda_FP_Fat + dblDemanda_FP_Mes) * dblConsumo_P / 100, 2)
+                                                dblDemanda_FP_Ant = Truncate((dblDemanda_FP_Fat + dblDemanda_FP_Mes) * dblValor / 100, 2)
                                                 dblValor_Cobr = Truncate(dblDemandaFP_Lida * dblLimiteP * dblTaxa_Negoc / 100, 2)
                                                 dblValor_Cobr = Arredondar(dblDemanda_FP_Ant - dblValor_Cobr, 2)
                                             Else
@@ -408,7 +408,7 @@ Partial Public Class frmFatGrupoAaaa
                                                 dblValor_Cobr = 0
                                             End If
                                         Else
-                                            dblDemanda_FP_Ant = Truncate((dblDemanda_P_Fat * dblConsumo_P / 100), 2)
+                                            dblDemanda_FP_Ant = Truncate((dblDemanda_P_Fat * dblValor / 100), 2)
                                             dblValor_Cobr = Truncate((dblDemandaP_Lida * dblTXDesc) * dblTaxa_Negoc / 100, 2)
                                             dblValor_Cobr = Arredondar(dblDemanda_FP_Ant - dblValor_Cobr, 2)
                                         End If
@@ -428,7 +428,6 @@ Partial Public Class frmFatGrupoAaaa
                                             Else
                                                 grid_fatura.Text = "COB.DEF.DEM.PONTA ( " & Truncate(dblValor, 6) & "% - " & Strings.Right(intMesAno_Ref, 2) & "/" & Strings.Left(intMesAno_Ref, 4) & ")"
                                             End If
-                                            grid_fatura.Text = Trim(codTodescri("0302020057")) & " ( " & Truncate(dblValor, 6) & "% - " & Strings.Right(intMesAno_Ref, 2) & "/" & Strings.Left(intMesAno_Ref, 4) & ")"
 
                                             grid_fatura.Col = 3
                                             grid_fatura.Text = VB6.Format(dblValor_Cobr * (-1), "#,##0.00")
@@ -489,7 +488,7 @@ Partial Public Class frmFatGrupoAaaa
             CobrarDescontoProvisorio = 0
 
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Function
