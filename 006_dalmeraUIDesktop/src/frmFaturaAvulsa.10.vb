@@ -38,7 +38,7 @@ Partial Class frmFaturaAvulsa
         ' ObjData
         Dim aux As Object
 
-        ' Any exception ends the routine silently, with no further inserts.
+        ' Any exception ends the routine, with no further inserts, and is passed on to the caller.
         Try
 
             ' The last seven characters of the picker value, prefixed with "01/", give the first
@@ -98,6 +98,7 @@ Partial Class frmFaturaAvulsa
             End If
 
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 

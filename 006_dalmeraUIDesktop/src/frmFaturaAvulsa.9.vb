@@ -434,6 +434,7 @@ Partial Friend Class frmFaturaAvulsa
 
 
         Catch ex As Exception
+            Throw
         End Try
 
     End Sub
