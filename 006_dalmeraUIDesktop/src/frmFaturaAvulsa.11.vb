@@ -348,8 +348,8 @@ Partial Friend Class frmFaturaAvulsa
               End If
 
             ElseIf Strings.Left(astrClasse, 1) = 9 And Strings.Right(astrClasse, 1) = 1 Then
-              ' For these classes the split is taken over the running total sglFator_P, not over
-              ' this band's intLimit.
+              ' For these classes the threshold is checked against the running total
+              ' sglFator_P.
               If sglFator_P >= iintLimRes Then
                 If astrUf = "RS" Then
 
@@ -362,7 +362,7 @@ Partial Friend Class frmFaturaAvulsa
 
                 ElseIf astrUf = "GO" Then
                   fixo1 = 0
-                  fixo2 = CInt(sglFator_P - 0)
+                  fixo2 = CInt(intLimit)
                   If adblconsumoLid <= 50 Then
                     aliqICMS1 = Aliquota_ICMS(astrUf, adblconsumoLid, astrClasse, DTPFaturamento.Value, "N", astrFase)
 
@@ -373,8 +373,8 @@ Partial Friend Class frmFaturaAvulsa
                   ' both 0, so dblConsumoRurT comes out 0.
                   aliqICMS2 = 0
                 Else
-                  fixo1 = CInt(sglFator_P - iintLimRes)
-                  fixo2 = CInt(Fix(iintLimRes))
+                  fixo1 = CInt(sglFator_P - Max(sglFator_P - intLimit, iintLimRes))
+                  fixo2 = CInt(intLimit - fixo1)
                   aliqICMS1 = Aliquota_ICMS(astrUf, iintLimRes, astrClasse, DTPFaturamento.Value, "N", astrFase)
                   aliqICMS2 = Aliquota_ICMS(astrUf, iintLimRes + 1, astrClasse, DTPFaturamento.Value, "N", astrFase)
                 End If
@@ -401,8 +401,8 @@ Partial Friend Class frmFaturaAvulsa
 
             ElseIf Strings.Left(astrClasse, 1) = 5 Then
               If sglFator_P >= iintLimRur Then
-                fixo1 = CInt(sglFator_P - iintLimRur)
-                fixo2 = CInt(Fix(iintLimRur))
+                fixo1 = CInt(sglFator_P - Max(sglFator_P - intLimit, iintLimRur))
+                fixo2 = CInt(intLimit - fixo1)
                 If astrUf = "GO" Then
                   If adblconsumoLid <= 50 Then
                     aliqICMS1 = Aliquota_ICMS(astrUf, adblconsumoLid, astrClasse, DTPFaturamento.Value, "N", astrIERural)
@@ -416,7 +416,7 @@ Partial Friend Class frmFaturaAvulsa
                   adblAliqIcms1 = CDbl(aliqICMS1)
                 Else
                   aliqICMS1 = Aliquota_ICMS(astrUf, iintLimRur, astrClasse, DTPFaturamento.Value, "N", astrIERural)
-                  aliqICMS2 = Aliquota_ICMS(astrUf, iintLimRur + 1, astrClasse, DTPFaturamento.Value, astrIERural, "")
+                  aliqICMS2 = Aliquota_ICMS(astrUf, iintLimRur + 1, astrClasse, DTPFaturamento.Value, "N", astrIERural)
 
                 End If
 
