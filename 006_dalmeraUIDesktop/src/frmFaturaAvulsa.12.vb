@@ -52,7 +52,7 @@ Partial Friend Class frmFaturaAvulsa
 
                 ' Class 9 with consumption of 80 or less gets no value here, so no row is added. A
                 ' class-9 code found in none of the lists also gets no row.
-                If Microsoft.VisualBasic.Left(astrClas, 1) = "9" And ldblConsumo > 80 Then
+                If Microsoft.VisualBasic.Left(astrClas, 1) = "9" And ldblConsumo > 80 And Len(Mid(astrCodEnd, 9, 3)) = 3 Then
 
                     ' Characters 9 to 11 of astrCodEnd are taken as the neighbourhood code.
                     If InStr(1, lstrBairros_07, Mid(astrCodEnd, 9, 3)) > 0 Then
@@ -64,7 +64,7 @@ Partial Friend Class frmFaturaAvulsa
                     ElseIf InStr(1, lstrBairros_11, Mid(astrCodEnd, 9, 3)) > 0 Then
                         ldblVlrCalc = 9
                     End If
-                ElseIf Microsoft.VisualBasic.Left(astrClas, 1) <> "9" Then
+                ElseIf Microsoft.VisualBasic.Left(astrClas, 1) <> "9" And Len(Mid(astrCodEnd, 9, 3)) = 3 Then
                     ' The 180 check comes first. Up to 180, any listed neighbourhood pays 9
                     ' whatever its list. Above 180 the rate depends on the list.
                     If ldblConsumo <= 180 And InStr(1, lstrBairros_07 & lstrBairros_08 & lstrBairros_09 & lstrBairros_11, Mid(astrCodEnd, 9, 3)) > 0 Then
@@ -95,10 +95,10 @@ Partial Friend Class frmFaturaAvulsa
 
                 lobjCip.CIDADE = aintCidade
                 lobjCip.CLASSE = lintClasseP
-                ' The band is looked up with adblConsumo. The rate below is applied to
-                ' ldblConsumo, which can differ for city 2.
-                lobjCip.FAIXA_INI = adblConsumo
-                lobjCip.FAIXA_FIM = adblConsumo
+                ' The band is looked up with ldblConsumo, the same consumption the rate below
+                ' is applied to.
+                lobjCip.FAIXA_INI = ldblConsumo
+                lobjCip.FAIXA_FIM = ldblConsumo
                 cip = lrepCip.Select(lobjCip)
 
                 If cip.Count > 0 Then
@@ -167,7 +167,7 @@ Partial Friend Class frmFaturaAvulsa
     ''' <summary>
     ''' Splits each service item of the consumer, unit and month into energy, transmission,
     ''' distribution and sector-charge shares. The sums are written back as four service items.
-    ''' Errors are caught and discarded.
+    ''' Errors are caught and shown in a message.
     ''' </summary>
     Private Sub ComponentesFatura(ByVal Id_Unid As Integer, ByVal Id_Consumidor As Integer)
         Dim lstrTipoAdic As String
@@ -219,7 +219,7 @@ Partial Friend Class frmFaturaAvulsa
 
                     ' When the class starts with 9 and does not end in 1, the TA keeps its first
                     ' five characters and gets "2" appended. Example: "123451" becomes "123452".
-                    If Microsoft.VisualBasic.Left(lstrTipoAdic, 1) = 9 And Microsoft.VisualBasic.Right(lstrTipoAdic, 1) <> 1 Then
+                    If Microsoft.VisualBasic.Left(lstrTipoAdic, 1) = "9" And Microsoft.VisualBasic.Right(lstrTipoAdic, 1) <> "1" Then
                         lstrCodClas = Microsoft.VisualBasic.Left(lstrCodClas, 5) & 2
                     End If
 
@@ -276,9 +276,12 @@ Partial Friend Class frmFaturaAvulsa
                 ' dot, so 12,5 is written as "0302090001?12.5;".
                 lobjNfTrans.ITENSSERV = "0302090001?" & Replace(Arredondar(ldblAcumE, 2), ",", ".") & ";0302090002" & "?" & Replace(Arredondar(ldblAcumT, 2), ",", ".") & ";0302090003" & "?" & Replace(Arredondar(ldblAcumD, 2), ",", ".") & ";0302090004" & "?" & Replace(Arredondar(ldblAcumEnc, 2), ",", ".") & ";"
 
-                lUpdate(lobjNfTrans)
+                If Not lUpdate(lobjNfTrans) Then
+                    MessageBox.Show("Não foi possível gravar os componentes da fatura.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                End If
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
