@@ -147,7 +147,7 @@ Partial Friend Class frmFaturaAvulsa
                             X4 = IIf(IsDBNull(nfExistente.ITENSSERV), "", nfExistente.ITENSSERV)
                             'Ira alterar o valor do nr_nsu ultimo para imprimir a Nota fiscal quando já existir'
                             If GetConfig("empresa.uf") = "SC" And idblNsuNr < 1 Then
-                                idblNsuNr = GetConfig("ultimo.nrnsu") + 1
+                                idblNsuNr = GetConfig("ultimo.nr.nsu") + 1
                             End If
                             eNfTransicao.NUMNF = idblNumNf
                             eNfTransicao.CODCLAS = strCodClas
@@ -215,7 +215,7 @@ Partial Friend Class frmFaturaAvulsa
                         End If
 
                         'Volta as informações do ultimo número armazenado'
-                        Dim flag As Boolean
+                        Dim flag As Boolean = False
                         Dim valor As DataTable
                         ' Probes upward from the counter until no note with this number exists for
                         ' the month, so a stored counter that lags behind the table still yields a
@@ -314,14 +314,13 @@ Partial Friend Class frmFaturaAvulsa
                     'Verificar Baixa renda'
                     strSegundoCodClas = strCodClas
                     ' Only classes starting with "9" are checked for low income. The note is saved
-                    ' with the class in strSegundoCodClas. The variable is then reset to
-                    ' strCodClas, so every calculation below runs with the original class.
+                    ' with the class in strSegundoCodClas, and the calculations below that take
+                    ' strSegundoCodClas use that class.
                     If Microsoft.VisualBasic.Left(strCodClas, 1) = "9" And isBaixaRenda(istrZonaAtual, istrLivroAtual, istrContaAtual, CONS, strSegundoCodClas, strCpfCnpj) Then
                         eNfTransicao.NUMNF = idblNumNf
                         eNfTransicao.CODCLAS = strSegundoCodClas
                         eNfTransicao.MESANO = istrMesAnoFat
                         rNfTransicao.Update_3(eNfTransicao)
-                        strSegundoCodClas = strCodClas
                     End If
                     'Calcular Aliquota de ICMS'
 
@@ -647,6 +646,7 @@ Partial Friend Class frmFaturaAvulsa
             End If
 
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
