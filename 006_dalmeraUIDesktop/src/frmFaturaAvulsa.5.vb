@@ -320,7 +320,7 @@ Partial Friend Class frmFaturaAvulsa
             End If
 
             Dim vlICMS As Double
-            vlICMS = Arredondar(pa + vlicmsRes, 2)
+            vlICMS = Arredondar(pa, 2)
 
             ' CalcPisCon reads idblBaseIcms to choose its branch and base, so this method has to
             ' run before it for the same invoice.
