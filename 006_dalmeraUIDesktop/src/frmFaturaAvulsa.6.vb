@@ -72,13 +72,13 @@ Partial Friend Class frmFaturaAvulsa
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
 
     ''' <summary>
     ''' No return value is assigned. The result is the grid row and the increase of idblTotalNota.
-    ''' Exceptions are swallowed and leave no row.
+    ''' Exceptions are reported in a message and leave no row.
     ''' </summary>
     Private Function Calc_ILUM_Zaltaria(ByRef aintCidade As Short, ByRef astrClas As String, ByRef adblConsumo As Double)
         Dim lstrTIPO As String, ldblVALOR As Double, ldblTotal As Double, larrIlum As entidadeIluminacaoPublica, larrIlumInd As entidadeIluminacaoPublica, lstrClasseAux As String
@@ -137,7 +137,7 @@ Partial Friend Class frmFaturaAvulsa
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Function
 
