@@ -143,7 +143,8 @@ Partial Friend Class frmFaturaAvulsa
 
     ''' <summary>
     ''' Returns True only when a low-income class applies, and then overwrites the ByRef astrClasse
-    ''' with 9104, 9105 or 9106. Any path that assigns nothing, and any exception, returns False.
+    ''' with 9104, 9105 or 9106. Any path that assigns nothing returns False; an exception is
+    ''' passed on to the caller.
     ''' </summary>
     Private Function isBaixaRenda(ByRef astrZona As String, ByRef astrLivro As String, ByRef astrConta As String, ByRef adblConsumo As Double, Optional ByRef astrClasse As String = "", Optional ByRef astrCpf_Cnpj As String = "") As Boolean
         Try
@@ -264,7 +265,7 @@ Partial Friend Class frmFaturaAvulsa
 
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Function
 

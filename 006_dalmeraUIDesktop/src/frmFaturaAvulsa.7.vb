@@ -35,11 +35,11 @@ Partial Friend Class frmFaturaAvulsa
                     Next
                 End If
             End If
-            ' If an exception occurs before this line, the function returns Nothing.
+            ' If an exception occurs before this line, it is passed on to the caller.
             PegaOcorrencia = sti
 
         Catch ex As Exception
-
+            Throw
         End Try
 
 
@@ -63,7 +63,7 @@ Partial Friend Class frmFaturaAvulsa
             End If
 
         Catch ex As Exception
-
+            Throw
         End Try
 
 	End Function
@@ -77,15 +77,15 @@ Partial Friend Class frmFaturaAvulsa
             lEncontroBanco = banRep.Select_1(ban)
             If lEncontroBanco.Count > 0 Then
                 For Each row As dalmera.ENTIDADE.entidadeBanco In lEncontroBanco
-                    ' When several banks match, the last row's id is returned. When none match, or
-                    ' an exception occurs, the result is 0.
+                    ' When several banks match, the last row's id is returned. When none match, the
+                    ' result is 0.
                     RetIdBanco = row.BAN_ID
                 Next
             Else
                 RetIdBanco = 0
             End If
         Catch ex As Exception
-
+            Throw
         End Try
 	End Function
 	Private Function checaMedia(ByRef astrZona As String, ByRef astrLivro As String, ByRef astrConta As String, ByRef adblFaixaMin As Double, ByRef adblFaixaMax As Double, ByRef adblConsumo As Double) As Boolean
@@ -273,7 +273,7 @@ Partial Friend Class frmFaturaAvulsa
                 Next
             End If
         Catch ex As Exception
-
+            Throw
         End Try
 
 	End Function
