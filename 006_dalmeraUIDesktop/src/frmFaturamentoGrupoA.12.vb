@@ -159,7 +159,7 @@ Partial Public Class frmFaturamentoGrupoA
             strQuery += $"     `site_envio`                   = 0, " & vbNewLine
             strQuery += $"     `tarifa_branca`                = False, " & vbNewLine
             strQuery += $"     `micro_geracao_convenio_sefaz` = True, " & vbNewLine
-            strQuery += $"     `regiao`                       = " & vbNewLine
+            strQuery += $"     `regiao`                       = null, " & vbNewLine
             strQuery += $"     `fatura_complementar`          = '0', " & vbNewLine
             strQuery += $"     `anomes_fat`                   = '{strAnomesFat}', " & vbNewLine
             strQuery += $"     `uf`                           = '{strUF}', " & vbNewLine
