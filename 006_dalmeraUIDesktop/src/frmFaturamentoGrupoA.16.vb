@@ -52,15 +52,15 @@ Partial Public Class frmFaturamentoGrupoA
             strResultado &= $"   WHERE `codigos`.`datanova` <= '{CDate(txtDataLeituraAtual.Text).ToString("yyyy-MM-dd")}' "
             ' The UF is escaped because it is spliced straight into the SQL text.
             strResultado &= $"     AND LEFT(`codigos`.`num`, 5) = '40{Replace(Replace(astrUf, "\", "\\"), "'", "''")}A'"
-            ' Rows come newest first. Every matching row below overwrites the result, so the
+            ' Rows come oldest first. Every matching row below overwrites the result, so the
             ' last matching row in this order decides the rate.
-            strResultado &= "ORDER BY `codigos`.`datanova` DESC, `codigos`.`num` ASC"
+            strResultado &= "ORDER BY `codigos`.`datanova` ASC, `codigos`.`num` ASC"
 
             objDb_Aliquota.QUERY_NAME = strResultado
 
             objTabela = objRep_Aliquota.Consultar(objDb_Aliquota)
 
-            ' Returns 0 when no row matches the class, and also when any error is swallowed by
+            ' Returns 0 when no row matches the class. Errors are passed on to the caller by
             ' the Catch below.
             If Not objTabela.Rows.Count = 0 Then
                 For Each objRegistro As DataRow In objTabela.Rows
@@ -123,6 +123,7 @@ Partial Public Class frmFaturamentoGrupoA
                 Next
             End If
         Catch ex As Exception
+            Throw
         End Try
         Return lngLimitKwh
     End Function
