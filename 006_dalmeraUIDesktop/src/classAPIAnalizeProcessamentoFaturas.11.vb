@@ -855,7 +855,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 				' previous reading has digits. Example: 9990 to 15 gives 9999 - 9990 + 1 + 15 =
 				' 25. The result is then multiplied by the meter constant and the residue is
 				' added.
-				dblMicroGeracaoReverso = If((adblReversoLAtual >= adblReversoLAnter), (adblReversoLAtual - adblReversoLAnter), (Integer.Parse(New String("9"c, adblReversoLAnter.ToString.Length)) - adblReversoLAnter + 1 + adblReversoLAtual)) * adblFpmMed + adblReversokWhRes
+				dblMicroGeracaoReverso = If((adblReversoLAtual >= adblReversoLAnter), (adblReversoLAtual - adblReversoLAnter), ((Math.Pow(10, Math.Truncate(adblReversoLAnter).ToString("0").Length) - 1) - adblReversoLAnter + 1 + adblReversoLAtual)) * adblFpmMed + adblReversokWhRes
 				dblMicroGeracaoConsumido = adblReversokWh + adblReversokWhRecebido
 				' Refund = (generated - billed) × distributed % / 100, rounded to whole kWh, or 0
 				' if generation is below the billed amount. Example: (500 - 200) × 40 / 100 = 120.

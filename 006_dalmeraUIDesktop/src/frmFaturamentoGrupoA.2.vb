@@ -107,10 +107,10 @@ Partial Public Class frmFaturamentoGrupoA
         ' A current reading below the previous one is taken as the meter wrapping past its
         ' largest value. It is never treated as negative consumption.
         If dbl_leitura_atual < dbl_leitura_anterior Then
-            ' The wrap point is one more than the all-nines number with as many characters as
-            ' the previous reading's text. For example, previous 9850 and current 120 give
+            ' The wrap point is one more than the all-nines number with as many digits as the
+            ' whole part of the previous reading. For example, previous 9850 and current 120 give
             ' 9999 + 1 + 120 - 9850 = 270.
-            dblConsumo = (CInt(New String("9"c, dbl_leitura_anterior.ToString.Length)) + 1) + dbl_leitura_atual - dbl_leitura_anterior
+            dblConsumo = Math.Pow(10, Math.Truncate(dbl_leitura_anterior).ToString("0").Length) + dbl_leitura_atual - dbl_leitura_anterior
         Else
             dblConsumo = dbl_leitura_atual - dbl_leitura_anterior
         End If
