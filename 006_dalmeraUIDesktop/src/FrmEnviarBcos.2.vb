@@ -132,9 +132,10 @@ Private Sub cbProcessar_Click(ByVal eventSender As System.Object, ByVal eventArg
     Private Sub cbSalvarArq_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cbSalvarArq.Click
 
         Try
-            fbdBanco.ShowDialog()
-            ' If strNomeArquivo is empty, strNomeArquivoSecundario is used as the file name.
-            txtDir.Text = fbdBanco.SelectedPath & "\" & IIf(strNomeArquivo = "", strNomeArquivoSecundario, strNomeArquivo)
+            If fbdBanco.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+                ' If strNomeArquivo is empty, strNomeArquivoSecundario is used as the file name.
+                txtDir.Text = fbdBanco.SelectedPath & "\" & IIf(strNomeArquivo = "", strNomeArquivoSecundario, strNomeArquivo)
+            End If
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cbSalvarArq_Click", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

@@ -99,9 +99,8 @@ Partial Friend Class FrmEnviarBcos
 
             NomeCedente = PreparaCampo("SICOOB", 1, 30, " ")
 
-            ' Every batch number, the header sequence fields and the value stored in
-            ' bancos.sequencialboleto at the end all use the value set here. Nothing in this
-            ' method changes it afterwards.
+            ' Every batch number and the lot header's sequence use the value set here. The file
+            ' header and bancos.sequencialboleto take the loaded sequence kept in str_SeqTxtF.
             lngSequencial = 1
 
             'HEADER DO ARQUIVO
@@ -126,9 +125,7 @@ Partial Friend Class FrmEnviarBcos
             sLinha = sLinha & Format(Date.Now, "ddMMyyyy")
             ' In .NET format strings "HH" is the 24-hour hour, so 15:04:09 is written as 150409.
             sLinha = sLinha & Format(Date.Now, "HHmmss")
-            ' Str reserves a leading space for the sign of a positive number, so Str(1) is " 1",
-            ' not "1".
-            sLinha = sLinha & PreparaCampo(Str(lngSequencial), 0, 6, "0") 'SEQUENCIA
+            sLinha = sLinha & str_SeqTxtF 'SEQUENCIA
             sLinha = sLinha & "081"                     'VERSAO
             sLinha = sLinha & "00000"  'DENSIDADE DE ARQUIVO
             sLinha = sLinha & Space(20)      'PARA O USO DO BANCO
@@ -601,7 +598,7 @@ Partial Friend Class FrmEnviarBcos
                 ' The sequence is stored only after a complete file has been written, and only
                 ' when bank filtering is on.
                 If sFiltraBancos <> "N" Then
-                    strSql = "UPDATE bancos SET sequencialboleto = " & lngSequencial & " WHERE bancos.ban_id = " & iintBanID
+                    strSql = "UPDATE bancos SET sequencialboleto = " & Val(str_SeqTxtF) & " WHERE bancos.ban_id = " & iintBanID
                     entidAtualizaBD.QUERY_NAME = strSql
 
                     repoAtualizaBD.Execute(entidAtualizaBD)

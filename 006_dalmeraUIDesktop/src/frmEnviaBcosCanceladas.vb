@@ -219,7 +219,7 @@ Public Class frmEnviaBcosCanceladas
 
     ''' <summary>
     ''' Fills cbxBanco with the banks of tpmovto 'D', keeping ban_id as each item's data. Errors are
-    ''' ignored, leaving the list as far as it was loaded.
+    ''' reported, leaving the list as far as it was loaded.
     ''' </summary>
     Private Sub sCarregaBanco()
         Dim strsql As String
@@ -260,6 +260,7 @@ Public Class frmEnviaBcosCanceladas
             End If
 
         Catch ex As Exception
+            MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: sCarregaBanco", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -530,8 +531,9 @@ Public Class frmEnviaBcosCanceladas
             strNomeBanco = "SICOOB"
             strNomeBanco = PreparaCampo(strNomeBanco, 1, 30, " ")
 
-            ' From here lngSequencial is the lot number 1, used in the headers and on every detail
-            ' line. The value loaded by Buscadados was captured in strNumSequencial above.
+            ' From here lngSequencial is the lot number 1, used in the lot header and on every detail
+            ' line. The value loaded by Buscadados, captured in strNumSequencial above, goes in the
+            ' file header and is stored as the bank's boleto sequence.
             lngSequencial = 1
             '============================PRIMEIRA LINHA DO ARQUIVO
             strTexto1 = strNroConvenio
@@ -554,7 +556,7 @@ Public Class frmEnviaBcosCanceladas
             strTexto1 = strTexto1 & "1"
             strTexto1 = strTexto1 & Format(Date.Now, "ddMMyyyy")
             strTexto1 = strTexto1 & Format(Date.Now, "HHmmss")
-            strTexto1 = strTexto1 & PreparaCampo(Str(lngSequencial), 0, 6, "0")
+            strTexto1 = strTexto1 & strNumSequencial
             strTexto1 = strTexto1 & "081"
             strTexto1 = strTexto1 & "00000"
             strTexto1 = strTexto1 & New String(" ", 20)
@@ -902,7 +904,7 @@ Public Class frmEnviaBcosCanceladas
                 MsgBox("Processo Concluído! Arquivo gerado: " & Trim(txtDir.Text), MsgBoxStyle.Information, "Mensagem do Sistema")
                 'Update último seqüencial gerado para o bco selecionado
                 If Not (sFiltraBancos = "N") Then
-                    strsql = "UPDATE bancos SET sequencialboleto = " & lngSequencial & " WHERE bancos.ban_id = " & iintBanID
+                    strsql = "UPDATE bancos SET sequencialboleto = " & Val(strNumSequencial) & " WHERE bancos.ban_id = " & iintBanID
                     objBanco.QUERY_NAME = strsql
                     objDados.Execute(objBanco)
                 End If
@@ -914,16 +916,19 @@ Public Class frmEnviaBcosCanceladas
             End If
             Cursor = Cursors.Default
         Catch ex As Exception
+            If iFileNo > 0 Then FileClose(iFileNo)
+            Cursor = Cursors.Default
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: GerarArquivoRemessaBoleto", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     Private Sub cbSalvarArq_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbSalvarArq.Click
         'Componente para Gerar as Pastas 
         Try
-            fbdBanco.ShowDialog()
-            ' The new path is the chosen folder plus the current file name, or the fallback name
-            ' when the bank gave none.
-            txtDir.Text = fbdBanco.SelectedPath & "\" & IIf(strNomeArquivo = "", strNomeArquivoSecundario, strNomeArquivo)
+            If fbdBanco.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+                ' The new path is the chosen folder plus the current file name, or the fallback name
+                ' when the bank gave none.
+                txtDir.Text = fbdBanco.SelectedPath & "\" & IIf(strNomeArquivo = "", strNomeArquivoSecundario, strNomeArquivo)
+            End If
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cbSalvarArq_Click", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
