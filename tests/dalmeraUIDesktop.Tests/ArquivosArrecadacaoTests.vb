@@ -435,4 +435,32 @@ Public Class ArquivosArrecadacaoTests
             repositorioBase.Executar(String.Format(apagar, "_faturas"))
         End Try
     End Sub
+
+    ' NIS: a beneficiary's record never altered (no alteration date), flagged to send, is written to the file.
+    <Fact>
+    Public Sub Nis_RegistroNuncaAlteradoEntraNoArquivo()
+        Dim apagar = "DELETE FROM `nis` WHERE `nome_nis` = 'NIS NUNCA ALTERADO'"
+        Dim caminho = repositorioBase.ConsultarTabela("SELECT `valor` FROM `configuracoes` WHERE `nome` = 'caminho.nis'").Rows(0)(0)
+        repositorioBase.Executar("INSERT INTO `nis` (`cpf`, `unid_id`, `cons_id`, `nis`, `evento`, `flgst`, `nome_nis`, `data_cadastro`, `data_nascimento`) " &
+                                 "VALUES ('12345678909', 710001, 710001, '12345678901', 'I', '*', 'NIS NUNCA ALTERADO', '2020-05-10', '1980-02-03')")
+        Dim destino = Pasta("nis")
+        File.Delete(Path.Combine(destino, "APLBXR.txt"))
+        p.Menu("mnuMovimentacaoArquivos_NIS")
+        Dim tela = p.Tela("frmEnviarNis")
+        Try
+            p.Ui(Sub()
+                     Using tela
+                         C(Of DateTimePicker)(tela, "DTPMesAno").Value = #11/1/2026#
+                         C(Of TextBox)(tela, "txtDir").Text = destino
+                         C(Of TextBox)(tela, "txtArquivo").Text = "APLBXR.txt"
+                         C(Of Button)(tela, "cmdGerar").PerformClick()
+                     End Using
+                 End Sub)
+            Assert.Contains("NIS NUNCA ALTERADO", File.ReadAllText(Path.Combine(destino, "APLBXR.txt")))
+        Finally
+            repositorioBase.Executar(apagar)
+            repositorioBase.Executar("UPDATE `configuracoes` SET `valor` = @caminho WHERE `nome` = 'caminho.nis'", New With {caminho})
+        End Try
+    End Sub
+
 End Class
