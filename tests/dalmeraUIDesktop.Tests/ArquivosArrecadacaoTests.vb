@@ -463,4 +463,36 @@ Public Class ArquivosArrecadacaoTests
         End Try
     End Sub
 
+    ' Remessa Pix \ Boleto by route: the route list shows route 0710 as 710; the checked route's invoice is registered
+    ' at its bank (Sicoob, a hybrid slip).
+    <Fact>
+    Public Sub RemessaPixBoleto_PorRotaRegistraAFaturaDaRota()
+        Dim numnf = Fatura("03/2027", #3/28/2027#, 45.67D)
+        repositorioBase.Executar("UPDATE `nf` SET `banco_fatur` = '756' WHERE `numnf` = @numnf", New With {numnf})
+        Dim pixAtivo = repositorioBase.ConsultarTabela("SELECT `valor` FROM `configuracoes` WHERE `nome` = 'PIX.ATIVO'").Rows(0)(0)
+        Dim pasta = Environment.CurrentDirectory
+        Using banco As New BancoStandIn.Servidor(18081)
+            banco.Start()
+            ' The settings name the client certificate from the repository root, where the program starts.
+            Environment.CurrentDirectory = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", ".."))
+            Try
+                repositorioBase.Executar("UPDATE `configuracoes` SET `valor` = 'True' WHERE `nome` = 'PIX.ATIVO'")
+                p.Menu("mnuMovimentacaoArquivos_CriacaoPixECodigoBarras")
+                Dim tela = p.Tela("FrmEnviarBcosPix")
+                p.Ui(Sub()
+                         Using tela
+                             C(Of TextBox)(tela, "txtMesAno").Text = "03/2027"
+                             C(Of CheckBox)(tela, "chkporrota").CheckState = CheckState.Checked
+                             C(Of Button)(tela, "cbProcessar").PerformClick()
+                             C(Of ListView)(tela, "LVRota").Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = "710").Checked = True
+                             C(Of Button)(tela, "cmdGerar").PerformClick()
+                         End Using
+                     End Sub)
+                Assert.Equal("SICOOB", Convert.ToString(Assert.Single(repositorioBase.ConsultarTabela("SELECT `banident` FROM `nfpix` WHERE `numnf` = @numnf", New With {numnf}).Rows.Cast(Of DataRow)())(0)))
+            Finally
+                repositorioBase.Executar("DELETE FROM `nfpix` WHERE `numnf` = @numnf; UPDATE `configuracoes` SET `valor` = @pixAtivo WHERE `nome` = 'PIX.ATIVO'", New With {numnf, pixAtivo})
+                Environment.CurrentDirectory = pasta
+            End Try
+        End Using
+    End Sub
 End Class
