@@ -61,6 +61,31 @@ Partial Public Class EventosTelasTests
             End Try
         End Sub
 
+        ' Exporta Contabilidade, Listar: a residential invoice of class 9100 of the month is posted on the Residencial
+        ' Normal (9100) line.
+        <Fact>
+        Public Sub ExportaContabilidade_ListaAFaturaDaClasse9100()
+            Dim numnf = CLng(repositorioBase.ConsultarTabela("SELECT IFNULL(MAX(`numnf`), 0) + 1 FROM `nf`").Rows(0)(0))
+            repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, " &
+                                     "`grupo`, `ta`, `codclas`, `itensserv`, `valortot`, `valorliq`, `flgst`, `datavenc`) VALUES (@numnf, '02/2026', 202602, " &
+                                     "202602, '071', '01', '000001', 710001, 710001, '0710', 'B', '01B100', '9100', '030201009?150$;030202009?123.45$;', " &
+                                     "123.45, 123.45, '', '2026-02-20')", New With {numnf})
+            Try
+                p.Menu("mnuFerramentas_ExportaContabilidade")
+                Dim tela = p.Tela("frmExportaContabilidade")
+                Dim linhas = p.Ui(Function()
+                                      Using tela
+                                          Item(Of DateTimePicker)(tela, "dt1").Value = #2/1/2026#
+                                          Item(Of Button)(tela, "cmdListar").PerformClick()
+                                          Return Item(Of ListView)(tela, "ltNaoExportado").Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(3).Text.Trim()).ToList()
+                                      End Using
+                                  End Function)
+                Assert.Contains("RESIDENCIAL NORMAL (9100)", linhas)
+            Finally
+                repositorioBase.Executar("DELETE FROM `nf` WHERE `numnf` = @numnf", New With {numnf})
+            End Try
+        End Sub
+
         ' Editor de Configurações: a folder typed with backslashes is saved as typed, and stays so when saved again.
         <Fact>
         Public Sub EditorConfiguracoes_GuardaOCaminhoComoDigitado()
