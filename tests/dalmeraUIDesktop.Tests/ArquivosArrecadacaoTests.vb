@@ -180,6 +180,35 @@ Public Class ArquivosArrecadacaoTests
         Assert.Equal("P", repositorioBase.ConsultarTabela("SELECT `flgst` FROM `nf` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)("flgst").ToString())
     End Sub
 
+    ' Estorno em Lote (Arrecadação Manual) lists the invoices the bank received that day, with their count and total.
+    <Fact>
+    Public Sub EstornoEmLote_MostraOTotalDasFaturasDoDia()
+        Dim numnf = Fatura("03/2026", #3/20/2026#, 45.67D)
+        repositorioBase.Executar("UPDATE `nf` SET `flgst` = 'P', `datapag` = '2026-03-16', `banarrec` = 756 WHERE `numnf` = @numnf", New With {numnf})
+        Dim banco = repositorioBase.ConsultarTabela("SELECT `tpmovto`, `nrag` FROM `bancos` WHERE `ban_id` = 756").Rows(0)
+        repositorioBase.Executar("UPDATE `bancos` SET `tpmovto` = 'D', `nrag` = IFNULL(`nrag`, '3069') WHERE `ban_id` = 756")
+        Try
+            p.Menu("MenuArrecadacaoManual")
+            Dim tela = p.Tela("frmRecMan")
+            p.Ui(Sub()
+                     Dim bancos = C(Of ComboBox)(tela, "cmbBancos")
+                     bancos.SelectedIndex = bancos.Items.Cast(Of Object)().ToList().FindIndex(Function(b) bancos.GetItemText(b).StartsWith("756"))
+                     C(Of DateTimePicker)(tela, "dtpPagamento").Value = #3/16/2026#
+                     C(Of Button)(tela, "cmdEstornaLote").PerformClick()
+                 End Sub)
+            Dim estorno = p.Tela("frmEstornaBaixas")
+            Dim totais = p.Ui(Function()
+                                  Dim lidos = {C(Of TextBox)(estorno, "txtTotReg").Text, C(Of TextBox)(estorno, "txtValTot").Text}
+                                  estorno.Close()
+                                  tela.Close()
+                                  Return lidos
+                              End Function)
+            Assert.Equal({"1", "45,67"}, totais)
+        Finally
+            repositorioBase.Executar("UPDATE `bancos` SET `tpmovto` = @tpmovto, `nrag` = @nrag WHERE `ban_id` = 756", New With {.tpmovto = banco("tpmovto"), .nrag = banco("nrag")})
+        End Try
+    End Sub
+
     ' A notice with no deadline is written with the date its invoice's empty deadline was read as (01/01/1900, shown
     ' 00/00/0000). Imprimir's viewer shows the notice in its REL_REAVISO tab.
     <Fact>
