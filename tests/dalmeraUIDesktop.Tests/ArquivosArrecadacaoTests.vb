@@ -123,6 +123,26 @@ Public Class ArquivosArrecadacaoTests
         Assert.Contains(File.ReadAllLines(arquivo), Function(l) l.StartsWith(numnf & ";09/2026;202609;202609;071;01;000001;MARIA DAS DORES;"))
     End Sub
 
+    ' The folder picked in the folder dialog is the one the file is written in.
+    <Fact>
+    Public Sub ExportaFaturas_GravaNaPastaEscolhida()
+        Dim numnf = Fatura("09/2026", #9/25/2026#, 87.65D)
+        Dim destino = Pasta("faturaspasta")
+        Array.ForEach(Directory.GetFiles(destino), AddressOf File.Delete)
+        p.Menu("mnuMovimentacaoArquivos_ExportaFaturas")
+        Dim tela = p.Tela("frmExportaFaturamento")
+        p.Ui(Sub()
+                 Using tela
+                     Dim dialogo = CType(tela.GetType().GetProperty("fbdfaturamento", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(tela), FolderBrowserDialog)
+                     dialogo.SelectedPath = destino
+                     C(Of DateTimePicker)(tela, "dtpMesAno").Value = #9/1/2026#
+                     C(Of RadioButton)(tela, "opbMesAnoFaturamento").Checked = True
+                     C(Of Button)(tela, "cmdExporta").PerformClick()
+                 End Using
+             End Sub)
+        Assert.Contains(File.ReadAllLines(Assert.Single(Directory.GetFiles(destino))), Function(l) l.StartsWith(numnf & ";09/2026;"))
+    End Sub
+
     ' Arrecadação Manual with the seed's Sicoob (listed by the screen as a bank of movement type D, by number, agency
     ' and name; as it was, after): the invoice that identificar types in is received on 10/12/2026 with a reason and
     ' saved, which prints the receipt (modal) before the screen can close. Returns the boxes shown before Salvar.
