@@ -205,6 +205,25 @@ Public Class FaturamentoTests
         Limpar()
     End Sub
 
+    ' Fatura Avulsa of the class-9 unit, the residential limit 0 and an ICMS rate of 12% (40SPB00901): the 250 kWh
+    ' (R$ 200,00) with their ICMS make 200 / 0,88 = 227,27, the ICMS (27,27) counted once.
+    <Fact>
+    Public Sub FaturaAvulsa_CobraOICMSUmaVez()
+        repositorioBase.Executar("UPDATE `uc_faturamento` SET `clas` = '9100' WHERE `id` = 830001")
+        repositorioBase.Executar("INSERT INTO `codigos` (`num`, `descri`, `valor`, `datanova`, `limitkwh`) VALUES ('40SPB00901', 'ICMS RESIDENCIAL', '12', '2020-01-01', 9999999)")
+        p.Menu("mnuLeiturasFaturamento_GrupoB_FaturaAvulsa")
+        Dim tela = p.Tela("frmFaturaAvulsa")
+        Try
+            Preencher(tela, "txtZona=083", "txtLivro=01", "txtConta=000001", "txtMesano=11/2026", "txtLeitAnt=3000", "txtLeitAtu=3250", "txtConsumo=250")
+            Clicar(tela, "cmdProcessar")
+        Finally
+            p.Ui(Sub() tela.Close())
+            repositorioBase.Executar("DELETE FROM `codigos` WHERE `num` = '40SPB00901'")
+        End Try
+        Assert.Equal(227.27D, CDec(repositorioBase.ConsultarTabela("SELECT `valortot` FROM `nftransicao` WHERE `unid_id` = 830001").Rows(0)(0)))
+        Limpar()
+    End Sub
+
     ' Fatura Avulsa with every field empty finds no unit, which it says; of the unit with no grouping (agrupa NULL) it bills
     ' the readings typed at the tariff.
     <Fact>
