@@ -224,6 +224,29 @@ Public Class FaturamentoTests
         Limpar()
     End Sub
 
+    ' Fatura Avulsa of an account with two units (a second one, 830003, in 083.01.000001) when the number after the first
+    ' one's is already taken in the month by another invoice: the second unit's invoice takes the one after it.
+    <Fact>
+    Public Sub FaturaAvulsa_SegundaUnidadePulaONumeroJaUsadoNoMes()
+        repositorioBase.Executar("INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `conta`, `grupo`, `ta`, `clas`, `nome`, `cpf_cnpj`, " &
+                                 "`uf`, `rota`, `sequencia`, `fase`, `situacao`, `diavenc`, `banco`, `const`, `micro_geracao`, `pessoa`, `data_ligacao`, `codcidade`, `agrupa`) " &
+                                 "VALUES (830003, 830003, 830001, '083', '01', '000001', 'B', '01B100', '9101', 'TESTE FATURAMENTO', '52998224725', 'SP', '0830', '020', " &
+                                 "'M', 'L', 10, '756', 1, 0, 'F', '2020-01-10', 1, 1)")
+        Dim usado = CLng(repositorioBase.ConsultarTabela("SELECT `valor` FROM `configuracoes` WHERE `nome` = 'ultimo.nr.fiscal'").Rows(0)(0)) + 2
+        repositorioBase.Executar("INSERT INTO `nftransicao` (`numnf`, `mesano`, `mesano_ref`, `unid_id`, `grupo`, `zona`) VALUES (@usado, '11/2026', 202611, 830003, 'B', '999')", New With {usado})
+        p.Menu("mnuLeiturasFaturamento_GrupoB_FaturaAvulsa")
+        Dim tela = p.Tela("frmFaturaAvulsa")
+        Try
+            Preencher(tela, "txtZona=083", "txtLivro=01", "txtConta=000001", "txtMesano=11/2026", "txtLeitAnt=3000", "txtLeitAtu=3250", "txtConsumo=250")
+            Clicar(tela, "cmdProcessar")
+        Finally
+            p.Ui(Sub() tela.Close())
+        End Try
+        Assert.Equal(2, CInt(repositorioBase.ConsultarTabela("SELECT COUNT(*) FROM `nftransicao` WHERE `zona` = '083' AND `mesano` = '11/2026'").Rows(0)(0)))
+        Assert.Equal(1, CInt(repositorioBase.ConsultarTabela("SELECT COUNT(*) FROM `nftransicao` WHERE `numnf` = @usado AND `mesano` = '11/2026'", New With {usado}).Rows(0)(0)))
+        Limpar()
+    End Sub
+
     ' Fatura Avulsa with every field empty finds no unit, which it says; of the unit with no grouping (agrupa NULL) it bills
     ' the readings typed at the tariff.
     <Fact>
