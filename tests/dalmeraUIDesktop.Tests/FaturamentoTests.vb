@@ -343,6 +343,19 @@ Public Class FaturamentoTests
         Limpar()
     End Sub
 
+    ' The ICMS rate of the unit's class (3100: 40SPA00002) went from 12% (2025) to 18% (2026): the invoice of 11/2026 bills
+    ' the 18% in force, 9.150,00 / 0,82 = 11.158,54, plus the 600,00 of the contracted demand shortfall.
+    <Fact>
+    Public Sub FaturamentoGrupoA_AplicaOICMSEmVigor()
+        repositorioBase.Executar("INSERT INTO `codigos` (`num`, `descri`, `valor`, `datanova`) VALUES ('40SPA00002', 'ICMS A', '12', '2025-01-01'), ('40SPA00002', 'ICMS A', '18', '2026-01-01')")
+        Try
+            Assert.Equal("R$ 11.758,54", SalvarFaturaGrupoA())
+        Finally
+            repositorioBase.Executar("DELETE FROM `codigos` WHERE `num` = '40SPA00002'")
+        End Try
+        Limpar()
+    End Sub
+
     ' NF3e Cancelar (its menu item), group A, for the invoice numnf whose files are in pasta.
     Private Sub CancelarNF3e(pasta As String, numnf As String)
         p.Menu("mnuMovimentacaoArquivos_NF3E_Cancelar")
