@@ -33,7 +33,7 @@ Partial Public Class frmFatGrupoAaaa
             res_sql = res_sql & "   WHERE `codigos`.`datanova` <= """ & VB6.Format(Me.txtDt_Faturamento.Text, "yyyy-MM-dd") & """ "
 
             res_sql = res_sql & "     AND LEFT(`codigos`.`num`, 5)=""40" & astrUf & "A"""
-            res_sql = res_sql & "ORDER BY `codigos`.`datanova` DESC, `codigos`.`num` ASC"
+            res_sql = res_sql & "ORDER BY `codigos`.`datanova` ASC, `codigos`.`num` ASC"
 
             atualizaCodBanco.QUERY_NAME = res_sql
             rst = repositorioCodigos.Consultar(atualizaCodBanco)
@@ -114,7 +114,7 @@ Partial Public Class frmFatGrupoAaaa
                 Next
             End If
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Function
@@ -247,7 +247,7 @@ Partial Public Class frmFatGrupoAaaa
 
 
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub
@@ -273,7 +273,7 @@ Partial Public Class frmFatGrupoAaaa
         Dim row10 As DataRow
 
         Try
-            strsql = "SELECT itensserv   FROM `nftransicao`  WHERE cons_id = " & idblConsId & "   AND unid_id = " & idblUnidId & "   AND mesano=""" & txtMesAno.Text & """   AND fatura_complementar =0 "
+            strsql = "SELECT itensserv   FROM `nftransicao`  WHERE cons_id = " & idblConsId & "   AND unid_id = " & idblUnidId & "   AND mesano=""" & Replace(Replace(txtMesAno.Text, "\", "\\"), """", """""") & """   AND fatura_complementar =0 "
 
             atualizaCodBanco.QUERY_NAME = strsql
 
@@ -288,7 +288,7 @@ Partial Public Class frmFatGrupoAaaa
                     lintPos1 = InStr(lintPos1, lstrItensServ, "9080000061")
 
                     If lintPos1 > 0 Then
-                        Do While lintPos1 <= Len(lstrItensServ)
+                        Do While lintPos1 > 0 AndAlso lintPos1 <= Len(lstrItensServ)
 
                             lintPos1 = InStr(lintPos1, lstrItensServ, "9080000061")
                             If lintPos1 > 0 Then
@@ -344,7 +344,7 @@ Partial Public Class frmFatGrupoAaaa
                                     lintPos1 = lintPos2 + 1
 
                                 Else
-                                    lintPos1 = Len(lstrItensServ) + 1
+                                    lintPos1 = lintPos2 + 1
                                 End If
 
                             End If
@@ -391,7 +391,7 @@ Partial Public Class frmFatGrupoAaaa
 
             VerificaExisteArrecad = verifica
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Function
@@ -434,7 +434,7 @@ Partial Public Class frmFatGrupoAaaa
 
             BuscaNumeroFaturaTransicao = resp
         Catch ex As Exception
-
+            Throw
         End Try
     End Function
 
