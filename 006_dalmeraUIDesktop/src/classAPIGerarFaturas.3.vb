@@ -162,7 +162,7 @@ Partial Public Class classAPIGerarFaturas
     End Function
 
     ''' <summary>
-    ''' Returns the reminder fields as one string: deadline, invoice number, value, month/year,
+    ''' Returns the reminder fields as one string: due date, invoice number, value, month/year,
     ''' zone.book.account and message. When no reminder applies, placeholder values are returned.
     ''' </summary>
     Private Function MontaReaviso(ByVal alngConsId As Integer, ByVal alngUnidId As Integer, ByVal astrZona As String,
@@ -171,6 +171,7 @@ Partial Public Class classAPIGerarFaturas
                                   Optional ByVal bSomenteReaviso As Boolean = False, Optional ByVal sMesAno As String = "") As String
 
         Dim DataPrazoReaviso As Date
+        Dim DataVencimento As Date
         Dim dblNumNf As Double
         Dim strMesAno As String
         Dim dblValor As Double
@@ -206,9 +207,9 @@ Partial Public Class classAPIGerarFaturas
                         dblNumNf = IIf(IsDBNull(ent.NUMNF), 0, ent.NUMNF)
                         strMesAno = Trim(IIf(IsDBNull(ent.MESANO), String.Empty, ent.MESANO))
                         dblValor = IIf(IsDBNull(ent.VALOR), 0, ent.VALOR)
-                        ' A null due date becomes 1951-01-01. That date is then written to
-                        ' PRAZOREAV and returned as the deadline.
-                        DataPrazoReaviso = IIf(IsDBNull(ent.DATAVENC), "1951-01-01", ent.DATAVENC)
+                        ' A null due date becomes 1951-01-01. That date is returned as the due
+                        ' date; PRAZOREAV gets the deadline computed above.
+                        DataVencimento = IIf(IsDBNull(ent.DATAVENC), "1951-01-01", ent.DATAVENC)
                         strSit = Trim(IIf(IsDBNull(ent.SIT), String.Empty, ent.SIT))
 
                         ' The same entity that carried the lookup keys is reused for the update.
@@ -238,7 +239,7 @@ Partial Public Class classAPIGerarFaturas
                         ' Each record is written back through lUpdate, but strRetorno is rebuilt
                         ' on every pass. Only the last record's fields reach the caller.
                         strRetorno = String.Empty
-                        strRetorno = strRetorno & "'" & VB6.Format(CDate(DataPrazoReaviso), "yyyy-MM-dd") & "'; "
+                        strRetorno = strRetorno & "'" & VB6.Format(CDate(DataVencimento), "yyyy-MM-dd") & "'; "
                         strRetorno = strRetorno & " " & CStr(dblNumNf) & "; "
                         ' CStr follows the current culture, so a decimal comma becomes a dot. For
                         ' example, 123,45 becomes 123.45.
@@ -271,7 +272,7 @@ Partial Public Class classAPIGerarFaturas
                         dblNumNf = IIf(IsDBNull(entAlt.NUMNF), 0, entAlt.NUMNF)
                         strMesAno = Trim(IIf(IsDBNull(entAlt.MESANO), String.Empty, entAlt.MESANO))
                         dblValor = IIf(IsDBNull(entAlt.VALOR), 0, entAlt.VALOR)
-                        DataPrazoReaviso = IIf(IsDBNull(entAlt.DATAVENC), "1951-01-01", entAlt.DATAVENC)
+                        DataVencimento = IIf(IsDBNull(entAlt.DATAVENC), "1951-01-01", entAlt.DATAVENC)
                         strSit = Trim(IIf(IsDBNull(entAlt.SIT), String.Empty, entAlt.SIT))
 
                         enti.PRAZOREAV = VB6.Format(CDate(DataPrazoReaviso), "yyyy-MM-dd")
@@ -292,7 +293,7 @@ Partial Public Class classAPIGerarFaturas
                         End If
 
                         strRetorno = String.Empty
-                        strRetorno = strRetorno & "'" & VB6.Format(CDate(DataPrazoReaviso), "yyyy-MM-dd") & "'; "
+                        strRetorno = strRetorno & "'" & VB6.Format(CDate(DataVencimento), "yyyy-MM-dd") & "'; "
                         strRetorno = strRetorno & " " & CStr(dblNumNf) & "; "
                         strRetorno = strRetorno & " " & Replace(CStr(dblValor), ",", ".") & "; "
                         strRetorno = strRetorno & "'" & strMesAno & "'; "

@@ -18,6 +18,7 @@ Partial Public Class frmExportaNF3E
         'Retorno.......: Reavisos de vencimento
         '******************************************************************************************
         Dim dteVctoReaviso As Date
+        Dim dteDataVenc As Date
         Dim dblNumeroNF As Double
         Dim strMesAno As String
         Dim strMensagemFI As String
@@ -60,7 +61,7 @@ Partial Public Class frmExportaNF3E
                         dblValorFatura = IIf(IsDBNull(objConcorteVencido.VALOR) = True, 0, objConcorteVencido.VALOR)
                         ' A null due date becomes the string "1951-01-01", which is converted to
                         ' Date on assignment.
-                        dteVctoReaviso = IIf(IsDBNull(objConcorteVencido.DATAVENC) = True, "1951-01-01", objConcorteVencido.DATAVENC)
+                        dteDataVenc = IIf(IsDBNull(objConcorteVencido.DATAVENC) = True, "1951-01-01", objConcorteVencido.DATAVENC)
                         strSit = Trim(IIf(IsDBNull(objConcorteVencido.SIT) = True, String.Empty, objConcorteVencido.SIT))
 
                         'Atualizando a Situação da Conta Vencida
@@ -79,8 +80,8 @@ Partial Public Class frmExportaNF3E
                         ' leaves the bill updated.
                         lUpdate(objConcorte)
 
-                        ' CDbl throws on a non-numeric class code. The empty Catch below then
-                        ' makes the function return Nothing instead of a string.
+                        ' CDbl throws on a non-numeric class code. The Catch below then shows the
+                        ' error and the function returns Nothing instead of a string.
                         If CDbl(astrCodClas) = 9102 Or CDbl(astrCodClas) = 9105 Then
                             strMensagemFI = "APÓS O RECEBIMENTO DESTE REAVISO DE VENCIMENTO, FICA CONCEDIDO O PRAZO DE 30 DIAS PARA REGULARIZAÇÃO."
                         Else
@@ -92,7 +93,7 @@ Partial Public Class frmExportaNF3E
                         strReaviso = String.Empty
 
 
-                        strReaviso = strReaviso & "'" & VB6.Format(dteVctoReaviso, "yyyy-MM-dd") & "'; " 'data de vencimento do reaviso
+                        strReaviso = strReaviso & "'" & VB6.Format(dteDataVenc, "yyyy-MM-dd") & "'; " 'data de vencimento do reaviso
                         strReaviso = strReaviso & " " & dblNumeroNF & "; " 'número do documento
                         ' Forces a dot as decimal separator whatever the culture, e.g. 123,45
                         ' becomes 123.45.
@@ -126,7 +127,7 @@ Partial Public Class frmExportaNF3E
             MontaReaviso = strReaviso
 
         Catch objException As Exception
-
+            MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: MontaReaviso", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Function

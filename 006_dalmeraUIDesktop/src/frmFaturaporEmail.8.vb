@@ -57,7 +57,7 @@ Partial Public Class frmFaturaporEmail
 
     ''' <summary>
     ''' Returns six fields for the overdue notice, separated by "; ". When there is no notice,
-    ''' placeholders fill the fields. An exception is swallowed and the result is Nothing.
+    ''' placeholders fill the fields. An exception is shown and the result is Nothing.
     ''' </summary>
     Private Function MontaReaviso(ByVal alngConsId As Integer, ByVal alngUnidId As Integer, ByVal astrZona As String, ByVal astrLivro As String, ByVal astrConta As String, ByVal astrCodClas As String, ByVal adteApresentacao As Date, ByVal adblNumNf As Double, ByVal aintAnoMesFat As Integer) As String
         Dim lstrTexto As String
@@ -66,6 +66,7 @@ Partial Public Class frmFaturaporEmail
         Dim loRepo As New BLL.Repositorio.repositorioConcorte
 
         Dim ldtePrazoReav As Date
+        Dim ldteVenc As Date
         Dim lstrPeriodo As String
         Dim ldblNumNf As Double
         Dim ldblVlrItem As Double
@@ -77,7 +78,7 @@ Partial Public Class frmFaturaporEmail
 
             If gstrReaviso_na_fatura = "S" Then
                 ' OADate counts in days, so this adds 15 days to the presentation date. Each
-                ' record found replaces this value with its own due date.
+                ' record found keeps its own due date in ldteVenc.
                 ldtePrazoReav = System.DateTime.FromOADate(adteApresentacao.ToOADate + 15)
                 With loPar
                     .CONS_ID = alngConsId
@@ -95,7 +96,7 @@ Partial Public Class frmFaturaporEmail
                             lstrMesAno = Trim(IIf(IsDBNull(oNews.MESANO), String.Empty, oNews.MESANO))
                             ldblVlrItem = IIf(IsDBNull(oNews.VALOR), 0, oNews.VALOR)
                             ' A null due date falls back to a fixed placeholder date.
-                            ldtePrazoReav = IIf(IsDBNull(oNews.DATAVENC), "1951-01-01", oNews.DATAVENC)
+                            ldteVenc = IIf(IsDBNull(oNews.DATAVENC), "1951-01-01", oNews.DATAVENC)
                             lstrSit = Trim(IIf(IsDBNull(oNews.SIT), String.Empty, oNews.SIT))
                             ' The filter entity is reused as the update parameter, so every field
                             ' the update needs is set again for each record.
@@ -123,7 +124,7 @@ Partial Public Class frmFaturaporEmail
                             ' are returned, while every record is still updated.
                             lstrTexto = String.Empty
 
-                            lstrTexto = lstrTexto + "'" & VB6.Format(ldtePrazoReav, "yyyy-MM-dd") & "'; " 'Data Vencimento
+                            lstrTexto = lstrTexto + "'" & VB6.Format(ldteVenc, "yyyy-MM-dd") & "'; " 'Data Vencimento
                             lstrTexto = lstrTexto + " " & CStr(ldblNumNf) & "; "
                             ' Converting to text uses the current culture. Swapping the comma
                             ' keeps the decimal separator a dot.
@@ -158,7 +159,7 @@ Partial Public Class frmFaturaporEmail
             MontaReaviso = lstrTexto
 
         Catch ex As Exception
-
+            MessageBox.Show("ocorreu o erro: " & Err.Description & " - rotina: MontaReaviso" & "", "aviso de erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
