@@ -64,4 +64,34 @@ Public Class RelatoriosFechamentoTests
             repositorioBase.Executar("DELETE FROM `concorte` WHERE `regnum` > @ultimo", New With {ultimo})
         End Try
     End Sub
+
+    ' Exporta Relatórios de Fechamento, Parcelamento "Pago" with Grupo A: the paid installments of group A only.
+    <Fact>
+    Public Sub ExportaParcelamentoPago_SoDoGrupoEscolhido()
+        Const limpa As String = "DELETE FROM `parcelamento` WHERE `unid_id` IN (913001, 913002); DELETE FROM `nf` WHERE `numnf` IN (913001, 913002); " &
+                                "DELETE FROM `uc_faturamento` WHERE `id` IN (913001, 913002)"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `uc_faturamento` (`id`, `grupo`, `nome`) VALUES (913001, 'A', 'PARCELA A'), (913002, 'B', 'PARCELA B'); " &
+            "INSERT INTO `parcelamento` (`codigo`, `unid_id`, `numero_parcela`, `valor`, `anomes_fat`) VALUES ('913001', 913001, 1, 10, '203101'), ('913002', 913002, 1, 20, '203101'); " &
+            "INSERT INTO `nf` (`numnf`, `mesano`, `unid_id`, `anomes_fat`, `flgst`) VALUES (913001, '01/2031', 913001, 203101, 'P'), (913002, '01/2031', 913002, 203101, 'P')")
+        Dim arquivo = IO.Path.Combine(IO.Path.GetTempPath(), "parcelamento_pago_913.csv")
+        Try
+            IO.File.Delete(arquivo)
+            p.Menu("mnuMovimentacaoArquivos_ExportaRelatorios")
+            Dim tela = p.Tela("frmExportaRelatorios")
+            p.Ui(Sub()
+                     CType(Programa.Controle(tela, "optParcelamento"), RadioButton).Checked = True
+                     CType(Programa.Controle(tela, "optNaoPAgo"), RadioButton).Checked = True
+                     CType(Programa.Controle(tela, "opbgrupoA"), RadioButton).Checked = True
+                     Programa.Controle(tela, "txtArquivo").Text = arquivo
+                     CType(Programa.Controle(tela, "cmd_exportar"), Button).PerformClick()
+                 End Sub)
+            Dim linhas = IO.File.ReadAllLines(arquivo)
+            Assert.Contains(linhas, Function(l) l.Contains("PARCELA A"))
+            Assert.DoesNotContain(linhas, Function(l) l.Contains("PARCELA B"))
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
 End Class
