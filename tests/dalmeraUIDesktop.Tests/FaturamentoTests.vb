@@ -390,6 +390,21 @@ Public Class FaturamentoTests
         Limpar()
     End Sub
 
+    ' The group A invoice, its route closed, with reserved-energy readings in its items (previous 100, current 150),
+    ' sent from NF3e Enviar: its NF3e row keeps them as previous and current.
+    <Fact>
+    Public Sub NF3e_FaturaGrupoAGuardaAsLeiturasDaEnergiaReservada()
+        SalvarFaturaGrupoA()
+        FinalizarRota(830003)
+        repositorioBase.Executar("UPDATE `nf` SET `itensserv` = CONCAT(`itensserv`, '0302040019?100$;0302040020?150$;') WHERE `unid_id` = 830003")
+        Dim numnf = CStr(repositorioBase.ConsultarTabela("SELECT `numnf` FROM `nf` WHERE `unid_id` = 830003").Rows(0)(0))
+        Dim autorizador = Autorizar(IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "nf3e_teste")).FullName, numnf)
+        If autorizador IsNot Nothing Then autorizador.Parar()
+        Dim leituras = repositorioBase.ConsultarTabela("SELECT `leitant_kwh_res`, `leit_kwh_res` FROM `temp_fatura_nf3e_a` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)
+        Assert.Equal({100D, 150D}, {CDec(leituras(0)), CDec(leituras(1))})
+        Limpar()
+    End Sub
+
     ' The authorized group A invoice sent to NF3e Cancelar when the authorization stand-in, started again, no longer
     ' knows it: the cancel is refused, and the screen does not tell it cancelled.
     <Fact>
