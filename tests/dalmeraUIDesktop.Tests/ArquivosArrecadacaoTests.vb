@@ -544,4 +544,34 @@ Public Class ArquivosArrecadacaoTests
             End Try
         End Using
     End Sub
+
+    ' Ressarcimento de Indicadores: a value of a thousand or more is written as a plain number with a decimal point,
+    ' with no digit grouping ("1234.50", not "1.234.50").
+    <Fact>
+    Public Sub RessarcimentoIndicadores_ValorDeMilOuMais()
+        Const Minhas As String = "DELETE FROM `indicadores` WHERE `mesanoref` = '02/2018' AND `conta` = '000001'"
+        repositorioBase.Executar(Minhas)
+        repositorioBase.Executar("INSERT INTO `indicadores` (`mesanoref`, `tipo`, `grupo`, `zona`, `livro`, `conta`, `vcm`, `vdic`, `vfic`, `vdmic`) " &
+                                 "VALUES ('02/2018', 'M', 'B', '071', '01', '000001', 1234.5, 1500.25, 0, 0)")
+        Dim destino = Pasta("ressind")
+        Dim arquivo As String = Nothing
+        Try
+            p.Menu("mnuMovimentacaoArquivos_RessarcimentoIndicadores")
+            Dim tela = p.Tela("frmEmissaoRessInd")
+            p.Ui(Sub()
+                     Using tela
+                         C(Of DateTimePicker)(tela, "dtpMesAno").Value = #2/1/2018#
+                         C(Of TextBox)(tela, "txtDir").Text = destino
+                         arquivo = Path.Combine(destino, C(Of TextBox)(tela, "txtArquivo").Text)
+                         C(Of Button)(tela, "cmdGerar").PerformClick()
+                     End Using
+                 End Sub)
+            Dim xml = File.ReadAllText(arquivo)
+            Assert.Contains("<valor_indicador>1234.50</valor_indicador>", xml)
+            Assert.Contains("<valor_indicador>1500.25</valor_indicador>", xml)
+        Finally
+            repositorioBase.Executar(Minhas)
+        End Try
+    End Sub
+
 End Class
