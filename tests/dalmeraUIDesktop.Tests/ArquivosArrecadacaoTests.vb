@@ -574,4 +574,29 @@ Public Class ArquivosArrecadacaoTests
         End Try
     End Sub
 
+    ' TSEE DMR (CSV): a low-income unit with no neighbourhood (the seed's 085.01.000002) gets the placeholder, and the
+    ' file is made.
+    <Fact>
+    Public Sub EmissaoTseeDmr_UnidadeSemBairro()
+        Dim numnf = CLng(repositorioBase.ConsultarTabela("SELECT IFNULL(MAX(`numnf`), 0) + 1 FROM `nf`").Rows(0)(0))
+        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `grupo`, " &
+                                 "`ta`, `codclas`, `flgst`, `flgmedfat`, `fase`, `dataleitant`, `dataleit`, `itensserv`) VALUES " &
+                                 "(@numnf, '02/2018', 201802, 201802, '085', '01', '000002', 850002, 850002, 'B', '01B105', '9105', '', 'N', 'M', " &
+                                 "'2018-01-15', '2018-02-15', '030201009?70$;030202009?45.30$;')", New With {numnf})
+        faturas.Add(numnf)
+        Dim destino = Pasta("dmr" & numnf)
+        p.Menu("mnuMovimentacaoArquivos_EmissaoTseeDmr")
+        Dim tela = p.Tela("frmEmissaoTseeDmr_v2")
+        Dim avisos = p.Ui(Function() p.Caixas.Textos.Count)
+        p.Ui(Sub()
+                 C(Of DateTimePicker)(tela, "dtpMesAno").Value = #2/1/2018#
+                 C(Of TextBox)(tela, "txtArquivo").Text = destino
+             End Sub)
+        p.Post(Sub() C(Of Button)(tela, "btnExportarExcel").PerformClick())
+        p.Esperar(Function() p.Caixas.Textos.Count > avisos)
+        p.Ui(Sub() tela.Close())
+        Assert.Equal({"Arquivo DMR Gerado com Sucesso!"}, p.Caixas.Textos.Skip(avisos))
+        Assert.Contains(File.ReadAllLines(Directory.GetFiles(destino, "LUZDOPOVO.csv", SearchOption.AllDirectories).Single()),
+                        Function(l) l.Contains(";08501000002;") AndAlso l.Contains(";SEM BAIRRO CADASTRADO;"))
+    End Sub
 End Class
