@@ -374,14 +374,7 @@ Public Class frmDesFaturamento_A_IP
                     repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
                     ' Removes the bill from the website database named by vstrBD_Site.
-                    If gstrEmpresa_Sigla = "PRITAVEX" Then
-                        Dim competencia As DateTime = DateTime.ParseExact(alngMesAno, "yyyyMM", Nothing)
-                        lstrSql = "DELETE FROM " & vstrBD_Site &
-                          ".selteza_faturasnet WHERE mesano = '" & competencia.ToString("MM/yyyy") & "' AND " &
-                          "numnf = " & adblNumNf
-                    Else
-                        lstrSql = "DELETE FROM " & vstrBD_Site & ".selteza_faturasnet WHERE id_ano_mes = " & alngMesAno & " AND id_numero_fiscal = " & adblNumNf
-                    End If
+                    lstrSql = SqlApagaFaturaSite(adblNumNf, alngMesAno)
                     objExecAtualizaBancoDados.QUERY_NAME = lstrSql
                     repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
@@ -406,22 +399,7 @@ Public Class frmDesFaturamento_A_IP
                     objExecAtualizaBancoDados.QUERY_NAME = lstrSql
                     repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
-                    ' For this company the website table is keyed by "MM/yyyy" text and numnf, not
-                    ' by the numeric month and fiscal number.
-                    If gstrEmpresa_Sigla = "PRITAVEX" Then
-
-                        ' The YYYYMM number is read as text, e.g. 202403 gives "03/2024".
-                        Dim competencia As DateTime = DateTime.ParseExact(alngMesAno, "yyyyMM", Nothing)
-
-                        lstrSql = "DELETE FROM " & vstrBD_Site &
-                          ".selteza_faturasnet WHERE mesano = '" & competencia.ToString("MM/yyyy") & "' AND " &
-                          "numnf = " & adblNumNf
-
-                    Else
-                        lstrSql = "DELETE FROM " & vstrBD_Site & ".selteza_faturasnet WHERE id_ano_mes = " &
-                            alngMesAno & " AND id_numero_fiscal = " & adblNumNf
-                    End If
-
+                    lstrSql = SqlApagaFaturaSite(adblNumNf, alngMesAno)
                     objExecAtualizaBancoDados.QUERY_NAME = lstrSql
                     repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
@@ -439,6 +417,29 @@ Public Class frmDesFaturamento_A_IP
                              MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return lblnRetorno
         End Try
+
+    End Function
+
+    ''' <summary>
+    ''' The DELETE that removes the bill from the website database named by vstrBD_Site.
+    ''' </summary>
+    Private Function SqlApagaFaturaSite(ByVal adblNumNf As Double, ByVal alngMesAno As Long) As String
+
+        ' For this company the website table is keyed by "MM/yyyy" text and numnf, not
+        ' by the numeric month and fiscal number.
+        If gstrEmpresa_Sigla = "PRITAVEX" Then
+
+            ' The YYYYMM number is read as text, e.g. 202403 gives "03/2024".
+            Dim competencia As DateTime = DateTime.ParseExact(alngMesAno, "yyyyMM", Nothing)
+
+            Return "DELETE FROM " & vstrBD_Site &
+              ".selteza_faturasnet WHERE mesano = '" & competencia.ToString("MM/yyyy") & "' AND " &
+              "numnf = " & adblNumNf
+
+        End If
+
+        Return "DELETE FROM " & vstrBD_Site & ".selteza_faturasnet WHERE id_ano_mes = " &
+            alngMesAno & " AND id_numero_fiscal = " & adblNumNf
 
     End Function
 
