@@ -376,7 +376,6 @@ Public Class frmEmailEnvio
         Dim report As CrystalDecisions.CrystalReports.Engine.ReportDocument
 
         Try
-            report = New CrystalDecisions.CrystalReports.Engine.ReportDocument
 
             If vNomeRPT = "rptRelEnvioE" Then
 
@@ -417,7 +416,6 @@ Public Class frmEmailEnvio
                 If dtsRelEnvioE.Tables(0).Rows.Count = Nothing Then
                     MessageBox.Show("Não há registros para o relatório escolhido! ", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Else
-                    report.Dispose()
                     report = New rptRelEnvioE
                     'Utilizando o dataSet direto (sem usar o arquivo .xsd)
                     report.SetDataSource(dtsRelEnvioE)
