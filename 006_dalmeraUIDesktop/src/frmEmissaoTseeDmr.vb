@@ -40,11 +40,9 @@ Partial Friend Class frmEmissaoTseeDmr
             If fbdTsee.ShowDialog() <> DialogResult.OK Then Exit Sub
 
             ' Trata o nome selecionado
-            Dim lstrNome As String = StrReverse(fbdTsee.SelectedPath.TrimEnd("\"c) & "\")
-
             ' The selected path is ended with a single backslash, so
             ' "C:\Dados\Tsee" gives "C:\Dados\Tsee\" and "C:\" stays "C:\".
-            txtArquivo.Text = StrReverse(Mid$(lstrNome, InStr(lstrNome, "\"))) _
+            txtArquivo.Text = fbdTsee.SelectedPath.TrimEnd("\"c) & "\" _
                 & istrNmArq _
                 & "." _
                 & IIf(opbXml.Checked = True, "XML", "CSV")
