@@ -96,9 +96,7 @@ Partial Friend Class frmEmissaoTseeDmr_v2
                 For Each dtrUnidadeMultifamiliar As DataRow In dtt.Rows
                     Dim UnidadadeMultifamiliar As Object = New Unidadade_Multi_Familiar
 
-                    Dim dttLinha As DataTable = dtt.Clone()
-                    dttLinha.ImportRow(dtrUnidadeMultifamiliar)
-                    PreencherObjeto(UnidadadeMultifamiliar, dttLinha)
+                    PreencherObjeto(UnidadadeMultifamiliar, dtrUnidadeMultifamiliar)
 
                     XmlMensal.quadro_ii.unidademultifamiliar.Add(UnidadadeMultifamiliar)
                 Next

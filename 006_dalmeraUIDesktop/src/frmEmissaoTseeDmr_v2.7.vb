@@ -12,27 +12,22 @@ Partial Class frmEmissaoTseeDmr_v2
 #End Region 'Atributos
 
     ''' <summary>
-    ''' Only the first row of dt is read, and every value is set as a String, so each public
-    ''' property of T that matches a column name must accept a String. An empty table leaves objeto
-    ''' unchanged.
+    ''' Only the given row is read, and every value is set as a String, so each public
+    ''' property of T that matches a column name must accept a String.
     ''' </summary>
-    Public Sub PreencherObjeto(Of T As New)(ByRef objeto As T, ByVal dt As DataTable)
+    Public Sub PreencherObjeto(Of T As New)(ByRef objeto As T, ByVal row As DataRow)
         'Preenchimento das variáveis do objeto que posteriormente será convertido em XML._____________________________________
 
-        If dt.Rows.Count > 0 Then 'Existem dados.
+        Dim properties = GetType(T).GetProperties(BindingFlags.Instance Or BindingFlags.Public)
 
-            Dim properties = GetType(T).GetProperties(BindingFlags.Instance Or BindingFlags.Public)
+        For Each prop As PropertyInfo In properties
 
-            For Each prop As PropertyInfo In properties
+            If row.Table.Columns.Contains(prop.Name) AndAlso Not IsDBNull(row(prop.Name)) Then ' Verifica se a coluna existe e o valor não é nulo
+                ' Dots become commas, so "12.50" is stored as "12,50".
+                prop.SetValue(objeto, row(prop.Name).ToString.Replace(".", ","))
+            End If
 
-                If dt.Columns.Contains(prop.Name) AndAlso Not IsDBNull(dt.Rows(0)(prop.Name)) Then ' Verifica se a coluna existe e o valor não é nulo
-                    ' Dots become commas, so "12.50" is stored as "12,50".
-                    prop.SetValue(objeto, dt.Rows(0)(prop.Name).ToString.Replace(".", ","))
-                End If
-
-            Next
-
-        End If
+        Next
 
     End Sub
 
