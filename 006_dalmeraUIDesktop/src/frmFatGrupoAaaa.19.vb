@@ -39,7 +39,7 @@ Partial Public Class frmFatGrupoAaaa
             lstrSql2 = "("
 
             lstrSql2 = lstrSql2 & Replace(adbl_Id_NumNf, ",", ".") & ","
-            lstrSql2 = lstrSql2 & "'" & Replace(Replace(astr_Id_MesAno, "\", "\\"), "'", "''") & "',"
+            lstrSql2 = lstrSql2 & "'" & EscapaSql(astr_Id_MesAno) & "',"
             lstrSql2 = lstrSql2 & alng_Id_MesAnoRef & ","
             lstrSql2 = lstrSql2 & alng_Id_AnoMes_Fat & ","
 
@@ -193,7 +193,7 @@ Partial Public Class frmFatGrupoAaaa
 
             strQuery = "SELECT * FROM `nftransicao` " &
                                                     "WHERE cons_id = " & idblConsId & " and unid_id = " & idblUnidId & " AND " &
-                                                            "mesano='" & Replace(Replace(txtMesAno.Text, "\", "\\"), "'", "''") & "' AND " &
+                                                            "mesano='" & EscapaSql(txtMesAno.Text) & "' AND " &
                                                             "fatura_complementar =0"
 
             objEntidade.QUERY_NAME = strQuery
@@ -261,7 +261,7 @@ Partial Public Class frmFatGrupoAaaa
 
 
                 strQuery = "UPDATE `nftransicao` SET `itensserv` = CONCAT(`itensserv`,'" & strRetorno & "') "
-                strQuery = strQuery & " WHERE `numnf` = " & dblNumNf & " AND `mesano` = '" & Replace(Replace(txtMesAno.Text, "\", "\\"), "'", "''") & "' "
+                strQuery = strQuery & " WHERE `numnf` = " & dblNumNf & " AND `mesano` = '" & EscapaSql(txtMesAno.Text) & "' "
 
                 objEntidade.QUERY_NAME = strQuery
                 dr = objRepositorio.Consultar(objEntidade)
