@@ -209,8 +209,6 @@ Partial Public Class frmFatGrupoAaaa
     Private Sub HabilitaGuias()
 
         Try
-            Dim tabLeituras As System.Windows.Forms.TabControl = sstLeituras
-
             Dim blnGuia0 As Boolean = (iintTipoTarifa = 0)
             Dim blnGuia1 As Boolean = (iintTipoTarifa = 3)
             Dim blnGuia2 As Boolean = (iintTipoTarifa = 1 Or iintTipoTarifa = 2)
@@ -220,9 +218,9 @@ Partial Public Class frmFatGrupoAaaa
             sstLeituras.TabPages(2).Visible = blnGuia2
             sstLeituras.TabPages(3).Visible = (Mid(txtTA.Text, 3, 2) = "AL")
 
-            txtLeit_Consumo.Enabled = (blnGuia0 And iintTipoTarifa = 0)
-            txtLeit_Demanda.Enabled = (blnGuia0 And iintTipoTarifa = 0)
-            txtLeit_Kvarh.Enabled = (blnGuia0 And iintTipoTarifa = 0)
+            txtLeit_Consumo.Enabled = blnGuia0
+            txtLeit_Demanda.Enabled = blnGuia0
+            txtLeit_Kvarh.Enabled = blnGuia0
 
             txtConsumo_p.Enabled = (blnGuia2)
             txtConsumo_FP.Enabled = blnGuia2
@@ -234,12 +232,10 @@ Partial Public Class frmFatGrupoAaaa
             txtKvarh_FP.Enabled = (blnGuia2)
             txtDem_Exc_Ponta.Enabled = (blnGuia2 And iintTipoTarifa = 2)
 
-            txt_Auto_Consumo.Enabled = (blnGuia1 And iintTipoTarifa = 3)
-            txt_Auto_Dem_Supl.Enabled = (blnGuia1 And iintTipoTarifa = 3)
-            txt_Auto_Deficit_Dem.Enabled = (blnGuia1 And iintTipoTarifa = 3)
-            txt_Auto_Deficit_Dem_HI.Enabled = (blnGuia1 And iintTipoTarifa = 3)
-
-            tabLeituras = Nothing
+            txt_Auto_Consumo.Enabled = blnGuia1
+            txt_Auto_Dem_Supl.Enabled = blnGuia1
+            txt_Auto_Deficit_Dem.Enabled = blnGuia1
+            txt_Auto_Deficit_Dem_HI.Enabled = blnGuia1
         Catch ex As Exception
 
         End Try
