@@ -341,11 +341,9 @@ Partial Public Class frmFatGrupoAaaa
                                         repositorioCodigos.Consultar(atualizaCodBanco)
                                     Next
 
-                                    lintPos1 = lintPos2 + 1
-
-                                Else
-                                    lintPos1 = lintPos2 + 1
                                 End If
+
+                                lintPos1 = lintPos2 + 1
 
                             End If
 
