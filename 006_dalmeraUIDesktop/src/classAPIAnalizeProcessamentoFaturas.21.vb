@@ -335,6 +335,14 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
         Dim entidadeCip As New ENTIDADE.entidadeCip
         Dim repositorioCip As New repositorioCip
         Try
+            ' Both branches below use the city. An empty city maps to 0. A non-numeric city
+            ' throws here, and the error reaches the caller without a line added.
+            If astrCidade = "" Then
+                lngCidade = 0
+            Else
+                lngCidade = CInt(astrCidade)
+            End If
+
             'PELTANIX deve passar a cobrar de forma progressiva
             'MIDARIA deve cobrar ilum p˙blica conforme # versus na v_tarifa
             If gstrEmpresaUsarNovoCalIlum = "N" Then
@@ -346,14 +354,6 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                     shtClasse = Strings.Left(strClasseCodigo, 1)
                 Else
                     shtClasse = strClasseCodigo
-                End If
-
-                If astrCidade = "" Then
-                    lngCidade = 0
-                Else
-                    ' A non-numeric city throws here, and the error reaches the caller without
-                    ' a line added.
-                    lngCidade = CInt(astrCidade)
                 End If
 
                 entidadeCip.CIDADE = lngCidade
@@ -424,7 +424,6 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                 End If
             Else
                 'Rotina com novo c·lculo de ilumPub entra em funÁıes
-                If astrCidade <> "" Then lngCidade = CInt(astrCidade)
                 dblTotalIlum = CalculaIluminacaoPublica(lngCidade, astrClas, adblConsumo, doubleTotalValorBaseCip, adteLeitura, doubleTarCons_B1, doubleTarCons_B4, "B")
             End If
 
