@@ -399,7 +399,6 @@ Partial Module ModuloGlobal
                             For Each row As DataRow In conCamposTabela.Rows
 
                                 ' rindo cada campo da tabela carregado na SQL
-                                I = 0
                                 For Each column As DataColumn In conCamposTabela.Columns
                                     I = column.Ordinal
 
