@@ -552,7 +552,6 @@ Partial Friend Class frmCadastroMicroGeracaoDistribuida
                 ' Renumbering is done only when at least two data rows remain.
                 If .Rows > 2 Then
                     .Redraw = False
-                    .set_TextMatrix(1, 0, 0)
                     For intRow = 1 To .Rows - 1
                         .set_TextMatrix(intRow, 0, intRow)
                     Next intRow
