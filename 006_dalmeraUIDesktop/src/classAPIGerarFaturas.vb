@@ -205,13 +205,6 @@ Partial Public Class classAPIGerarFaturas
                     vCodBarras = objFaturaAImagePixBarras.BARRAS
 
                     Barcode = New BarcodeLib.Barcode
-                    ' This cleared white bitmap is replaced by the bitmap that Encode returns.
-                    BMP = New System.Drawing.Bitmap(1030, 400)
-
-                    Using objGraphics As Object = System.Drawing.Graphics.FromImage(BMP)
-                        objGraphics.Clear(System.Drawing.Color.White)
-                    End Using
-                    BMP.Dispose()
 
                     ' All five branches make the same Interleaved 2 of 5 call at 1030x400. A
                     ' change for one agency or for second copies belongs only in its own branch.
@@ -381,12 +374,6 @@ Partial Public Class classAPIGerarFaturas
 
                     vCodBarras = objFaturaBImagePixBarras.BARRAS
                     Barcode = New BarcodeLib.Barcode
-                    BMP = New System.Drawing.Bitmap(1030, 400)
-
-                    Using objGraphics As Object = System.Drawing.Graphics.FromImage(BMP)
-                        objGraphics.Clear(System.Drawing.Color.White)
-                    End Using
-                    BMP.Dispose()
 
                     If String.IsNullOrWhiteSpace(objTempFatura.AGENC) Then
                         BMP = Barcode.Encode(BarcodeLib.TYPE.Interleaved2of5 _
