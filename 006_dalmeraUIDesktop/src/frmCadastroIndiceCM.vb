@@ -309,14 +309,9 @@ Friend Class frmCadastroIndiceCM
                     ' Kept as text and parsed back with Convert.ToDateTime in lUpdate and
                     ' btExcluir_Click, so both ends depend on the same culture.
                     vDataOld = Convert.ToString(txtData.Value)
-                    ' Any type other than the exact text "IGP-M" or "INPC" selects index 0.
-                    If IIf(String.IsNullOrEmpty(ItemSelected.SubItems(1).Text), " ", ItemSelected.SubItems(1).Text) = "IGP-M" Then
-                        cmbTipo.SelectedIndex = 2
-                    ElseIf IIf(String.IsNullOrEmpty(ItemSelected.SubItems(1).Text), " ", ItemSelected.SubItems(1).Text) = "INPC" Then
-                        cmbTipo.SelectedIndex = 1
-                    Else
-                        cmbTipo.SelectedIndex = 0
-                    End If
+                    ' The type selects its own entry in cmbTipo, matched on the exact text. Any
+                    ' type not in the list selects index 0.
+                    cmbTipo.SelectedIndex = Math.Max(0, cmbTipo.Items.IndexOf(ItemSelected.SubItems(1).Text))
                 End If
             Next ItemSelected
             ItemSelected = Nothing
