@@ -300,20 +300,19 @@ Partial Class frmCadastroConsumidorDataControle
         'Preenche os valores com a chave do item selecionado
         Dim xItem As ListViewItem
         Try
-            For Each xItem In lvwControleDatas.Items
-                If xItem.Name = Items AndAlso xItem Is lvwControleDatas.FocusedItem Then
-                    ' An empty date falls back to today and empty ids fall back to 0. Only the
-                    ' focused entry, whose key equals the given Name, is read.
-                    vDtMovto = Convert.ToDateTime(Trim(IIf(String.IsNullOrEmpty(xItem.SubItems(2).Text), DateTime.Now.ToShortDateString, xItem.SubItems(2).Text)))
-                    ' Subitem indices 0, 2, 13 and 14 follow the order AddListItem adds values: 0
-                    ' DS_TIPOS, 1 DS_VIGENCIA, 2 DT_MOVTO, 3 ZONA up to 12 DS_CLASSE, 13 ID_TIPOS,
-                    ' 14 ID_VIGENCIA. Reordering the adds in AddListItem changes what is read
-                    ' here.
-                    vIdTipos = Convert.ToInt64(Trim(IIf(String.IsNullOrEmpty(xItem.SubItems(13).Text), "0", xItem.SubItems(13).Text)))
-                    vIdVigencia = Convert.ToInt64(Trim(IIf(String.IsNullOrEmpty(xItem.SubItems(14).Text), "0", xItem.SubItems(14).Text)))
-                    vDsTipos = Convert.ToString(Trim(IIf(String.IsNullOrEmpty(xItem.SubItems(0).Text), "0", xItem.SubItems(0).Text)))
-                End If
-            Next
+            xItem = lvwControleDatas.FocusedItem
+            If xItem IsNot Nothing AndAlso xItem.Name = Items Then
+                ' An empty date falls back to today and empty ids fall back to 0. Only the
+                ' focused entry, whose key equals the given Name, is read.
+                vDtMovto = Convert.ToDateTime(Trim(IIf(String.IsNullOrEmpty(xItem.SubItems(2).Text), DateTime.Now.ToShortDateString, xItem.SubItems(2).Text)))
+                ' Subitem indices 0, 2, 13 and 14 follow the order AddListItem adds values: 0
+                ' DS_TIPOS, 1 DS_VIGENCIA, 2 DT_MOVTO, 3 ZONA up to 12 DS_CLASSE, 13 ID_TIPOS,
+                ' 14 ID_VIGENCIA. Reordering the adds in AddListItem changes what is read
+                ' here.
+                vIdTipos = Convert.ToInt64(Trim(IIf(String.IsNullOrEmpty(xItem.SubItems(13).Text), "0", xItem.SubItems(13).Text)))
+                vIdVigencia = Convert.ToInt64(Trim(IIf(String.IsNullOrEmpty(xItem.SubItems(14).Text), "0", xItem.SubItems(14).Text)))
+                vDsTipos = Convert.ToString(Trim(IIf(String.IsNullOrEmpty(xItem.SubItems(0).Text), "0", xItem.SubItems(0).Text)))
+            End If
             xItem = Nothing
         Catch excpt As Exception
         End Try
