@@ -14,7 +14,7 @@ Partial Public Class frmConsultaFaturas
         Dim entidade = New With {
        .pFiltro = txtFiltroColuna.Text.ToUpperInvariant(),
        .pColuna = CInt(cmbColunas.SelectedItem.ItemData),
-       .pDouble = If((tipo = "MaiorIgual" OrElse tipo = "MenorIgual") AndAlso IsNumeric(txtFiltroColuna.Text), CDbl(txtFiltroColuna.Text), 0.0)
+       .pDouble = If(IsNumeric(txtFiltroColuna.Text), CDbl(txtFiltroColuna.Text), 0.0)
         }
 
         Dim resultadoLinha As IEnumerable(Of DataGridViewRow)
