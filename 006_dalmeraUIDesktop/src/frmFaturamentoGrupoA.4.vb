@@ -51,8 +51,8 @@ Partial Public Class frmFaturamentoGrupoA
             If dtDados.Rows.Count > 0 Then
                 For Each _Row As DataRow In dtDados.Rows
                     Dim codigo As String = IIf(IsDBNull(_Row("codigo")), 0, _Row("codigo"))
-                    ' A null reference becomes "0", which ParseExact rejects. The Catch then drops
-                    ' the remaining rows silently, and their fields keep earlier values.
+                    ' A null reference becomes "0", which ParseExact rejects. The Catch then shows
+                    ' the error; the remaining rows are skipped and their fields keep earlier values.
                     Dim strReferencia As String = IIf(IsDBNull(_Row("referencia")), 0, _Row("referencia"))
                     Dim dblValorAtual As Double = IIf(IsDBNull(_Row("desconto_atual")), 0, _Row("desconto_atual"))
                     Dim dblValorAnterior As Double = IIf(IsDBNull(_Row("desconto_anterior")), 0, _Row("desconto_anterior"))
@@ -89,7 +89,7 @@ Partial Public Class frmFaturamentoGrupoA
                 End If
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -192,7 +192,7 @@ Partial Public Class frmFaturamentoGrupoA
                 End If
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -228,6 +228,7 @@ Partial Public Class frmFaturamentoGrupoA
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -259,12 +260,15 @@ Partial Public Class frmFaturamentoGrupoA
             dgvGeracao.ClearSelection()
             linhaSelecionadaAnterior = 0
         Catch ex As Exception
+            dgvGeracao.ClearSelection()
+            linhaSelecionadaAnterior = 0
+            MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
     ''' <summary>
     ''' Depends on SELECT * returning id, mesano, unid_id, cons_id, referencia and quantidade. If
-    ''' one is missing, the exception is swallowed by the caller's Catch.
+    ''' one is missing, the exception is reported by the caller's Catch.
     ''' </summary>
     Private Sub AjustaGrid()
         dgvGeracao.Columns.Add(column_Image_Editar)
