@@ -292,7 +292,11 @@ Partial Public Class frmFaturamentoGrupoA
                 .tusd_positiva_antiga = decTusdPositivaGDAntiga,
                 .te_positiva_antiga = decTePositivaGDAntiga,
                 .percentual_desconto_tusd = TarifaProporcional(lngUnidId, dteLeituraAnterior, dteLeituraAtual, "02" & strCodComplemento & "1", "tarifa_gd", 100, "2", "tusd"),
-                .percentual_desconto_te = TarifaProporcional(lngUnidId, dteLeituraAnterior, dteLeituraAtual, "02" & strCodComplemento & "1", "tarifa_gd", 100, "2", "te")
+                .percentual_desconto_te = TarifaProporcional(lngUnidId, dteLeituraAnterior, dteLeituraAtual, "02" & strCodComplemento & "1", "tarifa_gd", 100, "2", "te"),
+                .codigo_tusd = "03" & strCodComplemento & "1",
+                .codigo_te = "03" & strCodComplemento & "1",
+                .codigo_desconto_tusd = "02" & strCodComplemento & "1",
+                .codigo_desconto_te = "02" & strCodComplemento & "1"
             }
             .TarifaCompensacaoPontaGD3 = New Tarifas_Injetado With {
                 .tusd_positiva = decTusdPositivaGD,
@@ -300,7 +304,11 @@ Partial Public Class frmFaturamentoGrupoA
                 .tusd_positiva_antiga = decTusdPositivaGDAntiga,
                 .te_positiva_antiga = decTePositivaGDAntiga,
                 .percentual_desconto_tusd = TarifaProporcional(lngUnidId, dteLeituraAnterior, dteLeituraAtual, "02" & strCodComplemento & "1", "tarifa_gd", 100, "3", "tusd"),
-                .percentual_desconto_te = TarifaProporcional(lngUnidId, dteLeituraAnterior, dteLeituraAtual, "02" & strCodComplemento & "1", "tarifa_gd", 100, "3", "te")
+                .percentual_desconto_te = TarifaProporcional(lngUnidId, dteLeituraAnterior, dteLeituraAtual, "02" & strCodComplemento & "1", "tarifa_gd", 100, "3", "te"),
+                .codigo_tusd = "03" & strCodComplemento & "1",
+                .codigo_te = "03" & strCodComplemento & "1",
+                .codigo_desconto_tusd = "02" & strCodComplemento & "1",
+                .codigo_desconto_te = "02" & strCodComplemento & "1"
             }
 
             decTusdPositivaGD = TarifaProporcional(lngUnidId, dteLeituraAnterior, dteLeituraAtual, "03" & strCodComplemento & "3", "tarifa_gd_scee", 1000, "1", "tusd")
