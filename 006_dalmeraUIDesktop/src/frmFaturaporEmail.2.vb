@@ -71,12 +71,13 @@ Partial Public Class frmFaturaporEmail
                 Dim corpoEmailcomplementar As String = GetConfig("email.corpo.email.complementar", Nothing, Nothing, "")
 
                 ' The body is rebuilt here, so the email.corpo.email value read above is replaced.
-                corpoEmail = "Olá " & sNomeContribuinte & Chr(13)
-                corpoEmail = corpoEmail & "Segue a fatura de energia - Referente a " & sMesRef & Chr(13) & Chr(13)
+                corpoEmail = "Olá " & sNomeContribuinte & "<br>"
+                corpoEmail = corpoEmail & "Segue a fatura de energia - Referente a " & sMesRef & "<br><br>"
                 corpoEmail = corpoEmail & corpoEmailcomplementar
                 'Montagem do Email
                 Dim mail As New MailMessage
-                ' Host, port, credentials and SSL are set only when email.autenticacao is "S".
+                client.Host = smtp
+                ' Port, credentials and SSL are set only when email.autenticacao is "S".
                 ' Otherwise the client keeps what its parameterless constructor gave it.
                 If (GetConfig("email.autenticacao", Nothing, Nothing, "") = "S") Then
                     Dim id As String
@@ -85,12 +86,14 @@ Partial Public Class frmFaturaporEmail
                     id = GetConfig("email.Usuario", Nothing, Nothing, "")
                     senha = GetConfig("email.Senha", Nothing, Nothing, "")
 
-                    client.Host = smtp
                     client.UseDefaultCredentials = False
                     client.Credentials = New System.Net.NetworkCredential(id, senha)
-                    ' The setting is converted to Integer implicitly. A non-numeric value throws
-                    ' here, before the Try around the send.
-                    client.Port = GetConfig("porta.smtp.email", Nothing, Nothing, "")
+                    ' The setting is converted to Integer. A non-numeric value throws
+                    ' here, before the Try around the send. An empty setting keeps the default port.
+                    Dim porta As String = GetConfig("porta.smtp.email", Nothing, Nothing, "")
+                    If Trim(porta) <> "" Then
+                        client.Port = CInt(porta)
+                    End If
                     client.EnableSsl = True
                 End If
                 mail.From = New MailAddress(email)
@@ -120,7 +123,9 @@ Partial Public Class frmFaturaporEmail
 
                     sTratamentoErro(iCount) = "Identificação: " & sIdentificacao & " - Email: " & email1 & " - Contribuinte: " & sNomeContribuinte
                 End Try
+                mail.Dispose()
             End If
+            client.Dispose()
         End If
     End Sub
     Private Sub chkZLC_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkZLC.CheckedChanged

@@ -956,22 +956,23 @@ Friend Class frmFinalizarRota
             Assunto = GetConfig("email.assunto", Nothing, Nothing, "") & sMesRef
             CorpoComplementar = GetConfig("email.corpo.email.complementar", Nothing, Nothing, "")
 
-            CorpoEmail = "Olá " & sNomeContribuinte & Chr(13)
-            CorpoEmail = CorpoEmail & CorpoItens & sMesRef & Chr(13) & Chr(13)
+            CorpoEmail = "Olá " & sNomeContribuinte & "<br>"
+            CorpoEmail = CorpoEmail & CorpoItens & sMesRef & "<br><br>"
             CorpoEmail = CorpoEmail & CorpoComplementar
 
             Dim Mensagem As New System.Net.Mail.MailMessage
 
-            ' Host, credentials, port and SSL are set only when authentication is "S"; otherwise
-            ' the client keeps the defaults from the application configuration. A blank port
-            ' setting makes CInt throw.
+            smtp.Host = ServidorSMTP
+            ' Credentials, port and SSL are set only when authentication is "S"; otherwise the
+            ' client keeps the defaults from the application configuration. A blank port setting
+            ' keeps the default port.
             If GetConfig("email.autenticacao", Nothing, Nothing, "") = "S" Then
                 Dim EmailUsuario As String = GetConfig("email.Usuario", Nothing, Nothing, "")
                 Dim EmailSenha As String = GetConfig("email.Senha", Nothing, Nothing, "")
-                smtp.Host = ServidorSMTP
                 smtp.UseDefaultCredentials = False
                 smtp.Credentials = New System.Net.NetworkCredential(EmailUsuario, EmailSenha)
-                smtp.Port = CInt(GetConfig("porta.smtp.email", Nothing, Nothing, ""))
+                Dim EmailPorta As String = GetConfig("porta.smtp.email", Nothing, Nothing, "")
+                If Trim(EmailPorta) <> "" Then smtp.Port = CInt(EmailPorta)
                 smtp.EnableSsl = True
             End If
 
