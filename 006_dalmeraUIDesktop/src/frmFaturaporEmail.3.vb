@@ -406,7 +406,9 @@ Partial Public Class frmFaturaporEmail
                         ' Every row writes to the same fatura.pdf. The order generate, send,
                         ' delete keeps each row's mail from finding the previous row's file at
                         ' that path.
-                        EnviarEmail(receiver, lista, sCaminhoAnexo & "fatura.pdf", sNome, sMesRef, sZLC, i)
+                        If UCase(sUnidID) = "A" Or UCase(sUnidID) = "B" Then
+                            EnviarEmail(receiver, lista, sCaminhoAnexo & "fatura.pdf", sNome, sMesRef, sZLC, i)
+                        End If
 
                         If Dir(sCaminhoAnexo & "fatura.pdf") <> "" Then
                             ' Sends the file to the Recycle Bin. AllDialogs can show shell
