@@ -59,7 +59,7 @@ Partial Class frmFaturaporEmail
             ' Add.
             If vNomeRPT = "rptFaturaPritavexGrupoAHNovo" Then
 
-                ' One encoder and one stream are shared by every invoice row in this branch.
+                ' One encoder is shared by every invoice row in this branch; each row gets its own stream.
                 Dim myBarcode As New BarcodeLib.Barcode()
                 Dim stream As New System.IO.MemoryStream()
 
@@ -165,6 +165,7 @@ Partial Class frmFaturaporEmail
 
                         ' BMP is written uncompressed, so the bytes stored per row grow with the
                         ' image size and not with the content.
+                        stream = New System.IO.MemoryStream()
                         lImgComando.Save(stream, System.Drawing.Imaging.ImageFormat.Bmp)
                         ldrFATURAEMPRESA.Item("IMAGE_BARCODE") = stream.GetBuffer()
                         stream.Dispose()
@@ -340,6 +341,7 @@ Partial Class frmFaturaporEmail
                             End If
                         End If
 
+                        stream = New System.IO.MemoryStream()
                         lImgComando.Save(stream, System.Drawing.Imaging.ImageFormat.Bmp)
                         ldrFATURAEMPRESA.Item("IMAGE_BARCODE") = stream.GetBuffer()
                         stream.Dispose()
@@ -492,6 +494,7 @@ Partial Class frmFaturaporEmail
                             End If
                         End If
 
+                        stream = New System.IO.MemoryStream()
                         lImgComando.Save(stream, System.Drawing.Imaging.ImageFormat.Bmp)
                         ldrFATURAEMPRESA.Item("IMAGE_BARCODE") = stream.GetBuffer()
                         stream.Dispose()
@@ -644,6 +647,7 @@ Partial Class frmFaturaporEmail
                             End If
                         End If
 
+                        stream = New System.IO.MemoryStream()
                         lImgComando.Save(stream, System.Drawing.Imaging.ImageFormat.Bmp)
                         ldrFATURAEMPRESA.Item("IMAGE_BARCODE") = stream.GetBuffer()
                         stream.Dispose()
@@ -803,6 +807,7 @@ Partial Class frmFaturaporEmail
                             End If
                         End If
 
+                        stream = New System.IO.MemoryStream()
                         lImgComando.Save(stream, System.Drawing.Imaging.ImageFormat.Bmp)
                         ldrFATURAEMPRESA.Item("IMAGE_BARCODE") = stream.GetBuffer()
                         stream.Dispose()
@@ -955,6 +960,7 @@ Partial Class frmFaturaporEmail
                             End If
                         End If
 
+                        stream = New System.IO.MemoryStream()
                         lImgComando.Save(stream, System.Drawing.Imaging.ImageFormat.Bmp)
                         ldrFATURAEMPRESA.Item("IMAGE_BARCODE") = stream.GetBuffer()
                         stream.Dispose()
@@ -1095,6 +1101,7 @@ Partial Class frmFaturaporEmail
                             End If
                         End If
 
+                        stream = New System.IO.MemoryStream()
                         lImgComando.Save(stream, System.Drawing.Imaging.ImageFormat.Bmp)
                         ldrFATURAEMPRESA.Item("IMAGE_BARCODE") = stream.GetBuffer()
                         stream.Dispose()
@@ -1207,6 +1214,7 @@ Partial Class frmFaturaporEmail
                             End If
                         End If
 
+                        stream = New System.IO.MemoryStream()
                         lImgComando.Save(stream, System.Drawing.Imaging.ImageFormat.Bmp)
                         ldrFATURAEMPRESA.Item("IMAGE_BARCODE") = stream.GetBuffer()
                         stream.Dispose()
@@ -1287,6 +1295,7 @@ Partial Class frmFaturaporEmail
                             End If
                         End If
 
+                        stream = New System.IO.MemoryStream()
                         lImgComando.Save(stream, System.Drawing.Imaging.ImageFormat.Bmp)
                         ldrFATURAEMPRESA.Item("IMAGE_BARCODE") = stream.GetBuffer()
                         stream.Dispose()
@@ -1335,9 +1344,9 @@ Partial Class frmFaturaporEmail
                 Dim stream As New System.IO.MemoryStream()
 
                 Dim lDsPritaVex As New DataSet
-                ' This stays Nothing until the loop below sets it. It is filled only when invoice
+                ' This stays an empty table until the loop below sets it. It is filled only when invoice
                 ' rows exist.
-                Dim lDviBOLETOEFLUL As DataTable = Nothing
+                Dim lDviBOLETOEFLUL As DataTable = New DataTable
                 Dim lImgComando As New Bitmap(1030, 400)      'Tamanho física do cabeçalho
                 Using lObjG As Object = Graphics.FromImage(lImgComando)
                     'desenha o cabeçalho
@@ -1406,6 +1415,7 @@ Partial Class frmFaturaporEmail
                             End If
                         End If
 
+                        stream = New System.IO.MemoryStream()
                         lImgComando.Save(stream, System.Drawing.Imaging.ImageFormat.Bmp)
                         ldrFATURAEMPRESA.Item("IMAGE_BARCODE") = stream.GetBuffer()
                         stream.Dispose()
@@ -1461,6 +1471,9 @@ Partial Class frmFaturaporEmail
             ' nothing is rethrown, so the caller cannot tell whether fatura.pdf was written in
             ' this run.
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: lprint", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            ReportDocument.Close()
+            ReportDocument.Dispose()
         End Try
     End Sub
 
