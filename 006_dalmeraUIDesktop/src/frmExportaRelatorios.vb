@@ -563,9 +563,8 @@ proximo:
     Syncing = True
 
     Dim upDown = DirectCast(sender, NumericUpDown)
-    ' The other picker is chosen by comparing the sender's parent with dtpMesAnoDe's
-    ' NumericUpDown1.
-    Dim otherUpDown = If(upDown.Parent Is dtpMesAnoDe.NumericUpDown1, dtpMesAnoAte, dtpMesAnoDe)
+    ' The other picker is chosen by comparing the sender's parent with dtpMesAnoDe.
+    Dim otherUpDown = If(upDown.Parent Is dtpMesAnoDe, dtpMesAnoAte, dtpMesAnoDe)
     otherUpDown.NumericUpDown1.Value = upDown.Value
 
     Syncing = False

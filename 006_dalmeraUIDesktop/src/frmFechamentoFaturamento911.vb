@@ -68,7 +68,7 @@ Public Class frmFechamentoFaturamento911
         Syncing = True
 
         Dim source = CType(sender, NumericUpDown)
-        Dim target As dtpAnoMes = If(source.Parent Is dtpMesAnoDe.NumericUpDown1, dtpMesAnoAte, dtpMesAnoDe)
+        Dim target As dtpAnoMes = If(source.Parent Is dtpMesAnoDe, dtpMesAnoAte, dtpMesAnoDe)
 
         target.NumericUpDown1.Value = source.Value
 
@@ -284,8 +284,8 @@ Public Class frmFechamentoFaturamento911
 
         ' This table is created without TEMPORARY, so it outlives the query. It is dropped again
         ' when the form closes.
-        query &= " DROP TABLE IF EXISTS `validacao_911`; " & vbCrLf
-        query &= " CREATE TABLE `validacao_911` AS " & vbCrLf
+        query &= $" DROP TABLE IF EXISTS `validacao_911_{Environment.MachineName}`; " & vbCrLf
+        query &= $" CREATE TABLE `validacao_911_{Environment.MachineName}` AS " & vbCrLf
 
 
         where &= " WHERE ((`anomes_fat` BETWEEN '" & filtro_mes_inicio & "' AND '" & filtro_mes_fim & "' " & vbCrLf
@@ -366,7 +366,7 @@ Public Class frmFechamentoFaturamento911
         values &= "               `bonus_red`, " & vbCrLf
         values &= "               `valor_total`, " & vbCrLf
         values &= "               `valor_liquido` " & vbCrLf
-        values &= "               FROM `validacao_911`) `validacao` " & vbCrLf
+        values &= $"               FROM `validacao_911_{Environment.MachineName}`) `validacao` " & vbCrLf
         ' HAVING is used because WHERE cannot refer to the alias `total`. With no GROUP BY it
         ' filters row by row.
         values &= " HAVING `valor_liquido` <> `total`; " & vbCrLf
@@ -1024,7 +1024,7 @@ Public Class frmFechamentoFaturamento911
         Try
 
             truncate_query = ""
-            truncate_query &= " DROP TABLE IF EXISTS `validacao_911`; " & vbCrLf
+            truncate_query &= $" DROP TABLE IF EXISTS `validacao_911_{Environment.MachineName}`; " & vbCrLf
             truncate_query &= String.Format(" DROP TABLE IF EXISTS `{0}`; ", table_name) & vbCrLf
             truncate_query &= String.Format(" DROP TABLE IF EXISTS `{0}`; ", table_name_aux) & vbCrLf
             truncate_query &= String.Format(" DROP TABLE IF EXISTS `{0}`; ", table_name_itens) & vbCrLf
