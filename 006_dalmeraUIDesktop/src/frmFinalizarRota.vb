@@ -420,7 +420,7 @@ Friend Class frmFinalizarRota
     ''' fetched before the update, insert and delete. Then zero-value invoices are settled, the
     ''' selection is copied into final invoices and removed from the transition table. Each counted
     ''' invoice's cut-off record is updated, and the route summary can be printed. Any exception is
-    ''' swallowed by the final Catch, so the caller's group flags keep whatever value they had.
+    ''' caught by the final Catch, which clears the flag of the group being run.
     ''' </summary>
     Private Sub Finalizar(Optional sGrupo As String = "")
 
@@ -533,10 +533,11 @@ Friend Class frmFinalizarRota
                     bValidaEmail = False
                 End If
             Else
-                ' The individual run stops only when all three boxes are empty. If just one or two
-                ' are filled, the filter above stays blank and the run goes on.
-                If Len(Trim(txtZona.Text)) <= 0 And Len(Trim(txtLivro.Text)) <= 0 And Len(Trim(txtConta.Text)) <= 0 Then
+                ' The individual run stops when any of the three boxes is empty, since the filter
+                ' above is then left blank.
+                If Len(Trim(txtZona.Text)) <= 0 Or Len(Trim(txtLivro.Text)) <= 0 Or Len(Trim(txtConta.Text)) <= 0 Then
                     bValidaEmail = False
+                    lMarcarFalhaGrupo(sGrupo)
                 End If
             End If
 
@@ -544,7 +545,7 @@ Friend Class frmFinalizarRota
                 Dim objNfTransicaoMicro As New DataTable
                 ' Reorders the configured month-year into year then month. With month first and
                 ' year last, "03/2024" gives 202403. CInt throws on a non-numeric result, and the
-                ' outer Catch then ends the group silently.
+                ' outer Catch then ends the group and clears its flag.
                 objNfTransicao.MESANO_REF = CInt(Strings.Right(sMesAno, 4) & Strings.Left(sMesAno, 2))
                 ' Checked sends 1 and unchecked sends 0 for both micro-generation flags. When the
                 ' box is disabled by configuration, 2 asks for every invoice regardless of the
@@ -571,10 +572,11 @@ Friend Class frmFinalizarRota
                     objNfTransicao.MESANO_REF = CInt(Strings.Right(sMesAno, 4) & Strings.Left(sMesAno, 2))
                     objNfTransicao.VALORLIQ = 0
                     ' A failed settlement ends the group before anything is inserted or deleted.
-                    ' On this path the group flag stays True.
+                    ' On this path the flag of the group being run is cleared.
                     If Not lUpdate(objNfTransicao) Then
 
                         MessageBox.Show("A Rota não pode ser Atualizada!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        lMarcarFalhaGrupo(sGrupo)
                         Exit Sub
                     End If
 
@@ -615,24 +617,12 @@ Friend Class frmFinalizarRota
                     ' A failed insert clears only the flag of the group being run and returns
                     ' before the delete, so the transition rows remain in place.
                     If Not lInsert_2(objNf) Then
-                        If sGrupo = "A" Then
-                            bValidaGrupoA = False
-                        ElseIf sGrupo = "B" Then
-                            bValidaGrupoB = False
-                        Else
-                            bValidaSemGrupo = False
-                        End If
+                        lMarcarFalhaGrupo(sGrupo)
                         Exit Sub
                     End If
 
                     lblInfo.Text = "Validando e limpando, aguarde..."
                     lblInfo.Refresh()
-
-                    ' The delete runs only after a successful insert. A failure here shows a
-                    ' message and processing continues.
-                    If Not lDelete(objNfTransicao) Then
-                        MessageBox.Show("A Rota não pode ser excluída!", "Confirmação de Exclusão", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    End If
 
                     If objNfTransicaoCount.Count > 0 Then
 
@@ -691,6 +681,7 @@ Friend Class frmFinalizarRota
 
                                 ' Group A and group B use different invoice reports. Any other
                                 ' group sets bValidarTipo, and no invoice is printed.
+                                bValidarTipo = False
                                 If GrupoNfTransicao = "A" Then
                                     TABELA_RELATORIO = "rptFaturaPritavexGrupoAHNovo"
 
@@ -729,6 +720,13 @@ Friend Class frmFinalizarRota
                         Next
                     End If
 
+                    ' The delete runs only after a successful insert and after the per-invoice
+                    ' loop, which still reads the transition rows. A failure here shows a
+                    ' message and processing continues.
+                    If Not lDelete(objNfTransicao) Then
+                        MessageBox.Show("A Rota não pode ser excluída!", "Confirmação de Exclusão", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    End If
+
                     ' DialogResult.Yes and MsgBoxResult.Yes share the value 6, so the comparison
                     ' holds. No and Cancel both skip the summary.
                     vResp = MessageBox.Show("Deseja imprimir o relatório?", "Confirmação de Impressão", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
@@ -757,7 +755,18 @@ Friend Class frmFinalizarRota
                 End If
             End If
         Catch k As Exception
+            lMarcarFalhaGrupo(sGrupo)
         End Try
+    End Sub
+
+    Private Sub lMarcarFalhaGrupo(ByVal sGrupo As String)
+        If sGrupo = "A" Then
+            bValidaGrupoA = False
+        ElseIf sGrupo = "B" Then
+            bValidaGrupoB = False
+        Else
+            bValidaSemGrupo = False
+        End If
     End Sub
 
     Private Sub lClose()
@@ -877,7 +886,7 @@ Friend Class frmFinalizarRota
         Dim imageColumn As DataColumn
         Dim ds As DataSet
         Dim logomarca() As Byte
-        Dim rpt As New CrystalDecisions.CrystalReports.Engine.ReportDocument
+        Dim rpt As CrystalDecisions.CrystalReports.Engine.ReportDocument = Nothing
 
         Dim vlistEmpresa As Object
         Dim objEmpresa As New entidadeEmpresa
@@ -915,6 +924,11 @@ Friend Class frmFinalizarRota
             frmViewRelatorios.ShowDialog()
 
         Catch ex As Exception
+        Finally
+            If rpt IsNot Nothing Then
+                rpt.Close()
+                rpt.Dispose()
+            End If
         End Try
 
     End Sub
@@ -950,6 +964,7 @@ Friend Class frmFinalizarRota
             EnderecoEmail = GetConfig("email.Endereco", Nothing, Nothing, "")
             If Trim(EnderecoEmail) = "" Then
                 MsgBox("Endereço de Email da Empresa não configurado, deve-se criar a configuração com a propriedade email.endereco.email e tentar novamente.", vbOKOnly + vbCritical)
+                smtp.Dispose()
                 Exit Sub
             End If
             CorpoItens = GetConfig("email.corpo.email", Nothing, Nothing, "")
@@ -998,7 +1013,10 @@ Friend Class frmFinalizarRota
                 Mensagem.Attachments.Dispose() 'liberar o arquivo desabilitado
                 lblInfo.Text = "Falha ao enviar email - Fatura: " & sFatura & " - Email: " & stEmail & " - Contribuinte: " & sNomeContribuinte
                 lblInfo.Refresh()
-                Exit Sub
+                Throw
+            Finally
+                Mensagem.Dispose()
+                smtp.Dispose()
             End Try
         Next stEmail
 
@@ -1238,7 +1256,7 @@ Friend Class frmFinalizarRota
 
     ''' <summary>
     ''' Route mode needs at least one checked row besides row 0, whatever its group. Individual mode
-    ''' fails only when all three boxes are blank.
+    ''' fails when any of the three boxes is blank.
     ''' </summary>
     Private Function sValidaLista() As Boolean
         Dim blnValida As Boolean = True
@@ -1262,7 +1280,7 @@ Friend Class frmFinalizarRota
                 blnValida = False
             End If
         Else
-            If Len(Trim(txtZona.Text)) <= 0 And Len(Trim(txtLivro.Text)) <= 0 And Len(Trim(txtConta.Text)) <= 0 Then
+            If Len(Trim(txtZona.Text)) <= 0 Or Len(Trim(txtLivro.Text)) <= 0 Or Len(Trim(txtConta.Text)) <= 0 Then
                 blnValida = False
             End If
         End If
