@@ -10,6 +10,7 @@ Public Class frmGaleriaFotos
         InitializeComponent()
 
         imagens = New List(Of Image)
+        AddHandler Me.Disposed, AddressOf frmGaleriaFotos_Disposed
 
         GC.Collect()
         GC.WaitForPendingFinalizers()
@@ -47,8 +48,21 @@ Public Class frmGaleriaFotos
         Dim indice = CInt(pb.Tag)
 
         ' The view gets a fixed 300x400 copy, not the decoded photo, so zoom enlarges that copy.
+        Dim anterior = imgControlFoto.Image
         imgControlFoto.Image = imagens(indice).GetThumbnailImage(300, 400, Nothing, IntPtr.Zero)
+        If anterior IsNot Nothing Then anterior.Dispose()
 
+    End Sub
+
+    Private Sub frmGaleriaFotos_Disposed(sender As Object, e As EventArgs)
+        If imgControlFoto.Image IsNot Nothing Then
+            imgControlFoto.Image.Dispose()
+            imgControlFoto.Image = Nothing
+        End If
+        For Each img In imagens
+            If img IsNot Nothing Then img.Dispose()
+        Next
+        imagens.Clear()
     End Sub
 
     Private Sub VScrollBar1_Scroll(sender As Object, e As ScrollEventArgs)
