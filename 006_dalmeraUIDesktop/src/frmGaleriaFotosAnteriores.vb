@@ -23,7 +23,9 @@ Partial Public Class frmGaleriaFotosAnteriores
         ' Redimensiona a Altura
         alturaOriginal = CInt(alturaOriginal * percentual / 100)
         ' Monta na imagem no Control
+        Dim imagemAnterior As Image = imgControlFoto.Image
         imgControlFoto.Image = imagens(indice).GetThumbnailImage(larguraOriginal, alturaOriginal, Nothing, IntPtr.Zero)
+        If imagemAnterior IsNot Nothing Then imagemAnterior.Dispose()
         ' The index is 0-based, so 1 is added for display, e.g. "Foto: 2/5".
         lblFoto.Text = "Foto: " & CStr(indice + 1) & "/" & total.ToString
     End Sub
@@ -52,6 +54,12 @@ Partial Public Class frmGaleriaFotosAnteriores
         Next
 
         ' Inicializa a lista de miniaturas
+        If miniaturas IsNot Nothing Then
+            For Each miniaturaAnterior As PictureBox In miniaturas
+                If miniaturaAnterior.Image IsNot Nothing Then miniaturaAnterior.Image.Dispose()
+                miniaturaAnterior.Dispose()
+            Next
+        End If
         miniaturas = New List(Of PictureBox)
         ' Limpa o controle que armazena as miniaturas
         pnl_miniaturas.Controls.Clear()
@@ -264,6 +272,9 @@ Partial Public Class frmGaleriaFotosAnteriores
                 If result1.Count > 0 Then
                     txtNomeUC.Text = result1.Item(0).NOME
                     TXTUNID.Text = result1.Item(0).ID
+                Else
+                    txtNomeUC.Text = ""
+                    TXTUNID.Text = ""
                 End If
             End If
             Return isDuplicidade
