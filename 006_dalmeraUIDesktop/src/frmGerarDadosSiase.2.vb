@@ -147,7 +147,7 @@ Partial Friend Class frmGerarDadosSiase
                 ' dataleitant to dataleit, enter the average.
                 strConsultaSql &= "                   HAVING `tarifa_inicio`.`referencia` <= `nf`.`dataleit` AND IFNULL(MIN(`tarifa_fim`.`referencia`), DATE_ADD(`tarifa_inicio`.`referencia`, INTERVAL 1 YEAR)) >= `nf`.`dataleitant` " & vbCrLf
                 strConsultaSql &= "                   ORDER BY `tarifa_inicio`.`referencia`) `tarifas`" & vbCrLf
-                strConsultaSql &= "            GROUP BY `numnf`) AS `tarifa_faturas` ON `tarifa_faturas`.`numnf` = `nf`.`numnf` AND `tarifa_faturas`.`anomes_fat` = `tarifa_faturas`.`anomes_fat`" & vbCrLf
+                strConsultaSql &= "            GROUP BY `numnf`) AS `tarifa_faturas` ON `tarifa_faturas`.`numnf` = `nf`.`numnf` AND `tarifa_faturas`.`anomes_fat` = `nf`.`anomes_fat`" & vbCrLf
 
                 ' An invoice appears when it was billed in the selected month or cancelled in it.
                 ' Both sides compare against the yyyyMM form, for example "202402".
@@ -612,7 +612,7 @@ Partial Friend Class frmGerarDadosSiase
                         ' belongs to the same consumer, then from consum. The type is 1 for at
                         ' most 11 characters and 2 above. The length includes punctuation, so a
                         ' 14-character punctuated value gives 2. When all three are empty, fields
-                        ' 20 and 21 are not assigned.
+                        ' 20 and 21 are left empty.
                         If Trim(StrCPF) <> "" Then
                             If Len(Trim(StrCPF)) <= 11 Then
                                 FATUR(20) = 1
@@ -631,6 +631,8 @@ Partial Friend Class frmGerarDadosSiase
                             Else
                                 FATUR(20) = 2
                             End If
+                        Else
+                            FATUR(20) = ""
                         End If
 
                         If Trim(StrCPF) <> "" Then
@@ -639,6 +641,8 @@ Partial Friend Class frmGerarDadosSiase
                             FATUR(21) = strUC_CPF_CNPJ
                         ElseIf Trim(strConsCPF_CNPJ) <> "" Then
                             FATUR(21) = strConsCPF_CNPJ
+                        Else
+                            FATUR(21) = ""
                         End If
                         '-------------------------------------------Sexo
                         FATUR(22) = "0"
@@ -863,18 +867,16 @@ Partial Friend Class frmGerarDadosSiase
                                         FATUR(85) = "0"
                                     End If
                                 Else
-                                    ' For A tables not tested here, fields 40, 41, 47, 48, 106,
-                                    ' 107, 84 and 85 are not assigned in this block.
-                                    If c_tabela_tarifa_tabela_aplicacao = "AG" Then
-                                        FATUR(40) = "0,00"
-                                        FATUR(41) = "0,00"
-                                        FATUR(47) = "0,00"
-                                        FATUR(48) = "0,00"
-                                        FATUR(106) = "0,00"
-                                        FATUR(107) = "0,00"
-                                        FATUR(84) = "0"
-                                        FATUR(85) = "0"
-                                    End If
+                                    ' Every other A table, AG included, gets zero in fields 40,
+                                    ' 41, 47, 48, 106, 107, 84 and 85.
+                                    FATUR(40) = "0,00"
+                                    FATUR(41) = "0,00"
+                                    FATUR(47) = "0,00"
+                                    FATUR(48) = "0,00"
+                                    FATUR(106) = "0,00"
+                                    FATUR(107) = "0,00"
+                                    FATUR(84) = "0"
+                                    FATUR(85) = "0"
                                 End If
                             End If
                             FATUR(42) = "0,00"
@@ -1218,7 +1220,7 @@ Partial Friend Class frmGerarDadosSiase
                                 ' so they are written as stored. Plain values such as "0" from
                                 ' fields 84 and 85 still reach CDbl.
                                 If FATUR(Intervalo) <> "0,00" And FATUR(Intervalo) <> "" _
-                                   And FATUR(1) = "2" Then
+                                   And FATUR(1) = "2" AndAlso IsNumeric(FATUR(Intervalo)) Then
                                     ' For an invoice cancelled in the selected month (FATUR(1) =
                                     ' "2") every nonzero value is written as negative, whatever
                                     ' its stored sign. Going through CDbl also drops trailing
@@ -1226,7 +1228,7 @@ Partial Friend Class frmGerarDadosSiase
                                     ' and is written as "-12,3", and "-5,00" is written as "-5".
                                     strMESANO = strMESANO & IIf(Len(strMESANO) > 0, ";", "") & IIf(CDbl(FATUR(Intervalo)) < 0, CDbl(FATUR(Intervalo)), CDbl(FATUR(Intervalo)) * -1)
                                 ElseIf FATUR(Intervalo) <> "0,00" And FATUR(Intervalo) <> "" _
-                                       And CDbl(FATUR(Intervalo)) < 0 Then
+                                       AndAlso IsNumeric(FATUR(Intervalo)) AndAlso CDbl(FATUR(Intervalo)) < 0 Then
                                     'Valores negativos devem ser apresentados como positivos nas notas PAI
                                     If Intervalo <> 41 And Intervalo <> 48 Then
                                         ' On other invoices a negative value is written as its
@@ -1252,7 +1254,7 @@ Partial Friend Class frmGerarDadosSiase
                         Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 1, 0, "")
 
                     Next
-                    ' The file is closed only after the last row is written.
+                    ' On success the file is closed after the last row is written.
                     FileClose(hArq)
                 End If
 
@@ -1269,6 +1271,9 @@ Partial Friend Class frmGerarDadosSiase
         Catch ex As Exception
             ' Entering a Catch in VB sets Err, so Err.Description carries the exception's message
             ' here.
+            If hArq <> 0 Then FileClose(hArq)
+            Call LigDes(True)
+            Me.Cursor = Cursors.Default
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: Processa", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
