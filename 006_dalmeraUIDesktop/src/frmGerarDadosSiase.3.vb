@@ -66,7 +66,7 @@ Partial Friend Class frmGerarDadosSiase
 
         sMedidor3Canais = GetConfig("fatura.Calculo.GD.Irrigante.Medidor3Canais", "S", Nothing, "")
 
-        Dim _P_economia As Boolean = True
+        Dim _P_economia As Boolean = False
         Try
 
             ' Returns before LigDes(False) and the wait cursor, so there is nothing to restore.
@@ -715,6 +715,9 @@ Partial Friend Class frmGerarDadosSiase
             MsgBox("Arquivo gerado com sucesso!", MsgBoxStyle.Information, "Mensagem do Sistema")
 
         Catch ex As Exception
+            If iFicha <> 0 Then FileClose(iFicha)
+            LigDes(True)
+            Me.Cursor = Cursors.Default
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: Processa" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
