@@ -202,7 +202,7 @@ Partial Friend Class frmGerarDadosSiase
 
             BuscaTarifaFatura = lstr_valor_tarifa
         Catch ex As Exception
-
+            Throw
         End Try
     End Function
 
