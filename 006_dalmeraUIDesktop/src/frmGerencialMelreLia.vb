@@ -260,10 +260,10 @@ Friend Class frmGerencialMelreLia
             lintRet = 0
 
             With lsvFiltros
-                ' Starts at 1. When item 0 is the checked one, lintRet stays 0, which still points
-                ' at mapping row 1, the row of item 0. ItemCheck keeps a single item checked, so
-                ' the last match is the only match.
-                For lintIdx = 1 To .Items.Count - 1
+                ' Starts at 0, so item 0 also sets the flags. When item 0 is the checked one,
+                ' lintRet stays 0, which still points at mapping row 1, the row of item 0.
+                ' ItemCheck keeps a single item checked, so the last match is the only match.
+                For lintIdx = 0 To .Items.Count - 1
                     If .Items.Item(lintIdx).Checked Then
                         lintRet = lintIdx
                         If .Items.Item(lintIdx).Text = "Ligação Nova" Then
@@ -466,7 +466,7 @@ Friend Class frmGerencialMelreLia
                                 End If
                             End If
                         Else
-                            If InStr(1, mfgMapa.TextMatrix(lintRet, 1), "cpf_cnpj") > 0 Then
+                            If InStr(1, mfgMapa.TextMatrix(lintRet + 1, 1), "cpf_cnpj") > 0 Then
                                 lvarCampoLc = IIf(lintRet > 1, "LC" & mfgMapa.TextMatrix(lintRet + 1, 4), "")
                                 If Trim(lvarCampoLc) <> "" Then
                                     larrStrUC = IIf(IsDBNull(drFW.Item(lvarCampoLc)) = True, "", drFW.Item(lvarCampoLc))
@@ -527,7 +527,7 @@ Friend Class frmGerencialMelreLia
                                 If Trim(lblnMedidor) <> "" Then
                                     .TextMatrix(.Rows - 1, 4) = larrStrLc
                                 End If
-                                If lstrLcDes <> "" Then
+                                If lstrLcDes <> "" And lstrFwDes <> "" Then
                                     If Trim(lblnContas) <> "" Then
                                         ' The condition here is the same for every row of one
                                         ' query, so all rows share one layout even though
@@ -635,8 +635,9 @@ Friend Class frmGerencialMelreLia
                             lstrLcKey = Trim(.TextMatrix(lintIdx + 1, 8))
                             ' Uses lintRet from EncheGradeUnidadeConsumidora, not lintIdx. With
                             ' one checked item both point at the same mapping row, so this is that
-                            ' row's FW table name, used to qualify the FW column below.
-                            lstrFwCampoLC = .TextMatrix(lintRet + 1, 10)
+                            ' row's FW table name, or fw_uc when none is set, used to qualify the
+                            ' FW column below.
+                            lstrFwCampoLC = IIf(Trim(.TextMatrix(lintRet + 1, 10)) <> "", .TextMatrix(lintRet + 1, 10), "fw_uc")
                             ' Reset for each checked item, so only the last checked item's
                             ' condition is returned; ItemCheck keeps the list to one checked item.
                             lstrFiltros = ""
@@ -1017,7 +1018,7 @@ Friend Class frmGerencialMelreLia
     Public Sub CarregaDadosGerecial_LC()
         Try
             EncheGradeUnidadeConsumidora()
-            If mshDados.Rows < 1 Then
+            If mshDados.Rows <= 1 Then
                 lblLog.Text = " Não foi encontrando nenhum registro."
                 lblLog.Refresh()
                 lblLogOs.Text = ""
@@ -1088,7 +1089,7 @@ Friend Class frmGerencialMelreLia
                             .TextMatrix(0, 5) = IIf(lintRet > 1, " LC. " & mfgMapa.TextMatrix(lintRet + 1, 4), "")
                         End If
                     Else
-                        If InStr(1, mfgMapa.TextMatrix(lintRet, 1), "cpf_cnpj") > 0 Then
+                        If InStr(1, mfgMapa.TextMatrix(lintRet + 1, 1), "cpf_cnpj") > 0 Then
                             .ColWidth(4) = 1500
                             .TextMatrix(0, 4) = IIf(lintRet > 1, "LC. " & mfgMapa.TextMatrix(lintRet + 1, 4), "")
                         Else
@@ -1129,10 +1130,10 @@ Friend Class frmGerencialMelreLia
                         .TextMatrix(0, 9) = "FW. Sit."
                         If lstrFwTab <> "" Then
                             .ColWidth(10) = 1500
-                            .TextMatrix(0, 10) = IIf(lintRet > 1, "FW" & mfgMapa.TextMatrix(lintRet + 1, 4) & "' ", "")
+                            .TextMatrix(0, 10) = IIf(lintRet > 1, "FW" & mfgMapa.TextMatrix(lintRet + 1, 4), "")
                             If lstrFwDes <> "" And lstrLcDes <> "" Then
                                 .ColWidth(11) = 1500
-                                .TextMatrix(0, 11) = IIf(lintRet > 1, "FW" & mfgMapa.TextMatrix(lintRet + 1, 4) & "' ", "")
+                                .TextMatrix(0, 11) = IIf(lintRet > 1, "FW" & mfgMapa.TextMatrix(lintRet + 1, 4), "")
                             End If
                         Else
                             .ColWidth(10) = IIf(lintRet > 1, 1500, 0)
