@@ -42,7 +42,9 @@ Public Class frmGridCadastros
     End Sub
     Private Sub btnNovo_Click(sender As Object, e As EventArgs) Handles btnNovo.Click
         Dim frm As Form = lCriarFormulario(detalheFormulario)
+        If frm Is Nothing Then Exit Sub
         resultDialog = frm.ShowDialog(Me)
+        frm.Dispose()
 
         Select Case Me.resultDialog
             Case DialogResult.Yes, DialogResult.OK
@@ -93,11 +95,13 @@ Public Class frmGridCadastros
         Select Case dgvCadastros.Columns(e.ColumnIndex).Name
             Case "Editar"
                 Dim frm As Form = lCriarFormulario(detalheFormulario)
+                If frm Is Nothing Then Exit Sub
                 Dim propId = frm.GetType().GetProperty("Id")
                 If propId IsNot Nothing Then
                     propId.SetValue(frm, CInt(dgvCadastros.Rows(e.RowIndex).Cells("Id").Value))
                 End If
                 resultDialog = frm.ShowDialog(Me)
+                frm.Dispose()
             Case "Excluir"
 
                 mensagemForm = EMensagemForm.ConfirmarExclusao
