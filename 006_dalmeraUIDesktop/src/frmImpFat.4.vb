@@ -296,7 +296,7 @@ Partial Friend Class frmImpFat
                     Query = Query & ",'" & EscapaSql(drRow("mesano")) & "'" : Query = Query & ",'" & EscapaSql(drRow("numNf")) & "'" : Query = Query & ",'" & Str(If(IsDBNull(drRow("valorliq")), drRow("ValorTot"), If(drRow("valorliq") = 0, drRow("ValorTot"), drRow("valorliq")))) & "'" : Query = Query & ",'" & VB6.Format(drRow("datavenc"), "yyyy-MM-dd") & "'" : Query = Query & ",'" & VB6.Format(drRow("dataem"), "yyyy-MM-dd") & "'"
                     ' Dates go out as yyyy-MM-dd text so the database reads them the same way
                     ' under any regional setting.
-                    Query = Query & ",'" & EscapaSql(drRow("banarrec")) & "'" : Query = Query & ",'" & EscapaSql(drRow("cons_id")) & "'" : Query = Query & ",'" & EscapaSql(drRow("codclas")) & "'" : Query = Query & ",'" & VB6.Format(drRow("datapag"), "yyyy-MM-dd") & "')"
+                    Query = Query & ",'" & EscapaSql(drRow("banarrec")) & "'" : Query = Query & ",'" & EscapaSql(drRow("cons_id")) & "'" : Query = Query & ",'" & EscapaSql(drRow("codclas")) & "'" : Query = Query & "," & If(IsDBNull(drRow("datapag")), "NULL", "'" & VB6.Format(drRow("datapag"), "yyyy-MM-dd") & "'") & ")"
                     objExecAtualizaBancoDados.QUERY_NAME() = Query
                     repositorioExecAtualizaBancosDados.Execute(objExecAtualizaBancoDados)
                     ' Lets the form repaint the counter and progress bar during the loop. It also
