@@ -279,7 +279,7 @@ Partial Friend Class frmImpFat
                     If LvClasses.Items(contador).Checked Then
                         ' strClasses starts as Nothing, which compares equal to "", so no comma
                         ' comes before the first class.
-                        If strClasses <> "" And contador < 9 Then strClasses = strClasses & ","
+                        If strClasses <> "" Then strClasses = strClasses & ","
                         strClasses = strClasses & LvClasses.Items(contador).Text
                     End If
                 Next
