@@ -165,17 +165,16 @@ Partial Friend Class frmImpFat
 
                         Case "Convênios e Diversos"
                             Dim strqueryEXEC As String = ""
-                            ' The scratch tables are per machine: the name gets the last five
-                            ' characters of the computer name. For example, PC-FATURA01 gives
-                            ' AUX_CONVENIOS_DIVERSOSURA01. Machines whose names end in the same
-                            ' five characters use the same table. Both tables are emptied before
+                            ' The scratch tables are per machine: the name gets the computer name
+                            ' as fSufixoEstacao gives it. For example, PC-FATURA01 gives
+                            ' AUX_CONVENIOS_DIVERSOSPC_FATURA01. Both tables are emptied before
                             ' the query runs, even if the query later finds no rows.
-                            strqueryEXEC = "DELETE FROM AUX_CONVENIOS_DIVERSOS" & Strings.Right(My.Computer.Name, 5)
+                            strqueryEXEC = "DELETE FROM AUX_CONVENIOS_DIVERSOS" & fSufixoEstacao()
                             objExecAtualizaBancoDados.QUERY_NAME = strqueryEXEC
                             repositorioExecAtualizaBancosDados.Execute(objExecAtualizaBancoDados)
 
                             strqueryEXEC = ""
-                            strqueryEXEC = "DELETE FROM AUX_CONVENIOS_DIVERSOS_2" & Strings.Right(My.Computer.Name, 5)
+                            strqueryEXEC = "DELETE FROM AUX_CONVENIOS_DIVERSOS_2" & fSufixoEstacao()
                             objExecAtualizaBancoDados.QUERY_NAME = strqueryEXEC
                             repositorioExecAtualizaBancosDados.Execute(objExecAtualizaBancoDados)
 
@@ -200,7 +199,7 @@ Partial Friend Class frmImpFat
                             Dim strqueryEXEC As String = ""
                             ' Same per-machine suffix as the Convênios tables. The table is
                             ' emptied before the query, whatever the query returns.
-                            strqueryEXEC = "DELETE FROM AUX_SERVICOS_TAXADOS" & Strings.Right(My.Computer.Name, 5)
+                            strqueryEXEC = "DELETE FROM AUX_SERVICOS_TAXADOS" & fSufixoEstacao()
                             objExecAtualizaBancoDados.QUERY_NAME = strqueryEXEC
                             repositorioExecAtualizaBancosDados.Execute(objExecAtualizaBancoDados)
 

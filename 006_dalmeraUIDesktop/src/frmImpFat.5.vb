@@ -16,14 +16,13 @@ Partial Friend Class frmImpFat
         Dim FiltroInsertDt As String
         Try
 
-            ' Every helper table ends in the last 5 characters of the machine name, for example
-            ' "PC0142" gives "C0142". Machines whose names share those 5 characters use the same
-            ' tables. A name shorter than 5 characters is used whole.
-            FiltroInsert = "Filtro" + Microsoft.VisualBasic.Right(My.Computer.Name, 5)
-            FiltroInsertDt = "Filtrodt" + Microsoft.VisualBasic.Right(My.Computer.Name, 5)
+            ' Every helper table ends in the machine name as fSufixoEstacao gives it, for example
+            ' "PC-0142" gives "PC_0142".
+            FiltroInsert = "Filtro" + fSufixoEstacao()
+            FiltroInsertDt = "Filtrodt" + fSufixoEstacao()
             ' Dropping first means a table left over from an earlier run, including one that ended
             ' in an error, cannot make the create fail or mix old rows in.
-            strselect = "DROP TABLE IF EXISTS filtro" + Microsoft.VisualBasic.Right(My.Computer.Name, 5) + ""
+            strselect = "DROP TABLE IF EXISTS filtro" + fSufixoEstacao() + ""
 
             objExecAtualizaBancoDados.QUERY_NAME = strselect
             repositorioExecAtualizaBancosDados.Execute(objExecAtualizaBancoDados)
@@ -31,7 +30,7 @@ Partial Friend Class frmImpFat
             ' list built for each row: 3 text columns, then the 27 item codes in order, then
             ' mesano and numnf, 32 in all. Adding or moving a column means changing the insert to
             ' match.
-            strselect = "create table filtro" + Microsoft.VisualBasic.Right(My.Computer.Name, 5) + " (classe varchar(6),ta varchar(6),tipouc varchar(2),kwhc int(10),kwhf int(10),kw double,consumo double,fp double,dematot double,icms double"
+            strselect = "create table filtro" + fSufixoEstacao() + " (classe varchar(6),ta varchar(6),tipouc varchar(2),kwhc int(10),kwhf int(10),kw double,consumo double,fp double,dematot double,icms double"
             strselect = strselect + ",cip double,ece double,icmsece double,multece double,eae double,icmseae double,multeae double,juros double"
             strselect = strselect + ",kwhP int(10),consponta double,kwhFP int(10),consFponta double,kwP int(10),demaponta double,kwFP int(10),demaFponta double"
             strselect = strselect + ",kwUponta int(10),ultraponta double,kwUfp int(10),ultraFponta double,mesano varchar(7),numnf double"
@@ -39,10 +38,10 @@ Partial Friend Class frmImpFat
             'CONSUMO, DEMANDA, ULTRAPASSAGEM, MULTAS
             objExecAtualizaBancoDados.QUERY_NAME = strselect
             repositorioExecAtualizaBancosDados.Execute(objExecAtualizaBancoDados)
-            strselect = "DROP TABLE IF EXISTS filtrodt" + Microsoft.VisualBasic.Right(My.Computer.Name, 5) + ""
+            strselect = "DROP TABLE IF EXISTS filtrodt" + fSufixoEstacao() + ""
             objExecAtualizaBancoDados.QUERY_NAME = strselect
             repositorioExecAtualizaBancosDados.Execute(objExecAtualizaBancoDados)
-            strselect = "create table filtrodt" + Microsoft.VisualBasic.Right(My.Computer.Name, 5) + " (classe varchar(6),ta varchar(6),tipouc varchar(2),cod varchar(20),valor double,kwhc int(10),valor9030 double,valor9040 double,valor9080 double,mesano varchar(7),numnf double,kwhf int(10)"
+            strselect = "create table filtrodt" + fSufixoEstacao() + " (classe varchar(6),ta varchar(6),tipouc varchar(2),cod varchar(20),valor double,kwhc int(10),valor9030 double,valor9040 double,valor9080 double,mesano varchar(7),numnf double,kwhf int(10)"
             strselect = strselect + ",KEY `KeyClas` (`classe`), KEY `KeyTipo` (`tipouc`),  KEY `KeyCod` (`cod`))"
 
 
@@ -63,7 +62,7 @@ Partial Friend Class frmImpFat
                     ' Positional insert, one item value for each column in table order. For
                     ' example, code 0302010008 fills kwhc and 0302050004 fills multece, which
                     ' detalhaDiversos later sums.
-                    insert = "insert into filtro" + Microsoft.VisualBasic.Right(My.Computer.Name, 5) + " values ('"
+                    insert = "insert into filtro" + fSufixoEstacao() + " values ('"
 
                     insert = insert & EscapaTexto(row.Item("codclas")) & "','" & EscapaTexto(row.Item("ta")) & "','" & EscapaTexto(row.Item("Tipouc")) & "'"
                     ' CDbl reads the text using the current culture, while Str always writes "."
@@ -113,7 +112,7 @@ Partial Friend Class frmImpFat
                         ' the prefixes detalhaDiversos asks for.
                         If Mid(moduleGlobal.CodServ, 1, 4) = "9030" Or Mid(moduleGlobal.CodServ, 1, 4) = "9040" Or Mid(moduleGlobal.CodServ, 1, 4) = "9080" Then
 
-                            strselect = "insert into filtrodt" + Microsoft.VisualBasic.Right(My.Computer.Name, 5) + "  values('"
+                            strselect = "insert into filtrodt" + fSufixoEstacao() + "  values('"
                             ' Here kwhc uses Val, which gives 0 for text that is not a number,
                             ' instead of CDbl. kwhf is taken from code 0302010009 as text.
                             strselect = strselect & EscapaTexto(row.Item("codclas")) & "','" & EscapaTexto(row.Item("ta")) & "','" & EscapaTexto(row.Item("tipoUc")) & "','" & EscapaTexto(moduleGlobal.CodServ) & "','" & EscapaTexto(moduleGlobal.VlrCodServ) & "','" & Val(CStr(ModuloGlobal.ChecaItensServ("0302010008", CStr(row.Item("itensserv"))))) & "'"
@@ -165,7 +164,7 @@ Partial Friend Class frmImpFat
 
             ' Totals are per code across every row in filtrodt. The inner join to codigos leaves
             ' out codes that have no matching num.
-            texto = "select distinct a.cod cod,b.descri descri,sum(a.valor) valor from `filtrodt" + Microsoft.VisualBasic.Right(My.Computer.Name, 5) + "` a,codigos b"
+            texto = "select distinct a.cod cod,b.descri descri,sum(a.valor) valor from `filtrodt" + fSufixoEstacao() + "` a,codigos b"
             texto = texto + " where cod like '" + EscapaTexto(Oque) + "%' and a.cod=b.num group by a.cod order by a.cod"
             objAtualizaBancoDados.QUERY_NAME = texto
             dt = repositorioAtualizaBancosDados.Consultar(objAtualizaBancoDados)
@@ -177,14 +176,14 @@ Partial Friend Class frmImpFat
 
 
                 If Oque = "9040" Then
-                    textoins = "INSERT INTO AUX_SERVICOS_TAXADOS" & Microsoft.VisualBasic.Right(My.Computer.Name, 5) & " SET "
+                    textoins = "INSERT INTO AUX_SERVICOS_TAXADOS" & fSufixoEstacao() & " SET "
                     textoins = textoins & "CODIGO = '" & EscapaTexto(row.Item("COD")) & "' ,"
                     textoins = textoins & "DESCRICAO = '" & EscapaTexto(row.Item("DESCRI")) & "' ,"
                     textoins = textoins & "VALOR = '" & EscapaTexto(row.Item("VALOR")) & "'"
                     objExecAtualizaBancoDados.QUERY_NAME = textoins
                     repositorioAtualizaBancosDados.Execute(objExecAtualizaBancoDados)
                 ElseIf Oque = "9030" Then
-                    textoins = "INSERT INTO AUX_CONVENIOS_DIVERSOS" & Microsoft.VisualBasic.Right(My.Computer.Name, 5) & " SET "
+                    textoins = "INSERT INTO AUX_CONVENIOS_DIVERSOS" & fSufixoEstacao() & " SET "
                     textoins = textoins & "CODIGO = '" & EscapaTexto(row.Item("COD")) & "' ,"
                     textoins = textoins & "DESCRICAO = '" & EscapaTexto(row.Item("DESCRI")) & "' ,"
                     textoins = textoins & "VALOR = '" & EscapaTexto(row.Item("VALOR")) & "'"
@@ -192,7 +191,7 @@ Partial Friend Class frmImpFat
                     repositorioAtualizaBancosDados.Execute(objExecAtualizaBancoDados)
                     temConvenio = True
                 ElseIf Oque = "9080" Then
-                    textoins = "INSERT INTO AUX_CONVENIOS_DIVERSOS_2" & Microsoft.VisualBasic.Right(My.Computer.Name, 5) & " SET "
+                    textoins = "INSERT INTO AUX_CONVENIOS_DIVERSOS_2" & fSufixoEstacao() & " SET "
                     textoins = textoins & "CODIGO = '" & EscapaTexto(row.Item("COD")) & "' ,"
                     textoins = textoins & "DESCRICAO = '" & EscapaTexto(row.Item("DESCRI")) & "' ,"
                     textoins = textoins & "VALOR = '" & EscapaTexto(row.Item("VALOR")) & "'"
@@ -207,7 +206,7 @@ Partial Friend Class frmImpFat
             If estado And temConvenio Then
                 ' An aggregate with no GROUP BY returns exactly one row, so the loop below runs
                 ' once.
-                texto = "select sum(multece) multaecetot from `filtro" + Microsoft.VisualBasic.Right(My.Computer.Name, 5) + "` "
+                texto = "select sum(multece) multaecetot from `filtro" + fSufixoEstacao() + "` "
                 objAtualizaBancoDados.QUERY_NAME = texto
                 dt1 = repositorioAtualizaBancosDados.Consultar(objAtualizaBancoDados)
                 If dt1.Rows.Count > 0 Then
@@ -218,7 +217,7 @@ Partial Friend Class frmImpFat
                         textoins = ""
                         ' There is no WHERE clause, so the same total is written to every row of
                         ' AUX_CONVENIOS_DIVERSOS.
-                        textoins = "Update AUX_CONVENIOS_DIVERSOS" & Microsoft.VisualBasic.Right(My.Computer.Name, 5) & "  SET multaece = '" & tembonusdif & "'"
+                        textoins = "Update AUX_CONVENIOS_DIVERSOS" & fSufixoEstacao() & "  SET multaece = '" & tembonusdif & "'"
                         objExecAtualizaBancoDados.QUERY_NAME = textoins
                         repositorioAtualizaBancosDados.Execute(objExecAtualizaBancoDados)
                     Next
@@ -234,11 +233,11 @@ Partial Friend Class frmImpFat
         Try
             ' Only the AUX tables are dropped on close. The filtro tables stay until the next
             ' CriaFiltro drops them. If one drop fails, the drops after it are skipped.
-            objExecAtualizaBancoDados.QUERY_NAME = "drop table if exists AUX_SERVICOS_TAXADOS" + Microsoft.VisualBasic.Right(My.Computer.Name, 5)
+            objExecAtualizaBancoDados.QUERY_NAME = "drop table if exists AUX_SERVICOS_TAXADOS" + fSufixoEstacao()
             repositorioExecAtualizaBancosDados.Execute(objExecAtualizaBancoDados)
-            objExecAtualizaBancoDados.QUERY_NAME = "drop table if exists AUX_CONVENIOS_DIVERSOS" + Microsoft.VisualBasic.Right(My.Computer.Name, 5)
+            objExecAtualizaBancoDados.QUERY_NAME = "drop table if exists AUX_CONVENIOS_DIVERSOS" + fSufixoEstacao()
             repositorioExecAtualizaBancosDados.Execute(objExecAtualizaBancoDados)
-            objExecAtualizaBancoDados.QUERY_NAME = "drop table if exists AUX_CONVENIOS_DIVERSOS_2" + Microsoft.VisualBasic.Right(My.Computer.Name, 5)
+            objExecAtualizaBancoDados.QUERY_NAME = "drop table if exists AUX_CONVENIOS_DIVERSOS_2" + fSufixoEstacao()
             repositorioExecAtualizaBancosDados.Execute(objExecAtualizaBancoDados)
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: frmImpFat_FormClosed" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Stop)

@@ -19,18 +19,22 @@ Partial Friend Class frmImpFat
 
     ''' <summary>
     ''' Recreates the three per-workstation work tables empty. Each is dropped first so its create
-    ''' never meets an existing table. The suffix is the last five characters of the computer name,
-    ''' so "ESTACAO01" gives AUX_SERVICOS_TAXADOSCAO01, and names of five characters or fewer are
-    ''' used whole. lPrint reads these tables back with the same suffix, so both must change
-    ''' together.
+    ''' never meets an existing table. The suffix is the whole computer name with every character
+    ''' other than a letter, digit or underscore turned into an underscore, so "ESTACAO-01" gives
+    ''' AUX_SERVICOS_TAXADOSESTACAO_01. lPrint reads these tables back with the same suffix, so both
+    ''' must change together.
     ''' </summary>
+    Private Function fSufixoEstacao() As String
+        Return System.Text.RegularExpressions.Regex.Replace(My.Computer.Name, "[^A-Za-z0-9_]", "_")
+    End Function
+
     Private Sub sCriaTabelaAuxiliar()
         Try
-            objExecAtualizaBancoDados.QUERY_NAME = "drop table if exists AUX_SERVICOS_TAXADOS" & Strings.Right(My.Computer.Name, 5) & ""
+            objExecAtualizaBancoDados.QUERY_NAME = "drop table if exists AUX_SERVICOS_TAXADOS" & fSufixoEstacao() & ""
             repositorioExecAtualizaBancosDados.Execute(objExecAtualizaBancoDados)
 
             Dim sQuery As String = ""
-            sQuery = "create table AUX_SERVICOS_TAXADOS" & Strings.Right(My.Computer.Name, 5) & "("
+            sQuery = "create table AUX_SERVICOS_TAXADOS" & fSufixoEstacao() & "("
             sQuery += "CODIGO VARCHAR(20),"
             sQuery += "DESCRICAO VARCHAR(50),"
             ' VALOR is text here and in the report tables below; nothing in this form converts it
@@ -39,11 +43,11 @@ Partial Friend Class frmImpFat
             objExecAtualizaBancoDados.QUERY_NAME = sQuery
             repositorioExecAtualizaBancosDados.Execute(objExecAtualizaBancoDados)
 
-            objExecAtualizaBancoDados.QUERY_NAME = "drop table if exists AUX_CONVENIOS_DIVERSOS" & Strings.Right(My.Computer.Name, 5) & ""
+            objExecAtualizaBancoDados.QUERY_NAME = "drop table if exists AUX_CONVENIOS_DIVERSOS" & fSufixoEstacao() & ""
             repositorioExecAtualizaBancosDados.Execute(objExecAtualizaBancoDados)
 
             sQuery = ""
-            sQuery = "create table AUX_CONVENIOS_DIVERSOS" & Strings.Right(My.Computer.Name, 5) & "("
+            sQuery = "create table AUX_CONVENIOS_DIVERSOS" & fSufixoEstacao() & "("
             sQuery += "CODIGO VARCHAR(20),"
             sQuery += "DESCRICAO VARCHAR(50),"
             sQuery += "MULTAECE VARCHAR(20),"
@@ -51,11 +55,11 @@ Partial Friend Class frmImpFat
             objExecAtualizaBancoDados.QUERY_NAME = sQuery
             repositorioExecAtualizaBancosDados.Execute(objExecAtualizaBancoDados)
 
-            objExecAtualizaBancoDados.QUERY_NAME = "drop table if exists AUX_CONVENIOS_DIVERSOS_2" & Strings.Right(My.Computer.Name, 5) & ""
+            objExecAtualizaBancoDados.QUERY_NAME = "drop table if exists AUX_CONVENIOS_DIVERSOS_2" & fSufixoEstacao() & ""
             repositorioExecAtualizaBancosDados.Execute(objExecAtualizaBancoDados)
 
             sQuery = ""
-            sQuery = "create table AUX_CONVENIOS_DIVERSOS_2" & Strings.Right(My.Computer.Name, 5) & "("
+            sQuery = "create table AUX_CONVENIOS_DIVERSOS_2" & fSufixoEstacao() & "("
             sQuery += "CODIGO VARCHAR(20),"
             sQuery += "DESCRICAO VARCHAR(50),"
             sQuery += "VALOR VARCHAR(20))"
@@ -92,7 +96,7 @@ Partial Friend Class frmImpFat
                 Dim sQuery As String
 
                 sQuery = ""
-                sQuery = "SELECT * FROM AUX_SERVICOS_TAXADOS" & Strings.Right(My.Computer.Name, 5) & ""
+                sQuery = "SELECT * FROM AUX_SERVICOS_TAXADOS" & fSufixoEstacao() & ""
                 objAtualizaBancoDados.QUERY_NAME = sQuery
                 ' This local dt1 hides the form-level field of the same name, but only inside this
                 ' branch.
@@ -151,7 +155,7 @@ Partial Friend Class frmImpFat
                 Dim sQuery As String
 
                 sQuery = ""
-                sQuery = "SELECT * FROM AUX_CONVENIOS_DIVERSOS" & Strings.Right(My.Computer.Name, 5) & ""
+                sQuery = "SELECT * FROM AUX_CONVENIOS_DIVERSOS" & fSufixoEstacao() & ""
                 objAtualizaBancoDados.QUERY_NAME = sQuery
                 Dim dt2 As DataTable = repositorioAtualizaBancosDados.Consultar(objAtualizaBancoDados)
 
@@ -162,7 +166,7 @@ Partial Friend Class frmImpFat
                 End If
 
                 sQuery = ""
-                sQuery = "SELECT * FROM AUX_CONVENIOS_DIVERSOS_2" & Strings.Right(My.Computer.Name, 5) & ""
+                sQuery = "SELECT * FROM AUX_CONVENIOS_DIVERSOS_2" & fSufixoEstacao() & ""
                 objAtualizaBancoDados.QUERY_NAME = sQuery
                 ' Here dt1 is the form-level field, so this result stays on the form after the
                 ' routine ends.
