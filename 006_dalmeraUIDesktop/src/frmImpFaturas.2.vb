@@ -51,6 +51,7 @@ Partial Public Class frmImpFaturas
 
 
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
