@@ -212,6 +212,7 @@ IIf(.CheckState = CheckState.Checked, True, False)
             End If
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
         End Try
     End Sub
@@ -359,7 +360,7 @@ IIf(.CheckState = CheckState.Checked, True, False)
 
 
         Catch ex As Exception
-
+            MessageBox.Show("Ocorreu o Erro: " & ex.Message & " - Rotina: sAjustaFaturasSemCodBarra" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
 
