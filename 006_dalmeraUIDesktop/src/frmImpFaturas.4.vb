@@ -182,7 +182,7 @@ Partial Public Class frmImpFaturas
                         For Each objNfTrans As Entidade.entidadeNfTransicao In arlTmp
                             ' A null or blank tariff falls back to the fixed code "01A400", so the
                             ' list never shows an empty entry.
-                            Tarifa = Trim(IIf(IsDBNull(NfTrans.TA) = True, "01A400", NfTrans.TA))
+                            Tarifa = Trim(IIf(IsDBNull(objNfTrans.TA) = True, "01A400", objNfTrans.TA))
                             If Tarifa = String.Empty Then Tarifa = "01A400"
                             lvsTarifas.Items.Add(Tarifa)
                             Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 1, 0, "")
@@ -254,7 +254,7 @@ Partial Public Class frmImpFaturas
                         Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 0, arlTmp.Count, "")
                         lvsTarifas.Items.Add("Todos os grupos")
                         For Each objNfEntr As Entidade.entidadeNf In arlTmp
-                            Tarifa = Trim(IIf(IsDBNull(NfEnt.TA) = True, "01A400", NfEnt.TA))
+                            Tarifa = Trim(IIf(IsDBNull(objNfEntr.TA) = True, "01A400", objNfEntr.TA))
                             If Tarifa = String.Empty Then Tarifa = "01A400"
                             lvsTarifas.Items.Add(Tarifa)
                             Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 1, 0, "")
