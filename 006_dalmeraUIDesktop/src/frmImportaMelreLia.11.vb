@@ -94,6 +94,11 @@ Partial Friend Class frmImportaMelreLia
                             objExecAtualizaBancoDados.QUERY_NAME = strSQL
                             repositorioExecAtualizaBancoDados.Consultar(objExecAtualizaBancoDados)
 
+                            dt1 = repositorioAtualizaBancoDados.Consultar(objAtualizaBancoDados)
+                            For Each dr1 As DataRow In dt1.Rows
+                                dblIdConvenio = IIf(IsDBNull(dr1.Item("id")) = True, 0, dr1.Item("id"))
+                            Next
+
                             If dblIdConvenio > 0 Then
                                 ' History text takes the form "[DD/MM/YYYY]: description REF:
                                 ' reference VALOR: value". The value uses the culture's group and
