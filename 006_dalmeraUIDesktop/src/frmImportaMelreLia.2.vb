@@ -118,7 +118,7 @@ Partial Friend Class frmImportaMelreLia
 
             If llgTem Then
                 ' Controls are disabled while Processa runs on the UI thread. They are turned back
-                ' on only after it returns normally.
+                ' on once it returns, whether normally or by throwing.
                 dtpFimMesAno.Enabled = False
                 cmdProcessar.Enabled = False
                 cmdFechar.Enabled = False
@@ -130,15 +130,18 @@ Partial Friend Class frmImportaMelreLia
                 ' on screen at click time is the one used.
                 idteIni = dtpInicio.Value
                 idteFim = dtpFimMesAno.Value
-                Processa()
+                Try
+                    Processa()
+                Finally
 
-                ' dtpInicio is not in this list because it stays locked from load.
-                chkConsumidor.Enabled = True
-                chkLogradouro.Enabled = True
-                chkMedidores.Enabled = True
-                dtpFimMesAno.Enabled = True
-                cmdProcessar.Enabled = True
-                cmdFechar.Enabled = True
+                    ' dtpInicio is not in this list because it stays locked from load.
+                    chkConsumidor.Enabled = True
+                    chkLogradouro.Enabled = True
+                    chkMedidores.Enabled = True
+                    dtpFimMesAno.Enabled = True
+                    cmdProcessar.Enabled = True
+                    cmdFechar.Enabled = True
+                End Try
 
                 MsgBox("Finalizado", vbInformation, "Mensagem do Sistema")
             End If
