@@ -86,7 +86,7 @@ Partial Friend Class frmImportaMelreLia
                     Dim vExisteConsumidor As Boolean = False
                     Dim drAuxConsumidor As DataRow
                     varCGC = Str_Retira(Trim(IIf(IsDBNull(drAux("cpf_cnpj")), "", drAux("cpf_cnpj"))), ".-/")
-                    If CLng(varCGC) <> 0 Then
+                    If IsNumeric(varCGC) AndAlso Val(varCGC) <> 0 Then
                         strText = ""
                         strText = strText & "SELECT * "
                         strText = strText & "  FROM `consum` "
