@@ -50,7 +50,7 @@ Partial Friend Class frmImportaMelreLia
             SQL &= "   AND EXISTS(SELECT * " & vbCrLf
             SQL &= "                FROM " & gstrBDCMelreLia & ".`os` `lc_o` " & vbCrLf
             SQL &= "               WHERE `lc_o`.`id_uc` = `lc_uc`.`id` " & vbCrLf
-            If Trim$(txtSequenciasOs.Text) <> "" Then
+            If MontaListaSql(txtSequenciasOs.Text) <> "" Then
                 SQL &= "                 AND `lc_o`.`sequencia_os` in(" & txtSequenciasOs.Text & ") " & vbCrLf
             Else
 
@@ -168,7 +168,7 @@ Partial Friend Class frmImportaMelreLia
             SQL &= "   AND EXISTS(SELECT * " & vbCrLf
             SQL &= "                FROM " & gstrBDCMelreLia & ".`os` `lc_o` " & vbCrLf
             SQL &= "               WHERE `lc_o`.`id_uc` = `lc_uc`.`id` " & vbCrLf
-            If Trim$(txtSequenciasOs.Text) <> "" Then
+            If MontaListaSql(txtSequenciasOs.Text) <> "" Then
                 SQL &= "                 AND `lc_o`.`sequencia_os` in(" & txtSequenciasOs.Text & ") " & vbCrLf
             Else
                 SQL &= "                 AND (DATE(`lc_o`.`data_conclusao`) BETWEEN '" & VB6.Format(idteIni, "yyyy-MM-dd") & "' AND '" & VB6.Format(idteFim, "yyyy-MM-dd") & "')" & vbCrLf

@@ -13,7 +13,6 @@ Partial Friend Class frmImportaMelreLia
     Private Sub Etapa002()
         Try
             Dim vldtSistema As Date = moduleGlobal.BuscaDataBD
-            Dim vlSequencia As Double
             Dim vlConsReg As Integer
             Dim vlConsRegConsum As Integer
             Dim strSQL As String
@@ -105,7 +104,7 @@ Partial Friend Class frmImportaMelreLia
                 strSQL &= "               WHERE `lc_o`.`id_consumidor` = `lc_c`.`id` " & vbNewLine
                 ' A typed sequence list takes precedence and replaces the class and
                 ' conclusion-date filter.
-                If Trim(txtSequenciasOs.Text) <> "" Then
+                If MontaListaSql(txtSequenciasOs.Text) <> "" Then
                     strSQL &= "                 AND `lc_o`.`sequencia_os` in(" & MontaListaSql(txtSequenciasOs.Text) & ") " & vbNewLine
                 Else
                     strSQL &= "				AND `lc_o`.`id_class_comercial` = '30.04'"
@@ -329,7 +328,7 @@ Partial Friend Class frmImportaMelreLia
                                 InsereAuditoriaConsumidor(vlConsReg, "ORIGEM")
                                 objExecAtualizaBancoDados.QUERY_NAME = "UPDATE `consum` SET " & strSQL & " WHERE `consreg` = " & vlConsReg & " "
                                 repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
-                                lblRegEtapa(1).Text = VB6.Format(CDbl(IIf(IsNumeric(lblRegEtapa(1).Text), lblRegEtapa(1).Text, 0)) + vlSequencia, "#0")
+                                lblRegEtapa(1).Text = VB6.Format(CDbl(IIf(IsNumeric(lblRegEtapa(1).Text), lblRegEtapa(1).Text, 0)) + 1, "#0")
                                 InsereAuditoriaConsumidor(vlConsReg, "ALTERADO")
                             End If
                         Next row1

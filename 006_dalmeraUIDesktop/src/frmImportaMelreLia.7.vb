@@ -85,7 +85,7 @@ Partial Friend Class frmImportaMelreLia
 					strSQL = strSQL & "               WHERE `lc_o`.`id_medidor` = `lc_m`.`id` "
 					' A non-blank sequence list takes the place of the date range and the '30.10'
 					' class filter. Only one of the two filters applies.
-					If Not Trim(txtSequenciasOs.Text) = "" Then
+					If Not ListaSequenciasOs(txtSequenciasOs.Text) = "" Then
 						strSQL = strSQL & "                 AND `lc_o`.`sequencia_os` in(" & ListaSequenciasOs(txtSequenciasOs.Text) & ") "
 					Else
 						' DATE() drops the time part, so service orders concluded at any hour of

@@ -28,7 +28,7 @@ Partial Friend Class frmImportaMelreLia
 				vCodigo = vCodigo & "   AND  (`lc_uc`.`id_consumidor` > 0 AND `lc_uc`.`id_consumidor` IS NOT NULL) " & vbCrLf
 				' A sequence list takes the place of the date range; the two filters are never
 				' combined.
-				If Trim(txtSequenciasOs.Text) <> "" Then
+				If ListaSequenciasSql(txtSequenciasOs.Text) <> "" Then
 					vCodigo = vCodigo & "                 AND `lc_o`.`sequencia_os` in(" & ListaSequenciasSql(txtSequenciasOs.Text) & ") " & vbCrLf
 				Else
 					' DATE() drops the time part, so whole days at both ends of the range are
