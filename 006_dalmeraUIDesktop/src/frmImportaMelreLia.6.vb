@@ -145,6 +145,8 @@ Partial Class frmImportaMelreLia
                         lngSituacao = 8
                     ElseIf strDescricaoSituacao = "V" Or strDescricaoSituacao = "A" Then ' DEVOLVIDO
                         lngSituacao = 7
+                    Else
+                        lngSituacao = 0
                     End If
 
                     'ROTINAS DE CARGA MEDIDOR
