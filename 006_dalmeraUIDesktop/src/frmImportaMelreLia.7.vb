@@ -167,6 +167,7 @@ Partial Friend Class frmImportaMelreLia
 					vConst_KvarhFPLC = IIf(IsDBNull(dr.Item("const_kvarh_fp")), "0", dr.Item("const_kvarh_fp"))
 					
 					lstrSituacaoLC = Trim(IIf(IsDBNull(dr.Item("situacao")), "", dr.Item("situacao")))
+					lintIdSituacaoLC = 0
 					' Maps the imported status letter to the billing idsituacao: I→1, S→6, V→7,
 					' R→8.
 					If lstrSituacaoLC = "I" Then
@@ -370,6 +371,7 @@ Partial Friend Class frmImportaMelreLia
 								objExecAtualizaBancoDados.QUERY_NAME = "UPDATE `medidores` SET " & strSQL & " WHERE `id` =  " & CStr(lintIdMedidorLC)
 								
 								Call repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
+								ldblQtdReferencias = 1
 								
 								' Adds to the running total shown for this stage. Non-numeric
 								' label text counts as 0, and "#0" shows a whole number.
