@@ -412,8 +412,8 @@ Partial Friend Class frmImportaMelreLia
 								vIdMedidor = IIf(IsDBNull(rw1("idmedidor")), "0", rw1("idmedidor"))
 								vNumeroMedidor = IIf(IsDBNull(rw1("num")), "0", rw1("num"))
 								vFaturaConjuge = IIf(IsDBNull(rw1("conjuge_fatura")), "0", rw1("conjuge_fatura"))
-								vLatitude = CDbl(IIf(IsDBNull(rw("latitude")), "0", rw("latitude")))
-								vLongitude = CDbl(IIf(IsDBNull(rw("longitude")), "0", rw("longitude")))
+								vLatitude = CDbl(IIf(IsDBNull(rw1("latitude")), "0", rw1("latitude")))
+								vLongitude = CDbl(IIf(IsDBNull(rw1("longitude")), "0", rw1("longitude")))
 								vNumeroCaixa = Trim(IIf(IsDBNull(rw1("numero_caixa")), "", rw1("numero_caixa")))
 
 								vCodigo = ""
@@ -439,7 +439,7 @@ Partial Friend Class frmImportaMelreLia
 
 									Dim BancoMelreLia As Integer
 									BancoMelreLia = BuscaIdBancoMelreLia(Campo_id_Banco)
-									If Not CDbl(vBanco) = BancoMelreLia Then
+									If Not Val(vBanco) = BancoMelreLia Then
 										If BancoMelreLia > 0 Then
 											vCodigo = vCodigo & "banco    = '" & BancoMelreLia & "', "
 										End If
@@ -792,9 +792,9 @@ Partial Friend Class frmImportaMelreLia
 									End If
 								End If
 
-								If Not vDemContr = Campo_Demanda_Contratada_Ponta Then
-									If Campo_Demanda_Contratada_Ponta > 0 Then
-										vCodigo = vCodigo & "demanda_contr = " & Replace(Campo_Demanda_Contratada_Ponta, ",", ".") & ", "
+								If Not vDemContr = Campo_Demanda_Contratada Then
+									If Campo_Demanda_Contratada > 0 Then
+										vCodigo = vCodigo & "demanda_contr = " & Replace(Campo_Demanda_Contratada, ",", ".") & ", "
 									End If
 								End If
 
@@ -841,6 +841,7 @@ Partial Friend Class frmImportaMelreLia
 									' Zona, livro and conta are zero-padded to 3, 2 and 6 digits.
 									' For example 7, 3 and 45 become "007", "03" and "000045".
 									Call CancelaConvenioTransfTitularidade(vConsId, Campo_id_uc, Campo_id_unidade_consumidora, VB6.Format(vZona, "000"), VB6.Format(vLivro, "00"), VB6.Format(vConta, "000000"))
+									auxQtdeReg = 1
 									lblRegEtapa(5).Text = VB6.Format(CDbl(IIf(IsNumeric(lblRegEtapa(5).Text), lblRegEtapa(5).Text, 0)) + auxQtdeReg, "#0")
 									Call InsereAuditoriaUnidadeConsumidora(Campo_id_unidade_consumidora, Microsoft.VisualBasic.Left(Campo_Grupo, 1), "ALTERADO")
 									' The ownership-transfer tables receive both the previous
