@@ -126,10 +126,10 @@ Partial Friend Class frmImportaMelreLia
             wvarQuery += "`situacao` = '" & EscapaTextoSql(astrSituacao) & "', "
             wvarQuery += "`caderno_leit_atual` = '" & EscapaTextoSql(wvarLeitAtual) & "', "
             wvarQuery += "`caderno_leit_anterior` = '" & EscapaTextoSql(wvarLeitAnt) & "', "
-            wvarQuery += "`ultleit` = " & adblUltLeit & ", "
-            wvarQuery += "`ultleit_desligamento` = " & adblUltLeitDesligado & ", "
-            wvarQuery += "`leitura_lc` = " & adblLeituraLc & ", "
-            wvarQuery += "`ultimaleit_lc` = " & adblLeitAntLc & ", "
+            wvarQuery += "`ultleit` = " & Replace(adblUltLeit, ",", ".") & ", "
+            wvarQuery += "`ultleit_desligamento` = " & Replace(adblUltLeitDesligado, ",", ".") & ", "
+            wvarQuery += "`leitura_lc` = " & Replace(adblLeituraLc, ",", ".") & ", "
+            wvarQuery += "`ultimaleit_lc` = " & Replace(adblLeitAntLc, ",", ".") & ", "
             ' Double-to-string follows the current culture, so a comma decimal separator is turned
             ' into a dot (12,5 becomes 12.5).
             wvarQuery += "`residuo` = " & Replace(adblResiduo, ",", ".") & ", "
