@@ -168,12 +168,11 @@ Friend Class frmImportarDadosLivreSef
 	                            strSQL = strSQL & "       `unid_id` "
 	                            strSQL = strSQL & "  FROM `precomediolivre` "
 	                            strSQL = strSQL & " WHERE `referencia` = " & lngAux & " "
-	                            strSQL = strSQL & "   AND `cons_id` = " & lngCons_id & " "
-	                            strSQL = strSQL & "   AND `unid_id` = " & lngUnid_id & " "
+	                            strSQL = strSQL & "   AND `cnpj`    = " & CDbl(Trim(strCNPJ)) & " "
 	                            objAtualizaBancoDados.QUERY_NAME = strSQL
 	                            dt3 = repositorioAtualizaBancoDados.Consultar(objAtualizaBancoDados)
-	                            ' Whether to UPDATE or INSERT is decided by period, customer and
-	                            ' unit. The table's primary key is referencia plus cnpj.
+	                            ' Whether to UPDATE or INSERT is decided by period and cnpj,
+	                            ' which form the table's primary key.
 	                            blnAux = dt3.Rows.Count > 0
 	
 								If blnAux Then
@@ -203,8 +202,6 @@ Friend Class frmImportarDadosLivreSef
 	                            If blnAux Then
 	                                strSQL = strSQL & " WHERE `referencia` = " & lngAux & " "
 	                                strSQL = strSQL & "   AND `cnpj`       = " & CDbl(Trim(strCNPJ)) & " "
-	                                strSQL = strSQL & "   AND `cons_id`    = " & lngCons_id & " "
-	                                strSQL = strSQL & "   AND `unid_id`    = " & lngUnid_id & " "
 	                            End If
 	
 	                            objExecAtualizaBancoDados.QUERY_NAME = strSQL
@@ -221,13 +218,17 @@ Friend Class frmImportarDadosLivreSef
 				End If
 				
 			End If
-            FileClose(shtNumArq)
 
-            Call LigDes(True)
 			
 		Catch excp As Exception
 			
 			MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdImporta_Click", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+			
+		Finally
+			
+            If shtNumArq <> 0 Then FileClose(shtNumArq)
+
+            Call LigDes(True)
 			
 		End Try
 		
