@@ -2,6 +2,7 @@ Imports dalmera.ENTIDADE
 Imports dalmera.BLL
 Imports dalmera.BLL.Repositorio
 Imports System.ComponentModel
+Imports System.Globalization
 Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.Shared
 
@@ -131,7 +132,7 @@ Partial Friend Class frmIndicadorContinuidade
                             ldblDicCalculadoMensal = 0
                         End If
                     ElseIf ldblVParcelaDic(1) = 0 And ldblVParcelaDic(2) = 0 And ldblVParcelaDic(3) = 0 And ldblVParcelaDic(4) = 0 And ldblVParcelaDic(5) = 0 And ldblVParcelaDic(6) = 0 And ldblVParcelaDic(7) = 0 And ldblVParcelaDic(8) = 0 And ldblVParcelaDic(9) = 0 And ldblVParcelaDic(10) = 0 And ldblVParcelaDic(11) = 0 And ldblVParcelaDic(12) = 0 Then
-                        ldblDicCalculadoMensal = ldblDicCalculadoMensal * ((CLng(ldblRDIC * 100)) \ (CLng(ldblDicCalculadoMensal * 100)))
+                        ldblDicCalculadoMensal = ldblDicCalculadoMensal
                     End If
 
                     ' The amount is capped at 20 times the average compensation when alngTabInd is
@@ -156,7 +157,7 @@ Partial Friend Class frmIndicadorContinuidade
                             ldblFicCalculadoMensal = 0
                         End If
                     ElseIf ldblVParcelaFic(1) = 0 And ldblVParcelaFic(2) = 0 And ldblVParcelaFic(3) = 0 And ldblVParcelaFic(4) = 0 And ldblVParcelaFic(5) = 0 And ldblVParcelaFic(6) = 0 And ldblVParcelaFic(7) = 0 And ldblVParcelaFic(8) = 0 And ldblVParcelaFic(9) = 0 And ldblVParcelaFic(10) = 0 And ldblVParcelaFic(11) = 0 And ldblVParcelaFic(12) = 0 Then
-                        ldblFicCalculadoMensal = ldblFicCalculadoMensal * ((CLng(ldblRFIC * 100)) \ (CLng(ldblFicCalculadoMensal * 100)))
+                        ldblFicCalculadoMensal = ldblFicCalculadoMensal
                     End If
 
                     If ldblFicCalculadoMensal > ldblCompMedio * IIf(alngTabInd = 1, 20, 120) Then
@@ -177,23 +178,23 @@ Partial Friend Class frmIndicadorContinuidade
             EntIndicador.ZONA = astrZona
             EntIndicador.LIVRO = astrLivro
             EntIndicador.CONTA = astrConta
-            EntIndicador.MDEC = Convert.ToDouble(Replace(Convert.ToString(adblMetaADec), ",", "."))
-            EntIndicador.MFEC = Convert.ToDouble(Replace(Convert.ToString(adblMetaAFec), ",", "."))
-            EntIndicador.MDIC = Convert.ToDouble(Replace(Convert.ToString(ldblMetaDic), ",", "."))
-            EntIndicador.MFIC = Convert.ToDouble(Replace(Convert.ToString(ldblMetaFic), ",", "."))
+            EntIndicador.MDEC = Convert.ToDouble(Replace(Convert.ToString(adblMetaADec, CultureInfo.InvariantCulture), ",", "."), CultureInfo.InvariantCulture)
+            EntIndicador.MFEC = Convert.ToDouble(Replace(Convert.ToString(adblMetaAFec, CultureInfo.InvariantCulture), ",", "."), CultureInfo.InvariantCulture)
+            EntIndicador.MDIC = Convert.ToDouble(Replace(Convert.ToString(ldblMetaDic, CultureInfo.InvariantCulture), ",", "."), CultureInfo.InvariantCulture)
+            EntIndicador.MFIC = Convert.ToDouble(Replace(Convert.ToString(ldblMetaFic, CultureInfo.InvariantCulture), ",", "."), CultureInfo.InvariantCulture)
             EntIndicador.MDMIC = Convert.ToDouble(Replace(Convert.ToString(0), ",", "."))
             EntIndicador.MDICRI = Convert.ToDouble(Replace(Convert.ToString(0), ",", "."))
-            EntIndicador.RDEC = Convert.ToDouble(Replace(Convert.ToString(ldblRDEC), ",", "."))
-            EntIndicador.RFEC = Convert.ToDouble(Replace(Convert.ToString(ldblRFEC), ",", "."))
-            EntIndicador.RDIC = Convert.ToDouble(Replace(Convert.ToString(ldblRDIC), ",", "."))
-            EntIndicador.RFIC = Convert.ToDouble(Replace(Convert.ToString(ldblRFIC), ",", "."))
+            EntIndicador.RDEC = Convert.ToDouble(Replace(Convert.ToString(ldblRDEC, CultureInfo.InvariantCulture), ",", "."), CultureInfo.InvariantCulture)
+            EntIndicador.RFEC = Convert.ToDouble(Replace(Convert.ToString(ldblRFEC, CultureInfo.InvariantCulture), ",", "."), CultureInfo.InvariantCulture)
+            EntIndicador.RDIC = Convert.ToDouble(Replace(Convert.ToString(ldblRDIC, CultureInfo.InvariantCulture), ",", "."), CultureInfo.InvariantCulture)
+            EntIndicador.RFIC = Convert.ToDouble(Replace(Convert.ToString(ldblRFIC, CultureInfo.InvariantCulture), ",", "."), CultureInfo.InvariantCulture)
             EntIndicador.RDMIC = Convert.ToDouble(Replace(Convert.ToString(0), ",", "."))
             EntIndicador.RDICRI = Convert.ToDouble(Replace(Convert.ToString(0), ",", "."))
-            EntIndicador.VDIC = Convert.ToDouble(Replace(Convert.ToString(ldblDicCalculadoMensal), ",", "."))
-            EntIndicador.VFIC = Convert.ToDouble(Replace(Convert.ToString(ldblFicCalculadoMensal), ",", "."))
+            EntIndicador.VDIC = Convert.ToDouble(Replace(Convert.ToString(ldblDicCalculadoMensal, CultureInfo.InvariantCulture), ",", "."), CultureInfo.InvariantCulture)
+            EntIndicador.VFIC = Convert.ToDouble(Replace(Convert.ToString(ldblFicCalculadoMensal, CultureInfo.InvariantCulture), ",", "."), CultureInfo.InvariantCulture)
             EntIndicador.VDMIC = Convert.ToDouble(Replace(Convert.ToString(0), ",", "."))
             EntIndicador.VDICRI = Convert.ToDouble(Replace(Convert.ToString(0), ",", "."))
-            EntIndicador.VCM = Convert.ToDouble(Replace(Convert.ToString(ldblCompMedio), ",", "."))
+            EntIndicador.VCM = Convert.ToDouble(Replace(Convert.ToString(ldblCompMedio, CultureInfo.InvariantCulture), ",", "."), CultureInfo.InvariantCulture)
 
             If Not lInsert_1(EntIndicador) Then
                 MessageBox.Show("Indicador não pode ser inserido!", "Confirmação de Alteração", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -236,7 +237,7 @@ Partial Friend Class frmIndicadorContinuidade
                     EntSobreTaxa.CONS_ID = alngConsId
                     EntSobreTaxa.UNID_ID = alngUnidId
                     EntSobreTaxa.CODIGO = lstrCondicao
-                    EntSobreTaxa.VALOR = Convert.ToDouble(Replace(Convert.ToString(ldblTruncado), ",", "."))
+                    EntSobreTaxa.VALOR = Convert.ToDouble(Replace(Convert.ToString(ldblTruncado, CultureInfo.InvariantCulture), ",", "."), CultureInfo.InvariantCulture)
                     EntSobreTaxa.REFERENCIA = astrMesAno
 
                     If Not lInsert(EntSobreTaxa) Then

@@ -212,11 +212,9 @@ Partial Class frmIndicadorContinuidade
                            ldblVDICMes(11) = 0 And _
                            ldblVDICMes(12) = 0 Then
 
-                        ' With nothing paid monthly, the amount is multiplied by the integer
-                        ' quotient of the two values in hundredths. E.g. RDIC 30.00 and amount
-                        ' 0.10 give 3000 \ 10 = 300, so 0.10 becomes 30.00. A quotient of 0 clears
-                        ' the amount.
-                        ldblVDICCons = ldblVDICCons * (CLng(ldblRDIC * 100) \ CLng(ldblVDICCons * 100))
+                        ' With nothing paid monthly, there is nothing to deduct and the amount
+                        ' stays as computed.
+                        ldblVDICCons = ldblVDICCons
                     End If
 
                     ' Cap is 20 times the average for table 1 and 120 times otherwise, e.g. 2000
@@ -277,7 +275,7 @@ Partial Class frmIndicadorContinuidade
                    ldblVFICMes(11) = 0 And _
                    ldblVFICMes(12) = 0 Then
 
-                        ldblVFICCons = ldblVFICCons * (CLng(ldblRFIC * 100) \ CLng(ldblVFICCons * 100))
+                        ldblVFICCons = ldblVFICCons
                     End If
                     If ldblVFICCons > ldblRcm * IIf(alngTabInd = 1, 20, 120) Then
                         ldblVFICCons = ldblRcm * IIf(alngTabInd = 1, 20, 120)
