@@ -201,6 +201,20 @@ Partial Friend Class frmIndicadorContinuidade
                 Exit Sub
             End If
 
+            If vstrFlgRessarcimento = "S" Then
+                EntSobreTaxa.ZONA = astrZona
+                EntSobreTaxa.LIVRO = astrLivro
+                EntSobreTaxa.CONTA = astrConta
+                EntSobreTaxa.REFERENCIA = astrMesAno
+                For Each lstrCodigoExcluir As String In New String() {"9070000033", "9070000036"}
+                    EntSobreTaxa.CODIGO = lstrCodigoExcluir
+                    If Not lDelete(EntSobreTaxa) Then
+                        MessageBox.Show("Sobre Taxa não pode ser excluido!", "Confirmação de Alteração", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        Exit Sub
+                    End If
+                Next
+            End If
+
             ldblTruncado = 0
             lstrCondicao = ""
 
@@ -213,7 +227,7 @@ Partial Friend Class frmIndicadorContinuidade
                 ldblTruncado = ldblFicCalculadoMensal
             End If
 
-            ' When both amounts are zero, no charge is deleted or written.
+            ' When both amounts are zero, no charge is written.
             If ldblTruncado > 0 Then
 
                 If vstrFlgRessarcimento = "S" Then

@@ -179,10 +179,9 @@ Partial Friend Class frmIndicadorContinuidade
                             vdblVDMICAnt = 0
                         End If
                     ElseIf vvetDICAntP(1) = 0 And vvetDICAntP(2) = 0 And vvetDICAntP(3) = 0 Then
-                        ' Here \ is integer division on Long, so the quotient drops its fraction
-                        ' before being multiplied back: real 15 and value 6 give 1500 \ 600 = 2,
-                        ' then 2 × 6 = 12.
-                        vdblVDMICAnt = (CDbl((CLng(vdblRDICReal * 100) \ (CLng((vdblVDMICAnt) * 100)))) * vdblVDMICAnt)
+                        ' No monthly compensation was recorded, so there is nothing to deduct and
+                        ' the value stays as computed.
+                        vdblVDMICAnt = vdblVDMICAnt
                     End If
                     ' Cap of VCM × 8 for table 1 and VCM × 30 otherwise; VCM 12 caps at 96 or 360.
                     If vdblVDMICAnt > (vdblVSoTaxa * IIf(alngTabInd = 1, 8, 30)) Then
@@ -204,7 +203,7 @@ Partial Friend Class frmIndicadorContinuidade
                             vdblVFICAnt = 0
                         End If
                     ElseIf vvetFICAntP(1) = 0 And vvetFICAntP(2) = 0 And vvetFICAntP(3) = 0 Then
-                        vdblVFICAnt = (CDbl((CLng(vdblRFICReal * 100) \ (CLng((vdblVFICAnt) * 100)))) * vdblVFICAnt)
+                        vdblVFICAnt = vdblVFICAnt
                     End If
                     If vdblVFICAnt > (vdblVSoTaxa * IIf(alngTabInd = 1, 8, 30)) Then
                         vdblVFICAnt = vdblVSoTaxa * IIf(alngTabInd = 1, 8, 30)
@@ -227,7 +226,7 @@ Partial Friend Class frmIndicadorContinuidade
             ' a dot: 12,5 under a comma-decimal culture becomes "12.5". The DMIC and DICRI fields
             ' are always stored as "0".
             entIND.MDEC = Replace(adblMetaTDec, ",", ".")
-            entIND.MFEC = Replace(adblMetaAFec, ",", ".")
+            entIND.MFEC = Replace(adblMetaTFec, ",", ".")
             entIND.MDIC = Replace(vdblMetaMDEC, ",", ".")
             entIND.MFIC = Replace(vdblMetaMFEC, ",", ".")
             entIND.MDMIC = Replace(0, ",", ".")
@@ -251,11 +250,25 @@ Partial Friend Class frmIndicadorContinuidade
                 Exit Sub
             End If
 
+            If vstrFlgRessarcimento = "S" Then
+                entSoTaxa.ZONA = astrZona
+                entSoTaxa.LIVRO = astrLivro
+                entSoTaxa.CONTA = astrConta
+                entSoTaxa.REFERENCIA = astrMesAno
+                For Each vstrCodigoExcluir As String In New String() {"9070000032", "9070000035"}
+                    entSoTaxa.CODIGO = vstrCodigoExcluir
+                    If lDelete(entSoTaxa) = False Then
+                        MessageBox.Show("Sobre Taxa não pode ser excluido!", "Confirmação de Alteração", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        Exit Sub
+                    End If
+                Next
+            End If
+
             vdblValorSoTaxa = 0
             vstrCodigoSobreTaxa = ""
             ' Only the larger of the two compensations is credited, not their sum, and a tie goes
             ' to the DIC code. DIC 60 and FIC 24 credit 60 under the DIC code. Both 0 leaves the
-            ' value at 0 and nothing is written.
+            ' value at 0 and nothing is inserted.
             If (vdblVDMICAnt >= vdblVFICAnt) Then
                 vstrCodigoSobreTaxa = "9070000032"
                 vdblValorSoTaxa = vdblVDMICAnt
@@ -273,9 +286,8 @@ Partial Friend Class frmIndicadorContinuidade
                     entSoTaxa.REFERENCIA = astrMesAno
 
                     ' Removes an earlier credit with the same account, code and reference first.
-                    ' Only the code chosen now is deleted, so a credit written under the other
-                    ' code by an earlier run stays. When the value is 0 or the flag is not "S", no
-                    ' delete happens at all.
+                    ' Credits under both codes were already removed above, so this one normally
+                    ' finds nothing.
                     If lDelete(entSoTaxa) = False Then
                         MessageBox.Show("Sobre Taxa não pode ser excluido!", "Confirmação de Alteração", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Exit Sub
@@ -435,7 +447,7 @@ Partial Friend Class frmIndicadorContinuidade
                             vdblVDMICAnt = 0
                         End If
                     ElseIf vvetDICAntP(1) = 0 And vvetDICAntP(2) = 0 And vvetDICAntP(3) = 0 Then
-                        vdblVDMICAnt = (CDbl((CLng(vdblRDICReal * 100) \ (CLng((vdblVDMICAnt) * 100)))) * vdblVDMICAnt)
+                        vdblVDMICAnt = vdblVDMICAnt
                     End If
                     ' The cap still depends on alngTabInd, not on the table 4 used for the lookup
                     ' above.
@@ -457,7 +469,7 @@ Partial Friend Class frmIndicadorContinuidade
                             vdblVFICAnt = 0
                         End If
                     ElseIf vvetFICAntP(1) = 0 And vvetFICAntP(2) = 0 And vvetFICAntP(3) = 0 Then
-                        vdblVFICAnt = (CDbl((CLng(vdblRFICReal * 100) \ (CLng((vdblVFICAnt) * 100)))) * vdblVFICAnt)
+                        vdblVFICAnt = vdblVFICAnt
                     End If
                     If vdblVFICAnt > (vdblVSoTaxa * IIf(alngTabInd = 1, 8, 30)) Then
                         vdblVFICAnt = vdblVSoTaxa * IIf(alngTabInd = 1, 8, 30)
@@ -475,7 +487,7 @@ Partial Friend Class frmIndicadorContinuidade
             entIND.CONTA = astrConta
 
             entIND.MDEC = Replace(adblMetaTDec, ",", ".")
-            entIND.MFEC = Replace(adblMetaAFec, ",", ".")
+            entIND.MFEC = Replace(adblMetaTFec, ",", ".")
             entIND.MDIC = Replace(vdblMetaMDEC, ",", ".")
             entIND.MFIC = Replace(vdblMetaMFEC, ",", ".")
             entIND.MDMIC = Replace(0, ",", ".")
@@ -495,6 +507,20 @@ Partial Friend Class frmIndicadorContinuidade
             If lInsert_1(entIND) = False Then
                 MessageBox.Show("Indicador não pode ser inserido!", "Confirmação de Alteração", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
+            End If
+
+            If vstrFlgRessarcimento = "S" Then
+                entSoTaxa.ZONA = astrZona
+                entSoTaxa.LIVRO = astrLivro
+                entSoTaxa.CONTA = astrConta
+                entSoTaxa.REFERENCIA = astrMesAno
+                For Each vstrCodigoExcluir As String In New String() {"9070000032", "9070000035"}
+                    entSoTaxa.CODIGO = vstrCodigoExcluir
+                    If lDelete(entSoTaxa) = False Then
+                        MessageBox.Show("Sobre Taxa não pode ser excluido!", "Confirmação de Alteração", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        Exit Sub
+                    End If
+                Next
             End If
 
             vdblValorSoTaxa = 0

@@ -321,6 +321,20 @@ Partial Class frmIndicadorContinuidade
                 Exit Sub
             End If
 
+            If vstrFlgRessarcimento = "S" Then
+                lentSobreTaxa.ZONA = astrZona
+                lentSobreTaxa.LIVRO = astrLivro
+                lentSobreTaxa.CONTA = astrConta
+                lentSobreTaxa.REFERENCIA = astrMesAno
+                For Each lstrCodExcluir As String In New String() {"9070000033", "9070000036"}
+                    lentSobreTaxa.CODIGO = lstrCodExcluir
+                    If lDelete(lentSobreTaxa) = False Then
+                        MessageBox.Show("Sobre Taxa não pode ser excluido!", "Confirmação de Alteração", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        Exit Sub
+                    End If
+                Next
+            End If
+
             Dim ldblvlrsbt As Double = 0D
             Dim lstrCodST As String = ""
 
