@@ -137,6 +137,8 @@ Partial Class frmIndicadorContinuidade
         Catch Ex As Exception
             ' Err.Description holds the message of the exception caught here.
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: lPrint" & vbNullString, "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            If vintArq <> 0 Then FileClose(vintArq)
+            LigDes(True)
         End Try
     End Sub
 
