@@ -31,9 +31,7 @@ Partial Class frmIndicadorContinuidade
         Try
             If vstrNmArqPrint = "EXCEL" Then
                 If Trim(txtArqCsv.Text) = "" Then
-                    ' The example name joins the date parts without padding, so month 3 and day 5
-                    ' give "35".
-                    MessageBox.Show("Você deve selecionar um local para gravar o arquivo!" & vbCrLf & "Ex: C:\ResIndCon_" & CStr(Date.Now.Year) & CStr(Date.Now.Month) & CStr(Date.Now.Day) & CStr(Date.Now.Hour) & CStr(Date.Now.Minute) & CStr(Date.Now.Second) & ".CSV", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    MessageBox.Show("Você deve selecionar um local para gravar o arquivo!" & vbCrLf & "Ex: C:\ResIndCon_" & Date.Now.ToString("yyyyMMddHHmmss", System.Globalization.CultureInfo.InvariantCulture) & ".CSV", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Else
                     ' The controls are disabled while the query and file writing run, and
                     ' re-enabled after them.

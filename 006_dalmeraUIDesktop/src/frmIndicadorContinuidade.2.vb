@@ -290,9 +290,8 @@ Partial Friend Class frmIndicadorContinuidade
                     ' Reversing the path makes InStr find the last backslash. Mid then keeps
                     ' everything up to and including it, and the second reverse restores the
                     ' folder with its trailing backslash. The old file name is replaced by
-                    ' vstrNmArq. A path with no backslash gives InStr 0, and Mid with a start of 0
-                    ' raises an error.
-                    .FileName = StrReverse(Mid(StrReverse(txtArqCsv.Text), InStr(StrReverse(txtArqCsv.Text), "\"))) & vstrNmArq & "." & .DefaultExt
+                    ' vstrNmArq. A path with no backslash keeps no folder.
+                    .FileName = If(InStr(StrReverse(txtArqCsv.Text), "\") > 0, StrReverse(Mid(StrReverse(txtArqCsv.Text), InStr(StrReverse(txtArqCsv.Text), "\"))), "") & vstrNmArq & "." & .DefaultExt
                 Else
                     ' With no earlier CSV path, the dialog opens in the application folder under
                     ' the name in vstrNmArq.
@@ -307,8 +306,8 @@ Partial Friend Class frmIndicadorContinuidade
 
                 ' Only the folder the user picks is kept, and the file name is always vstrNmArq
                 ' plus ".CSV". If the dialog is cancelled, FileName still holds the preset value
-                ' from above, so the same folder is written back.
-                txtArqCsv.Text = StrReverse(Mid(wstrPath, InStr(wstrPath, "\"))) & vstrNmArq & "." & .DefaultExt
+                ' from above, so the same folder (or none, for a bare name) is written back.
+                txtArqCsv.Text = If(InStr(wstrPath, "\") > 0, StrReverse(Mid(wstrPath, InStr(wstrPath, "\"))), "") & vstrNmArq & "." & .DefaultExt
 
             End With
 

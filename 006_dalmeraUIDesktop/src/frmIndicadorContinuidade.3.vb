@@ -12,14 +12,14 @@ Partial Friend Class frmIndicadorContinuidade
 
         Try
             '20151210144911
-            vstrNmArq = "ResIndCon_" & Date.Now.Year.ToString() & Date.Now.Month.ToString() & Date.Now.Day.ToString() & Date.Now.Hour.ToString() & Date.Now.Minute.ToString() & Date.Now.Second.ToString()
+            vstrNmArq = "ResIndCon_" & Date.Now.ToString("yyyyMMddHHmmss", System.Globalization.CultureInfo.InvariantCulture)
             Dim strString As String = StrReverse(Me.txtArqCsv.Text)
 
             If Trim(strString) <> "" Then
                 ' The text is reversed, so InStr finds the last backslash; Mid keeps the folder
                 ' with its trailing backslash and reversing back restores it. Example:
                 ' "C:\dados\old.csv" becomes "C:\dados\ResIndCon_20151210144911.CSV".
-                Me.txtArqCsv.Text = StrReverse(Mid(strString, InStr(strString, "\"))) & vstrNmArq & ".CSV"
+                Me.txtArqCsv.Text = If(InStr(strString, "\") > 0, StrReverse(Mid(strString, InStr(strString, "\"))), "") & vstrNmArq & ".CSV"
             End If
             System.Windows.Forms.Application.DoEvents()
         Catch ex As Exception
@@ -66,9 +66,9 @@ Partial Friend Class frmIndicadorContinuidade
 
                 If Not lblnItemDentroAspas Then
 
-                    ' A field that is fully quoted, or has no quote at either end, is complete in
+                    ' A field that is fully quoted, or does not start with a quote, is complete in
                     ' itself.
-                    If Strings.Left(astrTexto(i), 1) = """" And Strings.Right(astrTexto(i), 1) = """" Or Strings.Left(astrTexto(i), 1) <> """" And Strings.Right(astrTexto(i), 1) <> """" Then
+                    If Strings.Left(astrTexto(i), 1) = """" And Strings.Right(astrTexto(i), 1) = """" Or Strings.Left(astrTexto(i), 1) <> """" Then
                         '1º e ultimo da Linha
                         strItem = strItem & "$$$" & Replace(astrTexto(i), """", "")
 
