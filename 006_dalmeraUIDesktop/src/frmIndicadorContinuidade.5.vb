@@ -3,6 +3,7 @@ Imports dalmera.ENTIDADE
 
 Imports System.Data.Odbc
 Imports System.Data.SqlClient
+Imports System.Globalization
 Imports DALMERA.BLL
 Imports MetroFramework
 Imports Microsoft.VisualBasic.Compatibility
@@ -37,8 +38,8 @@ Partial Friend Class frmIndicadorContinuidade
         Dim Id_TpDe As Integer, Id_Regiao As Integer, Mde As Double, Mec As Double, Mdi As Double, Mfi As Double, MdmicTab As Double, MdicriTab As Double,
             MDic As Double, MFic As Double, MDmic As Double, MDicri As Double,
             ValorSobreTaxa As Double, CodigoST As String, Resto As Double, RestoFIC As Double, RestoDMIC As Double, RestoDICRI As Double, dblxDIC As Double, dblxFIC As Double, dblxDMIC As Double, dblxDICRI As Double
-        Dim Col As Short, iZona As Short, iGrupo As Short, iDIC As Short, iFIC As Short,
-            iDMIC As Short, iRegiao As Short, iTensao As Short, iMesRef As Short, iResultado As Short
+        Dim Col As Short, iZona As Short = -1, iGrupo As Short = -1, iDIC As Short = -1, iFIC As Short = -1,
+            iDMIC As Short = -1, iRegiao As Short = -1, iTensao As Short = -1, iMesRef As Short = -1, iResultado As Short = -1
         Dim bolArquivoIsDicri As Boolean, bolExisteFatImport As Boolean, strMesRefFora As String
         Dim dtFatImport As DataTable
 
@@ -117,7 +118,7 @@ Partial Friend Class frmIndicadorContinuidade
 
                     End If
                     ''Se todas as colunas não estiverem na lista sai fora
-                    If iZona = 0 Or iDIC = 0 Or iFIC = 0 Or iDMIC = 0 Or iRegiao = 0 Or iGrupo = 0 Or iMesRef = 0 Then
+                    If iZona = -1 Or iDIC = -1 Or iFIC = -1 Or iDMIC = -1 Or iRegiao = -1 Or iGrupo = -1 Or iMesRef = -1 Or iTensao = -1 Or iResultado = -1 Then
                         ' This check runs for every line, header included, so a header without a
                         ' required column stops the import before any data row is written.
                         MessageBox.Show("Arquivo esta fora do padrão, favor verificar! Qualquer dúvida favor contactar empresa SELTEZA.", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -220,7 +221,8 @@ Partial Friend Class frmIndicadorContinuidade
                                 Else
                                     bolContinua = False
                                 End If
-
+                            Else
+                                bolContinua = False
                             End If
 
                             If bolContinua = True Then
@@ -461,10 +463,10 @@ Partial Friend Class frmIndicadorContinuidade
                                             ' Every stored number goes through text with commas
                                             ' replaced by points before it is parsed back. New
                                             ' fields follow the same pattern.
-                                            rediIndicador.MDICRI = Convert.ToDouble(Replace(Convert.ToString(MDicri), ",", "."))
+                                            rediIndicador.MDICRI = Convert.ToDouble(Replace(Convert.ToString(MDicri), ",", "."), CultureInfo.InvariantCulture)
 
-                                            rediIndicador.RDICRI = Convert.ToDouble(Replace(Convert.ToString(dblxDICRI), ",", "."))
-                                            rediIndicador.VDICRI = Convert.ToDouble(Replace(Convert.ToString(RestoDICRI), ",", "."))
+                                            rediIndicador.RDICRI = Convert.ToDouble(Replace(Convert.ToString(dblxDICRI), ",", "."), CultureInfo.InvariantCulture)
+                                            rediIndicador.VDICRI = Convert.ToDouble(Replace(Convert.ToString(RestoDICRI), ",", "."), CultureInfo.InvariantCulture)
 
                                             If lUpdate(rediIndicador) = False Then
                                                 MessageBox.Show("Indicador não pode ser alterada!", "Confirmação de Alteração", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -487,26 +489,26 @@ Partial Friend Class frmIndicadorContinuidade
                                         rediIndicador.CONTA = strConta
                                         rediIndicador.GRUPO = UCase(strGrupoOriginal)
                                         rediIndicador.MESANOREF = strIdMesRef
-                                        rediIndicador.MDEC = Convert.ToDouble(Replace(Convert.ToString(Mde), ",", "."))
-                                        rediIndicador.MFEC = Convert.ToDouble(Replace(Convert.ToString(Mec), ",", "."))
-                                        rediIndicador.MDIC = Convert.ToDouble(Replace(Convert.ToString(MDic), ",", "."))
-                                        rediIndicador.MFIC = Convert.ToDouble(Replace(Convert.ToString(MFic), ",", "."))
-                                        rediIndicador.MDMIC = Convert.ToDouble(Replace(Convert.ToString(MDmic), ",", "."))
-                                        rediIndicador.MDICRI = Convert.ToDouble(Replace(Convert.ToString(MDicri), ",", "."))
+                                        rediIndicador.MDEC = Convert.ToDouble(Replace(Convert.ToString(Mde), ",", "."), CultureInfo.InvariantCulture)
+                                        rediIndicador.MFEC = Convert.ToDouble(Replace(Convert.ToString(Mec), ",", "."), CultureInfo.InvariantCulture)
+                                        rediIndicador.MDIC = Convert.ToDouble(Replace(Convert.ToString(MDic), ",", "."), CultureInfo.InvariantCulture)
+                                        rediIndicador.MFIC = Convert.ToDouble(Replace(Convert.ToString(MFic), ",", "."), CultureInfo.InvariantCulture)
+                                        rediIndicador.MDMIC = Convert.ToDouble(Replace(Convert.ToString(MDmic), ",", "."), CultureInfo.InvariantCulture)
+                                        rediIndicador.MDICRI = Convert.ToDouble(Replace(Convert.ToString(MDicri), ",", "."), CultureInfo.InvariantCulture)
                                         ' RDEC and RFEC come from the form fields, so every unit
                                         ' in the file gets the same values. An empty or
                                         ' non-numeric field throws and ends the import.
-                                        rediIndicador.RDEC = Convert.ToDouble(Replace(Convert.ToString(txtDec.Text), ",", "."))
-                                        rediIndicador.RFEC = Convert.ToDouble(Replace(Convert.ToString(txtFec.Text), ",", "."))
-                                        rediIndicador.RDIC = Convert.ToDouble(Replace(Convert.ToString(dblxDIC), ",", "."))
-                                        rediIndicador.RFIC = Convert.ToDouble(Replace(Convert.ToString(dblxFIC), ",", "."))
-                                        rediIndicador.RDMIC = Convert.ToDouble(Replace(Convert.ToString(dblxDMIC), ",", "."))
-                                        rediIndicador.RDICRI = Convert.ToDouble(Replace(Convert.ToString(dblxDICRI), ",", "."))
-                                        rediIndicador.VDIC = Convert.ToDouble(Replace(Convert.ToString(Resto), ",", "."))
-                                        rediIndicador.VFIC = Convert.ToDouble(Replace(Convert.ToString(RestoFIC), ",", "."))
-                                        rediIndicador.VDMIC = Convert.ToDouble(Replace(Convert.ToString(RestoDMIC), ",", "."))
-                                        rediIndicador.VDICRI = Convert.ToDouble(Replace(Convert.ToString(RestoDICRI), ",", "."))
-                                        rediIndicador.VCM = Convert.ToDouble(Replace(Convert.ToString(dtCM), ",", "."))
+                                        rediIndicador.RDEC = Convert.ToDouble(Replace(Convert.ToString(txtDec.Text), ",", "."), CultureInfo.InvariantCulture)
+                                        rediIndicador.RFEC = Convert.ToDouble(Replace(Convert.ToString(txtFec.Text), ",", "."), CultureInfo.InvariantCulture)
+                                        rediIndicador.RDIC = Convert.ToDouble(Replace(Convert.ToString(dblxDIC), ",", "."), CultureInfo.InvariantCulture)
+                                        rediIndicador.RFIC = Convert.ToDouble(Replace(Convert.ToString(dblxFIC), ",", "."), CultureInfo.InvariantCulture)
+                                        rediIndicador.RDMIC = Convert.ToDouble(Replace(Convert.ToString(dblxDMIC), ",", "."), CultureInfo.InvariantCulture)
+                                        rediIndicador.RDICRI = Convert.ToDouble(Replace(Convert.ToString(dblxDICRI), ",", "."), CultureInfo.InvariantCulture)
+                                        rediIndicador.VDIC = Convert.ToDouble(Replace(Convert.ToString(Resto), ",", "."), CultureInfo.InvariantCulture)
+                                        rediIndicador.VFIC = Convert.ToDouble(Replace(Convert.ToString(RestoFIC), ",", "."), CultureInfo.InvariantCulture)
+                                        rediIndicador.VDMIC = Convert.ToDouble(Replace(Convert.ToString(RestoDMIC), ",", "."), CultureInfo.InvariantCulture)
+                                        rediIndicador.VDICRI = Convert.ToDouble(Replace(Convert.ToString(RestoDICRI), ",", "."), CultureInfo.InvariantCulture)
+                                        rediIndicador.VCM = Convert.ToDouble(Replace(Convert.ToString(dtCM), ",", "."), CultureInfo.InvariantCulture)
                                         rediIndicador.REGIAO = strREGIAO
                                         rediIndicador.TENSAO = strTensaoOriginal
 
@@ -561,7 +563,7 @@ Partial Friend Class frmIndicadorContinuidade
                                                 rediSobreTaxa.CONS_ID = CONS_ID
                                                 rediSobreTaxa.UNID_ID = UNID_ID_FATWIN
                                                 rediSobreTaxa.CODIGO = CodigoST
-                                                rediSobreTaxa.VALOR = Convert.ToDouble(Replace(Convert.ToString(ValorSobreTaxa), ",", "."))
+                                                rediSobreTaxa.VALOR = Convert.ToDouble(Replace(Convert.ToString(ValorSobreTaxa), ",", "."), CultureInfo.InvariantCulture)
                                                 rediSobreTaxa.REFERENCIA = strIdMesRef
                                                 If lInsert(rediSobreTaxa) = False Then
                                                     MessageBox.Show("Sobre Taxa não pode ser inserido!", "Confirmação de Alteração", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -595,7 +597,7 @@ Partial Friend Class frmIndicadorContinuidade
                                                 rediSobreTaxa.CONS_ID = CONS_ID
                                                 rediSobreTaxa.UNID_ID = UNID_ID_FATWIN
                                                 rediSobreTaxa.CODIGO = "9070000038"
-                                                rediSobreTaxa.VALOR = Convert.ToDouble(Replace(Convert.ToString(RestoDICRI), ",", "."))
+                                                rediSobreTaxa.VALOR = Convert.ToDouble(Replace(Convert.ToString(RestoDICRI), ",", "."), CultureInfo.InvariantCulture)
                                                 rediSobreTaxa.REFERENCIA = strIdMesRef
                                                 If lInsert(rediSobreTaxa) = False Then
                                                     MessageBox.Show("Sobre Taxa não pode ser inserido!", "Confirmação de Alteração", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -641,7 +643,7 @@ Partial Friend Class frmIndicadorContinuidade
                 ' regular file ends without a type or month mismatch.
                 If chkDicri.CheckState = CheckState.Checked And bolArquivoIsDicri = False And strMesRefFora = "" Then
                     MessageBox.Show("Arquivo selecionado não possui dados de DICRI!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                ElseIf chkDicri.CheckState = CheckState.Unchecked And bolArquivoIsDicri = False Then
+                ElseIf chkDicri.CheckState = CheckState.Unchecked And bolArquivoIsDicri = False And strMesRefFora = "" Then
                     MessageBox.Show("Arquivo selecionado é de DICRI, você tem que marcar o campo Arquivo de DICRI!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 ElseIf strMesRefFora <> "" Then
                     MessageBox.Show("O mês/ano: " & txtMesAnoInd.Text & " informado não confere com o mês/ano " & strMesRefFora & " do arquivo!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -665,6 +667,10 @@ Partial Friend Class frmIndicadorContinuidade
             ' Any exception, such as non-numeric text in a numeric cell, ends the whole import
             ' here. Rows already written before the error are left as they are.
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: GravaViaArquivo", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If FileNum <> 0 Then FileClose(FileNum)
+            LigDes(True)
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
