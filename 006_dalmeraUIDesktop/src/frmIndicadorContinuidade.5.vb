@@ -524,14 +524,14 @@ Partial Friend Class frmIndicadorContinuidade
 
                                     If chkDicri.CheckState = CheckState.Unchecked Then
 
-                                        ' The surcharge code follows the strictly largest of DIC,
-                                        ' FIC and DMIC, and its value is that raw indicator, not
-                                        ' the compensation. When the top values tie, no code is
-                                        ' chosen and nothing is written.
-                                        If dblxDIC > dblxFIC And dblxDIC > dblxDMIC Then
+                                        ' The surcharge code follows the largest of DIC, FIC and
+                                        ' DMIC, and its value is that raw indicator, not the
+                                        ' compensation. When the top values tie, the first in the
+                                        ' order DIC, FIC, DMIC is taken.
+                                        If dblxDIC >= dblxFIC And dblxDIC >= dblxDMIC Then
                                             CodigoST = "9070000031"
                                             ValorSobreTaxa = dblxDIC
-                                        ElseIf dblxFIC > dblxDIC And dblxFIC > dblxDMIC Then
+                                        ElseIf dblxFIC > dblxDIC And dblxFIC >= dblxDMIC Then
                                             CodigoST = "9070000034"
                                             ValorSobreTaxa = dblxFIC
                                         ElseIf dblxDMIC > dblxDIC And dblxDMIC > dblxFIC Then

@@ -72,15 +72,15 @@ Partial Friend Class frmIndicadorContinuidade
         Dim wTemRegistroDicri As Boolean
 
         Dim i_ As Short
-        Dim wColEntidade As Short
-        Dim wColDic As Short
-        Dim wColFic As Short
-        Dim wColDmic As Short
-        Dim wColLocalizacao As Short
-        Dim wColGrupo As Short
-        Dim wColTensao As Short
-        Dim wColMesRef As Short
-        Dim wColResultado As Short
+        Dim wColEntidade As Short = -1
+        Dim wColDic As Short = -1
+        Dim wColFic As Short = -1
+        Dim wColDmic As Short = -1
+        Dim wColLocalizacao As Short = -1
+        Dim wColGrupo As Short = -1
+        Dim wColTensao As Short = -1
+        Dim wColMesRef As Short = -1
+        Dim wColResultado As Short = -1
 
 
         Try
@@ -153,13 +153,13 @@ Partial Friend Class frmIndicadorContinuidade
                         Next
                     End If
 
-                    ' A position still at 0 counts as a column missing from the header. TENSAO and
-                    ' RESULTADO are not required by this check.
-                    If (wColEntidade = 0) Or (wColDic = 0) Or (wColFic = 0) Or
-                        (wColDmic = 0) Or (wColLocalizacao = 0) Or (wColGrupo = 0) Or
-                        (wColMesRef = 0) Then
+                    ' A position still at -1 counts as a column missing from the header.
+                    If (wColEntidade = -1) Or (wColDic = -1) Or (wColFic = -1) Or
+                        (wColDmic = -1) Or (wColLocalizacao = -1) Or (wColGrupo = -1) Or
+                        (wColMesRef = -1) Or (wColTensao = -1) Or (wColResultado = -1) Then
                         MessageBox.Show("Arquivo esta fora do padrão, favor verificar! Qualquer dúvida favor contactar empresa Contoso.",
                                      "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        Exit Sub
                     Else
 
                         ' Skips the header and blank lines.
@@ -283,6 +283,8 @@ Partial Friend Class frmIndicadorContinuidade
                                     Else
                                         wFatContraido = False
                                     End If
+                                Else
+                                    wFatContraido = False
                                 End If
 
                                 If wFatContraido = True Then
@@ -472,6 +474,8 @@ Partial Friend Class frmIndicadorContinuidade
                                                 If wDicriAssociado > wTarifa * 18 Then
                                                     wDicriAssociado = wTarifa * 18
                                                 End If
+                                            Else
+                                                wDicriAssociado = 0
                                             End If
 
                                         End If
@@ -571,14 +575,14 @@ Partial Friend Class frmIndicadorContinuidade
                                             'Associando Indicadores consumidor
 
 
-                                            If wDicAssociado > wFicAssociado And wDicAssociado > wDmicAssociado Then
+                                            If wDicAssociado >= wFicAssociado And wDicAssociado >= wDmicAssociado Then
                                                 wCodigoTaxa = "9070000031"
                                                 wValorSt = wDicAssociado
-                                            ElseIf wFicAssociado > wDicAssociado And wFicAssociado > wDmicAssociado Then
+                                            ElseIf wFicAssociado >= wDicAssociado And wFicAssociado >= wDmicAssociado Then
                                                 wCodigoTaxa = "9070000034"
                                                 wValorSt = wFicAssociado
 
-                                            ElseIf wDmicAssociado > wDicAssociado And wDmicAssociado > wFicAssociado Then
+                                            ElseIf wDmicAssociado >= wDicAssociado And wDmicAssociado >= wFicAssociado Then
                                                 wCodigoTaxa = "9070000037"
                                                 wValorSt = wDmicAssociado
                                             End If
@@ -676,7 +680,7 @@ Partial Friend Class frmIndicadorContinuidade
                 If chkDicri.CheckState = CheckState.Checked And wTemDados = False And wMesAnoRef = "" Then
                     MessageBox.Show("Arquivo selecionado não possui dados de DICRI!",
                                     "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                ElseIf chkDicri.CheckState = CheckState.Unchecked And wTemDados = False Then
+                ElseIf chkDicri.CheckState = CheckState.Unchecked And wTemDados = False And wMesAnoRef = "" Then
                     MessageBox.Show("Arquivo selecionado é de DICRI, você tem que marcar o campo Arquivo de DICRI!",
                                     "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 ElseIf wMesAnoRef <> "" Then
@@ -698,15 +702,14 @@ Partial Friend Class frmIndicadorContinuidade
                                 "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
 
+        Catch ex As Exception
+            MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: GravaViaArquivo2",
+                                "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
             FileClose(i)
 
             LigDes(True)
             Me.Cursor = Cursors.Default
-
-
-        Catch ex As Exception
-            MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: GravaViaArquivo2",
-                                "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
