@@ -153,23 +153,23 @@ Partial Friend Class frmIndicadorContinuidade
                         vobjEntidadeIndicador.CONTA = vstrConta
                         vobjEntidadeIndicador.GRUPO = UCase(vstrGrupo)
                         vobjEntidadeIndicador.MESANOREF = vstrMesAnoRef
-                        vobjEntidadeIndicador.MDEC = Convert.ToDouble(Replace(Convert.ToString(vdblMDec), ",", "."))
-                        vobjEntidadeIndicador.MFEC = Convert.ToDouble(Replace(Convert.ToString(vdblMFec), ",", "."))
-                        vobjEntidadeIndicador.MDIC = Convert.ToDouble(Replace(Convert.ToString(vdblIdDicri), ",", "."))
-                        vobjEntidadeIndicador.MFIC = Convert.ToDouble(Replace(Convert.ToString(vdblIdFicri), ",", "."))
-                        vobjEntidadeIndicador.MDMIC = Convert.ToDouble(Replace(Convert.ToString(vdblMDmic), ",", "."))
-                        vobjEntidadeIndicador.MDICRI = Convert.ToDouble(Replace(Convert.ToString(vdblMDicri), ",", "."))
-                        vobjEntidadeIndicador.RDEC = Convert.ToDouble(Replace(Convert.ToString(txtDec.Text), ",", "."))
-                        vobjEntidadeIndicador.RFEC = Convert.ToDouble(Replace(Convert.ToString(txtFec.Text), ",", "."))
-                        vobjEntidadeIndicador.RDIC = Convert.ToDouble(Replace(Convert.ToString(vdblICmDic), ",", "."))
-                        vobjEntidadeIndicador.RFIC = Convert.ToDouble(Replace(Convert.ToString(vdblICmFic), ",", "."))
-                        vobjEntidadeIndicador.RDMIC = Convert.ToDouble(Replace(Convert.ToString(vdblICmDmic), ",", "."))
-                        vobjEntidadeIndicador.RDICRI = Convert.ToDouble(Replace(Convert.ToString(vdblRICmDICRI), ",", "."))
-                        vobjEntidadeIndicador.VDIC = Convert.ToDouble(Replace(Convert.ToString(vdblVDIC), ",", "."))
-                        vobjEntidadeIndicador.VFIC = Convert.ToDouble(Replace(Convert.ToString(vdblVFIC), ",", "."))
-                        vobjEntidadeIndicador.VDMIC = Convert.ToDouble(Replace(Convert.ToString(vdblVDMIC), ",", "."))
-                        vobjEntidadeIndicador.VDICRI = Convert.ToDouble(Replace(Convert.ToString(vdblVDICRI), ",", "."))
-                        vobjEntidadeIndicador.VCM = Convert.ToDouble(Replace(Convert.ToString(vdblVCM), ",", "."))
+                        vobjEntidadeIndicador.MDEC = Convert.ToDouble(Replace(Convert.ToString(vdblMDec), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.MFEC = Convert.ToDouble(Replace(Convert.ToString(vdblMFec), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.MDIC = Convert.ToDouble(Replace(Convert.ToString(vdblIdDicri), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.MFIC = Convert.ToDouble(Replace(Convert.ToString(vdblIdFicri), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.MDMIC = Convert.ToDouble(Replace(Convert.ToString(vdblMDmic), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.MDICRI = Convert.ToDouble(Replace(Convert.ToString(vdblMDicri), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.RDEC = Convert.ToDouble(Replace(Convert.ToString(txtDec.Text), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.RFEC = Convert.ToDouble(Replace(Convert.ToString(txtFec.Text), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.RDIC = Convert.ToDouble(Replace(Convert.ToString(vdblICmDic), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.RFIC = Convert.ToDouble(Replace(Convert.ToString(vdblICmFic), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.RDMIC = Convert.ToDouble(Replace(Convert.ToString(vdblICmDmic), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.RDICRI = Convert.ToDouble(Replace(Convert.ToString(vdblRICmDICRI), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.VDIC = Convert.ToDouble(Replace(Convert.ToString(vdblVDIC), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.VFIC = Convert.ToDouble(Replace(Convert.ToString(vdblVFIC), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.VDMIC = Convert.ToDouble(Replace(Convert.ToString(vdblVDMIC), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.VDICRI = Convert.ToDouble(Replace(Convert.ToString(vdblVDICRI), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.VCM = Convert.ToDouble(Replace(Convert.ToString(vdblVCM), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
                         vobjEntidadeIndicador.REGIAO = vstrRegiao
                         vobjEntidadeIndicador.TENSAO = vstrTensaoSigla
 
@@ -187,13 +187,13 @@ Partial Friend Class frmIndicadorContinuidade
                     vdblSobreTaxa = 0
                     vstrCodigoRessarcimento = String.Empty
                     If chkDicri.CheckState = System.Windows.Forms.CheckState.Unchecked Then
-                        ' Only a strictly largest amount is chosen. On a tie for the top, e.g.
-                        ' VDIC = VFIC = 30 with VDMIC = 0, no branch matches, vdblSobreTaxa stays
-                        ' 0 and no surcharge is written for the unit.
-                        If vdblVDIC > vdblVFIC And vdblVDIC > vdblVDMIC Then
+                        ' The largest amount is chosen. On a tie for the top, e.g.
+                        ' VDIC = VFIC = 30 with VDMIC = 0, the first in the order VDIC, VFIC,
+                        ' VDMIC is taken.
+                        If vdblVDIC >= vdblVFIC And vdblVDIC >= vdblVDMIC Then
                             vstrCodigoRessarcimento = "9070000031"
                             vdblSobreTaxa = vdblVDIC
-                        ElseIf vdblVFIC > vdblVDIC And vdblVFIC > vdblVDMIC Then
+                        ElseIf vdblVFIC > vdblVDIC And vdblVFIC >= vdblVDMIC Then
                             vstrCodigoRessarcimento = "9070000034"
                             vdblSobreTaxa = vdblVFIC
                         ElseIf vdblVDMIC > vdblVDIC And vdblVDMIC > vdblVFIC Then
@@ -225,7 +225,7 @@ Partial Friend Class frmIndicadorContinuidade
                             vobjEntidadeSobreTaxa.CONS_ID = vlngConstIdRef
                             vobjEntidadeSobreTaxa.UNID_ID = vlngUnIdRef
                             vobjEntidadeSobreTaxa.CODIGO = vstrCodigoRessarcimento
-                            vobjEntidadeSobreTaxa.VALOR = Convert.ToDouble(Replace(Convert.ToString(vdblSobreTaxa), ",", "."))
+                            vobjEntidadeSobreTaxa.VALOR = Convert.ToDouble(Replace(Convert.ToString(vdblSobreTaxa), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
                             vobjEntidadeSobreTaxa.REFERENCIA = vstrMesAnoRef
                             If Not lInsert(vobjEntidadeSobreTaxa) Then
                                 MessageBox.Show("Sobre Taxa não pode ser inserido!", "Confirmação de Alteração", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -257,7 +257,7 @@ Partial Friend Class frmIndicadorContinuidade
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: Processa_IP", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
@@ -367,9 +367,9 @@ Partial Friend Class frmIndicadorContinuidade
                             vdblVFIC = 0
                         End If
 
-                        ' The threshold here is vdblMDmic, not the vdblIdDmicri returned by
+                        ' The threshold here is the vdblIdDmicri returned by
                         ' BuscaDmic_Maior2.
-                        If vdblICmDmic > vdblMDmic Then
+                        If vdblICmDmic > vdblIdDmicri Then
                             vdblVDMIC = Arredondar((vdblICmDmic) * (vdblValorCM / 730) * vlngTensaoKei, 2)
                             If vdblVDMIC > vdblValorCM * 18 Then vdblVDMIC = vdblValorCM * 18
                         Else
@@ -403,23 +403,23 @@ Partial Friend Class frmIndicadorContinuidade
                         vobjEntidadeIndicador.CONTA = vstrConta
                         vobjEntidadeIndicador.GRUPO = UCase(vstrGrupo)
                         vobjEntidadeIndicador.MESANOREF = vstrMesAnoRef
-                        vobjEntidadeIndicador.MDEC = Convert.ToDouble(Replace(Convert.ToString(vdblMDec), ",", "."))
-                        vobjEntidadeIndicador.MFEC = Convert.ToDouble(Replace(Convert.ToString(vdblMFec), ",", "."))
-                        vobjEntidadeIndicador.MDIC = Convert.ToDouble(Replace(Convert.ToString(vdblIdDicri), ",", "."))
-                        vobjEntidadeIndicador.MFIC = Convert.ToDouble(Replace(Convert.ToString(vdblIdFicri), ",", "."))
-                        vobjEntidadeIndicador.MDMIC = Convert.ToDouble(Replace(Convert.ToString(vdblMDmic), ",", "."))
-                        vobjEntidadeIndicador.MDICRI = Convert.ToDouble(Replace(Convert.ToString(vdblMDicri), ",", "."))
-                        vobjEntidadeIndicador.RDEC = Convert.ToDouble(Replace(Convert.ToString(txtDec.Text), ",", "."))
-                        vobjEntidadeIndicador.RFEC = Convert.ToDouble(Replace(Convert.ToString(txtFec.Text), ",", "."))
-                        vobjEntidadeIndicador.RDIC = Convert.ToDouble(Replace(Convert.ToString(vdblICmDic), ",", "."))
-                        vobjEntidadeIndicador.RFIC = Convert.ToDouble(Replace(Convert.ToString(vdblICmFic), ",", "."))
-                        vobjEntidadeIndicador.RDMIC = Convert.ToDouble(Replace(Convert.ToString(vdblICmDmic), ",", "."))
-                        vobjEntidadeIndicador.RDICRI = Convert.ToDouble(Replace(Convert.ToString(vdblRICmDICRI), ",", "."))
-                        vobjEntidadeIndicador.VDIC = Convert.ToDouble(Replace(Convert.ToString(vdblVDIC), ",", "."))
-                        vobjEntidadeIndicador.VFIC = Convert.ToDouble(Replace(Convert.ToString(vdblVFIC), ",", "."))
-                        vobjEntidadeIndicador.VDMIC = Convert.ToDouble(Replace(Convert.ToString(vdblVDMIC), ",", "."))
-                        vobjEntidadeIndicador.VDICRI = Convert.ToDouble(Replace(Convert.ToString(vdblVDICRI), ",", "."))
-                        vobjEntidadeIndicador.VCM = Convert.ToDouble(Replace(Convert.ToString(vdblVCM), ",", "."))
+                        vobjEntidadeIndicador.MDEC = Convert.ToDouble(Replace(Convert.ToString(vdblMDec), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.MFEC = Convert.ToDouble(Replace(Convert.ToString(vdblMFec), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.MDIC = Convert.ToDouble(Replace(Convert.ToString(vdblIdDicri), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.MFIC = Convert.ToDouble(Replace(Convert.ToString(vdblIdFicri), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.MDMIC = Convert.ToDouble(Replace(Convert.ToString(vdblMDmic), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.MDICRI = Convert.ToDouble(Replace(Convert.ToString(vdblMDicri), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.RDEC = Convert.ToDouble(Replace(Convert.ToString(txtDec.Text), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.RFEC = Convert.ToDouble(Replace(Convert.ToString(txtFec.Text), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.RDIC = Convert.ToDouble(Replace(Convert.ToString(vdblICmDic), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.RFIC = Convert.ToDouble(Replace(Convert.ToString(vdblICmFic), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.RDMIC = Convert.ToDouble(Replace(Convert.ToString(vdblICmDmic), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.RDICRI = Convert.ToDouble(Replace(Convert.ToString(vdblRICmDICRI), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.VDIC = Convert.ToDouble(Replace(Convert.ToString(vdblVDIC), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.VFIC = Convert.ToDouble(Replace(Convert.ToString(vdblVFIC), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.VDMIC = Convert.ToDouble(Replace(Convert.ToString(vdblVDMIC), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.VDICRI = Convert.ToDouble(Replace(Convert.ToString(vdblVDICRI), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
+                        vobjEntidadeIndicador.VCM = Convert.ToDouble(Replace(Convert.ToString(vdblVCM), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
                         vobjEntidadeIndicador.REGIAO = vstrRegiao
                         vobjEntidadeIndicador.TENSAO = vstrTensaoSigla
 
@@ -433,10 +433,10 @@ Partial Friend Class frmIndicadorContinuidade
                     vdblSobreTaxa = 0
                     vstrCodigoRessarcimento = String.Empty
                     If chkDicri.CheckState = System.Windows.Forms.CheckState.Unchecked Then
-                        If vdblVDIC > vdblVFIC And vdblVDIC > vdblVDMIC Then
+                        If vdblVDIC >= vdblVFIC And vdblVDIC >= vdblVDMIC Then
                             vstrCodigoRessarcimento = "9070000031"
                             vdblSobreTaxa = vdblVDIC
-                        ElseIf vdblVFIC > vdblVDIC And vdblVFIC > vdblVDMIC Then
+                        ElseIf vdblVFIC > vdblVDIC And vdblVFIC >= vdblVDMIC Then
                             vstrCodigoRessarcimento = "9070000034"
                             vdblSobreTaxa = vdblVFIC
                         ElseIf vdblVDMIC > vdblVDIC And vdblVDMIC > vdblVFIC Then
@@ -462,7 +462,7 @@ Partial Friend Class frmIndicadorContinuidade
                             vobjEntidadeSobreTaxa.CONS_ID = vlngConstIdRef
                             vobjEntidadeSobreTaxa.UNID_ID = vlngUnIdRef
                             vobjEntidadeSobreTaxa.CODIGO = vstrCodigoRessarcimento
-                            vobjEntidadeSobreTaxa.VALOR = Convert.ToDouble(Replace(Convert.ToString(vdblSobreTaxa), ",", "."))
+                            vobjEntidadeSobreTaxa.VALOR = Convert.ToDouble(Replace(Convert.ToString(vdblSobreTaxa), ",", "."), System.Globalization.CultureInfo.InvariantCulture)
                             vobjEntidadeSobreTaxa.REFERENCIA = vstrMesAnoRef
                             If Not lInsert(vobjEntidadeSobreTaxa) Then
                                 MessageBox.Show("Sobre Taxa não pode ser inserido!", "Confirmação de Alteração", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -477,7 +477,7 @@ Partial Friend Class frmIndicadorContinuidade
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: Processa_IP2", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
