@@ -7,6 +7,7 @@ Imports MetroFramework.Forms
 Imports MetroFramework.Controls
 
 Imports System.Data.SqlClient
+Imports System.Globalization
 
 Partial Class frmIndicadorContinuidade
     Inherits System.Windows.Forms.Form
@@ -294,25 +295,25 @@ Partial Class frmIndicadorContinuidade
             lobjIndicador.ZONA = astrZona
             lobjIndicador.LIVRO = astrLivro
             lobjIndicador.CONTA = astrConta
-            lobjIndicador.MDEC = Convert.ToDouble(Replace(Convert.ToString(adblMetaADec), ",", "."))
-            lobjIndicador.MFEC = Convert.ToDouble(Replace(Convert.ToString(adblMetaAFec), ",", "."))
-            lobjIndicador.MDIC = Convert.ToDouble(Replace(Convert.ToString(dblRdic), ",", "."))
-            lobjIndicador.MFIC = Convert.ToDouble(Replace(Convert.ToString(dblRfic), ",", "."))
+            lobjIndicador.MDEC = Convert.ToDouble(Replace(Convert.ToString(adblMetaADec), ",", "."), CultureInfo.InvariantCulture)
+            lobjIndicador.MFEC = Convert.ToDouble(Replace(Convert.ToString(adblMetaAFec), ",", "."), CultureInfo.InvariantCulture)
+            lobjIndicador.MDIC = Convert.ToDouble(Replace(Convert.ToString(dblRdic), ",", "."), CultureInfo.InvariantCulture)
+            lobjIndicador.MFIC = Convert.ToDouble(Replace(Convert.ToString(dblRfic), ",", "."), CultureInfo.InvariantCulture)
             ' DMIC and DICRI targets, results and amounts are always stored as zero by this
             ' routine.
             lobjIndicador.MDMIC = Convert.ToDouble(Replace(Convert.ToString(0), ",", "."))
             lobjIndicador.MDICRI = Convert.ToDouble(Replace(Convert.ToString(0), ",", "."))
-            lobjIndicador.RDEC = Convert.ToDouble(Replace(Convert.ToString(ldblRDEC), ",", "."))
-            lobjIndicador.RFEC = Convert.ToDouble(Replace(Convert.ToString(ldblRFEC), ",", "."))
-            lobjIndicador.RDIC = Convert.ToDouble(Replace(Convert.ToString(ldblRDIC), ",", "."))
-            lobjIndicador.RFIC = Convert.ToDouble(Replace(Convert.ToString(ldblRFIC), ",", "."))
+            lobjIndicador.RDEC = Convert.ToDouble(Replace(Convert.ToString(ldblRDEC), ",", "."), CultureInfo.InvariantCulture)
+            lobjIndicador.RFEC = Convert.ToDouble(Replace(Convert.ToString(ldblRFEC), ",", "."), CultureInfo.InvariantCulture)
+            lobjIndicador.RDIC = Convert.ToDouble(Replace(Convert.ToString(ldblRDIC), ",", "."), CultureInfo.InvariantCulture)
+            lobjIndicador.RFIC = Convert.ToDouble(Replace(Convert.ToString(ldblRFIC), ",", "."), CultureInfo.InvariantCulture)
             lobjIndicador.RDMIC = Convert.ToDouble(Replace(Convert.ToString(0), ",", "."))
             lobjIndicador.RDICRI = Convert.ToDouble(Replace(Convert.ToString(0), ",", "."))
-            lobjIndicador.VDIC = Convert.ToDouble(Replace(Convert.ToString(ldblVDICCons), ",", "."))
-            lobjIndicador.VFIC = Convert.ToDouble(Replace(Convert.ToString(ldblVFICCons), ",", "."))
+            lobjIndicador.VDIC = Convert.ToDouble(Replace(Convert.ToString(ldblVDICCons), ",", "."), CultureInfo.InvariantCulture)
+            lobjIndicador.VFIC = Convert.ToDouble(Replace(Convert.ToString(ldblVFICCons), ",", "."), CultureInfo.InvariantCulture)
             lobjIndicador.VDMIC = Convert.ToDouble(Replace(Convert.ToString(0), ",", "."))
             lobjIndicador.VDICRI = Convert.ToDouble(Replace(Convert.ToString(0), ",", "."))
-            lobjIndicador.VCM = Convert.ToDouble(Replace(Convert.ToString(ldblRcm), ",", "."))
+            lobjIndicador.VCM = Convert.ToDouble(Replace(Convert.ToString(ldblRcm), ",", "."), CultureInfo.InvariantCulture)
 
             ' If the insert fails, no surcharge is written, and the earlier delete has already
             ' removed the previous annual record.
@@ -372,7 +373,7 @@ Partial Class frmIndicadorContinuidade
                     lentSobreTaxa.CONS_ID = alngConsId
                     lentSobreTaxa.UNID_ID = alngUnidId
                     lentSobreTaxa.CODIGO = lstrCodST
-                    lentSobreTaxa.VALOR = Convert.ToDouble(Replace(Convert.ToString(ldblvlrsbt), ",", "."))
+                    lentSobreTaxa.VALOR = Convert.ToDouble(Replace(Convert.ToString(ldblvlrsbt), ",", "."), CultureInfo.InvariantCulture)
                     lentSobreTaxa.REFERENCIA = astrMesAno
 
                     If lInsert(lentSobreTaxa) = False Then
