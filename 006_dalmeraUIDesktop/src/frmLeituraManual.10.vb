@@ -57,7 +57,8 @@ Partial Friend Class frmLeituraManual
             End If
 
         Catch
-
+            MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: BuscaOcorrencia", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            BuscaOcorrencia = ""
         End Try
 
     End Function
@@ -85,7 +86,8 @@ Partial Friend Class frmLeituraManual
 
 
         Catch
-
+            lblInfo.Text = ""
+            MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: PreencheCombobox", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
 
@@ -201,9 +203,11 @@ Partial Friend Class frmLeituraManual
             objEntidade.UNID_ID = ocrId
 
             ' lUpdate catches repository errors and returns False instead of throwing.
-            lUpdate(objEntidade)
+            If Not lUpdate(objEntidade) Then
+                MessageBox.Show("Não foi possível gravar a leitura!", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End If
         Catch
-
+            MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: GravaParcial", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
