@@ -383,9 +383,9 @@ Partial Friend Class frmLeituraManual
                 ' indTest's month and year.
                 dtpLeituraAnt.Value = CDate(VB6.Format(CStr(DateAndTime.Day(indTest)) & "/" & VB6.Format(indTest, "mm/yyyy"), "dd/MM/yyyy"))
             Else
-                ' Otherwise the previous date takes the reading's own day, month and year, so
-                ' both pickers show the same date.
-                dtpLeituraAnt.Value = CDate(VB6.Format(CStr(dtpLeitura.Value.Day) & "/" & VB6.Format(dtpLeitura.Value, "MM/yyyy"), "dd/MM/yyyy"))
+                ' Otherwise the previous date takes the reading's own day with the month and
+                ' year of the previous month.
+                dtpLeituraAnt.Value = CDate(VB6.Format(CStr(dtpLeitura.Value.Day) & "/" & VB6.Format(indTest, "MM/yyyy"), "dd/MM/yyyy"))
             End If
 
         Catch excptError As Exception
@@ -601,7 +601,7 @@ Partial Friend Class frmLeituraManual
                             txtLeitAtualInjForaPonta.Text = .TextMatrix(.Row, ENUM_COLUNAS_ENTRADA_BD.L_ATUAL_INJ_FP)
                             txtResInjForaPonta.Text = .TextMatrix(.Row, ENUM_COLUNAS_ENTRADA_BD.RESID_INJ_FP)
                             txtkWhInjForaPonta.Text = .TextMatrix(.Row, ENUM_COLUNAS_ENTRADA_BD.KWH_INJ_FP)
-                            txtLeitAnterPonta.Focus()
+                            txtLeitAnterInjPonta.Focus()
                             '--------------------------------------------------------------
                             'GUARDANDO LINHA DO FLEXGRID SELECIONADO
                             '--------------------------------------------------------------
