@@ -462,6 +462,8 @@ Partial Friend Class frmLeituraManual
             ' An exception stops the loop at the failing row. Rows written before it remain
             ' written and are not undone.
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: EncheGradeUnidadeConsumidora" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            BarraProgresso(ProgressBar, lblPerc, lblInfo, 0, 1, "")
+            HabilitaCampo(True)
         End Try
     End Sub
 
