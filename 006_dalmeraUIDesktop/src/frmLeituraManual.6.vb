@@ -103,6 +103,7 @@ Partial Friend Class frmLeituraManual
                         oDTClone.Columns.Add("ULT_3_CONS", GetType(String))
                         oDTClone.Columns.Add("ROTA", GetType(String))
                     Else
+                        HabilitaCampo(True)
                         Exit Sub
                     End If
 
@@ -376,7 +377,9 @@ Partial Friend Class frmLeituraManual
 
         Catch ex As Exception
 
-            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            HabilitaCampo(True)
+            Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 0, 1, "")
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! " & vbCrLf & ex.Message, "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Sub
