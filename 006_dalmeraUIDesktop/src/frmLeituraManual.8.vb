@@ -15,7 +15,6 @@ Partial Friend Class frmLeituraManual
     ''' be calculated before the row is written.
     ''' </summary>
     Private Sub PreencherGrid()
-        Dim LinhaErro As Integer
         Try
 
             Dim BuscaKvarh As Boolean = False
@@ -199,6 +198,7 @@ Partial Friend Class frmLeituraManual
                     'Reponder com Não, Cancelar a operação de Leitura
                     Call MontarGrid()
                     mfgConsumos.Clear()
+                    iblnCarga = False
                     Exit Sub
                 End If
             End If
@@ -389,10 +389,10 @@ Partial Friend Class frmLeituraManual
                         Next
                     Else
                         ' Without a saved reading, a consumer connected less than 15 days before
-                        ' the reading date is dropped. Continue For also skips the progress step
-                        ' at proximo.
+                        ' the reading date is dropped. It still advances the progress step at
+                        ' proximo.
                         If DateDiff(DateInterval.Day, desde, EntidadeLeit.DT_LEIT) < 15 Then
-                            Continue For
+                            GoTo proximo
                         End If
                         ' The reading date falls before the reconnection date. The latest cut date
                         ' is then fetched, and the consumer is dropped when that cut happened
@@ -403,7 +403,7 @@ Partial Friend Class frmLeituraManual
                                                                          "WHERE `unid_id` = '" & UnidId & "' AND `cons_id` = '" & ConsId & "' ")
                             EntidadeLeit.DT_LEITANT = dtpLeituraAnt.Value
                             If ITens.DATA_CORTE < EntidadeLeit.DT_LEITANT Then
-                                Continue For
+                                GoTo proximo
                             End If
                         End If
                         ' With no saved reading, the row shows the consumer's stored last and
@@ -418,6 +418,9 @@ Partial Friend Class frmLeituraManual
                         strKvarhAtual = CStr(kvarh)
                         ocorrenc = 0
                         media = 0
+                        Verificado = False
+                        MediaCritica = False
+                        FotoEvidencia = 0
                         DescricaoOcorrencia = ""
                         'kwh reverso
                         LeituraAntReverso_pa = CStr(ult_leit_reverso)
@@ -487,9 +490,10 @@ Partial Friend Class frmLeituraManual
                         ' The call also fills mfgConsumos for the history columns below.
                         lngConsumoMedio = Math.Round(CalcMediaMensal(Zona, Livro, Conta, QtMes, ConsId, UnidId, intRetornoMedia, True, mfgConsumos), 0)
 
-                        ' lngLeitAnt and lngLeitAtual are declared outside the loop and only
-                        ' assigned when the text is not empty. An empty reading therefore leaves
-                        ' the number from the previous row in place.
+                        ' lngLeitAnt and lngLeitAtual are declared outside the loop, so they are
+                        ' reset to 0 and only assigned when the text is not empty.
+                        lngLeitAnt = 0
+                        lngLeitAtual = 0
                         If leitAnt <> "" Then
                             lngLeitAnt = leitAnt
                         End If
@@ -877,7 +881,10 @@ proximo:
             Next
 
         Catch ex As Exception
-            MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: PreencherGrid" & LinhaErro, "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            mfgLeitura.Redraw = True
+            mfgConsumos.Redraw = True
+            iblnCarga = False
+            MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: PreencherGrid", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 End Class
