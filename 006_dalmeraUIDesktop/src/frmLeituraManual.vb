@@ -63,8 +63,8 @@ Partial Friend Class frmLeituraManual
 			Cursor = Cursors.WaitCursor
 			Application.DoEvents()
 
-			' Fields stay disabled until the end of the Try; an exception skips the re-enabling
-			' and the cursor reset below.
+			' Fields stay disabled until the end of the Try; on an exception the Catch re-enables
+			' them and resets the cursor.
 			Me.HabilitaCampo(False)
 			Application.DoEvents()
 			lblInfo.Text = " Aguarde buscando as informações"
@@ -129,7 +129,9 @@ Partial Friend Class frmLeituraManual
 			chkpercentualbaixo.Text = "Abaixo dos " & (idblPercentual * 100) & "%"
 			chkLeituraZerada.Text = "Leitura Anterior ou" & vbCrLf & "Leitura Atual = 0"
 		Catch ex As Exception
-			MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+			Cursor = Cursors.Default
+			Me.HabilitaCampo(True)
+			MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! " & vbCrLf & ex.Message, "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
 		End Try
 	End Sub
 	Private Sub chkCortados_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles chkCortados.KeyPress
