@@ -94,9 +94,9 @@ Public Class frmLiberarFaturaMobileProcessamento
         Try
             Dim txt As TextBox = DirectCast(sender, TextBox)
 
-            ' Shows the number grouped by the current culture, e.g. 12345 as "12.345" under pt-BR.
+            ' Shows the number grouped by pt-BR, e.g. 12345 as "12.345".
             ' Plain Parse works because Enter already removed the separators.
-            txt.Text = If(String.IsNullOrWhiteSpace(txt.Text), "", Integer.Parse(txt.Text).ToString("N0"))
+            txt.Text = If(String.IsNullOrWhiteSpace(txt.Text), "", Integer.Parse(txt.Text).ToString("N0", cultura))
 
         Catch ex As Exception
             MessageBox.Show("Erro ao processar o campo: " & ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -107,6 +107,11 @@ Public Class frmLiberarFaturaMobileProcessamento
 #Region "btnBuscar_Click"
     Private Sub btnBuscar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnBuscar.Click
         Dim qry As String = ""
+
+        If String.IsNullOrWhiteSpace(txtNumeroFatura.Text) Then
+            MessageBox.Show("Informe o número da fatura!", "Atenção", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
 
         qry += " SELECT `nf`.`numnf`, " & vbCrLf
         qry += "        `nf`.`mesano`, " & vbCrLf
