@@ -10,7 +10,7 @@ Friend Class frmLocalizaCnae
 	Private Sub frmLocalizaCnae_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 		Try
 			' CarregaCnae catches its own errors, so a failed load leaves a partial or empty tree
-			' without this message.
+			' with its own message.
 			tevCnae.Nodes.Clear()
 			CarregaCnae()
 		Catch ex As Exception
@@ -35,8 +35,9 @@ Friend Class frmLocalizaCnae
 				' GetNodeCount(False) counts direct children only, so only leaf nodes are returned
 				' to the opener. With no selected node this throws and the error box is shown.
 				If .SelectedNode.GetNodeCount(False) = 0 Then
-					' The ID is read from txtIdCnae, and only a node mouse click sets it. Keyboard
-					' selection leaves whatever was clicked last, and a non-numeric value sends 0.
+					' The ID is copied from the selected node into txtIdCnae first, and a non-numeric
+					' value sends 0.
+					txtIdCnae.Text = CStr(.SelectedNode.Tag)
 					vfrmOld.SetaCnae(CInt(IIf(IsNumeric(txtIdCnae.Text), txtIdCnae.Text, 0)), "")
 					cmdFechar_Click(cmdFechar, New System.EventArgs())
 				End If
@@ -266,28 +267,28 @@ Friend Class frmLocalizaCnae
             Dim PrimeiraDescricao As String
             Dim vConta As Integer
             Dim vBuscaCnae As String
+            Dim vNos As New System.Collections.Generic.List(Of System.Windows.Forms.TreeNode)
 
             ' The Leave handlers pad each part to a fixed width, so "10", "1", "01", "00" join as
             ' "1010100". That is the part of a subclass key after "]".
             vBuscaCnae = txtLocalizaCodigoDivisao.Text & txtLocalizaCodigoGrupo.Text & txtLocalizaCodigoClasse.Text & txtLocalizaCodigoSubClasse.Text
 
             With tevCnae
-                ' Only root-level nodes from index 1 are scanned, and the loop continues after a
-                ' match.
-                For vConta = 1 To .Nodes.Count - 1
+                ' Nodes at every level are scanned, and the loop continues after a match.
+                ListaNos(.Nodes, vNos)
+                For vConta = 0 To vNos.Count - 1
                     ' Keeps the text after the first "]", which is the code digits without the
                     ' section prefix.
-                    PrimeiraDescricao = Mid(.Nodes(vConta).Name, InStr(1, .Nodes(vConta).Name, "]") + 1)
+                    PrimeiraDescricao = Mid(vNos(vConta).Name, InStr(1, vNos(vConta).Name, "]") + 1)
                     If PrimeiraDescricao = vBuscaCnae Then
-                        .Nodes(vConta).Expand()
-                        X = vConta
-                        Do While Not .Nodes(X).Parent Is Nothing
-                            .Nodes(X).Parent.Expand()
-                            If Not .Nodes(X).Parent Is Nothing Then
-                                X = .Nodes(X).Parent.Index
-                            End If
+                        vNos(vConta).Expand()
+                        Dim vNo As System.Windows.Forms.TreeNode = vNos(vConta)
+                        Do While Not vNo.Parent Is Nothing
+                            vNo.Parent.Expand()
+                            vNo = vNo.Parent
                         Loop
-                        Call tevCnae_NodeClick(tevCnae, New System.Windows.Forms.TreeNodeMouseClickEventArgs(tevCnae.SelectedNode, MouseButtons.None, 0, 0, 0))
+                        .SelectedNode = vNos(vConta)
+                        Call tevCnae_NodeClick(tevCnae, New System.Windows.Forms.TreeNodeMouseClickEventArgs(vNos(vConta), MouseButtons.None, 0, 0, 0))
                         ' Moving focus to the tree lets Enter there take the double-click path.
                         .Focus()
                     End If
@@ -297,6 +298,13 @@ Friend Class frmLocalizaCnae
         Catch ex As Exception
             MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
+    End Sub
+
+    Private Sub ListaNos(ByVal vNosOrigem As System.Windows.Forms.TreeNodeCollection, ByVal vLista As System.Collections.Generic.List(Of System.Windows.Forms.TreeNode))
+        For Each vNo As System.Windows.Forms.TreeNode In vNosOrigem
+            vLista.Add(vNo)
+            ListaNos(vNo.Nodes, vLista)
+        Next
     End Sub
 
     Private Sub frmLocalizaCnae_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
@@ -353,12 +361,12 @@ Friend Class frmLocalizaCnae
                     CodDescricao = Trim(IIf(IsDBNull(_tCNA.DESCRICAO), "", _tCNA.DESCRICAO))
                     Controle = Trim(IIf(IsDBNull(_tCNA.CONTROLE), "Interno", _tCNA.CONTROLE))
                     Secao = Trim(IIf(IsDBNull(_tCNA.SECAO), "A", _tCNA.SECAO))
-                    Divisao = Trim(IIf(IsDBNull(_tCNA.DIVISAO), "00", _tCNA.DIVISAO))
-                    Grupo = Trim(IIf(IsDBNull(_tCNA.GRUPO), "0", _tCNA.GRUPO))
-                    Classe = Trim(IIf(IsDBNull(_tCNA.CLASSE), "00", _tCNA.CLASSE))
-                    SubClasse = Trim(IIf(IsDBNull(_tCNA.SUBCLASSE), "00", _tCNA.SUBCLASSE))
+                    Divisao = Trim(IIf(IsDBNull(_tCNA.DIVISAO), "", _tCNA.DIVISAO))
+                    Grupo = Trim(IIf(IsDBNull(_tCNA.GRUPO), "", _tCNA.GRUPO))
+                    Classe = Trim(IIf(IsDBNull(_tCNA.CLASSE), "", _tCNA.CLASSE))
+                    SubClasse = Trim(IIf(IsDBNull(_tCNA.SUBCLASSE), "", _tCNA.SUBCLASSE))
 
-                    ' A DBNull field is replaced with a non-empty default. Only an empty string
+                    ' A DBNull level field becomes an empty string, and an empty string
                     ' drops a row to the next level down.
                     If SubClasse <> "" Then 'CONDIÇÃO PARA SUBCLASSE EXISTE
                         ' Keys chain upward. A section row with ID 5 and section C gets key
@@ -397,8 +405,8 @@ Friend Class frmLocalizaCnae
                             b = False
                         Else
                             ' Find searches every level and takes the first match. If no parent
-                            ' exists, the empty array makes the index throw, and the empty Catch
-                            ' ends the whole load with the tree only partly filled.
+                            ' exists, the empty array makes the index throw, and the Catch shows
+                            ' the error box and ends the whole load with the tree only partly filled.
                             Dim vPai As System.Windows.Forms.TreeNode = .Nodes.Find(PrimeiraDescricao, True)(0)
                             ' When CONTROLE is "Interno" or DBNull, the node gets the "fechado"
                             ' image; any other value gets "ponto".
@@ -411,6 +419,7 @@ Friend Class frmLocalizaCnae
                 Next
             End If
         Catch
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 End Class
