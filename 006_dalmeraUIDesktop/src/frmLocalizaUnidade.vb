@@ -630,9 +630,9 @@ Partial Friend Class frmLocalizaUnidade
                 ElseIf cmbOpcoes.SelectedIndex = 2 Then   ' ** Índice 2 (Código do Sócio)
 
                     If txtBusca.Text <> String.Empty Then
-                        ' A non-numeric code makes Convert.ToInt32 throw. The empty Catch at the
-                        ' end of this method then returns before CarregarGrid, so the previous
-                        ' rows stay on screen and no message is shown.
+                        ' A non-numeric code makes Convert.ToInt32 throw. The Catch at the end of
+                        ' this method then empties the grid before CarregarGrid runs, so the
+                        ' caller shows the no-results message.
                         objUCFaturamento.UNID_ID = Convert.ToInt32(txtBusca.Text)
                     Else
                         objUCFaturamento.UNID_ID = 0
@@ -829,7 +829,7 @@ Partial Friend Class frmLocalizaUnidade
 
                     If txtBusca.Text <> String.Empty Then
                         ' As with the "U" code search, non-numeric text throws here and the grid
-                        ' keeps its previous rows.
+                        ' is emptied.
                         objEntidade.MATRICULA = Convert.ToInt32(txtBusca.Text)
                     Else
                         objEntidade.MATRICULA = 0
@@ -1037,7 +1037,7 @@ Partial Friend Class frmLocalizaUnidade
 
 
         Catch ex As Exception
-
+            lvwLocalizaUnidades.Items.Clear()
         End Try
     End Sub
 
