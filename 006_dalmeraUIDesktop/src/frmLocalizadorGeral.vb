@@ -220,6 +220,7 @@ Friend Class frmLocalizadorGeral
     Private Sub cmdPesquisar_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdPesquisar.Click
 
         Dim entidadeConsulta As New entidadeLocalizadorGeral
+        Dim vEmAtualizacao As Boolean = False
         Dim repLocalizador As New repositorioLocalizadorGeral
 
         Try
@@ -242,12 +243,13 @@ Friend Class frmLocalizadorGeral
                 entidadeConsulta.TABLE_NAME = vTabela
             End If
 
+            vtQtdKey = 0
             lLixo = repLocalizador.Select(entidadeConsulta)
             For Each mQtations As entidadeLocalizadorGeral In lLixo
                 vQtdReg += 1
                 If (mQtations.COLUMN_KEY = "PRI") Or (mQtations.COLUMN_NAME = "id") Then
-                    vtQtdKey = vQtdReg
-                    vColKey(vQtdReg - 1) = Convert.ToInt32(vQtdReg)
+                    vtQtdKey += 1
+                    vColKey(vtQtdKey - 1) = vQtdReg
                 End If
             Next
 
@@ -260,8 +262,8 @@ Friend Class frmLocalizadorGeral
             If Len(txtFiltro.Text) > 0 Then
                 vFiltro = Trim(txtFiltro.Text)
 
-                vFiltro = Replace(vFiltro, " E ", " AND ")
-                vFiltro = Replace(vFiltro, " OU ", " OR ")
+                vFiltro = TrocaForaDeAspas(vFiltro, " E ", " AND ")
+                vFiltro = TrocaForaDeAspas(vFiltro, " OU ", " OR ")
                 vFiltro = Replace(vFiltro, " [ ] ", " BETWEEN ")
             End If
 
@@ -274,6 +276,7 @@ Friend Class frmLocalizadorGeral
 
             'OK pega resultado e joga no grid
             lvwDados.BeginUpdate()
+            vEmAtualizacao = True
             If lvwDados.Columns.Count <> dtbResultado_1.Columns.Count Then
                 lvwDados.Columns.Clear()
                 For Each lcolunas As DataColumn In dtbResultado_1.Columns
@@ -300,13 +303,25 @@ Friend Class frmLocalizadorGeral
             lvwDados.AutoResizeColumns(ColumnHeaderAutoResizeStyle.HeaderSize)
 
             lvwDados.EndUpdate()
+            vEmAtualizacao = False
 
             lblInformacao.Text = " Encontrado: " & vQtdReg & " registros."
 
         Catch ex As Exception
-            ' Não trata erro na pesquisa, caso for falo do BD
+            ' Erro na pesquisa, caso for falo do BD ou filtro inválido
+            If vEmAtualizacao Then lvwDados.EndUpdate()
+            lblInformacao.Text = String.Empty
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
+
+    Private Function TrocaForaDeAspas(ByVal pTexto As String, ByVal pDe As String, ByVal pPara As String) As String
+        Dim vPartes() As String = pTexto.Split("'"c)
+        For iParte As Integer = 0 To vPartes.Length - 1 Step 2
+            vPartes(iParte) = Replace(vPartes(iParte), pDe, pPara)
+        Next
+        Return String.Join("'", vPartes)
+    End Function
 
     Private Sub txtValor_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtValor.Enter
         Try
@@ -413,6 +428,7 @@ Friend Class frmLocalizadorGeral
             Next
 
         Catch ex As Exception
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
