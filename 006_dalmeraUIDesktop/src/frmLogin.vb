@@ -161,8 +161,8 @@ Public Class frmLogin
                             MyImpUndFaturas.Show()
                             Dispose()
                         End If
+                        Exit Sub
                     End If
-                    Exit Sub
                 ElseIf LCase(strUsuarioIni) = "selteza" And strSenhaIni = vSenha_selteza Then
                     vObjUsuario.ID = 999
                     vObjUsuario.LOGIN = "selteza"
@@ -202,8 +202,8 @@ Public Class frmLogin
                             MyImpUndFaturas.Show()
                             Dispose()
                         End If
+                        Exit Sub
                     End If
-                    Exit Sub
                 Else
                     vObjUsuario.LOGIN = strUsuarioIni
                     vValidarUsuario = vRepositorioUsuário.Select(vObjUsuario)
@@ -352,7 +352,8 @@ Public Class frmLogin
             '---Login vindo do Controle de Projetos
             If parametro <> "" And supportParameters = "" Then
                 txtUsuario.Text = vUsuario.LOGIN
-                txtSenha.Text = Crypt(vUsuario.SENHA)
+                ' The built-in accounts keep their password plain; a user's comes crypted from the table.
+                txtSenha.Text = IIf(vUsuario.SENHA = vSenha_admin Or vUsuario.SENHA = vSenha_selteza, vUsuario.SENHA, Crypt(vUsuario.SENHA))
                 btEntrar.PerformClick()
             End If
 
