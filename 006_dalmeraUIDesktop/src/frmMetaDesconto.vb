@@ -98,6 +98,7 @@ Public Class frmMetaDesconto
                 For Each dr As DataRow In dt.Rows
 
                     Dias = 0
+                    DataLigacao = ""
 
                     Zona = IIf(IsDBNull(dr("zona")), "", dr("zona"))
                     Livro = IIf(IsDBNull(dr("livro")), "", dr("livro"))
@@ -110,7 +111,7 @@ Public Class frmMetaDesconto
                     Ocorrencia = IIf(IsDBNull(dr("ocorrencia")), 0, dr("ocorrencia"))
                     Dias = IIf(IsDBNull(dr("dias")), 1, dr("dias"))
                     Classe = IIf(IsDBNull(dr("codclas")), "", dr("codclas"))
-                    Consumo_referencia_propor = Arredondar(((Consumo_faturado / Dias) * 30), 2)
+                    Consumo_referencia_propor = Arredondar(((Consumo_faturado / If(Dias = 0, 1, Dias)) * 30), 2)
 
                     ' BUSCA DATA DA LIGACÃO DA UC
                     Query = ""
@@ -124,7 +125,7 @@ Public Class frmMetaDesconto
 
                     If dt1.Rows.Count > 0 Then
                         For Each dr1 As DataRow In dt1.Rows
-                            DataLigacao = IIf(IsDBNull(dr1("data_ligacao")), 0, dr1("data_ligacao"))
+                            DataLigacao = IIf(IsDBNull(dr1("data_ligacao")), "", dr1("data_ligacao"))
                         Next
                     End If
 
@@ -194,6 +195,8 @@ Public Class frmMetaDesconto
             Me.lblInfoF.Text = "Consumo Faturado 09/2021 a 12/2021.... "
             Me.lblInfoF.Refresh()
 
+            AnoMesFat = Support.Format(Me.dtpFaturas.Value, "YYYYMM")
+
             Query = ""
             Query &= "SELECT `zona`, " & vbNewLine
             Query &= "       `livro`, " & vbNewLine
@@ -251,7 +254,7 @@ Public Class frmMetaDesconto
                     Consumo_apurado = Arredondar(IIf(IsDBNull(dr("consumo_faturado")), 0, dr("consumo_faturado")), 2)
                     Dias_apurado = IIf(IsDBNull(dr("dias")), 1, dr("dias"))
 
-                    Consumo_apurado_propor = Arredondar(((Consumo_apurado / Dias_apurado) * 30), 2)
+                    Consumo_apurado_propor = Arredondar(((Consumo_apurado / If(Dias_apurado = 0, 1, Dias_apurado)) * 30), 2)
 
                     If Dias_apurado = 0 Then
                         Dias_apurado = 1
@@ -265,9 +268,10 @@ Public Class frmMetaDesconto
                     Query &= "     `Consumo_apurado_propor` = " & Replace(Consumo_apurado_propor, ",", ".") & vbNewLine
                     Query &= " WHERE `cons_id`  = " & Cons_id & " "
                     Query &= " AND `unid_id` = " & Unid_id & " "
-                    Query &= " AND `zona` = " & Zona & ""
-                    Query &= " AND `livro` = " & Livro & ""
-                    Query &= " AND `conta` = " & Conta & ""
+                    Query &= " AND `zona` = '" & Zona & "'"
+                    Query &= " AND `livro` = '" & Livro & "'"
+                    Query &= " AND `conta` = '" & Conta & "'"
+                    Query &= " AND `mesano` = " & AnoMesFat & ""
 
                     ' EXECUTAR
                     objExecAtualizaBancoDados.QUERY_NAME = Query
@@ -365,9 +369,10 @@ Public Class frmMetaDesconto
                     Query &= "     `Participa` = '" & strParticipa & "'" & vbNewLine
                     Query &= " WHERE `cons_id`  = " & Cons_id & " "
                     Query &= " AND `unid_id` = " & Unid_id & " "
-                    Query &= " AND `zona` = " & Zona & ""
-                    Query &= " AND `livro` = " & Livro & ""
-                    Query &= " AND `conta` = " & Conta & ""
+                    Query &= " AND `zona` = '" & Zona & "'"
+                    Query &= " AND `livro` = '" & Livro & "'"
+                    Query &= " AND `conta` = '" & Conta & "'"
+                    Query &= " AND `mesano` = " & AnoMesFat & ""
 
                     ' EXECUTAR
                     objAtualizaBancoDados.QUERY_NAME = Query
