@@ -1,6 +1,6 @@
 Public Class frmMotivoConvenios
     Private Sub cmdok_Click(sender As Object, e As EventArgs) Handles cmdok.Click
-        If Len(txtMotivo.Text) < 3 Then
+        If Len(Trim(txtMotivo.Text)) < 3 Then
             MsgBox("Campo motivo obrigatório, favor informar !", MsgBoxStyle.Information, "Aviso")
             Exit Sub
         End If
