@@ -1,5 +1,6 @@
 Imports dalmera.ENTIDADE
 Imports dalmera.BLL.Repositorio
+Imports System.Diagnostics
 
 Public Class frmMySqlBackUp
 
@@ -91,7 +92,9 @@ Public Class frmMySqlBackUp
                 Exit Sub
             End If
 
-            openDialog.ShowDialog()
+            If openDialog.ShowDialog() <> DialogResult.OK Then
+                Exit Sub
+            End If
 
             If openDialog.SelectedPath = String.Empty Then
                 Exit Sub
@@ -118,9 +121,15 @@ Public Class frmMySqlBackUp
             ' The path is quoted because the file name itself contains spaces.
             vstrComandoBackup = vstrComandoBackup & " --result-file=" & Chr(34) & vstrDirectorioSql & Chr(34)
 
-            ' Wait = True blocks here until mysqldump exits, so the message below comes only after
+            ' WaitForExit blocks here until mysqldump exits, so the message below comes only after
             ' the process ends.
-            Shell(vstrComandoBackup, AppWinStyle.Hide, True)
+            Using vProcesso As Process = Process.Start(New ProcessStartInfo("mysqldump.exe", vstrComandoBackup.Substring("mysqldump.exe ".Length)) With {.WindowStyle = ProcessWindowStyle.Hidden})
+                vProcesso.WaitForExit()
+                If vProcesso.ExitCode <> 0 Then
+                    MessageBox.Show("Não foi possível realizar o back-up do banco de dados.", "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Exit Sub
+                End If
+            End Using
 
             MessageBox.Show("Back-up realizado com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
@@ -179,6 +188,7 @@ Public Class frmMySqlBackUp
             End If
 
         Catch ex As Exception
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
 
