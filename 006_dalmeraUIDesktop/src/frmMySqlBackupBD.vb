@@ -116,6 +116,11 @@ Public Class frmMySqlBackupBD
         End Try
     End Sub
 
+    Private Sub frmMySqlBackupBD_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+        'libera a fonte usada no desenho
+        If Not vMyFont Is Nothing Then vMyFont.Dispose()
+    End Sub
+
     'METODOS
     Private Sub lClose()
         Try
@@ -137,6 +142,18 @@ Public Class frmMySqlBackupBD
         ' example, C:\bk\ becomes "C:\bk\\".
         vstrTexto = System.Text.RegularExpressions.Regex.Replace(vstrTexto, "(\\+)$", "$1$1")
         Return """" & vstrTexto & """"
+    End Function
+
+    'executa o comando (programa seguido dos argumentos), aguarda o término e devolve o código de saída
+    Private Function lExecutar(ByVal vstrComando As String) As Int32
+        Dim vintPos As Int32 = vstrComando.IndexOf(" ")
+        Dim vInfo As New System.Diagnostics.ProcessStartInfo(vstrComando.Substring(0, vintPos), vstrComando.Substring(vintPos + 1))
+        vInfo.UseShellExecute = False
+        vInfo.CreateNoWindow = True
+        Using vProcesso As System.Diagnostics.Process = System.Diagnostics.Process.Start(vInfo)
+            vProcesso.WaitForExit()
+            Return vProcesso.ExitCode
+        End Using
     End Function
 
     Private Sub lBackupBD()
@@ -181,9 +198,9 @@ Public Class frmMySqlBackupBD
             ' quoted form -p"x" reaches the tool as -px. The table setting is not quoted, so it
             ' can list several names separated by spaces.
             vstrCmdBackUp = "mysqldump.exe -h " & lArgumento(vMySqlHostName) & " -P " & lArgumento(CStr(vMySqlPort)) & " -u " & lArgumento(vMySqlUserName) & " -p" & lArgumento(vMySqlPassWord) & " -R --skip-lock-tables " & System.Configuration.ConfigurationManager.AppSettings("table_lc") & " --result-file=" & lArgumento(txtCaminhoBackup.Text & "\lc_" & UCase(vstrNomeEmpresa) & "_" & Format(Now, "yyyyMMdd HHmmss") & ".sql")
-            ' Wait=True blocks the UI thread until mysqldump exits, which is why Refresh is called
+            ' The call blocks the UI thread until mysqldump exits, which is why Refresh is called
             ' before each run.
-            Shell(vstrCmdBackUp, AppWinStyle.Hide, True)
+            If lExecutar(vstrCmdBackUp) <> 0 Then Throw New ApplicationException("mysqldump")
             vstrCmdBackUp = String.Empty
 
             intBancoAtual = 2
@@ -191,7 +208,7 @@ Public Class frmMySqlBackupBD
             Me.Refresh()
 
             vstrCmdBackUp = "mysqldump.exe -h " & lArgumento(vMySqlHostName) & " -P " & lArgumento(CStr(vMySqlPort)) & " -u " & lArgumento(vMySqlUserName) & " -p" & lArgumento(vMySqlPassWord) & " -R --skip-lock-tables " & System.Configuration.ConfigurationManager.AppSettings("table_selteza") & " --result-file=" & lArgumento(txtCaminhoBackup.Text & "\selteza_" & UCase(vstrNomeEmpresa) & "_" & Format(Now, "yyyyMMdd HHmmss") & ".sql")
-            Shell(vstrCmdBackUp, AppWinStyle.Hide, True)
+            If lExecutar(vstrCmdBackUp) <> 0 Then Throw New ApplicationException("mysqldump")
             vstrCmdBackUp = String.Empty
 
             intBancoAtual = 3
@@ -199,7 +216,7 @@ Public Class frmMySqlBackupBD
             Me.Refresh()
 
             vstrCmdBackUp = "mysqldump.exe -h " & lArgumento(vMySqlHostName) & " -P " & lArgumento(CStr(vMySqlPort)) & " -u " & lArgumento(vMySqlUserName) & " -p" & lArgumento(vMySqlPassWord) & " -R --skip-lock-tables " & System.Configuration.ConfigurationManager.AppSettings("table_fat") & " --result-file=" & lArgumento(txtCaminhoBackup.Text & "\fatf_" & UCase(vstrNomeEmpresa) & "_" & Format(Now, "yyyyMMdd HHmmss") & ".sql")
-            Shell(vstrCmdBackUp, AppWinStyle.Hide, True)
+            If lExecutar(vstrCmdBackUp) <> 0 Then Throw New ApplicationException("mysqldump")
             vstrCmdBackUp = String.Empty
 
             intBancoAtual = 4
@@ -208,7 +225,7 @@ Public Class frmMySqlBackupBD
             ' This database uses its own host, user and password from the config, but the same
             ' port as the others.
             vstrCmdBackUp = "mysqldump.exe -h " & lArgumento(System.Configuration.ConfigurationManager.AppSettings("server_fatonline")) & " -P " & lArgumento(CStr(vMySqlPort)) & " -u " & lArgumento(System.Configuration.ConfigurationManager.AppSettings("u_fatonline")) & " -p" & lArgumento(System.Configuration.ConfigurationManager.AppSettings("p_fatonline")) & " -R --skip-lock-tables " & System.Configuration.ConfigurationManager.AppSettings("table_fatonline") & " --result-file=" & lArgumento(txtCaminhoBackup.Text & "\fatf_online_" & UCase(vstrNomeEmpresa) & "_" & Format(Now, "yyyyMMdd HHmmss") & ".sql")
-            Shell(vstrCmdBackUp, AppWinStyle.Hide, True)
+            If lExecutar(vstrCmdBackUp) <> 0 Then Throw New ApplicationException("mysqldump")
             vstrCmdBackUp = String.Empty
 
             intBancoAtual = 5
@@ -216,7 +233,8 @@ Public Class frmMySqlBackupBD
             Me.Refresh()
             MessageBox.Show("Backup concluído com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
-            ' Any failure ends the run with no message, and the icons stay at the step reached.
+            ' Any failure ends the run with a message, and the icons stay at the step reached.
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End Try
     End Sub
