@@ -167,12 +167,14 @@ Public Class frmMySqlConfig
                     ' value makes DeleteValue throw, which skips the remaining deletes and the
                     ' reload.
                     myReg.DeleteValue(cmbConexoes.SelectedItem)
+                    myReg.Close()
 
                     myReg = My.Computer.Registry.CurrentUser.OpenSubKey(keyValue & "conexoes\detalhes\", True)
                     myReg.DeleteValue(cmbConexoes.SelectedItem & ";Host")
                     myReg.DeleteValue(cmbConexoes.SelectedItem & ";User")
                     myReg.DeleteValue(cmbConexoes.SelectedItem & ";Pass")
                     myReg.DeleteValue(cmbConexoes.SelectedItem & ";Port")
+                    myReg.Close()
 
                     ' The reload drops the selection, so the fields are cleared explicitly below.
                     CarregaConexoes()
@@ -287,6 +289,7 @@ Public Class frmMySqlConfig
                 For Each valueName As String In myReg.GetValueNames
                     cmbConexoes.Items.Add(valueName)
                 Next
+                myReg.Close()
             End If
         Catch ex As Exception
         End Try
@@ -304,12 +307,14 @@ Public Class frmMySqlConfig
             '=> Apaga chave anterior.
             myReg = My.Computer.Registry.CurrentUser.OpenSubKey(keyValue & "conexoes\", True)
             myReg.DeleteValue(pNomeAnterior)
+            myReg.Close()
 
             myReg = My.Computer.Registry.CurrentUser.OpenSubKey(keyValue & "conexoes\detalhes\", True)
             myReg.DeleteValue(pNomeAnterior & ";Host")
             myReg.DeleteValue(pNomeAnterior & ";User")
             myReg.DeleteValue(pNomeAnterior & ";Pass")
             myReg.DeleteValue(pNomeAnterior & ";Port")
+            myReg.Close()
 
             '=> Cria Chave Nova.
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\" & keyValue & "conexoes", pNomeNovo, "", RegistryValueKind.String)

@@ -93,6 +93,8 @@ Public Class frmMySqlConfigEdit
             Return False
         Catch ex As Exception
             Return False ' Nunca Existiu
+        Finally
+            If Not Key Is Nothing Then Key.Close()
         End Try
     End Function
 
