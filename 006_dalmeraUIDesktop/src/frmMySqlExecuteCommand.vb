@@ -301,12 +301,12 @@ Friend Class frmMySqlExecuteCommand
                         For iInt = 0 To lvwDados.Columns.Count - 1
                             If iInt = 0 Then
                                 ' An empty value is written as a single space between the quotes.
-                                strLinha = strLinha & Chr(34) & IIf(String.IsNullOrEmpty(itmItem.Text), " ", itmItem.Text) & Chr(34) & ";"
+                                strLinha = strLinha & Chr(34) & IIf(String.IsNullOrEmpty(itmItem.Text), " ", Replace(itmItem.Text, Chr(34), Chr(34) & Chr(34))) & Chr(34) & ";"
 
                             Else
                                 ' SubItems(0) is the item's own text, so SubItems(iInt) lines up
                                 ' with column iInt as filled in ComandoConecta.
-                                strLinha = strLinha & Chr(34) & IIf(String.IsNullOrEmpty(itmItem.SubItems(iInt).Text), " ", itmItem.SubItems(iInt).Text) & Chr(34) & ";"
+                                strLinha = strLinha & Chr(34) & IIf(String.IsNullOrEmpty(itmItem.SubItems(iInt).Text), " ", Replace(itmItem.SubItems(iInt).Text, Chr(34), Chr(34) & Chr(34))) & Chr(34) & ";"
                             End If
                         Next
                         PrintLine(iInt2, strLinha)
@@ -322,6 +322,8 @@ Friend Class frmMySqlExecuteCommand
             End If
             Call LigDes(True)
         Catch ex As Exception
+            Call LigDes(True)
+            If iInt2 > 0 Then FileClose(iInt2)
             MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -342,20 +344,21 @@ Friend Class frmMySqlExecuteCommand
             ' Clear removes both items and columns, so the column-count test in ComandoConecta
             ' rebuilds the headers whenever the result has any column.
             lvwDados.Clear()
-            ' Each keyword is a plain substring test on the upper-cased text. SELECT adds 1, and
+            ' SELECT is a plain substring test on the upper-cased text, and INSERT INTO, UPDATE
+            ' and DELETE must stand as whole words. SELECT adds 1, and
             ' INSERT INTO, UPDATE and DELETE add 2 each. Only a text with SELECT and none of the
             ' others scores exactly 1 and fills the grid. "INSERT INTO ... SELECT" scores 3 and is
             ' executed. A text with none of them scores 0, and nothing runs.
             If CBool(InStr(1, UCase(txtComando.Text), "SELECT") > 0) = True Then
                 sinTipoExecucao += 1
             End If
-            If CBool(InStr(1, UCase(txtComando.Text), "INSERT INTO") > 0) = True Then
+            If System.Text.RegularExpressions.Regex.IsMatch(UCase(txtComando.Text), "\bINSERT INTO\b") Then
                 sinTipoExecucao += 2
             End If
-            If CBool(InStr(1, UCase(txtComando.Text), "UPDATE") > 0) = True Then
+            If System.Text.RegularExpressions.Regex.IsMatch(UCase(txtComando.Text), "\bUPDATE\b") Then
                 sinTipoExecucao += 2
             End If
-            If CBool(InStr(1, UCase(txtComando.Text), "DELETE") > 0) = True Then
+            If System.Text.RegularExpressions.Regex.IsMatch(UCase(txtComando.Text), "\bDELETE\b") Then
                 sinTipoExecucao += 2
             End If
             Select Case sinTipoExecucao
@@ -539,6 +542,8 @@ Friend Class frmMySqlExecuteCommand
             lblLog.Text = String.Empty
             lblLog.Refresh()
         Catch ex As Exception
+            lblLog.Text = String.Empty
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Sub
@@ -556,6 +561,7 @@ Friend Class frmMySqlExecuteCommand
             lblLog.Text = " Registros afetados "
 
         Catch ex As Exception
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Sub
@@ -565,7 +571,7 @@ Friend Class frmMySqlExecuteCommand
 	''' the result's columns.
 	''' </summary>
 	Private Sub ComandoConecta(ByVal astrSql As String)
-		    Dim sinContItem As Short
+		    Dim sinContItem As Integer
 
 		    Dim itmItem As ListViewItem
 		    Dim clmColuna As DataColumn
@@ -613,6 +619,8 @@ Friend Class frmMySqlExecuteCommand
             lblLog.Text = " Encontrado: " & sinContItem & " registros."
 
         Catch ex As Exception
+            lblLog.Text = String.Empty
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Sub
