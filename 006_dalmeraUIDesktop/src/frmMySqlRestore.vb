@@ -125,11 +125,14 @@ Public Class frmMySqlRestore
 					' input and WaitForExit never returns.
 					restoreProcess.StandardInput.Close()
 					restoreProcess.WaitForExit()
+					If restoreProcess.ExitCode <> 0 Then
+						Throw New InvalidOperationException("O mysql terminou com o código " & restoreProcess.ExitCode.ToString() & ".")
+					End If
 				End Using
 				MessageBox.Show("Back-Up restaurado com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
 			End If
 		Catch ex As Exception
-
+			MessageBox.Show("Não foi possível restaurar o Back-Up." & vbCrLf & vbCrLf & ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
 		End Try
 	End Sub
 
