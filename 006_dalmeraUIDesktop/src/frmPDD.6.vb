@@ -110,6 +110,8 @@ Partial Friend Class FrmPDD
         Catch ex As Exception
             ' Inside this Catch, Err.Description carries the message of the caught exception.
             MessageBox.Show("Ocorreu o Erro: " + Err.Description + " - Rotina: lPrint", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+        Finally
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
