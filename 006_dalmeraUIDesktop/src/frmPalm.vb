@@ -208,7 +208,7 @@ Friend Class frmPalm
 			lvList = lsvRotas
 
 			With lvList
-				If .Items(0).Checked = True Then
+				If .Items.Count > 0 Then
 					' Starts at 1 to skip "Todas as rotas". With "0012" and "0034" checked, the
 					' result is ' AND LEFT(rota,4) IN ("0012","0034") '. With nothing checked, it
 					' returns "".
@@ -423,10 +423,6 @@ Friend Class frmPalm
 
 			lblInfo.Text = " Preparando banco de dados..."
 
-			' Runs before the route check, so the staging rows are gone even when the export then
-			' stops because no route was chosen.
-			lDelete(objEntidadeConsumiPalm)
-
 			lstrFiltroRotas = MontaFiltroRotas()
 
 			' Only the emptiness of the filter is tested here.
@@ -438,24 +434,33 @@ Friend Class frmPalm
 				Exit Sub
 			Else
 
+                ' The staging table is cleared only once at least one route was chosen.
+                lDelete(objEntidadeConsumiPalm)
+
                 ' Index 0 of the due-day list is taken as no due-day filter.
                 If cbxDiaVencU.SelectedIndex > 0 Then
                     objEntidadeUCFaturamento.DIAVENC = cbxDiaVencU.Text
                 End If
 
+                Dim lstrFiltroSituacao As String = ""
+
                 'Filtra de acordo com Desligados
                 If chkDesligados.CheckState = CheckState.Unchecked Then
-                    objEntidadeUCFaturamento.SITUACAO = "'D'"
+                    lstrFiltroSituacao = lstrFiltroSituacao & ",'D'"
                 End If
 
                 'Filtra de acordo com Cortados
                 If chkCortados.CheckState = CheckState.Unchecked Then
-                    objEntidadeUCFaturamento.SITUACAO = "'C'"
+                    lstrFiltroSituacao = lstrFiltroSituacao & ",'C'"
                 End If
 
                 'Filtra de acordo com Desativados
                 If chkInativos.CheckState = CheckState.Unchecked Then
-                    objEntidadeUCFaturamento.SITUACAO = "'I'"
+                    lstrFiltroSituacao = lstrFiltroSituacao & ",'I'"
+                End If
+
+                If Len(lstrFiltroSituacao) > 0 Then
+                    objEntidadeUCFaturamento.SITUACAO = Mid(lstrFiltroSituacao, 2)
                 End If
 
                 ' For one company code, ROTA carries a sort on the last 6 characters of the route;
@@ -500,6 +505,11 @@ Friend Class frmPalm
 
                         lstrMsg = "rota"
                         lstrRota = Trim(IIf(IsDBNull(objEntidadeUCFaturamento.ROTA), "", objEntidadeUCFaturamento.ROTA))
+                        ' Only the units of the routes checked in the list are exported.
+                        If InStr(lstrFiltroRotas, """" & Microsoft.VisualBasic.Compatibility.VB6.Format(IIf(lstrRota = "", "0", Microsoft.VisualBasic.Left(lstrRota, 4)), "0000") & """") = 0 Then
+                            Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 1, 0, "")
+                            Continue For
+                        End If
 
                         lstrMsg = "ultima leitura"
                         ' Val reads only a dot as the decimal point and stops at the first other
@@ -611,7 +621,7 @@ Friend Class frmPalm
                 lblInfo.Refresh()
             End If
         Catch ex As Exception
-
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -712,6 +722,8 @@ Friend Class frmPalm
                     Dim lstrTemp1 As String = Trim(IIf(IsDBNull(objeCURSORConsumoXLM.KVARHATUAL), 0, objeCURSORConsumoXLM.KVARHATUAL))
                     dblKVARHATUAL = CDbl(IIf(IsNumeric(lstrTemp1), lstrTemp1, 0))
 
+                    intMsgConsId = 0
+                    intMsgUnidId = 0
                     Call BuscaConsIdUnidId(lstrZona, lstrLivro, lstrConta, intMsgConsId, intMsgUnidId, lstrMsgNome, lstrMsgEnd, lstrMsgCidade)
 
                     ' The average flag is looked up from the occurrence code the collector
@@ -787,7 +799,7 @@ Friend Class frmPalm
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
