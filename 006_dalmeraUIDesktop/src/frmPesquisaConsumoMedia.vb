@@ -25,6 +25,11 @@ Public Class frmPesquisaConsumoMedia
         entAtualizaBancoDados.QUERY_NAME = QUERY_NAME_STR_SQL
         dt = repAtualizaBancoDados.Consultar(entAtualizaBancoDados)
 
+        ' Item inicial que representa todas as rotas
+        Dim rowSelecione As DataRow = dt.NewRow()
+        rowSelecione("rota") = "Selecione..."
+        dt.Rows.InsertAt(rowSelecione, 0)
+
         ' Crie um BindingSource
         Dim bindingSource As New BindingSource()
         bindingSource.DataSource = dt
@@ -139,6 +144,7 @@ LEFT JOIN `uc_faturamento` `uc` ON `leitmensal`.`zona` = `uc`.`zona` AND `leitme
         frmBarraProgresso.Label2.Text = "Processando os dados do período informado ..."
         AddHandler frmBarraProgresso.FormClosed, AddressOf frmBarraProgresso_FormClosed
         frmBarraProgresso.ShowDialog()
+        frmBarraProgresso.Dispose()
 
     End Sub
 
