@@ -78,11 +78,12 @@ Public Class frmPesquisaSimples
 
             qResults = repositorioLocalizadorGeral.Select(entidadeLocalizadorGeral)
 
+            vtQtdKey = 0
             For Each xCol As dalmera.ENTIDADE.entidadeLocalizadorGeral In qResults
                 vReturn = vReturn + 1
                 If xCol.COLUMN_KEY = "PRI" Or xCol.COLUMN_NAME = "id" Or xCol.COLUMN_NAME = "num" Then
-                    vtQtdKey = vReturn
-                    vColKey(vReturn - 1) = Convert.ToInt32(vReturn)
+                    vtQtdKey = vtQtdKey + 1
+                    vColKey(vtQtdKey - 1) = Convert.ToInt32(vReturn)
                 End If
             Next
 
@@ -162,11 +163,12 @@ Public Class frmPesquisaSimples
 
             mResults = repositorioLocalizadorGeral.Select(entidadeLocalizadorGeral)
 
+            vtQtdKey = 0
             For Each xCol As dalmera.ENTIDADE.entidadeLocalizadorGeral In mResults
                 vReturn = vReturn + 1
                 If xCol.COLUMN_KEY = "PRI" Or xCol.COLUMN_NAME = "id" Or xCol.COLUMN_NAME = "num" Then
-                    vtQtdKey = vReturn
-                    vColKey(vReturn - 1) = Convert.ToInt32(vReturn)
+                    vtQtdKey = vtQtdKey + 1
+                    vColKey(vtQtdKey - 1) = Convert.ToInt32(vReturn)
                 End If
             Next
 
@@ -330,21 +332,21 @@ Public Class frmPesquisaSimples
             Else
                 vQuery = vQuery & " "
             End If
+            If Not vGroupBy = "" Then
+                vQuery = vQuery & " GROUP BY " & vGroupBy
+            Else
+                vQuery = vQuery & " "
+            End If
             If Not vOrderBy = "" Then
                 vQuery = vQuery & " ORDER BY " & vOrderBy
             Else
                 vQuery = vQuery & " ORDER BY 1 ASC "
             End If
-            If Not vGroupBy = "" Then
-                vQuery = vQuery & vGroupBy
-            Else
-                vQuery = vQuery & " "
-            End If
 
             Return vQuery
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Function
     Public Sub SetParametros(ByVal astrTabela As String, ByVal astrNomeTitulo As String, ByVal afrmQuemChama As System.Windows.Forms.Form, Optional ByVal astrColumn As String = "", Optional ByVal astrFilter As String = "", Optional ByVal astrOrderBy As String = "", Optional ByVal astrGroupBy As String = "")
