@@ -136,6 +136,10 @@ Friend Class frmPreencherEnderecos
                     strRegistro = Trim(andeTabela.Text)
                     avntResultado = Split(strRegistro, ",")
                     vLogra = avntResultado(0)
+                    vBairro = Split(Trim(andeTabela.Parent.Text), ",")(0)
+                    vDistrito = Split(Trim(andeTabela.Parent.Parent.Text), ",")(0)
+                    vMunic = Trim(CStr(Split(Trim(andeTabela.Parent.Parent.Parent.Text), ",")(0)))
+                    vUF = Trim(CStr(Split(Trim(andeTabela.Parent.Parent.Parent.Parent.Text), ",")(2)))
                     CarregaAllGlobal(CStr(vLogra))
 
             End Select
@@ -216,6 +220,8 @@ Friend Class frmPreencherEnderecos
             End If
             Exit Sub
         Catch excecao As Exception
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", _
+                             MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -245,6 +251,8 @@ Friend Class frmPreencherEnderecos
             End If
             Exit Sub
         Catch excecao As Exception
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", _
+                             MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -274,6 +282,8 @@ Friend Class frmPreencherEnderecos
             End If
             Exit Sub
         Catch excecao As Exception
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", _
+                             MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -303,6 +313,8 @@ Friend Class frmPreencherEnderecos
             End If
             Exit Sub
         Catch excecao As Exception
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", _
+                             MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -334,6 +346,8 @@ Friend Class frmPreencherEnderecos
             End If
             Exit Sub
         Catch excecao As Exception
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", _
+                             MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -358,9 +372,9 @@ Friend Class frmPreencherEnderecos
             strQuery = strQuery & " BAIRRO   AS B, "
             strQuery = strQuery & " LOGRA    AS L  "
             strQuery = strQuery & " WHERE 1 = 1 "
-            ' Each code comes from the last node clicked at its level, not from this street's own
-            ' parents in the tree. CLng raises on non-numeric text, and the empty Catch then
-            ' leaves the fields as they were.
+            ' Each code comes from this street's own parents in the tree. CLng raises on
+            ' non-numeric text, and the Catch then shows a message and leaves the fields as they
+            ' were.
             strQuery = strQuery & " AND L.COD = " & CLng(vLogra)
             strQuery = strQuery & " AND B.COD = " & CLng(vBairro)
             strQuery = strQuery & " AND D.COD = " & CLng(vDistrito)
@@ -401,6 +415,8 @@ Friend Class frmPreencherEnderecos
 
             Exit Sub
         Catch excecao As Exception
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", _
+                             MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 End Class
