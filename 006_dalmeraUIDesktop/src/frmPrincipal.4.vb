@@ -786,9 +786,12 @@ Partial Public Class frmPrincipal
             frm.pMensagem = "Processando baixas de QRCode de faturas mobile pagas por boleto ..."
             frm.Label2.Text = "Processando baixas de QRCode de faturas mobile pagas por boleto ..."
             frm.ShowDialog()
+            frm.Dispose()
 
         Catch Ex As Exception
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Stop)
 
+            Exit Sub
         End Try
 
 
