@@ -400,9 +400,9 @@ Partial Public Class frmPrincipal
                 ' An empty value means no one holds the lock. Because usuario is an Object, a
                 ' Nothing result also compares equal to "" in Visual Basic and is skipped.
                 If usuario <> "" Then
-                    ' The stored login is trimmed and upper-cased before the comparison, but
-                    ' vUsuario.LOGIN is used as it stands.
-                    If usuario.Trim.ToUpper = vUsuario.LOGIN Then
+                    ' The stored login is trimmed and upper-cased before the comparison, and
+                    ' vUsuario.LOGIN is upper-cased as well.
+                    If usuario.Trim.ToUpper = vUsuario.LOGIN.ToUpper Then
                         SetConfig("processamento.fatura", "String", "", "", "Processamento de Faturas", 1)
                     End If
                 End If
