@@ -202,11 +202,11 @@ Partial Friend Class frmReaviso
             'PF: CB_CorteReaviso
             '-------------------------------------------------------------------------------------------
             If txtValor.Text <> "" Then
-                ' IsNumeric checks the text using the current culture. The parse below swaps ","
-                ' for "." and reads with the invariant culture, so "12,50" becomes 12.5. The "R"
+                ' IsNumeric checks the text using the current culture. The parse below reads it
+                ' with the current culture as well, so under pt-BR "1.234,50" becomes 1234.5. The "R"
                 ' format always writes "." as the decimal separator, as SQL expects.
                 If CDbl(IIf(IsNumeric(txtValor.Text), txtValor.Text, 0)) > 0 Then
-                    Dim dValorMinimo As Double = Double.Parse(Replace(txtValor.Text, ",", "."), NumberStyles.Float, CultureInfo.InvariantCulture)
+                    Dim dValorMinimo As Double = Double.Parse(txtValor.Text, NumberStyles.Float Or NumberStyles.AllowThousands, CultureInfo.CurrentCulture)
                     sSQL = sSQL & "   AND `nf`.`valorliq` > " & dValorMinimo.ToString("R", CultureInfo.InvariantCulture) & vbCrLf
                 End If
             End If
@@ -357,6 +357,7 @@ Partial Friend Class frmReaviso
                         ''''''''''''''''''''''''''''''''''''''''''''
                         ' NOME DO CLIENTES 'ATUALIZADO'
                         ''''''''''''''''''''''''''''''''''''''''''''
+                        sNomeConsumidorGrid = ""
                         sSqlConsum = ""
                         sSqlConsum = sSqlConsum & "SELECT `consum`.`nome` "
                         sSqlConsum = sSqlConsum & "  FROM `consum` "
@@ -437,9 +438,9 @@ Partial Friend Class frmReaviso
 
                                 sNomeCliente = Trim(IIf(IsDBNull(oDataRow3("nome")), "", oDataRow3("nome")))
 
-                                ' When the names differ, the name from `consum` replaces the
-                                ' unit's name only if chkGambiarra is checked.
-                                If sNomeCliente <> sNomeConsumidorGrid Then
+                                ' When the names differ, the name from `consum`, if found,
+                                ' replaces the unit's name only if chkGambiarra is checked.
+                                If sNomeConsumidorGrid <> "" And sNomeCliente <> sNomeConsumidorGrid Then
                                     If chkGambiarra.CheckState = CheckState.Checked Then
                                         sNomeCliente = sNomeConsumidorGrid
                                     End If
@@ -668,6 +669,8 @@ Partial Friend Class frmReaviso
 
 
         Catch ex As Exception
+            mfgDados.Redraw = True
+            mfgNaoEntrou.Redraw = True
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: CarregarGrid", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
