@@ -98,8 +98,8 @@ Partial Friend Class frmRecArq
             Dim intContMarc As Integer = 0
             Dim intContMaior As Integer = 0
 
-            ' These are declared outside the loop, so their values carry from row to row until an
-            ' invoice lookup replaces them. Before any lookup they are Nothing.
+            ' These are cleared for each old-format boleto row and stay Nothing when no invoice
+            ' lookup fills them.
             Dim strZona As String = Nothing
             Dim strLivro As String = Nothing
             Dim strConta As String = Nothing
@@ -121,9 +121,11 @@ Partial Friend Class frmRecArq
                     ' Only old-format boleto remittances look up zone, book and account from the
                     ' stored invoice.
                     If strTipoServ = "Boleto" And chkRemessaAntiga.Checked = True Then
-                        If Trim(.get_TextMatrix(intReg, _REC_arquivo)) <> "" Then
-                            ' The cell text must contain "-", or registro(1) does not exist and
-                            ' the whole save jumps to the Catch.
+                        strZona = Nothing
+                        strLivro = Nothing
+                        strConta = Nothing
+                        If Trim(.get_TextMatrix(intReg, _REC_arquivo)) <> "" And InStr(1, .get_TextMatrix(intReg, 1), "-") > 0 Then
+                            ' Only cell text that contains "-" is split and looked up.
                             Dim registro As Object = Split(.get_TextMatrix(intReg, 1), "-")
                             Dim arrNumNF As Double = registro(0)
                             Dim arrMesAno As String = registro(1)
