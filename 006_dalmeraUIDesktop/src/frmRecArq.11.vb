@@ -189,7 +189,7 @@ Partial Friend Class frmRecArq
 
     ''' <summary>
     ''' Returns True when any devolucao row already exists for this invoice and period. After an
-    ''' error it shows the message and returns False.
+    ''' error it shows the message and returns True, so no new return is inserted.
     ''' </summary>
     Private Function ValidaDevolucao(adblNumNf As Double,
                                      astrMesAno As String) As Boolean
@@ -213,6 +213,7 @@ Partial Friend Class frmRecArq
         Catch ex As Exception
 
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: ValidaDevolucao", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            ValidaDevolucao = True
 
         End Try
     End Function
@@ -288,10 +289,9 @@ Partial Friend Class frmRecArq
                 End If
 
                 If VB.Len(VB.Trim(txtArq.Text)) > 0 Then
-                    ' The folder is the text before the first occurrence of the file name,
-                    ' trailing separator included. If the same text appears earlier in the path,
-                    ' the cut falls there.
-                    istrArqDire = VB.Left(txtArq.Text, InStr(1, txtArq.Text, istrArqNome) - 1)
+                    ' The folder is the text before the last occurrence of the file name,
+                    ' trailing separator included.
+                    istrArqDire = VB.Left(txtArq.Text, VB.InStrRev(txtArq.Text, istrArqNome) - 1)
                 Else
                     istrArqDire = ""
                 End If
