@@ -162,6 +162,7 @@ Partial Friend Class frmRecArq
         Catch ex As Exception
 
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: mfgDados_DblClick", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            fmeAguarde.Visible = False
 
         End Try
 
