@@ -64,7 +64,7 @@ Partial Friend Class frmRecArq
                         Case "30" : ArCodToDescri = "Desconto a Conceder Não Confere"
                         Case "31" : ArCodToDescri = "Concessão de Desconto - Já Existe Desconto Anterior"
                         Case "35" : ArCodToDescri = "Sem Informação"
-                        Case "39" : ArCodToDescri = "Pedido de Protesto/Negativação Não Permitido para o TítuloLotérica/Ag. Arrecadador s/fatura"
+                        Case "39" : ArCodToDescri = "Pedido de Protesto/Negativação Não Permitido para o Título"
                         Case "40" : ArCodToDescri = "Título com Ordem de Protesto/Negativação Emitida"
                         Case "41" : ArCodToDescri = "Pedido de Cancelamento/Sustação para Títulos sem Instrução de Negativação/Protesto"
                         Case "59" : ArCodToDescri = "Data da Multa Inválida"
