@@ -175,7 +175,7 @@ Partial Friend Class frmRecArq
 
             frmViewRelatorios.rpt = rpt
             frmViewRelatorios.CRViewer.Zoom(100)
-            frmViewRelatorios.Text = "Relatório Recebimento Automático DEB"
+            frmViewRelatorios.Text = If(vNomeRPT = "rptRecebimentoAutomaticoDeb", "Relatório Recebimento Automático DEB", "Relatório Recebimento Automático")
             frmViewRelatorios.ShowDialog()
 
 
@@ -376,7 +376,7 @@ Partial Friend Class frmRecArq
                 objAtualizaBancoDados.QUERY_NAME = sSql
                 dt = repositorioAtualizaBancoDados.Consultar(objAtualizaBancoDados)
 
-                If dt.Rows.Count > 1 Then
+                If dt.Rows.Count > 0 Then
                     objTotalJaExistente = objTotalJaExistente + 1
                 End If
 
