@@ -78,7 +78,7 @@ Partial Friend Class frmRecArq
             End If
             BarraProgresso(ProgressBar, lblPerc, lblInfo, 1, 0, " (Leitura do Arquivo)")
 
-            Input(1, strLinha)
+            strLinha = LineInput(1)
 
             sTipoReg = Mid(strLinha, 1, 1)
             Select Case sTipoReg
