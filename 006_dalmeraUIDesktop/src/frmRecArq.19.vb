@@ -112,9 +112,9 @@ Partial Friend Class frmRecArq
                 If (c = 2673) Or (c = 23257) Then
                     c = c '2673,23257
                 End If
-                ' Input ends a value at a comma as well as at the line end, so a comma inside a
-                ' line splits it into extra reads and shifts the count.
-                Input(1, strReg)
+                ' LineInput reads one whole line per call, commas and quotes included, so each
+                ' record is one read.
+                strReg = LineInput(1)
                 ' Mid is 1-based. Column 14 holds the record type; lines that are not "T" or "U"
                 ' add nothing.
                 strTipoMsgFatu = Mid(strReg, 14, 1)
@@ -467,6 +467,7 @@ Partial Friend Class frmRecArq
 
             Call moduleGlobal.BarraProgresso(ProgressBar, lblPerc, lblInfo, 2, 0, "")
         Catch ex As Exception
+            FileClose(1)
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: EncheGradeBoleto" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
