@@ -193,7 +193,7 @@ Partial Friend Class frmRecArq
 
                 ' alngTotLin must not exceed the lines in the file. Reading past the end raises,
                 ' and the Catch closes channel 1.
-                Input(1, lstrlinha)
+                lstrlinha = LineInput(1)
 
                 codigoLinha = Mid$(lstrlinha, 1, 1)
 
