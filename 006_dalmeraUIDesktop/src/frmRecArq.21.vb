@@ -398,6 +398,7 @@ Partial Friend Class frmRecArq
 
                         Else
                             strMesAno = txtMesAno.Text
+                            dblNumNF = 0
                         End If
 
                         ' For one company code, months up to istrMesIni are looked up by account
