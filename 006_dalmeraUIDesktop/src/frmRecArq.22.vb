@@ -86,7 +86,7 @@ Partial Friend Class frmRecArq
                     Case "35"
                         ArCodToDescri_Caixa = "Sem Informação"
                     Case "39"
-                        ArCodToDescri_Caixa = "Pedido de Protesto/Negativação Não Permitido para o TítuloLotérica/Ag. Arrecadador s/fatura"
+                        ArCodToDescri_Caixa = "Pedido de Protesto/Negativação Não Permitido para o Título"
                     Case "40"
                         ArCodToDescri_Caixa = "Título com Ordem de Protesto/Negativação Emitida"
                     Case "41"
@@ -334,9 +334,9 @@ Partial Friend Class frmRecArq
         Dim lSeqRet As Long
         Try
             sqlQuery = ""
-            ' On an empty table MAX gives a single row with seqarquivo NULL, so the result is 1.
+            ' On an empty table MAX gives a single row with a NULL maximum, so the result is 1.
             ' Otherwise it is the highest sequence plus one, for example 41 gives 42.
-            sqlQuery = sqlQuery & "SELECT  CASE WHEN seqarquivo IS NULL THEN 1 ELSE MAX(seqarquivo) +1 END AS ultseq  "
+            sqlQuery = sqlQuery & "SELECT  CASE WHEN MAX(seqarquivo) IS NULL THEN 1 ELSE MAX(seqarquivo) +1 END AS ultseq  "
             sqlQuery = sqlQuery & "  FROM `bxarqbco_deb` "
             objAtualizaBancoDados.QUERY_NAME = sqlQuery
             dt = repositorioAtualizaBancoDados.Consultar(objAtualizaBancoDados)
