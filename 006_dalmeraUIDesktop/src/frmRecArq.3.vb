@@ -7,24 +7,24 @@ Partial Friend Class frmRecArq
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Typing in the combo also refreshes the cached bank ID, number and name, so they never lag
-    ''' behind the text shown.
+    ''' Typing in the combo also refreshes the cached bank ID, number and name whenever the text
+    ''' matches an item.
     ''' </summary>
     Private Sub cmbBanco_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbBanco.TextChanged
-        Call cmbBanco_SelectedIndexChanged(cmbBanco, New System.EventArgs())
+        If cmbBanco.SelectedIndex >= 0 Then Call cmbBanco_SelectedIndexChanged(cmbBanco, New System.EventArgs())
     End Sub
 
     ''' <summary>
     ''' Relies on item text built as "NNN - Name" in frmRecArq_Load. For "001 - Banco", the number
-    ''' is "001" and the name starts at character 6. Removing the hyphen covers numbers shorter than
+    ''' is "001" and the name follows the " - " separator. Removing the hyphen covers numbers shorter than
     ''' three characters, whose first three characters reach into the separator.
     ''' </summary>
     Private Sub cmbBanco_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbBanco.SelectedIndexChanged
         With cmbBanco
             iintBanID = GetItemData(cmbBanco, .SelectedIndex)
             istrBanNr = Mid(GetItemString(cmbBanco, .SelectedIndex), 1, 3)
-            istrBanNm = Trim(Mid(GetItemString(cmbBanco, .SelectedIndex), 6))
-            istrBanNr = Replace(Trim(istrBanNr), "-", "")
+            istrBanNm = Trim(Mid(GetItemString(cmbBanco, .SelectedIndex), InStr(GetItemString(cmbBanco, .SelectedIndex), " - ") + 3))
+            istrBanNr = Trim(Replace(istrBanNr, "-", ""))
         End With
     End Sub
 
@@ -96,8 +96,8 @@ Partial Friend Class frmRecArq
             cmbBanco.SelectedIndex = 0
             iintBanID = GetItemData(cmbBanco, cmbBanco.SelectedIndex)
             istrBanNr = Mid(GetItemString(cmbBanco, cmbBanco.SelectedIndex), 1, 3)
-            istrBanNm = Trim(Mid(GetItemString(cmbBanco, cmbBanco.SelectedIndex), 6))
-            istrBanNr = Replace(Trim(istrBanNr), "-", "")
+            istrBanNm = Trim(Mid(GetItemString(cmbBanco, cmbBanco.SelectedIndex), InStr(GetItemString(cmbBanco, cmbBanco.SelectedIndex), " - ") + 3))
+            istrBanNr = Trim(Replace(istrBanNr, "-", ""))
 
             txtMesAno.Text = GetConfig("mes.ano.faturamento", Nothing, Nothing, "")
             dtpArquivo.Value = Date.Now
