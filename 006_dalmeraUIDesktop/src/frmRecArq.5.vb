@@ -404,6 +404,7 @@ Partial Class frmRecArq
                             strMesAno = Trim(Mid(.TextMatrix(z, 1), InStr(1, .TextMatrix(z, 1), "-", CompareMethod.Binary) + 1))
                         Else
                             strMesAno = txtMesAno.Text
+                            strNumNf = 0
                         End If
 
                         'select 
