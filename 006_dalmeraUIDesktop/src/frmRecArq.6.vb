@@ -181,6 +181,16 @@ Partial Friend Class frmRecArq
                                             ' values of the last linked row.
                                             blL_NFCancel = True
                                         Next
+                                    Else
+                                        strL_Zona = Trim(IIf(IsDBNull(dtRow("zona")), "", dtRow("zona")))
+                                        strL_Livro = Trim(IIf(IsDBNull(dtRow("livro")), "", dtRow("livro")))
+                                        strL_Conta = Trim(IIf(IsDBNull(dtRow("conta")), "", dtRow("conta")))
+                                        strL_MesAno = Trim(IIf(IsDBNull(dtRow("mesano")), "00/0000", dtRow("mesano")))
+                                        dtmL_Venc = IIf(IsDBNull(dtRow("datavenc")), "01/01/1900", dtRow("datavenc"))
+                                        strTa = Trim(IIf(IsDBNull(dtRow("ta")), "01B100", dtRow("ta")))
+                                        dblL_Faturamento = IIf(IsDBNull(dtRow("valorliq")), IIf(IsDBNull(dtRow("valortot")), 0, dtRow("valortot")), dtRow("valorliq"))
+                                        intL_Cons = IIf(IsDBNull(dtRow("cons_id")), 0, dtRow("cons_id"))
+                                        intL_Unid = IIf(IsDBNull(dtRow("unid_id")), 0, dtRow("unid_id"))
                                     End If
                                 Else
                                     strL_Zona = Trim(IIf(IsDBNull(dtRow("zona")), "", dtRow("zona")))
@@ -479,6 +489,7 @@ Partial Friend Class frmRecArq
                             strL_MesAno = Trim(Mid(objGridCriticado.TextMatrix(intL_Lin, 1), InStr(1, objGridCriticado.TextMatrix(intL_Lin, 1), "-") + 1))
                         Else
                             strL_MesAno = txtMesAno.Text
+                            dblL_Valor = 0
                         End If
 
                         strSql = ""
@@ -1085,6 +1096,7 @@ Partial Friend Class frmRecArq
                             strL_MesAno = Trim(Mid(objGridCriticado.TextMatrix(intL_Lin, 1), InStr(1, objGridCriticado.TextMatrix(intL_Lin, 1), "-") + 1))
                         Else
                             strL_MesAno = txtMesAno.Text
+                            dblL_Valor = 0
                         End If
 
                         strSql = ""
