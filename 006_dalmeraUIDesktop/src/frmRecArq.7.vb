@@ -32,8 +32,10 @@ Partial Friend Class frmRecArq
             Dim adAtual As String
 
             Dim aux As Boolean
+            Dim copias() As Boolean
 
             With mfgDados
+                ReDim copias(.Rows - 1)
                 BarraProgresso(ProgressBar, lblPerc, lblInfo, 0, .Rows - 1, " (Análise de Duplicidade)")
                 For linhaAtual = 1 To .Rows - 1
                     aux = True
@@ -45,7 +47,7 @@ Partial Friend Class frmRecArq
                     If .TextMatrix(0, 4) = "Debitado" Then
                         aux = ((VB.Left(.TextMatrix(linhaAtual, 8), 2) = "00") Or (VB.Left(.TextMatrix(linhaAtual, 8), 2) = "31"))
                     End If
-                    If aux Then
+                    If aux AndAlso Not copias(linhaAtual) Then
                         ' The key is cut by position from column 0: characters 1-3, 5-6 and 8-14.
                         ' It is then joined with the two parts of column 1 split at the first "-".
                         anoAtual = Mid(.TextMatrix(linhaAtual, 0), 1, 3)
@@ -98,6 +100,7 @@ Partial Friend Class frmRecArq
                                             .CellForeColor = System.Drawing.Color.Red
                                             .FillStyle = MSFlexGridLib.FillStyleSettings.flexFillSingle
                                             .TextMatrix(linhaDup, 10) = "Paga"
+                                            copias(linhaDup) = True
 
                                             ' Each flagged row moves one record, its value (column
                                             ' 5) and its fee (column 6) from the received totals
@@ -171,7 +174,7 @@ Partial Friend Class frmRecArq
 
                     Brnatu = False
                     numerobinf = Trim(.TextMatrix(linhaAtual, 1))
-                    If numerobinf <> "" Then
+                    If numerobinf <> "" AndAlso InStr(1, numerobinf, "-") > 0 Then
                         'Aqui for feito uma comparação para saber se o valor cancela outro valor
                         numAtual = Trim(VB.Left(.TextMatrix(linhaAtual, 1), InStr(1, .TextMatrix(linhaAtual, 1), "-") - 1))
                         situatu = Trim(.TextMatrix(linhaAtual, 10))
@@ -188,7 +191,7 @@ Partial Friend Class frmRecArq
 
                             For j = linhaAtual + 1 To .Rows - 1
                                 numerobinf = Trim(.TextMatrix(j, 1))
-                                If numerobinf <> "" Then
+                                If numerobinf <> "" AndAlso InStr(1, numerobinf, "-") > 0 Then
                                     numAttempts2 = Trim(VB.Left(.TextMatrix(j, 1), InStr(1, .TextMatrix(j, 1), "-") - 1))
                                     If numAtual = numAttempts2 Then
                                         ' Any later row with the same number before "-" puts the
