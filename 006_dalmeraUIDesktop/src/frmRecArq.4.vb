@@ -426,7 +426,7 @@ Partial Friend Class frmRecArq
                                 ' The value has twelve digits with two implied decimals and the
                                 ' fee has seven, so a fee of 0000150 is 1.50.
                                 ldblValor = Mid(lstrLinha, 82, 12) / 100
-                                ldblTaxa = Mid(lstrLinha, 94, 7) / 100
+                                ldblTaxa = IIf(Len(Trim(Mid(lstrLinha, 94, 7))) = 0, 0, Mid(lstrLinha, 94, 7)) / 100
                                 lstrRePoMv = Trim(Mid(lstrLinha, 101, 8))
                                 lstrTipoDoc = Trim(Mid(lstrLinha, 109, 8))
                                 ' Removes a leading sigla from the document type when it matches
@@ -856,7 +856,7 @@ Partial Friend Class frmRecArq
                                 ldgcDtPag = IIf(IsDate(lstrDtFim), lstrDtFim, "01/01/1900")
                                 lstrReMvPo = Trim(Mid(lstrLinha, 38, 44))
                                 ldblValor = Mid(lstrLinha, 82, 12) / 100
-                                ldblTaxa = Mid(lstrLinha, 94, 7) / 100
+                                ldblTaxa = IIf(Len(Trim(Mid(lstrLinha, 94, 7))) = 0, 0, Mid(lstrLinha, 94, 7)) / 100
                                 lstrRePoMv = Trim(Mid(lstrLinha, 101, 8))
                                 lstrTipoDoc = Trim(Mid(lstrLinha, 109, 8))
                                 If Strings.Left(lstrTipoDoc, 3) = lstrSigla Then

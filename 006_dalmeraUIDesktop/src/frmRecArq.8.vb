@@ -36,11 +36,11 @@ Partial Friend Class frmRecArq
             txtPrTax.Text = "0,00"
             txtPrDif.Text = "0,00"
 
-            ' Input reads one comma- or line-delimited field per call, so each pass of the loop
-            ' handles one field, and a line containing a comma is read in several passes.
+            ' LineInput reads one whole line per call, so each pass of the loop handles one
+            ' record, commas, quotes and leading spaces included.
             FileOpen(1, txtArq.Text, OpenMode.Input)
             While Not EOF(1)
-                Input(1, strTxt)
+                strTxt = LineInput(1)
 
                 ' Once a Z record appears, bolZ stays True for the rest of the file, and from then
                 ' on blank lines are no longer counted in nRegs.
@@ -67,7 +67,7 @@ Partial Friend Class frmRecArq
                     strTxtErr = "Este não é um arquivo de débito!"
                 ElseIf ((strTipoServ = "Guiche") And (Mid(strTxt, 1, 1) = "F")) Then
                     strTxtErr = "Este não é um arquivo de cobrança direta!"
-                ElseIf Mid(strTxt, 1, 1) = "A" Then
+                ElseIf Mid(strTxt, 1, 1) = "A" And Not (istrBanNr = "356" And strTipoServ = "Boleto") Then
                     Dim lngTipoReg As Short
                     Dim strNumBan As String
                     Dim strNomBan As String
@@ -110,9 +110,9 @@ Partial Friend Class frmRecArq
                                 '*****************************************************************
 
                                 sglPrinVlr = sglPrinVlr + (CDbl(Mid(strTxt, 82, 12)) / 100)
-                                ' Fields are in cents: "000000012345" adds 123.45. This fee field
-                                ' has no blank check, unlike the one above.
-                                sglPrinTaxa = sglPrinTaxa + (CDbl(Mid(strTxt, 94, 7)) / 100)
+                                ' Fields are in cents: "000000012345" adds 123.45. A blank fee
+                                ' field counts as zero, as in the one above.
+                                sglPrinTaxa = sglPrinTaxa + (CDbl(IIf(Len(Trim(Mid(strTxt, 94, 7))) = 0, 0, Mid(strTxt, 94, 7))) / 100)
                             Else
                                 If Mid(strTxt, 1, 1) = "Z" Then
                                     ' Z lines skip every bank-specific check but still pass
