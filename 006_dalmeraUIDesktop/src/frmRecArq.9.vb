@@ -35,7 +35,7 @@ Partial Friend Class frmRecArq
             If iblnTransicao Or iblnCancelada Then
                 Resp = CBool(MsgBox("Existe faturas " & IIf(iblnTransicao And iblnCancelada, "em faturamento e canceladas", IIf(iblnTransicao, "em faturamento", "canceladas")) & "! Deseja continuar?", vbQuestion + vbYesNo + vbDefaultButton2, "Mensagem do Sistema") = vbYes)
             End If
-            If bNaoEncontradas = True Then
+            If bNaoEncontradas = True And Resp = True Then
                 Resp = CBool(MsgBox("Existe faturas que não foram encontradas! Deseja continuar?", vbQuestion + vbYesNo + vbDefaultButton2, "Mensagem do Sistema") = vbYes)
             End If
             '-------------------------
@@ -447,6 +447,8 @@ Partial Friend Class frmRecArq
             cmdExec.Enabled = False
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " + Err.Description + " - Rotina: " & "cmdExec_Click", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            LigDes(True)
+            cmdExec.Enabled = False
         End Try
     End Sub
 End Class
