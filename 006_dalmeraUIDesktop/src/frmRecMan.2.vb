@@ -24,7 +24,6 @@ Partial Friend Class frmRecMan
             ' it is shown.
             frmEstornaBaixas.SetaParametros(Me, dtpPagamento.Value, VB6.GetItemData(cmbBancos, cmbBancos.SelectedIndex), VB6.GetItemString(cmbBancos, cmbBancos.SelectedIndex))
             frmEstornaBaixas.Show()
-            txtFatura.Text = "123"
 
         Catch excep As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdEstornaLote_Click", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
