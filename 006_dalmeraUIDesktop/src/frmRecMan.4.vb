@@ -12,7 +12,7 @@ Partial Friend Class frmRecMan
         ' must be dd/MM/yyyy or ParseExact throws, and this happens before the Try, so the
         ' handler's message is never shown for it.
         If GetConfig("data.fechamento.diario", Nothing, Nothing, "") <> "" Then
-            If dtpPagamento.Value <= Date.ParseExact(GetConfig("data.fechamento.diario", Nothing, Nothing, ""), "dd/MM/yyyy", CultureInfo.CurrentCulture) Then
+            If dtpPagamento.Value.Date <= Date.ParseExact(GetConfig("data.fechamento.diario", Nothing, Nothing, ""), "dd/MM/yyyy", CultureInfo.CurrentCulture) Then
                 MessageBox.Show("Não é possivel executar baixa, dia ja fechado pela Contabilidade", "Fechamento Diário", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             End If
@@ -52,7 +52,7 @@ Partial Friend Class frmRecMan
             dtmData2 = CDate(UltimoDiaMes(Month(dtmData1), Year(dtmData1)) & "/" & VB6.Format(dtmData1, "mm/yyyy"))
 
             ' The buttons stay disabled until the loop and COMMIT finish, so the batch cannot be
-            ' started twice. The Catch path does not re-enable them.
+            ' started twice. The Catch path re-enables them.
             cmdDel.Enabled = False
             cmdImp.Enabled = False
             cmdSalvar.Enabled = False
@@ -100,8 +100,7 @@ Partial Friend Class frmRecMan
 
                     strMesAno = .TextMatrix(intLinha, 0)
                     ' These are implicit string-to-Double conversions in the current culture.
-                    ' Non-numeric text throws, and an exception whose source is not MySql.Data
-                    ' reaches the Catch without a ROLLBACK.
+                    ' Non-numeric text throws, and the Catch issues a ROLLBACK.
                     dblNumNf = .TextMatrix(intLinha, 1)
                     dblValor = .TextMatrix(intLinha, 2)
                     dtmDataPag = CDate(.TextMatrix(intLinha, 4))
@@ -223,11 +222,15 @@ final:
             cmbBancos.Enabled = True
 
         Catch ex As Exception
-            ' ROLLBACK is issued only when the exception source is MySql.Data.
-            If UCase(Err.Source) = "MYSQL.DATA" Then
-                objExecAtualizaBancoDados.QUERY_NAME = "ROLLBACK"
-                repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
-            End If
+            cmdDel.Enabled = True
+            cmdImp.Enabled = True
+            cmdSalvar.Enabled = True
+            cmdFechar.Enabled = True
+            cmdReceber.Enabled = True
+
+            ' ROLLBACK is issued for any exception.
+            objExecAtualizaBancoDados.QUERY_NAME = "ROLLBACK"
+            repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdSalvar_Click", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
