@@ -247,7 +247,7 @@ Partial Public Class frmFaturaporEmail
 
         Dim DtTable As DataTable
         Dim lbytImage() As Byte
-        Dim sNossoNumero As Integer
+        Dim sNossoNumero As String
 
         DtTable = New DataTable
 
@@ -267,9 +267,8 @@ Partial Public Class frmFaturaporEmail
 
         ' An empty barcode or "0" takes "nosso número" from configuration instead.
         If sCodBarras <> "" And sCodBarras <> "0" Then
-            ' Takes 7 characters starting at position 22 (1-based). Storing them in an Integer
-            ' drops leading zeros, so "0012345" becomes "12345" in the column. Non-numeric
-            ' characters throw.
+            ' Takes 7 characters starting at position 22 (1-based). They are kept as text, so
+            ' "0012345" stays "0012345" in the column.
             sNossoNumero = Mid(sCodBarras, 22, 7)
             DtTable.Rows.Add(vNumNF,
                             moduleGlobal.GetConfig("aceite.banco.faturas.boleto", Nothing, Nothing, ""),
