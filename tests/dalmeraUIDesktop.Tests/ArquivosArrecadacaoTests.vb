@@ -262,6 +262,35 @@ Public Class ArquivosArrecadacaoTests
                      CDate(reaviso("prazoreav")).ToString("dd/MM/yyyy"), CDate(reaviso("dataprazo")).ToString("dd/MM/yyyy")})
     End Sub
 
+    ' Filtrar over every route, Nome Consumidor Provisorio ticked: the consumers' names replace the units'. A unit whose
+    ' consumer has no register (seeded: no screen makes one) keeps its own name, not the one of the bill before it.
+    <Fact>
+    Public Sub Reaviso_SemCadastroDoConsumidorMostraONomeDaUnidade()
+        Fatura("05/2026", #5/10/2026#, 55.5D)
+        Dim numnf = Fatura("05/2026", #5/11/2026#, 66.6D)
+        repositorioBase.Executar("INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `conta`, `rota`, `sequencia`, `grupo`, `ta`, `clas`, " &
+                                 "`nome`, `situacao`, `diavenc`) VALUES (710091, 710091, 710091, '071', '01', '000091', '0710', '091', 'B', '01B100', '9100', " &
+                                 "'UNIDADE SEM CADASTRO', 'L', 10)")
+        Try
+            repositorioBase.Executar("UPDATE `nf` SET `unid_id` = 710091, `cons_id` = 710091, `conta` = '000091' WHERE `numnf` = @numnf", New With {numnf})
+            p.Menu("mnuAtendimentoComercial_ReavisoCorte_Reaviso")
+            Dim tela = p.Tela("frmReaviso")
+            Dim nome = p.Ui(Function()
+                                Using tela
+                                    C(Of CheckBox)(tela, "chkGambiarra").Checked = True
+                                    C(Of DateTimePicker)(tela, "dtpVecto").Value = #5/31/2026#
+                                    C(Of Button)(tela, "cmdFiltrar").PerformClick()
+                                    Dim grade As Object = Programa.Controle(tela, "mfgDados")
+                                    Return Enumerable.Range(1, grade.Rows - 1).Where(Function(r) CStr(grade.get_TextMatrix(r, 5)) = CStr(numnf)).
+                                        Select(Function(r) CStr(grade.get_TextMatrix(r, 3))).Single()
+                                End Using
+                            End Function)
+            Assert.Equal("UNIDADE SEM CADASTRO", nome)
+        Finally
+            repositorioBase.Executar("DELETE FROM `uc_faturamento` WHERE `id` = 710091")
+        End Try
+    End Sub
+
     ' The unit of a low-income invoice is registered as residential.
     <Fact>
     Public Sub ControleSubvencoes_RegistrarUC()
