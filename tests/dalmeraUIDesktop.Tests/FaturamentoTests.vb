@@ -544,4 +544,24 @@ Public Class FaturamentoTests
         Assert.Contains("application/pdf", mensagem)
         Limpar()
     End Sub
+
+    ' Finalizar De Rota, Individual, with only the zone typed (099), the book and account left blank: the screen asks
+    ' for all three and finalizes nothing; with the unit's whole account (083.01.000001) it finalizes its invoice.
+    <Fact>
+    Public Sub FinalizarRota_IndividualPedeZonaLivroEConta()
+        Processar()
+        p.Menu("mnuLeiturasFaturamento_Finalizar_Rota")
+        Dim tela = p.Tela("frmFinalizarRota")
+        p.Ui(Sub() CType(Programa.Controle(tela, "opbIndividual"), RadioButton).Checked = True)
+        Sair(tela, "txtZona", "099")
+        Clicar(tela, "cmbFinalizar")
+        Assert.Equal(1, CInt(repositorioBase.ConsultarTabela("SELECT COUNT(*) FROM `nftransicao` WHERE `unid_id` = 830001").Rows(0)(0)))
+        Sair(tela, "txtZona", "083")
+        Sair(tela, "txtLivro", "01")
+        Sair(tela, "txtConta", "1")
+        Clicar(tela, "cmbFinalizar")
+        p.Ui(Sub() tela.Close())
+        Assert.Equal(1, CInt(repositorioBase.ConsultarTabela("SELECT COUNT(*) FROM `nf` WHERE `unid_id` = 830001").Rows(0)(0)))
+        Limpar()
+    End Sub
 End Class
