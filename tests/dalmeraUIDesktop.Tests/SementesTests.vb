@@ -161,4 +161,47 @@ Public Class SementesTests
         Assert.DoesNotContain(p.Caixas.Textos.Skip(avisos), Function(t) t.StartsWith("Esta fatura já foi paga"))
         Assert.Equal("4.321,00", p.Ui(Function() C(Of TextBox)(tela, "txtValor").Text))
     End Sub
+
+    ' SIASE of 12/2026 from Fechamento SAMP's button: the lines of the file, each by its invoice number (field 27).
+    Private Function Siase() As Dictionary(Of String, String())
+        Dim arquivo = Path.Combine(Pasta(), "siase_linhas.csv")
+        File.Delete(arquivo)
+        p.Menu("mnuRelatorio_Fechamento_Samp945")
+        Dim samp = p.Tela("frmRelSampNovo")
+        p.Ui(Sub() C(Of Button)(samp, "cmdSiase").PerformClick())
+        Dim tela = p.Tela("frmGerarDadosSiase")
+        p.Ui(Sub()
+                 C(Of DateTimePicker)(tela, "dtpMesAno").Value = #12/1/2026#
+                 C(Of TextBox)(tela, "txtArquivo").Text = arquivo
+                 C(Of Button)(tela, "cmdExporta").PerformClick()
+                 tela.Close()
+                 samp.Close()
+             End Sub)
+        Return File.ReadLines(arquivo).Skip(1).Select(Function(l) l.Split(";"c)).ToDictionary(Function(c) c(26))
+    End Function
+
+    ' The seeded 850001 has no CPF/CNPJ on the invoice, its unit or its consumer: its SIASE line carries no document
+    ' (fields 20 and 21), not that of the line before it (710002, MARIA DAS DORES' 12345678909).
+    <Fact>
+    Public Sub Siase_FaturaSemDocumentoNaoLevaODaAnterior()
+        Dim linhas = Siase()
+        Assert.Equal({"1", "12345678909"}, {linhas("710002")(19), linhas("710002")(20)})
+        Assert.Equal({"", ""}, {linhas("850001")(19), linhas("850001")(20)})
+    End Sub
+
+    ' A group A irrigation invoice (850001 copied as 850901 with irrigacao_aquicultura) has VALIDAR in fields 44, 45,
+    ' 51 and 52: the export writes it and goes on to the end.
+    <Fact>
+    Public Sub Siase_FaturaIrriganteGrupoANaoInterrompeAExportacao()
+        repositorioBase.Executar("CREATE TEMPORARY TABLE `t_irr` SELECT * FROM `nf` WHERE `numnf` = 850001; UPDATE `t_irr` SET `numnf` = 850901, `irrigacao_aquicultura` = 1; " &
+                                 "INSERT INTO `nf` SELECT * FROM `t_irr`; DROP TEMPORARY TABLE `t_irr`")
+        Try
+            Dim antes = p.Caixas.Textos.Count
+            Dim linhas = Siase()
+            Assert.Equal({"Arquivo gerado com sucesso!"}, p.Caixas.Textos.Skip(antes))
+            Assert.Equal({"VALIDAR", "VALIDAR"}, {linhas("850901")(43), linhas("850901")(51)})
+        Finally
+            repositorioBase.Executar("DELETE FROM `nf` WHERE `numnf` = 850901")
+        End Try
+    End Sub
 End Class
