@@ -327,6 +327,33 @@ Public Class ArquivosArrecadacaoTests
         Assert.Matches("^[^;]*;jul2010;07101000001;1;6;MARIA DAS DORES;RUA DAS PALMEIRAS, 71.*;PRITAVEX;SP;$", Assert.Single(File.ReadAllLines(arquivo)))
     End Sub
 
+    ' Importar Dados Cons. Livres SEF: a file of two customers that consum doesn't know (no customer, no unit) keeps a row
+    ' for each CNPJ of the period, the average price half the file's value.
+    <Fact>
+    Public Sub ImportarDadosLivreSef_DoisCnpjSemCadastroGravamOsDois()
+        Const limpa As String = "DELETE FROM `precomediolivre` WHERE `referencia` = 203011"
+        repositorioBase.Executar(limpa)
+        Dim arquivo = Path.Combine(Pasta("livresef"), "PME.TXT")
+        Dim linha = Function(cnpj As String, nome As String, valor As String) cnpj & "123456789" & nome.PadRight(50) & "RUA DOS LIVRES, 1".PadRight(250) & valor
+        File.WriteAllLines(arquivo, {linha("99000000000191", "LIVRE UM", "0000000020000"), linha("99000000000272", "LIVRE DOIS", "0000000030000")})
+        Try
+            p.Menu("mnuMovimentacaoArquivos_ImportarDadosConsLivresSef")
+            Dim tela = p.Tela("frmImportarDadosLivreSef")
+            p.Ui(Sub()
+                     Using tela
+                         C(Of DateTimePicker)(tela, "dtpPeriodo").Value = #11/15/2030#
+                         C(Of TextBox)(tela, "txtArquivo").Text = arquivo
+                         C(Of Button)(tela, "cmdImporta").PerformClick()
+                     End Using
+                 End Sub)
+            Assert.Equal({"99000000000191|LIVRE UM|10000", "99000000000272|LIVRE DOIS|15000"},
+                         repositorioBase.ConsultarTabela("SELECT `cnpj`, TRIM(`nome`), ROUND(`preco_medio_mwh`) FROM `precomediolivre` WHERE `referencia` = 203011 ORDER BY `cnpj`").Rows.
+                             Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray)))
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
+
     ' A utility bill paid at Caixa's counter: the file's G record names the invoice in its bar code (number, month,
     ' zone, book, account); it is settled, the file's items are written (its header numbered as the file) and the file
     ' goes to baixados.
