@@ -152,6 +152,42 @@ Partial Public Class EventosTelasTests
             End Try
         End Sub
 
+        ' Importar Indicadores of a December before 2022 (the older import): the year's record of a 13,8 kV urban unit keeps
+        ' the annual limits of its table (table 4 at DEC 12 and FEC 8: DIC 27,2 and FIC 11,2) under the comma-decimal culture.
+        ' The targets of 2021 and the older limit table are rows no screen writes.
+        <Fact>
+        Public Sub ImportarIndicadores_DezembroAntigoGravaOsLimitesAnuais()
+            Const limpa As String = "DELETE FROM `indicador` WHERE `zona` = '001' AND `livro` = '93' AND `conta` = '000041'; DELETE FROM `uc_faturamento` WHERE `id` = 990041; " &
+                                    "DELETE FROM `ic_referencia` WHERE `ano` = 2021; DELETE FROM `ic_dicficdmic` WHERE `id` = 4 AND `id_codigo` IN (8, 12)"
+            repositorioBase.Executar(limpa)
+            repositorioBase.Executar("INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `conta`, `grupo`, `ta`, `nome`, `situacao`, `tensao`, `regiao`) " &
+                                     "VALUES (990041, 990041, 710001, '001', '93', '000041', 'A', '01A400', 'INDICADOR ANUAL TESTE', 'L', '13800', 'U')")
+            repositorioBase.Executar("INSERT INTO `ic_referencia` (`ano`, `id_tensao`, `id_regiao`, `id_dec`, `id_fec`, `dec_trimestral`, `fec_trimestral`, `dec_mensal`, `fec_mensal`, `id_ic_dicficdmic`) " &
+                                     "SELECT 2021, `id_tensao`, `id_regiao`, `id_dec`, `id_fec`, `dec_trimestral`, `fec_trimestral`, `dec_mensal`, `fec_mensal`, `id_ic_dicficdmic` FROM `ic_referencia` WHERE `ano` = 2026; " &
+                                     "INSERT INTO `ic_dicficdmic` (`id`, `id_codigo`, `dic_anual`, `fic_anual`) VALUES (4, 12, 27.2, 0), (4, 8, 0, 11.2)")
+            Dim arquivo = Path.Combine(Path.GetTempPath(), "indicadores_anual_teste.csv")
+            File.WriteAllText(arquivo, "ID;ENTIDADE;DIC;FIC;DMIC;LOCALIZACAO;GRUPO;TENSAO;MES_REF;RESULTADO" & vbCrLf & "1;930041;7,5;3;4,2;U;A;A4;12/2021;NORMAL" & vbCrLf)
+            Try
+                p.Menu("mnuCadastros_IndicadoresContinuidade_ImportarIndicadores")
+                Dim tela = p.Tela("frmIndicadorContinuidade")
+                p.Ui(Sub()
+                         Using tela
+                             Item(Of TextBox)(tela, "txtArq").Text = arquivo
+                             Item(Of TextBox)(tela, "txtDec").Text = "1,5"
+                             Item(Of TextBox)(tela, "txtFec").Text = "1,2"
+                             Item(Of TextBox)(tela, "txtMesAnoInd").Text = "12/2021"
+                             Item(Of CheckBox)(tela, "chkGrupoA").Checked = True
+                             Clicar(tela, "cmdProcessar")
+                         End Using
+                     End Sub)
+                Dim anual = repositorioBase.ConsultarTabela("SELECT `mdec`, `mfec`, `mdic`, `mfic` FROM `indicador` WHERE `zona` = '001' AND `livro` = '93' AND `conta` = '000041' AND `tipo` = 'A'").Rows(0)
+                Assert.Equal({12D, 8D, 27.2D, 11.2D}, anual.ItemArray.Select(Function(v) CDec(v)))
+            Finally
+                repositorioBase.Executar(limpa)
+                File.Delete(arquivo)
+            End Try
+        End Sub
+
         ' Iluminação Pública: a band saved, then opened again and saved with only its value changed.
         <Fact>
         Public Sub IluminacaoPublica_FaixaAlteradaSoNoValor()
