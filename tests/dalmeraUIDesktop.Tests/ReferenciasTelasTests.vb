@@ -152,6 +152,104 @@ Partial Public Class EventosTelasTests
             End Try
         End Sub
 
+        ' Importar Indicadores: a file in the layout with ENTIDADE as its first column is imported, not refused as out of
+        ' the layout.
+        <Fact>
+        Public Sub ImportarIndicadores_EntidadeNaPrimeiraColuna()
+            Const limpa As String = "DELETE FROM `indicador` WHERE `zona` = '001' AND `livro` = '93' AND `conta` = '000041'; DELETE FROM `uc_faturamento` WHERE `id` = 990041"
+            repositorioBase.Executar(limpa)
+            repositorioBase.Executar("INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `conta`, `grupo`, `nome`, `situacao`, `tensao`, `regiao`) " &
+                                     "VALUES (990041, 990041, 710001, '001', '93', '000041', 'B', 'INDICADOR PRIMEIRA', 'L', '127', 'U')")
+            Dim arquivo = Path.Combine(Path.GetTempPath(), "indicadores_entidade.csv")
+            File.WriteAllText(arquivo, "ENTIDADE;DIC;FIC;DMIC;LOCALIZACAO;GRUPO;TENSAO;MES_REF;RESULTADO" & vbCrLf & "930041;7,5;3;4,2;U;B;;11/2026;NORMAL" & vbCrLf)
+            Try
+                p.Menu("mnuCadastros_IndicadoresContinuidade_ImportarIndicadores")
+                Dim tela = p.Tela("frmIndicadorContinuidade")
+                p.Ui(Sub()
+                         Using tela
+                             Item(Of TextBox)(tela, "txtArq").Text = arquivo
+                             Item(Of TextBox)(tela, "txtDec").Text = "1,5"
+                             Item(Of TextBox)(tela, "txtFec").Text = "1,2"
+                             Item(Of TextBox)(tela, "txtMesAnoInd").Text = "11/2026"
+                             Item(Of CheckBox)(tela, "chkGrupoB").Checked = True
+                             Clicar(tela, "cmdProcessar")
+                         End Using
+                     End Sub)
+                Assert.Equal("7.5000|3.0000|4.2000", Linhas("SELECT `rdic`, `rfic`, `rdmic` FROM `indicador` WHERE `zona` = '001' AND `livro` = '93' AND `conta` = '000041'").Replace(",", "."))
+            Finally
+                repositorioBase.Executar(limpa)
+                File.Delete(arquivo)
+            End Try
+        End Sub
+
+        ' Importar Indicadores, a month before 2022 (the older import): the typed DEC and FEC and the limits keep their
+        ' decimals (1,5 is stored 1.5, not 15). The targets of 2021 and the older limits table, which no screen writes
+        ' whole, are the shipped 2026 rows copied.
+        <Fact>
+        Public Sub ImportarIndicadores_MesAntesDe2022GuardaOsDecimais()
+            Const limpa As String = "DELETE FROM `indicador` WHERE `zona` = '001' AND `livro` = '93' AND `conta` = '000042'; DELETE FROM `uc_faturamento` WHERE `id` = 990042; " &
+                                    "DELETE FROM `ic_referencia` WHERE `ano` = 2021; DELETE FROM `ic_dicficdmic`"
+            repositorioBase.Executar(limpa)
+            repositorioBase.Executar("INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `conta`, `grupo`, `nome`, `situacao`, `tensao`, `regiao`) " &
+                                     "VALUES (990042, 990042, 710001, '001', '93', '000042', 'B', 'INDICADOR 2021', 'L', '127', 'U'); " &
+                                     "INSERT INTO `ic_referencia` (`ano`, `id_tensao`, `id_regiao`, `id_dec`, `id_fec`, `dec_trimestral`, `fec_trimestral`, `dec_mensal`, `fec_mensal`, `id_ic_dicficdmic`) " &
+                                     "SELECT 2021, `id_tensao`, `id_regiao`, `id_dec`, `id_fec`, `dec_trimestral`, `fec_trimestral`, `dec_mensal`, `fec_mensal`, `id_ic_dicficdmic` FROM `ic_referencia` WHERE `ano` = 2026; " &
+                                     "INSERT INTO `ic_dicficdmic` SELECT `id`, `id_codigo`, `dic_anual`, `dic_trimestral`, `dic_mensal`, `fic_anual`, `fic_trimestral`, `fic_mensal`, `dmic_mensal` FROM `ic_dicficdmic2`")
+            Dim arquivo = Path.Combine(Path.GetTempPath(), "indicadores_2021.csv")
+            File.WriteAllText(arquivo, "ID;ENTIDADE;DIC;FIC;DMIC;LOCALIZACAO;GRUPO;TENSAO;MES_REF;RESULTADO" & vbCrLf & "1;930042;7,5;3;4,2;U;B;;11/2021;NORMAL" & vbCrLf)
+            Try
+                p.Menu("mnuCadastros_IndicadoresContinuidade_ImportarIndicadores")
+                Dim tela = p.Tela("frmIndicadorContinuidade")
+                p.Ui(Sub()
+                         Using tela
+                             Item(Of TextBox)(tela, "txtArq").Text = arquivo
+                             Item(Of TextBox)(tela, "txtDec").Text = "1,5"
+                             Item(Of TextBox)(tela, "txtFec").Text = "1,2"
+                             Item(Of TextBox)(tela, "txtMesAnoInd").Text = "11/2021"
+                             Item(Of CheckBox)(tela, "chkGrupoB").Checked = True
+                             Clicar(tela, "cmdProcessar")
+                         End Using
+                     End Sub)
+                Assert.Equal("1.5000|1.2000|0.6700|11.3333|7.5000", Linhas("SELECT `rdec`, `rfec`, `mfec`, `mdic`, `rdic` FROM `indicador` WHERE `zona` = '001' AND `livro` = '93' AND `conta` = '000042'").Replace(",", "."))
+            Finally
+                repositorioBase.Executar(limpa)
+                File.Delete(arquivo)
+            End Try
+        End Sub
+
+        ' Importar Indicadores: a file with a typing mistake in a number shows the error and leaves the screen usable; the
+        ' corrected file is then imported from the same screen.
+        <Fact>
+        Public Sub ImportarIndicadores_ErroNoArquivoDevolveATela()
+            Const limpa As String = "DELETE FROM `indicador` WHERE `zona` = '001' AND `livro` = '93' AND `conta` = '000043'; DELETE FROM `uc_faturamento` WHERE `id` = 990043"
+            repositorioBase.Executar(limpa)
+            repositorioBase.Executar("INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `conta`, `grupo`, `nome`, `situacao`, `tensao`, `regiao`) " &
+                                     "VALUES (990043, 990043, 710001, '001', '93', '000043', 'B', 'INDICADOR ERRO', 'L', '127', 'U')")
+            Dim arquivo = Path.Combine(Path.GetTempPath(), "indicadores_erro.csv")
+            Const cabecalho As String = "ID;ENTIDADE;DIC;FIC;DMIC;LOCALIZACAO;GRUPO;TENSAO;MES_REF;RESULTADO" & vbCrLf
+            File.WriteAllText(arquivo, cabecalho & "1;930043;7,x;3;4,2;U;B;;11/2026;NORMAL" & vbCrLf)
+            Try
+                p.Menu("mnuCadastros_IndicadoresContinuidade_ImportarIndicadores")
+                Dim tela = p.Tela("frmIndicadorContinuidade")
+                p.Ui(Sub()
+                         Using tela
+                             Item(Of TextBox)(tela, "txtArq").Text = arquivo
+                             Item(Of TextBox)(tela, "txtDec").Text = "1,5"
+                             Item(Of TextBox)(tela, "txtFec").Text = "1,2"
+                             Item(Of TextBox)(tela, "txtMesAnoInd").Text = "11/2026"
+                             Item(Of CheckBox)(tela, "chkGrupoB").Checked = True
+                             Clicar(tela, "cmdProcessar")
+                             Assert.True(Item(Of Button)(tela, "cmdProcessar").Enabled)
+                             File.WriteAllText(arquivo, cabecalho & "1;930043;7,5;3;4,2;U;B;;11/2026;NORMAL" & vbCrLf)
+                             Clicar(tela, "cmdProcessar")
+                         End Using
+                     End Sub)
+                Assert.Equal("7.5000", Linhas("SELECT `rdic` FROM `indicador` WHERE `zona` = '001' AND `livro` = '93' AND `conta` = '000043'").Replace(",", "."))
+            Finally
+                repositorioBase.Executar(limpa)
+                File.Delete(arquivo)
+            End Try
+        End Sub
         ' Importar Indicadores of a December before 2022 (the older import): the year's record of a 13,8 kV urban unit keeps
         ' the annual limits of its table (table 4 at DEC 12 and FEC 8: DIC 27,2 and FIC 11,2) under the comma-decimal culture.
         ' The targets of 2021 and the older limit table are rows no screen writes.
