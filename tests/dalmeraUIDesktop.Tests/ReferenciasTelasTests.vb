@@ -71,6 +71,38 @@ Partial Public Class EventosTelasTests
             End Try
         End Sub
 
+        ' Caderno de Leitura: the reading date moved to the 15th of its month, a route read and its reading saved; the
+        ' saved reading's previous date is the 15th of the month before.
+        <Fact>
+        Public Sub CadernoLeitura_DataMudadaGravaALeituraAnteriorNoMesAnterior()
+            Const limpa As String = "DELETE FROM `leitmensal` WHERE `unid_id` = 990041; DELETE FROM `uc_faturamento` WHERE `id` = 990041"
+            repositorioBase.Executar(limpa)
+            repositorioBase.Executar("INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `conta`, `grupo`, `ta`, `clas`, `nome`, `rota`, `sequencia`, `situacao`, `diavenc`, `const`, `ultleit`) " &
+                                     "VALUES (990041, 990041, 710001, '941', '01', '000041', 'B', '01B100', '9100', 'LEITURA DATA', '0941', '010', 'L', 10, 1, 2000)")
+            p.Caixas.Resposta = DialogResult.Yes
+            Try
+                p.Menu("mnuLeiturasFaturamento_GrupoB_CadernoLeitura")
+                Dim tela = p.Tela("frmLeituraManual")
+                Dim leitura = p.Ui(Function()
+                                       Using tela
+                                           Dim data = Item(Of DateTimePicker)(tela, "dtpLeitura")
+                                           data.Value = New Date(data.Value.Year, data.Value.Month, 15)
+                                           Dim rota = Item(Of ComboBox)(tela, "cmbRota")
+                                           rota.SelectedIndex = rota.FindStringExact("0941")
+                                           Clicar(tela, "cmdBusca")
+                                           Item(Of AxMSFlexGridLib.AxMSFlexGrid)(tela, "mfgLeitura").set_TextMatrix(1, 9, "2300")
+                                           Clicar(tela, "cmdGravar")
+                                           Return data.Value.Date
+                                       End Using
+                                   End Function)
+                Dim gravada = repositorioBase.ConsultarTabela("SELECT `dt_leit`, `dt_leitant` FROM `leitmensal` WHERE `unid_id` = 990041").Rows(0)
+                Assert.Equal({leitura, leitura.AddMonths(-1)}, {CDate(gravada(0)).Date, CDate(gravada(1)).Date})
+            Finally
+                p.Caixas.Resposta = DialogResult.None
+                repositorioBase.Executar(limpa)
+            End Try
+        End Sub
+
         ' Permissões: operador's profile, loaded, shows every menu item as its row stores it.
         <Fact>
         Public Sub Permissoes_PerfilDoOperadorMostradoComoGuardado()
