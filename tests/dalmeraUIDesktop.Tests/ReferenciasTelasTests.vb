@@ -318,6 +318,44 @@ Partial Public Class EventosTelasTests
             End Try
         End Sub
 
+        ' Importar Indicadores of a month before 2022 with the refund setting on: the unit's DIC of 7,5, the largest of its
+        ' indicators, is stored as its surcharge and read back by billing as 7,5.
+        <Fact>
+        Public Sub ImportarIndicadores_AntesDe2022GravaASobretaxaComOValorDoArquivo()
+            Const limpa As String = "DELETE FROM `indicador` WHERE `zona` = '001' AND `livro` = '93' AND `conta` = '000073'; DELETE FROM `sobretaxa` WHERE `zona` = '001' AND `livro` = '93' AND `conta` = '000073'; " &
+                                    "DELETE FROM `uc_faturamento` WHERE `id` = 990073; DELETE FROM `ic_referencia` WHERE `ano` = 2021"
+            Dim ressarcimento = repositorioBase.ConsultarTabela("SELECT `valor` FROM `configuracoes` WHERE `nome` = 'calcula.ressarcimento.decfec'").Rows(0)(0)
+            repositorioBase.Executar(limpa)
+            repositorioBase.Executar("INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `conta`, `grupo`, `nome`, `situacao`, `tensao`, `regiao`) " &
+                                     "VALUES (990073, 990073, 710001, '001', '93', '000073', 'B', 'INDICADOR SOBRETAXA', 'L', '127', 'U')")
+            ' The targets of 2021, a year Tabela de Metas cannot make (it makes the year after the last): those of 2026.
+            repositorioBase.Executar("INSERT INTO `ic_referencia` (`ano`, `id_tensao`, `id_regiao`, `id_dec`, `id_fec`, `dec_trimestral`, `fec_trimestral`, `dec_mensal`, `fec_mensal`, `id_ic_dicficdmic`) " &
+                                     "SELECT 2021, `id_tensao`, `id_regiao`, `id_dec`, `id_fec`, `dec_trimestral`, `fec_trimestral`, `dec_mensal`, `fec_mensal`, `id_ic_dicficdmic` FROM `ic_referencia` WHERE `ano` = 2026; " &
+                                     "UPDATE `configuracoes` SET `valor` = 'S' WHERE `nome` = 'calcula.ressarcimento.decfec'")
+            Dim arquivo = Path.Combine(Path.GetTempPath(), "indicadores_2021_teste.csv")
+            File.WriteAllText(arquivo, "ID;ENTIDADE;DIC;FIC;DMIC;LOCALIZACAO;GRUPO;TENSAO;MES_REF;RESULTADO" & vbCrLf & "1;930073;7,5;3;4,2;U;B;;11/2021;NORMAL" & vbCrLf)
+            Try
+                p.Menu("mnuCadastros_IndicadoresContinuidade_ImportarIndicadores")
+                Dim tela = p.Tela("frmIndicadorContinuidade")
+                p.Ui(Sub()
+                         Using tela
+                             Item(Of TextBox)(tela, "txtArq").Text = arquivo
+                             Item(Of TextBox)(tela, "txtDec").Text = "1,5"
+                             Item(Of TextBox)(tela, "txtFec").Text = "1,2"
+                             Item(Of TextBox)(tela, "txtMesAnoInd").Text = "11/2021"
+                             Item(Of CheckBox)(tela, "chkGrupoB").Checked = True
+                             Clicar(tela, "cmdProcessar")
+                         End Using
+                     End Sub)
+                Dim sobretaxa = repositorioBase.ConsultarTabela("SELECT `codigo`, `valor` FROM `sobretaxa` WHERE `zona` = '001' AND `livro` = '93' AND `conta` = '000073'").Rows(0)
+                Assert.Equal("9070000031", sobretaxa(0))
+                Assert.Equal(7.5, CDbl(sobretaxa(1)))
+            Finally
+                repositorioBase.Executar(limpa & "; UPDATE `configuracoes` SET `valor` = @ressarcimento WHERE `nome` = 'calcula.ressarcimento.decfec'", New With {ressarcimento})
+                File.Delete(arquivo)
+            End Try
+        End Sub
+
         ' Iluminação Pública: a band saved, then opened again and saved with only its value changed.
         <Fact>
         Public Sub IluminacaoPublica_FaixaAlteradaSoNoValor()
