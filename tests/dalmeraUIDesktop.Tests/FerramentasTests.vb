@@ -109,5 +109,32 @@ Partial Public Class EventosTelasTests
                 repositorioBase.Executar("UPDATE `configuracoes` SET `valor` = @antes WHERE `nome` = 'autoUpdate.caminhoRepositorio'", New With {antes})
             End Try
         End Sub
+
+        ' Meta de Redução Mensal of 11/2025 and then, the unit's 10/2021 invoice changed to 120 kWh, of 12/2025: the row of
+        ' 11/2025 keeps the consumption its run measured (150 kWh); only the row of 12/2025 takes the 120.
+        <Fact>
+        Public Sub MetaDesconto_ProcessarUmMesNaoMudaOsOutrosMeses()
+            Const Limpar As String = "DELETE FROM `nf` WHERE `numnf` IN (7020101, 7021101); DELETE FROM `meta_desconto` WHERE `mesano` IN (202511, 202512)"
+            repositorioBase.Executar(Limpar)
+            repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `grupo`, `codclas`, `itensserv`, `dias`, `flgst`) VALUES " &
+                                     "(7020101, '10/2020', 202010, '071', '01', '000001', 710001, 710001, 'B', '9100', '0302010010?200$;', 30, ''), " &
+                                     "(7021101, '10/2021', 202110, '071', '01', '000001', 710001, 710001, 'B', '9100', '0302010010?150$;', 30, '')")
+            Try
+                For Each mes In {#11/1/2025#, #12/1/2025#}
+                    p.Menu("mnuFerramentas_Faturamento_MetaDesconto")
+                    Dim tela = p.Tela("frmMetaDesconto")
+                    Dim avisos = p.Caixas.Textos.Count
+                    p.Ui(Sub() Item(Of DateTimePicker)(tela, "dtpFaturas").Value = mes)
+                    p.Post(Sub() Clicar(tela, "cmdProcessar"))
+                    p.Esperar(Function() p.Caixas.Textos.Skip(avisos).Contains("Meta de redução gerada com sucesso."))
+                    p.Ui(Sub() tela.Close())
+                    repositorioBase.Executar("UPDATE `nf` SET `itensserv` = '0302010010?120$;' WHERE `numnf` = 7021101")
+                Next
+                Dim apurados = repositorioBase.ConsultarTabela("SELECT `consumo_apurado` FROM `meta_desconto` WHERE `unid_id` = 710001 AND `mesano` IN (202511, 202512) ORDER BY `mesano`").Rows
+                Assert.Equal({150D, 120D}, apurados.Cast(Of DataRow)().Select(Function(r) CDec(r(0))).ToArray())
+            Finally
+                repositorioBase.Executar(Limpar)
+            End Try
+        End Sub
     End Class
 End Class
