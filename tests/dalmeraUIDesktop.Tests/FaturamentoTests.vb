@@ -564,4 +564,28 @@ Public Class FaturamentoTests
         Assert.Equal(1, CInt(repositorioBase.ConsultarTabela("SELECT COUNT(*) FROM `nf` WHERE `unid_id` = 830001").Rows(0)(0)))
         Limpar()
     End Sub
+
+    ' Enviar/Receber Dados do Palm, Enviar with route 0830 ticked and Desligados unticked (Desativados starts unticked):
+    ' the staging table gets the route's unit that is on, not its disconnected one nor the unit of route 0831.
+    <Fact>
+    Public Sub Palm_EnviaSoARotaMarcadaSemOsDesligados()
+        repositorioBase.Executar("INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `conta`, `grupo`, `nome`, `rota`, `sequencia`, `situacao`) VALUES " &
+                                 "(830004, 830004, 830001, '083', '01', '000004', 'B', 'TESTE DESLIGADO', '0830', '040', 'D'), " &
+                                 "(830005, 830005, 830001, '083', '02', '000005', 'B', 'TESTE OUTRA ROTA', '0831', '050', 'L')")
+        Try
+            p.Menu("mnuLeiturasFaturamento_GrupoB_EnviarReceberDadosPalm")
+            Dim tela = p.Tela("frmPalm")
+            p.Ui(Sub()
+                     Using tela
+                         CType(Programa.Controle(tela, "lsvRotas"), ListView).Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = "0830").Checked = True
+                         CType(Programa.Controle(tela, "chkDesligados"), CheckBox).Checked = False
+                         CType(Programa.Controle(tela, "cmdProcessar"), Button).PerformClick()
+                     End Using
+                 End Sub)
+            Dim contas = repositorioBase.ConsultarTabela("SELECT `conta` FROM `consumipalm` WHERE `zona` = '083' ORDER BY `conta`").Rows
+            Assert.Equal({"000001"}, contas.Cast(Of DataRow)().Select(Function(r) CStr(r(0))).ToArray())
+        Finally
+            repositorioBase.Executar("DELETE FROM `uc_faturamento` WHERE `id` IN (830004, 830005)")
+        End Try
+    End Sub
 End Class
