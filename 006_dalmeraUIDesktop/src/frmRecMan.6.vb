@@ -365,7 +365,7 @@ Partial Class frmRecMan
 
                     ' This is only a warning: the bill can still be listed, and posting it
                     ' produces a duplicate payment.
-                    If istrFlgst = "P" Or strDtaPg <> "00:00:00" Then
+                    If istrFlgst = "P" Or (strDtaPg <> "" And strDtaPg <> "00:00:00") Then
                         MsgBox("Esta fatura já foi paga em " & VB6.Format(strDtaPg, "dd/mm/yyyy") & "!" & vbCrLf &
                                "Se você clicar em baixar será gerado uma duplicidade.", MsgBoxStyle.Exclamation, "Mensagem do Sistema")
 
