@@ -110,6 +110,31 @@ Partial Public Class EventosTelasTests
             End Try
         End Sub
 
+        ' Restaurar Back-up with a .sql file whose statement the database refuses (a table it doesn't have): the
+        ' restore is told as failed, not as done. The file is the one Procurar's dialog hands back.
+        <Fact>
+        Public Sub RestaurarBackup_ArquivoRecusadoNaoEDadoComoRestaurado()
+            Dim arquivo = IO.Path.Combine(IO.Path.GetTempPath(), "restaurar_recusado.sql")
+            IO.File.WriteAllText(arquivo, "INSERT INTO `tabela_que_nao_existe` VALUES (1);" & vbLf)
+            Try
+                p.Menu("mnuFerramentas_BancoDados_RestaurarBackup")
+                Dim tela = p.Tela("frmMySqlRestore")
+                Dim avisos = p.Caixas.Textos.Count
+                p.Ui(Sub()
+                         Using tela
+                             Item(Of TextBox)(tela, "txtArquivoSql").Text = arquivo
+                             Item(Of ToolStripButton)(tela, "btRestaurar").Enabled = True
+                             Item(Of ToolStripButton)(tela, "btRestaurar").PerformClick()
+                         End Using
+                     End Sub)
+                Dim caixas = p.Caixas.Textos.Skip(avisos).ToList()
+                Assert.DoesNotContain("Back-Up restaurado com sucesso!", caixas)
+                Assert.Contains(caixas, Function(t) t.StartsWith("Não foi possível restaurar o Back-Up."))
+            Finally
+                IO.File.Delete(arquivo)
+            End Try
+        End Sub
+
         ' Meta de Redução Mensal of 11/2025 and then, the unit's 10/2021 invoice changed to 120 kWh, of 12/2025: the row of
         ' 11/2025 keeps the consumption its run measured (150 kWh); only the row of 12/2025 takes the 120.
         <Fact>
