@@ -200,6 +200,37 @@ Public Class ArquivosArrecadacaoTests
         Assert.Equal("P", repositorioBase.ConsultarTabela("SELECT `flgst` FROM `nf` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)("flgst").ToString())
     End Sub
 
+    ' The day the accounting closed (the seed's 30/11/2026) is refused for a payment also when picked in the picker,
+    ' which keeps the time of day it opened with: no receipt, and the invoice stays open.
+    <Fact>
+    Public Sub ArrecadacaoManual_RecusaODiaFechado()
+        Dim numnf = Fatura("10/2026", #10/20/2026#, 45.67D)
+        Dim banco = repositorioBase.ConsultarTabela("SELECT `tpmovto`, `nrag` FROM `bancos` WHERE `ban_id` = 756").Rows(0)
+        repositorioBase.Executar("UPDATE `bancos` SET `tpmovto` = 'D', `nrag` = IFNULL(`nrag`, '3069') WHERE `ban_id` = 756")
+        Try
+            p.Menu("MenuArrecadacaoManual")
+            Dim tela = p.Tela("frmRecMan")
+            p.Ui(Sub()
+                     Dim bancos = C(Of ComboBox)(tela, "cmbBancos")
+                     bancos.SelectedIndex = bancos.Items.Cast(Of Object)().ToList().FindIndex(Function(b) bancos.GetItemText(b).StartsWith("756"))
+                     C(Of DateTimePicker)(tela, "dtpPagamento").Value = #11/30/2026 10:30:00 AM#
+                     C(Of TextBox)(tela, "txtFatura").Text = CStr(numnf)
+                     C(Of TextBox)(tela, "txtMesAno").Text = "10/2026"
+                     C(Of Button)(tela, "cmdReceber").PerformClick()
+                     Dim motivo = C(Of TextBox)(tela, "txtMotivo")
+                     motivo.Text = "pago no caixa"
+                     GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(motivo, {New KeyPressEventArgs(ChrW(13))})
+                 End Sub)
+            Dim avisos = p.Caixas.Textos.Count
+            p.Post(Sub() C(Of Button)(tela, "cmdSalvar").PerformClick())
+            p.Esperar(Function() p.Caixas.Textos.Count > avisos OrElse Programa.Aberta("frmViewRelatorios") IsNot Nothing)
+            Assert.Contains("Não é possivel executar baixa, dia ja fechado pela Contabilidade", p.Caixas.Textos.Skip(avisos))
+            Assert.Equal("", repositorioBase.ConsultarTabela("SELECT `flgst` FROM `nf` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)("flgst").ToString())
+        Finally
+            repositorioBase.Executar("UPDATE `bancos` SET `tpmovto` = @tpmovto, `nrag` = @nrag WHERE `ban_id` = 756", New With {.tpmovto = banco("tpmovto"), .nrag = banco("nrag")})
+        End Try
+    End Sub
+
     ' Estorno em Lote (Arrecadação Manual) lists the invoices the bank received that day, with their count and total.
     <Fact>
     Public Sub EstornoEmLote_MostraOTotalDasFaturasDoDia()
