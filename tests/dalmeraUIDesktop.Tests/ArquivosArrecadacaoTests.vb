@@ -399,13 +399,13 @@ Public Class ArquivosArrecadacaoTests
         End Try
     End Sub
 
-    Private Sub RetornoContaDeConsumo(numnf As Long)
+    Private Sub RetornoContaDeConsumo(numnf As Long, Optional tarifa As String = "0000120")
         Dim destino = Pasta("retorno" & numnf)
         Directory.CreateDirectory(Path.Combine(destino, "baixados"))
         Dim arquivo = Path.Combine(destino, "arr104.ret")
         Dim barra = "8360" & "00000005678" & "0001" & numnf.ToString("000000000") & "0426" & "071" & "01" & "0000001"
         File.WriteAllLines(arquivo, {("A2" & "112233".PadRight(20) & "PRITAVEX".PadRight(20) & "104" & "CAIXA".PadRight(20) & "20260419" & (numnf Mod 1000000).ToString("000000") & "04CODIGO DE BARRAS").PadRight(150),
-                                     ("G" & "0420".PadRight(20) & "20260418" & "20260419" & barra & "000000005678" & "0000120" & "00000001" & "04200001" & "1" & Space(23) & "1").PadRight(150),
+                                     ("G" & "0420".PadRight(20) & "20260418" & "20260419" & barra & "000000005678" & tarifa & "00000001" & "04200001" & "1" & Space(23) & "1").PadRight(150),
                                      ("Z000003" & "00000000000005678").PadRight(150)})
         p.Menu("mnuRecebimentos_DiretoArrecadadores")
         Dim tela = p.Tela("frmRecArq")
@@ -428,6 +428,45 @@ Public Class ArquivosArrecadacaoTests
         Dim paga = repositorioBase.ConsultarTabela("SELECT `flgst`, `datapag` FROM `nf` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)
         Assert.Equal({"P", "18/04/2026"}, {paga("flgst").ToString(), CDate(paga("datapag")).ToString("dd/MM/yyyy")})
         Assert.Equal("Baixada", repositorioBase.ConsultarTabela("SELECT `avisos` FROM `bxarqbco_arr_itens` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)(0))
+    End Sub
+
+    ' A G record whose fee field is blank (no fee charged) is read as a fee of zero: the file is analysed and the bill
+    ' settled as any other.
+    <Fact>
+    Public Sub RetornoContaDeConsumo_TarifaEmBrancoBaixaAFatura()
+        Dim numnf = Fatura("04/2026", #4/20/2026#, 56.78D)
+        Try
+            RetornoContaDeConsumo(numnf, Space(7))
+            Assert.Equal(0D, CDec(repositorioBase.ConsultarTabela("SELECT `tarifa` FROM `bxarqbco_arr_itens` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)(0)))
+        Finally
+            repositorioBase.Executar("DELETE FROM `bxarqbco_arr_itens` WHERE `numnf` = @numnf", New With {numnf})
+            repositorioBase.Executar("DELETE FROM `bxarqbco_arr` WHERE `banid` = 104 AND `seqarquivo` = @seq", New With {.seq = numnf Mod 1000000})
+        End Try
+    End Sub
+
+    ' The same bill paid three times in one file: the analysis counts the first payment as received and the other two
+    ' as duplicates.
+    <Fact>
+    Public Sub RetornoContaDeConsumo_TresPagamentosDaMesmaFatura()
+        Dim numnf = Fatura("04/2026", #4/20/2026#, 56.78D)
+        Dim arquivo = Path.Combine(Pasta("triplo" & numnf), "arr104.ret")
+        Dim g = ("G" & "0420".PadRight(20) & "20260418" & "20260419" & "8360" & "00000005678" & "0001" & numnf.ToString("000000000") & "0426" & "071" & "01" & "0000001" &
+                 "000000005678" & "0000120" & "00000001" & "04200001" & "1" & Space(23) & "1").PadRight(150)
+        File.WriteAllLines(arquivo, {("A2" & "112233".PadRight(20) & "PRITAVEX".PadRight(20) & "104" & "CAIXA".PadRight(20) & "20260419" & "000001" & "04CODIGO DE BARRAS").PadRight(150),
+                                     g, g, g, ("Z000005" & "00000000000017034").PadRight(150)})
+        p.Menu("mnuRecebimentos_DiretoArrecadadores")
+        Dim tela = p.Tela("frmRecArq")
+        Dim totais = p.Ui(Function()
+                              Using tela
+                                  Dim bancos = C(Of ComboBox)(tela, "cmbBanco")
+                                  bancos.SelectedIndex = bancos.Items.Cast(Of Object)().ToList().FindIndex(Function(b) bancos.GetItemText(b).StartsWith("104"))
+                                  C(Of TextBox)(tela, "txtArq").Text = arquivo
+                                  C(Of TextBox)(tela, "txtMesAno").Text = "04/2026"
+                                  C(Of Button)(tela, "cmdAnalis").PerformClick()
+                                  Return {"txtEsReceb", "txtDpReg"}.Select(Function(n) C(Of TextBox)(tela, n).Text).ToArray()
+                              End Using
+                          End Function)
+        Assert.Equal({"1", "2"}, totais)
     End Sub
 
     ' A cut made before the invoice was paid is registered afterwards on its notice, picked by its number (regnum).
