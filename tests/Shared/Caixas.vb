@@ -8,6 +8,8 @@ Public Class Caixas
     Public ReadOnly Textos As New List(Of String)
     ' The button a Yes/No box is answered with; None closes the box as before.
     Public Resposta As DialogResult = DialogResult.None
+    ' When set, the button for each box by its text (instead of Resposta).
+    Public Responder As Func(Of String, DialogResult)
 
     Public Sub New()
         relogio.Start()
@@ -19,8 +21,10 @@ Public Class Caixas
             If f.GetType().Name = "MessageBoxForm" AndAlso Not f.InvokeRequired Then
                 ' Mono keeps the message in a private field of its MessageBoxForm.
                 Dim campo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                Textos.Add(If(campo Is Nothing, f.Text, CStr(campo.GetValue(f))))
-                If Resposta = DialogResult.None Then f.Close() Else f.DialogResult = Resposta
+                Dim texto = If(campo Is Nothing, f.Text, CStr(campo.GetValue(f)))
+                Textos.Add(texto)
+                Dim botao = If(Responder Is Nothing, Resposta, Responder(texto))
+                If botao = DialogResult.None Then f.Close() Else f.DialogResult = botao
             End If
         Next
     End Sub

@@ -469,6 +469,45 @@ Public Class ArquivosArrecadacaoTests
         Assert.Equal({"1", "2"}, totais)
     End Sub
 
+    ' A counter file with a bill still in billing and one not found: the No given to the first warning stops the
+    ' registering, whatever the second is answered; nothing is settled.
+    <Fact>
+    Public Sub RetornoContaDeConsumo_NaoAoAvisoDeFaturamentoNaoBaixa()
+        Dim numnf = Fatura("04/2026", #4/20/2026#, 56.78D)
+        Dim transicao = numnf + 1
+        repositorioBase.Executar("INSERT INTO `nftransicao` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, " &
+                                 "`grupo`, `ta`, `codclas`, `valortot`, `valorliq`, `flgst`, `datavenc`) VALUES (@transicao, '05/2026', 202605, 202605, " &
+                                 "'071', '01', '000001', 710001, 710001, '0710', 'B', '01B100', '9100', 56.78, 56.78, '', '2026-05-20')", New With {transicao})
+        Dim destino = Pasta("faturamento" & numnf)
+        Directory.CreateDirectory(Path.Combine(destino, "baixados"))
+        Dim arquivo = Path.Combine(destino, "arr104.ret")
+        Dim g = Function(n As Long, mmaa As String) ("G" & "0420".PadRight(20) & "20260418" & "20260419" & "8360" & "00000005678" & "0001" & n.ToString("000000000") & mmaa &
+                                                     "071" & "01" & "0000001" & "000000005678" & "0000120" & "00000001" & "04200001" & "1" & Space(23) & "1").PadRight(150)
+        File.WriteAllLines(arquivo, {("A2" & "112233".PadRight(20) & "PRITAVEX".PadRight(20) & "104" & "CAIXA".PadRight(20) & "20260419" & (numnf Mod 1000000).ToString("000000") & "04CODIGO DE BARRAS").PadRight(150),
+                                     g(numnf, "0426"), g(transicao, "0526"), g(numnf + 2, "0626"), ("Z000005" & "00000000000017034").PadRight(150)})
+        p.Menu("mnuRecebimentos_DiretoArrecadadores")
+        Dim tela = p.Tela("frmRecArq")
+        Try
+            p.Ui(Sub()
+                     Dim bancos = C(Of ComboBox)(tela, "cmbBanco")
+                     bancos.SelectedIndex = bancos.Items.Cast(Of Object)().ToList().FindIndex(Function(b) bancos.GetItemText(b).StartsWith("104"))
+                     C(Of TextBox)(tela, "txtArq").Text = arquivo
+                     C(Of TextBox)(tela, "txtMesAno").Text = "04/2026"
+                     C(Of Button)(tela, "cmdAnalis").PerformClick()
+                 End Sub)
+            p.Caixas.Responder = Function(t) If(t.Contains("em faturamento") OrElse t.StartsWith("Deseja Imprimir"), DialogResult.No, DialogResult.Yes)
+            p.Ui(Sub() C(Of Button)(tela, "cmdExec").PerformClick())
+            p.Caixas.Responder = Nothing
+            p.Ui(Sub() tela.Close())
+            Assert.Equal("", repositorioBase.ConsultarTabela("SELECT `flgst` FROM `nf` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)("flgst").ToString())
+        Finally
+            p.Caixas.Responder = Nothing
+            repositorioBase.Executar("DELETE FROM `nftransicao` WHERE `numnf` = @transicao", New With {transicao})
+            repositorioBase.Executar("DELETE FROM `bxarqbco_arr_itens` WHERE `banid` = 104 AND `seqarquivo` = @seq", New With {.seq = numnf Mod 1000000})
+            repositorioBase.Executar("DELETE FROM `bxarqbco_arr` WHERE `banid` = 104 AND `seqarquivo` = @seq", New With {.seq = numnf Mod 1000000})
+        End Try
+    End Sub
+
     ' A cut made before the invoice was paid is registered afterwards on its notice, picked by its number (regnum).
     <Fact>
     Public Sub RegistrarCorteEspecial_GravaODiaDoCorteNoReaviso()
