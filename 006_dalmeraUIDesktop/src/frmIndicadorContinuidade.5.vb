@@ -657,11 +657,6 @@ Partial Friend Class frmIndicadorContinuidade
                 Me.Cursor = Cursors.Default
                 MessageBox.Show("O arquivo está vazio!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
-            FileClose(FileNum)
-
-            LigDes(True)
-            Me.Cursor = Cursors.Default
-
 
         Catch ex As Exception
             ' Any exception, such as non-numeric text in a numeric cell, ends the whole import
