@@ -367,8 +367,6 @@ Partial Friend Class frmIndicadorContinuidade
                             vdblVFIC = 0
                         End If
 
-                        ' The threshold here is the vdblIdDmicri returned by
-                        ' BuscaDmic_Maior2.
                         If vdblICmDmic > vdblIdDmicri Then
                             vdblVDMIC = Arredondar((vdblICmDmic) * (vdblValorCM / 730) * vlngTensaoKei, 2)
                             If vdblVDMIC > vdblValorCM * 18 Then vdblVDMIC = vdblValorCM * 18
