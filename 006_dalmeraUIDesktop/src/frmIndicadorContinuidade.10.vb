@@ -131,8 +131,6 @@ Partial Friend Class frmIndicadorContinuidade
                         If ldblDicCalculadoMensal <= 0 Then
                             ldblDicCalculadoMensal = 0
                         End If
-                    ElseIf ldblVParcelaDic(1) = 0 And ldblVParcelaDic(2) = 0 And ldblVParcelaDic(3) = 0 And ldblVParcelaDic(4) = 0 And ldblVParcelaDic(5) = 0 And ldblVParcelaDic(6) = 0 And ldblVParcelaDic(7) = 0 And ldblVParcelaDic(8) = 0 And ldblVParcelaDic(9) = 0 And ldblVParcelaDic(10) = 0 And ldblVParcelaDic(11) = 0 And ldblVParcelaDic(12) = 0 Then
-                        ldblDicCalculadoMensal = ldblDicCalculadoMensal
                     End If
 
                     ' The amount is capped at 20 times the average compensation when alngTabInd is
@@ -156,8 +154,6 @@ Partial Friend Class frmIndicadorContinuidade
                         If ldblFicCalculadoMensal <= 0 Then
                             ldblFicCalculadoMensal = 0
                         End If
-                    ElseIf ldblVParcelaFic(1) = 0 And ldblVParcelaFic(2) = 0 And ldblVParcelaFic(3) = 0 And ldblVParcelaFic(4) = 0 And ldblVParcelaFic(5) = 0 And ldblVParcelaFic(6) = 0 And ldblVParcelaFic(7) = 0 And ldblVParcelaFic(8) = 0 And ldblVParcelaFic(9) = 0 And ldblVParcelaFic(10) = 0 And ldblVParcelaFic(11) = 0 And ldblVParcelaFic(12) = 0 Then
-                        ldblFicCalculadoMensal = ldblFicCalculadoMensal
                     End If
 
                     If ldblFicCalculadoMensal > ldblCompMedio * IIf(alngTabInd = 1, 20, 120) Then

@@ -178,10 +178,6 @@ Partial Friend Class frmIndicadorContinuidade
                         If vdblVDMICAnt <= 0 Then
                             vdblVDMICAnt = 0
                         End If
-                    ElseIf vvetDICAntP(1) = 0 And vvetDICAntP(2) = 0 And vvetDICAntP(3) = 0 Then
-                        ' No monthly compensation was recorded, so there is nothing to deduct and
-                        ' the value stays as computed.
-                        vdblVDMICAnt = vdblVDMICAnt
                     End If
                     ' Cap of VCM × 8 for table 1 and VCM × 30 otherwise; VCM 12 caps at 96 or 360.
                     If vdblVDMICAnt > (vdblVSoTaxa * IIf(alngTabInd = 1, 8, 30)) Then
@@ -202,8 +198,6 @@ Partial Friend Class frmIndicadorContinuidade
                         If vdblVFICAnt <= 0 Then
                             vdblVFICAnt = 0
                         End If
-                    ElseIf vvetFICAntP(1) = 0 And vvetFICAntP(2) = 0 And vvetFICAntP(3) = 0 Then
-                        vdblVFICAnt = vdblVFICAnt
                     End If
                     If vdblVFICAnt > (vdblVSoTaxa * IIf(alngTabInd = 1, 8, 30)) Then
                         vdblVFICAnt = vdblVSoTaxa * IIf(alngTabInd = 1, 8, 30)
@@ -446,8 +440,6 @@ Partial Friend Class frmIndicadorContinuidade
                         If vdblVDMICAnt <= 0 Then
                             vdblVDMICAnt = 0
                         End If
-                    ElseIf vvetDICAntP(1) = 0 And vvetDICAntP(2) = 0 And vvetDICAntP(3) = 0 Then
-                        vdblVDMICAnt = vdblVDMICAnt
                     End If
                     ' The cap still depends on alngTabInd, not on the table 4 used for the lookup
                     ' above.
@@ -468,8 +460,6 @@ Partial Friend Class frmIndicadorContinuidade
                         If vdblVFICAnt <= 0 Then
                             vdblVFICAnt = 0
                         End If
-                    ElseIf vvetFICAntP(1) = 0 And vvetFICAntP(2) = 0 And vvetFICAntP(3) = 0 Then
-                        vdblVFICAnt = vdblVFICAnt
                     End If
                     If vdblVFICAnt > (vdblVSoTaxa * IIf(alngTabInd = 1, 8, 30)) Then
                         vdblVFICAnt = vdblVSoTaxa * IIf(alngTabInd = 1, 8, 30)

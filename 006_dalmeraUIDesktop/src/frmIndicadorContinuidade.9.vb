@@ -199,23 +199,6 @@ Partial Class frmIndicadorContinuidade
                         If ldblVDICCons <= 0 Then
                             ldblVDICCons = 0
                         End If
-
-                    ElseIf ldblVDICMes(1) = 0 And _
-                           ldblVDICMes(2) = 0 And _
-                           ldblVDICMes(3) = 0 And _
-                           ldblVDICMes(4) = 0 And _
-                           ldblVDICMes(5) = 0 And _
-                           ldblVDICMes(6) = 0 And _
-                           ldblVDICMes(7) = 0 And _
-                           ldblVDICMes(8) = 0 And _
-                           ldblVDICMes(9) = 0 And _
-                           ldblVDICMes(10) = 0 And _
-                           ldblVDICMes(11) = 0 And _
-                           ldblVDICMes(12) = 0 Then
-
-                        ' With nothing paid monthly, there is nothing to deduct and the amount
-                        ' stays as computed.
-                        ldblVDICCons = ldblVDICCons
                     End If
 
                     ' Cap is 20 times the average for table 1 and 120 times otherwise, e.g. 2000
@@ -262,21 +245,6 @@ Partial Class frmIndicadorContinuidade
                         If ldblVFICCons <= 0 Then
                             ldblVFICCons = 0
                         End If
-
-                    ElseIf ldblVFICMes(1) = 0 And _
-                   ldblVFICMes(2) = 0 And _
-                   ldblVFICMes(3) = 0 And _
-                   ldblVFICMes(4) = 0 And _
-                   ldblVFICMes(5) = 0 And _
-                   ldblVFICMes(6) = 0 And _
-                   ldblVFICMes(7) = 0 And _
-                   ldblVFICMes(8) = 0 And _
-                   ldblVFICMes(9) = 0 And _
-                   ldblVFICMes(10) = 0 And _
-                   ldblVFICMes(11) = 0 And _
-                   ldblVFICMes(12) = 0 Then
-
-                        ldblVFICCons = ldblVFICCons
                     End If
                     If ldblVFICCons > ldblRcm * IIf(alngTabInd = 1, 20, 120) Then
                         ldblVFICCons = ldblRcm * IIf(alngTabInd = 1, 20, 120)
