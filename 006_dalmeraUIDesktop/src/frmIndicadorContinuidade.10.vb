@@ -197,6 +197,8 @@ Partial Friend Class frmIndicadorContinuidade
                 Exit Sub
             End If
 
+            ' Earlier charges of both codes for this reference are removed first, so reruns do
+            ' not stack charges.
             If vstrFlgRessarcimento = "S" Then
                 EntSobreTaxa.ZONA = astrZona
                 EntSobreTaxa.LIVRO = astrLivro
@@ -227,19 +229,6 @@ Partial Friend Class frmIndicadorContinuidade
             If ldblTruncado > 0 Then
 
                 If vstrFlgRessarcimento = "S" Then
-
-                    EntSobreTaxa.ZONA = astrZona
-                    EntSobreTaxa.LIVRO = astrLivro
-                    EntSobreTaxa.CONTA = astrConta
-                    EntSobreTaxa.CODIGO = lstrCondicao
-                    EntSobreTaxa.REFERENCIA = astrMesAno
-
-                    ' An earlier charge with the same code and reference is removed before
-                    ' inserting, so reruns do not stack charges.
-                    If Not lDelete(EntSobreTaxa) Then
-                        MessageBox.Show("Sobre Taxa não pode ser excluido!", "Confirmação de Alteração", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                        Exit Sub
-                    End If
 
                     EntSobreTaxa.ZONA = astrZona
                     EntSobreTaxa.LIVRO = astrLivro

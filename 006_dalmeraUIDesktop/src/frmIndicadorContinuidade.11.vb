@@ -244,6 +244,7 @@ Partial Friend Class frmIndicadorContinuidade
                 Exit Sub
             End If
 
+            ' Removes earlier credits of both codes for this account and reference first.
             If vstrFlgRessarcimento = "S" Then
                 entSoTaxa.ZONA = astrZona
                 entSoTaxa.LIVRO = astrLivro
@@ -273,20 +274,6 @@ Partial Friend Class frmIndicadorContinuidade
 
             If vdblValorSoTaxa > 0 Then
                 If vstrFlgRessarcimento = "S" Then
-                    entSoTaxa.ZONA = astrZona
-                    entSoTaxa.LIVRO = astrLivro
-                    entSoTaxa.CONTA = astrConta
-                    entSoTaxa.CODIGO = vstrCodigoSobreTaxa
-                    entSoTaxa.REFERENCIA = astrMesAno
-
-                    ' Removes an earlier credit with the same account, code and reference first.
-                    ' Credits under both codes were already removed above, so this one normally
-                    ' finds nothing.
-                    If lDelete(entSoTaxa) = False Then
-                        MessageBox.Show("Sobre Taxa não pode ser excluido!", "Confirmação de Alteração", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                        Exit Sub
-                    End If
-
                     entSoTaxa.ZONA = astrZona
                     entSoTaxa.LIVRO = astrLivro
                     entSoTaxa.CONTA = astrConta
@@ -525,17 +512,6 @@ Partial Friend Class frmIndicadorContinuidade
 
             If vdblValorSoTaxa > 0 Then
                 If vstrFlgRessarcimento = "S" Then
-                    entSoTaxa.ZONA = astrZona
-                    entSoTaxa.LIVRO = astrLivro
-                    entSoTaxa.CONTA = astrConta
-                    entSoTaxa.CODIGO = vstrCodigoSobreTaxa
-                    entSoTaxa.REFERENCIA = astrMesAno
-
-                    If lDelete(entSoTaxa) = False Then
-                        MessageBox.Show("Sobre Taxa não pode ser excluido!", "Confirmação de Alteração", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                        Exit Sub
-                    End If
-
                     entSoTaxa.ZONA = astrZona
                     entSoTaxa.LIVRO = astrLivro
                     entSoTaxa.CONTA = astrConta

@@ -290,6 +290,8 @@ Partial Class frmIndicadorContinuidade
                 Exit Sub
             End If
 
+            ' Clears the surcharges of both codes for this reference first, so a rerun does not
+            ' keep an earlier one.
             If vstrFlgRessarcimento = "S" Then
                 lentSobreTaxa.ZONA = astrZona
                 lentSobreTaxa.LIVRO = astrLivro
@@ -321,19 +323,6 @@ Partial Class frmIndicadorContinuidade
                 ' Any value other than "S" skips the surcharge, while the annual record stays
                 ' saved.
                 If vstrFlgRessarcimento = "S" Then
-
-                    lentSobreTaxa.ZONA = astrZona
-                    lentSobreTaxa.LIVRO = astrLivro
-                    lentSobreTaxa.CONTA = astrConta
-                    lentSobreTaxa.CODIGO = lstrCodST
-                    lentSobreTaxa.REFERENCIA = astrMesAno
-
-                    ' Clears an existing surcharge with the same code and reference first, so a
-                    ' rerun does not add a second one.
-                    If lDelete(lentSobreTaxa) = False Then
-                        MessageBox.Show("Sobre Taxa não pode ser excluido!", "Confirmação de Alteração", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                        Exit Sub
-                    End If
 
                     lentSobreTaxa.ZONA = astrZona
                     lentSobreTaxa.LIVRO = astrLivro
