@@ -537,7 +537,6 @@ Friend Class frmFinalizarRota
                 ' above is then left blank.
                 If Len(Trim(txtZona.Text)) <= 0 Or Len(Trim(txtLivro.Text)) <= 0 Or Len(Trim(txtConta.Text)) <= 0 Then
                     bValidaEmail = False
-                    lMarcarFalhaGrupo(sGrupo)
                 End If
             End If
 
