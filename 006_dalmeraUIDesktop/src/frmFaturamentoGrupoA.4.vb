@@ -257,13 +257,11 @@ Partial Public Class frmFaturamentoGrupoA
             dgvGeracao.Columns.Clear()
             dgvGeracao.DataSource = dtDados
             AjustaGrid()
-            dgvGeracao.ClearSelection()
-            linhaSelecionadaAnterior = 0
         Catch ex As Exception
-            dgvGeracao.ClearSelection()
-            linhaSelecionadaAnterior = 0
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
+        dgvGeracao.ClearSelection()
+        linhaSelecionadaAnterior = 0
     End Sub
 
     ''' <summary>
