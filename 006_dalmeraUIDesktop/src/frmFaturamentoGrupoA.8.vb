@@ -221,8 +221,8 @@ Partial Public Class frmFaturamentoGrupoA
         Dim proporcao_conversao As Decimal = tarifa_te_posto_alternativo / tarifa_te_posto
         ' Converts the unused credit into units of the posto being billed. For example, a target
         ' te of 0.50 and an alternative te of 0.25 give a ratio of 0.5, so 100 kWh of alternative
-        ' credit covers 50 kWh here. Math.Floor drops any fraction, so it is lost. A zero te
-        ' on either side makes this conversion or the one below divide by zero.
+        ' credit covers 50 kWh here. Math.Floor drops any fraction. A zero te on either side
+        ' makes this conversion or the one below divide by zero.
         Dim credito_convertido As Integer = CInt(Math.Floor(credito_disponivel * proporcao_conversao))
         Dim consumido As Object = 0
         ' Works in whole units. With 10.4 kWh remaining and 20 units of credit, eleven steps run:
