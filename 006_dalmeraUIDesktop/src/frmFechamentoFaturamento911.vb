@@ -259,8 +259,9 @@ Public Class frmFechamentoFaturamento911
     End Function
 
     ''' <summary>
-    ''' Builds the table validacao_911 from the same invoice query, recomputes each invoice's total
-    ''' from its parts, and lists every invoice whose stored valor_liquido differs.
+    ''' Builds this machine's table validacao_911_{MachineName} from the same invoice query,
+    ''' recomputes each invoice's total from its parts, and lists every invoice whose stored
+    ''' valor_liquido differs.
     ''' </summary>
     Private Sub btnValidarFaturamento_Click(sender As Object, e As EventArgs) Handles btnValidarFaturamento.Click
 
