@@ -17,6 +17,10 @@ Imports System.Drawing.Drawing2D
 Partial Friend Class frmImpFat
 	Inherits System.Windows.Forms.Form
 
+    Private Function fSufixoEstacao() As String
+        Return System.Text.RegularExpressions.Regex.Replace(My.Computer.Name, "[^A-Za-z0-9_]", "_")
+    End Function
+
     ''' <summary>
     ''' Recreates the three per-workstation work tables empty. Each is dropped first so its create
     ''' never meets an existing table. The suffix is the whole computer name with every character
@@ -24,10 +28,6 @@ Partial Friend Class frmImpFat
     ''' AUX_SERVICOS_TAXADOSESTACAO_01. lPrint reads these tables back with the same suffix, so both
     ''' must change together.
     ''' </summary>
-    Private Function fSufixoEstacao() As String
-        Return System.Text.RegularExpressions.Regex.Replace(My.Computer.Name, "[^A-Za-z0-9_]", "_")
-    End Function
-
     Private Sub sCriaTabelaAuxiliar()
         Try
             objExecAtualizaBancoDados.QUERY_NAME = "drop table if exists AUX_SERVICOS_TAXADOS" & fSufixoEstacao() & ""
