@@ -260,8 +260,6 @@ Friend Class frmGerencialMelreLia
             lintRet = 0
 
             With lsvFiltros
-                ' Starts at 0, so item 0 also sets the flags. When item 0 is the checked one,
-                ' lintRet stays 0, which still points at mapping row 1, the row of item 0.
                 ' ItemCheck keeps a single item checked, so the last match is the only match.
                 For lintIdx = 0 To .Items.Count - 1
                     If .Items.Item(lintIdx).Checked Then
@@ -547,8 +545,8 @@ Friend Class frmGerencialMelreLia
                                     End If
                                 End If
                             End If
-                            ' Without the LC description the FW fields start at column 5; with it
-                            ' they shift to column 6, leaving column 5 for the description.
+                            ' Without both descriptions the FW fields start at column 5; with them
+                            ' they shift to column 6, leaving column 5 for the LC description.
                             If Not lblnLCont Then
                                 .TextMatrix(.Rows - 1, 5) = larrStrFwContribuinte
                                 .TextMatrix(.Rows - 1, 6) = larrStrFwNomeContribuinte
