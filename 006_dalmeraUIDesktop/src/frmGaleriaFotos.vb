@@ -55,14 +55,10 @@ Public Class frmGaleriaFotos
     End Sub
 
     Private Sub frmGaleriaFotos_Disposed(sender As Object, e As EventArgs)
-        If imgControlFoto.Image IsNot Nothing Then
-            imgControlFoto.Image.Dispose()
-            imgControlFoto.Image = Nothing
-        End If
+        If imgControlFoto.Image IsNot Nothing Then imgControlFoto.Image.Dispose()
         For Each img In imagens
-            If img IsNot Nothing Then img.Dispose()
+            img.Dispose()
         Next
-        imagens.Clear()
     End Sub
 
     Private Sub VScrollBar1_Scroll(sender As Object, e As ScrollEventArgs)
