@@ -360,7 +360,7 @@ IIf(.CheckState = CheckState.Checked, True, False)
 
 
         Catch ex As Exception
-            MessageBox.Show("Ocorreu o Erro: " & ex.Message & " - Rotina: sAjustaFaturasSemCodBarra" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: sAjustaFaturasSemCodBarra" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
 
