@@ -414,8 +414,8 @@ Friend Class frmGerencialMelreLia
             dt = repositorioAtualizaBancoDados.Consultar(objAtualizaBancoDados)
 
 
-            ' With no rows, the grid keeps only the header MontaGridDados left, and lblLog keeps
-            ' its earlier text.
+            ' With no rows, the grid keeps only the header MontaGridDados left, and
+            ' CarregaDadosGerecial_LC shows the no-records message.
             If dt.Rows.Count > 0 Then
                 BarraProgresso(ProgressBar, lblPerc, lblInfo, 0, dt.Rows.Count, " a Validação ")
                 lblLog.Text = " Registros encontrados " & dt.Rows.Count
