@@ -412,8 +412,8 @@ Partial Friend Class frmImportaMelreLia
 								vIdMedidor = IIf(IsDBNull(rw1("idmedidor")), "0", rw1("idmedidor"))
 								vNumeroMedidor = IIf(IsDBNull(rw1("num")), "0", rw1("num"))
 								vFaturaConjuge = IIf(IsDBNull(rw1("conjuge_fatura")), "0", rw1("conjuge_fatura"))
-								vLatitude = CDbl(IIf(IsDBNull(rw1("latitude")), "0", rw1("latitude")))
-								vLongitude = CDbl(IIf(IsDBNull(rw1("longitude")), "0", rw1("longitude")))
+								vLatitude = Val(IIf(IsDBNull(rw1("latitude")), "0", rw1("latitude")))
+								vLongitude = Val(IIf(IsDBNull(rw1("longitude")), "0", rw1("longitude")))
 								vNumeroCaixa = Trim(IIf(IsDBNull(rw1("numero_caixa")), "", rw1("numero_caixa")))
 
 								vCodigo = ""
