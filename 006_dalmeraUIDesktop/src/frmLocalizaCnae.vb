@@ -263,7 +263,6 @@ Friend Class frmLocalizaCnae
 
     Private Sub cmdLocalizar_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdLocalizar.Click
         Try
-            Dim X As Integer
             Dim PrimeiraDescricao As String
             Dim vConta As Integer
             Dim vBuscaCnae As String
