@@ -630,8 +630,8 @@ Partial Friend Class frmLocalizaUnidade
                 ElseIf cmbOpcoes.SelectedIndex = 2 Then   ' ** Índice 2 (Código do Sócio)
 
                     If txtBusca.Text <> String.Empty Then
-                        ' A non-numeric code makes Convert.ToInt32 throw. The Catch at the end of
-                        ' this method then empties the grid before CarregarGrid runs, so the
+                        ' A non-numeric code makes Convert.ToInt32 throw, so CarregarGrid is
+                        ' skipped; the Catch at the end of this method empties the grid and the
                         ' caller shows the no-results message.
                         objUCFaturamento.UNID_ID = Convert.ToInt32(txtBusca.Text)
                     Else
