@@ -111,7 +111,6 @@ Public Class frmMetaDesconto
                     Ocorrencia = IIf(IsDBNull(dr("ocorrencia")), 0, dr("ocorrencia"))
                     Dias = IIf(IsDBNull(dr("dias")), 1, dr("dias"))
                     Classe = IIf(IsDBNull(dr("codclas")), "", dr("codclas"))
-                    Consumo_referencia_propor = Arredondar(((Consumo_faturado / If(Dias = 0, 1, Dias)) * 30), 2)
 
                     ' BUSCA DATA DA LIGACÃO DA UC
                     Query = ""
@@ -136,6 +135,7 @@ Public Class frmMetaDesconto
                     If Dias = 0 Then
                         Dias = 1
                     End If
+                    Consumo_referencia_propor = Arredondar(((Consumo_faturado / Dias) * 30), 2)
 
                     Query = ""
                     Query &= "INSERT INTO `meta_desconto` SET " & vbNewLine
@@ -254,11 +254,11 @@ Public Class frmMetaDesconto
                     Consumo_apurado = Arredondar(IIf(IsDBNull(dr("consumo_faturado")), 0, dr("consumo_faturado")), 2)
                     Dias_apurado = IIf(IsDBNull(dr("dias")), 1, dr("dias"))
 
-                    Consumo_apurado_propor = Arredondar(((Consumo_apurado / If(Dias_apurado = 0, 1, Dias_apurado)) * 30), 2)
-
                     If Dias_apurado = 0 Then
                         Dias_apurado = 1
                     End If
+
+                    Consumo_apurado_propor = Arredondar(((Consumo_apurado / Dias_apurado) * 30), 2)
 
                     Query = ""
                     Query &= "UPDATE `meta_desconto` "
