@@ -105,8 +105,6 @@ Partial Friend Class FrmPDD
 
             End If
 
-            Me.Cursor = Cursors.Default
-
         Catch ex As Exception
             ' Inside this Catch, Err.Description carries the message of the caught exception.
             MessageBox.Show("Ocorreu o Erro: " + Err.Description + " - Rotina: lPrint", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Stop)
