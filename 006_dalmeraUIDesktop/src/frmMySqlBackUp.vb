@@ -1,6 +1,5 @@
 Imports dalmera.ENTIDADE
 Imports dalmera.BLL.Repositorio
-Imports System.Diagnostics
 
 Public Class frmMySqlBackUp
 
