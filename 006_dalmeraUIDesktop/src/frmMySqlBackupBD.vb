@@ -144,17 +144,17 @@ Public Class frmMySqlBackupBD
         Return """" & vstrTexto & """"
     End Function
 
-    'executa o comando (programa seguido dos argumentos), aguarda o término e devolve o código de saída
-    Private Function lExecutar(ByVal vstrComando As String) As Int32
+    'executa o comando (programa seguido dos argumentos) e aguarda o término; um código de saída diferente de zero gera erro
+    Private Sub lExecutar(ByVal vstrComando As String)
         Dim vintPos As Int32 = vstrComando.IndexOf(" ")
         Dim vInfo As New System.Diagnostics.ProcessStartInfo(vstrComando.Substring(0, vintPos), vstrComando.Substring(vintPos + 1))
         vInfo.UseShellExecute = False
         vInfo.CreateNoWindow = True
         Using vProcesso As System.Diagnostics.Process = System.Diagnostics.Process.Start(vInfo)
             vProcesso.WaitForExit()
-            Return vProcesso.ExitCode
+            If vProcesso.ExitCode <> 0 Then Throw New ApplicationException("mysqldump")
         End Using
-    End Function
+    End Sub
 
     Private Sub lBackupBD()
         Try
@@ -200,7 +200,7 @@ Public Class frmMySqlBackupBD
             vstrCmdBackUp = "mysqldump.exe -h " & lArgumento(vMySqlHostName) & " -P " & lArgumento(CStr(vMySqlPort)) & " -u " & lArgumento(vMySqlUserName) & " -p" & lArgumento(vMySqlPassWord) & " -R --skip-lock-tables " & System.Configuration.ConfigurationManager.AppSettings("table_lc") & " --result-file=" & lArgumento(txtCaminhoBackup.Text & "\lc_" & UCase(vstrNomeEmpresa) & "_" & Format(Now, "yyyyMMdd HHmmss") & ".sql")
             ' The call blocks the UI thread until mysqldump exits, which is why Refresh is called
             ' before each run.
-            If lExecutar(vstrCmdBackUp) <> 0 Then Throw New ApplicationException("mysqldump")
+            lExecutar(vstrCmdBackUp)
             vstrCmdBackUp = String.Empty
 
             intBancoAtual = 2
@@ -208,7 +208,7 @@ Public Class frmMySqlBackupBD
             Me.Refresh()
 
             vstrCmdBackUp = "mysqldump.exe -h " & lArgumento(vMySqlHostName) & " -P " & lArgumento(CStr(vMySqlPort)) & " -u " & lArgumento(vMySqlUserName) & " -p" & lArgumento(vMySqlPassWord) & " -R --skip-lock-tables " & System.Configuration.ConfigurationManager.AppSettings("table_selteza") & " --result-file=" & lArgumento(txtCaminhoBackup.Text & "\selteza_" & UCase(vstrNomeEmpresa) & "_" & Format(Now, "yyyyMMdd HHmmss") & ".sql")
-            If lExecutar(vstrCmdBackUp) <> 0 Then Throw New ApplicationException("mysqldump")
+            lExecutar(vstrCmdBackUp)
             vstrCmdBackUp = String.Empty
 
             intBancoAtual = 3
@@ -216,7 +216,7 @@ Public Class frmMySqlBackupBD
             Me.Refresh()
 
             vstrCmdBackUp = "mysqldump.exe -h " & lArgumento(vMySqlHostName) & " -P " & lArgumento(CStr(vMySqlPort)) & " -u " & lArgumento(vMySqlUserName) & " -p" & lArgumento(vMySqlPassWord) & " -R --skip-lock-tables " & System.Configuration.ConfigurationManager.AppSettings("table_fat") & " --result-file=" & lArgumento(txtCaminhoBackup.Text & "\fatf_" & UCase(vstrNomeEmpresa) & "_" & Format(Now, "yyyyMMdd HHmmss") & ".sql")
-            If lExecutar(vstrCmdBackUp) <> 0 Then Throw New ApplicationException("mysqldump")
+            lExecutar(vstrCmdBackUp)
             vstrCmdBackUp = String.Empty
 
             intBancoAtual = 4
@@ -225,7 +225,7 @@ Public Class frmMySqlBackupBD
             ' This database uses its own host, user and password from the config, but the same
             ' port as the others.
             vstrCmdBackUp = "mysqldump.exe -h " & lArgumento(System.Configuration.ConfigurationManager.AppSettings("server_fatonline")) & " -P " & lArgumento(CStr(vMySqlPort)) & " -u " & lArgumento(System.Configuration.ConfigurationManager.AppSettings("u_fatonline")) & " -p" & lArgumento(System.Configuration.ConfigurationManager.AppSettings("p_fatonline")) & " -R --skip-lock-tables " & System.Configuration.ConfigurationManager.AppSettings("table_fatonline") & " --result-file=" & lArgumento(txtCaminhoBackup.Text & "\fatf_online_" & UCase(vstrNomeEmpresa) & "_" & Format(Now, "yyyyMMdd HHmmss") & ".sql")
-            If lExecutar(vstrCmdBackUp) <> 0 Then Throw New ApplicationException("mysqldump")
+            lExecutar(vstrCmdBackUp)
             vstrCmdBackUp = String.Empty
 
             intBancoAtual = 5
