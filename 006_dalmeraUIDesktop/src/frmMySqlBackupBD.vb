@@ -187,7 +187,7 @@ Public Class frmMySqlBackupBD
             'salva no registro windows para ja exibir o caminho da última execução
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Empresa Exemplo\" & vstrNomeSistema, "sistema.backUp.ultimoCaminhoUtilizado", txtCaminhoBackup.Text)
 
-            'variáveis para uso interna do consumo do Shell
+            'variáveis para uso interna do consumo do lExecutar
             Dim vstrCmdBackUp As String = String.Empty
             'index do controle de reconhecimento do banco
             intBancoAtual = 1
