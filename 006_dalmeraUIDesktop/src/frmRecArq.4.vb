@@ -57,7 +57,6 @@ Partial Friend Class frmRecArq
         Dim lstrDadoProv As String, lintErr As Integer, lblnFilChk As Boolean, llngUF As Long
         Dim lblnCodPag As Boolean
         Dim lstrEfEuCob As String, lstrBH As String, lstrReMvPo As String, lstrRePoMv As String
-        Dim lblnArqAberto As Boolean = False
 
 
         Try
@@ -78,7 +77,6 @@ Partial Friend Class frmRecArq
             ' File number 1 is fixed, and FileOpen fails if that number is already open elsewhere
             ' in the program.
             FileOpen(1, txtArq.Text, OpenMode.Input)
-            lblnArqAberto = True
 
             ' Makes exactly alngTotLin reads. The count must not exceed the lines in the file,
             ' because Input past the end raises an error that drops to the Catch.
@@ -1016,7 +1014,7 @@ Partial Friend Class frmRecArq
 
         Catch lobjErr As Exception
             ' Err.Description carries the message of the caught exception.
-            If lblnArqAberto Then FileClose(1)
+            FileClose(1)
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: EncheGrade" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
