@@ -101,8 +101,8 @@ Partial Friend Class frmRecArq
             ' each line, and with 2 at the end.
             Call moduleGlobal.BarraProgresso(ProgressBar, lblPerc, lblInfo, 0, alngTotLin, " (Leitura do Arquivo)")
 
-            ' File number 1 is hard-coded here and in every Input and FileClose below; all of them
-            ' must change together.
+            ' File number 1 is hard-coded here and in every LineInput and FileClose below; all
+            ' of them must change together.
             FileOpen(1, txtArq.Text, OpenMode.Input)
 
             ' Reads exactly alngTotLin records, so that count must not exceed the records in the

@@ -79,7 +79,7 @@ Partial Friend Class frmRecArq
             FileOpen(1, txtArq.Text, OpenMode.Input)
 
             ' Makes exactly alngTotLin reads. The count must not exceed the lines in the file,
-            ' because Input past the end raises an error that drops to the Catch.
+            ' because LineInput past the end raises an error that drops to the Catch.
             For lintLin = 0 To alngTotLin - 1
 
                 BarraProgresso(ProgressBar, lblPerc, lblInfo, 1, 0, " (Leitura do Arquivo)")
