@@ -174,7 +174,7 @@ Partial Friend Class frmRecArq
 
                     Brnatu = False
                     numerobinf = Trim(.TextMatrix(linhaAtual, 1))
-                    If numerobinf <> "" AndAlso InStr(1, numerobinf, "-") > 0 Then
+                    If InStr(1, numerobinf, "-") > 0 Then
                         'Aqui for feito uma comparação para saber se o valor cancela outro valor
                         numAtual = Trim(VB.Left(.TextMatrix(linhaAtual, 1), InStr(1, .TextMatrix(linhaAtual, 1), "-") - 1))
                         situatu = Trim(.TextMatrix(linhaAtual, 10))
@@ -191,7 +191,7 @@ Partial Friend Class frmRecArq
 
                             For j = linhaAtual + 1 To .Rows - 1
                                 numerobinf = Trim(.TextMatrix(j, 1))
-                                If numerobinf <> "" AndAlso InStr(1, numerobinf, "-") > 0 Then
+                                If InStr(1, numerobinf, "-") > 0 Then
                                     numAttempts2 = Trim(VB.Left(.TextMatrix(j, 1), InStr(1, .TextMatrix(j, 1), "-") - 1))
                                     If numAtual = numAttempts2 Then
                                         ' Any later row with the same number before "-" puts the
