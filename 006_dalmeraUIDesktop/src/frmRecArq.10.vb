@@ -124,7 +124,7 @@ Partial Friend Class frmRecArq
                         strZona = Nothing
                         strLivro = Nothing
                         strConta = Nothing
-                        If Trim(.get_TextMatrix(intReg, _REC_arquivo)) <> "" And InStr(1, .get_TextMatrix(intReg, 1), "-") > 0 Then
+                        If InStr(1, .get_TextMatrix(intReg, _REC_arquivo), "-") > 0 Then
                             ' Only cell text that contains "-" is split and looked up.
                             Dim registro As Object = Split(.get_TextMatrix(intReg, 1), "-")
                             Dim arrNumNF As Double = registro(0)
