@@ -285,8 +285,10 @@ Partial Friend Class frmCadastroConsumidor
                         End If
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "KWH_RES_P" Then objEntidadeUC.KWH_RES_P = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "KWH_RES_I" Then objEntidadeUC.KWH_RES_I = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
-                        If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "KWH_RES_FP" Then objEntidadeUC.KWH_RES_FP = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
-                        If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "KWH_RES_FP" Then intResiduo = i
+                        If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "KWH_RES_FP" Then
+                            objEntidadeUC.KWH_RES_FP = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
+                            intResiduo = i
+                        End If
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "CONST_KWH_P" Then objEntidadeUC.CONST_KWH_P = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "CONST_KWH_I" Then objEntidadeUC.CONST_KWH_I = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "CONST_KWH_FP" Then objEntidadeUC.CONST_KWH_FP = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
@@ -304,12 +306,16 @@ Partial Friend Class frmCadastroConsumidor
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "ULT_CONS_KVARH_FP" Then objEntidadeUC.ULT_CONS_KVARH_FP = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "ULTLEIT_REVERSO_P" Then objEntidadeUC.ULTLEIT_REVERSO_P = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "ULTLEIT_REVERSO_I" Then objEntidadeUC.ULTLEIT_REVERSO_I = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
-                        If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "ULTLEIT_REVERSO_FP" Then objEntidadeUC.ULTLEIT_REVERSO_FP = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
-                        If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "ULTLEIT_REVERSO_FP" Then intLeiRev = i
+                        If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "ULTLEIT_REVERSO_FP" Then
+                            objEntidadeUC.ULTLEIT_REVERSO_FP = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
+                            intLeiRev = i
+                        End If
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "KWH_REVERSO_RES_P" Then objEntidadeUC.KWH_REVERSO_RES_P = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "KWH_REVERSO_RES_I" Then objEntidadeUC.KWH_REVERSO_RES_I = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
-                        If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "KWH_REVERSO_RES_FP" Then objEntidadeUC.KWH_REVERSO_RES_FP = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
-                        If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "KWH_REVERSO_RES_FP" Then intKWHRev = i
+                        If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "KWH_REVERSO_RES_FP" Then
+                            objEntidadeUC.KWH_REVERSO_RES_FP = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
+                            intKWHRev = i
+                        End If
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "ULT_LEIT_IRRIGANTE_P" Then objEntidadeUC.ULT_LEIT_IRRIGANTE_P = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "ULT_LEIT_IRRIGANTE_I" Then objEntidadeUC.ULT_LEIT_IRRIGANTE_I = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "ULT_LEIT_IRRIGANTE_FP" Then objEntidadeUC.ULT_LEIT_IRRIGANTE_FP = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
@@ -321,8 +327,10 @@ Partial Friend Class frmCadastroConsumidor
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "ULT_LEIT_DESLIGAMENTO_FP" Then objEntidadeUC.ULT_LEIT_DESLIGAMENTO_FP = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "ULT_LEIT_CORTE_P" Then objEntidadeUC.ULT_LEIT_CORTE_P = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
                         If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "ULT_LEIT_CORTE_I" Then objEntidadeUC.ULT_LEIT_CORTE_I = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
-                        If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "ULT_LEIT_CORTE_FP" Then objEntidadeUC.ULT_LEIT_CORTE_FP = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
-                        If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "ULT_LEIT_CORTE_FP" Then intLeiCorte = i
+                        If vCamposLeiturasGrupoB.NOMECAMPO(i).ToUpper = "ULT_LEIT_CORTE_FP" Then
+                            objEntidadeUC.ULT_LEIT_CORTE_FP = CStr(CDbl(IIf(IsNumeric(vCamposLeiturasGrupoB.VALOR(i)), vCamposLeiturasGrupoB.VALOR(i), 0)))
+                            intLeiCorte = i
+                        End If
 
                     End If
                 Next
