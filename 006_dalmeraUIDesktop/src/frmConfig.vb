@@ -385,13 +385,10 @@ Friend Class frmConfig
 
         Try
 
-            Dim vtxt As String
-            vtxt = Trim(txtValor.Text)
-
             objConfiguracoes.NOME = Trim(IIf(String.IsNullOrEmpty(labelParametro.Text), " ", labelParametro.Text))
             objConfiguracoes.TIPO = Trim(IIf(String.IsNullOrEmpty(txtTipo.Text), " ", txtTipo.Text))
             ' A single space shown for an empty value is removed by Trim before saving.
-            objConfiguracoes.VALOR = Trim(IIf(String.IsNullOrEmpty(vtxt), " ", vtxt))
+            objConfiguracoes.VALOR = Trim(IIf(String.IsNullOrEmpty(txtValor.Text), " ", txtValor.Text))
             objConfiguracoes.DESCRICAO = Trim(IIf(String.IsNullOrEmpty(txtComentario.Text), " ", txtComentario.Text))
 
             ' 1 and 0 match the ATIVO and INATIVO rendering in AddListItem.
