@@ -90,10 +90,9 @@ Partial Friend Class frmCalcNivelTensao
       ' The list is filtered by the alngUnidId argument, not by the UNID_ID read above.
       lAtualizaListNivelTensao(astrGrupo, alngUnidId)
 
-      LigDes(True)
-
     Catch ex As Exception
       VB.MsgBox(ex.Message, VB.MsgBoxStyle.Critical)
+    Finally
       LigDes(True)
     End Try
 
