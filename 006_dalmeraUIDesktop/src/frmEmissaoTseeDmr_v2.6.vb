@@ -311,6 +311,13 @@ Partial Friend Class frmEmissaoTseeDmr_v2
             decLatitude = GetConfig("latitude.padrao", 0, Nothing, "")
             decLongitude = GetConfig("longitude.padrao", 0, Nothing, "")
 
+            ' Each range runs 5% either side of its default, whatever the sign: with -10 it is
+            ' -10.5 to -9.5.
+            Dim decLatitudeMin As Decimal = Math.Min(decLatitude * (1.05D), decLatitude * (0.95D))
+            Dim decLatitudeMax As Decimal = Math.Max(decLatitude * (1.05D), decLatitude * (0.95D))
+            Dim decLongitudeMin As Decimal = Math.Min(decLongitude * (1.05D), decLongitude * (0.95D))
+            Dim decLongitudeMax As Decimal = Math.Max(decLongitude * (1.05D), decLongitude * (0.95D))
+
             For Each row As DataRow In resTable.Rows
 
                 If decLatitude <> 0 And decLongitude <> 0 Then
@@ -320,13 +327,13 @@ Partial Friend Class frmEmissaoTseeDmr_v2
                     dblLatitude = Convert.ToDecimal(row("MdaLatitudeUC"))
                     dblLongitude = Convert.ToDecimal(row("MdaLongitudeUC"))
 
-                    ' With a negative default such as -10, any value outside -10.5 to -9.5 (5%
-                    ' either side) is replaced by the default, written with a comma decimal.
-                    If dblLatitude < Math.Min(decLatitude * (1.05D), decLatitude * (0.95D)) OrElse dblLatitude > Math.Max(decLatitude * (1.05D), decLatitude * (0.95D)) Then
+                    ' A value outside its range is replaced by the default, written with a comma
+                    ' decimal.
+                    If dblLatitude < decLatitudeMin OrElse dblLatitude > decLatitudeMax Then
                         row("MdaLatitudeUC") = decLatitude.ToString("N6").Replace(".", ",")
                     End If
 
-                    If dblLongitude < Math.Min(decLongitude * (1.05D), decLongitude * (0.95D)) OrElse dblLongitude > Math.Max(decLongitude * (1.05D), decLongitude * (0.95D)) Then
+                    If dblLongitude < decLongitudeMin OrElse dblLongitude > decLongitudeMax Then
                         row("MdaLongitudeUC") = decLongitude.ToString("N6").Replace(".", ",")
                     End If
 
