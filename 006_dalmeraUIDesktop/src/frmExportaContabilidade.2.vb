@@ -86,6 +86,9 @@ Partial Public Class frmExportaContabilidade
         Dim msgErro As String = ""
 
         Try
+            ' The batch is looked up and created under the same id_string, read once for all months.
+            Dim strIdLote As String = IIf(GetConfig("modo.Sistema", Nothing, Nothing, "") = "COMPRAS", "COMPRAS", "FATF")
+
             ' Varre os meses para os quais o processo gera lotes
             For x As Integer = 0 To UBound(pAnoMes)
 
@@ -96,11 +99,7 @@ Partial Public Class frmExportaContabilidade
                     strSQL = "SELECT * "
                     strSQL &= "FROM `" & GetConfig("integracao.bd.contab", Nothing, Nothing, "") & "`.`lote` "
                     strSQL &= "WHERE `anomes` = " & pAnoMes(x) & " "
-                    If GetConfig("modo.Sistema", Nothing, Nothing, "") = "COMPRAS" Then
-                        strSQL &= "AND `id_string` = 'COMPRAS' "
-                    Else
-                        strSQL &= "AND `id_string` = 'FATF' "
-                    End If
+                    strSQL &= "AND `id_string` = '" & strIdLote & "' "
                     strSQL &= "AND `tipo` = 'P' "
                     objAtualizaBancoDados.QUERY_NAME = strSQL
                     dtinterno = repositorioAtualizaBancoDados.Consultar(objAtualizaBancoDados)
@@ -117,7 +116,7 @@ Partial Public Class frmExportaContabilidade
                     Else
                         ' Cria o lote
                         strSQL = "INSERT INTO `" & GetConfig("integracao.bd.contab", Nothing, Nothing, "") & "`.`lote` SET "
-                        strSQL &= "id_string = '" & IIf(GetConfig("modo.Sistema", Nothing, Nothing, "") = "COMPRAS", "COMPRAS", "FATF") & "', "
+                        strSQL &= "id_string = '" & strIdLote & "', "
                         ' Month and year are cut from the number; for example, 202403 gives
                         ' "03/2024".
                         strSQL &= "descricao = 'INTEGRAÇÃO FATURAMENTO " & Microsoft.VisualBasic.Right(pAnoMes(x), 2) & "/" & Microsoft.VisualBasic.Left(pAnoMes(x), 4) & "', "
