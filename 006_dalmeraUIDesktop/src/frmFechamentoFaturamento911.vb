@@ -43,6 +43,10 @@ Public Class frmFechamentoFaturamento911
     Dim table_name_aux As String = ""
     Dim table_name_itens As String = ""
     ''' <summary>
+    ''' The validation table is per machine as well. It is dropped when the form closes.
+    ''' </summary>
+    Dim table_name_validacao As String = $"validacao_911_{Environment.MachineName}"
+    ''' <summary>
     ''' These are fixed names, not per-machine. They are only used to read the column layout when
     ''' the working tables are temporary.
     ''' </summary>
@@ -285,8 +289,8 @@ Public Class frmFechamentoFaturamento911
 
         ' This table is created without TEMPORARY, so it outlives the query. It is dropped again
         ' when the form closes.
-        query &= $" DROP TABLE IF EXISTS `validacao_911_{Environment.MachineName}`; " & vbCrLf
-        query &= $" CREATE TABLE `validacao_911_{Environment.MachineName}` AS " & vbCrLf
+        query &= $" DROP TABLE IF EXISTS `{table_name_validacao}`; " & vbCrLf
+        query &= $" CREATE TABLE `{table_name_validacao}` AS " & vbCrLf
 
 
         where &= " WHERE ((`anomes_fat` BETWEEN '" & filtro_mes_inicio & "' AND '" & filtro_mes_fim & "' " & vbCrLf
@@ -367,7 +371,7 @@ Public Class frmFechamentoFaturamento911
         values &= "               `bonus_red`, " & vbCrLf
         values &= "               `valor_total`, " & vbCrLf
         values &= "               `valor_liquido` " & vbCrLf
-        values &= $"               FROM `validacao_911_{Environment.MachineName}`) `validacao` " & vbCrLf
+        values &= $"               FROM `{table_name_validacao}`) `validacao` " & vbCrLf
         ' HAVING is used because WHERE cannot refer to the alias `total`. With no GROUP BY it
         ' filters row by row.
         values &= " HAVING `valor_liquido` <> `total`; " & vbCrLf
@@ -1025,7 +1029,7 @@ Public Class frmFechamentoFaturamento911
         Try
 
             truncate_query = ""
-            truncate_query &= $" DROP TABLE IF EXISTS `validacao_911_{Environment.MachineName}`; " & vbCrLf
+            truncate_query &= $" DROP TABLE IF EXISTS `{table_name_validacao}`; " & vbCrLf
             truncate_query &= String.Format(" DROP TABLE IF EXISTS `{0}`; ", table_name) & vbCrLf
             truncate_query &= String.Format(" DROP TABLE IF EXISTS `{0}`; ", table_name_aux) & vbCrLf
             truncate_query &= String.Format(" DROP TABLE IF EXISTS `{0}`; ", table_name_itens) & vbCrLf
