@@ -61,7 +61,6 @@ Partial Class frmFaturaporEmail
 
                 ' One encoder is shared by every invoice row in this branch; each row gets its own stream.
                 Dim myBarcode As New BarcodeLib.Barcode()
-                Dim stream As New System.IO.MemoryStream()
 
                 'CRIAR ESTRUTURA DA BASE
                 Dim dtbItensFatura As New DataTable
@@ -165,7 +164,7 @@ Partial Class frmFaturaporEmail
 
                         ' BMP is written uncompressed, so the bytes stored per row grow with the
                         ' image size and not with the content.
-                        stream = New System.IO.MemoryStream()
+                        Dim stream As New System.IO.MemoryStream()
                         lImgComando.Save(stream, System.Drawing.Imaging.ImageFormat.Bmp)
                         ldrFATURAEMPRESA.Item("IMAGE_BARCODE") = stream.GetBuffer()
                         stream.Dispose()
@@ -258,7 +257,6 @@ Partial Class frmFaturaporEmail
                 ' This branch builds the same three tables, with the same names, as the first
                 ' branch.
                 Dim myBarcode As New BarcodeLib.Barcode()
-                Dim stream As New System.IO.MemoryStream()
 
                 'CRIAR ESTRUTURA DA BASE
                 Dim dtbItensFatura As New DataTable
@@ -341,7 +339,7 @@ Partial Class frmFaturaporEmail
                             End If
                         End If
 
-                        stream = New System.IO.MemoryStream()
+                        Dim stream As New System.IO.MemoryStream()
                         lImgComando.Save(stream, System.Drawing.Imaging.ImageFormat.Bmp)
                         ldrFATURAEMPRESA.Item("IMAGE_BARCODE") = stream.GetBuffer()
                         stream.Dispose()
@@ -411,7 +409,6 @@ Partial Class frmFaturaporEmail
                 ' This branch builds the same three tables, with the same names, as the first
                 ' branch.
                 Dim myBarcode As New BarcodeLib.Barcode()
-                Dim stream As New System.IO.MemoryStream()
 
                 'CRIAR ESTRUTURA DA BASE
                 Dim dtbItensFatura As New DataTable
@@ -494,7 +491,7 @@ Partial Class frmFaturaporEmail
                             End If
                         End If
 
-                        stream = New System.IO.MemoryStream()
+                        Dim stream As New System.IO.MemoryStream()
                         lImgComando.Save(stream, System.Drawing.Imaging.ImageFormat.Bmp)
                         ldrFATURAEMPRESA.Item("IMAGE_BARCODE") = stream.GetBuffer()
                         stream.Dispose()
@@ -564,7 +561,6 @@ Partial Class frmFaturaporEmail
                 ' This branch builds the same three tables, with the same names, as the first
                 ' branch. The only difference is how line items are read.
                 Dim myBarcode As New BarcodeLib.Barcode()
-                Dim stream As New System.IO.MemoryStream()
 
                 'CRIAR ESTRUTURA DA BASE
                 Dim dtbItensFatura As New DataTable
@@ -647,7 +643,7 @@ Partial Class frmFaturaporEmail
                             End If
                         End If
 
-                        stream = New System.IO.MemoryStream()
+                        Dim stream As New System.IO.MemoryStream()
                         lImgComando.Save(stream, System.Drawing.Imaging.ImageFormat.Bmp)
                         ldrFATURAEMPRESA.Item("IMAGE_BARCODE") = stream.GetBuffer()
                         stream.Dispose()
@@ -724,7 +720,6 @@ Partial Class frmFaturaporEmail
                 ' This branch builds the same three tables, with the same names, as the first
                 ' branch.
                 Dim myBarcode As New BarcodeLib.Barcode()
-                Dim stream As New System.IO.MemoryStream()
 
                 'CRIAR ESTRUTURA DA BASE
                 Dim dtbItensFatura As New DataTable
@@ -807,7 +802,7 @@ Partial Class frmFaturaporEmail
                             End If
                         End If
 
-                        stream = New System.IO.MemoryStream()
+                        Dim stream As New System.IO.MemoryStream()
                         lImgComando.Save(stream, System.Drawing.Imaging.ImageFormat.Bmp)
                         ldrFATURAEMPRESA.Item("IMAGE_BARCODE") = stream.GetBuffer()
                         stream.Dispose()
@@ -877,7 +872,6 @@ Partial Class frmFaturaporEmail
                 ' This branch builds the same three tables, with the same names, as the first
                 ' branch.
                 Dim myBarcode As New BarcodeLib.Barcode()
-                Dim stream As New System.IO.MemoryStream()
 
                 'CRIAR ESTRUTURA DA BASE
                 Dim dtbItensFatura As New DataTable
@@ -960,7 +954,7 @@ Partial Class frmFaturaporEmail
                             End If
                         End If
 
-                        stream = New System.IO.MemoryStream()
+                        Dim stream As New System.IO.MemoryStream()
                         lImgComando.Save(stream, System.Drawing.Imaging.ImageFormat.Bmp)
                         ldrFATURAEMPRESA.Item("IMAGE_BARCODE") = stream.GetBuffer()
                         stream.Dispose()
@@ -1030,7 +1024,6 @@ Partial Class frmFaturaporEmail
                 ' The back-page layout uses only the invoice table. It gets no history or
                 ' line-item tables, so only the _A name is set.
                 Dim myBarcode As New BarcodeLib.Barcode()
-                Dim stream As New System.IO.MemoryStream()
 
                 Dim lDsPritaVex As New DataSet
                 Dim lImgComando As New Bitmap(1030, 400)      'Tamanho física do cabeçalho
@@ -1101,7 +1094,7 @@ Partial Class frmFaturaporEmail
                             End If
                         End If
 
-                        stream = New System.IO.MemoryStream()
+                        Dim stream As New System.IO.MemoryStream()
                         lImgComando.Save(stream, System.Drawing.Imaging.ImageFormat.Bmp)
                         ldrFATURAEMPRESA.Item("IMAGE_BARCODE") = stream.GetBuffer()
                         stream.Dispose()
@@ -1141,7 +1134,6 @@ Partial Class frmFaturaporEmail
                 ' Group B reads a different source, SelectOthersTables on the invoice repository,
                 ' and uses the group B table names.
                 Dim myBarcode As New BarcodeLib.Barcode()
-                Dim stream As New System.IO.MemoryStream()
 
                 Dim lDsPritaVex As New DataSet
                 Dim lImgComando As New Bitmap(1030, 400)      'Tamanho física do cabeçalho
@@ -1214,7 +1206,7 @@ Partial Class frmFaturaporEmail
                             End If
                         End If
 
-                        stream = New System.IO.MemoryStream()
+                        Dim stream As New System.IO.MemoryStream()
                         lImgComando.Save(stream, System.Drawing.Imaging.ImageFormat.Bmp)
                         ldrFATURAEMPRESA.Item("IMAGE_BARCODE") = stream.GetBuffer()
                         stream.Dispose()
@@ -1260,7 +1252,6 @@ Partial Class frmFaturaporEmail
                 ' This layout adds only the barcode column. Company fields are not added, so the
                 ' report must not refer to them.
                 Dim myBarcode As New BarcodeLib.Barcode()
-                Dim stream As New System.IO.MemoryStream()
 
                 Dim lDsPritaVex As New DataSet
                 Dim lImgComando As New Bitmap(1030, 400)      'Tamanho física do cabeçalho
@@ -1295,7 +1286,7 @@ Partial Class frmFaturaporEmail
                             End If
                         End If
 
-                        stream = New System.IO.MemoryStream()
+                        Dim stream As New System.IO.MemoryStream()
                         lImgComando.Save(stream, System.Drawing.Imaging.ImageFormat.Bmp)
                         ldrFATURAEMPRESA.Item("IMAGE_BARCODE") = stream.GetBuffer()
                         stream.Dispose()
@@ -1341,7 +1332,6 @@ Partial Class frmFaturaporEmail
                 ' This branch runs only when the boleto option turned rptFaturaPritavexGrupoB into
                 ' this name. It adds a third table for the bank slip.
                 Dim myBarcode As New BarcodeLib.Barcode()
-                Dim stream As New System.IO.MemoryStream()
 
                 Dim lDsPritaVex As New DataSet
                 ' This stays an empty table until the loop below sets it. It is filled only when invoice
@@ -1415,7 +1405,7 @@ Partial Class frmFaturaporEmail
                             End If
                         End If
 
-                        stream = New System.IO.MemoryStream()
+                        Dim stream As New System.IO.MemoryStream()
                         lImgComando.Save(stream, System.Drawing.Imaging.ImageFormat.Bmp)
                         ldrFATURAEMPRESA.Item("IMAGE_BARCODE") = stream.GetBuffer()
                         stream.Dispose()
