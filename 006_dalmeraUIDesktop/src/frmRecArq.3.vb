@@ -91,13 +91,10 @@ Partial Friend Class frmRecArq
                 SetItemData(cmbBanco, cmbBanco.Items.Count - 1, 0)
             End If
 
-            ' Same parsing as cmbBanco_SelectedIndexChanged. Keep both in step if the item text
-            ' format changes.
+            ' The bank ID, number and name are read by cmbBanco_SelectedIndexChanged, called here
+            ' even when index 0 was already selected.
             cmbBanco.SelectedIndex = 0
-            iintBanID = GetItemData(cmbBanco, cmbBanco.SelectedIndex)
-            istrBanNr = Mid(GetItemString(cmbBanco, cmbBanco.SelectedIndex), 1, 3)
-            istrBanNm = Trim(Mid(GetItemString(cmbBanco, cmbBanco.SelectedIndex), InStr(GetItemString(cmbBanco, cmbBanco.SelectedIndex), " - ") + 3))
-            istrBanNr = Trim(Replace(istrBanNr, "-", ""))
+            Call cmbBanco_SelectedIndexChanged(cmbBanco, New System.EventArgs())
 
             txtMesAno.Text = GetConfig("mes.ano.faturamento", Nothing, Nothing, "")
             dtpArquivo.Value = Date.Now
