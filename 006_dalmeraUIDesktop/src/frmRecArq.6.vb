@@ -158,40 +158,32 @@ Partial Friend Class frmRecArq
                                     ' That loop already holds the Rows collection of the earlier
                                     ' table.
                                     dt = repositorioAtualizaBancoDados.Consultar(objAtualizaBancoDados)
+                                End If
 
-                                    If dt.Rows.Count > 0 Then
-                                        For Each dtRow2 As DataRow In dt.Rows
-                                            strL_Zona = Trim(IIf(IsDBNull(dtRow2("zona")), "", dtRow2("zona")))
-                                            strL_Livro = Trim(IIf(IsDBNull(dtRow2("livro")), "", dtRow2("livro")))
-                                            strL_Conta = Trim(IIf(IsDBNull(dtRow2("conta")), "", dtRow2("conta")))
-                                            strL_MesAno = Trim(IIf(IsDBNull(dtRow2("mesano")), "00/0000", dtRow2("mesano")))
-                                            ' The date 01/01/1900 stands for no due date. Later
-                                            ' checks compare the Date against the same text and
-                                            ' print 00/00/0000 instead, so the fallback and those
-                                            ' comparisons must stay identical.
-                                            dtmL_Venc = IIf(IsDBNull(dtRow2("datavenc")), "01/01/1900", dtRow2("datavenc"))
-                                            strTa = Trim(IIf(IsDBNull(dtRow2("ta")), "01B100", dtRow2("ta")))
-                                            ' The amount prefers valorliq, then valortot, then 0
-                                            ' when both are null.
-                                            dblL_Faturamento = IIf(IsDBNull(dtRow2("valorliq")), IIf(IsDBNull(dtRow2("valortot")), 0, dtRow2("valortot")), dtRow2("valorliq"))
-                                            intL_Cons = IIf(IsDBNull(dtRow2("cons_id")), 0, dtRow2("cons_id"))
-                                            intL_Unid = IIf(IsDBNull(dtRow2("unid_id")), 0, dtRow2("unid_id"))
+                                ' A cancelled invoice with no linked row, like any other, takes
+                                ' its own values below.
+                                If strL_Situacao = "C" AndAlso dt.Rows.Count > 0 Then
+                                    For Each dtRow2 As DataRow In dt.Rows
+                                        strL_Zona = Trim(IIf(IsDBNull(dtRow2("zona")), "", dtRow2("zona")))
+                                        strL_Livro = Trim(IIf(IsDBNull(dtRow2("livro")), "", dtRow2("livro")))
+                                        strL_Conta = Trim(IIf(IsDBNull(dtRow2("conta")), "", dtRow2("conta")))
+                                        strL_MesAno = Trim(IIf(IsDBNull(dtRow2("mesano")), "00/0000", dtRow2("mesano")))
+                                        ' The date 01/01/1900 stands for no due date. Later
+                                        ' checks compare the Date against the same text and
+                                        ' print 00/00/0000 instead, so the fallback and those
+                                        ' comparisons must stay identical.
+                                        dtmL_Venc = IIf(IsDBNull(dtRow2("datavenc")), "01/01/1900", dtRow2("datavenc"))
+                                        strTa = Trim(IIf(IsDBNull(dtRow2("ta")), "01B100", dtRow2("ta")))
+                                        ' The amount prefers valorliq, then valortot, then 0
+                                        ' when both are null.
+                                        dblL_Faturamento = IIf(IsDBNull(dtRow2("valorliq")), IIf(IsDBNull(dtRow2("valortot")), 0, dtRow2("valortot")), dtRow2("valorliq"))
+                                        intL_Cons = IIf(IsDBNull(dtRow2("cons_id")), 0, dtRow2("cons_id"))
+                                        intL_Unid = IIf(IsDBNull(dtRow2("unid_id")), 0, dtRow2("unid_id"))
 
-                                            ' Any linked row sets the flag; the loop keeps the
-                                            ' values of the last linked row.
-                                            blL_NFCancel = True
-                                        Next
-                                    Else
-                                        strL_Zona = Trim(IIf(IsDBNull(dtRow("zona")), "", dtRow("zona")))
-                                        strL_Livro = Trim(IIf(IsDBNull(dtRow("livro")), "", dtRow("livro")))
-                                        strL_Conta = Trim(IIf(IsDBNull(dtRow("conta")), "", dtRow("conta")))
-                                        strL_MesAno = Trim(IIf(IsDBNull(dtRow("mesano")), "00/0000", dtRow("mesano")))
-                                        dtmL_Venc = IIf(IsDBNull(dtRow("datavenc")), "01/01/1900", dtRow("datavenc"))
-                                        strTa = Trim(IIf(IsDBNull(dtRow("ta")), "01B100", dtRow("ta")))
-                                        dblL_Faturamento = IIf(IsDBNull(dtRow("valorliq")), IIf(IsDBNull(dtRow("valortot")), 0, dtRow("valortot")), dtRow("valorliq"))
-                                        intL_Cons = IIf(IsDBNull(dtRow("cons_id")), 0, dtRow("cons_id"))
-                                        intL_Unid = IIf(IsDBNull(dtRow("unid_id")), 0, dtRow("unid_id"))
-                                    End If
+                                        ' Any linked row sets the flag; the loop keeps the
+                                        ' values of the last linked row.
+                                        blL_NFCancel = True
+                                    Next
                                 Else
                                     strL_Zona = Trim(IIf(IsDBNull(dtRow("zona")), "", dtRow("zona")))
                                     strL_Livro = Trim(IIf(IsDBNull(dtRow("livro")), "", dtRow("livro")))
