@@ -18,7 +18,6 @@ Partial Friend Class frmImportaMelreLia
 	''' </summary>
 	Private Sub Etapa004(Optional ByVal adblId_Medidor As Double = 0)
 		
-		Dim ldblQtdReferencias As Double
 		Dim lintIdMedidorLC, lintIdTipoMedidorLC, lintIdTrafoLC, lintIdTipoFasesLC, lintIdGrandezaMedidorLC, lintIdTipoPadraoMedicaoLC, lintIdFabricanteLC, lintDisjuntorLC, lintIdBobinaTensaoLC, lintIdBobinaCorrenteLC As Integer
 		Dim lintNumero_DigitosLC, lintIdSituacaoLC As Integer
 		Dim lstrNumeroLC, lstrModeloLC, lstrFase_LigacaoLC, lstrDescTipo_MedidorLC, lstrDescrTrafoLC, lstrDescTipo_FasesLC, lstrDescTipo_Grandeza_MedidaLC, lstrDescTipo_Padrao_Medicao, lstrDescrFabricaLC As String
@@ -371,11 +370,10 @@ Partial Friend Class frmImportaMelreLia
 								objExecAtualizaBancoDados.QUERY_NAME = "UPDATE `medidores` SET " & strSQL & " WHERE `id` =  " & CStr(lintIdMedidorLC)
 								
 								Call repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
-								ldblQtdReferencias = 1
 								
 								' Adds to the running total shown for this stage. Non-numeric
 								' label text counts as 0, and "#0" shows a whole number.
-								lblRegEtapa.Item(3).Text = VB6.Format(CDbl(IIf(IsNumeric(lblRegEtapa.Item(3).Text), lblRegEtapa.Item(3).Text, 0)) + ldblQtdReferencias, "#0")
+								lblRegEtapa.Item(3).Text = VB6.Format(CDbl(IIf(IsNumeric(lblRegEtapa.Item(3).Text), lblRegEtapa.Item(3).Text, 0)) + 1, "#0")
 							End If
 							
 							

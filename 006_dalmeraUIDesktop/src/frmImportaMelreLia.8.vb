@@ -146,7 +146,6 @@ Partial Friend Class frmImportaMelreLia
 				Dim Campo_UltLeitOsConclusao As Double
 				Dim vLeituraFinal As Double
 				Dim vAuxLeitFinal As Double
-				Dim auxQtdeReg As Double
 
 				Dim vZona As String
 				Dim vLivro As String
@@ -841,8 +840,7 @@ Partial Friend Class frmImportaMelreLia
 									' Zona, livro and conta are zero-padded to 3, 2 and 6 digits.
 									' For example 7, 3 and 45 become "007", "03" and "000045".
 									Call CancelaConvenioTransfTitularidade(vConsId, Campo_id_uc, Campo_id_unidade_consumidora, VB6.Format(vZona, "000"), VB6.Format(vLivro, "00"), VB6.Format(vConta, "000000"))
-									auxQtdeReg = 1
-									lblRegEtapa(5).Text = VB6.Format(CDbl(IIf(IsNumeric(lblRegEtapa(5).Text), lblRegEtapa(5).Text, 0)) + auxQtdeReg, "#0")
+									lblRegEtapa(5).Text = VB6.Format(CDbl(IIf(IsNumeric(lblRegEtapa(5).Text), lblRegEtapa(5).Text, 0)) + 1, "#0")
 									Call InsereAuditoriaUnidadeConsumidora(Campo_id_unidade_consumidora, Microsoft.VisualBasic.Left(Campo_Grupo, 1), "ALTERADO")
 									' The ownership-transfer tables receive both the previous
 									' consumer id from the billing record and the new one from the
