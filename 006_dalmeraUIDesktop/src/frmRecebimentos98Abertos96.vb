@@ -46,8 +46,8 @@ Public Class frmRecebimentos98Abertos96
         ' This suffix goes into every working-table name, so each report keeps its own tables.
         table_aux = If(relatorio = 0, "98", If(relatorio = tipoRelatorio.Aberto, "96", "pcld"))
 
-        table_aux1 = $"rel_{table_aux}_"
-        table_aux1 = $"rel_{table_aux}_itens"
+        table_aux1 = $"rel_{table_aux}_{Environment.MachineName}"
+        table_aux2 = $"rel_{table_aux}_itens_{Environment.MachineName}"
 
         Me.Text = text_cabecalho
         Me.lblHeader.Text = If(relatorio = 0, "Recebimentos", If(relatorio = tipoRelatorio.Aberto, "Em Aberto", "PCLD/PDD"))
@@ -296,10 +296,10 @@ Public Class frmRecebimentos98Abertos96
                 sql_where &= $"   AND (`datapag` > '{lasstDay.ToString("yyyy-MM-dd")}' OR `datapag` = '0000-00-00') " & vbCrLf
                 sql_where &= $"   AND (`flgst` <> 'C' OR (`flgst` = 'C' AND `anomes_cancelamento` > '{dtpDataAte.ToString("yyyyMM")}'))  " & vbCrLf
             Case tipoRelatorio.PCLD
-                sql_where &= $" WHERE `datavenc` <= '{dtpDataAte.ToString("yyyy-MM-dd")}' " & vbCrLf
-                sql_where &= $"   AND (`datapag` = '0000-00-00' OR `datapag` = '1900-01-01' OR `datapag` > '{dtpDataAte.ToString("yyyy-MM-dd")}') " & vbCrLf
-                sql_where &= $"   AND (`flgst` NOT IN('C','R') OR (`flgst` = 'C' AND `datast` > '{dtpDataAte.ToString("yyyy-MM-dd")}')) " & vbCrLf
-                sql_where &= $"   AND DATEDIFF('{dtpDataAte.ToString("yyyy-MM-dd")}', `datavenc`) > CASE WHEN LEFT(`codclas`, 1) IN (0, 1, 2, 3) THEN 360 -- INDUSTRIAL " & vbCrLf
+                sql_where &= $" WHERE `datavenc` <= '{lasstDay.ToString("yyyy-MM-dd")}' " & vbCrLf
+                sql_where &= $"   AND (`datapag` = '0000-00-00' OR `datapag` = '1900-01-01' OR `datapag` > '{lasstDay.ToString("yyyy-MM-dd")}') " & vbCrLf
+                sql_where &= $"   AND (`flgst` NOT IN('C','R') OR (`flgst` = 'C' AND `datast` > '{lasstDay.ToString("yyyy-MM-dd")}')) " & vbCrLf
+                sql_where &= $"   AND DATEDIFF('{lasstDay.ToString("yyyy-MM-dd")}', `datavenc`) > CASE WHEN LEFT(`codclas`, 1) IN (0, 1, 2, 3) THEN 360 -- INDUSTRIAL " & vbCrLf
                 sql_where &= "                                                 WHEN LEFT(`codclas`, 1) IN (4)          THEN 180 -- COMERCIAL " & vbCrLf
                 sql_where &= "                                                 WHEN LEFT(`codclas`, 1) IN (5)          THEN 360 -- RURAL " & vbCrLf
                 sql_where &= "                                                 WHEN LEFT(`codclas`, 4) IN (6401)       THEN 360 -- ILUMINAÇÃO PÚBLICA " & vbCrLf
