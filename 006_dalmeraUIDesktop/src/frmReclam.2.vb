@@ -95,7 +95,7 @@ Partial Friend Class frmReclam
 
     Private Function EscapaTextoSQL(ByVal strValor As String) As String
         If strValor Is Nothing Then Return ""
-        Return strValor.Replace("\", "\\").Replace("""", "\""").Replace("'", "''")
+        Return strValor.Replace("\", "\\").Replace("""", "\""").Replace("'", "\'")
     End Function
 
     Private Sub cmdFiltrar_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdFiltrar.Click
@@ -161,8 +161,8 @@ Partial Friend Class frmReclam
             ' Tipo de reclamação
             If chkAux(8).CheckState = 1 Then
                 With lvsFiltroTipoReclam
-                    If Not .Items(1).Checked Then
-                        For Index As Short = 1 To .Items.Count - 1
+                    If Not chktodasRec.CheckState = 1 Then
+                        For Index As Short = 0 To .Items.Count - 1
                             If .Items(Index).Checked Then strBuscaTipoReclamacao = strBuscaTipoReclamacao & .Items(Index).SubItems(1).Text & ", "
                         Next
                         If Len(Trim(strBuscaTipoReclamacao)) > 0 Then
@@ -206,7 +206,7 @@ Partial Friend Class frmReclam
                     Dim dtHrConclusao = IIf(IsDBNull(rw("hr_conclusao")) = True, "00:00:00", rw("hr_conclusao"))
                     If dtDtConclusao = "01/01/1900" Then dtHrConclusao = ""
                     Dim intTipoReclamac As Short = IIf(IsDBNull(rw("tipo_reclamacao")) = True, 17, rw("tipo_reclamacao"))
-                    Dim strTipoReclamacao As String
+                    Dim strTipoReclamacao As String = ""
 
                     chkAgendamento.Enabled = (intTipoReclamac <> 3)
 
@@ -245,6 +245,9 @@ Partial Friend Class frmReclam
             mfgDados.Redraw = True
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdFiltrar_Click", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            cmdFiltrar.Enabled = True
+            cmdFechar.Enabled = True
+            mfgDados.Redraw = True
         End Try
     End Sub
 
