@@ -282,7 +282,7 @@ Partial Friend Class frmReclam
                                               tabela("DESCRICAOEXECUTOR"), LImagem)
                     Next
                 End If
-                ds.Tables.Add(dt)
+                ds.Tables.Add(dt_imagem)
                 ' The data source table is renamed to REL_RECLAMACAO before binding; the report's
                 ' table name must match this string.
                 ds.Tables(0).TableName = "REL_RECLAMACAO"
