@@ -294,6 +294,7 @@ Friend Class frmRelAbertos
 			Dim vAux As Short
 			With lvsClasses
 				strClasses = "   AND ("
+				sAuxicondi = "    "
 				For vAux = 0 To .Items.Count - 1
 
 					If .Items.Item(vAux).Checked = True Then
@@ -302,11 +303,11 @@ Friend Class frmRelAbertos
 						' value, such as " = 9". The prefix width n is the trimmed length of that
 						' text as returned by Str_Retira.
 						strClasses = strClasses & " LEFT(`nf`.`codclas`," & Len(Trim(Str_Retira(.Items.Item(vAux).SubItems(1).Text, "<=", ""))) & ")" & .Items.Item(vAux).SubItems(1).Text & " OR "
-						' Item 4 is positional: it is whichever entry CarregaClasses adds fifth,
+						' Item 2 is positional: it is whichever entry CarregaClasses adds third,
 						' so reordering that list changes this test.
-						If Trim(.Items.Item(vAux).Text) = "Industrial" And .Items.Item(4).Checked = False Then
+						If Trim(.Items.Item(vAux).Text) = "Industrial" And .Items.Item(2).Checked = False Then
 							sAuxicondi = " AND `nf`.`codclas` <> ""0100"" AND"
-						Else
+						ElseIf Trim(.Items.Item(vAux).Text) = "Industrial" Then
 							sAuxicondi = "    "
 						End If
 					End If
@@ -385,7 +386,7 @@ Friend Class frmRelAbertos
 					vValorTotal = iif(isdbnull(row("valortot")), 0, row("valortot"))
 					vValorLiq = iif(isdbnull(row("valorliq")), 0, row("valorliq"))
 					vTipo = Trim(iif(isdbnull(row("ta")), "", row("ta")))
-					vVenc = iif(isdbnull(row("datavenc")), "", row("datavenc"))
+					vVenc = iif(isdbnull(row("datavenc")), Date.MinValue, row("datavenc"))
 					vSitua = Trim(iif(isdbnull(row("flgst")), "", row("flgst")))
 
 					bCons_Id1 = iif(isdbnull(row("cons_idd")), 0, row("cons_idd"))
@@ -497,7 +498,7 @@ Friend Class frmRelAbertos
 						sQuery += string.Format("     `mesano`        = '{0}', ", fSqlTexto(vMesAno)) & vbNewLine
 						' The due date is stored as dd/MM/yyyy text in a VARCHAR(10) column, so
 						' any ordering on it in the report is textual, not chronological.
-						sQuery += string.Format("     `datavenc`      = '{0}', ", vVenc.ToString("dd/MM/yyyy")) & vbNewLine
+						sQuery += string.Format("     `datavenc`      = '{0}', ", IIf(vVenc = Date.MinValue, "", vVenc.ToString("dd/MM/yyyy"))) & vbNewLine
 						sQuery += string.Format("     `grupo`         = '{0}', ", fSqlTexto(vTipo)) & vbNewLine
 						' Under a comma-decimal culture a Double converts to text such as "12,5",
 						' so the comma is replaced to give "12.5".
@@ -540,6 +541,10 @@ Friend Class frmRelAbertos
 			Me.Cursor = System.Windows.Forms.Cursors.Default
 		Catch ex As Exception
 			MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdEmitir_Click", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+			cmdEmitir.Enabled = True
+			cmdFechar.Enabled = True
+			fmeAux(0).Enabled = True
+			Me.Cursor = System.Windows.Forms.Cursors.Default
 		End Try
 	End Sub
 	''' <summary>
