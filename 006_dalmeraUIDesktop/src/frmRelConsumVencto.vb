@@ -110,11 +110,10 @@ Partial Friend Class frmRelConsumVencto
             Call sDadosEmpresa(LImagem, sNomeEmpresa, sEnderecoEmpresa, sCepEmpresa, sCidadeEmpresa, sUFempresa,
                              sBairroEmpresa, sFoneEmpresa, sWebEmpresa, "", "")
             lPrint("rptConsumidorVencto")
-
-            aModo = True
-            LigaDesliga(aModo)
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdEmitir_Click", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            LigaDesliga(True)
         End Try
     End Sub
 
@@ -178,7 +177,7 @@ Partial Friend Class frmRelConsumVencto
                     cboBanco.Items.Add(
                         IIf(IsDBNull(dr("Nrbco")), "000", dr("Nrbco")) & " - " &
                         Trim(CType(IIf(IsDBNull(dr.Item("nmbco")), "Indefinido", dr.Item("nmbco")), String)) &
-                         IIf(dr("tpmovto") = "D", " (DEBITO)", "")
+                         IIf(dr("tpmovto").ToString() = "D", " (DEBITO)", "")
                     )
                     ' A null ban_id becomes 0, and a null nrbco or nmbco is shown as "000" or
                     ' "Indefinido".
@@ -196,14 +195,14 @@ Partial Friend Class frmRelConsumVencto
     End Sub
 
     ''' <summary>
-    ''' The work table is dropped when the form closes.
+    ''' This workstation's rows are removed from the work table when the form closes.
     ''' </summary>
     Private Sub frmRelConsumVencto_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         Try
             Dim Qry As String
 
             Qry = ""
-            Qry += "DROP TABLE IF EXISTS AUX_LANCTO_VENCTO"
+            Qry += "DELETE FROM AUX_LANCTO_VENCTO WHERE nm_usuario=" & Chr(34) & My.Computer.Name & Chr(34)
 
             objExecAtualizaBancoDados.QUERY_NAME = Qry
             repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
@@ -341,6 +340,7 @@ Partial Friend Class frmRelConsumVencto
 
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: TempTable", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         End Try
     End Sub
 
@@ -464,17 +464,12 @@ Partial Friend Class frmRelConsumVencto
     End Sub
 
     ''' <summary>
-    ''' Drops and recreates the table on every load, so it always has this column layout. The column
+    ''' Creates the table on load when it does not exist yet, with this column layout. The column
     ''' order must match the INSERT in TempTable and the reads in lPrint.
     ''' </summary>
     Private Sub sCriaTabelaAuxiliar()
         Try
             Dim acQry As String
-            acQry = ""
-            acQry += "DROP TABLE IF EXISTS AUX_LANCTO_VENCTO"
-            objExecAtualizaBancoDados.QUERY_NAME = acQry
-            repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
-
             acQry = ""
             acQry += "create table IF NOT EXISTS AUX_LANCTO_VENCTO("
             acQry += "             NM_USUARIO varchar(50), "
