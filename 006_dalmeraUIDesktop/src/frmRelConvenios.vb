@@ -236,9 +236,9 @@ Friend Class frmRelConvenios
                     ' inside the SQL literal.
                     sSql &= "     `nome` = '" & sNome.Replace("'", "''") & "', " & vbCrLf
                     sSql &= "     `endereco` = '" & sEndereco.Replace("'", "''") & "', " & vbCrLf
-                    ' Double.ToString follows the current culture. This assumes a comma decimal
-                    ' separator, so 1234,5 becomes 1234.5 for the SQL literal.
-                    sSql &= "     `valor` = '" & dValor.ToString.Replace(".", "").Replace(",", ".") & "', " & vbCrLf
+                    ' The invariant culture always gives a dot decimal separator with no grouping,
+                    ' so the amount reads as 1234.5 in the SQL literal.
+                    sSql &= "     `valor` = '" & dValor.ToString(System.Globalization.CultureInfo.InvariantCulture) & "', " & vbCrLf
                     sSql &= "     `mesano` = '" & sMesAno & "', " & vbCrLf
                     sSql &= "     `datapag` = '" & sDtPag & "'; " & vbCrLf
 
