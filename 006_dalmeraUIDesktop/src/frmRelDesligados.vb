@@ -540,9 +540,9 @@ TrataErroLabel:
                 ' consumption counts as 0, so it always passes. An empty or non-numeric limit box
                 ' makes CDbl raise an error, which ends the routine at TrataErroLabel and keeps
                 ' the rows inserted so far.
-                If ((chkMonofasico.CheckState = CheckState.Checked And fase = "M" And CDbl(IIf(consumo = vbNullString, 0, consumo)) <= CDbl(txtQtdM.Text)) Or _
-                    (chkBifasico.CheckState = CheckState.Checked And fase = "B" And CDbl(IIf(consumo = vbNullString, 0, consumo)) <= CDbl(txtQtdB.Text)) Or _
-                    (chkTrifasico.CheckState = CheckState.Checked And fase = "T" And CDbl(IIf(consumo = vbNullString, 0, consumo)) <= CDbl(txtQtdT.Text))) Then
+                If ((chkMonofasico.CheckState = CheckState.Checked AndAlso fase = "M" AndAlso CDbl(IIf(consumo = vbNullString, 0, consumo)) <= CDbl(txtQtdM.Text)) Or _
+                    (chkBifasico.CheckState = CheckState.Checked AndAlso fase = "B" AndAlso CDbl(IIf(consumo = vbNullString, 0, consumo)) <= CDbl(txtQtdB.Text)) Or _
+                    (chkTrifasico.CheckState = CheckState.Checked AndAlso fase = "T" AndAlso CDbl(IIf(consumo = vbNullString, 0, consumo)) <= CDbl(txtQtdT.Text))) Then
                     If fase = "M" Then
                         fase = "Monof."
                         ContadorMonofasico = ContadorMonofasico + 1
@@ -592,6 +592,7 @@ TrataErroLabel:
 	
     Private Sub cmdGerar_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdGerar.Click
         Try
+            cmdGerar.Enabled = False
 
 
             ' Both work tables are emptied on every click, whichever report is chosen, so rows
@@ -617,6 +618,8 @@ TrataErroLabel:
             End If
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: ImprimeGeral" & vbNullString, "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            cmdGerar.Enabled = True
         End Try
     End Sub
     ''' <summary>
@@ -786,7 +789,7 @@ TrataErroLabel:
         Dim dtGrupoA As DataTable
         Dim dtGrupoB As DataTable
 
-        Dim rpt As New ReportDocument
+        Dim rpt As ReportDocument = Nothing
 
 
         If vNomeRPT = "rptRelDesligados" Then
@@ -844,14 +847,16 @@ TrataErroLabel:
             rpt.SetParameterValue("foneempresa", sFoneEmpresa)
             rpt.SetParameterValue("websiteempresa", sWebEmpresa)
 
-            rpt.SetParameterValue("titulo", "Relatório de Desligados + Cortados + Desativados até: " & VB6.Format(dtpMesAno.Value, "dd/MM/yyyy"))
-            rpt.SetParameterValue("subtitulo", "Com Medidor")
+            rpt.SetParameterValue("titulo", istrTitulo)
+            rpt.SetParameterValue("subtitulo", Trim(istrSubTitulo))
 
             frmViewRelatorios.rpt = rpt
             frmViewRelatorios.CRViewer.Zoom(100)
             frmViewRelatorios.Text = "Relatório Consumidor a Vencer"
             ' ShowDialog blocks until the viewer closes, and the cursor is reset only after that.
             frmViewRelatorios.ShowDialog()
+            rpt.Close()
+            rpt.Dispose()
         Else
 
             dtRelLigados = New DataTable
@@ -911,6 +916,8 @@ TrataErroLabel:
             frmViewRelatorios.CRViewer.Zoom(100)
             frmViewRelatorios.Text = "Relatório Consumidor a Vencer"
             frmViewRelatorios.ShowDialog()
+            rpt.Close()
+            rpt.Dispose()
         End If
 
 
@@ -955,7 +962,7 @@ TrataErroLabel:
             strdados = strdados & "IDENTIFICACAO VARCHAR(20),"
             strdados = strdados & "ROTA VARCHAR(20),"
             strdados = strdados & "NOME VARCHAR(100),"
-            strdados = strdados & "ENDERECO VARCHAR(100),"
+            strdados = strdados & "ENDERECO VARCHAR(200),"
             strdados = strdados & "MEDIDOR  VARCHAR(20),"
             strdados = strdados & "CONSUMO VARCHAR(20),"
             strdados = strdados & "CONST VARCHAR(20),"
