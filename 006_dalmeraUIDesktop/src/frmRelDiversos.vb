@@ -99,7 +99,7 @@ Friend Class frmRelDiversos
                     strConteudodoArquivo = strConteudodoArquivo & Trim(IIf(IsDBNull(dt1Row("mesano")), "", dt1Row("mesano"))) & ";"
                     ' "Standard" gives two decimals with group separators in the current culture,
                     ' for example 1234.5 becomes 1,234.50 or 1.234,50.
-                    strConteudodoArquivo = strConteudodoArquivo & VB6.Format(CDbl(IIf(IsDBNull(dt1Row("valor")), "", dt1Row("valor"))), "Standard") & ";"
+                    strConteudodoArquivo = strConteudodoArquivo & VB6.Format(Double.Parse(CStr(IIf(IsDBNull(dt1Row("valor")), "", dt1Row("valor"))), System.Globalization.CultureInfo.InvariantCulture), "Standard") & ";"
 
                     PrintLine(intFileNo, strConteudodoArquivo)
 
@@ -369,6 +369,8 @@ Friend Class frmRelDiversos
             LigDes(True)
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            LigDes(True)
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdProcessar_Click", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End Try
@@ -444,7 +446,7 @@ Friend Class frmRelDiversos
             ' default "Faturado" is selected.
             chkPagasApos.Enabled = False
 
-            ' Rebuilds the work table when the form opens.
+            ' Creates the work table if needed and clears this machine's rows when the form opens.
             sCriaTabelaAuxiliar()
 
         Catch ex As Exception
@@ -555,8 +557,8 @@ Friend Class frmRelDiversos
     Private Sub frmRelDiversos_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
 
         Try
-            ' Drops the whole AUX_DIVERSOS table when the form closes.
-            objExecAtualizaBancoDados.QUERY_NAME = "drop table if exists AUX_DIVERSOS"
+            ' Removes this machine's rows from AUX_DIVERSOS when the form closes.
+            objExecAtualizaBancoDados.QUERY_NAME = "DELETE FROM `AUX_DIVERSOS` WHERE `nomemaquina` = """ & My.Computer.Name & """; "
             repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: sCriaTabelaAuxiliar", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -574,9 +576,6 @@ Friend Class frmRelDiversos
     Private Sub sCriaTabelaAuxiliar()
 
         Try
-
-            objExecAtualizaBancoDados.QUERY_NAME = "drop table if exists AUX_DIVERSOS"
-            repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
             Dim sSql As String
 
@@ -602,6 +601,9 @@ Friend Class frmRelDiversos
             sSql += " )"
 
             objExecAtualizaBancoDados.QUERY_NAME = sSql
+            repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
+
+            objExecAtualizaBancoDados.QUERY_NAME = "DELETE FROM `AUX_DIVERSOS` WHERE `nomemaquina` = """ & My.Computer.Name & """; "
             repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
         Catch ex As Exception
@@ -705,6 +707,8 @@ Friend Class frmRelDiversos
                 objAtualizaBancoDados.QUERY_NAME = vSelect
                 dt1 = repositorioAtualizaBancoDados.Consultar(objAtualizaBancoDados)
 
+                baImagem = LImagem
+
                 If dt1.Rows.Count > 0 Then
 
                     For Each item As DataRow In dt1.Rows
@@ -715,9 +719,9 @@ Friend Class frmRelDiversos
 
                 End If
 
-                ' The report is bound to the query result, and the table must be named
+                ' The report is bound to the table built above, and the table must be named
                 ' REL_DIVERSOS to match the report's data source.
-                ds.Tables.Add(dt1)
+                ds.Tables.Add(dt)
                 ds.Tables(0).TableName = "REL_DIVERSOS"
 
                 ' An empty result shows a notice and opens no viewer.
