@@ -16,7 +16,7 @@ Partial Friend Class frmRelDuplicidadePagto
 	
 	Private Sub cmdArquivo_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdArquivo.Click
 		Try
-			fbdDup.ShowDialog()
+			If fbdDup.ShowDialog() <> DialogResult.OK Then Exit Sub
 
 			txtArquivo.Text = fbdDup.SelectedPath & "\Duplicidade_Pagamento_" & VB6.Format(BuscaDataBD, "YYYYMMDDHHNNSS") & ".CSV"
 		Catch excp As Exception
@@ -127,6 +127,8 @@ Partial Friend Class frmRelDuplicidadePagto
 
             LigDes(True, True)
         Catch excp As Exception
+            Me.Cursor = Cursors.Default
+
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdExporta_Click" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
             If blnAbriuArquivo Then
@@ -260,6 +262,8 @@ Partial Friend Class frmRelDuplicidadePagto
             End If
         Catch excp As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdLocalizaReferencia_Click" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+
+            Call LigDes(False, True)
         End Try
     End Sub
 	
