@@ -90,7 +90,7 @@ Partial Class frmRelDuplicidadePagto
                 ' A row counts as repeated when invoice, reference month, refunded amount and
                 ' refund date all match. CDbl throws on non-numeric refunded text, and that error
                 ' is handled by the Catch below.
-                If Not JaExisteGrade(txtPagtoManualFatura.Text, txtPagtoManualMesAno.Text, CDbl(txtPagtoManualDevolvido.Text), dtpPagtoManualDevolucao.Value) Then
+                If Not JaExisteGrade(txtPagtoManualFatura.Text, txtPagtoManualMesAno.Text, CDbl(txtPagtoManualDevolvido.Text), dtpPagtoManualDevolucao.Value.Date) Then
                     ' The refund date must fall between day 1 and the day returned by UltimoDiaMes
                     ' for the month in dtpMesAno. Both limits are built day first, so they parse
                     ' correctly only under a day-first date culture.
