@@ -102,9 +102,8 @@ Partial Friend Class frmRelDuplicidadePagto
                     dolNF = IIf(IsDBNull(linha("nf")), 0, linha("nf"))
                     strAnoMes = Trim(IIf(IsDBNull(linha("mesano")), "", linha("mesano")))
                     ' Right 4 plus Left 2 reorders an "MM/yyyy" or "MMyyyy" text into yyyyMM. A
-                    ' blank or short mesano makes the Integer conversion throw, which ends the
-                    ' whole run in the Catch below.
-                    intAnoMes = Microsoft.VisualBasic.Right(strAnoMes, 4) & Microsoft.VisualBasic.Left(strAnoMes, 2)
+                    ' blank mesano gives 0.
+                    intAnoMes = CInt(Val(Microsoft.VisualBasic.Right(strAnoMes, 4) & Microsoft.VisualBasic.Left(strAnoMes, 2)))
                     ' NULL dates fall back to a fixed string, so the movement date is never empty.
                     datEmissao = IIf(IsDBNull(linha("dataemis")), "1900-01-01", linha("dataemis"))
                     datDevolucao = IIf(IsDBNull(linha("datadevol")), "1900-01-01", linha("datadevol"))
@@ -214,7 +213,7 @@ Partial Friend Class frmRelDuplicidadePagto
                     intUnid_Id = IIf(IsDBNull(linha("unid_id")), 0, linha("unid_id"))
                     dolNF = IIf(IsDBNull(linha("numnf")), 0, linha("numnf"))
                     strAnoMes = Trim(IIf(IsDBNull(linha("mesano")), "", linha("mesano")))
-                    intAnoMes = Microsoft.VisualBasic.Right(strAnoMes, 4) & Microsoft.VisualBasic.Left(strAnoMes, 2)
+                    intAnoMes = CInt(Val(Microsoft.VisualBasic.Right(strAnoMes, 4) & Microsoft.VisualBasic.Left(strAnoMes, 2)))
                     strItensServ = Trim(IIf(IsDBNull(linha("itensserv")), "", linha("itensserv")))
                     datEmissao = IIf(IsDBNull(linha("dataem")), "1900-01-01", linha("dataem"))
                     strGrupo = Trim(IIf(IsDBNull(linha("grupo")), "", linha("grupo")))
@@ -307,7 +306,7 @@ Partial Friend Class frmRelDuplicidadePagto
                     intUnid_Id = IIf(IsDBNull(linha("unid_id")), 0, linha("unid_id"))
                     dolNF = IIf(IsDBNull(linha("numnf")), 0, linha("numnf"))
                     strAnoMes = Trim(IIf(IsDBNull(linha("mesano")), "", linha("mesano")))
-                    intAnoMes = Microsoft.VisualBasic.Right(strAnoMes, 4) & Microsoft.VisualBasic.Left(strAnoMes, 2)
+                    intAnoMes = CInt(Val(Microsoft.VisualBasic.Right(strAnoMes, 4) & Microsoft.VisualBasic.Left(strAnoMes, 2)))
                     strItensServ = Trim(IIf(IsDBNull(linha("itensserv")), "", linha("itensserv")))
                     datPagto = IIf(IsDBNull(linha("datapag")), "1900-01-01", linha("datapag"))
                     strGrupo = Trim(IIf(IsDBNull(linha("grupo")), "", linha("grupo")))
@@ -402,7 +401,7 @@ Partial Friend Class frmRelDuplicidadePagto
                     intUnid_Id = IIf(IsDBNull(linha("unid_id")), 0, linha("unid_id"))
                     dolNF = IIf(IsDBNull(linha("numnf")), 0, linha("numnf"))
                     strAnoMes = Trim(IIf(IsDBNull(linha("mesano")), "", linha("mesano")))
-                    intAnoMes = Microsoft.VisualBasic.Right(strAnoMes, 4) & Microsoft.VisualBasic.Left(strAnoMes, 2)
+                    intAnoMes = CInt(Val(Microsoft.VisualBasic.Right(strAnoMes, 4) & Microsoft.VisualBasic.Left(strAnoMes, 2)))
                     strItensServ = Trim(IIf(IsDBNull(linha("itensserv")), "", linha("itensserv")))
                     datEmissao = IIf(IsDBNull(linha("dataem")), "1900-01-01", linha("dataem"))
                     strGrupo = Trim(IIf(IsDBNull(linha("grupo")), "", linha("grupo")))
@@ -468,6 +467,8 @@ Partial Friend Class frmRelDuplicidadePagto
             ' Inside a Catch, Err.Description carries the caught exception's message. Rows
             ' inserted before the failure stay in the table.
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdProcessar_Click" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            LigDes(True, True)
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
