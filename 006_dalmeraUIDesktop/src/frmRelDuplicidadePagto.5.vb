@@ -89,13 +89,13 @@ Partial Friend Class frmRelDuplicidadePagto
                 If alngConsId <> 0 Then
                     strSQL = strSQL & "   AND cons_id = " & alngConsId & " "
                 End If
-                If astrZona <> 0 Then
+                If astrZona <> "" Then
                     strSQL = strSQL & "   AND zona = '" & Replace(astrZona, "'", "''") & "' "
                 End If
-                If astrLivro <> 0 Then
+                If astrLivro <> "" Then
                     strSQL = strSQL & "   AND livro = '" & Replace(astrLivro, "'", "''") & "' "
                 End If
-                If astrConta <> 0 Then
+                If astrConta <> "" Then
                     strSQL = strSQL & "   AND conta = '" & Replace(astrConta, "'", "''") & "' "
                 End If
                 objAtualizaBancoDados.QUERY_NAME = strSQL
@@ -172,8 +172,7 @@ Partial Friend Class frmRelDuplicidadePagto
             LigDes(False, True)
 
 
-            ' Both "-1" and an empty setting end by re-reading the same config key. The
-            ' application-directory path built in between is overwritten.
+            ' Both "-1" and an empty setting fall back to the application directory.
             istrCaminho = Trim(GetConfig("dir.duplicidade.pagamento", Nothing, Nothing, ""))
             If istrCaminho = "-1" Then
                 istrCaminho = My.Application.Info.DirectoryPath
@@ -181,13 +180,10 @@ Partial Friend Class frmRelDuplicidadePagto
                 istrCaminho = Replace(istrCaminho, "\", "\\")
 
                 'aplicação esta rodando em ambiente de Desenvolvimento
-                istrCaminho = Trim(GetConfig("dir.duplicidade.pagamento", Nothing, Nothing, ""))
             ElseIf Len(istrCaminho) = 0 Then
                 istrCaminho = My.Application.Info.DirectoryPath
                 istrCaminho = istrCaminho & IIf(Microsoft.VisualBasic.Right(istrCaminho, 1) = "\", "", "\")
                 istrCaminho = Replace(istrCaminho, "\", "\\")
-
-                istrCaminho = Trim(GetConfig("dir.duplicidade.pagamento", Nothing, Nothing, ""))
 
             End If
             ' Output file name: the configured directory, a backslash only if one is missing, then
