@@ -86,8 +86,8 @@ Partial Friend Class frmRelDuplicidadePagto
                     sNome = Trim(IIf(IsDBNull(row("nome")), "", row("nome")))
 
                     iAnoMesLinha = CInt(IIf(IsDBNull(row("anomes")), 0, row("anomes")))
-                    iCons_Id = CInt(IIf(IsDBNull(row("cons_id")), "", row("cons_id")))
-                    iUnidZ_Id = CInt(IIf(IsDBNull(row("unid_id")), "", row("unid_id")))
+                    iCons_Id = CInt(IIf(IsDBNull(row("cons_id")), 0, row("cons_id")))
+                    iUnidZ_Id = CInt(IIf(IsDBNull(row("unid_id")), 0, row("unid_id")))
                     datVecto = IIf(IsDBNull(row("vecto")), "1900-01-01", row("vecto"))
                     datPagto = IIf(IsDBNull(row("pagto")), "1900-01-01", row("pagto"))
                     sGrupo = Trim(IIf(IsDBNull(row("grupo")), "B", row("grupo")))
@@ -322,7 +322,7 @@ Partial Friend Class frmRelDuplicidadePagto
                     Next
                 End If
 
-                oDs.Tables.Add(dtDados)
+                oDs.Tables.Add(dtRelatorio)
                 ' Crystal Reports binds data source tables by name. This name must match the table
                 ' the report was designed with.
                 oDs.Tables(0).TableName = "REL_DUPLICIDADE_PAGAMENTO"
