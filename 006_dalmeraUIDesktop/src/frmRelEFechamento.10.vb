@@ -254,7 +254,7 @@ Partial Public Class frmRelEFechamento
 
                                 ' Billed kWh is the sum of the flat quantity and the three
                                 ' time-of-use quantities. BETWEEN makes both band ends inclusive.
-                                lstrCOND = " classe = " & j & " AND (qkwh_fat+qkwh_fat_p+qkwh_fat_i+qkwh_fat_fp) BETWEEN " & lint_menor & " AND " & lint_maior & " "
+                                lstrCOND = " classe = " & j & " AND (qkwh_fat+qkwh_fat_p+qkwh_fat_i+qkwh_fat_fp) BETWEEN " & lint_menor & " AND " & lint_maior & " " & IIf(k = 1, "AND (qkwh_fat+qkwh_fat_p+qkwh_fat_i+qkwh_fat_fp) < 0 ", "")
                                 ' The extra classe column and grouping give one row per group and
                                 ' class code within the band.
                                 larrObjtemp.TABLE = lstrGrupo & lstrSQL & ", classe " & lstrFrom & lstrCOND & lstrGrup1 & ", classe ASC "
@@ -293,9 +293,10 @@ Partial Public Class frmRelEFechamento
                             Next
                             ' This is the total for the whole class code. The regular pass covers
                             ' 0 up to the last band's upper bound, and the cancelled pass covers
-                            ' -999999999..0. With the last row ending at 999999999 the regular
-                            ' range is 0..999999999. Zero consumption satisfies both ranges.
-                            lstrCOND = " classe = " & j & " AND (qkwh_fat+qkwh_fat_p+qkwh_fat_i+qkwh_fat_fp) BETWEEN " & IIf(k = 0, 0, -999999999) & " AND " & IIf(k = 0, lint_maior, 0) & " "
+                            ' -999999999 up to, but not including, 0. With the last row ending at
+                            ' 999999999 the regular range is 0..999999999. Zero consumption counts
+                            ' only in the regular range.
+                            lstrCOND = " classe = " & j & " AND (qkwh_fat+qkwh_fat_p+qkwh_fat_i+qkwh_fat_fp) BETWEEN " & IIf(k = 0, 0, -999999999) & " AND " & IIf(k = 0, lint_maior, 0) & " " & IIf(k = 1, "AND (qkwh_fat+qkwh_fat_p+qkwh_fat_i+qkwh_fat_fp) < 0 ", "")
                             larrObjtemp.TABLE = lstrGrupo & lstrSQL & lstrFrom & lstrCOND & lstrGrup1
                             larrTemp = lrepTemp.Execute_2(larrObjtemp)
                             If larrTemp.Rows.Count <> 0 Then
@@ -316,10 +317,10 @@ Partial Public Class frmRelEFechamento
                 For k = 0 To 1
                     lstrGrupo = ""
                     lstrGrupo = lstrGrupo & "SELECT COUNT(*) ncons, grupo, grupot, "
-                    ' Strict > and < are used here, so consumers with exactly zero billed kWh fall
-                    ' in neither pass. They appear only in the "E CANCELADAS" line, which has no
-                    ' sign filter.
-                    lstrCOND = " classe BETWEEN 9102 AND 9106 AND (qkwh_fat+qkwh_fat_p+qkwh_fat_i+qkwh_fat_fp) " & IIf(k = 0, ">", "<") & " 0 "
+                    ' The regular pass uses >= and the cancelled pass <, so consumers with exactly
+                    ' zero billed kWh count as regular. The "E CANCELADAS" line has no sign
+                    ' filter.
+                    lstrCOND = " classe BETWEEN 9102 AND 9106 AND (qkwh_fat+qkwh_fat_p+qkwh_fat_i+qkwh_fat_fp) " & IIf(k = 0, ">=", "<") & " 0 "
                     larrObjtemp.TABLE = lstrGrupo & lstrSQL & lstrFrom & lstrCOND & lstrGrup1
                     larrTemp = lrepTemp.Execute_2(larrObjtemp)
 
@@ -379,7 +380,7 @@ Partial Public Class frmRelEFechamento
                                 End If
 
                                 'Residencial Normal
-                                lstrCOND = " classe = 9101 AND (qkwh_fat+qkwh_fat_p+qkwh_fat_i+qkwh_fat_fp)  BETWEEN " & lint_menor & " AND " & lint_maior & " "
+                                lstrCOND = " classe = 9101 AND (qkwh_fat+qkwh_fat_p+qkwh_fat_i+qkwh_fat_fp)  BETWEEN " & lint_menor & " AND " & lint_maior & " " & IIf(k = 1, "AND (qkwh_fat+qkwh_fat_p+qkwh_fat_i+qkwh_fat_fp) < 0 ", "")
                                 larrObjtemp.TABLE = lstrGrupo & lstrSQL & ", classe " & lstrFrom & lstrCOND & lstrGrup1 & ", classe ASC "
                                 larrTemp = lrepTemp.Execute_2(larrObjtemp)
 
@@ -413,7 +414,7 @@ Partial Public Class frmRelEFechamento
                     For k = 0 To 1
                         lstrGrupo = ""
                         lstrGrupo = lstrGrupo & "SELECT COUNT(*) ncons, grupo, grupot,  "
-                        lstrCOND = " classe = 9101 AND (qkwh_fat+qkwh_fat_p+qkwh_fat_i+qkwh_fat_fp) " & IIf(k = 0, ">", "<") & " 0 "
+                        lstrCOND = " classe = 9101 AND (qkwh_fat+qkwh_fat_p+qkwh_fat_i+qkwh_fat_fp) " & IIf(k = 0, ">=", "<") & " 0 "
                         larrObjtemp.TABLE = lstrGrupo & lstrSQL & lstrFrom & lstrCOND & lstrGrup1
                         larrTemp = lrepTemp.Execute_2(larrObjtemp)
 
@@ -450,7 +451,7 @@ Partial Public Class frmRelEFechamento
                     For k = 0 To 1
                         lstrGrupo = ""
                         lstrGrupo = lstrGrupo & "SELECT COUNT(*) ncons, grupo, grupot, "
-                        lstrCOND = " classe = 9101 AND (qkwh_fat+qkwh_fat_p+qkwh_fat_i+qkwh_fat_fp) " & IIf(k = 0, ">", "<") & " 0 "
+                        lstrCOND = " classe = 9101 AND (qkwh_fat+qkwh_fat_p+qkwh_fat_i+qkwh_fat_fp) " & IIf(k = 0, ">=", "<") & " 0 "
                         larrObjtemp.TABLE = lstrGrupo & lstrSQL & lstrFrom & lstrCOND & lstrGrup1
                         larrTemp = lrepTemp.Execute_2(larrObjtemp)
                         If larrTemp.Rows.Count <> 0 Then
@@ -472,7 +473,7 @@ Partial Public Class frmRelEFechamento
                     lstrGrupo = lstrGrupo & "SELECT COUNT(*) ncons, grupo, grupot, "
                     ' The range 9100..9199 covers normal residential and the low-income codes
                     ' together.
-                    lstrCOND = " classe BETWEEN 9100 AND 9199 AND (qkwh_fat+qkwh_fat_p+qkwh_fat_i+qkwh_fat_fp) " & IIf(k = 0, ">", "<") & " 0 "
+                    lstrCOND = " classe BETWEEN 9100 AND 9199 AND (qkwh_fat+qkwh_fat_p+qkwh_fat_i+qkwh_fat_fp) " & IIf(k = 0, ">=", "<") & " 0 "
                     larrObjtemp.TABLE = lstrGrupo & lstrSQL & lstrFrom & lstrCOND & lstrGrup1
                     larrTemp = lrepTemp.Execute_2(larrObjtemp)
 
@@ -511,8 +512,8 @@ Partial Public Class frmRelEFechamento
                         lstrGrupo = ""
                         lstrGrupo = lstrGrupo & "SELECT COUNT(*) ncons, grupo, grupot, "
                         ' Class 0100 is left out here and printed in its own free-consumer block.
-                        ' The regular pass uses >= 0, so from here on zero-consumption consumers
-                        ' count as regular.
+                        ' The regular pass uses >= 0, so zero-consumption consumers count as
+                        ' regular, as in the residential totals above.
                         lstrCOND = "classe BETWEEN 0 AND 3999 AND classe <> '0100' AND (qkwh_fat+qkwh_fat_p+qkwh_fat_i+qkwh_fat_fp) " & IIf(k = 0, ">=", "<") & " 0 "
                         larrObjtemp.TABLE = lstrGrupo & lstrSQL & lstrFrom & lstrCOND & lstrGrup1
                         larrTemp = lrepTemp.Execute_2(larrObjtemp)
@@ -581,6 +582,8 @@ Partial Public Class frmRelEFechamento
                     For k = 0 To 1
                         lstrGrupo = ""
                         lstrGrupo = lstrGrupo & "SELECT COUNT(*) ncons, grupo, grupot,  "
+                        lint_total_verde = 0
+                        lint_total_azul = 0
                         ' Free consumers are class 0100 and are printed only for AL or AB.
                         lstrCOND = "classe = '0100' AND (qkwh_fat+qkwh_fat_p+qkwh_fat_i+qkwh_fat_fp) " & IIf(k = 0, ">=", "<") & " 0 "
                         larrObjtemp.TABLE = lstrGrupo & lstrSQL & lstrSele & lstrFrom & lstrCOND & lstrGrup1
@@ -618,6 +621,7 @@ Partial Public Class frmRelEFechamento
                                             If larrTempVerde.Rows.Count <> 0 Then
                                                 For Each lrowVerde As DataRow In larrTempVerde.Rows
                                                     If lrowVerde("ncons") > 0 Then
+                                                        lintQtd_In_Caso_Verde = k
                                                         Livre = lintQtd_In_Caso_Verde = 1
                                                         Imprime(lrowVerde, "TOTAL CONSUMIDOR LIVRE (100) - VERDE" & IIf(lintQtd_In_Caso_Verde = 1, " (C)", " "), astrGrupo, , "T", astrGrupo, astrCabecTitulo, astrCabecGrupo)
                                                     End If
@@ -639,6 +643,7 @@ Partial Public Class frmRelEFechamento
                                             If larrTempAzul.Rows.Count <> 0 Then
                                                 For Each lrowAzul As DataRow In larrTempAzul.Rows
                                                     If lrowAzul("ncons") > 0 Then
+                                                        lintQtd_In_Caso_Azul = k
                                                         Livre = lintQtd_In_Caso_Azul = 1
                                                         Imprime(lrowAzul, "TOTAL CONSUMIDOR LIVRE (100) - AZUL" & IIf(lintQtd_In_Caso_Azul = 1, " (C)", " "), astrGrupo, , "T", astrGrupo, astrCabecTitulo, astrCabecGrupo)
                                                     End If
