@@ -287,7 +287,7 @@ Partial Public Class frmRelEFechamento
 			With Me.dialArqOpen
 				.DefaultExt = "CSV"
 				.Filter = .DefaultExt & "(*." & .DefaultExt & ")|*." & .DefaultExt
-				If Trim(Me.txtArq.Text) <> "" Then
+				If InStr(Me.txtArq.Text, "\") > 0 Then
 					' Reversing the path and cutting at the first backslash keeps the folder of
 					' the current path, trailing backslash included, and swaps in the generated
 					' file name.
@@ -296,11 +296,12 @@ Partial Public Class frmRelEFechamento
 					.FileName = My.Application.Info.DirectoryPath & "\" & straux & "." & .DefaultExt
 				End If
 				.Title = "Arquivo de exportação dos dados de faturamento"
-				.ShowDialog()
-				Nome_Arq = StrReverse(.FileName)
-				' Only the folder picked in the dialog is kept, and the file name is always
-				' replaced by the generated one.
-				Me.txtArq.Text = StrReverse(Mid(Nome_Arq, InStr(Nome_Arq, "\"))) & straux & "." & .DefaultExt
+				If .ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+					Nome_Arq = StrReverse(.FileName)
+					' Only the folder picked in the dialog is kept, and the file name is always
+					' replaced by the generated one.
+					Me.txtArq.Text = StrReverse(Mid(Nome_Arq, InStr(Nome_Arq, "\"))) & straux & "." & .DefaultExt
+				End If
 			End With
 		Catch ex As Exception
 			MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdPasta_Click" & vbNullString, "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
