@@ -483,6 +483,8 @@ Partial Public Class frmRelEFechamento
             End If
 
         Catch ex As Exception
+            LigDesObj(True)
+            Me.Cursor = Cursors.Default
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: lPrint", "Aviso de Erro", _
                       MessageBoxButtons.OK, MessageBoxIcon.Error)
 
