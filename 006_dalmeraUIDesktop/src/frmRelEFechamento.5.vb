@@ -82,7 +82,7 @@ Partial Public Class frmRelEFechamento
             aClasse(10, 1) = "CLASSE BETWEEN 6300 AND 6399"
             aClasse(11, 1) = "CLASSE BETWEEN 6400 AND 6499"
             aClasse(12, 2) = "CLASSE BETWEEN 7200 AND 7299"
-            aClasse(13, 1) = "CLASSE BETWEEN 7100 AND 7199 AND CLASSE BETWEEN 7300 AND 7999 "
+            aClasse(13, 1) = "(CLASSE BETWEEN 7100 AND 7199 OR CLASSE BETWEEN 7300 AND 7999) "
             aClasse(14, 2) = "CLASSE BETWEEN 8000 AND 8999"
             'TABELA QUE ARMAZENA O NOME DO SOCIO DE CADA CLASSE QUE SERAO EMITIDAS.
             aSubLinha(1) = "Residencial Baixa Renda (246)"
@@ -178,7 +178,9 @@ Partial Public Class frmRelEFechamento
                 ElseIf aClasse(iClasseTMP, 2) <> "" Then
                     iSubLinha = 2
                 End If
-                iGrupoTMP = 0
+                ' Column 1 classes were written by the Group A pass, so only column 2 ones are
+                ' queried here.
+                iGrupoTMP = IIf(iSubLinha = 2, 0, 9)
                 Do While iGrupoTMP <= 8
                     rrsTemp2.TABLE = istrTabTemp
                     rrsTemp2.GRUPO = aGrupoRes(iGrupoTMP)
@@ -204,6 +206,7 @@ Partial Public Class frmRelEFechamento
             MessageBox.Show("Arquivo gerado com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         Catch ex As Exception
+            If iArqNum > 0 Then FileClose(iArqNum)
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: lExportarCSV" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -365,7 +368,7 @@ Partial Public Class frmRelEFechamento
                 ' The width is 200 twips per character of the longest name: 12 characters give
                 ' 2400 twips, which is 160 pixels at 96 DPI. This runs only when the query
                 ' returned rows.
-                vLista.Columns(1).Width = VB6.TwipsToPixelsX(iCont * 200)
+                vLista.Columns(0).Width = VB6.TwipsToPixelsX(iCont * 200)
             End If
 
             If vLista.Items.Count > 0 Then
