@@ -19,7 +19,7 @@ Partial Public Class frmRelEFechamento
 
             With lsvDtLeit.Items
                 If .Count > 0 Then
-                    If .Item(1).Checked Then
+                    If lsvDtLeit.CheckedItems.Count > 0 Then
                         For llngCont = 0 To .Count - 1
                             If .Item(llngCont).Checked Then
                                 ' Each ticked date becomes a double-quoted yyyy-MM-dd value
