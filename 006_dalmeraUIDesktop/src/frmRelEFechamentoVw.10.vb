@@ -426,7 +426,7 @@ Partial Public Class frmRelEFechamentoVw
                     lblInfo.Refresh()
                     X = ""
                     X = X & "SELECT COUNT(*) ncons, grupo, grupot, "
-                    X3 = "classe BETWEEN 0 AND 3999 AND  matricula > 0"
+                    X3 = "classe BETWEEN 1 AND 3999 AND  matricula > 0"
                     objEntidadeTempEstatis.TABLE = X & X1 & X2 & X3 & strFiltro
                     Tabela = objRepositorioTempEstatis.Execute_2(objEntidadeTempEstatis)
                     If Tabela.Rows.Count <> 0 Then
