@@ -422,7 +422,7 @@ Partial Public Class frmRelEFechamentoVw
             strCol(2, 44) = VB6.Format(Arredondar(dblReversoPISCOFINS, 2), "#,##0.00")
 
             strCol(2, 45) = "R$:"
-            strCol(2, 46) = VB6.Format(Arredondar(ldblValorReverso, 2), "#,##0.00")
+            strCol(2, 46) = VB6.Format(Arredondar(ldblkwhReversoImp_Ponta, 2), "#,##0.00")
             strCol(2, 47) = "R$:"
             strCol(2, 48) = VB6.Format(Arredondar(ldblkwhReversoImp_Inter, 2), "#,##0.00")
             strCol(2, 49) = "R$:"
