@@ -28,7 +28,7 @@ Partial Public Class frmRelEFechamento
 
                     lstrNumeroNF = lstrNumeroNF & " de " & txtAno.Text
                 Else
-                    If istrTabNf = "nf" Then
+                    If String.Equals(istrTabNf, "NF", StringComparison.OrdinalIgnoreCase) Then
                         If chkRen863_2019.CheckState = CheckState.Unchecked Then
                             lstrNumeroNF = "OFICIAL - SIMPLES CONFERÊNCIA " & VB6.GetItemString(cmbMesIni, cmbMesIni.SelectedIndex)
                         Else
@@ -62,7 +62,7 @@ Partial Public Class frmRelEFechamento
                     End If
                     lstrNumeroNF = lstrNumeroNF & " de " & txtAno.Text
                 Else
-                    If istrTabNf = "NF" Then
+                    If String.Equals(istrTabNf, "NF", StringComparison.OrdinalIgnoreCase) Then
                         If chkRen863_2019.CheckState = CheckState.Unchecked Then
                             lstrNumeroNF = "NÃO OFICIAL - SIMPLES CONFERÊNCIA " & VB6.GetItemString(cmbMesIni, cmbMesIni.SelectedIndex)
                         Else

@@ -33,7 +33,7 @@ Partial Public Class frmRelEFechamentoVw
                     End If
                     strCabec_1 = strCabec_1 & " de " & txtAno.Text
                 Else
-                    If istrTabNf = "nf" Then
+                    If String.Equals(istrTabNf, "NF", StringComparison.OrdinalIgnoreCase) Then
                         strCabec_1 = "OFICIAL - Resumo do Faturamento Final " & VB6.GetItemString(cmbMesIni, cmbMesIni.SelectedIndex)
                         If VB6.GetItemString(cmbMesIni, cmbMesIni.SelectedIndex) <> VB6.GetItemString(cmbMesFim, cmbMesFim.SelectedIndex) Then
                             strCabec_1 = strCabec_1 & " até " & VB6.GetItemString(cmbMesFim, cmbMesFim.SelectedIndex)
