@@ -89,12 +89,12 @@ Partial Public Class frmRelEFechamento
 			''preenche combos com cidades, rotas e datas
 			PreencheCombobox()
 			PreencherListView()
-			Me.cmbRotaIni.SelectedIndex = 0
+			If Me.cmbRotaIni.Items.Count > 0 Then Me.cmbRotaIni.SelectedIndex = 0
 			' The end route defaults to the last one, so the whole route range is selected.
 			If cmbRotaFim.Items.Count > 0 Then
 				Me.cmbRotaFim.SelectedIndex = Me.cmbRotaFim.Items.Count - 1
 			Else
-				Me.cmbRotaFim.SelectedIndex = 0
+				Me.cmbRotaFim.SelectedIndex = -1
 			End If
 		Catch ex As Exception
 			MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: frmRelEFechamento_Load" & vbNullString, "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -113,13 +113,13 @@ Partial Public Class frmRelEFechamentoVw
             '-----------------------------------------------
             ' Seta a Rota
             '-----------------------------------------------
-            Me.cmbRotaIni.SelectedIndex = 0
+            If Me.cmbRotaIni.Items.Count > 0 Then Me.cmbRotaIni.SelectedIndex = 0
             ' Start at the first route and end at the last, so the full route range is selected by
             ' default.
             If Me.cmbRotaFim.Items.Count > 0 Then
                 Me.cmbRotaFim.SelectedIndex = Me.cmbRotaFim.Items.Count - 1
             Else
-                Me.cmbRotaFim.SelectedIndex = 0
+                Me.cmbRotaFim.SelectedIndex = -1
             End If
             '-----------------------------------------------
 
@@ -319,7 +319,7 @@ Partial Public Class frmRelEFechamentoVw
             If Me.chkPlanilha.Checked = True Then
                 Try
                     Call NomeArquivo()
-                    Me.fbdTsee.ShowDialog()
+                    If Me.fbdTsee.ShowDialog() <> DialogResult.OK Then Exit Sub
                     Dim Pasta As String = fbdTsee.SelectedPath & "\"
                     ' The spreadsheet target is a folder plus istrNmArq with an .XLS extension.
                     Me.txtArq.Text = Pasta & istrNmArq & ".XLS"
@@ -331,7 +331,7 @@ Partial Public Class frmRelEFechamentoVw
             ElseIf Me.chk_exportacaoDiversos.Checked = True Then
                 Try
                     Call NomeArquivo()
-                    Me.fbdTsee.ShowDialog()
+                    If Me.fbdTsee.ShowDialog() <> DialogResult.OK Then Exit Sub
                     Dim Pasta As String = fbdTsee.SelectedPath & "\"
                     ' Same folder choice, but named from istrNmArqExportacao.
                     Me.txtArq.Text = Pasta & istrNmArqExportacao & ".XLS"
@@ -350,7 +350,7 @@ Partial Public Class frmRelEFechamentoVw
                 With dialArqOpen
                     .DefaultExt = "CSV"
                     .Filter = .DefaultExt & "(*." & .DefaultExt & ")|*." & .DefaultExt
-                    If Trim(txtArq.Text) <> "" Then
+                    If Trim(txtArq.Text) <> "" And InStr(txtArq.Text, "\") > 0 Then
                         ' Same reversal trick: the folder of the current target, with its trailing
                         ' backslash, is reused for the suggested file name.
                         .FileName = StrReverse(Mid(StrReverse(txtArq.Text), InStr(StrReverse(txtArq.Text), "\"))) & lstrNomeArq & "." & .DefaultExt
