@@ -371,8 +371,9 @@ Partial Public Class frmRelEFechamentoVw
                             ExcelID = System.Reflection.Missing.Value  'Utilizado para preenchimento do argumento permTemplatePath do objeto ExcelAPP.workbooks.Add  
 
                             ' A new Excel instance is started for each export and ended with Quit
-                            ' after saving.
+                            ' once the export finishes or fails.
                             ExcelAPP = New Excel.Application
+                            Try
                             ExcelPasta = CType(ExcelAPP.Workbooks.Add(ExcelID), Microsoft.Office.Interop.Excel.Workbook) 'cria pasta excel
 
                             ' Worksheets.Add with every argument omitted inserts one new sheet
@@ -397,7 +398,9 @@ Partial Public Class frmRelEFechamentoVw
                                         System.Reflection.Missing.Value, System.Reflection.Missing.Value, _
                                             System.Reflection.Missing.Value, System.Reflection.Missing.Value, System.Reflection.Missing.Value, System.Reflection.Missing.Value)
                             ExcelPasta.Close()
-                            ExcelAPP.Quit()
+                            Finally
+                                FechaExcel()
+                            End Try
                             MessageBox.Show("Planilha gerada com sucesso !", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
                         ElseIf chk_exportacaoDiversos.Checked Then
@@ -412,6 +415,7 @@ Partial Public Class frmRelEFechamentoVw
                             ExcelID = System.Reflection.Missing.Value  'Utilizado para preenchimento do argumento permTemplatePath do objeto ExcelAPP.workbooks.Add  
 
                             ExcelAPP = New Excel.Application
+                            Try
                             ExcelPasta = CType(ExcelAPP.Workbooks.Add(ExcelID), Microsoft.Office.Interop.Excel.Workbook) 'cria pasta excel
 
 
@@ -431,7 +435,9 @@ Partial Public Class frmRelEFechamentoVw
                                         System.Reflection.Missing.Value, System.Reflection.Missing.Value, _
                                             System.Reflection.Missing.Value, System.Reflection.Missing.Value, System.Reflection.Missing.Value, System.Reflection.Missing.Value)
                             ExcelPasta.Close()
-                            ExcelAPP.Quit()
+                            Finally
+                                FechaExcel()
+                            End Try
                             MessageBox.Show("Planilha gerada com sucesso !", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
                         Else
@@ -517,6 +523,21 @@ Partial Public Class frmRelEFechamentoVw
             ' Visual Basic fills Err from the caught exception, so Err.Description carries the
             ' message of rr.
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: lPrint", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            LigDesObj(True)
+            Cursor = Cursors.Default
         End Try
+    End Sub
+
+    ' Ends the export's Excel whether the sheet was saved or not, without asking to save, and
+    ' releases its COM objects (the stand-in's are not COM).
+    Private Sub FechaExcel()
+        ExcelAPP.DisplayAlerts = False
+        ExcelAPP.Quit()
+        For Each objeto As Object In New Object() {ExcelPlanilha, ExcelPasta, ExcelAPP}
+            If objeto IsNot Nothing AndAlso System.Runtime.InteropServices.Marshal.IsComObject(objeto) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(objeto)
+        Next
+        ExcelPlanilha = Nothing
+        ExcelPasta = Nothing
+        ExcelAPP = Nothing
     End Sub
 End Class

@@ -4,6 +4,9 @@ Public Class Application
 
     Public ReadOnly Property Workbooks As New Workbooks()
 
+    ' Kept only: no Excel here asks anything.
+    Public Property DisplayAlerts As Boolean = True
+
     ''' <summary>
     ''' Ends the session: the open workbooks are dropped unsaved, as Excel drops them when its
     ''' alerts are off.
