@@ -55,7 +55,7 @@ Partial Public Class frmRelEFechamentoVw
         Dim iarrGruposTarifa(8) As String
         Dim iarrGruposClasses(8) As String
         ' Row index 1-14 matches istrClienteTotal, which supplies the class label for each output
-        ' line. Column 1 holds the filter used in both passes. Column 2 is read only in the Group
+        ' line. Column 1 holds the filter used in the Group A pass. Column 2 is read only in the Group
         ' B pass, and only for rows with no column 1 entry. Row 0 is unused, as are rows 0 of
         ' istrClienteTotal.
         Dim istrClasseTarifa(14, 2) As String
@@ -101,7 +101,7 @@ Partial Public Class frmRelEFechamentoVw
             istrClasseTarifa(10, 1) = "CLASSE BETWEEN 6300 AND 6399"
             istrClasseTarifa(11, 1) = "CLASSE BETWEEN 6400 AND 6499"
             istrClasseTarifa(12, 2) = "CLASSE BETWEEN 7200 AND 7299"
-            istrClasseTarifa(13, 1) = "CLASSE BETWEEN 7100 AND 7199 AND CLASSE BETWEEN 7300 AND 7999 "
+            istrClasseTarifa(13, 1) = "(CLASSE BETWEEN 7100 AND 7199 OR CLASSE BETWEEN 7300 AND 7999) "
             istrClasseTarifa(14, 2) = "CLASSE BETWEEN 8000 AND 8999"
 
             istrClienteTotal(1) = "Residencial Baixa Renda (246)"
@@ -172,14 +172,16 @@ Partial Public Class frmRelEFechamentoVw
 
             Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 0, 14, " Grupo B ")
             For mIntFila = 1 To 14 '14 classes por grupo
-                ' The Group B pass takes column 1 when it is filled and column 2 otherwise, so
-                ' every row from 1 to 14 is queried. If a row had neither, mbytIndice would keep
+                ' The Group B pass takes column 1 when it is filled and column 2 otherwise, but
+                ' only column 2 rows are queried, as column 1 rows were written by the Group A
+                ' pass. If a row had neither, mbytIndice would keep
                 ' the previous row's value.
                 If istrClasseTarifa(mIntFila, 1) <> "" Then
                     mbytIndice = 1
                 ElseIf istrClasseTarifa(mIntFila, 2) <> "" Then
                     mbytIndice = 2
                 End If
+                If mbytIndice = 2 Then
                 For mIntColuna = 0 To 8
                     objEntidadeTempEstatis.TABLE = istrTabTemp
                     objEntidadeTempEstatis.GRUPO = iarrGruposTarifa(mIntColuna)
@@ -193,12 +195,14 @@ Partial Public Class frmRelEFechamentoVw
                         Next
                     End If
                 Next
+                End If
                 Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 1, 0, " Grupo B ")
             Next
             FileClose(mintArquivo)
             MessageBox.Show("Arquivo gerado com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         Catch ex As Exception
+            If mintArquivo <> 0 Then FileClose(mintArquivo)
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: lExportarCSV", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -322,7 +326,7 @@ Partial Public Class frmRelEFechamentoVw
                 Next
                 ' The width is 200 twips per character of the longest name. For example, 12
                 ' characters give 2400 twips, which is 160 pixels at 96 DPI.
-                vLista.Columns.Item(1).Width = CInt(VB6.TwipsToPixelsX(mintMaior * 200))
+                vLista.Columns.Item(0).Width = CInt(VB6.TwipsToPixelsX(mintMaior * 200))
             End If
 
             ' This runs only when at least one city was listed.
