@@ -117,8 +117,8 @@ Partial Public Class frmRelEFechamentoVw
             strFiltro = strFiltro & " AND  " & istrTabNf & ".ANOMES_FAT <= '" & EscapaTexto(txtAno.Text & VB6.GetItemString(cmbMesFim, cmbMesFim.SelectedIndex)) & "' )"
 
             strFiltro = strFiltro & " OR ( "
-            strFiltro = strFiltro & "   " & istrTabNf & ".MESANO_REF <> DATE_FORMAT(DATAST,'%Y%M') AND "
-            strFiltro = strFiltro & "   " & istrTabNf & ".DATAST >= DATE_FORMAT('" & adatIniApuracao_1 & "','%Y%M%D') AND " & istrTabNf & ".DATAST <= DATE_FORMAT('" & adatFimApuracao_1 & "','%Y%M%D') "
+            strFiltro = strFiltro & "   " & istrTabNf & ".MESANO_REF <> DATE_FORMAT(DATAST,'%Y%m') AND "
+            strFiltro = strFiltro & "   " & istrTabNf & ".DATAST >= DATE_FORMAT('" & Format(adatIniApuracao_1, "yyyy-MM-dd") & "','%Y%m%d') AND " & istrTabNf & ".DATAST <= DATE_FORMAT('" & Format(adatFimApuracao_1, "yyyy-MM-dd") & "','%Y%m%d') "
             strFiltro = strFiltro & "  )"
 
             strFiltro = strFiltro & " )"
@@ -1126,7 +1126,7 @@ Partial Public Class frmRelEFechamentoVw
                             strInserir = strInserir & "'" & Replace(Trim(Str(adbl_mwh_medio)), ",", ".") & "', "
                             strInserir = strInserir & "'" & Replace(Trim(Str(adbl_mwh_medio_horas)), ",", ".") & "', "
 
-                            strInserir = strInserir & "'" & Replace(Trim(Str(adblReversoPonta)), ",", ".") & "', "
+                            strInserir = strInserir & "'" & Replace(Trim(Str(adbl_Valor_Energia_Reverso_Bandeira_ponta)), ",", ".") & "', "
                             strInserir = strInserir & "'" & Replace(Trim(Str(adbl_Valor_Energia_Reverso_Bandeira_fora_ponta)), ",", ".") & "', "
                             strInserir = strInserir & "'" & Replace(Trim(Str(adblReversoPonta)), ",", ".") & "', "
 
