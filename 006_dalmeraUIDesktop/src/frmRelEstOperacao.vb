@@ -66,7 +66,7 @@ Friend Class frmRelEstOperacao
             ' One set of tables per computer name keeps workstations from overwriting each other's
             ' report data. Sessions running under the same computer name share these tables. The
             ' three tables are strTabela, strTabela & "_Itens" and strTabela & "Analitico".
-            strTabela = "temprelestop_" & My.Computer.Name
+            strTabela = "temprelestop_" & Replace(My.Computer.Name, "-", "_")
             ' The tables are dropped and recreated on every load, so their layout always matches
             ' sCriaTabelaAuxiliar and rows from earlier sessions are gone.
             sCriaTabelaAuxiliar()
@@ -86,9 +86,10 @@ Friend Class frmRelEstOperacao
 
     Private Sub cmdEmitir_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdEmitir.Click
         Try
+            cmdEmitir.Enabled = False
 
-            ' MontaTabela returns False only when no class is checked, and then nothing is
-            ' printed.
+            ' MontaTabela returns False when no class is checked or an error occurs, and then
+            ' nothing is printed.
             If MontaTabela() Then
                 ' ImprimeRelatorio fills the _Itens or Analitico table and sets blnAnalitico
                 ' through its MontaDetalhe calls. lPrint reads those tables afterwards, so this
@@ -114,6 +115,8 @@ Friend Class frmRelEstOperacao
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdEmitir_Click" & vbNullString, "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
+        Finally
+            cmdEmitir.Enabled = True
         End Try
     End Sub
 
@@ -215,7 +218,7 @@ Friend Class frmRelEstOperacao
                         End If
                     Next intInd5
                     ' Nothing was added after "(", so no item from index 2 on is checked. Emission
-                    ' stops here; this is the only path that returns False.
+                    ' stops here.
                     If strSelCod1 = "(" Then
                         MsgBox("Faltou marcar ao menos uma classe!", MsgBoxStyle.Information, "Mensagem do Sistema")
                         lvsClasses.Focus()
@@ -244,7 +247,7 @@ Friend Class frmRelEstOperacao
                     istrSql = istrSql & " mesano = ('" & VB6.Format(Month(DTPMesAno.Value), "00") & "/" & Year(DTPMesAno.Value) & "') AND "
                 Else
                     'Ajuste para quando for intervalo de mês/ano
-                    istrSql = istrSql & " (mesano_ref >= " & Year(DTPMesAno.Value) & VB6.Format(Month(DTPMesAno.Value), "00") & ") AND "
+                    istrSql = istrSql & " (mesano_ref >= " & Year(DTPInicial.Value) & VB6.Format(Month(DTPInicial.Value), "00") & " AND mesano_ref <= " & Year(DTPFinal.Value) & VB6.Format(Month(DTPFinal.Value), "00") & ") AND "
                 End If
             Else
                 ' The seven date options share FrameDatas, so exactly one is checked and strData
@@ -265,7 +268,7 @@ Friend Class frmRelEstOperacao
 
                 'Necessário para funcionar em período que não seja do mesmo mês e ano
                 If opbMesAno.Checked Then
-                    istrSql = istrSql & " CONCAT(MONTH(" & strData & "),""/"",YEAR(" & strData & ")) = (""" & VB6.Format(Month(DTPMesAno.Value), "00") & "/" & Year(DTPMesAno.Value) & """) AND "
+                    istrSql = istrSql & " CONCAT(LPAD(MONTH(" & strData & "),2,""0""),""/"",YEAR(" & strData & ")) = (""" & VB6.Format(Month(DTPMesAno.Value), "00") & "/" & Year(DTPMesAno.Value) & """) AND "
                 Else
                     ' The range includes both ends and is sent as yyyy-MM-dd literals; the
                     ' pickers' time of day is dropped.
@@ -477,6 +480,7 @@ Friend Class frmRelEstOperacao
             Exit Function
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: MontaTabela" & vbNullString, "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MontaTabela = False
             Exit Function
         End Try
     End Function
@@ -1406,7 +1410,7 @@ Friend Class frmRelEstOperacao
         Dim strSql As String
 
         Dim dr As DataRow
-        Dim LImagem As Byte()
+        Dim LImagem As Byte() = Me.LImagem
 
         Try
 
@@ -1445,7 +1449,7 @@ Friend Class frmRelEstOperacao
                     Next
                 End If
 
-                DsDados.Tables.Add(Resultados)
+                DsDados.Tables.Add(dtTabela)
                 ' The report binds to the DataSet table by name, so this name must match the table
                 ' the summary report expects.
                 DsDados.Tables(0).TableName = "REL_ESTATOPER"
@@ -1519,7 +1523,7 @@ Friend Class frmRelEstOperacao
                     Next
                 End If
 
-                DsDados.Tables.Add(Resultados)
+                DsDados.Tables.Add(dtTabela)
                 ' Same binding rule as the summary report, with the detailed report's table name.
                 DsDados.Tables(0).TableName = "REL_ESTATOPER_ANAL"
 
