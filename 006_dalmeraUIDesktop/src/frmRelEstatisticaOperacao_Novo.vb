@@ -36,6 +36,7 @@ Public Class frmRelEstatisticaOperacao_Novo
             ' called ShowDialog.
             AddHandler barra.FormClosed, AddressOf frmBarraProgresso_FormClosed
             barra.ShowDialog()
+            barra.Dispose()
 
         Catch ex As Exception
             MessageBox.Show($"Erro ao gerar relatório: {ex.Message}", "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -44,6 +45,7 @@ Public Class frmRelEstatisticaOperacao_Novo
 
     Private Sub ProcessarDados()
         Try
+            dt = Nothing
             Dim strSQL As String = MontaSQL()
             Me.objBD.QUERY_NAME = strSQL
 
@@ -129,7 +131,11 @@ Public Class frmRelEstatisticaOperacao_Novo
         ' day in the first month through any day in the last month gives the same 'yyyyMM' bounds.
         ' The column name is placed inside backticks, so every option offered for the period must
         ' name a column of nf.
-        tipoSql &= $"   AND `nf`.`{strApoioData}` BETWEEN '{Me.dtpPeriodo.Value.ToString("yyyyMM")}' AND '{Me.dtpPeriodoAte.Value.ToString("yyyyMM")}' " & vbCrLf
+        If strApoioData = "anomes_fat" Then
+            tipoSql &= $"   AND `nf`.`{strApoioData}` BETWEEN '{Me.dtpPeriodo.Value.ToString("yyyyMM")}' AND '{Me.dtpPeriodoAte.Value.ToString("yyyyMM")}' " & vbCrLf
+        Else
+            tipoSql &= $"   AND DATE_FORMAT(`nf`.`{strApoioData}`, '%Y%m') BETWEEN '{Me.dtpPeriodo.Value.ToString("yyyyMM")}' AND '{Me.dtpPeriodoAte.Value.ToString("yyyyMM")}' " & vbCrLf
+        End If
         ' Invoices whose billing month equals their cancellation month are excluded. A null
         ' cancellation month is replaced with '000000' so that uncancelled invoices compare as
         ' different and stay in the result, instead of producing NULL and dropping out.
