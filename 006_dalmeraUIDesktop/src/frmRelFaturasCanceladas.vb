@@ -120,7 +120,7 @@ Public Class frmRelFaturasCanceladas
                         vvlrAuxAc2 = vvlrAuxAc2 + vvlrTotAc2
                         ' The first character is turned into a number before any test, so "3" + 0
                         ' gives 3 (Industrial) and "6" + 0 gives 6. A non-digit first character
-                        ' makes CInt throw, and the outer Catch ends the report without a message.
+                        ' makes CInt throw, and the outer Catch ends the report with an error message.
                         If CInt(objnffat1.CODCLAS.Substring(0, 1).Trim + 0) < 4 Then
                             vstTipoLigacao = "Industrial"
                         ElseIf objnffat1.CODCLAS.Substring(0, 1).Trim = "4" Then
@@ -180,6 +180,7 @@ Public Class frmRelFaturasCanceladas
                 frmViewRelatorios.ShowDialog()
             End If
         Catch ex As Exception
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
