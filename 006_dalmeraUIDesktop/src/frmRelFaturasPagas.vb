@@ -312,7 +312,7 @@ Friend Class frmRelFaturasPagas
                     End If
                 Case "Pagas por Código de Barras"
                     'Se a empresa for a PRITAVEX, deverá puxar o relatório novo
-                    If gstrEmpresa_Sigla = "PRITAVEX" Or gstrEmpresa_Sigla = "PRIBENIA" Then
+                    If gstrEmpresa_Sigla = "PRITAVEX" Or gstrEmpresa_Sigla = "PRIBENIA" Or gstrEmpresa_Sigla = "NORSAVEL" Then
                         dtRelatorio = repositorioNf.SelectOthersTables_18(objNf)
                     Else
                         MessageBox.Show("Este filtro só está disponível para a empresa PRITAVEX.", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Information)
