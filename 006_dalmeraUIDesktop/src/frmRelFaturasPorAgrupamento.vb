@@ -6,6 +6,7 @@ Friend Class frmRelFaturasPorAgrupamento
 	Inherits System.Windows.Forms.Form
 	Private istrTamCol As String
 	Private istrCabCol As String
+	Private iblnMarcando As Boolean
 	Private Sub cmdFechar_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdFechar.Click
 		Me.Close()
 	End Sub
@@ -28,6 +29,7 @@ Friend Class frmRelFaturasPorAgrupamento
 		cmdImprimir.Enabled = False
 		cmdFechar.Enabled = False
 		lsvAgrupa.Enabled = False
+		Try
 		strSQL = ""
 		strSQL = strSQL & "SELECT `nf`.*, "
 		strSQL = strSQL & "       IFNULL(`unidb`.`nome`,`unida`.`nome`) `nome_u`, "
@@ -51,8 +53,8 @@ Friend Class frmRelFaturasPorAgrupamento
 		With lsvAgrupa
 			If .Items.Count > 0 Then
 				' When the select-all entry is checked, no grouping filter is added.
-				If Not .Items.Item(1).Checked Then
-					For intCont = 2 To .Items.Count
+				If Not .Items.Item(0).Checked Then
+					For intCont = 1 To .Items.Count - 1
 						If .Items.Item(intCont).Checked Then
 							' CInt normalises the code column before quoting, so "007" becomes
 							' '7'; text that is not a number raises an error here.
@@ -69,11 +71,15 @@ Friend Class frmRelFaturasPorAgrupamento
 		End With
 		strSQL = strSQL & " ORDER BY `nf`.`agrupa` ASC, `nf`.`rota_quatro` ASC "
 		
+		Catch ex As Exception
+			MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+		Finally
 		Me.Cursor = System.Windows.Forms.Cursors.Default
 		txtMesAno.Enabled = True
 		cmdImprimir.Enabled = True
 		cmdFechar.Enabled = True
 		lsvAgrupa.Enabled = True
+		End Try
 	End Sub
 
 	Private Sub frmRelFaturasPorAgrupamento_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
@@ -91,7 +97,7 @@ Friend Class frmRelFaturasPorAgrupamento
 
 	Private Sub frmRelFaturasPorAgrupamento_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 		Call CarregaAgrupamento()
-		Dim datMesAno As Object
+		Dim datMesAno As Object = Today
 		With txtMesAno
 			If Len(Trim(.Text)) < 1 Then .Text = Microsoft.VisualBasic.Compatibility.VB6.Format(datMesAno, "MM/yyyy")
 		End With
@@ -108,15 +114,18 @@ Friend Class frmRelFaturasPorAgrupamento
 		With lsvAgrupa
 			' Checking the select-all entry copies its state to every item, and unchecking any
 			' other item clears it.
+			If iblnMarcando Then Exit Sub
+			iblnMarcando = True
 			If rsAgrupa.Text = "Marcar Todas" Then
-				For intCont = 1 To .Items.Count
-					.Items.Item(intCont).Checked = .Items.Item(1).Checked
+				For intCont = 1 To .Items.Count - 1
+					.Items.Item(intCont).Checked = (eventArgs.NewValue = System.Windows.Forms.CheckState.Checked)
 				Next 
 			Else
-				If Not rsAgrupa.Checked Then
-					.Items.Item(1).Checked = False
+				If eventArgs.NewValue = System.Windows.Forms.CheckState.Unchecked Then
+					.Items.Item(0).Checked = False
 				End If
 			End If
+			iblnMarcando = False
 		End With
 	End Sub
 
