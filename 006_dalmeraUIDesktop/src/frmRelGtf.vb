@@ -62,7 +62,7 @@ Friend Class frmRelGtf
 
             strCamArquivo = Trim(txtDir.Text)
             If strCamArquivo = "" Then
-                strCamArquivo = My.Application.Info.DirectoryPath
+                strCamArquivo = My.Application.Info.DirectoryPath & "\"
             Else
                 ' A folder chosen with cmdSalvarArq already ends in "\". A path read from
                 ' configuration may not, so one is added only when missing.
@@ -351,6 +351,7 @@ Friend Class frmRelGtf
                     strItens = Trim(IIf(IsDBNull(dr("itensserv")), "", dr("itensserv")))
                     ndate = IIf(IsDBNull(dr("dataleit")), "1900-01-01", dr("dataleit"))
                     strOrd = ""
+                    strDsC = ""
                     If Strings.Left(strRef, 1) = "A" Then
                         ' The sub-class is the class description from the classe table, and strCla
                         ' is replaced by the tariff name. The grid row key is month, tariff and
@@ -516,6 +517,11 @@ Friend Class frmRelGtf
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdProcessar_Click" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            cmdProcessar.Enabled = True
+            cmdImprimir.Enabled = True
+            cmdFechar.Enabled = True
+            cmdExportar.Enabled = True
+            Me.Cursor = Cursors.Default
 
         End Try
     End Sub
