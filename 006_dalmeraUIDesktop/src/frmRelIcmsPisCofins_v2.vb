@@ -105,7 +105,7 @@ Public Class frmRelIcmsPisCofins_v2
         sSQL &= "       `grupo`," & vbNewLine
         sSQL &= "       `fase`," & vbNewLine
         sSQL &= "       `cfop`," & vbNewLine
-        sSQL &= "       COUNT(`numnf`) AS `consumidores`," & vbNewLine
+        sSQL &= "       COUNT(DISTINCT `numnf`) AS `consumidores`," & vbNewLine
         sSQL &= "       `kwh`," & vbNewLine
         ' With PIS/COFINS checked, a matched rate is reported as 0 so the 12 and 17 rows of one
         ' group merge. A row with no matched rate shows the text 'DIF' in either mode.
@@ -225,7 +225,8 @@ Public Class frmRelIcmsPisCofins_v2
         sSQL &= vbNewLine
         ' The first pair of items is tested before the second, so an invoice meeting both
         ' conditions reports only the first value.
-        sSQL &= "       CASE WHEN `BUSCAVALORITEM`(`itensserv`, '0302030002') = 0" & vbNewLine
+        sSQL &= "       CASE WHEN `tipo` <> '' THEN 0" & vbNewLine
+        sSQL &= "            WHEN `BUSCAVALORITEM`(`itensserv`, '0302030002') = 0" & vbNewLine
         sSQL &= "                 AND `BUSCAVALORITEM`(`itensserv`, '0302030009') = 0" & vbNewLine
         sSQL &= "                 AND `BUSCAVALORITEM`(`itensserv`, '0302020034') <> 0" & vbNewLine
         sSQL &= "            THEN `BUSCAVALORITEM`(`itensserv`, '0302020034')" & vbNewLine
@@ -258,9 +259,9 @@ Public Class frmRelIcmsPisCofins_v2
         sSQL &= "WHERE IF(@aux_pis_cofins, `anomes_fat`, `mesano_ref`) = '" & anomesRef & "'" & vbNewLine
         sSQL &= "ORDER BY `tipo`, `classe`, CASE `fase` WHEN 'M' THEN 1 WHEN 'B' THEN 2 WHEN 'T' THEN 3 END, `aliquota`, `numnf`" & vbNewLine
         sSQL &= ") `aa`" & vbNewLine
-        ' A row is kept when it has a matched rate or any amount that is not zero. Rows for types
-        ' with nothing to report are dropped here.
-        sSQL &= "WHERE GREATEST(IFNULL(`aliquota`, 0), `base_icms`, `icms`, `isento`, `diferido`, `base_pis_cofins`) <> 0" & vbNewLine
+        ' A row of the empty type is kept when it has a matched rate, and any row is kept when it
+        ' has an amount that is not zero. Rows for types with nothing to report are dropped here.
+        sSQL &= "WHERE GREATEST(IF(`tipo` = '', IFNULL(`aliquota`, 0), 0), `base_icms`, `icms`, `isento`, `diferido`, `base_pis_cofins`) <> 0" & vbNewLine
         ' Groups by tipo, classe, grupo, fase, cfop and the reported rate. Changing the column
         ' order in the SELECT changes what these positions mean.
         sSQL &= "GROUP BY 1, 2, 3, 4, 5, 8" & vbNewLine

@@ -109,7 +109,7 @@ Public Class frmRelSpeed_ICMS_PIS_COFINS_Novo
         sql &= "       `grupo`," & vbCrLf
         sql &= "       `fase`," & vbCrLf
         sql &= "       `cfop`," & vbCrLf
-        sql &= "       COUNT(`numnf`) AS `consumidores`," & vbCrLf
+        sql &= "       COUNT(DISTINCT `numnf`) AS `consumidores`," & vbCrLf
         sql &= "       `kwh`," & vbCrLf
         ' PIS/COFINS mode sets any matched rate to 0 so the 12% and 17% rows merge. An invoice
         ' with no matching rate keeps the text 'DIF' in both modes.
@@ -260,9 +260,10 @@ Public Class frmRelSpeed_ICMS_PIS_COFINS_Novo
         sql &= "WHERE IF(@aux_pis_cofins, `anomes_fat`, `mesano_ref`) = '" & anomes_fat & "'" & vbCrLf
         sql &= "ORDER BY `tipo`, `classe`, CASE `fase` WHEN 'M' THEN 1 WHEN 'B' THEN 2 WHEN 'T' THEN 3 END, `aliquota`, `numnf`" & vbCrLf
         sql &= ") `aa`" & vbCrLf
-        ' A row is dropped when the largest of its rate and amounts is 0. That removes tipo copies
-        ' with nothing in them, and also any row whose values are all zero or negative.
-        sql &= "WHERE GREATEST(IFNULL(`aliquota`, 0), `base_icms`, `icms`, `isento`, `diferido`, `base_pis_cofins`) <> 0" & vbCrLf
+        ' A row is dropped when the largest of its amounts, and for the blank tipo its rate, is 0.
+        ' That removes tipo copies with nothing in them, and also any row whose values are all
+        ' zero or negative.
+        sql &= "WHERE GREATEST(IF(`tipo` = '', IFNULL(`aliquota`, 0), 0), `base_icms`, `icms`, `isento`, `diferido`, `base_pis_cofins`) <> 0" & vbCrLf
         ' These positions are tipo, classe, grupo, fase, cfop and the derived aliquota. Reordering
         ' the select list changes the grouping.
         sql &= "GROUP BY 1, 2, 3, 4, 5, 8" & vbCrLf
