@@ -162,6 +162,8 @@ Partial Friend Class frmRelIcmsPisCofis
             Call LigDes(True)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Call LigDes(True)
+            Me.Cursor = Cursors.Default
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: lPrint" & vbNullString, "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
@@ -253,6 +255,8 @@ Partial Friend Class frmRelIcmsPisCofis
                 MessageBox.Show("Você precisa selecionar o caminho e o arquivo para exportação!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         Catch ex As Exception
+            Cursor = Cursors.Default
+            LigDes(True)
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdExporta_Click" & vbNullString, "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
