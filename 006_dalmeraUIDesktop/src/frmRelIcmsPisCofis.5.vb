@@ -508,11 +508,13 @@ Partial Class frmRelIcmsPisCofis
                     ldTotVlrSubsTribDe = ldTotVlrSubsTribDe + (ldBaseIcmsBM + ldAliqIcmsBM)
                     ldGeraVlrCont = ldGeraVlrCont + (ldBaseSubsTrib + liCfop)
                     ldGeraVlrCustoBM = ldGeraVlrCustoBM + (ldVlrIcms + ldVlrSubsTribDe)
+                    ldGeraVlrSubsTrib = ldGeraVlrSubsTrib + ldVlrCusto + ldPor_IcmsSubsTrib + ldAliqIcmsCompl
                     ldBaseIcmsGeralBM = ldBaseIcmsGeralBM + ldBaseFreteSubsTrib
                     ldGeraVlrIcmsBM = ldGeraVlrIcmsBM + ldVlrSeguro
                     ldGeraVlrSubsTribDeBM = ldGeraVlrSubsTribDeBM + (ldBaseIcmsBM + ldAliqIcmsBM)
                     ldGeralVlrCont = ldGeralVlrCont + (ldBaseSubsTrib + liCfop)
                     ldGeralVlrCusto = ldGeralVlrCusto + (ldVlrIcms + ldVlrSubsTribDe)
+                    ldGeraBaseSubsTrib = ldGeraBaseSubsTrib + ldVlrCusto + ldPor_IcmsSubsTrib + ldAliqIcmsCompl
                     ldGeraBaseIcms = ldGeraBaseIcms + ldBaseFreteSubsTrib
                     ldGeraVlrIcms = ldGeraVlrIcms + ldVlrSeguro
                     ldGeraVlrSubsTribDe = ldGeraVlrSubsTribDe + (ldBaseIcmsBM + ldAliqIcmsBM)
