@@ -187,6 +187,8 @@ Friend Class frmRelIluminacao
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & _
                      " - Rotina: cmdImprimir_Click", "Aviso de Erro", _
                      MessageBoxButtons.OK, MessageBoxIcon.Stop)
+            LigDes(True)
+            Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -198,7 +200,7 @@ Friend Class frmRelIluminacao
         Dim dblIlum As Double
 
         Try
-            lblInfo.Text = " Buscando faturas " & IIf(aintTipo = "A", "(Arrecadado)", IIf(aintTipo = "F", "(Faturado)", IIf(aintTipo = "R", "(Baixado Reserva)", "(Abertos)")))
+            lblInfo.Text = " Buscando faturas " & IIf(Microsoft.VisualBasic.Left(aintTipo, 1) = "A", "(Arrecadado)", IIf(aintTipo = "F", "(Faturado)", IIf(Microsoft.VisualBasic.Left(aintTipo, 1) = "R", "(Baixado Reserva)", "(Abertos)")))
             lblInfo.Refresh()
 
 
@@ -234,7 +236,7 @@ Friend Class frmRelIluminacao
 
                 ' Called once with the total row count, then once per row with a step of 1 at the
                 ' end of the loop.
-                Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 0, dt.Rows.Count, IIf(aintTipo = "A", "(Arrecadado)", IIf(aintTipo = "F", "(Faturado)", IIf(aintTipo = "R", "(Baixado Reserva)", "(Abertos)"))))
+                Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 0, dt.Rows.Count, IIf(Microsoft.VisualBasic.Left(aintTipo, 1) = "A", "(Arrecadado)", IIf(aintTipo = "F", "(Faturado)", IIf(Microsoft.VisualBasic.Left(aintTipo, 1) = "R", "(Baixado Reserva)", "(Abertos)"))))
 
                 For Each row As DataRow In dt.Rows
 
@@ -281,7 +283,7 @@ Friend Class frmRelIluminacao
 
                     AdicionaGrid(aintTipo, strZona, strCdesAux, dblIlum)
 
-                    Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 1, , IIf(aintTipo = "A", "(Arrecadado)", IIf(aintTipo = "F", "(Faturado)", IIf(aintTipo = "R", "(Baixado Reserva)", "(Abertos)"))))
+                    Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 1, , IIf(Microsoft.VisualBasic.Left(aintTipo, 1) = "A", "(Arrecadado)", IIf(aintTipo = "F", "(Faturado)", IIf(Microsoft.VisualBasic.Left(aintTipo, 1) = "R", "(Baixado Reserva)", "(Abertos)"))))
 
                 Next
             End If
@@ -298,6 +300,8 @@ Friend Class frmRelIluminacao
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & _
                      " - Rotina: MontaDados", "Aviso de Erro", _
                      MessageBoxButtons.OK, MessageBoxIcon.Stop)
+            mfgDados.Redraw = True
+            Throw
         End Try
     End Sub
 
