@@ -265,10 +265,10 @@ Friend Class frmRelInadimplencia
 							If istrDesc <> "00/0000" Then
 								istrLinha = istrLinha & iintTempo & IIf(iintTempo = 1, " mês ", " meses ") & "antes" & ";;;"
 							End If
-							If opbInadimplencia.Checked = True Then
-								istrLinha = istrLinha & "Suspendido;"
-							End If
 						Next 
+						If opbInadimplencia.Checked = True Then
+							istrLinha = istrLinha & "Suspendido;"
+						End If
 						If Len(istrLinha) > 0 Then
 							'Imprime Linha no Arquivo
 							PrintLine(iInt, istrLinha)
@@ -309,6 +309,9 @@ Friend Class frmRelInadimplencia
 								istrLinha = istrLinha & VB6.Format(idblpercen, "#,##0.00") & ";" & VB6.Format(idblfaturado, "#,##0.00") & ";" & VB6.Format(idblAberto, "#,##0.00") & ";"
 							End If
 						Next 
+						If opbInadimplencia.Checked = True Then
+							istrLinha = istrLinha & iintClasse & ";"
+						End If
 						If Len(istrLinha) > 0 Then
 							'Imprime Linha no Arquivo
 							PrintLine(iInt, istrLinha)
@@ -890,15 +893,15 @@ Friend Class frmRelInadimplencia
 					'Soma a residencial baixa a residencial normal
 					If iintCol <= 3 Then
 						With mfgDados
-							' Columns 25 and up, including column 73, are written with no decimal
+							' Only column 73, the suspension count, is written with no decimal
 							' places.
-							.set_TextMatrix(1, iintps, VB6.Format(CDbl(IIf(IsNumeric(.get_TextMatrix(1, iintps)), .get_TextMatrix(1, iintps), 0)) + CDbl(IIf(IsNumeric(.get_TextMatrix(iintCol, iintps)), .get_TextMatrix(iintCol, iintps), 0)), IIf(iintps < 25, "#,##0.00", "#,##0")))
+							.set_TextMatrix(1, iintps, VB6.Format(CDbl(IIf(IsNumeric(.get_TextMatrix(1, iintps)), .get_TextMatrix(1, iintps), 0)) + CDbl(IIf(IsNumeric(.get_TextMatrix(iintCol, iintps)), .get_TextMatrix(iintCol, iintps), 0)), IIf(iintps < 73, "#,##0.00", "#,##0")))
 						End With
 						
 						'Nos demais soma somente a residencial
 					End If
 					With mfgDados
-						.set_TextMatrix(11, iintps, VB6.Format(CDbl(IIf(IsNumeric(.get_TextMatrix(11, iintps)), .get_TextMatrix(11, iintps), 0)) + CDbl(IIf(IsNumeric(.get_TextMatrix(iintCol, iintps)), .get_TextMatrix(iintCol, iintps), 0)), IIf(iintps < 25, "#,##0.00", "#,##0")))
+						.set_TextMatrix(11, iintps, VB6.Format(CDbl(IIf(IsNumeric(.get_TextMatrix(11, iintps)), .get_TextMatrix(11, iintps), 0)) + CDbl(IIf(IsNumeric(.get_TextMatrix(iintCol, iintps)), .get_TextMatrix(iintCol, iintps), 0)), IIf(iintps < 73, "#,##0.00", "#,##0")))
 					End With
 				Next 
 			Next 
