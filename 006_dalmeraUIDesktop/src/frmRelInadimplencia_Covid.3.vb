@@ -155,16 +155,16 @@ Partial Friend Class frmRelInadimplencia_Covid
 		Next lintLin
 
 		' The column limit goes up to 73 so the suspended-count column also gets its row 1 and row
-		' 11 totals. Columns 25 and above are written without decimals.
+		' 11 totals. Only the suspended-count column 73 is written without decimals.
 		For lintLin = 1 To 73
 			For lintCol = 2 To 10
 				If lintCol <= 3 Then
 					With mfgDados
-                        .TextMatrix(01, lintLin) = VB6.Format(CDbl(VB.IIf(IsNumeric(.TextMatrix(01, lintLin)), .TextMatrix(01, lintLin), 0)) + CDbl(VB.IIf(IsNumeric(.TextMatrix(lintCol, lintLin)), .TextMatrix(lintCol, lintLin), 0)), VB.IIf(lintLin < 25, "#,##0.00", "#,##0"))
+                        .TextMatrix(01, lintLin) = VB6.Format(CDbl(VB.IIf(IsNumeric(.TextMatrix(01, lintLin)), .TextMatrix(01, lintLin), 0)) + CDbl(VB.IIf(IsNumeric(.TextMatrix(lintCol, lintLin)), .TextMatrix(lintCol, lintLin), 0)), VB.IIf(lintLin < 73, "#,##0.00", "#,##0"))
                     End With
                 End If
                 With mfgDados
-                    .TextMatrix(11, lintLin) = VB6.Format(CDbl(VB.IIf(IsNumeric(.TextMatrix(11, lintLin)), .TextMatrix(11, lintLin), 0)) + CDbl(VB.IIf(IsNumeric(.TextMatrix(lintCol, lintLin)), .TextMatrix(lintCol, lintLin), 0)), VB.IIf(lintLin < 25, "#,##0.00", "#,##0"))
+                    .TextMatrix(11, lintLin) = VB6.Format(CDbl(VB.IIf(IsNumeric(.TextMatrix(11, lintLin)), .TextMatrix(11, lintLin), 0)) + CDbl(VB.IIf(IsNumeric(.TextMatrix(lintCol, lintLin)), .TextMatrix(lintCol, lintLin), 0)), VB.IIf(lintLin < 73, "#,##0.00", "#,##0"))
                 End With
             Next lintCol
 		Next lintLin
@@ -248,6 +248,8 @@ Partial Friend Class frmRelInadimplencia_Covid
         Next lintLin
         ' Each tuple ends in "),"; the last comma becomes the statement terminator.
         lstrSql = VB.Left(lstrSql, Len(lstrSql) - 1) & ";"
+        objExecAtualizaBancoDados.QUERY_NAME = lstrSql
+        repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
 SAIR:
         If lblnErro Then
@@ -268,9 +270,9 @@ SAIR:
 				.ColWidth(i) = 1200
                 mfgFaturado.ColWidth(i) = 1200
                 mfgAberto.ColWidth(i) = 1200
-                ' Column i matches list item i - 1. An unchecked month is hidden by setting its
+                ' Column i matches list item i. An unchecked month is hidden by setting its
                 ' width to 0 in all three grids.
-                If Not lsvMeses.Items(i - 1).Checked Then
+                If Not lsvMeses.Items(i).Checked Then
                     .ColWidth(i) = 0
                     mfgFaturado.ColWidth(i) = 0
                     mfgAberto.ColWidth(i) = 0
