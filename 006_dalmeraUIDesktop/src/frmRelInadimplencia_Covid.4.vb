@@ -273,8 +273,10 @@ Partial Friend Class frmRelInadimplencia_Covid
 
                                         xSQL = xSQL + " WHERE Data = '" & VB6.Format(mfgFaturado.get_TextMatrix(0, i), "dd/mm/yyyy") & "'"
 
-                                        objExecAtualizaBancoDados.QUERY_NAME = xSQL
-                                        repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
+                                        If InStr(xSQL, " SET ") > 0 Then
+                                            objExecAtualizaBancoDados.QUERY_NAME = xSQL
+                                            repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
+                                        End If
 
                                     Next
 
@@ -329,6 +331,18 @@ Partial Friend Class frmRelInadimplencia_Covid
                         Call moduleGlobal.BarraProgresso(ProgressBar(1), lblPerc(1), lblInfo, 1, 0, " " & Classe & " ")
 
                     Next
+
+                    objAtualizaBancoDados.QUERY_NAME = "SELECT * FROM inadimplentes_Fatur WHERE Data = '" & VB6.Format(mfgFaturado.get_TextMatrix(0, i), "dd/mm/yyyy") & "'"
+                    dt1 = repositorioAtualizaBancoDados.Consultar(objAtualizaBancoDados)
+                    If dt1.Rows.Count = 0 Then
+                        xSQL = "INSERT INTO `inadimplentes_Fatur` SET "
+                        xSQL = xSQL + " `Data` = '" & VB6.Format(mfgFaturado.get_TextMatrix(0, i), "dd/mm/yyyy") & "'"
+                        xSQL = xSQL + " ,`Residencial_fatu` = 0 ,`Residencial_Outros_fatu` = 0 ,`Industrial_fatu` = 0"
+                        xSQL = xSQL + " ,`Comercial_fatu` = 0 ,`Rural_fatu` = 0 ,`Poder_Publico_fatu` = 0"
+                        xSQL = xSQL + " ,`Iluminacao_Publica_fatu` = 0 ,`Servico_Publico_fatu` = 0 ,`Outros_fatu` = 0"
+                        objExecAtualizaBancoDados.QUERY_NAME = xSQL
+                        repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
+                    End If
 
                 Else
 
