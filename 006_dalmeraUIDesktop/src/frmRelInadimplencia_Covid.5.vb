@@ -189,8 +189,10 @@ Partial Friend Class frmRelInadimplencia_Covid
 
                                         sQuery = sQuery & " WHERE Data = '" & VB6.Format(mfgFaturado.get_TextMatrix(0, CInt(dblCont)), "dd/mm/yyyy") & "'"
 
-                                        objExecAtualizaBancoDados.QUERY_NAME = sQuery
-                                        repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
+                                        If InStr(sQuery, " SET ") > 0 Then
+                                            objExecAtualizaBancoDados.QUERY_NAME = sQuery
+                                            repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
+                                        End If
                                     Next
                                 Else
                                     sQuery = ""
