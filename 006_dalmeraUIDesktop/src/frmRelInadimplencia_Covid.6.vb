@@ -73,7 +73,7 @@ Partial Class frmRelInadimplencia_Covid
         dtpAuxInicial = VB6.Format(dtpMesAnoInicial.Value, "mm/yyyy")
 
 
-        shortULT = DateDiff(Microsoft.VisualBasic.DateInterval.Month, dtpAuxInicial.Date, dtpAux.Date) + 1
+        shortULT = DateDiff(Microsoft.VisualBasic.DateInterval.Month, dtpAuxInicial.Date, dtpAux.Date)
 
         For X = 0 To shortULT
             ' The offset is -X, so column 0 is the final month and each later column is one month
@@ -214,8 +214,10 @@ Partial Class frmRelInadimplencia_Covid
 
                                     strSQL = strSQL & " WHERE Data = '" & VB6.Format(mfgFaturado.get_TextMatrix(0, indice), "mm/yyyy") & "'"
 
-                                    objExecAtualizaBancoDados.QUERY_NAME = strSQL
-                                    repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
+                                    If InStr(strSQL, " SET ") > 0 Then
+                                        objExecAtualizaBancoDados.QUERY_NAME = strSQL
+                                        repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
+                                    End If
                                 Next
                             Else
 
