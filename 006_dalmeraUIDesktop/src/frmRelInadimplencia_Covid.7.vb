@@ -61,7 +61,7 @@ Partial Friend Class frmRelInadimplencia_Covid
 
         'PEGA O PERIODO DO ANO CORRETO
 
-        For n = 0 To intMes
+        For n = 0 To intMes - 1
 
             ' Column n shows the month n months before the final month. For a final month of
             ' 03/2021, n = 2 gives 202101, which the header shows as 01/2021.
@@ -76,7 +76,7 @@ Partial Friend Class frmRelInadimplencia_Covid
 
         System.Windows.Forms.Application.DoEvents()
 
-        For n = 0 To intMes
+        For n = 0 To intMes - 1
 
             lblInfo1.Text = " Buscando os dados de Fatur. Mês " & VB6.Format(mfgFaturado.TextMatrix(0, n), "mm/yyyy")
 
@@ -186,8 +186,10 @@ Partial Friend Class frmRelInadimplencia_Covid
 
                                     strSQL = strSQL & " WHERE Data = '" & VB6.Format(mfgFaturado.TextMatrix(0, n), "mm/yyyy") & "'"
 
-                                    objExecAtualizaBancoDados.QUERY_NAME = strSQL
-                                    repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
+                                    If InStr(strSQL, " SET ") > 0 Then
+                                        objExecAtualizaBancoDados.QUERY_NAME = strSQL
+                                        repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
+                                    End If
                                 Next
 
                                 'SE NÃO EXISTIR O CLIENTE É FEITO UM INSERT
