@@ -310,6 +310,7 @@ Friend Class frmRelItaipuRepasse
         Catch ex As Exception
 
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: AddLancto" & lblInfo.Text, "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            LigDes(True)
 
         End Try
 
@@ -442,6 +443,7 @@ Friend Class frmRelItaipuRepasse
 
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdImprimir_Click" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            LigDes(True)
         End Try
     End Sub
 
@@ -511,6 +513,7 @@ Friend Class frmRelItaipuRepasse
                         sSQL = sSQL & " WHERE `zona` = '" & TextoSQL(IIf(IsDBNull(rsrow!zona), "", rsrow!zona)) & "'"
                         sSQL = sSQL & " AND `livro` = '" & TextoSQL(IIf(IsDBNull(rsrow!livro), "", rsrow!livro)) & "'"
                         sSQL = sSQL & " AND `conta` = '" & TextoSQL(IIf(IsDBNull(rsrow!conta), "", rsrow!conta)) & "'"
+                        sSQL = sSQL & " AND `ano` = " & strAno
 
                         objExecAtualizaBancoDados.QUERY_NAME = sSQL
 
@@ -529,6 +532,7 @@ Friend Class frmRelItaipuRepasse
 
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: AddLancto" & lblInfo.Text, "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            LigDes(True)
         End Try
     End Sub
 
@@ -1107,14 +1111,16 @@ Friend Class frmRelItaipuRepasse
 
                 End With
 
+                TotalizaGrade()
+
             End If
 
-            TotalizaGrade()
             LigDes(True)
 
         Catch ex As Exception
 
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: AddLancto" & lblInfo.Text, "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            LigDes(True)
 
         End Try
 
