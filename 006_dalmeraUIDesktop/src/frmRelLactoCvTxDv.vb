@@ -77,6 +77,8 @@ Friend Class frmRelLactoCvTxDv
         Dim i As Integer
         Dim sCod As String
         Dim sDes As String
+        Dim j As Integer
+        Dim bContido As Boolean
         Try
             With lvwTipos
                 If .Items.Count > 0 Then
@@ -84,8 +86,14 @@ Friend Class frmRelLactoCvTxDv
                         sCod = .Items(i).Text
                         sDes = .Items(i).SubItems(1).Text
                         With lvwSelecao
-                            .Items.Add(sCod)
-                            .Items(.Items.Count - 1).SubItems.Add(sDes)
+                            bContido = True
+                            For j = 0 To .Items.Count - 1
+                                If .Items(j).Text = sCod Then bContido = False
+                            Next
+                            If bContido Then
+                                .Items.Add(sCod)
+                                .Items(.Items.Count - 1).SubItems.Add(sDes)
+                            End If
                         End With
                     Next
                 End If
@@ -599,7 +607,7 @@ Friend Class frmRelLactoCvTxDv
                 ' the same entry stays chosen. If no entry matches, the first entry is used.
                 If Len(Trim(txtNomeSelecao.Text)) > 0 Then
                     For i = 0 To .Items.Count - 1
-                        If VB6.GetItemString(cmbTipos, i) = txtNomeSelecao.Text Then
+                        If VB6.GetItemString(cmbTipos, i) = Trim(txtNomeSelecao.Text) Then
                             iSel = i
                         End If
                     Next
@@ -615,8 +623,8 @@ Friend Class frmRelLactoCvTxDv
 
     Private Sub frmRelLactoCvTxDv_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Try
-            ' Removes the auxiliary table when the form closes. The next load creates it again.
-            objExecAtuatlizaBancoDados.QUERY_NAME = "drop table if exists AUX_LANCTOSCVDVTX"
+            ' Removes this machine's rows from the auxiliary table when the form closes.
+            objExecAtuatlizaBancoDados.QUERY_NAME = "DELETE FROM AUX_LANCTOSCVDVTX WHERE nomemaquina = " & SqlTexto(My.Computer.Name)
             repositorioExecAtualizaBancoDados.Execute(objExecAtuatlizaBancoDados)
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: frmRelLactoCvTxDv_FormClosed", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -634,10 +642,8 @@ Friend Class frmRelLactoCvTxDv
     Private Sub sCarregaTabelaAuxiliar()
         Dim sSql As String
         Try
-            ' The table is dropped and recreated on every load, so its layout always matches the
-            ' column list below.
-            objExecAtuatlizaBancoDados.QUERY_NAME = "drop table if exists AUX_LANCTOSCVDVTX"
-            repositorioExecAtualizaBancoDados.Execute(objExecAtuatlizaBancoDados)
+            ' The table is created if missing, and this machine's earlier rows are cleared on
+            ' every load.
 
             sSql = ""
             ' The columns must keep the names lPrint reads from each row. ENDCOMPLEMENTO is never
@@ -657,6 +663,8 @@ Friend Class frmRelLactoCvTxDv
             sSql = sSql & "   `DT_FIM`      varchar(20)  " & vbCrLf
             sSql = sSql & " )"
             objExecAtuatlizaBancoDados.QUERY_NAME = sSql
+            repositorioExecAtualizaBancoDados.Execute(objExecAtuatlizaBancoDados)
+            objExecAtuatlizaBancoDados.QUERY_NAME = "DELETE FROM AUX_LANCTOSCVDVTX WHERE nomemaquina = " & SqlTexto(My.Computer.Name)
             repositorioExecAtualizaBancoDados.Execute(objExecAtuatlizaBancoDados)
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: sCarregaTabelaAuxiliar", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
