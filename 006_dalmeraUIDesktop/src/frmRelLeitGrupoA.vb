@@ -558,7 +558,7 @@ Friend Class frmRelLeitGrupoA
 
             Exit Sub
         Catch
-
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
