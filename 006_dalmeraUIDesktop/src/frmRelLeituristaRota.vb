@@ -86,6 +86,7 @@ Public Class frmRelLeituristaRota
             End If
 
         Catch ex As Exception
+            Throw
 
         End Try
 
