@@ -260,15 +260,17 @@ Friend Class frmRelMediaConsumo
                     End If
                 End If
 
-                With mfgDados
-                    ' Each amount goes into its class row and into column 5 (class total). The
-                    ' next lines add it to row 6 (grand total) as well. A cell that is not numeric
-                    ' counts as 0.
-                    .TextMatrix(j, QtdeG) = CDbl(VB.IIf(IsNumeric(.TextMatrix(j, QtdeG)), .TextMatrix(j, QtdeG), 0)) + VlrA + VlrB + VlrI + VlrG
-                    .TextMatrix(j, 5) = CDbl(VB.IIf(IsNumeric(.TextMatrix(j, 5)), .TextMatrix(j, 5), 0)) + VlrA + VlrB + VlrI + VlrG
-                    .TextMatrix(6, QtdeG) = CDbl(VB.IIf(IsNumeric(.TextMatrix(6, QtdeG)), .TextMatrix(6, QtdeG), 0)) + VlrA + VlrB + VlrI + VlrG
-                    .TextMatrix(6, 5) = CDbl(VB.IIf(IsNumeric(.TextMatrix(6, 5)), .TextMatrix(6, 5), 0)) + VlrA + VlrB + VlrI + VlrG
-                End With
+                If strGrupo = "A" Or strGrupo = "B" Then
+                    With mfgDados
+                        ' Each amount goes into its class row and into column 5 (class total). The
+                        ' next lines add it to row 6 (grand total) as well. A cell that is not numeric
+                        ' counts as 0.
+                        .TextMatrix(j, QtdeG) = CDbl(VB.IIf(IsNumeric(.TextMatrix(j, QtdeG)), .TextMatrix(j, QtdeG), 0)) + VlrA + VlrB + VlrI + VlrG
+                        .TextMatrix(j, 5) = CDbl(VB.IIf(IsNumeric(.TextMatrix(j, 5)), .TextMatrix(j, 5), 0)) + VlrA + VlrB + VlrI + VlrG
+                        .TextMatrix(6, QtdeG) = CDbl(VB.IIf(IsNumeric(.TextMatrix(6, QtdeG)), .TextMatrix(6, QtdeG), 0)) + VlrA + VlrB + VlrI + VlrG
+                        .TextMatrix(6, 5) = CDbl(VB.IIf(IsNumeric(.TextMatrix(6, 5)), .TextMatrix(6, 5), 0)) + VlrA + VlrB + VlrI + VlrG
+                    End With
+                End If
 
                 Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 1, 0, " Segregando e totalizando")
             Next
@@ -367,14 +369,16 @@ Friend Class frmRelMediaConsumo
                     End If
                 End If
 
-                With mfgDados
-                    ' Counts are kept in the cells as formatted text with no decimals, then read
-                    ' back through IsNumeric on the next increment.
-                    .TextMatrix(j, i) = VB.FormatNumber(CDbl(VB.IIf(IsNumeric(.TextMatrix(j, i)), .TextMatrix(j, i), 0)) + 1, 0)
-                    .TextMatrix(j, 6) = VB.FormatNumber(CDbl(VB.IIf(IsNumeric(.TextMatrix(j, 6)), .TextMatrix(j, 6), 0)) + 1, 0)
-                    .TextMatrix(6, i) = VB.FormatNumber(CDbl(VB.IIf(IsNumeric(.TextMatrix(6, i)), .TextMatrix(6, i), 0)) + 1, 0)
-                    .TextMatrix(6, 6) = VB.FormatNumber(CDbl(VB.IIf(IsNumeric(.TextMatrix(6, 6)), .TextMatrix(6, 6), 0)) + 1, 0)
-                End With
+                If strGrupo = "A" Or strGrupo = "B" Then
+                    With mfgDados
+                        ' Counts are kept in the cells as formatted text with no decimals, then read
+                        ' back through IsNumeric on the next increment.
+                        .TextMatrix(j, i) = VB.FormatNumber(CDbl(VB.IIf(IsNumeric(.TextMatrix(j, i)), .TextMatrix(j, i), 0)) + 1, 0)
+                        .TextMatrix(j, 6) = VB.FormatNumber(CDbl(VB.IIf(IsNumeric(.TextMatrix(j, 6)), .TextMatrix(j, 6), 0)) + 1, 0)
+                        .TextMatrix(6, i) = VB.FormatNumber(CDbl(VB.IIf(IsNumeric(.TextMatrix(6, i)), .TextMatrix(6, i), 0)) + 1, 0)
+                        .TextMatrix(6, 6) = VB.FormatNumber(CDbl(VB.IIf(IsNumeric(.TextMatrix(6, 6)), .TextMatrix(6, 6), 0)) + 1, 0)
+                    End With
+                End If
 
 
                 Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 1, 0, " Quantificando o último mês")
@@ -389,6 +393,7 @@ Friend Class frmRelMediaConsumo
 
         Exit Sub
 EraErro:
+        mfgDados.Redraw = True
         MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: AddLancto" & lblInfo.Text, "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
     End Sub
@@ -429,7 +434,7 @@ EraErro:
                 dtpFinal.Value = dtpInicial.Value
             End If
 
-            txtQtdeMeses.Text = Month(dtpFinal.Value) - Month(dtpInicial.Value) + 1
+            txtQtdeMeses.Text = (Year(dtpFinal.Value) - Year(dtpInicial.Value)) * 12 + Month(dtpFinal.Value) - Month(dtpInicial.Value) + 1
 
 		Catch ex As Exception
 			MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: AddLancto" & lblInfo.Text, "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
