@@ -90,6 +90,8 @@ Partial Public Class frmRelMediaTusd
         Catch ex As Exception
 
             MessageBox.Show(("Ocorreu o Erro: " & (Err.Description & " - Rotina: cmdProcessar_Click")), "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Call LigDes(True)
+            Me.Cursor = System.Windows.Forms.Cursors.Default
         Finally
 
         End Try
@@ -632,6 +634,8 @@ Partial Public Class frmRelMediaTusd
         Catch ex As Exception
 
             MessageBox.Show(("Ocorreu o Erro: " & (Err.Description & " - Rotina: MontaRel")), "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            mfgdados.Redraw = True
+            Call MontaGrade()
         Finally
 
         End Try
