@@ -70,7 +70,8 @@ Friend Class frmRelMedidores
 
       ' Drops the trailing comma after the last status letter. With every box checked the result
       ' is " Grupo (AB) - Situação (L,C,D,I)".
-      lstrAuxiliar = Microsoft.VisualBasic.Left(lstrAuxiliar, Len(lstrAuxiliar) - 1) & ")"
+      If Microsoft.VisualBasic.Right(lstrAuxiliar, 1) = "," Then lstrAuxiliar = Microsoft.VisualBasic.Left(lstrAuxiliar, Len(lstrAuxiliar) - 1)
+      lstrAuxiliar &= ")"
 
       ' Fills the company fields that lPrint passes as report parameters, so it must run before
       ' lPrint.
@@ -215,6 +216,10 @@ Friend Class frmRelMedidores
 
       Me.Cursor = Cursors.Default
     Catch ex As Exception
+      cmdEmitir.Enabled = True
+      cmdFechar.Enabled = True
+      dtpBase.Enabled = True
+      Me.Cursor = Cursors.Default
       MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdExporta_Click", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Try
   End Sub
@@ -489,6 +494,11 @@ Friend Class frmRelMedidores
             End If
           End If
 
+          ' Rows outside the chosen route range or in an unchecked group are left out.
+          If Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Left(strRota, 4), 2) < VB6.GetItemString(cmbRotaIni, cmbRotaIni.SelectedIndex) Or Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Left(strRota, 4), 2) > VB6.GetItemString(cmbRotaFim, cmbRotaFim.SelectedIndex) Then bSP = False
+          If strGrupo = "A" And chkGrupoA.CheckState <> CheckState.Checked Then bSP = False
+          If strGrupo = "B" And chkGrupoB.CheckState <> CheckState.Checked Then bSP = False
+
           If bSP Then
             strSql = ""
             strSql = strSql & "INSERT INTO `AUX_MEDIDORES` SET "
@@ -662,16 +672,13 @@ Friend Class frmRelMedidores
   End Function
 
   ''' <summary>
-  ''' Called from Load. It drops and recreates both auxiliary tables, so any earlier rows are gone.
+  ''' Called from Load. It creates both auxiliary tables when missing and clears this computer's earlier rows.
   ''' Their columns must match the INSERTs in RelMedidores and the columns read in lPrint and the
   ''' export.
   ''' </summary>
   Private Sub sCriaTabelaAuxiliar()
     Try
       Dim strSql As String
-
-      objExecAtualizacaoBancoDados.QUERY_NAME = "drop table if exists AUX_MEDIDORES"
-      repositorioExecAtualizacaoBancoDados.Execute(objExecAtualizacaoBancoDados)
 
       strSql = ""
       strSql = strSql & "CREATE TABLE IF NOT EXISTS `AUX_MEDIDORES` (" & vbCrLf
@@ -713,7 +720,7 @@ Friend Class frmRelMedidores
       objExecAtualizacaoBancoDados.QUERY_NAME = strSql
       repositorioExecAtualizacaoBancoDados.Consultar(objExecAtualizacaoBancoDados)
 
-      objExecAtualizacaoBancoDados.QUERY_NAME = "drop table if exists AUX_MEDIDORES_TOTAL"
+      objExecAtualizacaoBancoDados.QUERY_NAME = "DELETE FROM `AUX_MEDIDORES` WHERE `nomemaquina` = """ & My.Computer.Name & """ "
       repositorioExecAtualizacaoBancoDados.Execute(objExecAtualizacaoBancoDados)
 
       strSql = ""
@@ -730,6 +737,9 @@ Friend Class frmRelMedidores
 
       objExecAtualizacaoBancoDados.QUERY_NAME = strSql
       repositorioExecAtualizacaoBancoDados.Consultar(objExecAtualizacaoBancoDados)
+
+      objExecAtualizacaoBancoDados.QUERY_NAME = "DELETE FROM `AUX_MEDIDORES_TOTAL` WHERE `nomemaquina` = """ & My.Computer.Name & """ "
+      repositorioExecAtualizacaoBancoDados.Execute(objExecAtualizacaoBancoDados)
 
     Catch ex As Exception
       MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: sCriaTabelaAuxiliar", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
