@@ -262,7 +262,7 @@ Friend Class frmRelMercado
                     Next
 
                 End If
-                dsRelatorio.Tables.Add(dsDados)
+                dsRelatorio.Tables.Add(dtAux_Venc)
                 ' Crystal matches DataSet tables by name, so the table is renamed to REL_VENC
                 ' before SetDataSource.
                 dsRelatorio.Tables(0).TableName = "REL_VENC"
@@ -273,6 +273,8 @@ Friend Class frmRelMercado
                     MessageBox.Show("Não há registros para o relatório escolhido! ", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Exit Sub
                 End If
+                rpt.Close()
+                rpt.Dispose()
                 rpt = New rptConsumidorAVencerc_MuniC
 
                 rpt.SetDataSource(dsRelatorio)
@@ -291,6 +293,11 @@ Friend Class frmRelMercado
             '
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: lPrint", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If rpt IsNot Nothing Then
+                rpt.Close()
+                rpt.Dispose()
+            End If
         End Try
     End Sub
 
