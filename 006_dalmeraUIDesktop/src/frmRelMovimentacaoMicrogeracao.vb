@@ -887,9 +887,9 @@ Public Class frmRelMovimentacaoMicrogeracao
         Try
 
             Sqt = ""
-            ' The prefix is cast to decimal and the rows are grouped and sorted on that number.
-            ' qtde counts the units in each prefix.
-            Sqt &= "SELECT Distinct cast(LEFT(F.rota,4) as decimal) as rotagrupo, COUNT(*) qtde  "
+            ' The prefix is kept as text, so leading zeros stay, and the rows are grouped and
+            ' sorted on it. qtde counts the units in each prefix.
+            Sqt &= "SELECT Distinct LEFT(F.rota,4) as rotagrupo, COUNT(*) qtde  "
             ' WHERE 1=1 lets every optional filter below start with AND.
             Sqt &= " FROM uc_faturamento F WHERE 1=1 "
 
@@ -1038,9 +1038,10 @@ Public Class frmRelMovimentacaoMicrogeracao
             strGD &= " FROM `tarifa_gd` "
             ' The group-tariff code is cut to characters 3-4, so "xxB3yy" gives the pattern
             ' "%B3%", which matches that text anywhere in num. A code shorter than 3 characters
-            ' gives "%%", which matches every row. The pattern is wrapped in double quotes, which
+            ' gives "%%", which matches every row. A B4 code looks up the B3 rows, which the B4
+            ' branches compare against. The pattern is wrapped in double quotes, which
             ' MySQL reads as a string literal.
-            strGD &= " WHERE num LIKE " & Chr(34) & "%" & Mid(astrGruTar, 3, 2) & "%" & Chr(34) & " "
+            strGD &= " WHERE num LIKE " & Chr(34) & "%" & If(Mid(astrGruTar, 3, 2) = "B4", "B3", Mid(astrGruTar, 3, 2)) & "%" & Chr(34) & " "
             objABD.QUERY_NAME = strGD
             dt1 = repABD.Consultar(objABD)
 
@@ -1298,7 +1299,7 @@ proximo:
 
             strGD &= "SELECT * "
             strGD &= " FROM `tarifa_gd_scee` "
-            strGD &= " WHERE num LIKE " & Chr(34) & "%" & Mid(astrGruTar, 3, 2) & "%" & Chr(34) & " "
+            strGD &= " WHERE num LIKE " & Chr(34) & "%" & If(Mid(astrGruTar, 3, 2) = "B4", "B3", Mid(astrGruTar, 3, 2)) & "%" & Chr(34) & " "
 
             objABD.QUERY_NAME = strGD
             dt1 = repABD.Consultar(objABD)
