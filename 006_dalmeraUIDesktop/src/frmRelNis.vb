@@ -262,7 +262,7 @@ Friend Class frmRelNis
             BuscaNomeConsumidor = sNome
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: lPrint" & vbNullString, "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            Exit Function
+            Throw
         End Try
     End Function
 
