@@ -261,7 +261,7 @@ Partial Friend Class frmRelNovoPDD
 
             ' The grand total and the call to LigDes(True) run only when bValida is True. bValida
             ' is a form field that is not set in this method. When an exception is caught,
-            ' LigDes(True) is not called.
+            ' the Catch block restores the cursor and calls LigDes(True).
             If bValida Then
                 'MONTA O RELATORIO 
                 lblInfo.Text = " Montando Relatório..."
@@ -281,6 +281,8 @@ Partial Friend Class frmRelNovoPDD
             Me.Cursor = System.Windows.Forms.Cursors.Default
 
         Catch ex As Exception
+            Me.Cursor = System.Windows.Forms.Cursors.Default
+            Call LigDes(True)
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - " & "Rotina: cmdImprimir_Click" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
