@@ -533,7 +533,7 @@ Partial Friend Class frmRelNovoPDD
                             blnAchou = True
                         End If
                         dblValPISST = 0
-                        dblValPISST = IIf(IsDBNull(linha.Item("icms_st")), 0, linha.Item("icms_st"))
+                        dblValPISST = IIf(IsDBNull(linha.Item("pis_st")), 0, linha.Item("pis_st"))
                         If dblValPISST > 0 Then
                             blnAchou = True
                         End If
