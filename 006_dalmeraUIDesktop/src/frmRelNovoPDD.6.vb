@@ -34,7 +34,7 @@ Partial Class frmRelNovoPDD
             Next
         End If
         '**************************************************
-        Dim rptRelSintetico1 As ReportDocument
+        Dim rptRelSintetico1 As ReportDocument = Nothing
         Try
             rptRelSintetico1 = New CrystalDecisions.CrystalReports.Engine.ReportDocument
             If vNomeRPT = "rptRelPDDNovo" Then
@@ -128,6 +128,8 @@ Partial Class frmRelNovoPDD
 
 
                 '*******************************
+                rptRelSintetico1.Close()
+                rptRelSintetico1.Dispose()
                 rptRelSintetico1 = New rptRelPDDNovo
                 rptRelSintetico1.SetDataSource(dsCentralizadora)
                 rptRelSintetico1.SetParameterValue("nomeempresa", Me.sNomeEmpresa)
@@ -147,10 +149,14 @@ Partial Class frmRelNovoPDD
                 frmViewRelatorios.ShowDialog()
             End If
 
-            Me.Cursor = System.Windows.Forms.Cursors.Default
-
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: lPrint" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            Me.Cursor = System.Windows.Forms.Cursors.Default
+            If rptRelSintetico1 IsNot Nothing Then
+                rptRelSintetico1.Close()
+                rptRelSintetico1.Dispose()
+            End If
         End Try
     End Sub
 
