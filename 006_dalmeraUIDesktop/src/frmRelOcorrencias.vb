@@ -257,9 +257,13 @@ Friend Class frmRelOcorrencias
     Private Sub cmdProcura_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdProcura.Click
 
         Try
+            Dim strArqAnterior As String = txtArq.Text
             NomeArquivo()
             ' The file name always ends in ".CSV" regardless of the dialog's default extension.
-            fbdTsee.ShowDialog()
+            If fbdTsee.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
+                txtArq.Text = strArqAnterior
+                Exit Sub
+            End If
             Dim strPath As String = fbdTsee.SelectedPath & "\"
             txtArq.Text = strPath & istrNmArq & ".CSV"
         Catch ex As Exception
@@ -276,7 +280,7 @@ Friend Class frmRelOcorrencias
             txtArq.Text = My.Application.Info.DirectoryPath & "\" & istrNmArq & "." & dialArqOpen.DefaultExt
             ' The name carries the company sigla, the start month and the current time, so
             ' repeated exports get distinct names.
-            istrNmArq = "List_Oc_" & gstrEmpresa_Sigla & "_" & VB6.Format(dtpIni.Value, "MMYYYY") & "_" & Format(Now, "ddmmyyyyhhmmss")
+            istrNmArq = "List_Oc_" & gstrEmpresa_Sigla & "_" & VB6.Format(dtpIni.Value, "MMYYYY") & "_" & Format(Now, "ddMMyyyyHHmmss")
 
             arquivo_invertido = StrReverse(txtArq.Text)
             txtArq.Text = StrReverse(Mid(arquivo_invertido, InStr(arquivo_invertido, "\"))) & istrNmArq & "." & extensao
@@ -420,10 +424,11 @@ Friend Class frmRelOcorrencias
             rptReport.SetDataSource(dstRelatorio)
             frmViewRelatorios.rpt = rptReport
             frmViewRelatorios.CRViewer.Zoom(100)
-            frmViewRelatorios.Text = "Relatório de Declaração Debito"
+            frmViewRelatorios.Text = "Relatório de Ocorrências"
             frmViewRelatorios.ShowDialog()
 
         Catch ex As Exception
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
@@ -591,6 +596,7 @@ Friend Class frmRelOcorrencias
 
             End If
         Catch ex As Exception
+            If ArquivoNumero <> 0 Then FileClose(ArquivoNumero)
         End Try
     End Sub
 
@@ -675,7 +681,7 @@ Friend Class frmRelOcorrencias
                     ' A checked "all" row, or no checked code, falls through to the branch that
                     ' excludes only code "00".
                     If .Items(0).Checked = False Then
-                        For I = 4 To .Items.Count - 1
+                        For I = 3 To .Items.Count - 1
                             If CBool(.Items(I).Checked) = True Then
                                 strCodOcorrencias = strCodOcorrencias & "'" & .Items(I).SubItems(1).Text.Replace("'", "''") & "',"
                             End If
@@ -756,7 +762,9 @@ Friend Class frmRelOcorrencias
                     objTempOcorrencia.NOME = strNome
                     objTempOcorrencia.CODOCOR = strCodocor
                     objTempOcorrencia.DESOCOR = strDesocor
-                    Call lInsert(objTempOcorrencia)
+                    If Not lInsert(objTempOcorrencia) Then
+                        Throw New Exception("Falha ao gravar ocorrência temporária.")
+                    End If
 
                     Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 1, 0, " ocorrências")
 
@@ -764,6 +772,7 @@ Friend Class frmRelOcorrencias
 
             End If
         Catch ex As Exception
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
