@@ -251,9 +251,8 @@ Erro:
 	Private Sub PercentualizaGrade()
 		
 		Dim iX As Integer
-		' Short holds up to 32767, so a larger count overflows and the error handler ends the
-		' pass.
-		Dim intValor As Short
+		' Integer holds counts well beyond 32767, so large date ranges are percentaged in full.
+		Dim intValor As Integer
 		
 		On Error GoTo Erro
 		
