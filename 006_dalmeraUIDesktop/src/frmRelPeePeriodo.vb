@@ -215,6 +215,7 @@ Friend Class frmRelPeePeriodo
                                 dtDataNis = BuscaDataNis(strNis)
                             Else
                                 strNis = ""
+                                dtDataNis = "01/01/1900"
                             End If
 
                             'Pega Linha da Grade
@@ -420,7 +421,7 @@ Friend Class frmRelPeePeriodo
                         .Items(intI).Checked = .Items(1).Checked
                     Next
                 Else
-                    If Not itmAuxiliar.Checked Then .Items(1).Checked = False
+                    If eventArgs.NewValue <> CheckState.Checked And .Items(1).Text = "Marcar Todas" Then .Items(1).Checked = False
                 End If
             End With
 
@@ -440,10 +441,10 @@ Friend Class frmRelPeePeriodo
             strAux = ""
 
             With lsvClasses
-                ' When the item at index 1 is checked, no class condition is added and every class
-                ' in the month range is returned. In the list built by CarregaClasses, index 1 is
-                ' "Residencial Bx.Renda".
-                If Not .Items(1).Checked Then
+                ' When the item at index 1 is "Marcar Todas" and is checked, no class condition is
+                ' added and every class in the month range is returned. In the list built by
+                ' CarregaClasses, index 1 is "Residencial Bx.Renda".
+                If Not (.Items(1).Checked And .Items(1).Text = "Marcar Todas") Then
                     strAux = " AND ("
 
                     For intI = 0 To .Items.Count - 1
@@ -812,7 +813,7 @@ Friend Class frmRelPeePeriodo
         Try
             With dialArqOpen
                 .DefaultExt = "CSV"
-                .Filter = "*|." & .DefaultExt
+                .Filter = "*." & .DefaultExt & "|*." & .DefaultExt
                 ' The default name uses the database clock as year, month, day, hour, minute and
                 ' second, in the application folder.
                 .FileName = My.Application.Info.DirectoryPath & "\PEE_" & VB6.Format(BuscaDataBD(), "yyyymmddHHMMSS") & "." & .DefaultExt
