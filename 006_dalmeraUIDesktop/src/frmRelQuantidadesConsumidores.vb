@@ -90,7 +90,7 @@ Public Class frmRelQuantidadesConsumidores
                 SQLCMD &= "LEFT JOIN UC_FATURAMENTO B ON A.CONSREG = B.CONS_ID "
                 SQLCMD &= "LEFT JOIN CLASSE C ON B.CLAS = C.CODIGO "
                 SQLCMD &= "WHERE 1 = 1 "
-                SQLCMD &= "ORDER BY C.CODIGO, A.CONSREG "
+                SQLCMD &= "ORDER BY A.CONSREG "
                 objAtualizaBancoDados.QUERY_NAME = SQLCMD
                 dt = repositorioAtualizaBancoDados.Consultar(objAtualizaBancoDados)
 
@@ -268,6 +268,11 @@ Public Class frmRelQuantidadesConsumidores
             End If
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro:    " & Err.Description & " - Rotina: lprint" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If crpt IsNot Nothing Then
+                crpt.Close()
+                crpt.Dispose()
+            End If
         End Try
 
     End Sub
