@@ -119,7 +119,7 @@ Partial Public Class frmRelReativosDemandaUltrap
                         ' that comes back later starts a new group from zero.
                         If vstrClasseAtual <> vstrClasse Then
                             eReativo.NOMEMAQUINA = ""
-                            eReativo.CDCLAS = vstrClasseAtual
+                            eReativo.CDCLAS = vstrClasse
                             eReativo.DSCLAS = vstrDscClasse
                             ' This saves the running totals that eReativo still holds from the
                             ' previous record. Only the value fields are summed here, so a group
@@ -163,9 +163,9 @@ Partial Public Class frmRelReativosDemandaUltrap
                         eReativo.QTD_DEMANDA_ULTRAP_FPONTA = vdecQtdDemUltrapFPonta
                         eReativo.VLR_DEMANDA_ULTRAP_PONTA = vdecVlrDemUltrapPonta
                         eReativo.VLR_DEMANDA_ULTRAP_FPONTA = vdecVlrDemUltrapFPonta
-                        ' This check runs on every record, so a class is saved again after each of
-                        ' its records, each time with its totals so far.
-                        If vdecVlrConsReatPonta + vdecVlrConsReatFPonta + vdecVlrDemReatPonta + vdecVlrDemReatFPonta + vdecVlrDemUltrapPonta + vdecVlrDemUltrapFPonta <> 0 Then
+                        ' Only the last record saves its class here. Earlier classes are saved at
+                        ' the class break.
+                        If vintQtdReg = relacaoReativo.Count - 1 AndAlso vdecVlrConsReatPonta + vdecVlrConsReatFPonta + vdecVlrDemReatPonta + vdecVlrDemReatFPonta + vdecVlrDemUltrapPonta + vdecVlrDemUltrapFPonta <> 0 Then
                             lInsertReativo(eReativo)
                         End If
 
@@ -179,7 +179,7 @@ Partial Public Class frmRelReativosDemandaUltrap
                                            vdecQtdDemUltrapPonta, vdecQtdDemUltrapFPonta,
                                            vdecVlrDemUltrapPonta, vdecVlrDemUltrapFPonta,
                                            Format(CDate(dtpMesAno.Value), "MM/yyyy"), imgLogo)
-                        ' The counter is only used to spot the first record.
+                        ' The counter spots the first record and the last one.
                         vintQtdReg += 1
                     Next regReativo
                 End If
