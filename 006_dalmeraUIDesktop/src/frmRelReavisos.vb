@@ -239,6 +239,10 @@ Friend Class frmRelReavisos
 
             lbSit = True : lsSitOk = ""
 
+            strSql = "DELETE FROM `AUX_REL_REAVISO_CORTADOS`"
+            objExecAtualizaBancoDados.QUERY_NAME = strSql
+            repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
+
             strSql = ""
 
             If opbSemReaviso.Checked = True Then
