@@ -51,8 +51,9 @@ Friend Class frmRelReceitaBandeira
             NomeArquivo()
             ' Both file buttons share fbd_xml, so the dialog opens on the last folder chosen for
             ' either file.
-            fbd_xml.ShowDialog()
-            txtArquivo.Text = fbd_xml.SelectedPath & "\" & istrNmArq & ".CSV"
+            If fbd_xml.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+                txtArquivo.Text = fbd_xml.SelectedPath & "\" & istrNmArq & ".CSV"
+            End If
 
         Catch excep As Exception
 
@@ -69,8 +70,9 @@ Friend Class frmRelReceitaBandeira
             ' NomeArquivoXML likewise overwrites istrNmArq with the XML base name and the selected
             ' suffix before use.
             NomeArquivoXML()
-            fbd_xml.ShowDialog()
-            txtArquivoXML.Text = fbd_xml.SelectedPath & "\" & istrNmArq & ".XML"
+            If fbd_xml.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+                txtArquivoXML.Text = fbd_xml.SelectedPath & "\" & istrNmArq & ".XML"
+            End If
 
         Catch excep As Exception
 
@@ -86,13 +88,14 @@ Friend Class frmRelReceitaBandeira
     ''' </summary>
     Private Sub cmdExporta_Click(eventSender As Object, eventArgs As EventArgs) Handles cmdExporta.Click
 
+        Dim intfile As Short
+
         Try
 
             Dim strLine As String
 
             If Trim(txtArquivo.Text) <> "" Then
 
-                Dim intfile As Short
 
                 intfile = FreeFile()
                 FileOpen(intfile, txtArquivo.Text, OpenMode.Output)
@@ -136,6 +139,8 @@ Friend Class frmRelReceitaBandeira
 
         Catch excep As Exception
 
+            If intfile <> 0 Then FileClose(intfile)
+
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdExporta_Click", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
@@ -157,9 +162,9 @@ Friend Class frmRelReceitaBandeira
 
             With mfgCbt
 
-                ' An empty A4 cell in CBT row 1 is read as "not processed yet"; only that cell is
+                ' An empty Total cell in CBT row 1 is read as "not processed yet"; only that cell is
                 ' checked.
-                If .get_TextMatrix(1, 4) = "" Then
+                If .get_TextMatrix(1, 10) = "" Then
                     MsgBox("Favor clicar em processar antes de exportar!", MsgBoxStyle.Exclamation, "Mensagem do Sistema")
                     cmdProcessar.Focus()
                     Exit Sub
@@ -660,6 +665,11 @@ Friend Class frmRelReceitaBandeira
             End With
 
         Catch excep As Exception
+
+            Me.Cursor = Cursors.Default
+            mfgDados.Redraw = True
+            mfgCbt.Redraw = True
+            LigDes(True)
 
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdProcessar_Click", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
@@ -1271,12 +1281,12 @@ Friend Class frmRelReceitaBandeira
                 End If
 
                 ' The report gets the rows read from the two auxiliary tables, renamed to the
-                ' names its data source expects. Here dt1 is the local query result and dt2 is the
-                ' class field.
-                ds.Tables.Add(dt1)
+                ' names its data source expects. Here dt3 is the copy of the first table with the
+                ' company image and dt4 is the copy of the second.
+                ds.Tables.Add(dt3)
                 ds.Tables(0).TableName = "REL_RECEITA_BANDEIRA_TELA"
 
-                ds.Tables.Add(dt2)
+                ds.Tables.Add(dt4)
                 ds.Tables(1).TableName = "REL_RECEITA_BANDEIRA_TELA_2"
 
                 ' With no rows in the first table, nothing is shown and the routine returns.
