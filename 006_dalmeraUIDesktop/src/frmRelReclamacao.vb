@@ -197,6 +197,7 @@ Partial Friend Class frmRelReclamacao : Inherits System.Windows.Forms.Form
                ' The hidden detail grid gets one row per complaint that fed any count. It is the
                ' source for the CSV export.
                If blnContinua Then
+                  intNumCons = intNumCons + 1
                   With Me.mfgReclamacao
                      .Rows = .Rows + 1
                      .set_TextMatrix(.Rows - 1, 0, CStr(intTipoRec))  'Código
