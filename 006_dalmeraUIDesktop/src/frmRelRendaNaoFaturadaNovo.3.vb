@@ -60,6 +60,7 @@ Partial Friend Class frmRelRendaNaoFaturadaNovo
                            "Aviso de Erro",
                            MessageBoxButtons.OK,
                            MessageBoxIcon.Error)
+            Call LigDes(True)
         End Try
 
 
@@ -262,9 +263,9 @@ Partial Friend Class frmRelRendaNaoFaturadaNovo
             ' When public authorities are not broken out, every class name containing 'PODER
             ' PÚBLICO' is reported under that single name and summed as one group.
             If chkAbrePoderesPublicos.CheckState = CheckState.Checked Then
-                istrSQL = istrSQL + "      `nmclasse`, `classe`, " + vbNewLine
+                istrSQL = istrSQL + "      `nmclasse`, MIN(`classe`) `classe`, " + vbNewLine
             Else
-                istrSQL = istrSQL + "      IF(INSTR(`nmclasse`,'PODER PÚBLICO')>0,'PODER PÚBLICO',`nmclasse`) `nmclasse`, `classe`," + vbNewLine
+                istrSQL = istrSQL + "      IF(INSTR(`nmclasse`,'PODER PÚBLICO')>0,'PODER PÚBLICO',`nmclasse`) `nmclasse`, MIN(`classe`) `classe`," + vbNewLine
             End If
             istrSQL = istrSQL + "          SUM(`qtd_kwh`)     `qtd_kwh`," + vbNewLine
             istrSQL = istrSQL + "          SUM(`qtd_kwh_nao`) `qtd_kwh_nao`," + vbNewLine
