@@ -56,12 +56,12 @@ Partial Friend Class frmRelRendaNaoFaturadaNovo
             Instrucao = ""
             Instrucao = Instrucao & "  SELECT `anomes`, " & vbNewLine
             If chkAbrePoderesPublicos.CheckState = CheckState.Checked Then
-                Instrucao = Instrucao & "      `nmclasse`, `classe`, " & vbNewLine
+                Instrucao = Instrucao & "      `nmclasse`, MIN(`classe`) `classe`, " & vbNewLine
             Else
                 ' When the public power box is unchecked, every class name containing 'PODER
                 ' PÚBLICO' becomes that single label, so municipal, state and federal rows add up
-                ' into one total.
-                Instrucao = Instrucao & "      IF(INSTR(`nmclasse`,'PODER PÚBLICO')>0,'PODER PÚBLICO',`nmclasse`) `nmclasse`, `classe`," & vbNewLine
+                ' into one total. The lowest class code of the group is kept.
+                Instrucao = Instrucao & "      IF(INSTR(`nmclasse`,'PODER PÚBLICO')>0,'PODER PÚBLICO',`nmclasse`) `nmclasse`, MIN(`classe`) `classe`," & vbNewLine
             End If
 
             Instrucao = Instrucao & "          SUM(`qtd_kwh`)     `qtd_kwh`," & vbNewLine
@@ -216,7 +216,7 @@ Partial Friend Class frmRelRendaNaoFaturadaNovo
             repositorioAtualizaBancoDados.Execute(objAtualizaBancoDados)
 
             Instrucao = ""
-            Instrucao = "DROP TABLE IF EXISTS " & istrTabela & "_Total"
+            Instrucao = "DROP TABLE IF EXISTS " & istrTabela & "_total"
             objAtualizaBancoDados.QUERY_NAME = Instrucao
             repositorioAtualizaBancoDados.Execute(objAtualizaBancoDados)
 
@@ -237,7 +237,7 @@ Partial Friend Class frmRelRendaNaoFaturadaNovo
             repositorioAtualizaBancoDados.Execute(objAtualizaBancoDados)
 
             Instrucao = ""
-            Instrucao = "DROP TABLE IF EXISTS " & istrTabela_REVERSO & "_Total"
+            Instrucao = "DROP TABLE IF EXISTS " & istrTabela_REVERSO & "_total"
             objAtualizaBancoDados.QUERY_NAME = Instrucao
             repositorioAtualizaBancoDados.Execute(objAtualizaBancoDados)
 
@@ -260,9 +260,10 @@ Partial Friend Class frmRelRendaNaoFaturadaNovo
             ' NomeArquivo runs first because it sets istrNmArq, which names the file placed in the
             ' chosen folder.
             Call NomeArquivo()
-            fbdTsee.ShowDialog()
-            Dim lstrCaminho As String = fbdTsee.SelectedPath & "\"
-            txtArquivo.Text = lstrCaminho & istrNmArq & ".XLS"
+            If fbdTsee.ShowDialog() = DialogResult.OK Then
+                Dim lstrCaminho As String = fbdTsee.SelectedPath & "\"
+                txtArquivo.Text = lstrCaminho & istrNmArq & ".XLS"
+            End If
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdArquivo_Click", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -282,7 +283,7 @@ Partial Friend Class frmRelRendaNaoFaturadaNovo
             ' folder part of this path survives the next steps.
             txtArquivo.Text = My.Application.Info.DirectoryPath & "\" & istrNmArq & "." & dialArqOpen.DefaultExt
             lstrTipoArquivo = "xlsx"
-            istrNmArq = "Planilha_Renda_Nao_Faturada_" & lstrTipoPlanilha & gstrEmpresa_Sigla & "_" & VB6.Format(dtpMesAno.Value, "MMYYYY") & "_" & Format(Now, "ddmmyyyyhhmmss")
+            istrNmArq = "Planilha_Renda_Nao_Faturada_" & lstrTipoPlanilha & gstrEmpresa_Sigla & "_" & VB6.Format(dtpMesAno.Value, "MMYYYY") & "_" & Format(Now, "ddMMyyyyhhmmss")
             lstrAux = StrReverse(txtArquivo.Text)
             ' Reversing the text finds the last backslash, so the folder of the earlier path is
             ' kept and only the file name is replaced. For example, C:\App\old.xls becomes C:\App\
