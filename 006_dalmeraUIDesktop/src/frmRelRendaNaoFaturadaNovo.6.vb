@@ -111,8 +111,8 @@ Partial Friend Class frmRelRendaNaoFaturadaNovo
                 ' RESIDENCIAL, INDUSTRIAL, and so on up to the first entry, which comes last. To
                 ' move a class, change its place in this list; the string must match the stored
                 ' NMCLASSE exactly.
-                sQuery = "SELECT * FROM AUX_REL_RENDA_NAOFATURADA_TOTAL ORDER BY "
-                sQuery = sQuery + " NMCLASSE = 'ONSUMO PRÓPRIO',"
+                sQuery = "SELECT * FROM AUX_REL_RENDA_NAOFATURADA_total ORDER BY "
+                sQuery = sQuery + " NMCLASSE = 'CONSUMO PRÓPRIO',"
                 sQuery = sQuery + " NMCLASSE = 'CONSUMIDOR LIVRE',"
                 sQuery = sQuery + " NMCLASSE = 'SERVIÇO PÚBLICO',"
                 sQuery = sQuery + " NMCLASSE = 'ILUMINAÇÃO PÚBLICA',"
