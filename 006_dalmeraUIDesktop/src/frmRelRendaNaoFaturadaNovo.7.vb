@@ -169,9 +169,9 @@ Partial Friend Class frmRelRendaNaoFaturadaNovo
                         Dim ldblkwh = IIf(IsDBNull(objTemp1("vlr_kwh_nao")) = True, 0, objTemp1("vlr_kwh_nao"))
                         Dim ldblkw = IIf(IsDBNull(objTemp1("vlr_kw_nao")) = True, 0, objTemp1("vlr_kw_nao"))
                         Dim ldblVlrtoTal As Double = CDbl(ldblkwh) + CDbl(ldblkw)
-                        ' Reversal lines take dtpMesAno's date as it is, not the last day of the
+                        ' Reversal lines take dtpMesAnoReverso's date, not the last day of the
                         ' month used for the closing lines above.
-                        ldataconta = dtpMesAno.Value
+                        ldataconta = dtpMesAnoReverso.Value
 
                         lstrdata = ldataconta
                         lstrdataFormatada = VB6.Format(lstrdata, "yyyy-MM-dd")
@@ -271,7 +271,7 @@ Partial Friend Class frmRelRendaNaoFaturadaNovo
             If Zona <> "" Then
                 ' With no class given, a non-empty Zona looks the account up through munic by
                 ' zone. Otherwise only the fee code is used.
-                sSql = "SELECT conta FROM Codigo_Conta a INNER JOIN munic b ON(a.cod_item = b.cod) WHERE a.codigo = " & sTaxa & " AND b.zona = '" & Replace(Zona, "'", "''") & "'"
+                sSql = "SELECT conta FROM Codigo_Conta a INNER JOIN munic b ON(a.cod_item = b.cod) WHERE a.codigo = '" & Replace(sTaxa, "'", "''") & "' AND b.zona = '" & Replace(Zona, "'", "''") & "'"
             Else
                 sSql = "SELECT conta FROM Codigo_Conta WHERE codigo = '" & Replace(sTaxa, "'", "''") & "'"
             End If
