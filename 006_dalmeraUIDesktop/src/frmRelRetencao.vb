@@ -126,8 +126,9 @@ Partial Friend Class frmRelRetencao
                     ' A NULL ta falls back to "01B1", so the group taken from characters 3-4 is
                     ' "B1".
                     sGrupo = Mid(IIf(IsDBNull(dtRow.Item("ta")) = True, "01B1", dtRow.Item("ta")), 3, 2)
-                    ' The value combines document and name and is cut to 100 characters.
-                    sNome = Strings.Left(BuscaNMConsumidor(iNumInstalacao, iNumCliente, sGrupo), 100)
+                    ' The value combines document and name and is cut to 50 characters, the width
+                    ' of the staging column.
+                    sNome = Strings.Left(BuscaNMConsumidor(iNumInstalacao, iNumCliente, sGrupo), 50)
                     ' A NULL payment or due date is staged as 1900-01-01, not left empty, because
                     ' the staging columns are NOT NULL.
                     datePagto = Format(IIf(IsDBNull(dtRow.Item("datapag")) = True, "1900-01-01", dtRow.Item("datapag")), "dd/mm/yyyy")
@@ -188,6 +189,8 @@ Partial Friend Class frmRelRetencao
             System.Windows.Forms.Application.DoEvents()
 
         Catch ex As Exception
+            LigDes(True)
+            Cursor = Cursors.Default
             MessageBox.Show(("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdEmitir_Click"), "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -299,9 +302,9 @@ Partial Friend Class frmRelRetencao
         Try
             Dim sql As String
             sql = ""
-            ' The staging table is dropped whenever the form closes. The next Load recreates it
-            ' through sCarregaTabelaAuxiliar.
-            sql = "DROP TABLE IF EXISTS `AUX_REL_RETENCAO`"
+            ' The rows this workstation staged are removed whenever the form closes. The table
+            ' stays, and the next Load ensures it exists through sCarregaTabelaAuxiliar.
+            sql = "DELETE FROM `AUX_REL_RETENCAO` WHERE `AUX_REL_RETENCAO`.`nm_usuario` = """ & My.Computer.Name & """ "
             objAtualizaBancoDados.QUERY_NAME = sql
             repositorioAtualizaBancoDados.Execute(objAtualizaBancoDados)
 
@@ -326,7 +329,7 @@ Partial Friend Class frmRelRetencao
     End Sub
     ''' <summary>
     ''' Fechar is disabled along with the inputs. DoEvents during emission processes queued clicks,
-    ''' and this stops a second Emitir or a close (which drops the staging table) while rows are
+    ''' and this stops a second Emitir or a close (which clears this workstation's staged rows) while rows are
     ''' being written.
     ''' </summary>
     Private Sub LigDes(ByVal ablnModo As Boolean)
@@ -429,7 +432,7 @@ Partial Friend Class frmRelRetencao
 
                 '//Agora realizo a query do relatório
                 stt = ""
-                stt = "SELECT * FROM AUX_REL_RETENCAO "
+                stt = "SELECT * FROM AUX_REL_RETENCAO WHERE nm_usuario = """ & My.Computer.Name & """ "
                 objAtualizaBancoDados.QUERY_NAME = stt
                 dttable = repositorioAtualizaBancoDados.Consultar(objAtualizaBancoDados)
 
@@ -458,7 +461,7 @@ Partial Friend Class frmRelRetencao
                     Next dtrow
                 End If
 
-                ds.Tables.Add(dttable)
+                ds.Tables.Add(dtTableLogo)
                 '// Define a Tabela, sendo que (0) é a primeira tabela.
                 ds.Tables(0).TableName = "REL_RETENCAO"
 
