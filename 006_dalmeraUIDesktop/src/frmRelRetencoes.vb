@@ -47,7 +47,7 @@ Public Class frmRelRetencoes
         ' doubled backslashes reach the server as \1 references.
         strSql += $" SELECT CONCAT(REGEXP_REPLACE(`consum`.`cpf_cnpj`,  '^([0-9]{{2}})([0-9]{{3}})([0-9]{{3}})([0-9]{{4}})([0-9]{{2}})$', '\\1.\\2.\\3/\\4-\\5'), ' - ', `consum`.`nome`) AS `consumidor`, " & vbNewLine
 
-        strSql += "        DATE_FORMAT(STR_TO_DATE(`nf`.`anomes_fat`, '%Y%m'), '%m/%Y') AS `faturamento`, " & vbNewLine
+        strSql += $"        DATE_FORMAT(STR_TO_DATE({If(chkAgrupar.Checked, "MAX", "")}(`nf`.`anomes_fat`), '%Y%m'), '%m/%Y') AS `faturamento`, " & vbNewLine
 
         ' With grouping off the prefix is empty, so the parentheses stay a plain per-row value;
         ' the same switch adds the GROUP BY below.
@@ -98,6 +98,7 @@ Public Class frmRelRetencoes
     End Sub
 
     Public Sub GeraRelatorio()
+        Dim rptRelatorio As ReportDocument = Nothing
         Try
 
             Dim dsrRelatorio As New DataSet
@@ -109,8 +110,6 @@ Public Class frmRelRetencoes
             ' The report binds its data by table name, so this must stay the name rptRetencoes
             ' expects.
             dsrRelatorio.Tables(0).TableName = "rel_retencoes"
-
-            Dim rptRelatorio As New ReportDocument
 
             rptRelatorio = New rptRetencoes
 
@@ -135,12 +134,14 @@ Public Class frmRelRetencoes
 
             frmViewRelatorios.ShowDialog()
 
-            rptRelatorio.Close()
-            rptRelatorio.Dispose()
-            GC.Collect()
-
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & ex.Message & " - Rotina: GeraRelatorio", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If rptRelatorio IsNot Nothing Then
+                rptRelatorio.Close()
+                rptRelatorio.Dispose()
+            End If
+            GC.Collect()
         End Try
     End Sub
 
