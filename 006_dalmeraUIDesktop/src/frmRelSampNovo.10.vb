@@ -572,25 +572,25 @@ Partial Class frmRelSampNovo
                             ' compensated arrays, and only they feed the band summary. Each array
                             ' row holds the current invoice's items for bands 0 to 3.
                             If InStr(1, valor5, "Bx.Renda") > 0 Then
-                                ICMS(vqde, 0) = BuscaVlrItem(vgrupo, "0302010080")
-                                ICMS(vqde, 1) = BuscaVlrItem(vgrupo, "0302010081")
-                                ICMS(vqde, 2) = BuscaVlrItem(vgrupo, "0302010082")
-                                ICMS(vqde, 3) = BuscaVlrItem(vgrupo, "0302010083")
+                                ICMS(vqde, 0) = BuscaVlrItem(vgrupo, "0302010080") * vativapass
+                                ICMS(vqde, 1) = BuscaVlrItem(vgrupo, "0302010081") * vativapass
+                                ICMS(vqde, 2) = BuscaVlrItem(vgrupo, "0302010082") * vativapass
+                                ICMS(vqde, 3) = BuscaVlrItem(vgrupo, "0302010083") * vativapass
 
-                                PIS(vqde, 0) = BuscaVlrItem(vgrupo, "0302010090")
-                                PIS(vqde, 1) = BuscaVlrItem(vgrupo, "0302010091")
-                                PIS(vqde, 2) = BuscaVlrItem(vgrupo, "0302010092")
-                                PIS(vqde, 3) = BuscaVlrItem(vgrupo, "0302010093")
+                                PIS(vqde, 0) = BuscaVlrItem(vgrupo, "0302010090") * vativapass
+                                PIS(vqde, 1) = BuscaVlrItem(vgrupo, "0302010091") * vativapass
+                                PIS(vqde, 2) = BuscaVlrItem(vgrupo, "0302010092") * vativapass
+                                PIS(vqde, 3) = BuscaVlrItem(vgrupo, "0302010093") * vativapass
 
-                                COF(vqde, 0) = BuscaVlrItem(vgrupo, "0302020090")
-                                COF(vqde, 1) = BuscaVlrItem(vgrupo, "0302020091")
-                                COF(vqde, 2) = BuscaVlrItem(vgrupo, "0302020092")
-                                COF(vqde, 3) = BuscaVlrItem(vgrupo, "0302020093")
+                                COF(vqde, 0) = BuscaVlrItem(vgrupo, "0302020090") * vativapass
+                                COF(vqde, 1) = BuscaVlrItem(vgrupo, "0302020091") * vativapass
+                                COF(vqde, 2) = BuscaVlrItem(vgrupo, "0302020092") * vativapass
+                                COF(vqde, 3) = BuscaVlrItem(vgrupo, "0302020093") * vativapass
 
-                                ICMSST(vqde, 0) = BuscaVlrItem(vgrupo, "0302120090")
-                                ICMSST(vqde, 1) = BuscaVlrItem(vgrupo, "0302120091")
-                                ICMSST(vqde, 2) = BuscaVlrItem(vgrupo, "0302120092")
-                                ICMSST(vqde, 3) = BuscaVlrItem(vgrupo, "0302120093")
+                                ICMSST(vqde, 0) = BuscaVlrItem(vgrupo, "0302120090") * vativapass
+                                ICMSST(vqde, 1) = BuscaVlrItem(vgrupo, "0302120091") * vativapass
+                                ICMSST(vqde, 2) = BuscaVlrItem(vgrupo, "0302120092") * vativapass
+                                ICMSST(vqde, 3) = BuscaVlrItem(vgrupo, "0302120093") * vativapass
 
                                 ' Compensated energy is read only when there is a tariff group
                                 ' other than "0". PRITAVEX uses the 0303 item codes and other
@@ -619,10 +619,10 @@ Partial Class frmRelSampNovo
                                         vqkwhCompensada(vqde, 2) = BuscaVlrItem(vgrupo, "0313010090")
                                         vqkwhCompensada(vqde, 3) = BuscaVlrItem(vgrupo, "0313010090")
 
-                                        vvkwCompensada(vqde, 0) = (BuscaVlrItem(vgrupo, "0313020090") + BuscaVlrItem(vgrupo, "0304020090")) * vativapass
-                                        vvkwCompensada(vqde, 1) = (BuscaVlrItem(vgrupo, "0313020090") + BuscaVlrItem(vgrupo, "0304020090")) * vativapass
-                                        vvkwCompensada(vqde, 2) = (BuscaVlrItem(vgrupo, "0313020090") + BuscaVlrItem(vgrupo, "0304020090")) * vativapass
-                                        vvkwCompensada(vqde, 3) = (BuscaVlrItem(vgrupo, "0313020090") + BuscaVlrItem(vgrupo, "0304020090")) * vativapass
+                                        vvkwCompensada(vqde, 0) = (BuscaVlrItem(vgrupo, "0313020090") + BuscaVlrItem(vgrupo, "0314020090")) * vativapass
+                                        vvkwCompensada(vqde, 1) = (BuscaVlrItem(vgrupo, "0313020090") + BuscaVlrItem(vgrupo, "0314020090")) * vativapass
+                                        vvkwCompensada(vqde, 2) = (BuscaVlrItem(vgrupo, "0313020090") + BuscaVlrItem(vgrupo, "0314020090")) * vativapass
+                                        vvkwCompensada(vqde, 3) = (BuscaVlrItem(vgrupo, "0313020090") + BuscaVlrItem(vgrupo, "0314020090")) * vativapass
 
                                         vDescPercCompensada(vqde, 0) = BuscaVlrItem(vgrupo, "0313030090")
                                         vDescPercCompensada(vqde, 1) = BuscaVlrItem(vgrupo, "0313030090")
@@ -669,9 +669,9 @@ Partial Class frmRelSampNovo
                                     vv(vqde, 0) = vv(vqde, 0) + COF(vqde, 0)
                                     br(vqde, 0) = br(vqde, 0) + ICMSST(vqde, 0)
                                     If vid_c = 0 Then
-                                        rt(vqde, 0) = rt(vqde, 0) + (BuscaVlrItem(vgrupo, "0302030009") + BuscaVlrItem(vgrupo, "0302030010"))
-                                        tp(vqde, 0) = tp(vqde, 0) + BuscaVlrItem(vgrupo, "0302020029")
-                                        tn(vqde, 0) = tn(vqde, 0) + BuscaVlrItem(vgrupo, "0302020030")
+                                        rt(vqde, 0) = rt(vqde, 0) + (BuscaVlrItem(vgrupo, "0302030009") + BuscaVlrItem(vgrupo, "0302030010")) * vativapass
+                                        tp(vqde, 0) = tp(vqde, 0) + BuscaVlrItem(vgrupo, "0302020029") * vativapass
+                                        tn(vqde, 0) = tn(vqde, 0) + BuscaVlrItem(vgrupo, "0302020030") * vativapass
                                     End If
                                 End If
 
@@ -680,9 +680,9 @@ Partial Class frmRelSampNovo
                                     vv(vqde, 1) = vv(vqde, 1) + COF(vqde, 1)
                                     br(vqde, 1) = br(vqde, 1) + ICMSST(vqde, 1)
                                     If vid_c = 1 Then
-                                        rt(vqde, 1) = rt(vqde, 1) + (BuscaVlrItem(vgrupo, "0302030009") + BuscaVlrItem(vgrupo, "0302030010"))
-                                        tp(vqde, 1) = tp(vqde, 1) + BuscaVlrItem(vgrupo, "0302020029")
-                                        tn(vqde, 1) = tn(vqde, 1) + BuscaVlrItem(vgrupo, "0302020030")
+                                        rt(vqde, 1) = rt(vqde, 1) + (BuscaVlrItem(vgrupo, "0302030009") + BuscaVlrItem(vgrupo, "0302030010")) * vativapass
+                                        tp(vqde, 1) = tp(vqde, 1) + BuscaVlrItem(vgrupo, "0302020029") * vativapass
+                                        tn(vqde, 1) = tn(vqde, 1) + BuscaVlrItem(vgrupo, "0302020030") * vativapass
                                     End If
                                 End If
 
@@ -691,9 +691,9 @@ Partial Class frmRelSampNovo
                                     vv(vqde, 2) = vv(vqde, 2) + COF(vqde, 2)
                                     br(vqde, 2) = br(vqde, 2) + ICMSST(vqde, 2)
                                     If vid_c = 2 Then
-                                        rt(vqde, 2) = rt(vqde, 2) + (BuscaVlrItem(vgrupo, "0302030009") + BuscaVlrItem(vgrupo, "0302030010"))
-                                        tp(vqde, 2) = tp(vqde, 2) + BuscaVlrItem(vgrupo, "0302020029")
-                                        tn(vqde, 2) = tn(vqde, 2) + BuscaVlrItem(vgrupo, "0302020030")
+                                        rt(vqde, 2) = rt(vqde, 2) + (BuscaVlrItem(vgrupo, "0302030009") + BuscaVlrItem(vgrupo, "0302030010")) * vativapass
+                                        tp(vqde, 2) = tp(vqde, 2) + BuscaVlrItem(vgrupo, "0302020029") * vativapass
+                                        tn(vqde, 2) = tn(vqde, 2) + BuscaVlrItem(vgrupo, "0302020030") * vativapass
                                     End If
                                 End If
 
@@ -702,9 +702,9 @@ Partial Class frmRelSampNovo
                                     vv(vqde, 3) = vv(vqde, 3) + COF(vqde, 3)
                                     br(vqde, 3) = br(vqde, 3) + ICMSST(vqde, 3)
                                     If vid_c = 3 Then
-                                        rt(vqde, 3) = rt(vqde, 3) + (BuscaVlrItem(vgrupo, "0302030009") + BuscaVlrItem(vgrupo, "0302030010"))
-                                        tp(vqde, 3) = tp(vqde, 3) + BuscaVlrItem(vgrupo, "0302020029")
-                                        tn(vqde, 3) = tn(vqde, 3) + BuscaVlrItem(vgrupo, "0302020030")
+                                        rt(vqde, 3) = rt(vqde, 3) + (BuscaVlrItem(vgrupo, "0302030009") + BuscaVlrItem(vgrupo, "0302030010")) * vativapass
+                                        tp(vqde, 3) = tp(vqde, 3) + BuscaVlrItem(vgrupo, "0302020029") * vativapass
+                                        tn(vqde, 3) = tn(vqde, 3) + BuscaVlrItem(vgrupo, "0302020030") * vativapass
                                     End If
                                 End If
 
@@ -760,7 +760,7 @@ Partial Class frmRelSampNovo
                         vqkwh_reverso_p = BuscaVlrItem(vgrupo, "0302012010") * vativapass
                         vqkwh_reverso_fp = BuscaVlrItem(vgrupo, "0302012011") * vativapass
 
-                        vqkwh_cons_p = BuscaVlrItem(vgrupo, "0302012010") * vativapass
+                        vqkwh_cons_p = BuscaVlrItem(vgrupo, "0302010010") * vativapass
                         vqkwh_cons_fp = BuscaVlrItem(vgrupo, "0302010011") * vativapass
 
 
@@ -824,7 +824,7 @@ Partial Class frmRelSampNovo
                         vvkwh_fat_p_ban = BuscaVlrItem(vgrupo, "0302120010") * vativapass
 
                         If vcodigoTarifacao = "AL" Then
-                            If vparcialmente_cativo = -1 Then
+                            If vparcialmente_cativo = 1 Then
                                 vvkwh_fat_p_liv = BuscaVlrItem(vgrupo, "0302020060") * vativapass
                                 vreceita_p = vreceita_p + vvkwh_fat_p + vvkwh_fat_p_ban
                             Else
@@ -942,7 +942,7 @@ Partial Class frmRelSampNovo
                     vided_rat_disp_qde = BuscaVlrItem(vgrupo, "0302020032") * vativapass
 
                     vjuro = BuscaVlrItem(vgrupo, "9080000098") * vativapass
-                    multa = BuscaVlrItem(vgrupo, "9070000087") + BuscaVlrItem(vgrupo, "9070000091") * vativapass
+                    multa = (BuscaVlrItem(vgrupo, "9070000087") + BuscaVlrItem(vgrupo, "9070000091")) * vativapass
                     ' The complement is looked up only for invoices with a positive
                     ' ided_rat_disp_qde. The same test sets the usinas flag written below.
                     If vided_rat_disp_qde > 0 Then
