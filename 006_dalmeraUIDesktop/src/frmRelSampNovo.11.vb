@@ -469,6 +469,8 @@ Partial Friend Class frmRelSampNovo
                 strRetorno = "Energia Gerada (kWh)"
             ElseIf aintDetalhe = 22 Then
                 strRetorno = "Energia Faturada (kWh)"
+            ElseIf aintDetalhe = 23 Then
+                strRetorno = "Energia debitada sistema compensado (kWh)"
             ElseIf aintDetalhe = 24 Then
                 strRetorno = "Energia Consumida (kWh)"
             ElseIf aintDetalhe = 25 Then
