@@ -12,12 +12,6 @@ Partial Friend Class frmRelSampNovo
             iblnExporta = False
 
             Dim SQl As String = ""
-            ' Clears the month before anything is read, so a rerun replaces the nineteen rows
-            ' instead of adding a second set. If the query or an insert fails afterwards, the
-            ' month is left empty or partial.
-            SQl = "DELETE FROM `samp_exportacao_be` WHERE `ano_mes` = " & VB6.Format(dtpMesAno.Value, "yyyyMM")
-            objExecAtualizaBancoDados.QUERY_NAME = SQl
-            repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
             lblInfoPre.Text = " Buscando Balanço Energetico, aguarde.... "
             lblInfoPre.Refresh()
@@ -91,7 +85,7 @@ Partial Friend Class frmRelSampNovo
 
             objAtualizaBancoDados.QUERY_NAME = SQl
             dt = repositorioAtualizaBancoDados.Consultar(objAtualizaBancoDados)
-            ' With no rows nothing is inserted, yet the month has already been deleted and the
+            ' With no rows nothing is inserted and the month is kept as it was, and the
             ' function still returns True.
             If dt.Rows.Count > 0 Then
                 '===========================================================================
@@ -157,6 +151,12 @@ Partial Friend Class frmRelSampNovo
                 ldblPE_TOT_DF_EC = ldblENERG_INJ_TOT - ldblFORN_CAT_EF
                 ldblPERD_TEC_DF_EC = Math.Round(ldblPE_TOT_DF_EC * (ldblPERC_PERD_TEC / 100), 2)
                 ldblPERD_N_TEC_DF_EC = Math.Round(ldblPE_TOT_DF_EC * ((100 - ldblPERC_PERD_TEC) / 100), 2)
+                ' Clears the month only after the query and the totals succeed, so a rerun replaces
+                ' the nineteen rows instead of adding a second set. If an insert fails afterwards,
+                ' the month is left partial.
+                SQl = "DELETE FROM `samp_exportacao_be` WHERE `ano_mes` = " & VB6.Format(dtpMesAno.Value, "yyyyMM")
+                objExecAtualizaBancoDados.QUERY_NAME = SQl
+                repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
                 'LOOP DA GRAVAÇÃO 
                 Dim lintAno_Mes As Integer
                 Dim lshtSequencia As Short
@@ -248,8 +248,8 @@ Partial Friend Class frmRelSampNovo
 
             dt = Nothing
             ' iblnExporta becomes True only on this path. It was reset at the start, so it stays
-            ' False after an exception. Insert errors are caught inside InsertSampExportacaoBE, so
-            ' they do not prevent this.
+            ' False after an exception. Insert errors are shown inside InsertSampExportacaoBE and
+            ' rethrown, so they prevent this.
             iblnExporta = True
             Return True
         Catch ex As Exception
@@ -259,8 +259,8 @@ Partial Friend Class frmRelSampNovo
     End Function
 
     ''' <summary>
-    ''' Writes one export row. Errors are shown in a message and swallowed, so the caller carries on
-    ''' with the next row.
+    ''' Writes one export row. Errors are shown in a message and rethrown, so the caller stops
+    ''' instead of carrying on with the next row.
     ''' </summary>
     Private Sub InsertSampExportacaoBE(ByVal Ano_Mes As Integer, ByRef Sequencia As Short, ByVal Fluxo As Short, ByVal Modalidade As Short, ByVal Caracteristica As Short, ByVal Detalhe As Short, Optional ByVal adblValor As Double = 0)
         'Ano_Mes: Referência do Ano/Mês
@@ -287,6 +287,7 @@ Partial Friend Class frmRelSampNovo
             Sequencia += 1
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: InsertSampExportacaoBE" & Nothing, "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         End Try
     End Sub
 
