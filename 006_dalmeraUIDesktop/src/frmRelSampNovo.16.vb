@@ -340,7 +340,7 @@ Partial Friend Class frmRelSampNovo
 
                 frmViewRelatorios.rpt = rpt
                 frmViewRelatorios.CRViewer.Zoom(100)
-                frmViewRelatorios.Text = "Relatório Grupo B Micro Geração"
+                frmViewRelatorios.Text = "Relatório Grupo B Irrigação de Aquicultura"
                 frmViewRelatorios.ShowDialog()
 
                 'FIM GRUPO B IRRIGAÇÃO AQUICULTURA =========================================================================================================
@@ -414,7 +414,7 @@ Partial Friend Class frmRelSampNovo
 
                 frmViewRelatorios.rpt = rpt
                 frmViewRelatorios.CRViewer.Zoom(100)
-                frmViewRelatorios.Text = "Relatório Grupo B Micro Geração"
+                frmViewRelatorios.Text = "Relatório Grupo B Tarifa Branca"
                 frmViewRelatorios.ShowDialog()
 
                 'FIM GRUPO B TARIFA BRANCA =========================================================================================================
@@ -445,7 +445,7 @@ Partial Friend Class frmRelSampNovo
                 TbRel = repositorioAtualizaBancoDados.Consultar(objAtualizaBancoDados)
                 If TbRel.Rows.Count > 0 Then
                     For Each linha As DataRow In TbRel.Rows
-                        tbImg.Rows.Add(linha.Item("CLASSE"), linha.Item("NCONS"), linha.Item("CONTRATADO"), linha.Item("DESCONTORS"), linha.Item("RECEITARS"), linha.Item("ENCARGORS"), linha.Item("REFATURAMENTO"), _logotipo)
+                        tbImg.Rows.Add(linha.Item("CLASSE"), linha.Item("NCONS"), linha.Item("CONTRATADO"), linha.Item("MUSTRS"), linha.Item("DESCONTORS"), linha.Item("RECEITARS"), linha.Item("ENCARGORS"), linha.Item("REFATURAMENTO"), _logotipo)
                     Next
                 End If
 
