@@ -41,6 +41,8 @@ Partial Friend Class frmRelSampNovo
             lblInfoArq.Refresh()
             'diretório SAMP
             If Not System.IO.Directory.Exists(txtDir.Text) Then
+                Me.Cursor = Cursors.Default
+                LigDes(True)
                 MsgBox("O caminho informado para exportação dos arquivos não existe, favor verifique sua tabela configuraçõe", MsgBoxStyle.OkCancel + MsgBoxStyle.Information, "Aviso")
                 Exit Sub
             End If
@@ -62,12 +64,14 @@ Partial Friend Class frmRelSampNovo
             ' before any file opens.
             If Not dt.Rows.Count > 0 Then
                 Me.Cursor = Cursors.Default
+                LigDes(True)
                 MsgBox("Não foram encotrados dados para serem exportados para o Arquivo de Sistema de Compensação!", MsgBoxStyle.Information, "Mensagem do Sistema")
                 Exit Sub
             End If
 
             If Not dt1.Rows.Count > 0 Then
                 Me.Cursor = Cursors.Default
+                LigDes(True)
                 MsgBox("Não foram encontrados dados para serem exportados para o Arquivo de Balanço Energetico!", MsgBoxStyle.Information, "Mensagem do Sistema")
                 Exit Sub
             End If
@@ -237,6 +241,8 @@ Partial Friend Class frmRelSampNovo
             dt1 = Nothing
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            LigDes(True)
             ' Closes every compensation file and the balance file so no handle stays open after an
             ' error.
             Dim nf As Integer = arq.GetLength(0)     '2D
