@@ -103,6 +103,9 @@ Partial Friend Class frmRelSampNovo
 CmdImprimir_Click_Exit:
 		Catch ex As Exception
 			MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - " & "Rotina: " & "cmdImprimir_Click" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+		Finally
+			Call LigDes(True)
+			Me.Cursor = System.Windows.Forms.Cursors.Default
 		End Try
 	End Sub
 	''' <summary>
