@@ -201,6 +201,18 @@ Partial Friend Class frmRelSampNovo
                             objExecAtualizaBancoDados.QUERY_NAME = strSql
                             repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
+                            strDsClasse = CStr(IIf(IsDBNull(reg.Item("ds_classe")), "", reg.Item("ds_classe")))
+                            uconscls = CDbl(IIf(IsDBNull(reg.Item("ncons")), 0, reg.Item("ncons")))
+                            utensc = CDbl(IIf(IsDBNull(reg.Item("qkwh_fat")), 0, reg.Item("qkwh_fat")))
+                            uuconsc = CDbl(IIf(IsDBNull(reg.Item("vkwh_fat")), 0, reg.Item("vkwh_fat")))
+                            ubandc = CDbl(IIf(IsDBNull(reg.Item("vkwh_fat_ban")), 0, reg.Item("vkwh_fat_ban")))
+                            ufatsc = CDbl(IIf(IsDBNull(reg.Item("vreceita")), 0, reg.Item("vreceita")))
+                            ufioc = CDbl(IIf(IsDBNull(reg.Item("qkwh_reverso")), 0, reg.Item("qkwh_reverso")))
+                            utenra = CDbl(IIf(IsDBNull(reg.Item("vkwh_reverso")), 0, reg.Item("vkwh_reverso")))
+                            icms = CDbl(IIf(IsDBNull(reg.Item("icms")), 0, reg.Item("icms")))
+                            pis = CDbl(IIf(IsDBNull(reg.Item("pis")), 0, reg.Item("pis")))
+                            cofins = CDbl(IIf(IsDBNull(reg.Item("cofins")), 0, reg.Item("cofins")))
+
                             blnTotalBxRenda = False
 
                         End If
