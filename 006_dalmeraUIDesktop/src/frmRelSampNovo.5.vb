@@ -23,8 +23,8 @@ Partial Friend Class frmRelSampNovo
     Private Sub GeraImpressaoGrupoBMicroGeracao()
         Try
             ' Index 0 holds ord_classe 20 to 29, index 1 holds ord_classe 10, and index 2 holds
-            ' everything else. These are declared outside the i loop, so sums from the pass with i
-            ' = 0 are still present during the pass with i = 1.
+            ' everything else. These are declared outside the i loop and are cleared before the
+            ' pass with i = 1.
             Dim qNcons_Residencial_Rural(0 To 2) As Double
             Dim qkwh_lid_Residencial_Rural(0 To 2) As Double
             Dim qkwh_fat_Residencial_Rural(0 To 2) As Double
@@ -64,6 +64,17 @@ Partial Friend Class frmRelSampNovo
                 qTotal = True
                 If i = 1 Then
                     For ind_pos = 1 To 3
+                        qNcons_Residencial_Rural(ind_pos - 1) = 0
+                        qkwh_lid_Residencial_Rural(ind_pos - 1) = 0
+                        qkwh_fat_Residencial_Rural(ind_pos - 1) = 0
+                        qkwh_rs_Residencial_Rural(ind_pos - 1) = 0
+                        qbandeira_Residencial_Rural(ind_pos - 1) = 0
+                        qrevkwh_Residencial_Rural(ind_pos - 1) = 0
+                        qrev_Residencial_Rural(ind_pos - 1) = 0
+                        qreceita_Residencial_Rural(ind_pos - 1) = 0
+                        qICMS_Residencial_Rural(ind_pos - 1) = 0
+                        qPIS_Residencial_Rural(ind_pos - 1) = 0
+                        qCOFINS_Residencial_Rural(ind_pos - 1) = 0
                     Next
                 End If
 
@@ -162,7 +173,7 @@ Partial Friend Class frmRelSampNovo
                                 uaa = uaa & "RECEITA = '" & qreceita_Residencial_Rural(0) & "',"
                                 uaa = uaa & "REVERSO = '" & qrevkwh_Residencial_Rural(0) & "',"
                                 uaa = uaa & "REVERSOKWH = '" & qrev_Residencial_Rural(0) & "',"
-                                uaa = uaa & "RECEITAREV = '" & qrevkwh & "',"
+                                uaa = uaa & "RECEITAREV = '" & qrev_Residencial_Rural(0) & "',"
 
                                 uaa = uaa & "ICMS = '" & qICMS_Residencial_Rural(0) & "',"
                                 uaa = uaa & "PIS = '" & qPIS_Residencial_Rural(0) & "',"
@@ -186,7 +197,7 @@ Partial Friend Class frmRelSampNovo
                                 uaa = uaa & "RECEITA = '" & qreceita_Residencial_Rural(0) + qreceita_Residencial_Rural(1) & "',"
                                 uaa = uaa & "REVERSO = '" & qrevkwh_Residencial_Rural(0) + qrevkwh_Residencial_Rural(1) & "',"
                                 uaa = uaa & "REVERSOKWH = '" & qrev_Residencial_Rural(0) + qrev_Residencial_Rural(1) & "',"
-                                uaa = uaa & "RECEITAREV = '" & qrevkwh & "',"
+                                uaa = uaa & "RECEITAREV = '" & qrev_Residencial_Rural(0) + qrev_Residencial_Rural(1) & "',"
 
                                 uaa = uaa & "ICMS = '" & qICMS_Residencial_Rural(0) + qICMS_Residencial_Rural(1) & "',"
                                 uaa = uaa & "PIS = '" & qPIS_Residencial_Rural(0) + qPIS_Residencial_Rural(1) & "',"
@@ -207,14 +218,14 @@ Partial Friend Class frmRelSampNovo
                         ' that has single quotes doubled before being placed inside quotes.
                         uaa = uaa & "CLASSE = '" & Replace(desc_classe, "'", "''") & "' ,"
                         uaa = uaa & "NCONS = '" & ncons & "',"
-                        uaa = uaa & "KWHLIDO = '" & qkwh_fat & "',"
-                        uaa = uaa & "KWHFAT = '" & qkwh_rs & "',"
+                        uaa = uaa & "KWHLIDO = '" & qkwh_lid & "',"
+                        uaa = uaa & "KWHFAT = '" & qkwh_fat & "',"
                         uaa = uaa & "KWHRS = '" & qkwh_rs & "',"
-                        uaa = uaa & "BANDEIRARS = '" & qkwh_rs & "',"
-                        uaa = uaa & "RECEITA = '" & qbandeira & "',"
-                        uaa = uaa & "REVERSO = '" & qreceita & "',"
+                        uaa = uaa & "BANDEIRARS = '" & qbandeira & "',"
+                        uaa = uaa & "RECEITA = '" & qreceita & "',"
+                        uaa = uaa & "REVERSO = '" & qrevkwh & "',"
                         uaa = uaa & "REVERSOKWH = '" & qrevkwh & "',"
-                        uaa = uaa & "RECEITAREV = '" & qrevkwh & "',"
+                        uaa = uaa & "RECEITAREV = '" & qrev & "',"
 
                         uaa = uaa & "ICMS = '" & qICMS & "',"
                         uaa = uaa & "PIS = '" & qPIS & "',"
