@@ -142,7 +142,7 @@ Public Class frmRelSpeed_ICMS_PIS_COFINS_Novo
         sql &= "                     ELSE '04 - Comercial'" & vbCrLf
         sql &= "                END" & vbCrLf
         sql &= "            WHEN `codclas` BETWEEN 6400 AND 6499 THEN '07 - Iluminação Pública'" & vbCrLf
-        sql &= "            WHEN `codclas` BETWEEN 7100 AND 7199 OR `codclas` BETWEEN 7300 AND 7999 THEN '8 - Serviço Público'" & vbCrLf
+        sql &= "            WHEN `codclas` BETWEEN 7100 AND 7199 OR `codclas` BETWEEN 7300 AND 7999 THEN '08 - Serviço Público'" & vbCrLf
         sql &= "            WHEN `codclas` BETWEEN 7200 AND 7299 THEN '08 - Serviço Público'" & vbCrLf
         sql &= "            WHEN `codclas` BETWEEN 8000 AND 8999 THEN '09 - Consumo Próprio'" & vbCrLf
         sql &= "            WHEN `codclas` = 9101 THEN '10 - Residencial Normal'" & vbCrLf
@@ -222,8 +222,9 @@ Public Class frmRelSpeed_ICMS_PIS_COFINS_Novo
         sql &= "            ELSE 0" & vbCrLf
         sql &= "       END AS `isento`," & vbCrLf
         sql &= vbCrLf
-        ' This amount has no tipo condition, so all six tipo copies of an invoice carry it.
-        sql &= "       CASE WHEN `BUSCAVALORITEM`(`itensserv`, '0302030002') = 0" & vbCrLf
+        ' Only the blank tipo copy of an invoice carries this amount.
+        sql &= "       CASE WHEN `tipo` <> '' THEN 0" & vbCrLf
+        sql &= "            WHEN `BUSCAVALORITEM`(`itensserv`, '0302030002') = 0" & vbCrLf
         sql &= "                 AND `BUSCAVALORITEM`(`itensserv`, '0302030009') = 0" & vbCrLf
         sql &= "                 AND `BUSCAVALORITEM`(`itensserv`, '0302020034') <> 0" & vbCrLf
         sql &= "            THEN `BUSCAVALORITEM`(`itensserv`, '0302020034')" & vbCrLf
