@@ -433,7 +433,7 @@ Public Class frmRelTransferenciaTusd
         ' expression above. A row with no matching tariff adds nothing to the kwh times tariff
         ' sums but still counts in SUM(kwh).
         strSQL &= String.Format(" LEFT JOIN `{0}` ON (`media_tusd`.`dataleitant` = `{1}`.`dataleitant` AND `media_tusd`.`dataleit` = `{2}`.`dataleit` AND `media_tusd`.`classe` = `{3}`.`classe`) ", table_tarifa, table_tarifa, table_tarifa, table_tarifa) & vbCrLf
-        strSQL &= " GROUP BY `mesano`,  `associado`, `classe` " & vbCrLf
+        strSQL &= " GROUP BY `mesano`,  `associado`, `c` " & vbCrLf
         strSQL &= " ORDER BY `mesano`, CASE WHEN `associado` = 'S' THEN 1 WHEN `associado` = 'N' THEN 2 ELSE 3 END, `ordem`; "
 
         objBD.QUERY_NAME = strSQL
@@ -462,7 +462,8 @@ Public Class frmRelTransferenciaTusd
             End If
 
             objBD.QUERY_NAME = strSQL
-            repBD.Execute2(objBD)
+            ' One kind chosen (strSQL blank) leaves nothing to run: a blank text is no statement.
+            If strSQL.Trim() <> "" Then repBD.Execute2(objBD)
         End If
 
     End Sub
@@ -510,10 +511,10 @@ Public Class frmRelTransferenciaTusd
             .Columns("valor_kwh").DefaultCellStyle.Format = "N2"
             .Columns("tarifa").DefaultCellStyle.Format = "N5"
             .Columns("tusd").DefaultCellStyle.Format = "N5"
-            .Columns("perc_tusd").DefaultCellStyle.Format = "P2"
+            .Columns("perc_tusd").DefaultCellStyle.Format = "N2"
             .Columns("valor_tusd").DefaultCellStyle.Format = "N2"
             .Columns("te").DefaultCellStyle.Format = "N5"
-            .Columns("perc_te").DefaultCellStyle.Format = "P2"
+            .Columns("perc_te").DefaultCellStyle.Format = "N2"
             .Columns("valor_te").DefaultCellStyle.Format = "N2"
             .Columns("reativo").DefaultCellStyle.Format = "N2"
             .Columns("demanda").DefaultCellStyle.Format = "N2"
@@ -541,16 +542,18 @@ Public Class frmRelTransferenciaTusd
         End With
 
         ' Only 'T' rows are summed, so S and N rows that a total already covers are not counted
-        ' twice.
-        Dim soma_kwh As Decimal = dt.AsEnumerable().Where(Function(r) r("associado").ToString() = "T").Sum(Function(r) moduleGlobal.SafeDecimal(r("kwh")))
-        Dim soma_kwh_valor As Decimal = dt.AsEnumerable().Where(Function(r) r("associado").ToString() = "T").Sum(Function(r) moduleGlobal.SafeDecimal(r("valor_kwh")))
-        Dim soma_demanda As Decimal = dt.AsEnumerable().Where(Function(r) r("associado").ToString() = "T").Sum(Function(r) moduleGlobal.SafeDecimal(r("demanda")))
-        Dim soma_reativo As Decimal = dt.AsEnumerable().Where(Function(r) r("associado").ToString() = "T").Sum(Function(r) moduleGlobal.SafeDecimal(r("reativo")))
-        Dim soma_icms As Decimal = dt.AsEnumerable().Where(Function(r) r("associado").ToString() = "T").Sum(Function(r) moduleGlobal.SafeDecimal(r("icms")))
-        Dim soma_pis As Decimal = dt.AsEnumerable().Where(Function(r) r("associado").ToString() = "T").Sum(Function(r) moduleGlobal.SafeDecimal(r("pis")))
-        Dim soma_cofins As Decimal = dt.AsEnumerable().Where(Function(r) r("associado").ToString() = "T").Sum(Function(r) moduleGlobal.SafeDecimal(r("cofins")))
-        Dim soma_media_tusd As Decimal = dt.AsEnumerable().Where(Function(r) r("associado").ToString() = "T").Sum(Function(r) moduleGlobal.SafeDecimal(r("valor_tusd")))
-        Dim soma_media_te As Decimal = dt.AsEnumerable().Where(Function(r) r("associado").ToString() = "T").Sum(Function(r) moduleGlobal.SafeDecimal(r("valor_te")))
+        ' twice. When there are no 'T' rows, all rows are summed.
+        Dim linhas_total As IEnumerable(Of DataRow) = dt.AsEnumerable().Where(Function(r) r("associado").ToString() = "T")
+        If Not linhas_total.Any() Then linhas_total = dt.AsEnumerable()
+        Dim soma_kwh As Decimal = linhas_total.Sum(Function(r) moduleGlobal.SafeDecimal(r("kwh")))
+        Dim soma_kwh_valor As Decimal = linhas_total.Sum(Function(r) moduleGlobal.SafeDecimal(r("valor_kwh")))
+        Dim soma_demanda As Decimal = linhas_total.Sum(Function(r) moduleGlobal.SafeDecimal(r("demanda")))
+        Dim soma_reativo As Decimal = linhas_total.Sum(Function(r) moduleGlobal.SafeDecimal(r("reativo")))
+        Dim soma_icms As Decimal = linhas_total.Sum(Function(r) moduleGlobal.SafeDecimal(r("icms")))
+        Dim soma_pis As Decimal = linhas_total.Sum(Function(r) moduleGlobal.SafeDecimal(r("pis")))
+        Dim soma_cofins As Decimal = linhas_total.Sum(Function(r) moduleGlobal.SafeDecimal(r("cofins")))
+        Dim soma_media_tusd As Decimal = linhas_total.Sum(Function(r) moduleGlobal.SafeDecimal(r("valor_tusd")))
+        Dim soma_media_te As Decimal = linhas_total.Sum(Function(r) moduleGlobal.SafeDecimal(r("valor_te")))
         lblValorTotalkWh.Text = $"R$ {soma_kwh:N2}"
         lblValorConsumo.Text = $"R$ {soma_kwh_valor:N2}"
         lblValorDemanda.Text = $"R$ {soma_demanda:N2}"
@@ -568,13 +571,13 @@ Public Class frmRelTransferenciaTusd
     End Sub
 
     Sub GeraRelatorio()
+        Dim objRpt As CrystalDecisions.CrystalReports.Engine.ReportDocument = Nothing
         Try
             Dim ds As DataSet = New DataSet
             ' Copying leaves dt, still bound to the grid, untouched when the copy is renamed to
             ' the table name the report reads.
             ds.Tables.Add(dt.Copy())
             ds.Tables(0).TableName = "rel_transferencia_tusd"
-            Dim objRpt As CrystalDecisions.CrystalReports.Engine.ReportDocument = New CrystalDecisions.CrystalReports.Engine.ReportDocument()
             objRpt = New rptTransferenciaTusd
             objRpt.SetDataSource(ds)
 
@@ -589,12 +592,15 @@ Public Class frmRelTransferenciaTusd
 
             frmViewRelatorios.Text = "Relatório de Transferência TUSD"
             frmViewRelatorios.ShowDialog()
-            ' The report is closed and disposed only after the viewer dialog returns.
-            objRpt.Close()
-            objRpt.Dispose()
-            GC.Collect()
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & ex.Message & " - Rotina: GeraRelatorio", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            ' The report is closed and disposed after the viewer dialog returns or an error occurs.
+            If objRpt IsNot Nothing Then
+                objRpt.Close()
+                objRpt.Dispose()
+            End If
+            GC.Collect()
         End Try
 
     End Sub
