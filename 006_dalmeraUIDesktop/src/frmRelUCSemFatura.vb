@@ -44,14 +44,14 @@ Public Class frmRelUCSemFatura
         ProgressBar.MarqueeAnimationSpeed = 0
         ProgressBar.MarqueeAnimationSpeed = 5
 
-        Me.bgConsultaUCs.RunWorkerAsync()
+        Me.bgConsultaUCs.RunWorkerAsync(txtRota.Text.Trim())
     End Sub
 
     Private Sub bgConsultaUCs_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles bgConsultaUCs.DoWork
         Try
             ' dt is passed into the query routine, which fills it on the worker thread. lPrintRel
             ' reads it afterwards on the UI thread, once the worker has completed.
-            Consulta_Unidades_Sem_Leituras_Ou_Sem_Faturas(dt, txtRota.Text.Trim())
+            Consulta_Unidades_Sem_Leituras_Ou_Sem_Faturas(dt, CStr(e.Argument))
 
             ' Cancellation is only checked after the query returns, so a pending cancel never
             ' interrupts the database call. It only stops the report from being built.
@@ -60,7 +60,7 @@ Public Class frmRelUCSemFatura
                 Exit Sub
             End If
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
@@ -78,6 +78,7 @@ Public Class frmRelUCSemFatura
             Me.ProgressBar.Style = System.Windows.Forms.ProgressBarStyle.Blocks
             Me.ProgressBar.Value = 0
             Me.lblInfo.Text = "Ocorreu um erro ao gerar consulta no banco de dados!"
+            cmdImprimir.Enabled = True
         Else
             Me.ProgressBar.MarqueeAnimationSpeed = 0
             Me.ProgressBar.Style = System.Windows.Forms.ProgressBarStyle.Blocks
@@ -112,7 +113,7 @@ Public Class frmRelUCSemFatura
         Dim AnoMesFatur As String = GetConfig("mes.ano.faturamento", Nothing, Nothing, "").ToString.Substring(3, 4) & GetConfig("mes.ano.faturamento", Nothing, Nothing, "").ToString.Substring(0, 2)
 
         Try
-            Dim rptRelat As New CrystalDecisions.CrystalReports.Engine.ReportDocument
+            Dim rptRelat As CrystalDecisions.CrystalReports.Engine.ReportDocument
 
             Dim sTituloRelatorio As String = "Relatório de UC's sem Leituras ou Faturas"
 
@@ -179,8 +180,9 @@ Public Class frmRelUCSemFatura
                     frmViewRelatorios.Text = "Relatório"
                     ' ShowDialog blocks until the viewer is closed, so the lines after it run only
                     ' then.
-                    frmViewRelatorios.ShowDialog()
                     frmViewRelatorios.WindowState = FormWindowState.Maximized
+                    frmViewRelatorios.ShowDialog()
+                    rptRelat.Dispose()
                     Me.Cursor = Cursors.Default
 
                 Else
