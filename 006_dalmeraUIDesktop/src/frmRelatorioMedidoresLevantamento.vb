@@ -235,14 +235,14 @@ Friend Class frmRelatorioMedidoresLevantamento
         ' TIPO DE FASE
         oentTipoFase.ID = 0
         lgnlogotipo = orepTipoFase.Select((oentTipoFase))
+        odt = New DataTable
+        With odt
+          .Columns.Add("ID", GetType(System.Int32))
+          .Columns.Add("DESCRICAO", GetType(System.String))
+          .Columns.Add("SITUACAO", GetType(System.String))
+          .Columns.Add("IDUSUARIOS", GetType(System.Int32))
+        End With
         If lgnlogotipo.Count > 0 Then
-          odt = New DataTable
-          With odt
-            .Columns.Add("ID", GetType(System.Int32))
-            .Columns.Add("DESCRICAO", GetType(System.String))
-            .Columns.Add("SITUACAO", GetType(System.String))
-            .Columns.Add("IDUSUARIOS", GetType(System.Int32))
-          End With
           For Each Fase As ENTIDADE.entidadeTipoFase In lgnlogotipo
             odt.Rows.Add(Fase.ID, _
             Fase.DESCRICAO, _
@@ -256,14 +256,14 @@ Friend Class frmRelatorioMedidoresLevantamento
 
         oentTipoMedidor.ID = 0
         lgnlogotipo = orepTipoMedidor.Select((oentTipoMedidor))
+        odt = New DataTable
+        With odt
+          .Columns.Add("ID", GetType(System.Int32))
+          .Columns.Add("DESCRICAO", GetType(System.String))
+          .Columns.Add("SITUACAO", GetType(System.String))
+          .Columns.Add("IDUSUARIOS", GetType(System.Int32))
+        End With
         If lgnlogotipo.Count > 0 Then
-          odt = New DataTable
-          With odt
-            .Columns.Add("ID", GetType(System.Int32))
-            .Columns.Add("DESCRICAO", GetType(System.String))
-            .Columns.Add("SITUACAO", GetType(System.String))
-            .Columns.Add("IDUSUARIOS", GetType(System.Int32))
-          End With
           For Each tipomedidor As ENTIDADE.entidadeTipoMedidor In lgnlogotipo
             odt.Rows.Add(tipomedidor.ID, _
             tipomedidor.DESCRICAO, _
@@ -278,14 +278,14 @@ Friend Class frmRelatorioMedidoresLevantamento
 
         oentTipoGrandezaMedida.ID = 0
         lgnlogotipo = orepTipoGrandezaMedida.Select((oentTipoGrandezaMedida))
+        odt = New DataTable
+        With odt
+          .Columns.Add("ID", GetType(System.Int32))
+          .Columns.Add("DESCRICAO", GetType(System.String))
+          .Columns.Add("SITUACAO", GetType(System.String))
+          .Columns.Add("IDUSUARIOS", GetType(System.Int32))
+        End With
         If lgnlogotipo.Count > 0 Then
-          odt = New DataTable
-          With odt
-            .Columns.Add("ID", GetType(System.Int32))
-            .Columns.Add("DESCRICAO", GetType(System.String))
-            .Columns.Add("SITUACAO", GetType(System.String))
-            .Columns.Add("IDUSUARIOS", GetType(System.Int32))
-          End With
           For Each EntGrandezaMedidas As ENTIDADE.entidadeTipoGrandezaMedida In lgnlogotipo
             odt.Rows.Add(EntGrandezaMedidas.ID, _
             EntGrandezaMedidas.DESCRICAO, _
@@ -327,6 +327,10 @@ Friend Class frmRelatorioMedidoresLevantamento
 
       End If
     Catch ex As Exception
+      cmdImprimir.Enabled = True
+      cmdFechar.Enabled = True
+      Me.Cursor = Cursors.Default
+      Throw
     End Try
 
   End Sub
@@ -361,6 +365,10 @@ Friend Class frmRelatorioMedidoresLevantamento
         End If ' transformador
       End If
     Catch ex As Exception
+      MessageBox.Show(CType("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", String), _
+                      CType("Fatal - Erro", String), _
+                       CType(MessageBoxButtons.OK, MessageBoxButtons), _
+                       CType(MessageBoxIcon.Error, MessageBoxIcon))
     End Try
   End Sub
 
