@@ -43,8 +43,10 @@ Public Class frmReorganizarRotas
         ' The route is cast to a number so that 9 sorts before 10.
         ModuloGlobal.PreencheCombo_clsItem(Me.cmbRotas, "SELECT DISTINCT CAST(`rota` AS UNSIGNED) AS `Codigo`, CAST(`rota` AS UNSIGNED) AS `Descricao` " &
                                                         "FROM `uc_faturamento` ORDER BY `Codigo`;")
-        ' This assumes at least one route exists, since index 0 is invalid on an empty list.
-        Me.cmbRotas.SelectedIndex = 0
+        ' The first route is selected only when one exists, since index 0 is invalid on an empty list.
+        If Me.cmbRotas.Items.Count > 0 Then
+            Me.cmbRotas.SelectedIndex = 0
+        End If
     End Sub
 
     Private Sub frmReorganizarRotas_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
