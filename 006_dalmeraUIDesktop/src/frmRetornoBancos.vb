@@ -188,12 +188,11 @@ Friend Class frmRetornoBancos
           Dim intQtdeSicoob As Integer = Convert.ToInt32(GetConfig("arrecadacao.automatico.sicoob.sleep", Nothing, Nothing, ""))
 
           If typeScope = "boletoHibrido" Then
-            Dim diferencaDias = (dtpDataFim.Value - dtpDataInicio.Value).Days
-            ' TimeSpan.Days truncates, and an end date before the start gives a negative value
-            ' that passes this check.
-            If diferencaDias > 2 Then
-              MessageBox.Show("A diferença de data tem que ser de 2 dias.", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
-              Return
+            Dim diferencaDias = (dtpDataFim.Value.Date - dtpDataInicio.Value.Date).Days
+            ' The difference is taken between the calendar dates, and an end date before the
+            ' start is rejected.
+            If diferencaDias > 2 OrElse diferencaDias < 0 Then
+              Throw New Exception("A diferença de data tem que ser de 2 dias.")
             End If
 
             ' The short-date round trip drops the time of day. It relies on the current culture
