@@ -94,4 +94,42 @@ Public Class RelatoriosFechamentoTests
             repositorioBase.Executar(limpa)
         End Try
     End Sub
+
+    ' Samp of 01/2031, one report checked: its data, for a residential unit (class 10) and the invoices given.
+    Private Function Samp(relatorio As String, ParamArray faturas As String()) As DataTable
+        Const limpa As String = "DELETE FROM `nf` WHERE `numnf` BETWEEN 914000 AND 914099; " &
+                                "DELETE FROM `samp_exportacao` WHERE `ano_mes` = 203101; DELETE FROM `samp_exportacao_be` WHERE `ano_mes` = 203101"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `unid_id`, `grupo`, `ta`, `codclas`, `flgst`, `fase`, `micro_geracao`, `itensserv`) VALUES " &
+                                 String.Join(", ", faturas))
+        Try
+            p.Menu("mnuRelatorio_Fechamento_Samp945")
+            Dim tela = p.Tela("frmRelSampNovo")
+            Dim imprimir = p.Ui(Function()
+                                    CType(Programa.Controle(tela, "dtpMesAno"), DateTimePicker).Value = #1/1/2031#
+                                    Programa.Controle(tela, "txt_Energ_Inj_Enel").Text = "0"
+                                    For Each chk In {"chkGrupoBx", "chkGrupoB", "chkMicroGeracao", "chkIrrigante", "chkTarifaBranca", "chkUsina", "chkGrupoAConvencional", "chkGrupoAHorosazonal", "chkGrupoALivre"}
+                                        CType(Programa.Controle(tela, chk), CheckBox).Checked = (chk = relatorio)
+                                    Next
+                                    Return CType(Programa.Controle(tela, "cmdImprimir"), Button)
+                                End Function)
+            Dim tabelas = p.Relatorio(imprimir)
+            ' The click goes on (the export of the month) until it gives the screen back.
+            p.Esperar(Function() Programa.Controle(tela, "cmdFechar").Enabled)
+            p.Ui(Sub() tela.Close())
+            Return tabelas(0)
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Function
+
+    ' Samp, Grupo B: the first class past the residential ones (Comercial) keeps its own row after the two subtotals.
+    <Fact>
+    Public Sub SampGrupoB_ClasseDepoisDosSubtotais()
+        Dim tabela = Samp("chkGrupoB",
+            "(914001, '01/2031', 203101, 203101, 914001, 'B', '01B100', '9101', '', 'M', 0, '030201009?150$;030202009?120.00$;')",
+            "(914002, '01/2031', 203101, 203101, 914002, 'B', '01B300', '4101', '', 'M', 0, '030201009?200$;030202009?160.00$;')")
+        Assert.Equal({"Residencial Normal", "Total Bx.Renda", "Total Residencial", "Comercial"}, tabela.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("CLASSE"))))
+        Assert.Equal("200", CStr(tabela.Rows(3)("KWH")))
+    End Sub
 End Class
