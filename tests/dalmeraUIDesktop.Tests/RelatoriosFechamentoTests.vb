@@ -132,4 +132,13 @@ Public Class RelatoriosFechamentoTests
         Assert.Equal({"Residencial Normal", "Total Bx.Renda", "Total Residencial", "Comercial"}, tabela.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("CLASSE"))))
         Assert.Equal("200", CStr(tabela.Rows(3)("KWH")))
     End Sub
+
+    ' Samp, Micro Geração: a class's row has its read kWh, billed kWh, value and revenue in their own columns.
+    <Fact>
+    Public Sub SampMicroGeracao_ColunasDaClasse()
+        Dim tabela = Samp("chkMicroGeracao",
+            "(914011, '01/2031', 203101, 203101, 914011, 'B', '01B100', '9101', '', 'M', 1, '030201008?300$;030201009?150$;030202009?120.00$;')")
+        Dim linha = tabela.Rows(0)
+        Assert.Equal("Residencial Normal 300 150 120", $"{linha("CLASSE")} {linha("KWHLIDO")} {linha("KWHFAT")} {linha("KWHRS")}")
+    End Sub
 End Class
