@@ -141,4 +141,27 @@ Public Class RelatoriosFechamentoTests
         Dim linha = tabela.Rows(0)
         Assert.Equal("Residencial Normal 300 150 120", $"{linha("CLASSE")} {linha("KWHLIDO")} {linha("KWHFAT")} {linha("KWHRS")}")
     End Sub
+
+    ' Samp with an Energia Injetada that is no number: the box names it and the screen is given back (Fechar works).
+    <Fact>
+    Public Sub SampEnergiaInjetadaInvalida_DevolveATela()
+        Const limpa As String = "DELETE FROM `nf` WHERE `numnf` = 914021; DELETE FROM `samp_exportacao_be` WHERE `ano_mes` = 203101"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `grupo`, `ta`, `codclas`, `flgst`, `itensserv`) " &
+                                 "VALUES (914021, '01/2031', 203101, 203101, 'B', '01B100', '9101', '', '030201009?150$;')")
+        Try
+            p.Menu("mnuRelatorio_Fechamento_Samp945")
+            Dim tela = p.Tela("frmRelSampNovo")
+            p.Ui(Sub()
+                     CType(Programa.Controle(tela, "dtpMesAno"), DateTimePicker).Value = #1/1/2031#
+                     Programa.Controle(tela, "txt_Energ_Inj_Enel").Text = "5000 kWh"
+                     CType(Programa.Controle(tela, "cmdImprimir"), Button).PerformClick()
+                 End Sub)
+            Assert.Contains(p.Caixas.Textos, Function(t) t.Contains("""5000 kWh"""))
+            Assert.True(p.Ui(Function() Programa.Controle(tela, "cmdFechar").Enabled))
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
 End Class
