@@ -93,6 +93,34 @@ Public Class RelatoriosOutrosTests
             repositorioBase.Executar(limpa)
         End Try
     End Sub
+
+    ' Arrecadação > Duplicidade de Pagamento: a manual refund added twice with the date the picker holds (today, with its
+    ' time of day) is refused the second time.
+    <Fact>
+    Public Sub DuplicidadePagamento_MesmaDevolucaoManualEntraUmaVez()
+        Const limpa As String = "DELETE FROM `nf` WHERE `numnf` = 9061"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `flgst`, `grupo`, `zona`, `livro`, `conta`, `valorliq`) VALUES (9061, '06/2031', 'P', 'B', '071', '01', '000061', 100)")
+        Try
+            p.Menu("mnuRelatorio_Arrecadacao_DuplicidadePagamento")
+            Dim tela = p.Tela("frmRelDuplicidadePagto")
+            Dim linhas = p.Ui(Function()
+                                  CType(Programa.Controle(tela, "cmdLocalizaReferencia"), Button).PerformClick()
+                                  Programa.Controle(tela, "txtPagtoManualFatura").Text = "9061"
+                                  Programa.Controle(tela, "txtPagtoManualMesAno").Text = "06/2031"
+                                  CType(Programa.Controle(tela, "cmdPagtoManualBusca"), Button).PerformClick()
+                                  Programa.Controle(tela, "txtPagtoManualDevolvido").Text = "10,00"
+                                  CType(Programa.Controle(tela, "cmdPagtoManualNovo"), Button).PerformClick()
+                                  CType(Programa.Controle(tela, "cmdPagtoManualNovo"), Button).PerformClick()
+                                  Dim grade As Object = Programa.Controle(tela, "mfgPagtoManualDados")
+                                  Return Enumerable.Range(1, grade.Rows - 1).Count(Function(l) grade.get_TextMatrix(l, 0) = "9061")
+                              End Function)
+            Assert.Equal(1, linhas)
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
 End Class
 
 ' Transferência Tusd (Novo) adds its DECIMAL columns through SafeDecimal for the totals under the grid.
