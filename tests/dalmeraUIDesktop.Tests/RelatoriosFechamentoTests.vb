@@ -95,6 +95,43 @@ Public Class RelatoriosFechamentoTests
         End Try
     End Sub
 
+    ' Fechamento > Renda Não Faturada to a spreadsheet: the month's unbilled revenue is booked on its last day and
+    ' reversed on the first day of the next month.
+    <Fact>
+    Public Sub RendaNaoFaturada_PlanilhaEstornaNoMesSeguinte()
+        Const limpa As String = "DELETE FROM `nf` WHERE `numnf` = 9071; DELETE FROM `consum` WHERE `consreg` = 9071"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `consum` (`consreg`, `matricula`, `nome`) VALUES (9071, 0, 'RENDA 9071'); " &
+            "INSERT INTO `nf` (`numnf`, `mesano`, `flgst`, `grupo`, `zona`, `livro`, `conta`, `cons_id`, `unid_id`, `codclas`, `ta`, `itensserv`, `dataleit`, `dataleitant`) VALUES " &
+            "(9071, '05/2031', 'P', 'B', '071', '01', '000071', 9071, 0, '9101', '01B100', '030201009?100$;030202009?80.50$;', '2031-05-20', '2031-04-20')")
+        Dim arquivo = IO.Path.Combine(IO.Path.GetTempPath(), "renda_nao_faturada_9071.xlsx")
+        Try
+            IO.File.Delete(arquivo)
+            p.Menu("mnuRelatorio_Fechamento_RendaNaoFaturada")
+            Dim tela = p.Tela("frmRelRendaNaoFaturadaNovo")
+            p.Ui(Sub()
+                     For Each classe As ListViewItem In CType(Programa.Controle(tela, "lsvClasses"), ListView).Items
+                         classe.Checked = True
+                     Next
+                     CType(Programa.Controle(tela, "optNaoAssociado"), RadioButton).Checked = True
+                     CType(Programa.Controle(tela, "dtpMesAno"), DateTimePicker).Value = #5/1/2031#
+                     CType(Programa.Controle(tela, "chkPlanilha"), CheckBox).Checked = True
+                     Programa.Controle(tela, "txtArquivo").Text = arquivo
+                     CType(Programa.Controle(tela, "cmdProcessar"), Button).PerformClick()
+                 End Sub)
+            Using planilha As New ClosedXML.Excel.XLWorkbook(arquivo)
+                ' Date and lot of each booked line: month end twice (debit, credit), then the reversal twice.
+                Dim datas = planilha.Worksheet("Plan2").RowsUsed().Where(Function(r) r.Cell(3).GetString().StartsWith("RNF")).
+                            Select(Function(r) r.Cell(2).GetString() & " " & r.Cell(3).GetString())
+                Assert.Equal({"2031-05-31 RNF 05/2031", "2031-05-31 RNF 05/2031", "2031-06-01 RNF REV 06/2031", "2031-06-01 RNF REV 06/2031"}, datas)
+            End Using
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar(limpa)
+            IO.File.Delete(arquivo)
+        End Try
+    End Sub
+
     ' Samp of 01/2031, one report checked: its data, for a residential unit (class 10) and the invoices given.
     Private Function Samp(relatorio As String, ParamArray faturas As String()) As DataTable
         Const limpa As String = "DELETE FROM `nf` WHERE `numnf` BETWEEN 914000 AND 914099; " &
