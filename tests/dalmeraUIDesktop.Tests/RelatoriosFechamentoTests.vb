@@ -95,6 +95,47 @@ Public Class RelatoriosFechamentoTests
         End Try
     End Sub
 
+    ' Conferência do Faturamento: a low-income and a residential unit with no kWh billed count in their class totals,
+    ' beside the ones that billed some.
+    <Fact>
+    Public Sub ConferenciaDoFaturamento_ConsumoZeroContaNosTotais()
+        Dim mesAno = CStr(repositorioBase.ConsultarTabela("SELECT `valor` FROM `configuracoes` WHERE `nome` = 'mes.ano.faturamento'").Rows(0)(0))
+        Dim anoMes = mesAno.Substring(3) & mesAno.Substring(0, 2)
+        Const limpa As String = "DELETE FROM `nftransicao` WHERE `rota` = '9138'; DELETE FROM `nf` WHERE `rota` = '9138'; DELETE FROM `munic` WHERE `cod` = '913800'"
+        repositorioBase.Executar(limpa)
+        Dim fatura = Function(n As Integer, classe As String, kwh As Integer) $"({n}, '{mesAno}', {anoMes}, {anoMes}, '913', '01', '{n}', {n}, {n}, '9138', 'B', '01B100', '{classe}', '', 'M', 10, '030201009?{kwh}$;030202009?10.00$;')"
+        repositorioBase.Executar("INSERT INTO `munic` (`cod`, `nome`, `zona`) VALUES ('913800', 'CONSUMO ZERO', '913'); " &
+            "INSERT INTO `nf` (`numnf`, `mesano`, `rota`) VALUES (913800, '01/2031', '9138'); " &
+            "INSERT INTO `nftransicao` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, `grupo`, `ta`, `codclas`, `flgst`, `fase`, `valortot`, `itensserv`) VALUES " &
+            String.Join(", ", fatura(913801, "9102", 50), fatura(913802, "9102", 0), fatura(913803, "9101", 120), fatura(913804, "9101", 0)))
+        Try
+            p.Menu("mnuRelatorio_ConferenciaFaturamento")
+            Dim tela = p.Tela("frmRelEFechamento")
+            Dim linhas = p.Relatorio(Preenche(tela, mesAno, "9138", ""))(0).Rows.Cast(Of DataRow)().Select(Function(r) $"{r("TIPO")}: {r("GRUPO102")}").ToList()
+            Assert.Contains("TOTAL RESIDENCIAL BX. RENDA : 2", linhas)
+            Assert.Contains("TOTAL RESIDENCIAL NORMAL (9101) : 2", linhas)
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
+
+    ' Fills a closing report's month (mm/yyyy), its first and last route and its cities (only the one named, or all
+    ' when none is), and returns its Imprimir button.
+    Private Function Preenche(tela As Form, mesAno As String, rota As String, cidade As String) As Button
+        Return p.Ui(Function()
+                        For Each combo In {"cmbMesIni", "cmbMesFim", "cmbRotaIni", "cmbRotaFim"}
+                            Dim c = CType(Programa.Controle(tela, combo), ComboBox)
+                            c.SelectedIndex = c.FindStringExact(If(combo.StartsWith("cmbMes"), mesAno.Substring(0, 2), rota))
+                        Next
+                        Programa.Controle(tela, "txtAno").Text = mesAno.Substring(3)
+                        For Each item As ListViewItem In CType(Programa.Controle(tela, "lvsCidades"), ListView).Items
+                            item.Checked = cidade = "" OrElse item.Text = cidade
+                        Next
+                        Return CType(Programa.Controle(tela, "cmdImprimir"), Button)
+                    End Function)
+    End Function
+
     ' Fechamento > Renda Não Faturada to a spreadsheet: the month's unbilled revenue is booked on its last day and
     ' reversed on the first day of the next month.
     <Fact>
