@@ -120,6 +120,27 @@ Public Class RelatoriosFechamentoTests
         End Try
     End Sub
 
+    ' Faturamento Vw of a month takes, besides that month's invoices, an invoice of the month before whose status
+    ' date falls in it.
+    <Fact>
+    Public Sub FaturamentoVw_TomaAFaturaDeOutroMesComDataNoPeriodo()
+        Const limpa As String = "DELETE FROM `nf` WHERE `numnf` IN (914001, 914002); DELETE FROM `munic` WHERE `cod` = '914000'"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `munic` (`cod`, `nome`, `zona`) VALUES ('914000', 'FATURA TARDIA', '914'); " &
+            "INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, `caderno`, `grupo`, `ta`, `codclas`, `flgst`, `fase`, `valortot`, `itensserv`, `datast`) VALUES " &
+            "(914001, '01/2031', '203101', '203101', '914', '01', '914001', 914001, 914001, '9140', '9140', 'B', '01B100', '9101', '', 'M', 10, '030202009?10.00$;', '2031-01-05'), " &
+            "(914002, '12/2030', '203012', '203012', '914', '01', '914002', 914002, 914002, '9140', '9140', 'B', '01B100', '9101', '', 'M', 20, '030202009?20.00$;', '2031-01-20')")
+        Try
+            p.Menu("mnuRelatorio_Fechamento_TotalFaturamentoMesVw")
+            Dim tela = p.Tela("frmRelEFechamentoVw")
+            Dim total = p.Relatorio(Preenche(tela, "01/2031", "9140", "FATURA TARDIA"))(0).Rows.Cast(Of DataRow)().First(Function(r) CStr(r("TIPO")).StartsWith("TOTAL GERAL"))
+            Assert.Equal("2", CStr(total("GRUPO102")))
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
+
     ' Fills a closing report's month (mm/yyyy), its first and last route and its cities (only the one named, or all
     ' when none is), and returns its Imprimir button.
     Private Function Preenche(tela As Form, mesAno As String, rota As String, cidade As String) As Button
