@@ -94,6 +94,35 @@ Public Class RelatoriosOutrosTests
         End Try
     End Sub
 
+    ' Em Abertos > por Período, Industrial ticked and Livre not: the Livre class 0100 stays out, and an open invoice
+    ' with no due date is listed with an empty date.
+    <Fact>
+    Public Sub AbertosPeriodo_SemLivreESemVencimento()
+        Const limpa As String = "DELETE FROM `nf` WHERE `numnf` IN (9061, 9062, 9063)"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `flgst`, `grupo`, `codclas`, `datavenc`, `valortot`, `valorliq`) VALUES " &
+            "(9061, '06/2031', 203106, 203106, '', 'A', '0100', '2031-06-10', 100, 100), (9062, '06/2031', 203106, 203106, '', 'A', '1100', '2031-06-10', 50, 50), " &
+            "(9063, '06/2031', 203106, 203106, '', 'A', '1100', NULL, 30, 30)")
+        Try
+            p.Menu("mnuRelatorio_EmAbertos_ConsumidoresAbertoPeriodo")
+            Dim tela = p.Tela("frmRelAbertos")
+            Dim emitir = p.Ui(Function()
+                                  CType(Programa.Controle(tela, "opbAbertos"), RadioButton).Checked = True
+                                  CType(Programa.Controle(tela, "dtpFinal"), DateTimePicker).Value = #6/30/2031#
+                                  For Each classe As ListViewItem In CType(Programa.Controle(tela, "lvsClasses"), ListView).Items
+                                      classe.Checked = classe.Text <> "Livre"
+                                  Next
+                                  Return CType(Programa.Controle(tela, "cmdEmitir"), Button)
+                              End Function)
+            Dim linhas = p.Relatorio(emitir).Single(Function(t) t.TableName = "REL_ABERTOS").Rows.Cast(Of DataRow)().
+                Where(Function(r) r("mesano").ToString() = "06/2031").Select(Function(r) $"{r("numnf")} {r("datavenc")}")
+            Assert.Equal({"9062 10/06/2031", "9063 "}, linhas)
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
+
     ' Arrecadação > Duplicidade de Pagamento: a manual refund added twice with the date the picker holds (today, with its
     ' time of day) is refused the second time.
     <Fact>
