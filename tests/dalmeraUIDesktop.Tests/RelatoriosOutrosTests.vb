@@ -123,6 +123,28 @@ Public Class RelatoriosOutrosTests
         End Try
     End Sub
 
+    ' Outros > Reserva Sintético: the substitution taxes of an open invoice add up ICMS, PIS and COFINS ST once each.
+    <Fact>
+    Public Sub ReservaSintetico_SubstituicaoTributariaSomaOPis()
+        Const limpa As String = "DELETE FROM `nf` WHERE `numnf` = 9081"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `flgst`, `grupo`, `codclas`, `ta`, `datavenc`, `valortot`, `valorliq`, `itensserv`) VALUES " &
+            "(9081, '01/2031', 203101, 203101, '071', '01', '000001', 710001, 710001, '', 'B', '9100', '01B100', '2031-01-10', 104.15, 104.15, '0302010009?150$;9902010010?100$01/2031;0602020001?2.50$;0602020002?1.25$;0602020003?0.40$;')")
+        Try
+            p.Menu("mnuRelatorio_Outros_ReservaSintetico")
+            Dim tela = p.Tela("frmRelNovoPDD")
+            Dim imprimir = p.Ui(Function()
+                                    CType(Programa.Controle(tela, "dtpBase"), DateTimePicker).Value = #7/31/2031#
+                                    Return CType(Programa.Controle(tela, "cmdImprimir"), Button)
+                                End Function)
+            Dim residencial = p.Relatorio(imprimir).Single(Function(t) t.TableName = "REL_PDD_SINTETICO").Rows.Cast(Of DataRow)().Single(Function(r) r("CLASSE").ToString() = "Residencial")
+            Assert.Equal(4.15, Double.Parse(residencial("SUBTRIB").ToString().Replace(",", "."), Globalization.CultureInfo.InvariantCulture), 2)
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
+
     ' Arrecadação > Duplicidade de Pagamento: a manual refund added twice with the date the picker holds (today, with its
     ' time of day) is refused the second time.
     <Fact>
