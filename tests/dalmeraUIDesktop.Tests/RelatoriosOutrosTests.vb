@@ -94,6 +94,32 @@ Public Class RelatoriosOutrosTests
         End Try
     End Sub
 
+    ' Outros > Média de Consumos over a period that crosses the year divides by its months (November to February: 4).
+    <Fact>
+    Public Sub MediaConsumos_PeriodoQuePassaDoAno()
+        Const limpa As String = "DELETE FROM `nf` WHERE `numnf` BETWEEN 9061 AND 9064"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano_ref`, `livro`, `grupo`, `codclas`, `flgst`, `itensserv`) VALUES " &
+            "(9061, 203011, '61', 'B', '9100', 'P', '030201009?100$;'), (9062, 203012, '61', 'B', '9100', 'P', '030201009?200$;'), " &
+            "(9063, 203101, '61', 'B', '9100', 'P', '030201009?300$;'), (9064, 203102, '61', 'B', '9100', 'P', '030201009?400$;')")
+        Try
+            p.Menu("mnuRelatorio_Outros_MediaConsumos")
+            Dim tela = p.Tela("frmRelMediaConsumo")
+            p.Ui(Sub()
+                     CType(Programa.Controle(tela, "dtpInicial"), DateTimePicker).Value = #11/1/2030#
+                     CType(Programa.Controle(tela, "dtpFinal"), DateTimePicker).Value = #2/28/2031#
+                     Programa.Controle(tela, "txtLivro").Text = "61"
+                     CType(Programa.Controle(tela, "cmdProcessar"), Button).PerformClick()
+                     ' Residencial, group B: 1000 kWh in 4 months, one invoice in the last.
+                     Dim grade As Object = Programa.Controle(tela, "mfgDados")
+                     Assert.Equal("4 250,00000 1", $"{Programa.Controle(tela, "txtQtdeMeses").Text} {grade.get_TextMatrix(1, 3)} {grade.get_TextMatrix(1, 4)}")
+                     tela.Close()
+                 End Sub)
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
+
     ' Em Abertos > por Período, Industrial ticked and Livre not: the Livre class 0100 stays out, and an open invoice
     ' with no due date is listed with an empty date.
     <Fact>
