@@ -120,6 +120,33 @@ Public Class RelatoriosOutrosTests
         End Try
     End Sub
 
+    ' Outros > Transferência Tusd (Novo) of the associates only (no total rows 'T'): the totals under the grid add its
+    ' rows, and the TUSD share shows as the percentage it holds.
+    <Fact>
+    Public Sub TransferenciaTusd_SoAssociados_TotaisDasLinhas()
+        Const limpa As String = "DELETE FROM `nf` WHERE `numnf` = 9071"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `anomes_fat`, `unid_id`, `cons_id`, `grupo`, `ta`, `codclas`, `flgst`, `matricula`, `dataleitant`, `dataleit`, `itensserv`) VALUES " &
+            "(9071, '072031', 203107, 710001, 710001, 'B', '01B100', '9100', 'P', '123', '2026-10-16', '2026-11-15', '030201009?100$;030202009?80$;')")
+        Try
+            p.Menu("mnuRelatorio_Outros_MediaTusdNovo")
+            Dim tela = p.Tela("frmRelTransferenciaTusd")
+            p.Ui(Sub()
+                     Programa.Controle(tela, "dtpMesAnoDe").Text = "07/2031"
+                     CType(Programa.Controle(tela, "rdbAssociados"), RadioButton).Checked = True
+                 End Sub)
+            p.Post(Sub() CType(Programa.Controle(tela, "btnProcessarDados"), Button).PerformClick())
+            p.Esperar(Function() Programa.Aberta("FrmBarraProgressoGenerica") Is Nothing AndAlso CType(Programa.Controle(tela, "btnImprimir"), Button).Enabled)
+            p.Ui(Sub()
+                     Dim linha = CType(Programa.Controle(tela, "dgvDados"), DataGridView).Rows(0)
+                     Assert.Equal("R$ 100,00 R$ 80,00 37,50", $"{Programa.Controle(tela, "lblValorTotalkWh").Text} {Programa.Controle(tela, "lblValorConsumo").Text} {linha.Cells("perc_tusd").FormattedValue}")
+                     tela.Close()
+                 End Sub)
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
+
     ' Em Abertos > por Período, Industrial ticked and Livre not: the Livre class 0100 stays out, and an open invoice
     ' with no due date is listed with an empty date.
     <Fact>
