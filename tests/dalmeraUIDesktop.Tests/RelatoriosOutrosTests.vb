@@ -94,6 +94,30 @@ Public Class RelatoriosOutrosTests
         End Try
     End Sub
 
+    ' Estatística de Operação by issue date: the invoices issued in the chosen months.
+    <Fact>
+    Public Sub EstatisticaOperacao_PorDataDeEmissao()
+        Const limpa As String = "DELETE FROM `nf` WHERE `numnf` IN (9061, 9062)"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `anomes_fat`, `grupo`, `codclas`, `dataem`, `itensserv`) VALUES " &
+            "(9061, '05/2032', 203205, 'B', '9101', '2032-06-15', ''), (9062, '05/2032', 203205, 'B', '9101', '2032-08-01', '')")
+        Try
+            p.Menu("mnuRelatorio_Outros_EstatisticaOperacao")
+            Dim tela = p.Tela("frmRelEstatisticaOperacao_Novo")
+            Dim imprimir = p.Ui(Function()
+                                    CType(Programa.Controle(tela, "cmbData"), ComboBox).SelectedIndex = 1
+                                    CType(Programa.Controle(tela, "dtpPeriodo"), DateTimePicker).Value = #6/1/2032#
+                                    CType(Programa.Controle(tela, "dtpPeriodoAte"), DateTimePicker).Value = #6/30/2032#
+                                    Return CType(Programa.Controle(tela, "btnImprimir"), Button)
+                                End Function)
+            Dim notas = Relatorio(imprimir).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("numeronota")))
+            Assert.Equal({"9061"}, notas)
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
+
     ' Outros > Média de Consumos over a period that crosses the year divides by its months (November to February: 4).
     <Fact>
     Public Sub MediaConsumos_PeriodoQuePassaDoAno()
