@@ -118,6 +118,38 @@ Public Class RelatoriosOutrosTests
         End Try
     End Sub
 
+    ' Relatório de Ocorrências with only the first occurrence code checked: only that code's invoices.
+    <Fact>
+    Public Sub Ocorrencias_SoOPrimeiroCodigoMarcado()
+        Const limpa As String = "DELETE FROM `nf` WHERE `numnf` IN (9071, 9072)"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `zona`, `livro`, `conta`, `rota`, `dataleit`, `itensserv`) VALUES " &
+            "(9071, '07/2032', 203207, '907', '01', '000001', '90710001', '2032-07-10', '9041000001?0$;'), " &
+            "(9072, '07/2032', 203207, '907', '01', '000002', '90710002', '2032-07-10', '9041000002?0$;')")
+        Try
+            p.Menu("mnuLeiturasFaturamento_GrupoB_RelatorioOcorrencias")
+            Dim tela = p.Tela("frmRelOcorrencias")
+            Dim imprimir = p.Ui(Function()
+                                    CType(Programa.Controle(tela, "opbArrec"), RadioButton).Checked = True
+                                    CType(Programa.Controle(tela, "dtpIni"), DateTimePicker).Value = #7/1/2032#
+                                    CType(Programa.Controle(tela, "dtpFim"), DateTimePicker).Value = #7/31/2032#
+                                    Dim codigos = CType(Programa.Controle(tela, "lsvOcorrencias"), ListView).Items
+                                    For Each codigo As ListViewItem In codigos
+                                        codigo.Checked = False
+                                    Next
+                                    codigos(3).Checked = True
+                                    Assert.Equal("01", codigos(3).SubItems(1).Text)
+                                    CType(Programa.Controle(tela, "cmdProcessar"), Button).PerformClick()
+                                    Return CType(Programa.Controle(tela, "cmdImprimir"), Button)
+                                End Function)
+            Dim linhas = Relatorio(imprimir).Rows.Cast(Of DataRow)().Select(Function(r) $"{r("conta")} {r("codocor")}")
+            Assert.Equal({"000001 01"}, linhas)
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
+
     ' Outros > Média de Consumos over a period that crosses the year divides by its months (November to February: 4).
     <Fact>
     Public Sub MediaConsumos_PeriodoQuePassaDoAno()
