@@ -95,6 +95,29 @@ Public Class RelatoriosFechamentoTests
         End Try
     End Sub
 
+    ' Icms/Speed Fiscal: an invoice at 17 % with a deferred amount counts once, its deferral once, whatever the six
+    ' types it is repeated for.
+    <Fact>
+    Public Sub IcmsSpeedFiscal_ANotaContaUmaVez()
+        Const limpa As String = "DELETE FROM `nf` WHERE `numnf` = 9081"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `grupo`, `ta`, `codclas`, `fase`, `cfop`, `itensserv`) VALUES " &
+            "(9081, '05/2032', 203205, 203205, 'B', '01B100', '9101', 'M', '5258', '0302030002?17$;0302030001?100.00$;0302030009?17.00$;0302030003?50.00$;')")
+        Try
+            p.Menu("mnuRelatorio_Fechamento_IcmsSpeedFiscal")
+            Dim tela = p.Tela("frmRelIcmsPisCofins_v2")
+            Dim imprimir = p.Ui(Function()
+                                    Programa.Controle(tela, "dtpReferencia").Text = "05/2032"
+                                    Return CType(Programa.Controle(tela, "btnImprimir"), Button)
+                                End Function)
+            Dim linhas = p.Relatorio(imprimir).Single().Rows.Cast(Of DataRow)().Where(Function(r) CStr(r("classe")) = "10 - Residencial Normal").ToList()
+            Assert.Equal("1 50", $"{linhas.Sum(Function(r) CDbl(r("consumidores")))} {linhas.Sum(Function(r) CDbl(r("diferido")))}")
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
+
     ' Conferência do Faturamento: a low-income and a residential unit with no kWh billed count in their class totals,
     ' beside the ones that billed some.
     <Fact>
