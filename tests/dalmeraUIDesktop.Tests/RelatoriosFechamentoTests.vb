@@ -118,6 +118,31 @@ Public Class RelatoriosFechamentoTests
         End Try
     End Sub
 
+    ' Receita Bandeiras: a processed month with no group A invoice exports its CBT file.
+    <Fact>
+    Public Sub ReceitaBandeiras_ExportaOXmlDeUmMesSemGrupoA()
+        Const limpa As String = "DELETE FROM `nf` WHERE `numnf` = 9091"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `flgst`, `grupo`, `ta`, `codclas`, `fase`, `itensserv`) VALUES " &
+            "(9091, '09/2032', 203209, 203209, 'P', 'B', '01B100', '9101', 'M', '030211009?160$;030212009?3.20$;')")
+        Dim arquivo = IO.Path.Combine(IO.Path.GetTempPath(), "cbt_9091.xml")
+        Try
+            IO.File.Delete(arquivo)
+            p.Menu("mnuRelatorio_Fechamento_ReceitaBandeiras")
+            Dim tela = p.Tela("frmRelReceitaBandeira")
+            p.Ui(Sub()
+                     CType(Programa.Controle(tela, "dtpMesAno"), DateTimePicker).Value = #9/1/2032#
+                     CType(Programa.Controle(tela, "cmdProcessar"), Button).PerformClick()
+                     Programa.Controle(tela, "txtArquivoXML").Text = arquivo
+                     CType(Programa.Controle(tela, "cmdExportaXML"), Button).PerformClick()
+                 End Sub)
+            Assert.Contains("<B1>3,20</B1>", IO.File.ReadAllText(arquivo))
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
+
     ' Conferência do Faturamento: a low-income and a residential unit with no kWh billed count in their class totals,
     ' beside the ones that billed some.
     <Fact>
