@@ -171,7 +171,7 @@ Public Class frmRelDivConvTax
         Dim repABD As New dalmera.BLL.Repositorio.repositorioAtualizaBancoDados
         Try
             sqlRota = ""
-            sqlRota = sqlRota & "SELECT Distinct cast(LEFT(F.rota,4) as decimal) as rotagrupo, COUNT(*) qtde  "
+            sqlRota = sqlRota & "SELECT Distinct LEFT(F.rota,4) as rotagrupo, COUNT(*) qtde  "
             sqlRota = sqlRota & " FROM uc_faturamento F WHERE 1=1 "
             If chk_grupoa.Checked = True And chk_grupob.Checked = False Then
                 sqlRota = sqlRota & " AND f.grupo  = 'A' "
@@ -243,11 +243,11 @@ Public Class frmRelDivConvTax
 
     Private Sub cmdArquivo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdArquivo.Click
         Try
+            If fbdTsee.ShowDialog() <> DialogResult.OK Then Exit Sub
             'PREENCHER O TXTARQUIVO
             NomeArquivo()
 
             Dim s As String
-            fbdTsee.ShowDialog()
             s = fbdTsee.SelectedPath & "\"
             txtArquivo.Text = s & istrNmArq & ".CSV"
         Catch ex As Exception
@@ -308,6 +308,10 @@ Public Class frmRelDivConvTax
                         FileClose(arqtxt)
                     End If
 
+                Else
+                    Me.Cursor = Cursors.Default
+                    MsgBox("Não há registros para o relatório escolhido!", MsgBoxStyle.Information, "Mensagem do Sistema")
+                    Exit Sub
                 End If
                 Me.Cursor = Cursors.Default
                 MsgBox("Arquivo gerado com sucesso!", MsgBoxStyle.Information, "Mensagem do Sistema")
@@ -1430,6 +1434,16 @@ Public Class frmRelDivConvTax
             ElseIf Me.cmbOpcoes.SelectedIndex = "2" Then
                 lstrsql = lstrsql & " AND (USUARIO_CADASTRO = '' OR USUARIO_CADASTRO IS NULL) "
                 lstrsql = lstrsql & " AND (USUARIO_ALTERACAO <> '' AND USUARIO_ALTERACAO IS NOT NULL) "
+            ElseIf Me.cmbOpcoes.SelectedIndex = "3" Then
+                lstrsql = lstrsql & " AND (USUARIO_CADASTRO = '' OR USUARIO_CADASTRO IS NULL) "
+                lstrsql = lstrsql & " AND (USUARIO_ALTERACAO = '' OR USUARIO_ALTERACAO IS NULL) "
+                lstrsql = lstrsql & " AND (USUARIO_REMOVIDO <> '' AND USUARIO_REMOVIDO IS NOT NULL) "
+                lstrsql = lstrsql & " AND (USUARIO_CANCELADO = '' OR USUARIO_CANCELADO IS NULL) "
+            ElseIf Me.cmbOpcoes.SelectedIndex = "4" Then
+                lstrsql = lstrsql & " AND (USUARIO_CADASTRO = '' OR USUARIO_CADASTRO IS NULL) "
+                lstrsql = lstrsql & " AND (USUARIO_ALTERACAO = '' OR USUARIO_ALTERACAO IS NULL) "
+                lstrsql = lstrsql & " AND (USUARIO_REMOVIDO = '' OR USUARIO_REMOVIDO IS NULL) "
+                lstrsql = lstrsql & " AND (USUARIO_CANCELADO <> '' AND USUARIO_CANCELADO IS NOT NULL) "
             End If
 
             If Me.txtZona.Text <> "" Then
