@@ -94,6 +94,29 @@ Public Class RelatoriosOutrosTests
         End Try
     End Sub
 
+    ' Em Abertos > Consumidores por Vencimento with a bank that has no movement type: the banks load and the
+    ' report lists that bank's units.
+    <Fact>
+    Public Sub ConsumidoresVencimento_BancoSemTipoDeMovimento()
+        Const limpa As String = "DELETE FROM `bancos` WHERE `ban_id` = 993; DELETE FROM `uc_faturamento` WHERE `id` = 993002"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `bancos` (`ban_id`, `nrbco`, `nmbco`, `tpmovto`) VALUES (993, '993', 'BANCO SEM TIPO', NULL); " &
+            "INSERT INTO `uc_faturamento` (`id`, `zona`, `livro`, `conta`, `nome`, `banco`, `diavenc`, `situacao`) VALUES (993002, '093', '01', '000002', 'UNIDADE DO BANCO 993', 993, 10, 'L')")
+        Try
+            p.Menu("mnuRelatorio_EmAbertos_ConsumidoresVencimento")
+            Dim tela = p.Tela("frmRelConsumVencto")
+            Dim emitir = p.Ui(Function()
+                                  Programa.Controle(tela, "txtMesAno").Text = "07/2031"
+                                  Return CType(Programa.Controle(tela, "cmdEmitir"), Button)
+                              End Function)
+            Dim linha = Relatorio(emitir).Rows.Cast(Of DataRow)().Single(Function(r) r("NOME").ToString() = "UNIDADE DO BANCO 993")
+            Assert.Equal("993 - BANCO SEM TIPO", linha("NM_BANCO"))
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
+
     ' Estatística de Operação by issue date: the invoices issued in the chosen months.
     <Fact>
     Public Sub EstatisticaOperacao_PorDataDeEmissao()
