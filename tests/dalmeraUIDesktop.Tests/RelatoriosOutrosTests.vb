@@ -117,6 +117,34 @@ Public Class RelatoriosOutrosTests
         End Try
     End Sub
 
+    ' Serviços > Convênios, Diversos e Taxas by route: the route keeps its leading zero, so the checked route's
+    ' agreements are listed.
+    <Fact>
+    Public Sub ConveniosDiversosTaxas_RotaComZeroAEsquerda()
+        Const limpa As String = "DELETE FROM `convenios` WHERE `cons_id` = 993001; DELETE FROM `uc_faturamento` WHERE `id` = 993001; DELETE FROM `consum` WHERE `consreg` = 993001"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `consum` (`consreg`, `nome`) VALUES (993001, 'CONSUMIDOR DA ROTA 0930'); " &
+            "INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `conta`, `grupo`, `clas`, `fase`, `rota`, `rotagrupo`) VALUES (993001, 993001, 993001, '093', '01', '000001', 'B', '9100', 'M', '09300010', '0930'); " &
+            "INSERT INTO `convenios` (`zona`, `livro`, `conta`, `cons_id`, `unid_id`, `convenio`, `valor`, `ref`, `sit`, `dt_ini`, `dt_fim`) VALUES ('093', '01', '000001', 993001, 993001, '9030000093', 15, '07/2031', 'NOVO', '2031-07-01', '2031-07-31')")
+        Try
+            p.Menu("mnuRelatorio_Servicos_ConveniosDiversos")
+            Dim tela = p.Tela("frmRelDivConvTax")
+            Dim gerar = p.Ui(Function()
+                                 CType(Programa.Controle(tela, "dtpIni"), DateTimePicker).Value = #7/1/2031#
+                                 CType(Programa.Controle(tela, "dtpFim"), DateTimePicker).Value = #7/31/2031#
+                                 CType(Programa.Controle(tela, "cmbTipo"), ComboBox).SelectedIndex = 1
+                                 CType(Programa.Controle(tela, "chkporrota"), CheckBox).CheckState = CheckState.Checked
+                                 CType(Programa.Controle(tela, "LVRota"), ListView).Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = "0930").Checked = True
+                                 Return CType(Programa.Controle(tela, "cmdGerar"), Button)
+                             End Function)
+            Dim linha = Relatorio(gerar).Rows.Cast(Of DataRow)().Single()
+            Assert.Equal("093.01.000001 15,00", $"{linha("ZLC")} {linha("VALOR")}")
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
+
     ' Estatística de Operação by issue date: the invoices issued in the chosen months.
     <Fact>
     Public Sub EstatisticaOperacao_PorDataDeEmissao()
