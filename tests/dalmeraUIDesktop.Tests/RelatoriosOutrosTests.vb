@@ -145,6 +145,35 @@ Public Class RelatoriosOutrosTests
         End Try
     End Sub
 
+    ' Outros > Diversos exports an item of 12,50 as 12,50 (its work table keeps the amount as 12.5).
+    <Fact>
+    Public Sub Diversos_ExportaValorComCentavos()
+        Const limpa As String = "DELETE FROM `nf` WHERE `numnf` = 9061; DELETE FROM `codigos` WHERE `num` = '9080000093'"
+        Dim arquivo = IO.Path.Combine(IO.Path.GetTempPath(), "diversos_9061.csv")
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `codigos` (`num`, `descri`) VALUES ('9080000093', 'DEBITO DE TESTE'); " &
+            "INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `zona`, `livro`, `conta`, `codclas`, `flgst`, `itensserv`) VALUES (9061, '07/2031', 203107, '093', '01', '000001', '9100', '', '9080000093?12.50$;')")
+        Try
+            p.Menu("mnuRelatorio_Outros_Diversos")
+            Dim tela = p.Tela("frmRelDiversos")
+            p.Ui(Sub()
+                     Dim diversos = CType(Programa.Controle(tela, "cmbDiversos"), ComboBox)
+                     diversos.SelectedIndex = diversos.FindString("9080000093")
+                     CType(Programa.Controle(tela, "opbFaturado"), RadioButton).Checked = True
+                     CType(Programa.Controle(tela, "dtpInicial"), DateTimePicker).Value = #7/1/2031#
+                     CType(Programa.Controle(tela, "dtpFinal"), DateTimePicker).Value = #7/31/2031#
+                     CType(Programa.Controle(tela, "cmdProcessar"), Button).PerformClick()
+                     Programa.Controle(tela, "txtArq").Text = arquivo
+                     CType(Programa.Controle(tela, "cmdExporta"), Button).PerformClick()
+                 End Sub)
+            Assert.Equal("093.01.000001;;07/2031;12,50;", IO.File.ReadAllText(arquivo).Trim())
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar(limpa)
+            IO.File.Delete(arquivo)
+        End Try
+    End Sub
+
     ' Estatística de Operação by issue date: the invoices issued in the chosen months.
     <Fact>
     Public Sub EstatisticaOperacao_PorDataDeEmissao()
