@@ -94,6 +94,31 @@ Public Class RelatoriosOutrosTests
         End Try
     End Sub
 
+    ' Atendimento Comercial > Reaviso/Corte > Relatório de Controle de Reavisos printed twice from one window lists each notice once.
+    <Fact>
+    Public Sub ControleReavisos_ImprimirDeNovoListaUmaVez()
+        Const limpa As String = "DELETE FROM `concorte` WHERE `numnf` = 9061"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `concorte` (`zona`, `livro`, `conta`, `numnf`, `mesano`, `valor`, `datavenc`, `datareav`, `sit`, `ta`) VALUES " &
+            "('931', '01', '000931', 9061, '06/2031', 10, '2031-07-05', '2031-07-10', 'R', '01B100')")
+        Try
+            p.Menu("mnuAtendimentoComercial_ReavisoCorte_RelatorioControleReavisos")
+            Dim tela = p.Tela("frmRelReavisos")
+            Dim imprimir = p.Ui(Function()
+                                    CType(Programa.Controle(tela, "opbReaviso"), RadioButton).Checked = True
+                                    CType(Programa.Controle(tela, "dtpFinal"), DateTimePicker).Value = #7/31/2031#
+                                    Return CType(Programa.Controle(tela, "cmdImprimir"), Button)
+                                End Function)
+            For vez As Integer = 1 To 2
+                Dim linhas = p.Relatorio(imprimir).Single(Function(t) t.TableName = "REL_REAVISO_CORTADOS").Rows.Cast(Of DataRow)()
+                Assert.Single(linhas.Where(Function(r) $"{r("FATURA")}" = "9061"))
+            Next
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
+
     ' Em Abertos > Consumidores por Vencimento with a bank that has no movement type: the banks load and the
     ' report lists that bank's units.
     <Fact>
