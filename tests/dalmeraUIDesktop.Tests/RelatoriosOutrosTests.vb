@@ -119,6 +119,32 @@ Public Class RelatoriosOutrosTests
         End Try
     End Sub
 
+    ' Outros > Medidores lists only the meters of the chosen routes and groups.
+    <Fact>
+    Public Sub Medidores_SoAsRotasEOsGruposEscolhidos()
+        Const limpa As String = "DELETE FROM `uc_faturamento` WHERE `zona` = '961'"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `uc_faturamento` (`zona`, `livro`, `conta`, `rota`, `num`, `grupo`, `situacao`, `clas`, `data_ligacao`, `data_entrada`) VALUES " &
+            "('961', '01', '000001', '01030001', 'M1', 'B', 'L', '9101', '2020-01-01', '2020-01-01'), ('961', '01', '000002', '01050002', 'M2', 'B', 'L', '9101', '2020-01-01', '2020-01-01'), " &
+            "('961', '01', '000003', '01030003', 'M3', 'A', 'L', '4100', '2020-01-01', '2020-01-01')")
+        Try
+            p.Menu("mnuRelatorio_Outros_Medidores")
+            Dim tela = p.Tela("frmRelMedidores")
+            Dim emitir = p.Ui(Function()
+                                  CType(Programa.Controle(tela, "cmbRotaIni"), ComboBox).SelectedIndex = 3
+                                  CType(Programa.Controle(tela, "cmbRotaFim"), ComboBox).SelectedIndex = 3
+                                  CType(Programa.Controle(tela, "chkGrupoA"), CheckBox).Checked = False
+                                  CType(Programa.Controle(tela, "opbAnalitico"), RadioButton).Checked = True
+                                  Return CType(Programa.Controle(tela, "cmdEmitir"), Button)
+                              End Function)
+            Dim contas = p.Relatorio(emitir).Single(Function(t) t.TableName = "REL_MEDIDORES").Rows.Cast(Of DataRow)().Where(Function(r) $"{r("ZONA")}" = "961").Select(Function(r) $"{r("CONTA")}")
+            Assert.Equal({"000001"}, contas)
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
+
     ' Em Abertos > Consumidores por Vencimento with a bank that has no movement type: the banks load and the
     ' report lists that bank's units.
     <Fact>
