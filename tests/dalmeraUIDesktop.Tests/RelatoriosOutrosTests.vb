@@ -145,6 +145,28 @@ Public Class RelatoriosOutrosTests
         End Try
     End Sub
 
+    ' Cadastros > Medição > Imprime Ficha UC BT prints the units of the transformers chosen while a type list is empty.
+    <Fact>
+    Public Sub FichaLevantamento_ImprimeComListaDeTiposVazia()
+        Const limpa As String = "DELETE FROM `uc_faturamento` WHERE `zona` = '962'"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `uc_faturamento` (`zona`, `livro`, `conta`, `instal`, `insc`) VALUES ('962', '01', '000001', '9621', '9621')")
+        Try
+            p.Menu("mnuCadastros_Medicao_ImprimeFichaUCBT")
+            Dim tela = p.Tela("frmRelatorioMedidoresLevantamento")
+            Dim imprimir = p.Ui(Function()
+                                    Programa.Controle(tela, "_txtIdTransformador_0").Text = "9621"
+                                    Programa.Controle(tela, "_txtIdTransformador_1").Text = "9621"
+                                    Return CType(Programa.Controle(tela, "cmdImprimir"), Button)
+                                End Function)
+            Dim linha = p.Relatorio(imprimir).Single(Function(t) t.TableName = "REL_MEDIDORES_LEVANTAMENTO").Rows.Cast(Of DataRow)().Single()
+            Assert.Equal("962 000001", $"{linha("ZONA")} {linha("CONTA")}")
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
+
     ' Em Abertos > Consumidores por Vencimento with a bank that has no movement type: the banks load and the
     ' report lists that bank's units.
     <Fact>
