@@ -167,6 +167,35 @@ Public Class RelatoriosOutrosTests
         End Try
     End Sub
 
+    ' Outros > PEE Período with only Residencial Bx.Renda checked lists only the low-income units.
+    <Fact>
+    Public Sub PeePeriodo_SoABaixaRendaMarcada()
+        Const limpa As String = "DELETE FROM `nf` WHERE `numnf` IN (9081, 9082); DELETE FROM `uc_faturamento` WHERE `id` IN (980001, 980002)"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `uc_faturamento` (`id`, `zona`, `livro`, `conta`, `clas`, `situacao`) VALUES (980001, '981', '01', '000001', '9102', 'L'), (980002, '981', '01', '000002', '4100', 'L'); " &
+            "INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `unid_id`, `zona`, `livro`, `conta`, `grupo`, `codclas`, `itensserv`) VALUES " &
+            "(9081, '07/2031', 203107, 980001, '981', '01', '000001', 'B', '9102', ''), (9082, '07/2031', 203107, 980002, '981', '01', '000002', 'B', '4100', '')")
+        Try
+            p.Menu("mnuRelatorio_Outros_PEE_Periodo")
+            Dim tela = p.Tela("frmRelPeePeriodo")
+            Dim contas = p.Ui(Function()
+                                  CType(Programa.Controle(tela, "dtpIni"), DateTimePicker).Value = #7/1/2031#
+                                  CType(Programa.Controle(tela, "dtpFim"), DateTimePicker).Value = #7/31/2031#
+                                  Dim classes = CType(Programa.Controle(tela, "lsvClasses"), ListView)
+                                  For Each classe As ListViewItem In classes.Items
+                                      classe.Checked = classe.Text = "Residencial Bx.Renda"
+                                  Next
+                                  CType(Programa.Controle(tela, "cmdProcessar"), Button).PerformClick()
+                                  Dim grade As Object = Programa.Controle(tela, "mfgDados")
+                                  Return Enumerable.Range(1, grade.Rows - 1).Select(Function(r) CStr(grade.get_TextMatrix(r, 1))).Where(Function(c) c.StartsWith("981.")).ToList()
+                              End Function)
+            Assert.Equal({"981.01.000001"}, contas)
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
+
     ' Em Abertos > Consumidores por Vencimento with a bank that has no movement type: the banks load and the
     ' report lists that bank's units.
     <Fact>
