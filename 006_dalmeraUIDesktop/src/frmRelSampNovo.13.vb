@@ -163,8 +163,7 @@ Partial Friend Class frmRelSampNovo
                 ' The text "yyyyMM" is converted implicitly to an Integer, for example 202403.
                 lintAno_Mes = VB6.Format(dtpMesAno.Value, "yyyyMM")
                 ' Sequencia is passed ByRef and incremented by the insert, but every row sets it
-                ' explicitly. This keeps rows 1..19 at fixed numbers even when an earlier insert
-                ' fails and skips its increment.
+                ' explicitly, so the rows are numbered 1..19.
                 lshtSequencia = 1
                 '01 - Energ. Injet. pela MMGD/MM(Total) - 3.3.2.7.2.2
                 InsertSampExportacaoBE(lintAno_Mes, lshtSequencia, GetFluxosBalancoEnergetico("D"), GetModalidadesBalancoEnergetico("EI"), GetCaracteristicasBalancoEnergetico("ENERG_INJ_TOT"), GetDetalheBalancoEnergetico("EM"), ldblENERG_INJ_TOT)
