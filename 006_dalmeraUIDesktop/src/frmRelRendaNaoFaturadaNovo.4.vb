@@ -257,10 +257,10 @@ Partial Friend Class frmRelRendaNaoFaturadaNovo
 
     Private Sub cmdArquivo_Click(sender As Object, e As EventArgs) Handles cmdArquivo.Click
         Try
-            ' NomeArquivo runs first because it sets istrNmArq, which names the file placed in the
-            ' chosen folder.
-            Call NomeArquivo()
+            ' NomeArquivo runs only once a folder is chosen: it sets istrNmArq, which names the
+            ' file placed there, and rewrites txtArquivo, which Cancel keeps as it was.
             If fbdTsee.ShowDialog() = DialogResult.OK Then
+                Call NomeArquivo()
                 Dim lstrCaminho As String = fbdTsee.SelectedPath & "\"
                 txtArquivo.Text = lstrCaminho & istrNmArq & ".XLS"
             End If
