@@ -13,7 +13,6 @@ Partial Friend Class frmRelDuplicidadePagto
         Try
 
             Dim dolNF As Double
-            Dim intAnoMes As Integer
             Dim strAnoMes As String
             Dim dolValor As Double
             Dim strItensServ As String
@@ -101,9 +100,6 @@ Partial Friend Class frmRelDuplicidadePagto
                     strConta = Trim(IIf(IsDBNull(linha("conta")), "", linha("conta")))
                     dolNF = IIf(IsDBNull(linha("nf")), 0, linha("nf"))
                     strAnoMes = Trim(IIf(IsDBNull(linha("mesano")), "", linha("mesano")))
-                    ' Right 4 plus Left 2 reorders an "MM/yyyy" or "MMyyyy" text into yyyyMM. A
-                    ' blank mesano gives 0.
-                    intAnoMes = CInt(Val(Microsoft.VisualBasic.Right(strAnoMes, 4) & Microsoft.VisualBasic.Left(strAnoMes, 2)))
                     ' NULL dates fall back to a fixed string, so the movement date is never empty.
                     datEmissao = IIf(IsDBNull(linha("dataemis")), "1900-01-01", linha("dataemis"))
                     datDevolucao = IIf(IsDBNull(linha("datadevol")), "1900-01-01", linha("datadevol"))
@@ -213,7 +209,6 @@ Partial Friend Class frmRelDuplicidadePagto
                     intUnid_Id = IIf(IsDBNull(linha("unid_id")), 0, linha("unid_id"))
                     dolNF = IIf(IsDBNull(linha("numnf")), 0, linha("numnf"))
                     strAnoMes = Trim(IIf(IsDBNull(linha("mesano")), "", linha("mesano")))
-                    intAnoMes = CInt(Val(Microsoft.VisualBasic.Right(strAnoMes, 4) & Microsoft.VisualBasic.Left(strAnoMes, 2)))
                     strItensServ = Trim(IIf(IsDBNull(linha("itensserv")), "", linha("itensserv")))
                     datEmissao = IIf(IsDBNull(linha("dataem")), "1900-01-01", linha("dataem"))
                     strGrupo = Trim(IIf(IsDBNull(linha("grupo")), "", linha("grupo")))
@@ -306,7 +301,6 @@ Partial Friend Class frmRelDuplicidadePagto
                     intUnid_Id = IIf(IsDBNull(linha("unid_id")), 0, linha("unid_id"))
                     dolNF = IIf(IsDBNull(linha("numnf")), 0, linha("numnf"))
                     strAnoMes = Trim(IIf(IsDBNull(linha("mesano")), "", linha("mesano")))
-                    intAnoMes = CInt(Val(Microsoft.VisualBasic.Right(strAnoMes, 4) & Microsoft.VisualBasic.Left(strAnoMes, 2)))
                     strItensServ = Trim(IIf(IsDBNull(linha("itensserv")), "", linha("itensserv")))
                     datPagto = IIf(IsDBNull(linha("datapag")), "1900-01-01", linha("datapag"))
                     strGrupo = Trim(IIf(IsDBNull(linha("grupo")), "", linha("grupo")))
@@ -401,7 +395,6 @@ Partial Friend Class frmRelDuplicidadePagto
                     intUnid_Id = IIf(IsDBNull(linha("unid_id")), 0, linha("unid_id"))
                     dolNF = IIf(IsDBNull(linha("numnf")), 0, linha("numnf"))
                     strAnoMes = Trim(IIf(IsDBNull(linha("mesano")), "", linha("mesano")))
-                    intAnoMes = CInt(Val(Microsoft.VisualBasic.Right(strAnoMes, 4) & Microsoft.VisualBasic.Left(strAnoMes, 2)))
                     strItensServ = Trim(IIf(IsDBNull(linha("itensserv")), "", linha("itensserv")))
                     datEmissao = IIf(IsDBNull(linha("dataem")), "1900-01-01", linha("dataem"))
                     strGrupo = Trim(IIf(IsDBNull(linha("grupo")), "", linha("grupo")))
