@@ -149,13 +149,12 @@ Public Class frmRelConsumoMedia
                 ' SetDataSource will not bind the rows.
                 ds.Tables(0).TableName = "REL_CONS_ABX_ACM_MEDIA"
 
+                rpt.Dispose()
                 ' With no rows the report is never built and the viewer is not opened.
                 If ds.Tables(0).Rows.Count = 0 Then
                     MessageBox.Show("Não há registros para o relatório escolhido! ", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    rpt.Dispose()
                     Exit Sub
                 Else
-                    rpt.Dispose()
                     rpt = New rptRelConsumoAbxAcmMedia
                     rpt.SetDataSource(ds)
 
