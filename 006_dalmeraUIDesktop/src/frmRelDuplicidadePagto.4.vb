@@ -40,8 +40,8 @@ Partial Friend Class frmRelDuplicidadePagto
 
             Me.Cursor = Cursors.WaitCursor
 
-            ' Called with False here and with True only at the end of the Try, after all passes
-            ' finish.
+            ' Called with False here and with True at the end of the Try, after all passes
+            ' finish, or in the Catch after an error.
             LigDes(False, False)
 
             GravarSaldoAnterior(1)
