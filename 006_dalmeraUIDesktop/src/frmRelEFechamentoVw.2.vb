@@ -350,7 +350,7 @@ Partial Public Class frmRelEFechamentoVw
                 With dialArqOpen
                     .DefaultExt = "CSV"
                     .Filter = .DefaultExt & "(*." & .DefaultExt & ")|*." & .DefaultExt
-                    If Trim(txtArq.Text) <> "" And InStr(txtArq.Text, "\") > 0 Then
+                    If InStr(txtArq.Text, "\") > 0 Then
                         ' Same reversal trick: the folder of the current target, with its trailing
                         ' backslash, is reused for the suggested file name.
                         .FileName = StrReverse(Mid(StrReverse(txtArq.Text), InStr(StrReverse(txtArq.Text), "\"))) & lstrNomeArq & "." & .DefaultExt
