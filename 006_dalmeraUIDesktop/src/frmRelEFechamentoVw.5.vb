@@ -55,8 +55,8 @@ Partial Public Class frmRelEFechamentoVw
         Dim iarrGruposTarifa(8) As String
         Dim iarrGruposClasses(8) As String
         ' Row index 1-14 matches istrClienteTotal, which supplies the class label for each output
-        ' line. Column 1 holds the filter used in the Group A pass. Column 2 is read only in the Group
-        ' B pass, and only for rows with no column 1 entry. Row 0 is unused, as are rows 0 of
+        ' line. Column 1 holds the filter of the Group A pass, column 2 that of the Group B
+        ' pass, which reads only rows with no column 1 entry. Row 0 is unused, as are rows 0 of
         ' istrClienteTotal.
         Dim istrClasseTarifa(14, 2) As String
         Dim istrClienteTotal(14) As String
@@ -172,10 +172,9 @@ Partial Public Class frmRelEFechamentoVw
 
             Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 0, 14, " Grupo B ")
             For mIntFila = 1 To 14 '14 classes por grupo
-                ' The Group B pass takes column 1 when it is filled and column 2 otherwise, but
-                ' only column 2 rows are queried, as column 1 rows were written by the Group A
-                ' pass. If a row had neither, mbytIndice would keep
-                ' the previous row's value.
+                ' The Group B pass queries only the rows with a filter in column 2; the column 1
+                ' rows were written by the Group A pass. If a row had neither, mbytIndice would
+                ' keep the previous row's value.
                 If istrClasseTarifa(mIntFila, 1) <> "" Then
                     mbytIndice = 1
                 ElseIf istrClasseTarifa(mIntFila, 2) <> "" Then
