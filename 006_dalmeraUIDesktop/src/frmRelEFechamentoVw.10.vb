@@ -342,10 +342,10 @@ Partial Public Class frmRelEFechamentoVw
 
             ' The per-class blocks follow, each as members, then non-members, then the combined
             ' total. The class is picked by inclusive classe ranges: residential 9000–9999,
-            ' industrial up to 3999, commercial 4000–4999, rural 5000–5999, public authority
+            ' industrial 1–3999, commercial 4000–4999, rural 5000–5999, public authority
             ' 6000–6399, public lighting 6400–6499, public service 7000–7999 and own consumption
             ' 8000–8999. The ranges do not overlap, so a consumer lands in at most one class, and
-            ' codes from 6500 to 6999 fall in none. Imprime runs in block order, so the order of
+            ' codes 0 and 6500 to 6999 fall in none. Imprime runs in block order, so the order of
             ' these blocks is the order of the sections on the report.
             If cmbTipo.SelectedIndex = 1 Or cmbTipo.SelectedIndex = 0 Then
                 If iblnTotalizado = False Then
