@@ -253,7 +253,8 @@ Partial Public Class frmRelEFechamento
                                 End If
 
                                 ' Billed kWh is the sum of the flat quantity and the three
-                                ' time-of-use quantities. BETWEEN makes both band ends inclusive.
+                                ' time-of-use quantities. BETWEEN makes both band ends inclusive,
+                                ' but the cancelled pass leaves out zero, which counts as regular.
                                 lstrCOND = " classe = " & j & " AND (qkwh_fat+qkwh_fat_p+qkwh_fat_i+qkwh_fat_fp) BETWEEN " & lint_menor & " AND " & lint_maior & " " & IIf(k = 1, "AND (qkwh_fat+qkwh_fat_p+qkwh_fat_i+qkwh_fat_fp) < 0 ", "")
                                 ' The extra classe column and grouping give one row per group and
                                 ' class code within the band.
