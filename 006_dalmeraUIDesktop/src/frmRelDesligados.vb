@@ -537,9 +537,9 @@ TrataErroLabel:
                 consumo = BuscaConsumo(grupo, cliente_id, VB6.Format(dtpMesAno.Value, "mm/yyyy"), unidade_id, 0, "")
                 ' The limits are inclusive and apply only to the phase whose box is checked. With
                 ' the default 30 for monophase, consumption 30 is listed and 31 is not. An empty
-                ' consumption counts as 0, so it always passes. An empty or non-numeric limit box
-                ' makes CDbl raise an error, which ends the routine at TrataErroLabel and keeps
-                ' the rows inserted so far.
+                ' consumption counts as 0, so it always passes. A limit box is read only for a
+                ' unit of its checked phase; if it is empty or non-numeric, CDbl raises an error,
+                ' which ends the routine at TrataErroLabel and keeps the rows inserted so far.
                 If ((chkMonofasico.CheckState = CheckState.Checked AndAlso fase = "M" AndAlso CDbl(IIf(consumo = vbNullString, 0, consumo)) <= CDbl(txtQtdM.Text)) Or _
                     (chkBifasico.CheckState = CheckState.Checked AndAlso fase = "B" AndAlso CDbl(IIf(consumo = vbNullString, 0, consumo)) <= CDbl(txtQtdB.Text)) Or _
                     (chkTrifasico.CheckState = CheckState.Checked AndAlso fase = "T" AndAlso CDbl(IIf(consumo = vbNullString, 0, consumo)) <= CDbl(txtQtdT.Text))) Then
