@@ -1410,7 +1410,6 @@ Friend Class frmRelEstOperacao
         Dim strSql As String
 
         Dim dr As DataRow
-        Dim LImagem As Byte() = Me.LImagem
 
         Try
 
