@@ -920,7 +920,7 @@ Public Class frmRelMovimentacaoMicrogeracao
 
                 For Each ListDataRow As DataRow In dtLista.Rows
 
-                    ' Rows whose prefix is NULL are skipped, so the list holds numbers only.
+                    ' Rows whose prefix is NULL are skipped.
                     If IsDBNull(ListDataRow("rotagrupo")) = False Then
                         lviItem = LVRota.Items.Add(IIf(IsDBNull(ListDataRow("rotagrupo")), "", ListDataRow("rotagrupo")))
                     End If
