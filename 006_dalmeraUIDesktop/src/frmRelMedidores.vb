@@ -672,7 +672,7 @@ Friend Class frmRelMedidores
   End Function
 
   ''' <summary>
-  ''' Called from Load. It creates both auxiliary tables when missing and clears this computer's earlier rows.
+  ''' Called from Load. It creates both auxiliary tables when missing; RelMedidores clears this computer's rows.
   ''' Their columns must match the INSERTs in RelMedidores and the columns read in lPrint and the
   ''' export.
   ''' </summary>
@@ -720,9 +720,6 @@ Friend Class frmRelMedidores
       objExecAtualizacaoBancoDados.QUERY_NAME = strSql
       repositorioExecAtualizacaoBancoDados.Consultar(objExecAtualizacaoBancoDados)
 
-      objExecAtualizacaoBancoDados.QUERY_NAME = "DELETE FROM `AUX_MEDIDORES` WHERE `nomemaquina` = """ & My.Computer.Name & """ "
-      repositorioExecAtualizacaoBancoDados.Execute(objExecAtualizacaoBancoDados)
-
       strSql = ""
       strSql = strSql & "CREATE TABLE IF NOT EXISTS `AUX_MEDIDORES_TOTAL` (" & vbCrLf
       strSql = strSql & "  `NOMEMAQUINA` varchar(255) default NULL," & vbCrLf
@@ -737,9 +734,6 @@ Friend Class frmRelMedidores
 
       objExecAtualizacaoBancoDados.QUERY_NAME = strSql
       repositorioExecAtualizacaoBancoDados.Consultar(objExecAtualizacaoBancoDados)
-
-      objExecAtualizacaoBancoDados.QUERY_NAME = "DELETE FROM `AUX_MEDIDORES_TOTAL` WHERE `nomemaquina` = """ & My.Computer.Name & """ "
-      repositorioExecAtualizacaoBancoDados.Execute(objExecAtualizacaoBancoDados)
 
     Catch ex As Exception
       MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: sCriaTabelaAuxiliar", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
