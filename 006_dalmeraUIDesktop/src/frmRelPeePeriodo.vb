@@ -391,7 +391,7 @@ Friend Class frmRelPeePeriodo
                 .Items(.Items.Count - 1).SubItems.Add(" `codclas` BETWEEN 8000 AND 8999")
 
                 ' Runs the check handler once for item 1, passing its current state as the new
-                ' state, so the other items follow it.
+                ' state. Item 1 is not "Marcar Todas", so no other item changes.
                 lsvClasses_ItemCheck(lsvClasses, New System.Windows.Forms.ItemCheckEventArgs(.Items(1).Index,
                       CheckState.Indeterminate, CType(.Items(1).Checked, CheckState)))
             End With
