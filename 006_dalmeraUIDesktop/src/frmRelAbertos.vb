@@ -307,8 +307,6 @@ Friend Class frmRelAbertos
 						' so reordering that list changes this test.
 						If Trim(.Items.Item(vAux).Text) = "Industrial" And .Items.Item(2).Checked = False Then
 							sAuxicondi = " AND `nf`.`codclas` <> ""0100"" AND"
-						ElseIf Trim(.Items.Item(vAux).Text) = "Industrial" Then
-							sAuxicondi = "    "
 						End If
 					End If
 				Next vAux
