@@ -37,8 +37,8 @@ Public Class frmRelFaturasCanceladas
     End Sub
 
     ''' <summary>
-    ''' Builds the cancelled-invoice table and shows it in the viewer. Any exception is swallowed
-    ''' here, so callers never see it.
+    ''' Builds the cancelled-invoice table and shows it in the viewer. Any exception ends here with
+    ''' a generic error message, so callers never see it.
     ''' </summary>
     Private Sub lPrint()
         Try
