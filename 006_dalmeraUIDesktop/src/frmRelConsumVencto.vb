@@ -199,13 +199,7 @@ Partial Friend Class frmRelConsumVencto
     ''' </summary>
     Private Sub frmRelConsumVencto_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         Try
-            Dim Qry As String
-
-            Qry = ""
-            Qry += "DELETE FROM AUX_LANCTO_VENCTO WHERE nm_usuario=" & Chr(34) & My.Computer.Name & Chr(34)
-
-            objExecAtualizaBancoDados.QUERY_NAME = Qry
-            repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
+            BLL.Repositorio.repositorioBase.Executar("DELETE FROM AUX_LANCTO_VENCTO WHERE nm_usuario = @maquina", New With {.maquina = My.Computer.Name})
 
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: frmRelConsumVencto_FormClosed", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)

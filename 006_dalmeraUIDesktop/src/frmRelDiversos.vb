@@ -558,8 +558,7 @@ Friend Class frmRelDiversos
 
         Try
             ' Removes this machine's rows from AUX_DIVERSOS when the form closes.
-            objExecAtualizaBancoDados.QUERY_NAME = "DELETE FROM `AUX_DIVERSOS` WHERE `nomemaquina` = """ & My.Computer.Name & """; "
-            repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
+            BLL.Repositorio.repositorioBase.Executar("DELETE FROM `AUX_DIVERSOS` WHERE `nomemaquina` = @maquina", New With {.maquina = My.Computer.Name})
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: sCriaTabelaAuxiliar", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
@@ -603,8 +602,7 @@ Friend Class frmRelDiversos
             objExecAtualizaBancoDados.QUERY_NAME = sSql
             repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
-            objExecAtualizaBancoDados.QUERY_NAME = "DELETE FROM `AUX_DIVERSOS` WHERE `nomemaquina` = """ & My.Computer.Name & """; "
-            repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
+            BLL.Repositorio.repositorioBase.Executar("DELETE FROM `AUX_DIVERSOS` WHERE `nomemaquina` = @maquina", New With {.maquina = My.Computer.Name})
 
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: sCriaTabelaAuxiliar", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -332,16 +332,13 @@ Partial Friend Class frmRelInadimplencia_Covid
 
                     Next
 
-                    objAtualizaBancoDados.QUERY_NAME = "SELECT * FROM inadimplentes_Fatur WHERE Data = '" & VB6.Format(mfgFaturado.get_TextMatrix(0, i), "dd/mm/yyyy") & "'"
-                    dt1 = repositorioAtualizaBancoDados.Consultar(objAtualizaBancoDados)
-                    If dt1.Rows.Count = 0 Then
-                        xSQL = "INSERT INTO `inadimplentes_Fatur` SET "
-                        xSQL = xSQL + " `Data` = '" & VB6.Format(mfgFaturado.get_TextMatrix(0, i), "dd/mm/yyyy") & "'"
+                    Dim dia = New With {.data = VB6.Format(mfgFaturado.get_TextMatrix(0, i), "dd/mm/yyyy")}
+                    If BLL.Repositorio.repositorioBase.ConsultarTabela("SELECT * FROM inadimplentes_Fatur WHERE Data = @data", dia).Rows.Count = 0 Then
+                        xSQL = "INSERT INTO `inadimplentes_Fatur` SET `Data` = @data"
                         xSQL = xSQL + " ,`Residencial_fatu` = 0 ,`Residencial_Outros_fatu` = 0 ,`Industrial_fatu` = 0"
                         xSQL = xSQL + " ,`Comercial_fatu` = 0 ,`Rural_fatu` = 0 ,`Poder_Publico_fatu` = 0"
                         xSQL = xSQL + " ,`Iluminacao_Publica_fatu` = 0 ,`Servico_Publico_fatu` = 0 ,`Outros_fatu` = 0"
-                        objExecAtualizaBancoDados.QUERY_NAME = xSQL
-                        repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
+                        BLL.Repositorio.repositorioBase.Executar(xSQL, dia)
                     End If
 
                 Else

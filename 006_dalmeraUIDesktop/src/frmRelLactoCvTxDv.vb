@@ -624,8 +624,7 @@ Friend Class frmRelLactoCvTxDv
     Private Sub frmRelLactoCvTxDv_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Try
             ' Removes this machine's rows from the auxiliary table when the form closes.
-            objExecAtuatlizaBancoDados.QUERY_NAME = "DELETE FROM AUX_LANCTOSCVDVTX WHERE nomemaquina = " & SqlTexto(My.Computer.Name)
-            repositorioExecAtualizaBancoDados.Execute(objExecAtuatlizaBancoDados)
+            BLL.Repositorio.repositorioBase.Executar("DELETE FROM AUX_LANCTOSCVDVTX WHERE nomemaquina = @maquina", New With {.maquina = My.Computer.Name})
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: frmRelLactoCvTxDv_FormClosed", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -664,8 +663,7 @@ Friend Class frmRelLactoCvTxDv
             sSql = sSql & " )"
             objExecAtuatlizaBancoDados.QUERY_NAME = sSql
             repositorioExecAtualizaBancoDados.Execute(objExecAtuatlizaBancoDados)
-            objExecAtuatlizaBancoDados.QUERY_NAME = "DELETE FROM AUX_LANCTOSCVDVTX WHERE nomemaquina = " & SqlTexto(My.Computer.Name)
-            repositorioExecAtualizaBancoDados.Execute(objExecAtuatlizaBancoDados)
+            BLL.Repositorio.repositorioBase.Executar("DELETE FROM AUX_LANCTOSCVDVTX WHERE nomemaquina = @maquina", New With {.maquina = My.Computer.Name})
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: sCarregaTabelaAuxiliar", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

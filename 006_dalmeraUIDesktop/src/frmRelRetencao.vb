@@ -300,13 +300,9 @@ Partial Friend Class frmRelRetencao
 
     Private Sub frmRelRetencao_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Try
-            Dim sql As String
-            sql = ""
             ' The rows this workstation staged are removed whenever the form closes. The table
             ' stays, and the next Load ensures it exists through sCarregaTabelaAuxiliar.
-            sql = "DELETE FROM `AUX_REL_RETENCAO` WHERE `AUX_REL_RETENCAO`.`nm_usuario` = """ & My.Computer.Name & """ "
-            objAtualizaBancoDados.QUERY_NAME = sql
-            repositorioAtualizaBancoDados.Execute(objAtualizaBancoDados)
+            BLL.Repositorio.repositorioBase.Executar("DELETE FROM `AUX_REL_RETENCAO` WHERE `nm_usuario` = @maquina", New With {.maquina = My.Computer.Name})
 
         Catch ex As Exception
             MessageBox.Show(("Ocorreu o Erro: " & Err.Description & " - Rotina: sCarregaTabelaAuxiliar"), "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -431,10 +427,7 @@ Partial Friend Class frmRelRetencao
                 ds = New DataSet
 
                 '//Agora realizo a query do relatório
-                stt = ""
-                stt = "SELECT * FROM AUX_REL_RETENCAO WHERE nm_usuario = """ & My.Computer.Name & """ "
-                objAtualizaBancoDados.QUERY_NAME = stt
-                dttable = repositorioAtualizaBancoDados.Consultar(objAtualizaBancoDados)
+                dttable = BLL.Repositorio.repositorioBase.ConsultarTabela("SELECT * FROM AUX_REL_RETENCAO WHERE nm_usuario = @maquina", New With {.maquina = My.Computer.Name})
 
                 If dttable.Rows.Count > 0 Then
                     For Each dtrow As DataRow In dttable.Rows
