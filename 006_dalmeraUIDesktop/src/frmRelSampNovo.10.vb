@@ -636,23 +636,24 @@ Partial Class frmRelSampNovo
                                 vgrpGD(vqde, 2) = vgrupoTarifario
                                 vgrpGD(vqde, 3) = vgrupoTarifario
 
-                                ' Low-income band by billed kWh: up to 30 is band 0, 31-100 is
-                                ' band 1, 101-220 is band 2, above 220 is band 3. vc keeps the
-                                ' label for each band and vk counts invoices per band and per
-                                ' refaturado value.
-                                If vqkwh_fat <= 30 Then
+                                ' Low-income band by billed kWh without the cancellation sign, so a
+                                ' cancellation takes the band of the invoice it cancels: up to 30 is
+                                ' band 0, 31-100 band 1, 101-220 band 2, above 220 band 3. vc keeps
+                                ' the label for each band and vk nets invoices per band and per
+                                ' refaturado value (a cancellation counts -1).
+                                If vqkwh_fat * vativapass <= 30 Then
                                     vdssexo = 21
                                     vid_c = 0
                                     vc(vqde, vid_c) = valor5 & " 0 até 30"
-                                ElseIf vqkwh_fat > 30 And vqkwh_fat <= 100 Then
+                                ElseIf vqkwh_fat * vativapass > 30 And vqkwh_fat * vativapass <= 100 Then
                                     vdssexo = 22
                                     vid_c = 1
                                     vc(vqde, vid_c) = valor5 & " 31 até 100"
-                                ElseIf vqkwh_fat > 100 And vqkwh_fat <= 220 Then
+                                ElseIf vqkwh_fat * vativapass > 100 And vqkwh_fat * vativapass <= 220 Then
                                     vdssexo = 23
                                     vid_c = 2
                                     vc(vqde, vid_c) = valor5 & " 101 até 220"
-                                ElseIf vqkwh_fat > 220 Then
+                                ElseIf vqkwh_fat * vativapass > 220 Then
                                     vdssexo = 24
                                     vid_c = 3
                                     vc(vqde, vid_c) = valor5 & " acima de 220"
@@ -663,7 +664,7 @@ Partial Class frmRelSampNovo
                                 ' 0, 1 and 2 of vq, vv and br grow, and only rt(.,2), tp(.,2) and
                                 ' tn(.,2) grow. vk, vq, vv, br, rt, tp and tn are never reset
                                 ' inside the loop, so they are totals for the whole run.
-                                vk(vqde, vid_c) = vk(vqde, vid_c) + 1
+                                vk(vqde, vid_c) = vk(vqde, vid_c) + vativapass
                                 If vid_c >= 0 And vid_c <= 3 Then
                                     vq(vqde, 0) = vq(vqde, 0) + PIS(vqde, 0)
                                     vv(vqde, 0) = vv(vqde, 0) + COF(vqde, 0)
@@ -713,25 +714,25 @@ Partial Class frmRelSampNovo
                                 ' fractional amount between two ranges, such as 100.5, matches no
                                 ' branch and keeps the code and label set by the first banding
                                 ' above.
-                                If vqkwh_fat <= 30 Then
+                                If vqkwh_fat * vativapass <= 30 Then
                                     valor5 = valor5 & " 0 até 30"
                                     vdssexo = 11
-                                ElseIf vqkwh_fat > 30 And vqkwh_fat < 80 Then
+                                ElseIf vqkwh_fat * vativapass > 30 And vqkwh_fat * vativapass < 80 Then
                                     valor5 = valor5 & " 31 até 79"
                                     vdssexo = 12
-                                ElseIf vqkwh_fat >= 80 And vqkwh_fat <= 100 Then
+                                ElseIf vqkwh_fat * vativapass >= 80 And vqkwh_fat * vativapass <= 100 Then
                                     valor5 = valor5 & " 80 até 100"
                                     vdssexo = 13
-                                ElseIf vqkwh_fat >= 101 And vqkwh_fat <= 140 Then
+                                ElseIf vqkwh_fat * vativapass >= 101 And vqkwh_fat * vativapass <= 140 Then
                                     valor5 = "Bx.Renda 101 até 140"
                                     vdssexo = 15
-                                ElseIf vqkwh_fat >= 141 And vqkwh_fat <= 150 Then
+                                ElseIf vqkwh_fat * vativapass >= 141 And vqkwh_fat * vativapass <= 150 Then
                                     valor5 = "Bx.Renda 141 até 150"
                                     vdssexo = 16
-                                ElseIf vqkwh_fat >= 151 And vqkwh_fat <= 160 Then
+                                ElseIf vqkwh_fat * vativapass >= 151 And vqkwh_fat * vativapass <= 160 Then
                                     valor5 = "Bx.Renda 151 até 160"
                                     vdssexo = 17
-                                ElseIf vqkwh_fat > 160 Then
+                                ElseIf vqkwh_fat * vativapass > 160 Then
                                     valor5 = "Bx.Renda acima de 160"
                                     vdssexo = 23
                                 End If
@@ -1166,9 +1167,9 @@ Partial Class frmRelSampNovo
 
             dt = Nothing
 
-            ' Band summary: one row per refaturado value and band that had at least one low-income
-            ' invoice. ord_classe is 20 plus the band and receita is valor plus bandeira. Example:
-            ' 100.5 and 20 give 120.5.
+            ' Band summary: one row per refaturado value and band whose low-income invoice count, net
+            ' of cancellations, is above 0. ord_classe is 20 plus the band and receita is valor plus
+            ' bandeira. Example: 100.5 and 20 give 120.5.
             If vRetorno Then
                 For vptarif As Short = 0 To 1
 
