@@ -311,4 +311,23 @@ Public Class RelatoriosFechamentoTests
             repositorioBase.Executar(limpa)
         End Try
     End Sub
+
+    ' Samp, Baixa Renda: a 150 kWh invoice and its cancellation within the month leave no band row or amount of their
+    ' own; only the 50 kWh invoice's band is listed, with its own kWh and ICMS.
+    <Fact>
+    Public Sub SampBaixaRenda_CancelamentoNoMesAnulaAFatura()
+        Const limpa As String = "DELETE FROM `nf` WHERE `numnf` = 914100"
+        Const itens150 As String = "0302010090?30$;0302010091?70$;0302010092?50$;0302030009?5.50$;"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `unid_id`, `grupo`, `ta`, `codclas`, `flgst`, `datast`, `fase`, `itensserv`) " &
+                                 "VALUES (914100, '01/2031', 203012, 203101, 914031, 'B', '01B100', '9102', 'C', @datast, 'M', @itens)", New With {.datast = #1/15/2031#, .itens = itens150})
+        Try
+            Dim tabela = Samp("chkGrupoBx",
+                $"(914031, '01/2031', 203101, 203101, 914031, 'B', '01B100', '9102', '', 'M', 0, '{itens150}')",
+                "(914032, '01/2031', 203101, 203101, 914032, 'B', '01B100', '9102', '', 'M', 0, '0302010090?30$;0302010091?20$;0302030009?2.00$;')")
+            Assert.Equal({"Bx.Renda 31 até 100 1 20 2"}, tabela.Rows.Cast(Of DataRow)().Select(Function(r) $"{r("CLASSE")} {r("NCONS")} {r("KWH")} {r("ICMS")}"))
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
 End Class
