@@ -24,9 +24,9 @@ Partial Class frmFaturaporEmail
     ''' information box and returns without exporting.
     ''' </summary>
     Private Sub lPrint(ByVal vNomeRPT As String)
-        ' Starts as an untyped ReportDocument. Each branch replaces it with the typed report class
-        ' for its layout before SetDataSource, so the data set is bound to that layout's tables.
-        Dim ReportDocument As New ReportDocument
+        ' Starts as Nothing. Each branch sets it to the typed report class for its layout before
+        ' SetDataSource, so the data set is bound to that layout's tables.
+        Dim ReportDocument As ReportDocument = Nothing
         Dim lobjEFATURA As New dalmera.ENTIDADE.entidadeTempFatura
         Dim lobjRFATURA As New dalmera.BLL.Repositorio.repositorioTempFatura
 
@@ -1462,8 +1462,10 @@ Partial Class frmFaturaporEmail
             ' this run.
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: lprint", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            ReportDocument.Close()
-            ReportDocument.Dispose()
+            If ReportDocument IsNot Nothing Then
+                ReportDocument.Close()
+                ReportDocument.Dispose()
+            End If
         End Try
     End Sub
 
