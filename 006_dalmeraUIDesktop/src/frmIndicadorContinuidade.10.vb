@@ -199,18 +199,8 @@ Partial Friend Class frmIndicadorContinuidade
 
             ' Earlier charges of both codes for this reference are removed first, so reruns do
             ' not stack charges.
-            If vstrFlgRessarcimento = "S" Then
-                EntSobreTaxa.ZONA = astrZona
-                EntSobreTaxa.LIVRO = astrLivro
-                EntSobreTaxa.CONTA = astrConta
-                EntSobreTaxa.REFERENCIA = astrMesAno
-                For Each lstrCodigoExcluir As String In New String() {"9070000033", "9070000036"}
-                    EntSobreTaxa.CODIGO = lstrCodigoExcluir
-                    If Not lDelete(EntSobreTaxa) Then
-                        MessageBox.Show("Sobre Taxa não pode ser excluido!", "Confirmação de Alteração", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                        Exit Sub
-                    End If
-                Next
+            If vstrFlgRessarcimento = "S" AndAlso Not lDeleteSobreTaxas(astrZona, astrLivro, astrConta, astrMesAno, "9070000033", "9070000036") Then
+                Exit Sub
             End If
 
             ldblTruncado = 0

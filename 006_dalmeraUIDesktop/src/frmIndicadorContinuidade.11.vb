@@ -245,18 +245,8 @@ Partial Friend Class frmIndicadorContinuidade
             End If
 
             ' Removes earlier credits of both codes for this account and reference first.
-            If vstrFlgRessarcimento = "S" Then
-                entSoTaxa.ZONA = astrZona
-                entSoTaxa.LIVRO = astrLivro
-                entSoTaxa.CONTA = astrConta
-                entSoTaxa.REFERENCIA = astrMesAno
-                For Each vstrCodigoExcluir As String In New String() {"9070000032", "9070000035"}
-                    entSoTaxa.CODIGO = vstrCodigoExcluir
-                    If lDelete(entSoTaxa) = False Then
-                        MessageBox.Show("Sobre Taxa não pode ser excluido!", "Confirmação de Alteração", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                        Exit Sub
-                    End If
-                Next
+            If vstrFlgRessarcimento = "S" AndAlso Not lDeleteSobreTaxas(astrZona, astrLivro, astrConta, astrMesAno, "9070000032", "9070000035") Then
+                Exit Sub
             End If
 
             vdblValorSoTaxa = 0
@@ -486,18 +476,8 @@ Partial Friend Class frmIndicadorContinuidade
                 Exit Sub
             End If
 
-            If vstrFlgRessarcimento = "S" Then
-                entSoTaxa.ZONA = astrZona
-                entSoTaxa.LIVRO = astrLivro
-                entSoTaxa.CONTA = astrConta
-                entSoTaxa.REFERENCIA = astrMesAno
-                For Each vstrCodigoExcluir As String In New String() {"9070000032", "9070000035"}
-                    entSoTaxa.CODIGO = vstrCodigoExcluir
-                    If lDelete(entSoTaxa) = False Then
-                        MessageBox.Show("Sobre Taxa não pode ser excluido!", "Confirmação de Alteração", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                        Exit Sub
-                    End If
-                Next
+            If vstrFlgRessarcimento = "S" AndAlso Not lDeleteSobreTaxas(astrZona, astrLivro, astrConta, astrMesAno, "9070000032", "9070000035") Then
+                Exit Sub
             End If
 
             vdblValorSoTaxa = 0

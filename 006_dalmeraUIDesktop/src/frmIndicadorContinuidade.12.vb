@@ -250,6 +250,23 @@ Partial Class frmIndicadorContinuidade
             Return False
         End Try
     End Function
+
+    ''' <summary>
+    ''' Deletes the account's surcharge of each code for the reference, so a rerun leaves none an
+    ''' earlier run wrote under either code. Stops at the first delete that fails, tells the user
+    ''' and returns False.
+    ''' </summary>
+    Private Function lDeleteSobreTaxas(ByVal astrZona As String, ByVal astrLivro As String, ByVal astrConta As String, ByVal astrReferencia As String, ByVal ParamArray astrCodigos() As String) As Boolean
+        Dim objSobreTaxa As New entidadeSobreTaxa With {.ZONA = astrZona, .LIVRO = astrLivro, .CONTA = astrConta, .REFERENCIA = astrReferencia}
+        For Each strCodigo As String In astrCodigos
+            objSobreTaxa.CODIGO = strCodigo
+            If Not lDelete(objSobreTaxa) Then
+                MessageBox.Show("Sobre Taxa não pode ser excluido!", "Confirmação de Alteração", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Return False
+            End If
+        Next
+        Return True
+    End Function
 #End Region
 
 End Class

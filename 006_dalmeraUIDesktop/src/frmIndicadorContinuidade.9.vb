@@ -292,18 +292,8 @@ Partial Class frmIndicadorContinuidade
 
             ' Clears the surcharges of both codes for this reference first, so a rerun does not
             ' keep an earlier one.
-            If vstrFlgRessarcimento = "S" Then
-                lentSobreTaxa.ZONA = astrZona
-                lentSobreTaxa.LIVRO = astrLivro
-                lentSobreTaxa.CONTA = astrConta
-                lentSobreTaxa.REFERENCIA = astrMesAno
-                For Each lstrCodExcluir As String In New String() {"9070000033", "9070000036"}
-                    lentSobreTaxa.CODIGO = lstrCodExcluir
-                    If lDelete(lentSobreTaxa) = False Then
-                        MessageBox.Show("Sobre Taxa não pode ser excluido!", "Confirmação de Alteração", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                        Exit Sub
-                    End If
-                Next
+            If vstrFlgRessarcimento = "S" AndAlso Not lDeleteSobreTaxas(astrZona, astrLivro, astrConta, astrMesAno, "9070000033", "9070000036") Then
+                Exit Sub
             End If
 
             Dim ldblvlrsbt As Double = 0D
