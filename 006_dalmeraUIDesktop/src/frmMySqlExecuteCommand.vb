@@ -299,15 +299,10 @@ Friend Class frmMySqlExecuteCommand
                     For Each itmItem In lvwDados.Items
                         strLinha = String.Empty
                         For iInt = 0 To lvwDados.Columns.Count - 1
-                            If iInt = 0 Then
-                                ' An empty value is written as a single space between the quotes.
-                                strLinha = strLinha & Chr(34) & IIf(String.IsNullOrEmpty(itmItem.Text), " ", Replace(itmItem.Text, Chr(34), Chr(34) & Chr(34))) & Chr(34) & ";"
-
-                            Else
-                                ' SubItems(0) is the item's own text, so SubItems(iInt) lines up
-                                ' with column iInt as filled in ComandoConecta.
-                                strLinha = strLinha & Chr(34) & IIf(String.IsNullOrEmpty(itmItem.SubItems(iInt).Text), " ", Replace(itmItem.SubItems(iInt).Text, Chr(34), Chr(34) & Chr(34))) & Chr(34) & ";"
-                            End If
+                            ' SubItems(0) is the item's own text, so SubItems(iInt) lines up
+                            ' with column iInt as filled in ComandoConecta, the first one included.
+                            ' An empty value is written as a single space between the quotes.
+                            strLinha = strLinha & Chr(34) & IIf(String.IsNullOrEmpty(itmItem.SubItems(iInt).Text), " ", Replace(itmItem.SubItems(iInt).Text, Chr(34), Chr(34) & Chr(34))) & Chr(34) & ";"
                         Next
                         PrintLine(iInt2, strLinha)
                         Call moduleGlobal.BarraProgresso(ProgressBar, lblPerc, lblInfo, 1, 0, " Gerando Arquivo ")
