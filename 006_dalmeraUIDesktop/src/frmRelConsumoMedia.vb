@@ -97,8 +97,6 @@ Public Class frmRelConsumoMedia
             Dim dt As DataTable
             Dim ds As DataSet
 
-            rpt = New ReportDocument
-
             'Relatório - Relatório de Consumo Abaixo/Acima da Média
             If vNomeRPT = "rptRelConsumoAbxAcmMedia" Then
                 ds = New DataSet
@@ -149,7 +147,6 @@ Public Class frmRelConsumoMedia
                 ' SetDataSource will not bind the rows.
                 ds.Tables(0).TableName = "REL_CONS_ABX_ACM_MEDIA"
 
-                rpt.Dispose()
                 ' With no rows the report is never built and the viewer is not opened.
                 If ds.Tables(0).Rows.Count = 0 Then
                     MessageBox.Show("Não há registros para o relatório escolhido! ", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
