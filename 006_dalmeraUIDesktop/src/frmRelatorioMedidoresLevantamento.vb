@@ -165,6 +165,21 @@ Friend Class frmRelatorioMedidoresLevantamento
     End Try
   End Sub
 
+  ''' <summary>
+  ''' An empty table of the four columns the report reads from each type list (phases, meter
+  ''' types, measured quantities); it is added even when the list is empty.
+  ''' </summary>
+  Private Function NovaTabelaTipos() As DataTable
+    Dim odt As New DataTable
+    With odt
+      .Columns.Add("ID", GetType(System.Int32))
+      .Columns.Add("DESCRICAO", GetType(System.String))
+      .Columns.Add("SITUACAO", GetType(System.String))
+      .Columns.Add("IDUSUARIOS", GetType(System.Int32))
+    End With
+    Return odt
+  End Function
+
   Private Sub lPrint()
 
     Dim ocrRelatorio As New CrystalDecisions.CrystalReports.Engine.ReportDocument
@@ -235,13 +250,7 @@ Friend Class frmRelatorioMedidoresLevantamento
         ' TIPO DE FASE
         oentTipoFase.ID = 0
         lgnlogotipo = orepTipoFase.Select((oentTipoFase))
-        odt = New DataTable
-        With odt
-          .Columns.Add("ID", GetType(System.Int32))
-          .Columns.Add("DESCRICAO", GetType(System.String))
-          .Columns.Add("SITUACAO", GetType(System.String))
-          .Columns.Add("IDUSUARIOS", GetType(System.Int32))
-        End With
+        odt = NovaTabelaTipos()
         If lgnlogotipo.Count > 0 Then
           For Each Fase As ENTIDADE.entidadeTipoFase In lgnlogotipo
             odt.Rows.Add(Fase.ID, _
@@ -256,13 +265,7 @@ Friend Class frmRelatorioMedidoresLevantamento
 
         oentTipoMedidor.ID = 0
         lgnlogotipo = orepTipoMedidor.Select((oentTipoMedidor))
-        odt = New DataTable
-        With odt
-          .Columns.Add("ID", GetType(System.Int32))
-          .Columns.Add("DESCRICAO", GetType(System.String))
-          .Columns.Add("SITUACAO", GetType(System.String))
-          .Columns.Add("IDUSUARIOS", GetType(System.Int32))
-        End With
+        odt = NovaTabelaTipos()
         If lgnlogotipo.Count > 0 Then
           For Each tipomedidor As ENTIDADE.entidadeTipoMedidor In lgnlogotipo
             odt.Rows.Add(tipomedidor.ID, _
@@ -278,13 +281,7 @@ Friend Class frmRelatorioMedidoresLevantamento
 
         oentTipoGrandezaMedida.ID = 0
         lgnlogotipo = orepTipoGrandezaMedida.Select((oentTipoGrandezaMedida))
-        odt = New DataTable
-        With odt
-          .Columns.Add("ID", GetType(System.Int32))
-          .Columns.Add("DESCRICAO", GetType(System.String))
-          .Columns.Add("SITUACAO", GetType(System.String))
-          .Columns.Add("IDUSUARIOS", GetType(System.Int32))
-        End With
+        odt = NovaTabelaTipos()
         If lgnlogotipo.Count > 0 Then
           For Each EntGrandezaMedidas As ENTIDADE.entidadeTipoGrandezaMedida In lgnlogotipo
             odt.Rows.Add(EntGrandezaMedidas.ID, _
