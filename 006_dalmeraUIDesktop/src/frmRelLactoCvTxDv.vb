@@ -46,55 +46,45 @@ Friend Class frmRelLactoCvTxDv
     End Sub
 
     Private Sub cmdAdiciona_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdAdiciona.Click
-        Dim i As Integer
         Dim sCod As String
         Dim sDes As String
-        Dim bContido As Boolean
         Try
-            bContido = True
             ' If no row is focused, FocusedItem is Nothing. The resulting exception is caught and
             ' shown as an error message.
             sCod = lvwTipos.FocusedItem.Text
             sDes = lvwTipos.FocusedItem.SubItems(1).Text
-            With lvwSelecao
-                ' A code already in the selected list is not added a second time.
-                If .Items.Count > 0 Then
-                    For i = 0 To .Items.Count - 1
-                        If .Items(i).Text = sCod Then bContido = False
-                    Next
-                End If
-                If bContido Then
-                    .Items.Add(sCod)
-                    .Items(.Items.Count - 1).SubItems.Add(sDes)
-                End If
-            End With
+            AdicionaSelecao(sCod, sDes)
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdAdiciona_Click", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Adds the code and its description to the selected list. A code already in the selected
+    ''' list is not added a second time.
+    ''' </summary>
+    Private Sub AdicionaSelecao(ByVal sCod As String, ByVal sDes As String)
+        Dim i As Integer
+        With lvwSelecao
+            For i = 0 To .Items.Count - 1
+                If .Items(i).Text = sCod Then Exit Sub
+            Next
+            .Items.Add(sCod)
+            .Items(.Items.Count - 1).SubItems.Add(sDes)
+        End With
     End Sub
 
     Private Sub cmdAdTodos_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdAdTodos.Click
         Dim i As Integer
         Dim sCod As String
         Dim sDes As String
-        Dim j As Integer
-        Dim bContido As Boolean
         Try
             With lvwTipos
                 If .Items.Count > 0 Then
                     For i = 0 To .Items.Count - 1
                         sCod = .Items(i).Text
                         sDes = .Items(i).SubItems(1).Text
-                        With lvwSelecao
-                            bContido = True
-                            For j = 0 To .Items.Count - 1
-                                If .Items(j).Text = sCod Then bContido = False
-                            Next
-                            If bContido Then
-                                .Items.Add(sCod)
-                                .Items(.Items.Count - 1).SubItems.Add(sDes)
-                            End If
-                        End With
+                        AdicionaSelecao(sCod, sDes)
                     Next
                 End If
             End With
