@@ -174,17 +174,12 @@ Partial Friend Class frmRelDuplicidadePagto
 
             ' Both "-1" and an empty setting fall back to the application directory.
             istrCaminho = Trim(GetConfig("dir.duplicidade.pagamento", Nothing, Nothing, ""))
-            If istrCaminho = "-1" Then
+            If istrCaminho = "-1" Or Len(istrCaminho) = 0 Then
                 istrCaminho = My.Application.Info.DirectoryPath
                 istrCaminho = istrCaminho & IIf(Microsoft.VisualBasic.Right(istrCaminho, 1) = "\", "", "\")
                 istrCaminho = Replace(istrCaminho, "\", "\\")
 
                 'aplicação esta rodando em ambiente de Desenvolvimento
-            ElseIf Len(istrCaminho) = 0 Then
-                istrCaminho = My.Application.Info.DirectoryPath
-                istrCaminho = istrCaminho & IIf(Microsoft.VisualBasic.Right(istrCaminho, 1) = "\", "", "\")
-                istrCaminho = Replace(istrCaminho, "\", "\\")
-
             End If
             ' Output file name: the configured directory, a backslash only if one is missing, then
             ' "Duplicidade_Pagamento_" and a 14-digit stamp of year, month, day, hour, minute (NN)
