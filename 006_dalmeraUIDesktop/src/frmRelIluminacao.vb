@@ -198,9 +198,11 @@ Friend Class frmRelIluminacao
         Dim strCdes As String
         Dim strCdesAux As String
         Dim dblIlum As Double
+        ' The pass's label: the first letter of the type tells collected (A, AM) and reserve (R, RM) bills.
+        Dim strTipoDesc As String = IIf(Microsoft.VisualBasic.Left(aintTipo, 1) = "A", "(Arrecadado)", IIf(aintTipo = "F", "(Faturado)", IIf(Microsoft.VisualBasic.Left(aintTipo, 1) = "R", "(Baixado Reserva)", "(Abertos)")))
 
         Try
-            lblInfo.Text = " Buscando faturas " & IIf(Microsoft.VisualBasic.Left(aintTipo, 1) = "A", "(Arrecadado)", IIf(aintTipo = "F", "(Faturado)", IIf(Microsoft.VisualBasic.Left(aintTipo, 1) = "R", "(Baixado Reserva)", "(Abertos)")))
+            lblInfo.Text = " Buscando faturas " & strTipoDesc
             lblInfo.Refresh()
 
 
@@ -236,7 +238,7 @@ Friend Class frmRelIluminacao
 
                 ' Called once with the total row count, then once per row with a step of 1 at the
                 ' end of the loop.
-                Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 0, dt.Rows.Count, IIf(Microsoft.VisualBasic.Left(aintTipo, 1) = "A", "(Arrecadado)", IIf(aintTipo = "F", "(Faturado)", IIf(Microsoft.VisualBasic.Left(aintTipo, 1) = "R", "(Baixado Reserva)", "(Abertos)"))))
+                Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 0, dt.Rows.Count, strTipoDesc)
 
                 For Each row As DataRow In dt.Rows
 
@@ -283,7 +285,7 @@ Friend Class frmRelIluminacao
 
                     AdicionaGrid(aintTipo, strZona, strCdesAux, dblIlum)
 
-                    Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 1, , IIf(Microsoft.VisualBasic.Left(aintTipo, 1) = "A", "(Arrecadado)", IIf(aintTipo = "F", "(Faturado)", IIf(Microsoft.VisualBasic.Left(aintTipo, 1) = "R", "(Baixado Reserva)", "(Abertos)"))))
+                    Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 1, , strTipoDesc)
 
                 Next
             End If
