@@ -640,20 +640,22 @@ Partial Class frmRelSampNovo
                                 ' cancellation takes the band of the invoice it cancels: up to 30 is
                                 ' band 0, 31-100 band 1, 101-220 band 2, above 220 band 3. vc keeps
                                 ' the label for each band and vk nets invoices per band and per
-                                ' refaturado value (a cancellation counts -1).
-                                If vqkwh_fat * vativapass <= 30 Then
+                                ' refaturado value (a cancellation counts -1). Both bandings read
+                                ' vqkwh_fat_faixa, the billed kWh with the sign taken off again.
+                                Dim vqkwh_fat_faixa As Double = vqkwh_fat * vativapass
+                                If vqkwh_fat_faixa <= 30 Then
                                     vdssexo = 21
                                     vid_c = 0
                                     vc(vqde, vid_c) = valor5 & " 0 até 30"
-                                ElseIf vqkwh_fat * vativapass > 30 And vqkwh_fat * vativapass <= 100 Then
+                                ElseIf vqkwh_fat_faixa > 30 And vqkwh_fat_faixa <= 100 Then
                                     vdssexo = 22
                                     vid_c = 1
                                     vc(vqde, vid_c) = valor5 & " 31 até 100"
-                                ElseIf vqkwh_fat * vativapass > 100 And vqkwh_fat * vativapass <= 220 Then
+                                ElseIf vqkwh_fat_faixa > 100 And vqkwh_fat_faixa <= 220 Then
                                     vdssexo = 23
                                     vid_c = 2
                                     vc(vqde, vid_c) = valor5 & " 101 até 220"
-                                ElseIf vqkwh_fat * vativapass > 220 Then
+                                ElseIf vqkwh_fat_faixa > 220 Then
                                     vdssexo = 24
                                     vid_c = 3
                                     vc(vqde, vid_c) = valor5 & " acima de 220"
@@ -714,25 +716,25 @@ Partial Class frmRelSampNovo
                                 ' fractional amount between two ranges, such as 100.5, matches no
                                 ' branch and keeps the code and label set by the first banding
                                 ' above.
-                                If vqkwh_fat * vativapass <= 30 Then
+                                If vqkwh_fat_faixa <= 30 Then
                                     valor5 = valor5 & " 0 até 30"
                                     vdssexo = 11
-                                ElseIf vqkwh_fat * vativapass > 30 And vqkwh_fat * vativapass < 80 Then
+                                ElseIf vqkwh_fat_faixa > 30 And vqkwh_fat_faixa < 80 Then
                                     valor5 = valor5 & " 31 até 79"
                                     vdssexo = 12
-                                ElseIf vqkwh_fat * vativapass >= 80 And vqkwh_fat * vativapass <= 100 Then
+                                ElseIf vqkwh_fat_faixa >= 80 And vqkwh_fat_faixa <= 100 Then
                                     valor5 = valor5 & " 80 até 100"
                                     vdssexo = 13
-                                ElseIf vqkwh_fat * vativapass >= 101 And vqkwh_fat * vativapass <= 140 Then
+                                ElseIf vqkwh_fat_faixa >= 101 And vqkwh_fat_faixa <= 140 Then
                                     valor5 = "Bx.Renda 101 até 140"
                                     vdssexo = 15
-                                ElseIf vqkwh_fat * vativapass >= 141 And vqkwh_fat * vativapass <= 150 Then
+                                ElseIf vqkwh_fat_faixa >= 141 And vqkwh_fat_faixa <= 150 Then
                                     valor5 = "Bx.Renda 141 até 150"
                                     vdssexo = 16
-                                ElseIf vqkwh_fat * vativapass >= 151 And vqkwh_fat * vativapass <= 160 Then
+                                ElseIf vqkwh_fat_faixa >= 151 And vqkwh_fat_faixa <= 160 Then
                                     valor5 = "Bx.Renda 151 até 160"
                                     vdssexo = 17
-                                ElseIf vqkwh_fat * vativapass > 160 Then
+                                ElseIf vqkwh_fat_faixa > 160 Then
                                     valor5 = "Bx.Renda acima de 160"
                                     vdssexo = 23
                                 End If
