@@ -36,7 +36,6 @@ Partial Class frmRelNovoPDD
         '**************************************************
         Dim rptRelSintetico1 As ReportDocument = Nothing
         Try
-            rptRelSintetico1 = New CrystalDecisions.CrystalReports.Engine.ReportDocument
             If vNomeRPT = "rptRelPDDNovo" Then
                 '*******************************
                 Dim dt, dtPrint, dtPrint1 As DataTable
@@ -128,8 +127,6 @@ Partial Class frmRelNovoPDD
 
 
                 '*******************************
-                rptRelSintetico1.Close()
-                rptRelSintetico1.Dispose()
                 rptRelSintetico1 = New rptRelPDDNovo
                 rptRelSintetico1.SetDataSource(dsCentralizadora)
                 rptRelSintetico1.SetParameterValue("nomeempresa", Me.sNomeEmpresa)
