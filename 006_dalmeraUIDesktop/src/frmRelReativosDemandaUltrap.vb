@@ -163,11 +163,6 @@ Partial Public Class frmRelReativosDemandaUltrap
                         eReativo.QTD_DEMANDA_ULTRAP_FPONTA = vdecQtdDemUltrapFPonta
                         eReativo.VLR_DEMANDA_ULTRAP_PONTA = vdecVlrDemUltrapPonta
                         eReativo.VLR_DEMANDA_ULTRAP_FPONTA = vdecVlrDemUltrapFPonta
-                        ' Only the last record saves its class here. Earlier classes are saved at
-                        ' the class break.
-                        If vintQtdReg = relacaoReativo.Count - 1 AndAlso vdecVlrConsReatPonta + vdecVlrConsReatFPonta + vdecVlrDemReatPonta + vdecVlrDemReatFPonta + vdecVlrDemUltrapPonta + vdecVlrDemUltrapFPonta <> 0 Then
-                            lInsertReativo(eReativo)
-                        End If
 
                         ' One row is added per invoice record, holding the running totals so far,
                         ' not one row per class. The numbers go into String columns, so they are
@@ -179,9 +174,14 @@ Partial Public Class frmRelReativosDemandaUltrap
                                            vdecQtdDemUltrapPonta, vdecQtdDemUltrapFPonta,
                                            vdecVlrDemUltrapPonta, vdecVlrDemUltrapFPonta,
                                            Format(CDate(dtpMesAno.Value), "MM/yyyy"), imgLogo)
-                        ' The counter spots the first record and the last one.
+                        ' The counter is only used to spot the first record.
                         vintQtdReg += 1
                     Next regReativo
+                    ' The last class is saved once every record is read. Earlier classes are saved
+                    ' at the class break.
+                    If vdecVlrConsReatPonta + vdecVlrConsReatFPonta + vdecVlrDemReatPonta + vdecVlrDemReatFPonta + vdecVlrDemUltrapPonta + vdecVlrDemUltrapFPonta <> 0 Then
+                        lInsertReativo(eReativo)
+                    End If
                 End If
 
                 dtsFatura = New DataSet
