@@ -382,7 +382,7 @@ Partial Friend Class frmRelRetencao
         Dim dttable, dtTableLogo As DataTable
         Dim dtc As DataColumn
         Dim ds As DataSet
-        Dim stt, stDe, stAte As String
+        Dim stDe, stAte As String
         Dim entidadeEmpresa = New ENTIDADE.entidadeEmpresa
         Dim repositorioEmpresa = New BLL.Repositorio.repositorioEmpresa
         Dim Imagem As Byte()
