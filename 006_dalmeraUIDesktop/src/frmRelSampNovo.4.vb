@@ -98,54 +98,14 @@ Partial Friend Class frmRelSampNovo
                         ' Null columns become 0 or an empty name. A null ord_classe therefore
                         ' lands in column 2 and, being below 30, never triggers the subtotals.
                         intOrdem = CShort(IIf(IsDBNull(reg.Item("ord_classe")), 0, reg.Item("ord_classe")))
-                        strDsClasse = CStr(IIf(IsDBNull(reg.Item("ds_classe")), "", reg.Item("ds_classe")))
-                        uconscls = CDbl(IIf(IsDBNull(reg.Item("ncons")), 0, reg.Item("ncons")))
-                        utensc = CDbl(IIf(IsDBNull(reg.Item("qkwh_fat")), 0, reg.Item("qkwh_fat")))
-                        uuconsc = CDbl(IIf(IsDBNull(reg.Item("vkwh_fat")), 0, reg.Item("vkwh_fat")))
-                        ubandc = CDbl(IIf(IsDBNull(reg.Item("vkwh_fat_ban")), 0, reg.Item("vkwh_fat_ban")))
-                        ufatsc = CDbl(IIf(IsDBNull(reg.Item("vreceita")), 0, reg.Item("vreceita")))
-                        ufioc = CDbl(IIf(IsDBNull(reg.Item("qkwh_reverso")), 0, reg.Item("qkwh_reverso")))
-                        utenra = CDbl(IIf(IsDBNull(reg.Item("vkwh_reverso")), 0, reg.Item("vkwh_reverso")))
-                        icms = CDbl(IIf(IsDBNull(reg.Item("icms")), 0, reg.Item("icms")))
-                        pis = CDbl(IIf(IsDBNull(reg.Item("pis")), 0, reg.Item("pis")))
-                        cofins = CDbl(IIf(IsDBNull(reg.Item("cofins")), 0, reg.Item("cofins")))
-
-
-                        ' Order 10 feeds column 1 and orders 11 to 29 feed column 0. Every other
-                        ' order, including those below 10, feeds column 2. "Total Bx.Renda" uses
-                        ' column 0 alone, while "Total Residencial" uses columns 0 and 1. For
-                        ' example, 150 consumers in column 0 and 300 in column 1 give a Bx.Renda
-                        ' count of 150 and a Residencial count of 450.
-                        Select Case intOrdem
-                            Case 10
-                                intColuna = 1
-                            Case 11 To 29
-                                intColuna = 0
-                            Case Else
-                                intColuna = 2
-                        End Select
-
-
-                        ntotercbx(intColuna) += uconscls
-                        ntotrkwhbx(intColuna) += utensc
-                        ntotvkwhbx(intColuna) += uuconsc
-                        ntotvkwhbxBand(intColuna) += ubandc
-                        ntotvreceitabx(intColuna) += ufatsc
-
-                        ntotvkreversobx(intColuna) += ufioc
-                        ntotvrevenseiabx(intColuna) += utenra
-                        ntotvicmsbx(intColuna) += icms
-                        ntotvpisbx(intColuna) += pis
-                        ntotvcofinsbx(intColuna) += cofins
-
                         ' Subtotal rows go out just before the first class with ord_classe 30 or
                         ' more, once per pass. This relies on the ORDER BY putting every class
                         ' from 10 to 29 ahead of it. If no class reaches 30, neither subtotal is
                         ' written for that pass.
                         If (intOrdem >= 30) And blnTotalBxRenda = True Then
                             strDsClasse = "Total Bx.Renda"
-                            ' These subtotal values overwrite the current row's own figures and
-                            ' class name in these variables.
+                            ' These subtotal values go out before the current row's own figures and
+                            ' class name are read into these variables.
                             uconscls = VB6.Format(ntotercbx(0), "###,###,###,##0")
                             utensc = VB6.Format(ntotrkwhbx(0), "#,###0.000")
                             uuconsc = VB6.Format(ntotvkwhbx(0), "#,##0.00")
@@ -201,21 +161,49 @@ Partial Friend Class frmRelSampNovo
                             objExecAtualizaBancoDados.QUERY_NAME = strSql
                             repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
-                            strDsClasse = CStr(IIf(IsDBNull(reg.Item("ds_classe")), "", reg.Item("ds_classe")))
-                            uconscls = CDbl(IIf(IsDBNull(reg.Item("ncons")), 0, reg.Item("ncons")))
-                            utensc = CDbl(IIf(IsDBNull(reg.Item("qkwh_fat")), 0, reg.Item("qkwh_fat")))
-                            uuconsc = CDbl(IIf(IsDBNull(reg.Item("vkwh_fat")), 0, reg.Item("vkwh_fat")))
-                            ubandc = CDbl(IIf(IsDBNull(reg.Item("vkwh_fat_ban")), 0, reg.Item("vkwh_fat_ban")))
-                            ufatsc = CDbl(IIf(IsDBNull(reg.Item("vreceita")), 0, reg.Item("vreceita")))
-                            ufioc = CDbl(IIf(IsDBNull(reg.Item("qkwh_reverso")), 0, reg.Item("qkwh_reverso")))
-                            utenra = CDbl(IIf(IsDBNull(reg.Item("vkwh_reverso")), 0, reg.Item("vkwh_reverso")))
-                            icms = CDbl(IIf(IsDBNull(reg.Item("icms")), 0, reg.Item("icms")))
-                            pis = CDbl(IIf(IsDBNull(reg.Item("pis")), 0, reg.Item("pis")))
-                            cofins = CDbl(IIf(IsDBNull(reg.Item("cofins")), 0, reg.Item("cofins")))
-
                             blnTotalBxRenda = False
 
                         End If
+
+                        strDsClasse = CStr(IIf(IsDBNull(reg.Item("ds_classe")), "", reg.Item("ds_classe")))
+                        uconscls = CDbl(IIf(IsDBNull(reg.Item("ncons")), 0, reg.Item("ncons")))
+                        utensc = CDbl(IIf(IsDBNull(reg.Item("qkwh_fat")), 0, reg.Item("qkwh_fat")))
+                        uuconsc = CDbl(IIf(IsDBNull(reg.Item("vkwh_fat")), 0, reg.Item("vkwh_fat")))
+                        ubandc = CDbl(IIf(IsDBNull(reg.Item("vkwh_fat_ban")), 0, reg.Item("vkwh_fat_ban")))
+                        ufatsc = CDbl(IIf(IsDBNull(reg.Item("vreceita")), 0, reg.Item("vreceita")))
+                        ufioc = CDbl(IIf(IsDBNull(reg.Item("qkwh_reverso")), 0, reg.Item("qkwh_reverso")))
+                        utenra = CDbl(IIf(IsDBNull(reg.Item("vkwh_reverso")), 0, reg.Item("vkwh_reverso")))
+                        icms = CDbl(IIf(IsDBNull(reg.Item("icms")), 0, reg.Item("icms")))
+                        pis = CDbl(IIf(IsDBNull(reg.Item("pis")), 0, reg.Item("pis")))
+                        cofins = CDbl(IIf(IsDBNull(reg.Item("cofins")), 0, reg.Item("cofins")))
+
+
+                        ' Order 10 feeds column 1 and orders 11 to 29 feed column 0. Every other
+                        ' order, including those below 10, feeds column 2. "Total Bx.Renda" uses
+                        ' column 0 alone, while "Total Residencial" uses columns 0 and 1. For
+                        ' example, 150 consumers in column 0 and 300 in column 1 give a Bx.Renda
+                        ' count of 150 and a Residencial count of 450.
+                        Select Case intOrdem
+                            Case 10
+                                intColuna = 1
+                            Case 11 To 29
+                                intColuna = 0
+                            Case Else
+                                intColuna = 2
+                        End Select
+
+
+                        ntotercbx(intColuna) += uconscls
+                        ntotrkwhbx(intColuna) += utensc
+                        ntotvkwhbx(intColuna) += uuconsc
+                        ntotvkwhbxBand(intColuna) += ubandc
+                        ntotvreceitabx(intColuna) += ufatsc
+
+                        ntotvkreversobx(intColuna) += ufioc
+                        ntotvrevenseiabx(intColuna) += utenra
+                        ntotvicmsbx(intColuna) += icms
+                        ntotvpisbx(intColuna) += pis
+                        ntotvcofinsbx(intColuna) += cofins
                         ' One row is written per grouped class, in query order. The subtotal rows
                         ' come before it when the condition above is met.
                         strSql = "INSERT INTO AUX_SAMP_NOVO_IMPRESSAOB SET "
