@@ -149,6 +149,28 @@ Partial Public Class EventosTelasTests
             End Try
         End Sub
 
+        ' The targets of 2021 (no screen makes them): those of 2026 copied.
+        Private Const Metas2021 As String = "INSERT INTO `ic_referencia` (`ano`, `id_tensao`, `id_regiao`, `id_dec`, `id_fec`, `dec_trimestral`, `fec_trimestral`, `dec_mensal`, `fec_mensal`, `id_ic_dicficdmic`) " &
+                                            "SELECT 2021, `id_tensao`, `id_regiao`, `id_dec`, `id_fec`, `dec_trimestral`, `fec_trimestral`, `dec_mensal`, `fec_mensal`, `id_ic_dicficdmic` FROM `ic_referencia` WHERE `ano` = 2026"
+
+        ' Importar Indicadores opened from its menu: the file, DEC 1,5, FEC 1,2, the month and the group's box (GrupoA or
+        ' GrupoB), Processar clicked, then what depois does on the screen before it is closed.
+        Private Sub ImportarIndicadores(arquivo As String, mesAno As String, grupo As String, Optional depois As Action(Of Form) = Nothing)
+            p.Menu("mnuCadastros_IndicadoresContinuidade_ImportarIndicadores")
+            Dim tela = p.Tela("frmIndicadorContinuidade")
+            p.Ui(Sub()
+                     Using tela
+                         Item(Of TextBox)(tela, "txtArq").Text = arquivo
+                         Item(Of TextBox)(tela, "txtDec").Text = "1,5"
+                         Item(Of TextBox)(tela, "txtFec").Text = "1,2"
+                         Item(Of TextBox)(tela, "txtMesAnoInd").Text = mesAno
+                         Item(Of CheckBox)(tela, "chk" & grupo).Checked = True
+                         Clicar(tela, "cmdProcessar")
+                         If depois IsNot Nothing Then depois(tela)
+                     End Using
+                 End Sub)
+        End Sub
+
         ' Importar Indicadores: a line of the import's layout for a unit of 127 V in the urban region is stored with the
         ' limits of its voltage and region (table 2 at the shipped 2026 targets DEC 12 and FEC 8); the file (a rural unit
         ' after it) imported again for the same month leaves one row a unit.
@@ -161,19 +183,7 @@ Partial Public Class EventosTelasTests
             Dim arquivo = Path.Combine(Path.GetTempPath(), "indicadores_teste.csv")
             File.WriteAllText(arquivo, "ID;ENTIDADE;DIC;FIC;DMIC;LOCALIZACAO;GRUPO;TENSAO;MES_REF;RESULTADO" & vbCrLf & "1;930038;7,5;3;4,2;U;B;;11/2026;NORMAL" & vbCrLf & "2;930039;7,5;3;4,2;R;B;;11/2026;NORMAL" & vbCrLf)
             Try
-                p.Menu("mnuCadastros_IndicadoresContinuidade_ImportarIndicadores")
-                Dim tela = p.Tela("frmIndicadorContinuidade")
-                p.Ui(Sub()
-                         Using tela
-                             Item(Of TextBox)(tela, "txtArq").Text = arquivo
-                             Item(Of TextBox)(tela, "txtDec").Text = "1,5"
-                             Item(Of TextBox)(tela, "txtFec").Text = "1,2"
-                             Item(Of TextBox)(tela, "txtMesAnoInd").Text = "11/2026"
-                             Item(Of CheckBox)(tela, "chkGrupoB").Checked = True
-                             Clicar(tela, "cmdProcessar")
-                             Clicar(tela, "cmdProcessar")
-                         End Using
-                     End Sub)
+                ImportarIndicadores(arquivo, "11/2026", "GrupoB", Sub(tela) Clicar(tela, "cmdProcessar"))
                 Dim linha = repositorioBase.ConsultarTabela("SELECT `tensao`, `regiao`, `mdic`, `mfic`, `mdmic`, `rfic` FROM `indicador` WHERE `zona` = '001' AND `livro` = '93' AND `conta` = '000038'").Rows(0)
                 Assert.Equal("000038|1;000039|1", Linhas("SELECT `conta`, COUNT(*) FROM `indicador` WHERE `zona` = '001' AND `livro` = '93' GROUP BY `conta` ORDER BY `conta`"))
                 Assert.Equal({"BT", "U"}, {linha(0), linha(1)})
@@ -195,18 +205,7 @@ Partial Public Class EventosTelasTests
             Dim arquivo = Path.Combine(Path.GetTempPath(), "indicadores_entidade.csv")
             File.WriteAllText(arquivo, "ENTIDADE;DIC;FIC;DMIC;LOCALIZACAO;GRUPO;TENSAO;MES_REF;RESULTADO" & vbCrLf & "930041;7,5;3;4,2;U;B;;11/2026;NORMAL" & vbCrLf)
             Try
-                p.Menu("mnuCadastros_IndicadoresContinuidade_ImportarIndicadores")
-                Dim tela = p.Tela("frmIndicadorContinuidade")
-                p.Ui(Sub()
-                         Using tela
-                             Item(Of TextBox)(tela, "txtArq").Text = arquivo
-                             Item(Of TextBox)(tela, "txtDec").Text = "1,5"
-                             Item(Of TextBox)(tela, "txtFec").Text = "1,2"
-                             Item(Of TextBox)(tela, "txtMesAnoInd").Text = "11/2026"
-                             Item(Of CheckBox)(tela, "chkGrupoB").Checked = True
-                             Clicar(tela, "cmdProcessar")
-                         End Using
-                     End Sub)
+                ImportarIndicadores(arquivo, "11/2026", "GrupoB")
                 Assert.Equal("7.5000|3.0000|4.2000", Linhas("SELECT `rdic`, `rfic`, `rdmic` FROM `indicador` WHERE `zona` = '001' AND `livro` = '93' AND `conta` = '000041'").Replace(",", "."))
             Finally
                 repositorioBase.Executar(limpa)
@@ -224,24 +223,12 @@ Partial Public Class EventosTelasTests
             repositorioBase.Executar(limpa)
             repositorioBase.Executar("INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `conta`, `grupo`, `nome`, `situacao`, `tensao`, `regiao`) " &
                                      "VALUES (990042, 990042, 710001, '001', '93', '000042', 'B', 'INDICADOR 2021', 'L', '127', 'U'); " &
-                                     "INSERT INTO `ic_referencia` (`ano`, `id_tensao`, `id_regiao`, `id_dec`, `id_fec`, `dec_trimestral`, `fec_trimestral`, `dec_mensal`, `fec_mensal`, `id_ic_dicficdmic`) " &
-                                     "SELECT 2021, `id_tensao`, `id_regiao`, `id_dec`, `id_fec`, `dec_trimestral`, `fec_trimestral`, `dec_mensal`, `fec_mensal`, `id_ic_dicficdmic` FROM `ic_referencia` WHERE `ano` = 2026; " &
+                                     Metas2021 & "; " &
                                      "INSERT INTO `ic_dicficdmic` SELECT `id`, `id_codigo`, `dic_anual`, `dic_trimestral`, `dic_mensal`, `fic_anual`, `fic_trimestral`, `fic_mensal`, `dmic_mensal` FROM `ic_dicficdmic2`")
             Dim arquivo = Path.Combine(Path.GetTempPath(), "indicadores_2021.csv")
             File.WriteAllText(arquivo, "ID;ENTIDADE;DIC;FIC;DMIC;LOCALIZACAO;GRUPO;TENSAO;MES_REF;RESULTADO" & vbCrLf & "1;930042;7,5;3;4,2;U;B;;11/2021;NORMAL" & vbCrLf)
             Try
-                p.Menu("mnuCadastros_IndicadoresContinuidade_ImportarIndicadores")
-                Dim tela = p.Tela("frmIndicadorContinuidade")
-                p.Ui(Sub()
-                         Using tela
-                             Item(Of TextBox)(tela, "txtArq").Text = arquivo
-                             Item(Of TextBox)(tela, "txtDec").Text = "1,5"
-                             Item(Of TextBox)(tela, "txtFec").Text = "1,2"
-                             Item(Of TextBox)(tela, "txtMesAnoInd").Text = "11/2021"
-                             Item(Of CheckBox)(tela, "chkGrupoB").Checked = True
-                             Clicar(tela, "cmdProcessar")
-                         End Using
-                     End Sub)
+                ImportarIndicadores(arquivo, "11/2021", "GrupoB")
                 Assert.Equal("1.5000|1.2000|0.6700|11.3333|7.5000", Linhas("SELECT `rdec`, `rfec`, `mfec`, `mdic`, `rdic` FROM `indicador` WHERE `zona` = '001' AND `livro` = '93' AND `conta` = '000042'").Replace(",", "."))
             Finally
                 repositorioBase.Executar(limpa)
@@ -261,21 +248,12 @@ Partial Public Class EventosTelasTests
             Const cabecalho As String = "ID;ENTIDADE;DIC;FIC;DMIC;LOCALIZACAO;GRUPO;TENSAO;MES_REF;RESULTADO" & vbCrLf
             File.WriteAllText(arquivo, cabecalho & "1;930043;7,x;3;4,2;U;B;;11/2026;NORMAL" & vbCrLf)
             Try
-                p.Menu("mnuCadastros_IndicadoresContinuidade_ImportarIndicadores")
-                Dim tela = p.Tela("frmIndicadorContinuidade")
-                p.Ui(Sub()
-                         Using tela
-                             Item(Of TextBox)(tela, "txtArq").Text = arquivo
-                             Item(Of TextBox)(tela, "txtDec").Text = "1,5"
-                             Item(Of TextBox)(tela, "txtFec").Text = "1,2"
-                             Item(Of TextBox)(tela, "txtMesAnoInd").Text = "11/2026"
-                             Item(Of CheckBox)(tela, "chkGrupoB").Checked = True
-                             Clicar(tela, "cmdProcessar")
-                             Assert.True(Item(Of Button)(tela, "cmdProcessar").Enabled)
-                             File.WriteAllText(arquivo, cabecalho & "1;930043;7,5;3;4,2;U;B;;11/2026;NORMAL" & vbCrLf)
-                             Clicar(tela, "cmdProcessar")
-                         End Using
-                     End Sub)
+                ImportarIndicadores(arquivo, "11/2026", "GrupoB",
+                                    Sub(tela)
+                                        Assert.True(Item(Of Button)(tela, "cmdProcessar").Enabled)
+                                        File.WriteAllText(arquivo, cabecalho & "1;930043;7,5;3;4,2;U;B;;11/2026;NORMAL" & vbCrLf)
+                                        Clicar(tela, "cmdProcessar")
+                                    End Sub)
                 Assert.Equal("7.5000", Linhas("SELECT `rdic` FROM `indicador` WHERE `zona` = '001' AND `livro` = '93' AND `conta` = '000043'").Replace(",", "."))
             Finally
                 repositorioBase.Executar(limpa)
@@ -292,24 +270,12 @@ Partial Public Class EventosTelasTests
             repositorioBase.Executar(limpa)
             repositorioBase.Executar("INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `conta`, `grupo`, `ta`, `nome`, `situacao`, `tensao`, `regiao`) " &
                                      "VALUES (990041, 990041, 710001, '001', '93', '000041', 'A', '01A400', 'INDICADOR ANUAL TESTE', 'L', '13800', 'U')")
-            repositorioBase.Executar("INSERT INTO `ic_referencia` (`ano`, `id_tensao`, `id_regiao`, `id_dec`, `id_fec`, `dec_trimestral`, `fec_trimestral`, `dec_mensal`, `fec_mensal`, `id_ic_dicficdmic`) " &
-                                     "SELECT 2021, `id_tensao`, `id_regiao`, `id_dec`, `id_fec`, `dec_trimestral`, `fec_trimestral`, `dec_mensal`, `fec_mensal`, `id_ic_dicficdmic` FROM `ic_referencia` WHERE `ano` = 2026; " &
+            repositorioBase.Executar(Metas2021 & "; " &
                                      "INSERT INTO `ic_dicficdmic` (`id`, `id_codigo`, `dic_anual`, `fic_anual`) VALUES (4, 12, 27.2, 0), (4, 8, 0, 11.2)")
             Dim arquivo = Path.Combine(Path.GetTempPath(), "indicadores_anual_teste.csv")
             File.WriteAllText(arquivo, "ID;ENTIDADE;DIC;FIC;DMIC;LOCALIZACAO;GRUPO;TENSAO;MES_REF;RESULTADO" & vbCrLf & "1;930041;7,5;3;4,2;U;A;A4;12/2021;NORMAL" & vbCrLf)
             Try
-                p.Menu("mnuCadastros_IndicadoresContinuidade_ImportarIndicadores")
-                Dim tela = p.Tela("frmIndicadorContinuidade")
-                p.Ui(Sub()
-                         Using tela
-                             Item(Of TextBox)(tela, "txtArq").Text = arquivo
-                             Item(Of TextBox)(tela, "txtDec").Text = "1,5"
-                             Item(Of TextBox)(tela, "txtFec").Text = "1,2"
-                             Item(Of TextBox)(tela, "txtMesAnoInd").Text = "12/2021"
-                             Item(Of CheckBox)(tela, "chkGrupoA").Checked = True
-                             Clicar(tela, "cmdProcessar")
-                         End Using
-                     End Sub)
+                ImportarIndicadores(arquivo, "12/2021", "GrupoA")
                 Dim anual = repositorioBase.ConsultarTabela("SELECT `mdec`, `mfec`, `mdic`, `mfic` FROM `indicador` WHERE `zona` = '001' AND `livro` = '93' AND `conta` = '000041' AND `tipo` = 'A'").Rows(0)
                 Assert.Equal({12D, 8D, 27.2D, 11.2D}, anual.ItemArray.Select(Function(v) CDec(v)))
             Finally
@@ -329,24 +295,12 @@ Partial Public Class EventosTelasTests
             repositorioBase.Executar("INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `conta`, `grupo`, `nome`, `situacao`, `tensao`, `regiao`) " &
                                      "VALUES (990073, 990073, 710001, '001', '93', '000073', 'B', 'INDICADOR SOBRETAXA', 'L', '127', 'U')")
             ' The targets of 2021, a year Tabela de Metas cannot make (it makes the year after the last): those of 2026.
-            repositorioBase.Executar("INSERT INTO `ic_referencia` (`ano`, `id_tensao`, `id_regiao`, `id_dec`, `id_fec`, `dec_trimestral`, `fec_trimestral`, `dec_mensal`, `fec_mensal`, `id_ic_dicficdmic`) " &
-                                     "SELECT 2021, `id_tensao`, `id_regiao`, `id_dec`, `id_fec`, `dec_trimestral`, `fec_trimestral`, `dec_mensal`, `fec_mensal`, `id_ic_dicficdmic` FROM `ic_referencia` WHERE `ano` = 2026; " &
+            repositorioBase.Executar(Metas2021 & "; " &
                                      "UPDATE `configuracoes` SET `valor` = 'S' WHERE `nome` = 'calcula.ressarcimento.decfec'")
             Dim arquivo = Path.Combine(Path.GetTempPath(), "indicadores_2021_teste.csv")
             File.WriteAllText(arquivo, "ID;ENTIDADE;DIC;FIC;DMIC;LOCALIZACAO;GRUPO;TENSAO;MES_REF;RESULTADO" & vbCrLf & "1;930073;7,5;3;4,2;U;B;;11/2021;NORMAL" & vbCrLf)
             Try
-                p.Menu("mnuCadastros_IndicadoresContinuidade_ImportarIndicadores")
-                Dim tela = p.Tela("frmIndicadorContinuidade")
-                p.Ui(Sub()
-                         Using tela
-                             Item(Of TextBox)(tela, "txtArq").Text = arquivo
-                             Item(Of TextBox)(tela, "txtDec").Text = "1,5"
-                             Item(Of TextBox)(tela, "txtFec").Text = "1,2"
-                             Item(Of TextBox)(tela, "txtMesAnoInd").Text = "11/2021"
-                             Item(Of CheckBox)(tela, "chkGrupoB").Checked = True
-                             Clicar(tela, "cmdProcessar")
-                         End Using
-                     End Sub)
+                ImportarIndicadores(arquivo, "11/2021", "GrupoB")
                 Dim sobretaxa = repositorioBase.ConsultarTabela("SELECT `codigo`, `valor` FROM `sobretaxa` WHERE `zona` = '001' AND `livro` = '93' AND `conta` = '000073'").Rows(0)
                 Assert.Equal("9070000031", sobretaxa(0))
                 Assert.Equal(7.5, CDbl(sobretaxa(1)))
