@@ -399,14 +399,19 @@ Public Class ArquivosArrecadacaoTests
         End Try
     End Sub
 
-    Private Sub RetornoContaDeConsumo(numnf As Long, Optional tarifa As String = "0000120")
-        Dim destino = Pasta("retorno" & numnf)
-        Directory.CreateDirectory(Path.Combine(destino, "baixados"))
-        Dim arquivo = Path.Combine(destino, "arr104.ret")
-        Dim barra = "8360" & "00000005678" & "0001" & numnf.ToString("000000000") & "0426" & "071" & "01" & "0000001"
-        File.WriteAllLines(arquivo, {("A2" & "112233".PadRight(20) & "PRITAVEX".PadRight(20) & "104" & "CAIXA".PadRight(20) & "20260419" & (numnf Mod 1000000).ToString("000000") & "04CODIGO DE BARRAS").PadRight(150),
-                                     ("G" & "0420".PadRight(20) & "20260418" & "20260419" & barra & "000000005678" & tarifa & "00000001" & "04200001" & "1" & Space(23) & "1").PadRight(150),
-                                     ("Z000003" & "00000000000005678").PadRight(150)})
+    ' Caixa's (104) counter file: its header A, numbered seq, and a G record of 56,78 paid on 18/04/2026 whose bar code
+    ' names the invoice (number, month mmyy, zone 071, book 01, account 1), with its fee field.
+    Private Shared Function RegistroA(seq As Long) As String
+        Return ("A2" & "112233".PadRight(20) & "PRITAVEX".PadRight(20) & "104" & "CAIXA".PadRight(20) & "20260419" & seq.ToString("000000") & "04CODIGO DE BARRAS").PadRight(150)
+    End Function
+
+    Private Shared Function RegistroG(numnf As Long, Optional mmaa As String = "0426", Optional tarifa As String = "0000120") As String
+        Return ("G" & "0420".PadRight(20) & "20260418" & "20260419" & "8360" & "00000005678" & "0001" & numnf.ToString("000000000") & mmaa & "071" & "01" & "0000001" &
+                "000000005678" & tarifa & "00000001" & "04200001" & "1" & Space(23) & "1").PadRight(150)
+    End Function
+
+    ' Recebimentos Direto Arrecadadores opened from its menu, Caixa (104) picked and the file analysed for 04/2026.
+    Private Function AnalisarRetorno(arquivo As String) As Form
         p.Menu("mnuRecebimentos_DiretoArrecadadores")
         Dim tela = p.Tela("frmRecArq")
         p.Ui(Sub()
@@ -416,6 +421,15 @@ Public Class ArquivosArrecadacaoTests
                  C(Of TextBox)(tela, "txtMesAno").Text = "04/2026"
                  C(Of Button)(tela, "cmdAnalis").PerformClick()
              End Sub)
+        Return tela
+    End Function
+
+    Private Sub RetornoContaDeConsumo(numnf As Long, Optional tarifa As String = "0000120")
+        Dim destino = Pasta("retorno" & numnf)
+        Directory.CreateDirectory(Path.Combine(destino, "baixados"))
+        Dim arquivo = Path.Combine(destino, "arr104.ret")
+        File.WriteAllLines(arquivo, {RegistroA(numnf Mod 1000000), RegistroG(numnf, tarifa:=tarifa), ("Z000003" & "00000000000005678").PadRight(150)})
+        Dim tela = AnalisarRetorno(arquivo)
         p.Caixas.Resposta = DialogResult.Yes
         p.Post(Sub() C(Of Button)(tela, "cmdExec").PerformClick())
         ' The general listing is shown (modal) before the file is moved.
@@ -450,19 +464,11 @@ Public Class ArquivosArrecadacaoTests
     Public Sub RetornoContaDeConsumo_TresPagamentosDaMesmaFatura()
         Dim numnf = Fatura("04/2026", #4/20/2026#, 56.78D)
         Dim arquivo = Path.Combine(Pasta("triplo" & numnf), "arr104.ret")
-        Dim g = ("G" & "0420".PadRight(20) & "20260418" & "20260419" & "8360" & "00000005678" & "0001" & numnf.ToString("000000000") & "0426" & "071" & "01" & "0000001" &
-                 "000000005678" & "0000120" & "00000001" & "04200001" & "1" & Space(23) & "1").PadRight(150)
-        File.WriteAllLines(arquivo, {("A2" & "112233".PadRight(20) & "PRITAVEX".PadRight(20) & "104" & "CAIXA".PadRight(20) & "20260419" & "000001" & "04CODIGO DE BARRAS").PadRight(150),
-                                     g, g, g, ("Z000005" & "00000000000017034").PadRight(150)})
-        p.Menu("mnuRecebimentos_DiretoArrecadadores")
-        Dim tela = p.Tela("frmRecArq")
+        Dim g = RegistroG(numnf)
+        File.WriteAllLines(arquivo, {RegistroA(1), g, g, g, ("Z000005" & "00000000000017034").PadRight(150)})
+        Dim tela = AnalisarRetorno(arquivo)
         Dim totais = p.Ui(Function()
                               Using tela
-                                  Dim bancos = C(Of ComboBox)(tela, "cmbBanco")
-                                  bancos.SelectedIndex = bancos.Items.Cast(Of Object)().ToList().FindIndex(Function(b) bancos.GetItemText(b).StartsWith("104"))
-                                  C(Of TextBox)(tela, "txtArq").Text = arquivo
-                                  C(Of TextBox)(tela, "txtMesAno").Text = "04/2026"
-                                  C(Of Button)(tela, "cmdAnalis").PerformClick()
                                   Return {"txtEsReceb", "txtDpReg"}.Select(Function(n) C(Of TextBox)(tela, n).Text).ToArray()
                               End Using
                           End Function)
@@ -481,20 +487,10 @@ Public Class ArquivosArrecadacaoTests
         Dim destino = Pasta("faturamento" & numnf)
         Directory.CreateDirectory(Path.Combine(destino, "baixados"))
         Dim arquivo = Path.Combine(destino, "arr104.ret")
-        Dim g = Function(n As Long, mmaa As String) ("G" & "0420".PadRight(20) & "20260418" & "20260419" & "8360" & "00000005678" & "0001" & n.ToString("000000000") & mmaa &
-                                                     "071" & "01" & "0000001" & "000000005678" & "0000120" & "00000001" & "04200001" & "1" & Space(23) & "1").PadRight(150)
-        File.WriteAllLines(arquivo, {("A2" & "112233".PadRight(20) & "PRITAVEX".PadRight(20) & "104" & "CAIXA".PadRight(20) & "20260419" & (numnf Mod 1000000).ToString("000000") & "04CODIGO DE BARRAS").PadRight(150),
-                                     g(numnf, "0426"), g(transicao, "0526"), g(numnf + 2, "0626"), ("Z000005" & "00000000000017034").PadRight(150)})
-        p.Menu("mnuRecebimentos_DiretoArrecadadores")
-        Dim tela = p.Tela("frmRecArq")
+        File.WriteAllLines(arquivo, {RegistroA(numnf Mod 1000000), RegistroG(numnf), RegistroG(transicao, "0526"), RegistroG(numnf + 2, "0626"),
+                                     ("Z000005" & "00000000000017034").PadRight(150)})
         Try
-            p.Ui(Sub()
-                     Dim bancos = C(Of ComboBox)(tela, "cmbBanco")
-                     bancos.SelectedIndex = bancos.Items.Cast(Of Object)().ToList().FindIndex(Function(b) bancos.GetItemText(b).StartsWith("104"))
-                     C(Of TextBox)(tela, "txtArq").Text = arquivo
-                     C(Of TextBox)(tela, "txtMesAno").Text = "04/2026"
-                     C(Of Button)(tela, "cmdAnalis").PerformClick()
-                 End Sub)
+            Dim tela = AnalisarRetorno(arquivo)
             p.Caixas.Responder = Function(t) If(t.Contains("em faturamento") OrElse t.StartsWith("Deseja Imprimir"), DialogResult.No, DialogResult.Yes)
             p.Ui(Sub() C(Of Button)(tela, "cmdExec").PerformClick())
             p.Caixas.Responder = Nothing
