@@ -115,20 +115,7 @@ Public Class SementesTests
     ' SIASE's file starts with the names of its 130 fields; Inadimplência's XML has an indicator a class and month.
     <Fact>
     Public Sub Exportacoes_CabecalhoSiaseEIndicadoresInadimplencia()
-        Dim arquivo = Path.Combine(Pasta(), "siase_122026.csv")
-        File.Delete(arquivo)
-        p.Menu("mnuRelatorio_Fechamento_Samp945")
-        Dim samp = p.Tela("frmRelSampNovo")
-        p.Ui(Sub() C(Of Button)(samp, "cmdSiase").PerformClick())
-        Dim siase = p.Tela("frmGerarDadosSiase")
-        p.Ui(Sub()
-                 C(Of DateTimePicker)(siase, "dtpMesAno").Value = #12/1/2026#
-                 C(Of TextBox)(siase, "txtArquivo").Text = arquivo
-                 C(Of Button)(siase, "cmdExporta").PerformClick()
-                 siase.Close()
-                 samp.Close()
-             End Sub)
-        Dim cabecalho = File.ReadLines(arquivo).First().Split(";"c)
+        Dim cabecalho = ExportarSiase().First()
         Assert.Equal({130, "TIPO_REGISTRO", "NUMERO_NOTA"}, {cabecalho.Length, cabecalho(0), cabecalho(26)})
 
         Dim destino = Path.Combine(Pasta(), "inadimplencia")
@@ -162,9 +149,9 @@ Public Class SementesTests
         Assert.Equal("4.321,00", p.Ui(Function() C(Of TextBox)(tela, "txtValor").Text))
     End Sub
 
-    ' SIASE of 12/2026 from Fechamento SAMP's button: the lines of the file, each by its invoice number (field 27).
-    Private Function Siase() As Dictionary(Of String, String())
-        Dim arquivo = Path.Combine(Pasta(), "siase_linhas.csv")
+    ' SIASE of 12/2026 exported from Fechamento SAMP's button: the lines of the file, each split into its fields.
+    Private Function ExportarSiase() As IEnumerable(Of String())
+        Dim arquivo = Path.Combine(Pasta(), "siase_122026.csv")
         File.Delete(arquivo)
         p.Menu("mnuRelatorio_Fechamento_Samp945")
         Dim samp = p.Tela("frmRelSampNovo")
@@ -177,7 +164,12 @@ Public Class SementesTests
                  tela.Close()
                  samp.Close()
              End Sub)
-        Return File.ReadLines(arquivo).Skip(1).Select(Function(l) l.Split(";"c)).ToDictionary(Function(c) c(26))
+        Return File.ReadLines(arquivo).Select(Function(l) l.Split(";"c))
+    End Function
+
+    ' SIASE of 12/2026: the lines after its header, each by its invoice number (field 27).
+    Private Function Siase() As Dictionary(Of String, String())
+        Return ExportarSiase().Skip(1).ToDictionary(Function(c) c(26))
     End Function
 
     ' The seeded 850001 has no CPF/CNPJ on the invoice, its unit or its consumer: its SIASE line carries no document
