@@ -217,13 +217,13 @@ Public Class frmSelecionarRegional
                     End If
                 Next
             End If
-            ' With no companies listed, this raises and the empty Catch ends the method, leaving
+            ' With no companies listed, this raises and the Catch reports the error, leaving
             ' the list empty.
             lvwEmpresas.Items(0).Selected = True
 
             ' A single listed company is chosen automatically without waiting for the user.
             If lvwEmpresas.Items.Count = 1 And lvwEmpresas.SelectedItems.Count = 1 Then
-                entConfig.SIGLA_EMPRESA = lvwEmpresas.SelectedItems.Item(0).Text.ToUpper
+                entConfig.SIGLA_EMPRESA = lvwEmpresas.SelectedItems.Item(0).Text.ToUpper.Replace("_", "")
                 dt = repConfig.Execute(entConfig)
 
                 If dt.Rows.Count > 0 Then
@@ -246,9 +246,10 @@ Public Class frmSelecionarRegional
                                                 MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
                 ' Runs the same path as a manual choice, so the picker does not wait for input.
-                btSelecionar.PerformClick()
+                btSelecionar_Click(btSelecionar, EventArgs.Empty)
             End If
         Catch ex As Exception
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -265,14 +266,15 @@ Public Class frmSelecionarRegional
             If objCol.Count <> 0 Then
                 For Each entEmp In objCol
                     Dim byteImagem As Byte() = entEmp.LOGOTIPO
-                    ' A missing logo makes this raise, and the empty Catch skips the rest of the
-                    ' loading quietly.
-                    Dim ms As New System.IO.MemoryStream(byteImagem)
                     vintIdEmpresa = Convert.ToInt32(entEmp.CODIGO)
                     vstrRazaoSocial = entEmp.NOME
                     frmPrincipal.Text = vstrRazaoSocial
-                    frmPrincipal.PictureBox2.Image = Image.FromStream(ms)
                     frmPrincipal.labelNomeEmpresa.Text = vstrRazaoSocial
+                    ' A missing logo leaves the current picture in place.
+                    If byteImagem IsNot Nothing Then
+                        Dim ms As New System.IO.MemoryStream(byteImagem)
+                        frmPrincipal.PictureBox2.Image = Image.FromStream(ms)
+                    End If
                 Next
             End If
         Catch ex As Exception
@@ -292,11 +294,12 @@ Public Class frmSelecionarRegional
             If objCol.Count <> 0 Then
                 For Each entEmp In objCol
                     Dim byteImagem As Byte() = entEmp.LOGOTIPO
-                    Dim ms As New System.IO.MemoryStream(byteImagem)
-                    Dim img As System.Drawing.Image
-                    img = Image.FromStream(ms)
-                    ' The list's image list later scales this down to 48x48, its set image size.
-                    getLogoEmpresa = img.GetThumbnailImage(600, 202, Nothing, System.IntPtr.Zero)
+                    Using ms As New System.IO.MemoryStream(byteImagem)
+                        Using img As System.Drawing.Image = Image.FromStream(ms)
+                            ' The list's image list later scales this down to 48x48, its set image size.
+                            getLogoEmpresa = img.GetThumbnailImage(600, 202, Nothing, System.IntPtr.Zero)
+                        End Using
+                    End Using
                     Exit For
                 Next
             Else
