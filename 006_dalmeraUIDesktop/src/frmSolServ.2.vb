@@ -119,7 +119,7 @@ Partial Friend Class frmSolServ
             strQuery += "         `codigos`.`flgsituc` "
             strQuery += "    FROM `codigos` "
             strQuery += "   WHERE (LEFT(`codigos`.`num`, 4) = '9040' OR LEFT(`codigos`.`num`, 4) = '9050') AND `codigos`.`num` <> '9050000002' "
-            strQuery += "     AND (`codigos`.`num` <> '9040000000' OR `codigos`.`num` <> '9050000000') "
+            strQuery += "     AND (`codigos`.`num` <> '9040000000' AND `codigos`.`num` <> '9050000000') "
             strQuery += "     AND `situacao` = 'A' AND `flgproc` = 'O' "
             strQuery += "GROUP BY `descri` "
             strQuery += "ORDER BY `descri` ASC, LEFT(`num`, 4) ASC "
@@ -155,6 +155,7 @@ Partial Friend Class frmSolServ
     Private Sub cmbServDescri_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbServDescri.SelectedIndexChanged
         Try
             With cmbServDescri
+                If .SelectedIndex < 0 Then Exit Sub
                 istrNumCodigo = Strings.Right(VB6.GetItemString(cmbServDescri, .SelectedIndex), 4) & VB6.Format(VB6.GetItemData(cmbServDescri, .SelectedIndex), "000000")
                 Select Case Strings.Right(VB6.GetItemString(cmbServDescri, .SelectedIndex), 4)
                     Case 9040 'fixo
@@ -332,6 +333,8 @@ Partial Friend Class frmSolServ
             txtDataSol.Text = VB6.Format(Date.Now, "dd/mm/yyyy")
             txtHoraSol.Text = VB6.Format(Date.Now, "HH:MM")
 
+            cmbExecutor.Items.Clear()
+            cmbServDescri.Items.Clear()
             Call EncheComboExecutor()
             Call encheComboServicos()
 
