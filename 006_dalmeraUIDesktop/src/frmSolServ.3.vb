@@ -250,6 +250,7 @@ Partial Friend Class frmSolServ
             Me.gridAndamento.Redraw = True
 
         Catch ex As Exception
+            Me.gridAndamento.Redraw = True
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: EncheGridAndamento" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
@@ -381,6 +382,7 @@ Partial Friend Class frmSolServ
             Me.gridDivida.Redraw = True
 
         Catch ex As Exception
+            Me.gridDivida.Redraw = True
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: EncheGridDivida" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
