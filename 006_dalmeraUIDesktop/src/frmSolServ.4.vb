@@ -197,7 +197,7 @@ Partial Friend Class frmSolServ
 			If ablnGravou Then
 				Dim query = ""
 				query &= "UPDATE `uc_faturamento` AS `uc` "
-				query &= "   SET `uc`.`carga` = " & adblCarga & " "
+				query &= "   SET `uc`.`carga` = " & adblCarga.ToString(System.Globalization.CultureInfo.InvariantCulture) & " "
 				query &= " WHERE `uc`.`id` = " & alngUnidId & " AND `uc`.`grupo` = '" & UCase(istrGrupo) & "' "
 
 				With objExecAtualizaBancoDados
