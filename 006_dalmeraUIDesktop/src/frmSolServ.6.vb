@@ -209,6 +209,7 @@ Partial Friend Class frmSolServ
             End With
 
             'Pega Morador Anterior
+            If vRota <> "" Then
 
             strSQL = ""
             strSQL = strSQL & "   SELECT `uc_faturamento`.`cons_id`, `uc_faturamento`.`id`, `uc_faturamento`.`zona`, `uc_faturamento`.`livro`, `uc_faturamento`.`conta`, `uc_faturamento`.`rota`, `uc_faturamento`.`nome`, "
@@ -216,8 +217,8 @@ Partial Friend Class frmSolServ
             strSQL = strSQL & "     FROM `uc_faturamento` "
             ' The neighbouring units are found by taking the last six digits of the route and
             ' subtracting or adding one, so "00012345" gives 12344 and 12346. This arithmetic
-            ' converts the text to a number. When no unit row was read, vRota is still empty, the
-            ' conversion throws, and nothing below this line runs.
+            ' converts the text to a number. When no unit row was read, vRota is still empty and
+            ' the neighbour lookup is skipped.
             strSQL = strSQL & "    WHERE RIGHT(`uc_faturamento`.`rota`, 6) IN(" & Strings.Right(vRota, 6) - 1 & " , " & Strings.Right(vRota, 6) + 1 & ") AND left(Grupo,1) = '" & fEscapaSql(UCase(istrGrupo)) & "'"
             strSQL = strSQL & " ORDER BY RIGHT(`uc_faturamento`.`rota`, 6) ASC"
 
@@ -225,16 +226,16 @@ Partial Friend Class frmSolServ
             dt4 = repositorioAtualizaBancoDados.Consultar(objAtualizaBancoDados)
 
             ' The query sorts by route, so the first row is stored as the previous neighbour and
-            ' the second as the next. When only one neighbour exists, it goes into the previous
-            ' fields even if its route is the higher one. Rows beyond the second are ignored.
+            ' the second as the next. When only one neighbour exists, its route decides whether it
+            ' goes into the previous or the next fields. Rows beyond the second are ignored.
             With dt4
                 If .Rows.Count > 0 Then
                     Dim lCont As Integer = 1
                     For Each drCadAuxiliar In dt4.Rows
-                        If lCont = 1 Then
+                        If lCont = 1 AndAlso Val(Strings.Right(Convert.ToString(drCadAuxiliar("rota")), 6)) < Val(Strings.Right(vRota, 6)) Then
                             vNomeAnt = Trim(IIf(IsDBNull(drCadAuxiliar("nome")), "", drCadAuxiliar("nome")))
                             vMedAnt = Trim(IIf(IsDBNull(drCadAuxiliar("medidor")), "", drCadAuxiliar("medidor")))
-                        ElseIf lCont = 2 Then
+                        ElseIf lCont <= 2 Then
                             vNomePost = Trim(IIf(IsDBNull(drCadAuxiliar("nome")), "", drCadAuxiliar("nome")))
                             vMedPost = Trim(IIf(IsDBNull(drCadAuxiliar("medidor")), "", drCadAuxiliar("medidor")))
                             Exit For
@@ -243,6 +244,7 @@ Partial Friend Class frmSolServ
                     Next
                 End If
             End With
+            End If
 
             'Quando vier da Baixa de servico . Tabela Auxiliar vai pegar atendente aqui
 
