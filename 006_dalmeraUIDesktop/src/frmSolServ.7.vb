@@ -122,9 +122,10 @@ Partial Friend Class frmSolServ
                                             dr_OS_ATU.Item("SITUACAO"),
                                             dr_OS_ATU.Item("NOMEANT"),
                                             dr_OS_ATU.Item("MEDANT"),
-                                            dr_OS_ATU.Item("TP_LIGACAO"),
+                                            dr_OS_ATU.Item("NOMEPOS"),
                                             dr_OS_ATU.Item("MEDPOS"),
                                             dr_OS_ATU.Item("PADRAO"),
+                                            dr_OS_ATU.Item("TP_LIGACAO"),
                                             dr_OS_ATU.Item("TELEFONE_DDD"),
                                             dr_OS_ATU.Item("CELULAR"),
                                             dr_OS_ATU.Item("CELULAR_DDD"),
@@ -140,7 +141,7 @@ Partial Friend Class frmSolServ
                 ' The report binds by table name, so each renamed table must keep the exact name
                 ' the report file expects. Index 0 is this table because ds was created empty just
                 ' above.
-                ds.Tables.Add(dt)
+                ds.Tables.Add(dt_OS_ATU)
                 ds.Tables.Item(0).TableName = "REL_OS_ARREC"
 
                 If vNomeRPT = "rptOS_PRITAVEXCarga" Then
