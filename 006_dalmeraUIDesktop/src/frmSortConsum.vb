@@ -14,10 +14,11 @@ Friend Class frmSortConsum
 
             With cmdArquivo
 
-                fbdNis.ShowDialog()
-                ' The file name was fixed on load, so picking a folder does not change the month
-                ' in the name.
+                If fbdNis.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+                ' The file name was built on load or at the last generation, so picking a folder
+                ' does not change the month in the name.
                 txtDir.Text = fbdNis.SelectedPath & "\" & strNomeArquivo
+                End If
 
             End With
 
@@ -128,6 +129,11 @@ Friend Class frmSortConsum
 				MsgBox("Caminho de destino não foi informado!", 64, "Mensagem do Sistema")
 				cmdArquivo.Focus()
 			Else
+				Dim strNomeAnterior As String = strNomeArquivo
+				strNomeArquivo = "SORTEIO_" & VB6.Format(DTPMesAno.Value, "yyyymm") & ".TXT"
+				' The name built for the month shown before follows the month chosen now; a name the
+				' user typed stays as typed.
+				If Trim(txtDir.Text).EndsWith(strNomeAnterior) Then txtDir.Text = Microsoft.VisualBasic.Left(Trim(txtDir.Text), Len(Trim(txtDir.Text)) - Len(strNomeAnterior)) & strNomeArquivo
 				strNomeArq = Trim(txtDir.Text)
 				intArqTxt = FreeFile()
 				' OpenMode.Output creates or empties the file before the query runs, so a month
@@ -138,7 +144,7 @@ Friend Class frmSortConsum
 				lblInfo.Refresh()
 				
 				' Six digits, year then month, the same form as nf.mesano_ref and the file name
-				' built on load.
+				' built above.
 				MesAnoRef = VB6.Format(DTPMesAno.Value, "yyyymm")
 				
 				istrSql = ""
@@ -237,6 +243,7 @@ Friend Class frmSortConsum
             End If
 
         Catch excecao As Exception
+            If intArqTxt > 0 Then FileClose(intArqTxt)
             Call MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: GerarArquivo" & "", _
              "Aviso de Erro", _
              MessageBoxButtons.OK, MessageBoxIcon.Error)
