@@ -217,6 +217,9 @@ Partial Public Class frmSubstituirNF3e
                     GerarXMLNF3eGrupoA(txtDiretorio.Text)
                 Else
                     MsgBox("Favor escolha o local do arquivo!")
+                    Cursor = Cursors.Default
+                    lblInfo.Text = " "
+                    lblInfo.Refresh()
                     Exit Sub
                 End If
             Else
@@ -224,6 +227,9 @@ Partial Public Class frmSubstituirNF3e
                     GerarXMLNF3eGrupoB(txtDiretorio.Text)
                 Else
                     MsgBox("Favor escolha o local do arquivo!")
+                    Cursor = Cursors.Default
+                    lblInfo.Text = " "
+                    lblInfo.Refresh()
                     Exit Sub
                 End If
             End If
@@ -272,7 +278,7 @@ Partial Public Class frmSubstituirNF3e
                 ' "123,456," before the trailing comma is removed.
                 listNF3eSelecionada += item.SubItems(2).Text & ","
             Next
-            listNF3eSelecionada = listNF3eSelecionada.Remove(listNF3eSelecionada.Length - 1)
+            If listNF3eSelecionada <> "" Then listNF3eSelecionada = listNF3eSelecionada.Remove(listNF3eSelecionada.Length - 1)
 
             If Not String.IsNullOrEmpty(listNF3eSelecionada) Then
                 entidadeTempFaturaNF3EA.ENVIADONF3E = 1
@@ -284,7 +290,7 @@ Partial Public Class frmSubstituirNF3e
                 resultado = repositorioTempFaturaNF3EA.Select_2(entidadeTempFaturaNF3EA)
             End If
 
-            If resultado.Count <> 0 Then
+            If Not String.IsNullOrEmpty(listNF3eSelecionada) AndAlso resultado.Count <> 0 Then
                 Dim nomeArquivo As String
                 Dim numerosNF3e As String = String.Empty
 
@@ -300,9 +306,9 @@ Partial Public Class frmSubstituirNF3e
                     If retorno.UF = "SC" Then
                         ' For SC the reference month follows the number with no separator. The
                         ' timestamp only goes down to the second.
-                        nomeArquivo = "XML_" & retorno.NUMNF.ToString & retorno.MESANOREF.ToString & "_" & DateTime.Now.ToString("ddMMyyyyhhmmss") & ".xml"
+                        nomeArquivo = "XML_" & retorno.NUMNF.ToString & retorno.MESANOREF.ToString & "_" & DateTime.Now.ToString("ddMMyyyyHHmmss") & ".xml"
                     Else
-                        nomeArquivo = "XML_" & retorno.NUMNF.ToString & "_" & DateTime.Now.ToString("ddMMyyyyhhmmss") & ".xml"
+                        nomeArquivo = "XML_" & retorno.NUMNF.ToString & "_" & DateTime.Now.ToString("ddMMyyyyHHmmss") & ".xml"
                     End If
                     ExportarXMLNF3eGrupoA(caminho, nomeArquivo, retorno)
                 Next
@@ -321,6 +327,8 @@ Partial Public Class frmSubstituirNF3e
             lblInfo.Refresh()
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: GerarXMLNF3eGrupoA" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            listNF3eSelecionada = ""
+            faturalocalizada = 0
         End Try
     End Sub
 
@@ -340,7 +348,7 @@ Partial Public Class frmSubstituirNF3e
             For Each item As ListViewItem In lvNF3e.Items
                 listNF3eSelecionada += item.SubItems(2).Text & ","
             Next
-            listNF3eSelecionada = listNF3eSelecionada.Remove(listNF3eSelecionada.Length - 1)
+            If listNF3eSelecionada <> "" Then listNF3eSelecionada = listNF3eSelecionada.Remove(listNF3eSelecionada.Length - 1)
 
             If Not String.IsNullOrEmpty(listNF3eSelecionada) Then
                 entidadeTempFaturaNF3EB.ENVIADONF3E = True
@@ -351,7 +359,7 @@ Partial Public Class frmSubstituirNF3e
                 resultado = repositorioTempFaturaNF3EB.Select_2(entidadeTempFaturaNF3EB)
             End If
 
-            If resultado.Count <> 0 Then
+            If Not String.IsNullOrEmpty(listNF3eSelecionada) AndAlso resultado.Count <> 0 Then
                 Dim nomeArquivo As String
                 Dim numerosNF3e As String = String.Empty
 
@@ -363,9 +371,9 @@ Partial Public Class frmSubstituirNF3e
                 For Each retorno In resultado
                     numerosNF3e += Convert.ToString(retorno.NUMNF) & ","
                     If retorno.UF = "SC" Then
-                        nomeArquivo = "XML_" & retorno.NUMNF.ToString & retorno.MESANOREF.ToString & "_" & DateTime.Now.ToString("ddMMyyyyhhmmss") & ".xml"
+                        nomeArquivo = "XML_" & retorno.NUMNF.ToString & retorno.MESANOREF.ToString & "_" & DateTime.Now.ToString("ddMMyyyyHHmmss") & ".xml"
                     Else
-                        nomeArquivo = "XML_" & retorno.NUMNF.ToString & "_" & DateTime.Now.ToString("ddMMyyyyhhmmss") & ".xml"
+                        nomeArquivo = "XML_" & retorno.NUMNF.ToString & "_" & DateTime.Now.ToString("ddMMyyyyHHmmss") & ".xml"
                     End If
                     ExportarXMLNF3eGrupoB(caminho, nomeArquivo, retorno)
                 Next
@@ -382,6 +390,8 @@ Partial Public Class frmSubstituirNF3e
             lblInfo.Refresh()
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: GerarXMLNF3eGrupoB" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            listNF3eSelecionada = ""
+            faturalocalizada = 0
         End Try
     End Sub
 
