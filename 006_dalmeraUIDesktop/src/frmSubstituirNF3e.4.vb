@@ -82,11 +82,10 @@ Partial Public Class frmSubstituirNF3e
                     End If
 
                     'VOLTA DADOS JSON Original
-                    strSql &= "jsondadossefaz_ori = '" & Replace(objTempFaturaNF3EB.JSONDADOSSEFAZ_ORI, "'", "") & "', "
-                    ' The current JSON is overwritten with the original one. Single quotes are
-                    ' stripped rather than doubled, so the stored JSON never contains an
-                    ' apostrophe.
-                    strSql &= "jsondadossefaz = '" & Replace(objTempFaturaNF3EB.JSONDADOSSEFAZ_ORI, "'", "") & "', "
+                    strSql &= "jsondadossefaz_ori = '" & SetStringMySql(objTempFaturaNF3EB.JSONDADOSSEFAZ_ORI, False) & "', "
+                    ' The current JSON is overwritten with the original one, escaped for the SQL
+                    ' literal as frmExportaNF3E stores it, so it keeps its apostrophes and backslashes.
+                    strSql &= "jsondadossefaz = '" & SetStringMySql(objTempFaturaNF3EB.JSONDADOSSEFAZ_ORI, False) & "', "
                     ' Stored as date and time joined by "T", with no fractional seconds or time
                     ' zone.
                     strSql &= "data_aut_sefaz = '" & Format(objTempFaturaNF3EB.DATAAUTSEFAZ, "yyyy-MM-dd") & "T" & Format(objTempFaturaNF3EB.DATAAUTSEFAZ, "HH:mm:ss") & "' "
@@ -161,8 +160,8 @@ Partial Public Class frmSubstituirNF3e
                     End If
 
                     'VOLTA DADOS JSON Original
-                    strSql &= "jsondadossefaz = '" & Replace(objTempFaturaNF3EA.JSONDADOSSEFAZ_ORI, "'", "") & "', "
-                    strSql &= "jsondadossefaz_ori = '" & Replace(objTempFaturaNF3EA.JSONDADOSSEFAZ_ORI, "'", "") & "', "
+                    strSql &= "jsondadossefaz = '" & SetStringMySql(objTempFaturaNF3EA.JSONDADOSSEFAZ_ORI, False) & "', "
+                    strSql &= "jsondadossefaz_ori = '" & SetStringMySql(objTempFaturaNF3EA.JSONDADOSSEFAZ_ORI, False) & "', "
                     strSql &= "data_aut_sefaz = '" & Format(objTempFaturaNF3EA.DATAAUTSEFAZ, "yyyy-MM-dd") & "T" & Format(objTempFaturaNF3EA.DATAAUTSEFAZ, "HH:mm:ss") & "' "
 
                     strSql &= "Where 1 = 1 "
