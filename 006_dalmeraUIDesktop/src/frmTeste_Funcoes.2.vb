@@ -37,7 +37,9 @@ Partial Public Class frmTeste_Funcoes
     Private Sub Ofd_Imagens_FileOk(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Ofd_Imagens.FileOk
         ' FileOk fires only when a file is confirmed, so cancelling keeps the current preview.
         ' Image.FromFile keeps the file locked while the image is in use.
+        Dim imagemAnterior As Image = logoBanco.Image
         logoBanco.Image = Image.FromFile(Ofd_Imagens.FileName)
+        If imagemAnterior IsNot Nothing Then imagemAnterior.Dispose()
     End Sub
 
     ''' <summary>
@@ -47,6 +49,10 @@ Partial Public Class frmTeste_Funcoes
         Dim objAtualizaBancoDados As New entidadeAtualizaBancoDados
         Dim repositorioAtualizaBancoDados As New repositorioAtualizaBancoDados
         Dim queryAtualizaBancoDados As String = ""
+
+        If logoBanco.Image Is Nothing Then
+            Exit Sub
+        End If
 
         Dim ms As New System.IO.MemoryStream
         ' Saving in RawFormat keeps the picked file's own format (PNG, JPEG or BMP) instead of
