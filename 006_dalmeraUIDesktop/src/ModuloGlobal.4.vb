@@ -117,7 +117,7 @@ Partial Module ModuloGlobal
                                 adteEmissao = Format(IIf(IsDBNull(crTabela.Item("datapag")) = True, "0000-00-00", crTabela.Item("datapag")), "dd/MM/yyyy")
                                 adteVCTo = Format(IIf(IsDBNull(crTabela.Item("datavenc")) = True, "0000-00-00", crTabela.Item("datavenc")), "dd/MM/yyyy")
                                 aDiff = DateDiff("d", adteVCTo, adteEmissao)
-                                adiWeekDateNumber = Weekday(adteVCTo, FirstDayOfWeek.System)
+                                adiWeekDateNumber = Weekday(adteVCTo, FirstDayOfWeek.Sunday)
 
                                 adteDia = adteVCTo
                                 ai = 0
@@ -164,7 +164,7 @@ Partial Module ModuloGlobal
                                 ' ====================================================================================
                                 anMulta = 0
                                 Do Until adteDia > adteEmissao
-                                    If Weekday(adteDia, FirstDayOfWeek.System) <> 7 And Weekday(adteDia, FirstDayOfWeek.System) <> 1 Then
+                                    If Weekday(adteDia, FirstDayOfWeek.Sunday) <> 7 And Weekday(adteDia, FirstDayOfWeek.Sunday) <> 1 Then
                                         If VerificaFeriado(adteDia) = True Then
                                             anMulta = anMulta + 1
                                         End If

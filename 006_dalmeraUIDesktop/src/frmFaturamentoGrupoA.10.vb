@@ -198,11 +198,11 @@ Partial Public Class frmFaturamentoGrupoA
 
                     ' Days late falling in each month. Example: due 10 March and paid 5 May
                     ' gives 21 + 30 + 5 = 56, the same as difDias before holidays.
-                    If (mes = dataVencimento.Month) And (dataPagamento.Month <> dataVencimento.Month) Then
+                    If (mes = dataVencimento.Month) And (ano = dataVencimento.Year) And (dataPagamento.Month <> dataVencimento.Month Or dataPagamento.Year <> dataVencimento.Year) Then
                         _dblDiasEfetivo = System.DateTime.DaysInMonth(ano, mes) - dataVencimento.Day
-                    ElseIf (mes = dataVencimento.Month) And (dataPagamento.Month = dataVencimento.Month) Then
+                    ElseIf (mes = dataVencimento.Month) And (ano = dataVencimento.Year) And (dataPagamento.Month = dataVencimento.Month) And (dataPagamento.Year = dataVencimento.Year) Then
                         _dblDiasEfetivo = dataPagamento.Day - dataVencimento.Day
-                    ElseIf (mes = dataPagamento.Month) Then
+                    ElseIf (mes = dataPagamento.Month) And (ano = dataPagamento.Year) Then
                         _dblDiasEfetivo = dataPagamento.Day
                     Else
                         _dblDiasEfetivo = System.DateTime.DaysInMonth(ano, mes)
@@ -219,9 +219,8 @@ Partial Public Class frmFaturamentoGrupoA
 
                 While dia <= CDate(dataPagamento)
 
-                    ' With FirstDayOfWeek.System, 7 and 1 are Saturday and Sunday only when
-                    ' the system week starts on Sunday. Holidays on weekends are not counted.
-                    If Weekday(dia, FirstDayOfWeek.System) <> 7 And Weekday(dia, FirstDayOfWeek.System) <> 1 Then
+                    ' 7 and 1 are Saturday and Sunday. Holidays on weekends are not counted.
+                    If Weekday(dia, FirstDayOfWeek.Sunday) <> 7 And Weekday(dia, FirstDayOfWeek.Sunday) <> 1 Then
                         If ModuloGlobal.VerificaFeriado(dia) Then
                             numFeriados += 1
                         End If

@@ -185,11 +185,11 @@ Partial Public Class frmTeste_Funcoes
                     ' Day counts per month add up to the calendar days late. Example: due
                     ' 25/01/2024, paid 10/03/2024 gives January 31-25=6, February 29 and March 10,
                     ' 45 days in all.
-                    If Mes_tratado = datavenc.Month And (Not datapag.Month = datavenc.Month) Then
+                    If Mes_tratado = datavenc.Month And Ano_tratado = datavenc.Year And (Not (datapag.Month = datavenc.Month And datapag.Year = datavenc.Year)) Then
                         dias_mes_atual = Date.DaysInMonth(Ano_tratado, Mes_tratado) - datavenc.Day
-                    ElseIf Mes_tratado = datavenc.Month And datapag.Month = datavenc.Month Then
+                    ElseIf Mes_tratado = datavenc.Month And Ano_tratado = datavenc.Year And datapag.Month = datavenc.Month And datapag.Year = datavenc.Year Then
                         dias_mes_atual = datapag.Day - datavenc.Day
-                    ElseIf Mes_tratado = datapag.Month Then
+                    ElseIf Mes_tratado = datapag.Month And Ano_tratado = datapag.Year Then
                         dias_mes_atual = datapag.Day
                     Else
                         dias_mes_atual = Date.DaysInMonth(Ano_tratado, Mes_tratado)
@@ -206,7 +206,7 @@ Partial Public Class frmTeste_Funcoes
                 ' Weekday is 1 or 7, and removes them from the days late.
                 data_percorrer = datavenc
                 While Not data_percorrer > datapag
-                    If Not Weekday(data_percorrer, FirstDayOfWeek.System) = 7 And Not Weekday(data_percorrer, FirstDayOfWeek.System) = 1 Then
+                    If Not Weekday(data_percorrer, FirstDayOfWeek.Sunday) = 7 And Not Weekday(data_percorrer, FirstDayOfWeek.Sunday) = 1 Then
                         If ModuloGlobal.VerificaFeriado(data_percorrer) Then
                             contador_feriado += 1
                         End If
