@@ -239,13 +239,13 @@ Partial Public Class frmTeste_Funcoes
                 whAuxiliar &= "                                                             WHEN LEFT(`nf`.`codclas`, 2) IN ('57') THEN '23' -- 23 - Aquicultura; " & vbCrLf
                 whAuxiliar &= "                                                             ELSE '16' " & vbCrLf
                 whAuxiliar &= "                                                        END " & vbCrLf & vbCrLf
-                whAuxiliar &= "             WHEN LEFT(`nf`.`codclas`, 1) IN ('6') THEN CASE WHEN LEFT(`nf`.`codclas`, 2) IN ('63') THEN '16' -- 24 - Poder público Federal; " & vbCrLf
-                whAuxiliar &= "                                                             WHEN LEFT(`nf`.`codclas`, 2) IN ('62') THEN '17' -- 25 - Poder Público Estadual ou Distrital; " & vbCrLf
-                whAuxiliar &= "                                                             WHEN LEFT(`nf`.`codclas`, 2) IN ('61') THEN '17' -- 26 - Poder público Municipal; " & vbCrLf
+                whAuxiliar &= "             WHEN LEFT(`nf`.`codclas`, 1) IN ('6') THEN CASE WHEN LEFT(`nf`.`codclas`, 2) IN ('63') THEN '24' -- 24 - Poder público Federal; " & vbCrLf
+                whAuxiliar &= "                                                             WHEN LEFT(`nf`.`codclas`, 2) IN ('62') THEN '25' -- 25 - Poder Público Estadual ou Distrital; " & vbCrLf
+                whAuxiliar &= "                                                             WHEN LEFT(`nf`.`codclas`, 2) IN ('61') THEN '26' -- 26 - Poder público Municipal; " & vbCrLf
                 whAuxiliar &= "                                                             ELSE '99' -- 99 - Outros. " & vbCrLf
                 whAuxiliar &= "                                                        END " & vbCrLf & vbCrLf
-                whAuxiliar &= "             WHEN LEFT(`nf`.`codclas`, 1) IN ('7') THEN CASE WHEN LEFT(`nf`.`codclas`, 2) IN ('71') THEN '16' -- 27 - Tração Elétrica; " & vbCrLf
-                whAuxiliar &= "                                                             WHEN LEFT(`nf`.`codclas`, 2) IN ('72') THEN '17' -- 28 - Água esgoto ou saneamento;" & vbCrLf
+                whAuxiliar &= "             WHEN LEFT(`nf`.`codclas`, 1) IN ('7') THEN CASE WHEN LEFT(`nf`.`codclas`, 2) IN ('71') THEN '27' -- 27 - Tração Elétrica; " & vbCrLf
+                whAuxiliar &= "                                                             WHEN LEFT(`nf`.`codclas`, 2) IN ('72') THEN '28' -- 28 - Água esgoto ou saneamento;" & vbCrLf
                 whAuxiliar &= "                                                             WHEN LEFT(`nf`.`codclas`, 2) IN ('73') THEN '21' -- 21 - Serviço público de irrigação rural; " & vbCrLf
                 whAuxiliar &= "                                                             ELSE '99' -- 99 - Outros. " & vbCrLf
                 whAuxiliar &= "                                                        END " & vbCrLf
@@ -278,7 +278,7 @@ Partial Public Class frmTeste_Funcoes
                 whAuxiliar &= "             WHEN MID(`nf`.`ta`, 3, 2) IN ('AL') AND `nf`.`livre_verde` = 1 AND (`BUSCAVALORITEM`(`nf`.`itensserv`, '0302010068') + `BUSCAVALORITEM`(`nf`.`itensserv`, '0302010069')) <> 0 THEN '06' -- 06 - Horária Verde APE; " & vbCrLf & vbCrLf
                 whAuxiliar &= "             WHEN `nf`.`tarifa_branca` = 1 THEN '07' -- 07 - Horária Branca; " & vbCrLf
                 whAuxiliar &= "             WHEN 1 = 2 THEN '08' -- 08 - Pré-pagamento; " & vbCrLf
-                whAuxiliar &= "             WHEN MID(`nf`.`ta`, 2, 3) IN ('AG') THEN '09' -- 09 - Geração; " & vbCrLf
+                whAuxiliar &= "             WHEN MID(`nf`.`ta`, 3, 2) IN ('AG') THEN '09' -- 09 - Geração; " & vbCrLf
                 whAuxiliar &= "             WHEN 1 = 2 THEN '10' -- 10 – Distribuição. " & vbCrLf
                 whAuxiliar &= "             ELSE '01'" & vbCrLf
                 whAuxiliar &= "        END AS `tpModTar`, " & vbCrLf & vbCrLf
