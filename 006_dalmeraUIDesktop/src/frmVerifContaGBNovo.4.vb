@@ -70,13 +70,14 @@ Partial Public Class frmVerifContaGBNovo
             ' A number above 0 is the only check that a calculation came before printing.
             If Me.idblNumNf > 0 Then
                 ' These three buttons are disabled while the invoice is generated, so it cannot be
-                ' started twice or the form closed mid-run. They are enabled again only after
-                ' GeraFaturaGrupoB returns.
+                ' started twice or the form closed mid-run. They are enabled again once
+                ' GeraFaturaGrupoB has finished, even when it fails.
                 Me.btn_Refaturamento_Calcular.Enabled = False
                 Me.btn_Refaturamento_Imprimr_Fatura.Enabled = False
                 Me.btn_Refaturamento_Fatura_Final_Fechar.Enabled = False
 
-                frmImpFaturas.chkFaturaEmail.Checked = IIf(Me.txt_Refaturamento_email.Text = "S", True, False)
+                Try
+                frmFaturaImpresso.chkFaturaEmail.Checked = IIf(Me.txt_Refaturamento_email.Text = "S", True, False)
 
                 If Me.iintTipoFaturamento = 1 Then
                     ' Joined as zona.livro.conta, the same dotted layout that the report splits
@@ -89,9 +90,11 @@ Partial Public Class frmVerifContaGBNovo
                 cAPIGerarFaturas.frmImpFaturas = frmFaturaImpresso
                 Call cAPIGerarFaturas.GeraFaturaGrupoB("FORM", "", "", "", 0, Me.istrMesAnoFat, Me.idblNumNf, 0, "nftransicao", sNFNumero, Me.idblNumNf, "", True)
 
+                Finally
                 Me.btn_Refaturamento_Calcular.Enabled = True
                 Me.btn_Refaturamento_Imprimr_Fatura.Enabled = True
                 Me.btn_Refaturamento_Fatura_Final_Fechar.Enabled = True
+                End Try
             Else
                 MsgBox("É necessário calcular para poder imprimir a fatura.", vbExclamation)
             End If
@@ -235,8 +238,8 @@ Partial Public Class frmVerifContaGBNovo
                     sZLC = Trim(dwn1.Item("zlc"))
                     sRota = IIf(IsDBNull(dwn1.Item("ROTA")), "", dwn1.Item("ROTA"))
                     ' A null or blank reading counts as 0.
-                    dblLeiturAnt = Arredondar(IIf(IsDBNull(dwn1.Item("leitant")) Or Len(Trim(dwn1.Item("leitant"))) = 0, 0, dwn1.Item("leitant")), 0)
-                    dblLeitAtual = Arredondar(IIf(IsDBNull(dwn1.Item("leitatu")) Or Len(Trim(dwn1.Item("leitatu"))) = 0, 0, dwn1.Item("leitatu")), 0)
+                    dblLeiturAnt = Arredondar(IIf(IsDBNull(dwn1.Item("leitant")) OrElse Len(Trim(dwn1.Item("leitant"))) = 0, 0, dwn1.Item("leitant")), 0)
+                    dblLeitAtual = Arredondar(IIf(IsDBNull(dwn1.Item("leitatu")) OrElse Len(Trim(dwn1.Item("leitatu"))) = 0, 0, dwn1.Item("leitatu")), 0)
 
                     ' A null constant is read as "0", which converts to 0.
                     dlb1Const = CDbl(IIf(IsDBNull(dwn1.Item("Const")), "0", dwn1.Item("Const")))
@@ -318,7 +321,7 @@ Partial Public Class frmVerifContaGBNovo
                         sSql = sSql & "LEITURAANTERIOR = '" & CStr(dblLeiturAnt) & "',  "
                         sSql = sSql & "CONSUMO = '" & CStr(dblConsumoFat) & "',  "
                         sSql = sSql & "MEDIA = '" & CStr(dblMedia) & "',  "
-                        sSql = sSql & "ULTIMO6CONSUMO = '" & TextoSql(sCliente) & "',  "
+                        sSql = sSql & "ULTIMO6CONSUMO = '" & TextoSql(sApresCons3 & "   " & sApresCons6 & "   " & sApresCons9) & "',  "
                         sSql = sSql & "LIMITEMAIOR = '" & CStr(dblLimitMai) & "',  "
                         sSql = sSql & "LIMITEMENOR = '" & CStr(dblLimitMen) & "',  "
                         sSql = sSql & "MEDIDORCONST = '" & TextoSql(sMedidor) & "',  "
@@ -346,6 +349,9 @@ Partial Public Class frmVerifContaGBNovo
 
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: " & "cmdImprimir_Click" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Call LigDesBotoes(True, True, True, True, True, True, True)
+            Call LigDesCampo(True, True)
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
