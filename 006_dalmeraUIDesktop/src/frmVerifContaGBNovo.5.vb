@@ -51,6 +51,9 @@ Partial Public Class frmVerifContaGBNovo
                 btn_Faturamento_Normal_Fechar.Focus()
             End Using
         Catch ex As Exception
+            LigDesBotoes(False, False, False, False, True, True, True)
+            LigDesCampo(True, False)
+            Cursor = Cursors.Default
             MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
