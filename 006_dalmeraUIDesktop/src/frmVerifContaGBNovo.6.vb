@@ -424,7 +424,7 @@ Partial Public Class frmVerifContaGBNovo
                                 "",
                                 CInt(0),
                                 CInt(0),
-                                CDbl(txtResiduo.Text),
+                                CDbl(IIf(IsNumeric(txtResiduo.Text), txtResiduo.Text, 0)),
                                 , CInt(False))
                     End With
 
@@ -492,11 +492,11 @@ Partial Public Class frmVerifContaGBNovo
             ' The all-routes entry is recognised only by this exact text.
             If Itm.Text = "Todas as rotas" Then
                 If .Items(1).Checked = True Then
-                    For I = 1 To .Items.Count
+                    For I = 1 To .Items.Count - 1
                         .Items(I).Checked = True
                     Next
                 ElseIf .Items(1).Checked = False Then
-                    For I = 1 To .Items.Count
+                    For I = 1 To .Items.Count - 1
                         .Items(I).Checked = False
                     Next
                 End If

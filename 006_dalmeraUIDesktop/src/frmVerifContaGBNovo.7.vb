@@ -481,7 +481,7 @@ Partial Public Class frmVerifContaGBNovo
             If IsNumeric(txt_Refaturamento_Fatura_Final_Leitura_Anterior.Text) Then
                 If IsNumeric(txt_Refaturamento_Fatura_Final_Constante.Text) Then
                     With txt_Refaturamento_Fatura_Final_Consumo
-                        .Text = clas.CalConsumoN(txt_Refaturamento_Fatura_Final_Leitura_Anterior.Text, txt_Refaturamento_Fatura_Final_Leitura_Atual.Text, txt_Refaturamento_Fatura_Final_Constante.Text, 0, "", "", "", 0, 0, txtResiduo.Text, 0, 0)
+                        .Text = clas.CalConsumoN(txt_Refaturamento_Fatura_Final_Leitura_Anterior.Text, txt_Refaturamento_Fatura_Final_Leitura_Atual.Text, txt_Refaturamento_Fatura_Final_Constante.Text, 0, "", "", "", 0, 0, IIf(IsNumeric(txtResiduo.Text), txtResiduo.Text, 0), 0, 0)
                     End With
                 End If
             End If
