@@ -125,6 +125,7 @@ Partial Public Class frmVerifContaGBNovo
         ' The date is written as yyyy-MM-dd text, so the comparison with referencia does not
         ' depend on the machine's date format.
         vQuery = vQuery + " WHERE referencia <= '" & Format(adteReferencia, "yyyy-MM-dd") & "' "
+        vQuery = vQuery + " ORDER BY referencia DESC "
         vQuery = vQuery + " LIMIT 0, 1"
 
         Try
@@ -224,7 +225,7 @@ Partial Public Class frmVerifContaGBNovo
             Dim dt As DataTable, dtRelatorio As DataTable, dc As DataColumn, dataSO As DataSet, vQuery As String
             Dim vBytesFotoPerfil As Byte()
             Dim imageo As Object
-            Dim objReportDocument As New CrystalDecisions.CrystalReports.Engine.ReportDocument
+            Dim objReportDocument As CrystalDecisions.CrystalReports.Engine.ReportDocument = Nothing
 
 
             ' Any report name other than these two does nothing.
@@ -292,6 +293,8 @@ Partial Public Class frmVerifContaGBNovo
                 ' The viewer opens as a modal dialog, so this method does not return until the
                 ' report window is closed.
                 frmViewRelatorios.ShowDialog()
+                objReportDocument.Close()
+                objReportDocument.Dispose()
 
 
             ElseIf vNomeRPT = "rpt_Aviso_Anal" Then
@@ -350,6 +353,8 @@ Partial Public Class frmVerifContaGBNovo
                 frmViewRelatorios.CRViewer.Zoom(100)
                 frmViewRelatorios.Text = "Relatório Avisos Tela de Analise"
                 frmViewRelatorios.ShowDialog()
+                objReportDocument.Close()
+                objReportDocument.Dispose()
 
 
             End If
