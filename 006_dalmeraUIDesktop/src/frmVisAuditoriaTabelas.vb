@@ -78,6 +78,7 @@ Partial Friend Class frmVisAuditoriaTabelas
         Dim objDados As New repositorioConsultaAlteracoes
         Dim dt As DataTable
 
+        lvwDados.BeginUpdate()
         Try
             vCampo = String.Empty
             vFiltro = String.Empty
@@ -93,10 +94,8 @@ Partial Friend Class frmVisAuditoriaTabelas
             objFiltro.QUERY_NAME = vQuery
             dt = objDados.Select_1(objFiltro)
 
-            lvwDados.BeginUpdate()
-
-            ' Headers are rebuilt only when the column count changes.
-            If lvwDados.Columns.Count <> dt.Columns.Count Then
+            ' Headers are rebuilt only when the columns change.
+            If lvwDados.Columns.Count <> dt.Columns.Count OrElse Not lvwDados.Columns.Cast(Of ColumnHeader)().Select(Function(h) h.Text).SequenceEqual(dt.Columns.Cast(Of DataColumn)().Select(Function(c) c.ColumnName)) Then
                 lvwDados.Columns.Clear()
                 For Each column As DataColumn In dt.Columns()
                     lvwDados.Columns.Add(column.ColumnName)
@@ -116,8 +115,10 @@ Partial Friend Class frmVisAuditoriaTabelas
             Next
             lvwDados.AutoResizeColumns(ColumnHeaderAutoResizeStyle.ColumnContent)
             lvwDados.AutoResizeColumns(ColumnHeaderAutoResizeStyle.HeaderSize)
-            lvwDados.EndUpdate()
         Catch ex As Exception
+            Throw
+        Finally
+            lvwDados.EndUpdate()
         End Try
     End Sub
 
@@ -150,6 +151,7 @@ Partial Friend Class frmVisAuditoriaTabelas
             End If
 
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
@@ -204,6 +206,7 @@ Partial Friend Class frmVisAuditoriaTabelas
             PegaComentarioTabela = vComentario
 
         Catch ex As Exception
+            PegaComentarioTabela = String.Empty
         End Try
     End Function
 
