@@ -74,7 +74,7 @@ Friend Class frmVisualizaDadosMedicao
 
         Try
             ' Buttons stay disabled while the file is written so a reload cannot change the grid
-            ' mid-export. They are turned back on at the end of the Try block only.
+            ' mid-export. They are turned back on at the end of the Try block, or in the Catch.
             Call LigDesBotoes(False)
             If lvwMedicao.Items.Count > 0 Then
                 If Not Trim(txtArquivo.Text) = String.Empty Then
@@ -154,6 +154,8 @@ Friend Class frmVisualizaDadosMedicao
             Call LigDesBotoes(True)
 
         Catch excep As System.Exception
+            If FileNum <> 0 Then FileClose(FileNum)
+            Call LigDesBotoes(True)
             MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
@@ -190,7 +192,7 @@ Friend Class frmVisualizaDadosMedicao
 
     ''' <summary>
     ''' Reloads the grid, then selects, focuses and scrolls to the first row when there is one.
-    ''' Errors are swallowed here, so a failed load leaves whatever CarregarGrid managed to add.
+    ''' A failed load is reported by CarregarGrid, which then leaves the grid empty.
     ''' </summary>
     Private Sub lAtualizaList()
 
@@ -333,19 +335,19 @@ Friend Class frmVisualizaDadosMedicao
                 BarraProgresso(Me.ProgressBar, Me.lblPerc, Me.lblInfo, 0, objTabela.Count, " Medição ")
 
                 For Each oMedidor As entidadeMedidores In objTabela
-                    ' Each related entity is replaced with a new instance before its DESCRICAO is
-                    ' read. The reads below therefore never hit a null reference, and any related
-                    ' instance the repository set is discarded. The same pattern repeats in each
-                    ' inner loop.
-                    oMedidor.entidadeTIPOFASE = New entidadeTipoFase
-                    oMedidor.entidadeTIPOMEDIDOR = New entidadeTipoMedidor
-                    oMedidor.entidadeFABRICANTE = New entidadeFabricante
-                    oMedidor.entidadeTIPOGRANDEZAMEDIDA = New entidadeTipoGrandezaMedida
-                    oMedidor.entidadeTIPOPADRAOMEDICAO = New entidadeTipoPadraoMedicao
-                    oMedidor.entidadeDISJUNTOR = New entidadeDisjuntor
-                    oMedidor.entidadeBOBINATENSAO = New entidadeBobinaTensao
-                    oMedidor.entidadeBOBINACORRENTE = New entidadeBobinaCorrente
-                    oMedidor.entidadeSITUACAO = New entidadeSituacao
+                    ' Each related entity left empty by the repository gets a new instance before
+                    ' its DESCRICAO is read. The reads below therefore never hit a null reference,
+                    ' and any related instance the repository set is kept. The same pattern repeats
+                    ' in each inner loop.
+                    If oMedidor.entidadeTIPOFASE Is Nothing Then oMedidor.entidadeTIPOFASE = New entidadeTipoFase
+                    If oMedidor.entidadeTIPOMEDIDOR Is Nothing Then oMedidor.entidadeTIPOMEDIDOR = New entidadeTipoMedidor
+                    If oMedidor.entidadeFABRICANTE Is Nothing Then oMedidor.entidadeFABRICANTE = New entidadeFabricante
+                    If oMedidor.entidadeTIPOGRANDEZAMEDIDA Is Nothing Then oMedidor.entidadeTIPOGRANDEZAMEDIDA = New entidadeTipoGrandezaMedida
+                    If oMedidor.entidadeTIPOPADRAOMEDICAO Is Nothing Then oMedidor.entidadeTIPOPADRAOMEDICAO = New entidadeTipoPadraoMedicao
+                    If oMedidor.entidadeDISJUNTOR Is Nothing Then oMedidor.entidadeDISJUNTOR = New entidadeDisjuntor
+                    If oMedidor.entidadeBOBINATENSAO Is Nothing Then oMedidor.entidadeBOBINATENSAO = New entidadeBobinaTensao
+                    If oMedidor.entidadeBOBINACORRENTE Is Nothing Then oMedidor.entidadeBOBINACORRENTE = New entidadeBobinaCorrente
+                    If oMedidor.entidadeSITUACAO Is Nothing Then oMedidor.entidadeSITUACAO = New entidadeSituacao
 
                     ' DBNull numeric fields become 0 and DBNull text fields become "", then text
                     ' is trimmed. A 0 in the grid therefore covers both a missing value and a real
@@ -384,8 +386,8 @@ Friend Class frmVisualizaDadosMedicao
                     objTabela2 = oBllMedUndConsumidora.SelectOthersTables_1(oEntMedUndConsumidora)
                     If objTabela2.Count > 0 Then
                         For Each oMedUndConsumidora As entidadeMedidoresUnidadeConsumidora In objTabela2
-                            oMedUndConsumidora.entidadeSITUACAO = New entidadeSituacao
-                            oMedUndConsumidora.entidadeUNIDADECONSUMIDORA = New entidadeUnidadeConsumidora
+                            If oMedUndConsumidora.entidadeSITUACAO Is Nothing Then oMedUndConsumidora.entidadeSITUACAO = New entidadeSituacao
+                            If oMedUndConsumidora.entidadeUNIDADECONSUMIDORA Is Nothing Then oMedUndConsumidora.entidadeUNIDADECONSUMIDORA = New entidadeUnidadeConsumidora
 
                             idUndConsumidora = IIf(IsDBNull(oMedUndConsumidora.IDUNIDADE_CONSUMIDORA), 0, oMedUndConsumidora.IDUNIDADE_CONSUMIDORA)
                             idMedidoSituacao = IIf(IsDBNull(oMedUndConsumidora.IDSITUACAO), 0, oMedUndConsumidora.IDSITUACAO)
@@ -408,8 +410,8 @@ Friend Class frmVisualizaDadosMedicao
                             objTabela3 = oBllRamMedUndConsumidora.SelectOthersTables_1(oEntRamMedUndConsumidora)
                             If objTabela3.Count > 0 Then
                                 For Each oRamMedUndConsumidora As entidadeRamalUnidadeConsumidora In objTabela3
-                                    oRamMedUndConsumidora.entidadeSITUACAO = New entidadeSituacao
-                                    oRamMedUndConsumidora.entidadeTIPOPADRAOMEDICAO = New entidadeTipoPadraoMedicao
+                                    If oRamMedUndConsumidora.entidadeSITUACAO Is Nothing Then oRamMedUndConsumidora.entidadeSITUACAO = New entidadeSituacao
+                                    If oRamMedUndConsumidora.entidadeTIPOPADRAOMEDICAO Is Nothing Then oRamMedUndConsumidora.entidadeTIPOPADRAOMEDICAO = New entidadeTipoPadraoMedicao
 
                                     idRamalMedidor = IIf(IsDBNull(oRamMedUndConsumidora.ID), 0, oRamMedUndConsumidora.ID)
                                     ramalUndConsumidora = IIf(IsDBNull(oRamMedUndConsumidora.IDUNIDADE_CONSUMIDORA), 0, oRamMedUndConsumidora.IDUNIDADE_CONSUMIDORA)
@@ -426,12 +428,12 @@ Friend Class frmVisualizaDadosMedicao
                                     objTabela4 = oBllRam.SelectOthersTables(oEntRam)
                                     If objTabela4.Count > 0 Then
                                         For Each oRamal As entidadeRamal In objTabela4
-                                            oRamal.entidadeRAMALFORMACAO = New entidadeRamalFormacao
-                                            oRamal.entidadeRAMALISOLACAO = New entidadeRamalIsolacao
-                                            oRamal.entidadeRAMALMATERIAL = New entidadeRamalMaterial
-                                            oRamal.entidadeRAMALTENSAOISOLACAO = New entidadeRamalTensaoIsolacao
-                                            oRamal.entidadeSITUACAO = New entidadeSituacao
-                                            oRamal.entidadePROPRIETARIO = New entidadeProprietario
+                                            If oRamal.entidadeRAMALFORMACAO Is Nothing Then oRamal.entidadeRAMALFORMACAO = New entidadeRamalFormacao
+                                            If oRamal.entidadeRAMALISOLACAO Is Nothing Then oRamal.entidadeRAMALISOLACAO = New entidadeRamalIsolacao
+                                            If oRamal.entidadeRAMALMATERIAL Is Nothing Then oRamal.entidadeRAMALMATERIAL = New entidadeRamalMaterial
+                                            If oRamal.entidadeRAMALTENSAOISOLACAO Is Nothing Then oRamal.entidadeRAMALTENSAOISOLACAO = New entidadeRamalTensaoIsolacao
+                                            If oRamal.entidadeSITUACAO Is Nothing Then oRamal.entidadeSITUACAO = New entidadeSituacao
+                                            If oRamal.entidadePROPRIETARIO Is Nothing Then oRamal.entidadePROPRIETARIO = New entidadeProprietario
 
                                             codigoRamal = IIf(IsDBNull(oRamal.ID), 0, oRamal.ID)
                                             idRamalFormacao = IIf(IsDBNull(oRamal.IDRAMAL_FORMACAO), 0, oRamal.IDRAMAL_FORMACAO)
@@ -612,6 +614,8 @@ Friend Class frmVisualizaDadosMedicao
             End If
 
         Catch ex As System.Exception
+            lvwMedicao.Items.Clear()
+            MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Sub
