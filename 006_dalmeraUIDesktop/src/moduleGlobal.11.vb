@@ -148,8 +148,8 @@ Partial Public Module moduleGlobal
                     sqlCons = CInt(IIf(IsDBNull(itens.CONS_ID), 0, itens.CONS_ID))
 
                     ' Null dates fall back to the run time, taken as an OLE Automation date.
-                    dteData = IIf(IsDBNull(itens.DATAPAG), dblAtual, itens.DATAPAG)
-                    dteDataVenc = IIf(IsDBNull(itens.DATAVENC), dblAtual, itens.DATAVENC)
+                    dteData = IIf(IsDBNull(itens.DATAPAG), Date.FromOADate(dblAtual), itens.DATAPAG)
+                    dteDataVenc = IIf(IsDBNull(itens.DATAVENC), Date.FromOADate(dblAtual), itens.DATAVENC)
 
                     strClasse = Trim(IIf(IsDBNull(itens.CODCLAS), "0000", itens.CODCLAS))
 
@@ -642,7 +642,7 @@ Partial Public Module moduleGlobal
             End If
 
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub
