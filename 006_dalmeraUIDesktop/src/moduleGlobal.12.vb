@@ -99,9 +99,9 @@ Partial Public Module moduleGlobal
             astrSql = astrSql & "           SUM(TAXADOS) TAXADOS, "
             astrSql = astrSql & "           SUM(DIVERSOS) DIVERSOS, "
             astrSql = astrSql & "           SUM(CONVENIOS) CONVENIOS, "
-            ' These three SUMs are added without COALESCE. If any of them is NULL for a group, ECE
-            ' is NULL, and RelatorioPaisagemMontaTemp then prints 0.
-            astrSql = astrSql & "           SUM(ECE)+SUM(MULTA_ECE)+SUM(ICMS_ECE) ECE, "
+            ' The three values are added with NULLs taken as 0, so one NULL column does not blank
+            ' the others for a group.
+            astrSql = astrSql & "           SUM(COALESCE(ECE, 0) + COALESCE(MULTA_ECE, 0) + COALESCE(ICMS_ECE, 0)) ECE, "
             If aintSomenteMicroGeradoras = 0 Then
                 ' When the flag is 0, the REVERSOIMPORTE part is already inside CONSUMO, so only
                 ' the rest is shown here. With 10 and 4 this gives 6. The micro-generation layout
@@ -218,7 +218,7 @@ Partial Public Module moduleGlobal
             astrSql = astrSql & "       SUM(TAXADOS) TAXADOS, "
             astrSql = astrSql & "       SUM(DIVERSOS) DIVERSOS, "
             astrSql = astrSql & "       SUM(CONVENIOS) CONVENIOS, "
-            astrSql = astrSql & "       SUM(ECE)+SUM(MULTA_ECE)+SUM(ICMS_ECE) ECE, "
+            astrSql = astrSql & "       SUM(COALESCE(ECE, 0) + COALESCE(MULTA_ECE, 0) + COALESCE(ICMS_ECE, 0)) ECE, "
 
             If aintSomenteMicroGeradoras = 0 Then
                 astrSql = astrSql & "       SUM(COALESCE(REVERSO,0) - COALESCE(REVERSOIMPORTE,0)) REVERSO , "
@@ -331,6 +331,7 @@ Partial Public Module moduleGlobal
             Return strExportacao
 
         Catch ex As Exception
+            Throw
         End Try
 
     End Function

@@ -224,7 +224,7 @@ Partial Public Module moduleGlobal
             astrSql &= "       SUM(TAXADOS) TAXADOS, "
             astrSql &= "       SUM(DIVERSOS) DIVERSOS, "
             astrSql &= "       SUM(CONVENIOS) CONVENIOS, "
-            astrSql &= "       SUM(ECE)+SUM(MULTA_ECE)+SUM(ICMS_ECE) ECE, "
+            astrSql &= "       SUM(COALESCE(ECE, 0) + COALESCE(MULTA_ECE, 0) + COALESCE(ICMS_ECE, 0)) ECE, "
 
             If aintSomenteMicroGeradoras = 0 Then
                 astrSql &= "       SUM(COALESCE(REVERSO,0) - COALESCE(REVERSOIMPORTE,0)) REVERSO , "
