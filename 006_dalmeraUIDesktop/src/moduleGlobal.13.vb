@@ -104,6 +104,7 @@ Partial Public Module moduleGlobal
 
             Return strMontadoC
         Catch ex As Exception
+            Throw
         End Try
     End Function
 
@@ -223,7 +224,7 @@ Partial Public Module moduleGlobal
 
             Return dt
         Catch ex As Exception
-
+            Throw
         End Try
     End Function
 
@@ -271,7 +272,7 @@ Partial Public Module moduleGlobal
             Return sNMBCO_DEB
 
         Catch ex As Exception
-
+            Throw
         End Try
 
 
