@@ -32,7 +32,7 @@ Partial Module moduleGlobal
             Dim drNomeConsumidor As Object = lobjRepositorioUCFaturamento.Select_14(lobjUCFaturamento)
             If drNomeConsumidor.Count > 0 Then
                 For Each dalmeraTV As entidadeUCFaturamento In drNomeConsumidor
-                    lstrNomeConsumidor = IIf(IsDBNull(dalmeraTV.NOME), "EM BRANCO", dalmeraTV.NOME.Trim)
+                    lstrNomeConsumidor = If(dalmeraTV.NOME Is Nothing OrElse IsDBNull(dalmeraTV.NOME), "EM BRANCO", dalmeraTV.NOME.Trim)
                     astrSituacao = Trim(IIf(IsDBNull(dalmeraTV.SITUACAO), "L", dalmeraTV.SITUACAO))
                 Next
             End If
@@ -42,7 +42,7 @@ Partial Module moduleGlobal
                 drNomeConsumidor = lobjRepositorioConsum.Select(lobjConsum)
                 If drNomeConsumidor.Count > 0 Then
                     For Each dalmeraTV As entidadeConsum In drNomeConsumidor
-                        lstrNomeConsumidor = IIf(IsDBNull(dalmeraTV.NOME), "EM BRANCO", dalmeraTV.NOME?.Trim)
+                        lstrNomeConsumidor = If(dalmeraTV.NOME Is Nothing OrElse IsDBNull(dalmeraTV.NOME), "EM BRANCO", dalmeraTV.NOME.Trim)
                     Next
                 Else
                     lstrNomeConsumidor = "NOME NÃO ENCONTRADO"
@@ -120,10 +120,10 @@ Partial Module moduleGlobal
             For Each row As DataRow In dt.Rows
                 If Convert.ToInt32(row("COUNT")) > 0 Then
                     If Convert.ToString(row("NAME")) <> "C" Then
-                        vMsg = vMsg & Convert.ToString(row("NAME")) & " registro(s) de unidade(s) de consumidor(es) " & "Do  grupo " & Convert.ToString(row("COUNT")) & ". "
+                        vMsg = vMsg & Convert.ToString(row("COUNT")) & " registro(s) de unidade(s) de consumidor(es) " & "Do  grupo " & Convert.ToString(row("NAME")) & ". "
                         VerificaSeEstaSendoUsado = True
                     Else
-                        vMsg = vMsg & Convert.ToString(row("NAME")) & " registro(s) de  consumidor(es). "
+                        vMsg = vMsg & Convert.ToString(row("COUNT")) & " registro(s) de  consumidor(es). "
                         VerificaSeEstaSendoUsado = True
                     End If
                 End If
