@@ -49,7 +49,7 @@ Partial Public Module moduleGlobal
     ''' <summary>
     ''' The code-0 placeholder is inserted after the query, so it is always first whatever order the
     ''' repository returns. A SelectedValue of 0 therefore means nothing was chosen. If the query
-    ''' throws, the combo keeps its previous contents.
+    ''' throws, the error is shown and the combo keeps its previous contents.
     ''' </summary>
     Public Sub PreencherUf(ByRef vLista As ComboBox)
         Dim _retorno As New dalmera.BLL.Repositorio.repositorioUf
@@ -64,6 +64,7 @@ Partial Public Module moduleGlobal
             vLista.DisplayMember = "UF"
             vLista.ValueMember = "CODNUM"
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     ''' <summary>
@@ -83,6 +84,7 @@ Partial Public Module moduleGlobal
             vLista.DisplayMember = "NOME"
             vLista.ValueMember = "CODNUM"
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     ''' <summary>
@@ -253,8 +255,8 @@ Partial Public Module moduleGlobal
     End Sub
     ''' <summary>
     ''' Items come from the "tipo.situacao" setting, split on ';', after a fixed "Selecione" at
-    ''' index 0. When GetConfig returns an empty string, only the default is written; the combo
-    ''' stays empty until the next call.
+    ''' index 0. When GetConfig returns an empty string, the default is written and also listed in
+    ''' the combo.
     ''' </summary>
     Public Sub PreencherTipoSituacao(ByRef vLista As ComboBox)
         Dim contador As Integer = 0
@@ -266,18 +268,20 @@ Partial Public Module moduleGlobal
             ' SelectedItem sees "NÃO LIGADO", not "Não Ligado".
             Tipo = UCase(GetConfig("tipo.situacao", Nothing, Nothing, ""))
             If Tipo <> String.Empty Then
-                ' A value ending in ';' yields a trailing empty string, which is added here as a
-                ' blank last entry.
+                ' A value ending in ';' yields a trailing empty string, which is skipped here.
                 Dim tarray As String() = Tipo.Split(CType(";", Char))
                 vLista.Items.Add("Selecione")
                 For Each itemp As String In tarray
-                    vLista.Items.Add(itemp)
+                    If itemp <> "" Then
+                        vLista.Items.Add(itemp)
+                    End If
                 Next
                 contador += 1
             Else
                 SetConfig("tipo.situacao", "String", "Ligado;Desligado;Inativado;Cortado;Não Ligado;",
                                                     "Ligado;Desligado;Inativado;Cortado;Não Ligado;",
                                                      "Situação da unidade consumidora(Ligado,Desligado,Inativo,Cortado)", 0)
+                PreencherItensConfig(vLista, UCase("Ligado;Desligado;Inativado;Cortado;Não Ligado;"))
             End If
         Catch ex As Exception
         End Try
@@ -392,7 +396,7 @@ Partial Public Module moduleGlobal
 
     ''' <summary>
     ''' Same setting-driven pattern with the "datas.vencimento" key: the first call on an empty
-    ''' setting only stores the default.
+    ''' setting stores the default and lists it.
     ''' </summary>
     Public Sub PreencherDatasVencimento(ByRef vLista As ComboBox)
         Dim contador As Integer = 0
@@ -414,6 +418,7 @@ Partial Public Module moduleGlobal
                 contador += 1
             Else
                 SetConfig("datas.vencimento", "String", "7;12;14;20;25;30;", "7;12;14;20;25;30;", " ", 0)
+                PreencherItensConfig(vLista, "7;12;14;20;25;30;")
             End If
         Catch ex As Exception
         End Try
@@ -430,17 +435,20 @@ Partial Public Module moduleGlobal
             Dim Tipo As String
             Tipo = UCase(GetConfig("tensao.fornec", Nothing, Nothing, ""))
             If Tipo <> String.Empty Then
-                ' The stored value ends in ';', so a blank last entry is added.
+                ' The stored value ends in ';'; the empty last piece is skipped.
                 Dim tarray As String() = Tipo.Split(CType(";", Char))
                 vLista.Items.Add("Selecione")
                 For Each itemp As String In tarray
-                    vLista.Items.Add(itemp)
+                    If itemp <> "" Then
+                        vLista.Items.Add(itemp)
+                    End If
                 Next
                 contador += 1
             Else
                 SetConfig("tensao.fornec", "String", "127;220;380;11.400;12.600;13.200;13.800;34.500;69.000;88.000;138.000;",
                                                     "127;220;380;11.400;12.600;13.200;13.800;34.500;69.000;88.000;138.000;",
                                                     " ", 0)
+                PreencherItensConfig(vLista, "127;220;380;11.400;12.600;13.200;13.800;34.500;69.000;88.000;138.000;")
             End If
         Catch ex As Exception
         End Try
@@ -457,11 +465,13 @@ Partial Public Module moduleGlobal
             Dim Tipo As String
             Tipo = UCase(GetConfig("divisao.residencial", Nothing, Nothing, ""))
             If Tipo <> String.Empty Then
-                ' The stored value ends in ';', so a blank last entry is added.
+                ' The stored value ends in ';'; the empty last piece is skipped.
                 Dim tarray As String() = Tipo.Split(CType(";", Char))
                 vLista.Items.Add("Selecione")
                 For Each itemp As String In tarray
-                    vLista.Items.Add(itemp)
+                    If itemp <> "" Then
+                        vLista.Items.Add(itemp)
+                    End If
                 Next
                 contador += 1
             Else
@@ -498,5 +508,13 @@ Partial Public Module moduleGlobal
             End If
         Catch ex As Exception
         End Try
+    End Sub
+    Private Sub PreencherItensConfig(vLista As ComboBox, Tipo As String)
+        vLista.Items.Add("Selecione")
+        For Each itemp As String In Tipo.Split(CType(";", Char))
+            If itemp <> "" Then
+                vLista.Items.Add(itemp)
+            End If
+        Next
     End Sub
 End Module
