@@ -178,7 +178,7 @@ Partial Module moduleGlobal
             Dim inic_ref As Integer
             Dim inic_vlr, inic_ind As Long
             Dim tam_num, tam_ref, tam_vlr As Long
-            inic_ref = InStr(I, itemNF.Trim, "?")
+            inic_ref = InStr(I, itemNF, "?")
             inic_vlr = InStr(inic_ref, itemNF, ";")
             inic_ind = InStr(inic_ref, itemNF, "$") 'Index de Data de Reativação
             If inic_vlr > inic_ind And inic_ind > 0 Then

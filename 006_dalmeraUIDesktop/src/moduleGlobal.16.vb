@@ -30,7 +30,7 @@ Partial Public Module moduleGlobal
 
             End If
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -50,7 +50,7 @@ Partial Public Module moduleGlobal
             vLista.DisplayMember = "ROTA"
             vLista.ValueMember = "AGRUPA"
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -69,7 +69,7 @@ Partial Public Module moduleGlobal
             vLista.DisplayMember = "DESCRICAO"
             vLista.ValueMember = "COD"
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -140,7 +140,7 @@ Partial Public Module moduleGlobal
                 vLista.ValueMember = "NUMNF"
             End If
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -167,7 +167,7 @@ Partial Public Module moduleGlobal
 
             Dim x As Integer, vIndiceVlr As Long, vIndicePorc As Long, vTamCodServ As Long, vTamVlrServ As Long, vTamPorc As Long
             Dim Z = Split(itemNF, ";")
-            x = InStr(I, itemNF.Trim, "?")
+            x = InStr(I, itemNF, "?")
             vIndiceVlr = InStr(x, itemNF, ";")
             vIndicePorc = InStr(x, itemNF, "$")
             vTamCodServ = x - I
@@ -187,7 +187,7 @@ Partial Public Module moduleGlobal
             ' after it.
             IndCodServ = vIndiceVlr
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
