@@ -285,7 +285,7 @@ Public Sub RelatorioPaisagemMontaTabelaRecebimentos(aintTipoRel As Short, ByRef 
 					dblValor = 0
 					If Left((strExtencao), 1) = "A" Then
 						dblValor = IIf(IsDBNull(linha.Item("kwh_faturado")), 0, linha.Item("kwh_faturado"))
-						dblvalorkwhfaturadoponta = IIf(IsDBNull(linha.Item("kwh_faturado_ponta")), 0, linha.Item("kwh_faturado_ponta")) + IIf(IsDBNull(linha.Item("kwh_faturado_ponta")), 0, linha.Item("kwh_faturado_ponta"))
+						dblvalorkwhfaturadoponta = IIf(IsDBNull(linha.Item("kwh_faturado_ponta")), 0, linha.Item("kwh_faturado_ponta"))
 						dblValorKWHFtForaPonta = IIf(IsDBNull(linha.Item("kwh_faturado_fora_ponta")), 0, linha.Item("kwh_faturado_fora_ponta"))
 
 						dblValor = dblValor + dblvalorkwhfaturadoponta + dblValorKWHFtForaPonta
