@@ -150,11 +150,11 @@ Partial Module moduleGlobal
 
                     lngConsId = IIf(IsDBNull(drNf.Item("CONS_ID")) = True, "", drNf.Item("CONS_ID"))
 
-                    ' With no payment, due or ST date, the value becomes dblVenc, today's date as
-                    ' an OLE Automation number.
-                    datGeracao = IIf(IsDBNull(drNf.Item("data_pagamento")) = True, dblVenc, drNf.Item("data_pagamento"))
+                    ' With no payment, due or ST date, the value becomes today's date, read back
+                    ' from the OLE Automation number dblVenc.
+                    datGeracao = IIf(IsDBNull(drNf.Item("data_pagamento")) = True, Date.FromOADate(dblVenc), drNf.Item("data_pagamento"))
 
-                    datGeracaoVDE = IIf(IsDBNull(drNf.Item("data_vencimento")) = True, dblVenc, drNf.Item("data_vencimento"))
+                    datGeracaoVDE = IIf(IsDBNull(drNf.Item("data_vencimento")) = True, Date.FromOADate(dblVenc), drNf.Item("data_vencimento"))
 
                     lngClasse = Trim(IIf(IsDBNull(drNf.Item("codigo_classe")) = True, "0000", drNf.Item("codigo_classe")))
 
@@ -165,7 +165,7 @@ Partial Module moduleGlobal
 
                     vFLGST = Trim(IIf(IsDBNull(drNf.Item("FLGST")) = True, "", drNf.Item("FLGST")))
 
-                    datst = IIf(IsDBNull(drNf.Item("DATAST")) = True, dblVenc, drNf.Item("DATAST"))
+                    datst = IIf(IsDBNull(drNf.Item("DATAST")) = True, Date.FromOADate(dblVenc), drNf.Item("DATAST"))
 
                     bNF_MICROGERACAO_CONVENIO_SEFAZ = IIf(IsDBNull(drNf.Item("MICRO_GERACAO_CONVENIO_SEFAZ")) = True, 0, drNf.Item("MICRO_GERACAO_CONVENIO_SEFAZ"))
 
@@ -242,7 +242,7 @@ Partial Module moduleGlobal
 
                             dblAux = IIf(IsDBNull(drNf.Item("kwh_faturado")) = True, 0, drNf.Item("kwh_faturado"))
 
-                            dbKwhFaturadoPonta = IIf(IsDBNull(drNf.Item("kwh_faturado_ponta")) = True, 0, drNf.Item("kwh_faturado_ponta")) + IIf(IsDBNull(drNf.Item("kwh_faturado_ponta")) = True, 0, drNf.Item("kwh_faturado_ponta"))
+                            dbKwhFaturadoPonta = IIf(IsDBNull(drNf.Item("kwh_faturado_ponta")) = True, 0, drNf.Item("kwh_faturado_ponta"))
 
                             dbKwhFaturadoFPonta = IIf(IsDBNull(drNf.Item("kwh_faturado_fora_ponta")) = True, 0, drNf.Item("kwh_faturado_fora_ponta"))
 
@@ -517,6 +517,10 @@ Partial Module moduleGlobal
 
                         dblValorCofinsSt = 0
                         dblValorCofinsSt = IIf(IsDBNull(drNf.Item("cofins_st")) = True, 0, drNf.Item("cofins_st"))
+
+                        Icms_St_OUTROS_DEMAIS = Replace(dblValorIcmsSt, ",", ".")
+                        Pis_St_OUTROS_DEMAIS = Replace(dblValorPisSt, ",", ".")
+                        Confins_St_OUTROS_DEMAIS = Replace(dblValorCofinsSt, ",", ".")
 
                         If dblValorCofinsSt > 0 Then blnPossuiSt = True
 
