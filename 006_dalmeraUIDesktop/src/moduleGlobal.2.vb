@@ -78,9 +78,9 @@ Partial Public Module moduleGlobal
                             hasUpdate = True
                         End If
                     Else
-                        ' Both sides are strings, so the versions are compared as text, not part
-                        ' by part as numbers.
-                        If versao(1) > GetFileVersion(My.Application.Info.DirectoryPath & "\" & arquivo) Then
+                        ' Both sides are parsed as versions, so they are compared part by part as
+                        ' numbers.
+                        If New Version(versao(1)) > New Version(GetFileVersion(My.Application.Info.DirectoryPath & "\" & arquivo)) Then
                             hasUpdate = True
                         End If
                     End If
@@ -326,9 +326,8 @@ Partial Public Module moduleGlobal
                             versao_script = Convert.ToInt32(Mid(String_Lida, 11, 4))
                         ElseIf versao_script > versao_banco Then
                             If Left(String_Lida, 7) = "--- END" Then
-                                ' The version is saved only when text remains before "--- END". A
-                                ' block whose last statement ended with "/" leaves the stored
-                                ' version as it was.
+                                ' The version is saved whenever "--- END" is reached, including a
+                                ' block whose last statement ended with "/".
                                 If Trim(Query) <> "" Then
                                     ' Errors from a statement are swallowed, so the stored version
                                     ' still moves past a block whose statements fail.
@@ -350,9 +349,9 @@ Partial Public Module moduleGlobal
                                     Catch ex As Exception
 
                                     End Try
-                                    versao_banco = versao_script
-                                    SetConfig("sistema.versaoBancoDados", "Número Inteiro", versao_script, "", "")
                                 End If
+                                versao_banco = versao_script
+                                SetConfig("sistema.versaoBancoDados", "Número Inteiro", versao_script, "", "")
                                 lido = False
                                 Query = ""
                             ElseIf String_Lida = "/" And Trim(Query) <> "" Then
@@ -360,6 +359,9 @@ Partial Public Module moduleGlobal
                                     'Configuration Integração
                                     If Query.Contains("{arquivamento_eletronico}") Then
                                         Query = Replace(Query, "{arquivamento_eletronico}", GetConfig("integracao.bd.arquivamento_eletronico"))
+                                    End If
+                                    If Query.Contains("{fatwin}") Then
+                                        Query = Replace(Query, "{fatwin}", GetConfig("integracao.bd.fatwin"))
                                     End If
                                     If Query.Contains("{medicao}") Then
                                         Query = Replace(Query, "{medicao}", GetConfig("integracao.bd.medicao"))
@@ -382,6 +384,7 @@ Partial Public Module moduleGlobal
             End If
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: " & "AtualizaBancoDeDados" & vbNullString, "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            FileClose(hndArquivo)
         End Try
     End Sub
 
@@ -436,6 +439,7 @@ Partial Public Module moduleGlobal
                     intPosAuxiliar2 = InStr(1, strTextoAuxiliar, "$")
                     ' Entries without "?" add nothing.
                     If (intPosAuxiliar > 0) Then
+                        dblValorAEnviar = 0
                         strTextoAuxiliar2 = Left(strTextoAuxiliar, intPosAuxiliar - 1)
                         If (intPosAuxiliar2 > 0) Then
                             If (Not strTextoAuxiliar2 = "0302080099") Then
