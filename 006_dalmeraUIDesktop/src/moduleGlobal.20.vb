@@ -38,7 +38,7 @@ Partial Public Module moduleGlobal
                 Dim VALOR_Linha_New As String = propriedade.GetValue(obj_New_Leitmensal, Nothing)
 
 
-                If Not Equals(VALOR_Linha_Old.Replace(" ", ""), VALOR_Linha_New.Replace(" ", "")) Then
+                If Not Equals(If(VALOR_Linha_Old, "").Replace(" ", ""), If(VALOR_Linha_New, "").Replace(" ", "")) Then
                     SQL_Query_Name += " INSERT INTO `log_leitmensal` " & vbNewLine
                     SQL_Query_Name += " SET " & vbNewLine
 
