@@ -26,7 +26,7 @@ Partial Module moduleGlobal
         SQL += "       CASE " & vbNewLine
         ' A unit with no reading and no invoice goes to 'sem Leitura'. A unit with an invoice but
         ' no reading gets '' and is dropped by HAVING. A usina unit is never 'sem Leitura'.
-        SQL += "       WHEN `dt_leit` IS NULL AND `usina` = 0 THEN" & vbNewLine
+        SQL += "       WHEN `dt_leit` IS NULL AND IFNULL(`usina`, 0) = 0 THEN" & vbNewLine
         SQL += "            CASE " & vbNewLine
         SQL += "            WHEN `numnf` IS NULL THEN 'Unidades Consumidoras sem Leitura'" & vbNewLine
         SQL += "            ELSE ''" & vbNewLine
@@ -84,22 +84,22 @@ Partial Module moduleGlobal
         ' Group B units borrow reading dates from another unit on the same route, first with a
         ' higher sequence, else a lower one. The casts let '010' match '10'.
         SQL += "       WHEN `uc`.`grupo` LIKE 'B%' THEN IFNULL(  " & vbNewLine
-        SQL += "								                (SELECT `dt_leit` FROM `leitmensal` `ll` WHERE CAST(`ll`.`rota` AS UNSIGNED) = CAST(`uc`.`rota` AS UNSIGNED) AND CAST(`ll`.`seq` AS UNSIGNED) > CAST(`uc`.`sequencia` AS UNSIGNED) LIMIT 1), " & vbNewLine
-        SQL += "								                (SELECT `dt_leit` FROM `leitmensal` `ll` WHERE CAST(`ll`.`rota` AS UNSIGNED) = CAST(`uc`.`rota` AS UNSIGNED) AND CAST(`ll`.`seq` AS UNSIGNED) < CAST(`uc`.`sequencia` AS UNSIGNED) LIMIT 1)) " & vbNewLine
+        SQL += "								                (SELECT `dt_leit` FROM `leitmensal` `ll` WHERE CAST(`ll`.`rota` AS UNSIGNED) = CAST(`uc`.`rota` AS UNSIGNED) AND CAST(`ll`.`seq` AS UNSIGNED) > CAST(`uc`.`sequencia` AS UNSIGNED) ORDER BY CAST(`ll`.`seq` AS UNSIGNED), `ll`.`unid_id` LIMIT 1), " & vbNewLine
+        SQL += "								                (SELECT `dt_leit` FROM `leitmensal` `ll` WHERE CAST(`ll`.`rota` AS UNSIGNED) = CAST(`uc`.`rota` AS UNSIGNED) AND CAST(`ll`.`seq` AS UNSIGNED) < CAST(`uc`.`sequencia` AS UNSIGNED) ORDER BY CAST(`ll`.`seq` AS UNSIGNED) DESC, `ll`.`unid_id` LIMIT 1)) " & vbNewLine
         SQL += "       ELSE NULL" & vbNewLine
         SQL += "       END AS `dataleit_ln`," & vbNewLine
         SQL += vbNewLine
         SQL += "       CASE" & vbNewLine
         SQL += "       WHEN `uc`.`grupo` LIKE 'B%' THEN IFNULL( "
-        SQL += "										        (SELECT `dt_leitant` FROM `leitmensal` `ll` WHERE CAST(`ll`.`rota` AS UNSIGNED) = CAST(`uc`.`rota` AS UNSIGNED) AND CAST(`ll`.`seq`AS UNSIGNED) > CAST(`uc`.`sequencia` AS UNSIGNED) LIMIT 1), " & vbNewLine
-        SQL += "                                               (SELECT `dt_leitant` FROM `leitmensal` `ll` WHERE CAST(`ll`.`rota` AS UNSIGNED) = CAST(`uc`.`rota` AS UNSIGNED) AND CAST(`ll`.`seq`AS UNSIGNED) < CAST(`uc`.`sequencia` AS UNSIGNED) LIMIT 1)) " & vbNewLine
+        SQL += "										        (SELECT `dt_leitant` FROM `leitmensal` `ll` WHERE CAST(`ll`.`rota` AS UNSIGNED) = CAST(`uc`.`rota` AS UNSIGNED) AND CAST(`ll`.`seq`AS UNSIGNED) > CAST(`uc`.`sequencia` AS UNSIGNED) ORDER BY CAST(`ll`.`seq` AS UNSIGNED), `ll`.`unid_id` LIMIT 1), " & vbNewLine
+        SQL += "                                               (SELECT `dt_leitant` FROM `leitmensal` `ll` WHERE CAST(`ll`.`rota` AS UNSIGNED) = CAST(`uc`.`rota` AS UNSIGNED) AND CAST(`ll`.`seq`AS UNSIGNED) < CAST(`uc`.`sequencia` AS UNSIGNED) ORDER BY CAST(`ll`.`seq` AS UNSIGNED) DESC, `ll`.`unid_id` LIMIT 1)) " & vbNewLine
         SQL += "       ELSE NULL" & vbNewLine
         SQL += "       END AS `dataleitant_ln`, " & vbNewLine
         SQL += vbNewLine
         SQL += "       CONCAT(`uc`.`zona`, '.', `uc`.`livro`, '.', `uc`.`conta`) AS `zlc`, " & vbNewLine
-        ' Route and sequence are padded to the longest stored length. Bare numeric filter items
+        ' Route and sequence are padded to at least the longest stored length. Bare numeric filter items
         ' still match numerically, but quoted ones must equal the padded text.
-        SQL += "       LPAD(IFNULL(`uc`.`rota`, `uc`.`caderno`), `max_length_rota`, '0') AS `rota`, " & vbNewLine
+        SQL += "       LPAD(IFNULL(`uc`.`rota`, `uc`.`caderno`), GREATEST(`max_length_rota`, LENGTH(IFNULL(`uc`.`rota`, `uc`.`caderno`))), '0') AS `rota`, " & vbNewLine
         SQL += "       LPAD(`uc`.`sequencia`, `max_length_seq`, '0') AS `sequencia` " & vbNewLine
         SQL += vbNewLine
         SQL += "       FROM `uc_faturamento` `uc` " & vbNewLine
