@@ -212,7 +212,7 @@ Partial Public Module moduleGlobal
         sql &= " " & vbCrLf
         sql &= " FORMAT(`BUSCAVALORITEM`(`itensserv`, '0302020410'), 2) AS `valor_subvencao`, " & vbCrLf
         sql &= " " & vbCrLf
-        sql &= " FORMAT(`BUSCAVALORITEM`(`itensserv`, '9030000') + `BUSCAVALORITEM`(`itensserv`, '9040000') + `BUSCAVALORITEM`(`itensserv`, '9080000') - (`BUSCAVALORITEM`(`itensserv`, '9080000061') - `BUSCAVALORITEM`(`itensserv`, '9080000066') - `BUSCAVALORITEM`(`itensserv`, '9080000067')), 2) AS `valor_diversos`, " & vbCrLf
+        sql &= " FORMAT(`BUSCAVALORITEM`(`itensserv`, '9030000') + `BUSCAVALORITEM`(`itensserv`, '9040000') + `BUSCAVALORITEM`(`itensserv`, '9080000') - (`BUSCAVALORITEM`(`itensserv`, '9080000061') + `BUSCAVALORITEM`(`itensserv`, '9080000066') + `BUSCAVALORITEM`(`itensserv`, '9080000067')), 2) AS `valor_diversos`, " & vbCrLf
         sql &= " FORMAT(`BUSCAVALORITEM`(`itensserv`, '90700000') - `BUSCAVALORITEM`(`itensserv`, '9070000076'), 2) AS `valor_devolucoes`, " & vbCrLf
         sql &= " " & vbCrLf
         sql &= " `uc`.`isento`                          AS `isento_icms`, " & vbCrLf
