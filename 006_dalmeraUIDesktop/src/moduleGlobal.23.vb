@@ -19,7 +19,7 @@ Partial Public Module moduleGlobal
     ''' <summary>
     ''' This builds one report table with groups 1 to 11, each with a title, detail rows and
     ''' per-bank Total rows. aintTpRel 0 is monthly by code, 1 is a single day given by adteFxIni,
-    ''' and 2 is monthly grouped by date and bank. If any step throws, the exception is swallowed
+    ''' and 2 is monthly grouped by date and bank. If any step throws, the error is shown
     ''' and the function returns Nothing.
     ''' </summary>
     Public Function ImprimeDetalhamentosPaisagem_Diario(ByVal astrTabelaItens As String, ByVal aintTpRel As Int16, Optional ByVal aintTipo As Int16 = 0, Optional ByVal adteFxIni As Date = Nothing, Optional ByVal adteFxFim As Date = Nothing) As DataTable
@@ -124,9 +124,6 @@ Partial Public Module moduleGlobal
                             dt.Rows.Add("", "Total", VB6.Format(ldblTotal, "#,##0.00"), "", lstrTitulo, lstrIdBancoAuxTotal)
                             ldblTotal = 0
                         End If
-                        ' The per-bank subtotal is added here, before the 9070/9090 sign change
-                        ' below, so the Total rows carry the sign stored in the database.
-                        ldblTotal = ldblTotal + ldblValor
                         '-----------------------------------------------------------------------
                         ' Descricoes Especiais
                         If Left(lstrCodido, 4) = 9040 Then    'Dev.Duplicada
@@ -146,20 +143,25 @@ Partial Public Module moduleGlobal
                         If Mid(lstrCodido, 1, 4) = "9070" Or Mid(lstrCodido, 1, 4) = "9090" Then
                             ldblValor = ldblValor * -1
                         End If
+                        ' The per-bank subtotal is added after the 9070/9090 sign change above,
+                        ' so the Total rows carry the sign shown in the detail rows.
+                        ldblTotal = ldblTotal + ldblValor
                         ' TOTAL is the running sum within the group, for example 10 then 15 for
                         ' values 10 and 5. It is stored unformatted in a string column.
                         dt.Rows.Add(lstrCodido, lstrDescricao, VB6.Format(ldblValor, "#,##0.00"), ldblTotalGeral + ldblValor, lstrTitulo, lstrIdBanco)
                         ldblTotalGeral = ldblTotalGeral + ldblValor
                         lstrIdBancoAuxTotal = lstrIdBanco
                     Next
-                    ' This closing Total uses the last bank read. ldblTotal is not reset here, so
-                    ' the next group's first subtotal starts from this value.
+                    ' This closing Total uses the last bank read. ldblTotal is reset here, so
+                    ' the next group's first subtotal starts from zero.
                     dt.Rows.Add("", "Total", VB6.Format(ldblTotal, "#,##0.00"), "", lstrTitulo, lstrIdBanco)
+                    ldblTotal = 0
                 End If
 
             Next
             Return dt
         Catch ex As Exception
+            MessageBox.Show("Ocorreu o Erro: " & ex.Message & " - Rotina: ImprimeDetalhamentosPaisagem_Diario", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Hand)
         End Try
     End Function
 
@@ -261,6 +263,7 @@ Partial Public Module moduleGlobal
             Next
             Return dt
         Catch ex As Exception
+            MessageBox.Show("Ocorreu o Erro: " & ex.Message & " - Rotina: ImprimeDetalhamentosPaisagem_DiarioContabilidade", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Hand)
         End Try
     End Function
 
@@ -378,6 +381,7 @@ Partial Public Module moduleGlobal
             ' Without the file nothing runs and the stored number stays as it is.
             If Dir(diretorio) <> "" Then
                 FileOpen(leitor, diretorio, OpenMode.Input)
+                Try
                 Do While Not EOF(leitor)
                     linha = LineInput(leitor)
                     linha = Trim(linha)
@@ -415,24 +419,21 @@ Partial Public Module moduleGlobal
                                             repositorio.Execute(entidade)
 
                                         Catch ex As Exception
-
+                                            Throw
                                         End Try
-                                        ' The stored number advances even when the statement
-                                        ' failed, because errors are swallowed above. A block
-                                        ' whose text was all sent by "/" reaches END with nothing
-                                        ' pending, so its number is not stored and the block runs
-                                        ' again on the next call.
-                                        iUltimaAtualizacao = iNumeroAtualizacao
-                                        SetConfig("sistema.versaoBancoDados.View", "Número Inteiro", iNumeroAtualizacao, "", "", 0)
                                     End If
+                                    ' A failed statement stops the run before the number is
+                                    ' stored. The number is stored at END even when the block's
+                                    ' text was all sent by "/".
+                                    iUltimaAtualizacao = iNumeroAtualizacao
+                                    SetConfig("sistema.versaoBancoDados.View", "Número Inteiro", iNumeroAtualizacao, "", "", 0)
                                     '--- FIM Executar o que está dentro da sQueryAtual ---
                                     bEncontreAtualizacoes = False
                                     sQueryAtual = ""
                                 Else
                                     ' A "/" line sends the statements collected so far as one
-                                    ' batch. This batch replaces {arquivamento_eletronico} and
-                                    ' {medicao} but not {fatwin}; only the END batch replaces
-                                    ' {fatwin}.
+                                    ' batch. This batch replaces {arquivamento_eletronico},
+                                    ' {fatwin} and {medicao}, as the END batch does.
                                     If linha = "/" And Trim(sQueryAtual) <> "" Then
                                         '--- Executar o que está dentro da sQueryAtual ---
                                         Try
@@ -442,11 +443,14 @@ Partial Public Module moduleGlobal
                                             If sQueryAtual.Contains("{medicao}") Then
                                                 sQueryAtual = Replace(sQueryAtual, "{medicao}", GetConfig("integracao.bd.medicao", Nothing, Nothing, ""))
                                             End If
+                                            If sQueryAtual.Contains("{fatwin}") Then
+                                                sQueryAtual = Replace(sQueryAtual, "{fatwin}", GetConfig("integracao.bd.fatwin", Nothing, Nothing, ""))
+                                            End If
                                             entidade.QUERY_NAME = sQueryAtual
                                             repositorio.Execute(entidade)
 
                                         Catch ex As Exception
-
+                                            Throw
                                         End Try
                                         sQueryAtual = ""
                                         '--- FIM Executar o que está dentro da sQueryAtual ---
@@ -460,7 +464,9 @@ Partial Public Module moduleGlobal
                         End If
                     End If
                 Loop
+                Finally
                 FileClose(leitor)
+                End Try
             End If
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: AtualizaBancoDeDados_View", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Hand)
