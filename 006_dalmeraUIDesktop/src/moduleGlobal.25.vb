@@ -329,7 +329,7 @@ Partial Public Module moduleGlobal
         res += "        CONVERT(`BUSCAVALORITEM`(`itensserv`, '0302020078') + `BUSCAVALORITEM`(`itensserv`, '0302020077') + `BUSCAVALORITEM`(`itensserv`, '0302022050') + `BUSCAVALORITEM`(`itensserv`, '0302022060') + `BUSCAVALORITEM`(`itensserv`, '0302022070'), DECIMAL(20, 2)) * IF(`aux_cancelada` = 'S', -1, 1) AS `receita_energia_compensada_fora_ponta`, " + vbCrLf
         res += "        CONVERT(`BUSCAVALORITEM`(`itensserv`, '0000000000'), DECIMAL(20, 2)) * IF(`aux_cancelada` = 'S', -1, 1) AS `receita_energia_compensada_incentivado`, " + vbCrLf + vbCrLf
 
-        res += "        CONVERT(`BUSCAVALORITEM`(`itensserv`, '9030'), DECIMAL(20, 2))  AS `convenios`, " + vbCrLf
+        res += "        CONVERT(`BUSCAVALORITEM`(`itensserv`, '9030'), DECIMAL(20, 2)) * IF(`aux_cancelada` = 'S', -1, 1) AS `convenios`, " + vbCrLf
         ' diversos plus encargo_financeiro always equals item 9080, because the three financial
         ' charges are taken out here and shown separately.
         res += "        CONVERT(`BUSCAVALORITEM`(`itensserv`, '9080') - (`BUSCAVALORITEM`(`itensserv`, '9080000061') + `BUSCAVALORITEM`(`itensserv`, '9080000066') + `BUSCAVALORITEM`(`itensserv`, '9080000067')), DECIMAL(20, 2)) * IF(`aux_cancelada` = 'S', -1, 1) AS `diversos`, " + vbCrLf
