@@ -54,7 +54,7 @@ Partial Public Module moduleGlobal
         sql &= "               IF(IFNULL(`faturas`.`matricula`, 0) = 0, 'N', 'S') AS `associado`, " & vbCrLf
         sql &= String.Format("               CASE WHEN MID(`ta`, 3, 2) = 'AL' OR MID(`ta`, 3, 2) = 'A3' THEN 'Livre' ELSE {0} END AS `grupo`, ", If(arrecadacao, "'A+B'", "`grupo`")) & vbCrLf
 
-        sql &= "               CASE WHEN MID(`ta`, 3, 2) = 'ALX' OR MID(`ta`, 3, 2) = 'A3X' THEN '02 - Consumidor Livre' " & vbCrLf
+        sql &= "               CASE WHEN MID(`ta`, 3, 2) = 'AL' OR MID(`ta`, 3, 2) = 'A3' THEN '02 - Consumidor Livre' " & vbCrLf
         ' This is a string comparison on the first character, so '0' to '3' all map to Industrial.
         sql &= "                    ELSE CONCAT(CASE WHEN LEFT(`codclas`, 1) < '4' THEN '03 - Industrial' " & vbCrLf
         sql &= "                                     WHEN LEFT(`codclas`, 1) = '4' THEN '04 - Comercial' " & vbCrLf
@@ -70,7 +70,7 @@ Partial Public Module moduleGlobal
         sql &= "                                END) " & vbCrLf
         sql &= "               END AS `classe`, " & vbCrLf & vbCrLf
 
-        sql &= "               CASE WHEN MID(`ta`, 3, 2) = 'ALX' OR MID(`ta`, 3, 2) = 'A3X' THEN '03 - Consumidor Livre' " & vbCrLf
+        sql &= "               CASE WHEN MID(`ta`, 3, 2) = 'AL' OR MID(`ta`, 3, 2) = 'A3' THEN '03 - Consumidor Livre' " & vbCrLf
         sql &= "                    ELSE CONCAT(CASE WHEN LEFT(`codclas`, 1) < '4' THEN '04 - Industrial' " & vbCrLf
         sql &= "                                     WHEN LEFT(`codclas`, 1) = '4' THEN '05 - Comercial' " & vbCrLf
         sql &= "                                     WHEN LEFT(`codclas`, 1) = '5' THEN CASE WHEN `irrigacao_aquicultura` = 1 THEN '06 - Rural Irrigacao/Aquicultura' " & vbCrLf
