@@ -388,7 +388,7 @@ Partial Public Module moduleGlobal
                 ' tarifa_branca = 1 still gets '05'.
                 COMANDO_SQL += "             WHEN `nf`.`tarifa_branca` = 1 THEN '07' -- 07 - Horária Branca; " + vbNewLine
                 COMANDO_SQL += "             WHEN 1 = 2 THEN '08' -- 08 - Pré-pagamento; " + vbNewLine
-                COMANDO_SQL += "             WHEN MID(`nf`.`ta`, 2, 3) IN ('AG') THEN '09' -- 09 - Geração; " + vbNewLine
+                COMANDO_SQL += "             WHEN MID(`nf`.`ta`, 3, 2) IN ('AG') THEN '09' -- 09 - Geração; " + vbNewLine
                 COMANDO_SQL += "             WHEN 1 = 2 THEN '10' -- 10 – Distribuição. " + vbNewLine
                 ' Any invoice not matched above gets '01'.
                 COMANDO_SQL += "             ELSE '01'" + vbNewLine
