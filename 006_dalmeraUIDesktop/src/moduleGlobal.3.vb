@@ -93,6 +93,7 @@ Partial Public Module moduleGlobal
 
             BuscaDescricaoCodido = strDescricao
         Catch ex As Exception
+            Throw
         End Try
     End Function
     ''' <summary>
@@ -365,6 +366,7 @@ Partial Public Module moduleGlobal
 
             BuscaBandeira = intBandeira
         Catch ex As Exception
+            Throw
         End Try
     End Function
     Public Function GetMensagemTarifaAjuste(ByVal astrGrupo As String, ByVal astrClasse As String, ByVal adteLAnterior As Date, ByVal adteLAtual As Date) As String
