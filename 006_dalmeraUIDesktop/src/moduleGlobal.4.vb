@@ -83,11 +83,11 @@ Partial Public Module moduleGlobal
 
             If strBcoSicoob = "756" Then
                 ' For bank "756" the barcode is the second ";"-separated field returned here, and
-                ' its fourth character is the check digit. strVencimento must convert with CDate;
+                ' its fifth character is the check digit. strVencimento must convert with CDate;
                 ' the empty default fails and is swallowed.
                 strCodBarraFinal = fRetornaNossoNumeroLinhaDigitavelCodBarras(strNumCliSicoob, strNumCliSicoobFixo, "01", "01", 1, CDate(strVencimento), adblValor)
                 astrCodBarras = (Split(strCodBarraFinal, ";")(1))
-                astrDvCodBarras = Mid((Split(strCodBarraFinal, ";")(1)), 4, 1)
+                astrDvCodBarras = Mid((Split(strCodBarraFinal, ";")(1)), 5, 1)
             Else
 
                 'pega o codigo da empresa para montar o codigo de barras no arquivo de configuração
@@ -560,7 +560,7 @@ Partial Public Module moduleGlobal
                 dblRetTarifaProporcional = 0
             Else
                 ' Rounded to six decimals through the current culture's format.
-                dblRetTarifaProporcional = Convert.ToDouble(Format(dtTarifa(0)("tarifa_proporcional"), "#,##0.000000"))
+                dblRetTarifaProporcional = Convert.ToDouble(Format(dtTarifa.Rows(0)("tarifa_proporcional"), "#,##0.000000"))
             End If
 
             TarifaProporcional_SCEE = dblRetTarifaProporcional
