@@ -92,15 +92,16 @@ Partial Module moduleGlobal
 
             entBD.QUERY_NAME = strQuery
             dt = repBd.Consultar2(entBD)
-            If dt.Rows.Count = 0 Then
+            If dt.Rows.Count = 0 OrElse IsDBNull(dt(0).Item("tarifa_proporcional")) Then
                 Return 0
             End If
 
-            ' Rounded to six decimals before it is returned. An empty result returns 0.
+            ' Rounded to six decimals before it is returned. An empty result, or no tariff row for
+            ' the code (a NULL average), returns 0.
             dblTarifaProporcional = Microsoft.VisualBasic.Format(dt(0).Item("tarifa_proporcional"), "#,##0.000000")
             Return dblTarifaProporcional
         Catch ex As Exception
-
+            Throw
         End Try
     End Function
 
@@ -327,6 +328,7 @@ Partial Module moduleGlobal
             End If
             Return dblTotCalcCm
         Catch ex As Exception
+            Throw
         End Try
     End Function
     Public Function GetCFOP(astrClasse As String, ByVal astrGrupo As String) As Integer
@@ -379,7 +381,7 @@ Partial Module moduleGlobal
         Try
             lngIntTam = Convert.ToInt32(Len(astrData))
             ' A single "0" only shows a message, and the return value is left unset.
-            If lngIntTam = 1 And CDbl(Mid(astrData, 1, 1)) = 0 Then
+            If lngIntTam = 1 AndAlso CDbl(Mid(astrData, 1, 1)) = 0 Then
 
                 MessageBox.Show("Data não pode ser ( 0 ) zero ", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
