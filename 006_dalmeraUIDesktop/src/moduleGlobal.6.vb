@@ -33,7 +33,7 @@ Public Module moduleGlobal
             Return lstrDescricao
 
         Catch Ex As Exception
-
+            Throw
         End Try
 
     End Function
@@ -92,7 +92,7 @@ Public Module moduleGlobal
 
             lrc = RegQueryValueExNULL(lhKey, szValueName, 0, lType, 0, cch)
 
-            If lrc <> ERROR_NONE Then Error 5
+            If lrc <> ERROR_NONE Then Return lrc
 
             Select Case lType
                 ' For strings:
@@ -100,7 +100,7 @@ Public Module moduleGlobal
                     sBuffer = New String(Chr(0), cch)
                     lrc = RegQueryValueExString(lhKey, szValueName, 0, lType, sBuffer, cch)
                     If lrc = ERROR_NONE Then
-                        vValue = Left(sBuffer, cch)
+                        vValue = Left(sBuffer, cch).TrimEnd(Chr(0))
                     Else
                         vValue = Nothing
                     End If
@@ -135,6 +135,7 @@ Public Module moduleGlobal
             ' Wait for the shelled application to finish:
             nRc = WaitForSingleObject(proc.hProcess, INFINITE)
 
+            bytes = CloseHandle(proc.hThread)
             bytes = CloseHandle(proc.hProcess)
         Catch ex As Exception
 
@@ -235,7 +236,7 @@ Public Module moduleGlobal
             Return lstrValor
 
         Catch ex As Exception
-
+            Return astrValorPadrao
         End Try
     End Function
 
@@ -261,7 +262,7 @@ Public Module moduleGlobal
 
             Return lblnRetorno
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Function
@@ -401,7 +402,7 @@ Public Module moduleGlobal
                             If msDia = 0 Then
                                 dia = VB6.Format(Today, "dd")
                             Else
-                                dia = VB6.Format(UltimoDiaMes(msMes, msAno), "00")
+                                dia = VB6.Format(UltimoDiaMes(Val(mdAno), Val(mdBarDat)), "00")
                             End If
                         Else
                             dia = VB6.Format(msDia, "00")
@@ -421,7 +422,7 @@ Public Module moduleGlobal
                             If msDia = 0 Then
                                 dia = VB6.Format(Today, "dd")
                             Else
-                                dia = VB6.Format(UltimoDiaMes(msMes, msAno), "00")
+                                dia = VB6.Format(UltimoDiaMes(Val(mdAno), Val(mdBarDat)), "00")
                             End If
                         Else
                             dia = VB6.Format(msDia, "00")
