@@ -161,7 +161,7 @@ Partial Public Module moduleGlobal
             If Len(nova) = 4 Then nova = "01" & nova
             ' Six digits whose last four exceed 1899 are read as MMyyyy. Example: "032024" becomes
             ' "01032024". Something like "010324" stays as ddMMyy.
-            If Len(nova) = 6 And Right(nova, 4) > 1899 Then nova = "01" & nova
+            If Len(nova) = 6 AndAlso IsNumeric(Right(nova, 4)) AndAlso Right(nova, 4) > 1899 Then nova = "01" & nova
 
             Select Case Len(nova)
                 Case 6
@@ -312,6 +312,7 @@ Partial Public Module moduleGlobal
                     lngCodigo = IIf(IsDBNull(itemObjeto.COD_EQUIPAMENTO), 0, itemObjeto.COD_EQUIPAMENTO)
                     objObjetoE.COD_EQUIPAMENTO = lngCodigo
                     objObjectE = objReposE.Select_1(objObjetoE)
+                    dblCarga = 0
                     If objObjectE.Count > 0 Then
                         ' If several equipment rows come back, the CARGA of the last one is used.
                         For Each itemObjetoE As ENTIDADE.entidadeCargaEquipamento In objObjectE
@@ -326,6 +327,7 @@ Partial Public Module moduleGlobal
             PegaCargaInstalada = dblTotal
 
         Catch ex As Exception
+            Throw
         End Try
 
     End Function
@@ -388,6 +390,7 @@ Partial Public Module moduleGlobal
             End If
 
         Catch ex As Exception
+            Throw
         End Try
 
     End Function
@@ -469,11 +472,11 @@ Partial Public Module moduleGlobal
                         Next
                     End If
                     ' Type 1 shows the schedule's update deadline. Every other type shows its
-                    ' cancellation date. %AAAA% here receives alngAno as passed.
+                    ' cancellation date. %AAAA% here receives the 4-digit year.
                     If lngTipoMsg = 1 Then
-                        strMsgCadastral = Replace(Replace(Replace(strMsgCadastral, "%DD/MM/AAAA%", Format(dteDataUC, "dd/MM/yyyy")), "%XXXXXXXXXXX%", gstrEmpresa_0800), "%AAAA%", alngAno)
+                        strMsgCadastral = Replace(Replace(Replace(strMsgCadastral, "%DD/MM/AAAA%", Format(dteDataUC, "dd/MM/yyyy")), "%XXXXXXXXXXX%", gstrEmpresa_0800), "%AAAA%", Left(alngAno, 4))
                     Else
-                        strMsgCadastral = Replace(Replace(Replace(strMsgCadastral, "%DD/MM/AAAA%", Format(dteDataC, "dd/MM/yyyy")), "%XXXXXXXXXXX%", gstrEmpresa_0800), "%AAAA%", alngAno)
+                        strMsgCadastral = Replace(Replace(Replace(strMsgCadastral, "%DD/MM/AAAA%", Format(dteDataC, "dd/MM/yyyy")), "%XXXXXXXXXXX%", gstrEmpresa_0800), "%AAAA%", Left(alngAno, 4))
                     End If
                 Next
             End If
