@@ -7,8 +7,8 @@ Imports System.Windows.Forms
 Partial Public Module moduleGlobal
 
     ''' <summary>
-    ''' The conversions run in order inside one Try. If a key is empty or not convertible, the empty
-    ''' Catch stops the load there, and every later variable keeps the value it had before the call.
+    ''' The conversions run in order inside one Try. If a key is empty or not convertible, the load
+    ''' stops there and the Catch passes the exception on to the caller.
     ''' </summary>
     Sub CarregaDadosVariavel()
         Try
@@ -65,6 +65,7 @@ Partial Public Module moduleGlobal
             vstrBD_Site = CStr(GetConfig("site.database", Nothing, Nothing, ""))
 
         Catch ObjectException As Exception
+            Throw
         End Try
 
     End Sub
@@ -98,11 +99,11 @@ Partial Public Module moduleGlobal
                 tipoBandeira = vAplicativo.ToUpper
             End If
 
-            ' On an exception this assignment is skipped, so the caller gets Nothing rather than
-            ' an empty string.
+            ' On an exception this assignment is skipped and the exception is passed on to the
+            ' caller.
             BuscarTipoBandeira = tipoBandeira
         Catch objectException As Exception
-
+            Throw
         End Try
     End Function
 
@@ -217,7 +218,7 @@ Partial Public Module moduleGlobal
             Else
                 ' "ONLINE" makes BuscarTipoBandeira read through Select_1 instead of Select.
                 vTipoBandeiraOnline = BuscarTipoBandeira(vTipoBandeiraOnline, "ONLINE")
-                vAplicativoOnline = vTipoBandeiraOnline
+                vAplicativoOnline = BuscarTipoBandeira(vAplicativoOnline, "ONLINE")
             End If
 
             If tipoBandeiraOnline Is Nothing Then
