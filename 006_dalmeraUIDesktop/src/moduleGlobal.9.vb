@@ -113,6 +113,10 @@ Partial Public Module moduleGlobal
                         ' devolve 999999999.
                         Select Case Len(CStr(Truncate(adblLeiAnt, 0)))
 
+                            Case 1
+                                dblLeitura = 9 + adblLeitAtual + 1
+                            Case 2
+                                dblLeitura = 99 + adblLeitAtual + 1
                             Case 3
                                 dblLeitura = 999 + adblLeitAtual + 1
                             Case 4
@@ -127,6 +131,8 @@ Partial Public Module moduleGlobal
                                 dblLeitura = 99999999 + adblLeitAtual + 1
                             Case 9
                                 dblLeitura = 999999999 + adblLeitAtual + 1
+                            Case Else
+                                dblLeitura = 10 ^ Len(CStr(Truncate(adblLeiAnt, 0))) + adblLeitAtual
 
                         End Select
                     Else
