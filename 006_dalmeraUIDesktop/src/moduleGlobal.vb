@@ -272,11 +272,15 @@ Partial Public Module moduleGlobal
             request.Timeout = 60000
             request.Method = "GET"
             response = CType(request.GetResponse(), Net.HttpWebResponse)
-            If response.StatusCode = Net.HttpStatusCode.OK Then
-                Dim responseStream As StreamReader = New StreamReader(response.GetResponseStream)
-                conteudo = responseStream.ReadToEnd
-            End If
-            response.Close()
+            Try
+                If response.StatusCode = Net.HttpStatusCode.OK Then
+                    Using responseStream As StreamReader = New StreamReader(response.GetResponseStream)
+                        conteudo = responseStream.ReadToEnd
+                    End Using
+                End If
+            Finally
+                response.Close()
+            End Try
         Catch ex As Exception
             Return ""
         End Try
@@ -293,10 +297,11 @@ Partial Public Module moduleGlobal
                 Dim proxyObj As New WebProxy(pProxyHost, True, Nothing, New System.Net.NetworkCredential(pProxyUser, pProxyPass))
                 mWebRequest.Proxy = proxyObj
             End If
-            Dim mWebResponse As HttpWebResponse = mWebRequest.GetResponse
+            Using mWebResponse As HttpWebResponse = mWebRequest.GetResponse
             Dim mStreamRemoto As Stream = mWebResponse.GetResponseStream
             mStreamRemoto.ReadTimeout = 10000
-            Dim mBuffer(CType(mWebResponse.ContentLength, Integer)) As Byte
+            If mWebResponse.ContentLength < 0 Then mStreamRemoto = LerParaMemoria(mStreamRemoto)
+            Dim mBuffer(CType(If(mWebResponse.ContentLength < 0, mStreamRemoto.Length, mWebResponse.ContentLength), Integer)) As Byte
             Dim mBytesThatWeHaveToRead As Integer = mBuffer.Length
             Dim mTotalBytesReaded As Integer = 0
             If Not pProgressBar Is Nothing Then : pProgressBar.Minimum = mTotalBytesReaded : pProgressBar.Maximum = mBytesThatWeHaveToRead - 1 : End If
@@ -312,14 +317,28 @@ Partial Public Module moduleGlobal
                 If Not pLabelProgresso Is Nothing Then : pLabelProgresso.Text = "Progresso: " & Format(mTotalBytesReaded, "###,###,###,###") & " de " & Format(mTotalBytesReaded + (mBytesThatWeHaveToRead) - 1, "###,###,###,###") & " bytes." : End If
                 System.Windows.Forms.Application.DoEvents()
             End While
-            Dim mStreamLocal As New FileStream(pArquivoDestino, FileMode.Create, FileAccess.Write)
+            Using mStreamLocal As New FileStream(pArquivoDestino, FileMode.Create, FileAccess.Write)
             mStreamLocal.Write(mBuffer, 0, mTotalBytesReaded)
             mStreamRemoto.Close()
             mStreamLocal.Close()
+            End Using
+            End Using
             Return String.Empty
         Catch ex As Exception
             Return ex.Message
         End Try
+    End Function
+
+    Private Function LerParaMemoria(ByVal pStream As Stream) As MemoryStream
+        Dim mMemoria As New MemoryStream
+        Dim mParte(8191) As Byte
+        Dim mLidos As Integer = pStream.Read(mParte, 0, mParte.Length)
+        While mLidos > 0
+            mMemoria.Write(mParte, 0, mLidos)
+            mLidos = pStream.Read(mParte, 0, mParte.Length)
+        End While
+        mMemoria.Position = 0
+        Return mMemoria
     End Function
 
     Public Function GetProxyHost() As String
