@@ -219,6 +219,7 @@ Partial Module ModuloGlobal
         sBarcodingSignG2a = sBarcodingSignG2a & Mid(sCodBarrasT, 10, 10)
 
         sLinhaDigitavelNotificacao = ValidaLinhaDigitavelCodBarrasSIGCB(sBarcodingSignG2a, sCodBarrasT, iDig1)
+        If sLinhaDigitavelNotificacao Is Nothing Then Exit Function
 
         ' The stored number only moves forward after the whole slip is built. An error before this
         ' line leaves the counter unchanged. Leading zeros are dropped ("000123" is stored as
