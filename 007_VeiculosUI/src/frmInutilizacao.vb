@@ -46,6 +46,8 @@ Public Class frmInutilizacao
 
         Dim strSQL As String = "insert into " & classPrincipal.strBD_Veiculos & ".cancelamento set "
         strSQL &= "id=" & id_docto & ","
+        strSQL &= "id_docto=" & id_docto & ","
+        strSQL &= "tipo_movto='I',"
         strSQL &= "tipo='" & Escapar(tipo_docto) & "',"
         strSQL &= "data='" & Format(Now, "yyyy-MM-dd") & "',"
         strSQL &= "responsavel='" & Escapar(txtUsuario.Text) & "',"
