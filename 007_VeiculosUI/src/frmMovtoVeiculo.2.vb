@@ -137,6 +137,8 @@ Partial Public Class frmMovtoVeiculo
                     rst.MoveNext()
                 Loop
             End If
+
+            rst.Close()
         End If
     End Sub
 
@@ -203,10 +205,10 @@ Partial Public Class frmMovtoVeiculo
 
         If classMySQL.Executar(qryUpdate, True, True, 0) Then
             classPrincipal.LimparForm(Me)
-        End If
 
-        ' Runs whether or not the UPDATE succeeded.
-        AddHistorico(cod, "INUTILIZADO/CANCELADO")
+            ' Runs only when the UPDATE succeeded.
+            AddHistorico(cod, "INUTILIZADO/CANCELADO")
+        End If
 
     End Sub
 

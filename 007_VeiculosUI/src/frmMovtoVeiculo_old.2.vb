@@ -161,11 +161,11 @@ Partial Public Class frmMovtoVeiculo_old
 
         If classMySQL.Executar(strSQL, True, True, 0) Then
             Call LimparForm(Me)
-        End If
 
-        ' The history entry is written whether or not the update succeeded. The trail entry above
-        ' is also written before the update runs.
-        AddHistorico(CDbl(dblPivo), "INUTILIZADO/CANCELADO")
+            ' The history entry is written only when the update succeeded. The trail entry above
+            ' is written before the update runs.
+            AddHistorico(CDbl(dblPivo), "INUTILIZADO/CANCELADO")
+        End If
     End Sub
 
     Private Sub frmMovtoVeiculo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
