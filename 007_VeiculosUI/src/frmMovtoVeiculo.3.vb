@@ -21,6 +21,7 @@ Partial Public Class frmMovtoVeiculo
         txtDescricaoVeiculo.Text = ""
         txtPlaca.Text = ""
         txtIndicativo.Text = ""
+        txtKmSaida.Text = ""
 
         If Consultar(strSQL, rs, True, True) Then
             If rs.RecordCount > 0 Then
@@ -45,6 +46,9 @@ Partial Public Class frmMovtoVeiculo
                     txtMunckFim.Clear()
                     txtMunckInicio.Clear()
                 End If
+            Else
+                txtMunckInicio.Clear()
+                txtMunckFim.Clear()
             End If
         End If
 

@@ -222,6 +222,7 @@ Partial Public Class frmMovtoVeiculo_old
         Me.txtDescricaoVeiculo.Text = ""
         Me.txtPlaca.Text = ""
         Me.txtIndicativo.Text = ""
+        Me.txtKmSaida.Text = ""
 
         If classMySQL.Consultar(strSQL, rstVeic, True, True) Then
             If rstVeic.RecordCount > 0 Then
@@ -252,6 +253,9 @@ Partial Public Class frmMovtoVeiculo_old
                 End If
 
 
+            Else
+                Me.txtMunckInicio.Clear()
+                Me.txtMunckFim.Clear()
             End If
         End If
         'posciona o cursos no campo Código do Veículo para o usuário trocar de veículo sem ter que ir com o mouse no campo.
