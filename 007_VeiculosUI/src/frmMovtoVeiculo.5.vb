@@ -101,7 +101,7 @@ Partial Public Class frmMovtoVeiculo
             Exit Sub
         End If
 
-        If txtKmChegada.Text.Length > 0 Then
+        If txtKmChegada.Text.Length > 0 And txtKmSaida.Text.Length > 0 Then
             If Convert.ToDouble(txtKmChegada.Text) < Convert.ToDouble(txtKmSaida.Text) Then
                 MsgBox("A KM de chegada é menor que a de saída." & vbNewLine &
                        "Por favor verifique antes de continuar.", MsgBoxStyle.Exclamation, "Inconsistência")
@@ -207,6 +207,9 @@ Partial Public Class frmMovtoVeiculo
 
         Executar(z, True, True, 0)
 
+        Dim boNovo As Boolean = txtCodigoPrincipal.Text.Length <= 0
+        If boNovo Then txtCodigoPrincipal.Text = Format(GetLastInsertID(strBD_Veiculos & ".movto_veiculo"), "00000")
+
         ' adicona na tebela a quem [movto] é vinculado
         If CLng(IIf(IsNumeric(txtCodigoPrincipal.Text), txtCodigoPrincipal.Text, 0)) > 0 And _
             IIf(IsNumeric(txtCodigoOrdem.Text), txtCodigoOrdem.Text, 0) > 0 Then
@@ -235,8 +238,7 @@ Partial Public Class frmMovtoVeiculo
             Executar(z, True, True, 0)
         End If
 
-        If txtCodigoPrincipal.Text.Length <= 0 Then
-            txtCodigoPrincipal.Text = Format(GetLastInsertID(strBD_Veiculos & ".movto_veiculo"), "00000")
+        If boNovo Then
             txtCodigo.Text = txtCodigoPrincipal.Text
             AddHistorico(txtCodigoPrincipal.Text, "INCLUSÃO")
             AddHistoricoMelreLia("MOVTO DE VEÍCULO " & txtCodigoPrincipal.Text & " ADICIONADA")

@@ -41,7 +41,7 @@ Partial Public Class frmMovtoVeiculo_old
             Exit Sub
         End If
 
-        If txtKmChegada.Text.Length > 0 Then
+        If txtKmChegada.Text.Length > 0 And txtKmSaida.Text.Length > 0 Then
             If CDbl(txtKmChegada.Text) < CDbl(txtKmSaida.Text) Then
                 MsgBox("A KM de chegada é menor que a de saída." & vbNewLine & "Por favor verifique antes de continuar.", MsgBoxStyle.Exclamation, "Inconsistência")
                 txtKmChegada.Focus()
