@@ -16,6 +16,7 @@ Partial Public Class frmMovtoVeiculo
     End Sub
 
     Private Sub btImprimir_Click(sender As Object, e As EventArgs) Handles btImprimir.Click
+        If Not IsNumeric(txtCodigoPrincipal.Text) Then Exit Sub
         Relatorio.UI.modImpressao.ImprimirMovimentoVeiculos(Me, 0, CInt(txtCodigoPrincipal.Text), Nothing, Nothing, "", "")
     End Sub
 

@@ -158,8 +158,8 @@ Partial Public Class frmMovtoVeiculo_old
     End Sub
 
     Private Sub btImprimir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btImprimir.Click
-        ' CInt needs a numeric txtCodigoPrincipal, so an empty box raises an error. The record
-        ' must be loaded before printing.
+        ' Nothing is printed until a saved record is loaded.
+        If Not IsNumeric(txtCodigoPrincipal.Text) Then Exit Sub
         Call Relatorio.UI.modImpressao.ImprimirMovimentoVeiculos(Me, 0, CInt(txtCodigoPrincipal.Text), DateTime.MinValue, DateTime.MinValue, "", "")
     End Sub
 
