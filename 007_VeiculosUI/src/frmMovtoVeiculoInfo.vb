@@ -116,6 +116,7 @@ Public Class frmMovtoVeiculoInfo
                 End If
 
             End If
+            rs.Close()
         End If
         LocalizarProtocoloOs()
     End Sub
@@ -165,7 +166,7 @@ Public Class frmMovtoVeiculoInfo
                 Exit Sub
             End If
         End If
-        Salvar()
+        If Not Salvar() Then Exit Sub
         ' In conclusion mode the form closes with OK after saving. Otherwise it stays open for
         ' more edits.
         If tela_Conclusao Then 'Pra fechar não precisa pedir confirmação.
@@ -211,6 +212,11 @@ Public Class frmMovtoVeiculoInfo
         ' off.
         If lvOS.Items.Count > 1 Then
             lvOS.Items.Remove(lvOS.SelectedItems(0))
+            Dim ids As New System.Collections.Generic.List(Of String)
+            For Each item As ListViewItem In lvOS.Items
+                ids.Add(item.SubItems(1).Text)
+            Next
+            sSeccs = ListaIds(String.Join(",", ids))
         End If
     End Sub
 
