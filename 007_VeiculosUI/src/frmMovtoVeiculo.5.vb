@@ -205,7 +205,7 @@ Partial Public Class frmMovtoVeiculo
             z = z & " WHERE `id` = " & CLng(IIf(IsNumeric(txtCodigoPrincipal.Text), txtCodigoPrincipal.Text, 0))
         End If
 
-        Executar(z, True, True, 0)
+        If Not Executar(z, True, True, 0) Then Exit Sub
 
         Dim boNovo As Boolean = txtCodigoPrincipal.Text.Length <= 0
         If boNovo Then txtCodigoPrincipal.Text = Format(GetLastInsertID(strBD_Veiculos & ".movto_veiculo"), "00000")

@@ -67,6 +67,10 @@ Partial Public Class frmMovtoVeiculo
             Exit Sub
         End If
 
+        If txtCodigoPrincipalColaborador.Text.Length < 1 Then
+            MsgBox("Colaborador não localizado.", MsgBoxStyle.Exclamation, "Informação requerida")
+            Exit Sub
+        End If
 
         For Each lvi As ListViewItem In lvColaboradores.Items
             If Convert.ToDouble(lvi.SubItems(0).Text) = Convert.ToDouble(txtCodigoPrincipalColaborador.Text) Then

@@ -109,7 +109,7 @@ Partial Public Class frmMovtoVeiculo_old
 
         If txtCodigoPrincipal.Text.Length > 0 Then strSQL &= " where id=" & txtCodigoPrincipal.Text
 
-        Executar(strSQL, True, True, 0)
+        If Not Executar(strSQL, True, True, 0) Then Exit Sub
 
         If txtCodigoPrincipal.Text.Length < 1 Then
             txtCodigoPrincipal.Text = Format(GetLastInsertID(bd_veiculos & ".movto_veiculo"), "00000")
@@ -149,9 +149,10 @@ Partial Public Class frmMovtoVeiculo_old
                 txtHoraChegada.TextMaskFormat = MaskFormat.ExcludePromptAndLiterals
                 If txtHoraChegada.Text.Length > 0 Then
                     txtHoraChegada.TextMaskFormat = MaskFormat.IncludeLiterals
-                    strSQL &= ",data_atend_fim='" & Format(Convert.ToDateTime(Format(dtpDataChegada.Value, "yyyy-MM-dd") & " " & txtHoraChegada.Text), "yyyy-MM-dd HH:mm:ss") & "'"
+                    strSQL &= IIf(strSQL.EndsWith(" set "), "", ",") & "data_atend_fim='" & Format(Convert.ToDateTime(Format(dtpDataChegada.Value, "yyyy-MM-dd") & " " & txtHoraChegada.Text), "yyyy-MM-dd HH:mm:ss") & "'"
                 End If
 
+                If strSQL.EndsWith(" set ") Then Continue For
                 strSQL &= " where id=" & item.SubItems(0).Text & " and id_sub=" & item.SubItems(1).Text
 
                 Executar(strSQL, True, True, 0)
@@ -216,6 +217,11 @@ Partial Public Class frmMovtoVeiculo_old
         msg = TestarCampos(campos)
         If msg.Length > 0 Then
             MsgBox(msg, MsgBoxStyle.Exclamation, "Informação requerida")
+            Exit Sub
+        End If
+
+        If txtCodigoPrincipalColaborador.Text.Length < 1 Then
+            MsgBox("Colaborador não localizado.", MsgBoxStyle.Exclamation, "Informação requerida")
             Exit Sub
         End If
 
@@ -290,7 +296,7 @@ Partial Public Class frmMovtoVeiculo_old
         Executar(strSQL, True, True, 0)
 
         If txtCodigoMovto_OS.Text.Length < 1 Then
-            txtCodigoMovto_OS.Text = GetLastInsertID(bd_veiculos & ".movto_veiculo_det")
+            txtCodigoMovto_OS.Text = GetLastInsertID(bd_veiculos & ".movto_veiculo_os")
         Else
             For Each item In lvOS.Items
                 If CDbl(item.SubItems(3).Text) = CDbl(txtCodigoMovto_OS.Text) Then
