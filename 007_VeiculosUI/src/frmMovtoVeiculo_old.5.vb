@@ -105,6 +105,7 @@ Partial Public Class frmMovtoVeiculo_old
         Dim rsProdutos As New ADODB.Recordset
 
         txtProtocolo.Text = ""
+        txtDescricaoOS.Text = ""
         txtSubProtocolo.Text = ""
 
         If Modulos.classMySQL.Consultar(sSql, rsProdutos, True, True) Then
@@ -129,7 +130,7 @@ Partial Public Class frmMovtoVeiculo_old
         Dim rsProdutos As New ADODB.Recordset
 
         txtProtocolo.Text = ""
-        txtDescricao.Text = ""
+        txtDescricaoOS.Text = ""
         txtSubProtocolo.Text = ""
 
         If Modulos.classMySQL.Consultar(sSql, rsProdutos, True, True) Then
@@ -184,12 +185,12 @@ Partial Public Class frmMovtoVeiculo_old
         Dim item As ListViewItem
         If MsgBox("Deseja excluir o registro selecionado?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Exclusão") = MsgBoxResult.Yes Then
 
-            ' Each selected row is deleted on its own. A row stays in the list if its first column
-            ' is not a whole number or if the delete fails, and every success shows its own
+            ' Each selected row is deleted on its own. A row stays in the list if its movement code
+            ' column is not a whole number or if the delete fails, and every success shows its own
             ' message.
             For Each item In lvOS.SelectedItems
                 Dim idMovto As Long
-                If Long.TryParse(item.SubItems(0).Text, idMovto) Then
+                If Long.TryParse(item.SubItems(3).Text, idMovto) Then
                     Dim sSql As String = "delete from " & bd_veiculos & ".movto_veiculo_os where id=" & idMovto
                     Dim retorno As Integer = 0
                     If Modulos.classMySQL.Executar(sSql, True, True, retorno) Then
