@@ -75,6 +75,8 @@ Public Class ProgressBarEx
                 Throw New Exception("O valor '" + value.ToString() + "' não é válido para 'Minimum'. 'Minimum' deve ser maior ou igual a 0." + vbCrLf + "Nome do parâmetro: 'Minimum'")
             Else
 
+                If intMaximum < value Then intMaximum = value
+                If intValue < value Then intValue = value
                 intMinimum = value
                 Refresh()
             End If
@@ -90,6 +92,8 @@ Public Class ProgressBarEx
             If value < 0 Then
                 Throw New Exception("O valor '" + value.ToString() + "' não é válido para 'Maximum'. 'Maximum' deve ser maior ou igual a 0." + vbCrLf + "Nome do parâmetro: 'Maximum'")
             Else
+                If intMinimum > value Then intMinimum = value
+                If intValue > value Then intValue = value
                 intMaximum = value
                 Refresh()
             End If
@@ -181,15 +185,17 @@ Public Class ProgressBarEx
 
         Dim intWidth As Integer = Me.Width
         Dim intHeight As Integer = Me.Height
-        ' Fill scale is the client width plus one, spread over the Minimum-to-Maximum range.
-        ' With the default border, the client width is 98, so 99 / 100 = 0.99 pixels per unit,
-        ' and a value of 50 fills 49.5 pixels.
-        Dim sngPixelsPerUnit As Single = CType(Me.ClientSize.Width + 1, Double) / CType((Maximum - Minimum), Double)
+        ' Fill scale is the client width, spread over the Minimum-to-Maximum range.
+        ' With the default border, the client width is 98, so 98 / 100 = 0.98 pixels per unit,
+        ' and a value of 50 fills 49 pixels.
+        Dim sngPixelsPerUnit As Single = 0
+        If Maximum > Minimum Then sngPixelsPerUnit = CType(Me.ClientSize.Width, Double) / CType((Maximum - Minimum), Double)
         Dim sngFillBarWidth As Single = sngPixelsPerUnit * CType((intValue - intMinimum), Double)
 
         ' The grey base spans the full control size, so the unfilled part never shows the
         ' inherited background.
-        e.Graphics.FillRectangle(New SolidBrush(Color.LightGray), 0, 0, intWidth, intHeight)
+        Dim brsPaint As New SolidBrush(Color.LightGray)
+        e.Graphics.FillRectangle(brsPaint, 0, 0, intWidth, intHeight)
 
         If blnRainbowMode Then
 
@@ -197,11 +203,13 @@ Public Class ProgressBarEx
             Dim rndGreen As New Random()
             Dim rndBlue As New Random()
 
-            e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(rndBlue.Next(0, 255), rndGreen.Next(0, 255), rndBlue.Next(0, 255))), 0, 0, sngFillBarWidth, intHeight)
+            brsPaint.Color = Color.FromArgb(rndBlue.Next(0, 255), rndGreen.Next(0, 255), rndBlue.Next(0, 255))
+            e.Graphics.FillRectangle(brsPaint, 0, 0, sngFillBarWidth, intHeight)
 
         Else
 
-        e.Graphics.FillRectangle(New SolidBrush(clrBgColor), 0, 0, sngFillBarWidth, intHeight)
+        brsPaint.Color = clrBgColor
+        e.Graphics.FillRectangle(brsPaint, 0, 0, sngFillBarWidth, intHeight)
 
         End If
 
@@ -211,12 +219,15 @@ Public Class ProgressBarEx
             ' one band of (height - 2) / 2, so a height of 10 gives 4 pixels.
             If intHeight >= 13 Then
 
-                e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(150, 255, 255, 255)), 0, 0, intWidth, 3)
-                e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(125, 255, 255, 255)), 0, 3, intWidth, 3)
+                brsPaint.Color = Color.FromArgb(150, 255, 255, 255)
+                e.Graphics.FillRectangle(brsPaint, 0, 0, intWidth, 3)
+                brsPaint.Color = Color.FromArgb(125, 255, 255, 255)
+                e.Graphics.FillRectangle(brsPaint, 0, 3, intWidth, 3)
 
             Else
 
-                e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(150, 255, 255, 255)), 0, 0, intWidth, CSng((intHeight - 2) / 2))
+                brsPaint.Color = Color.FromArgb(150, 255, 255, 255)
+                e.Graphics.FillRectangle(brsPaint, 0, 0, intWidth, CSng((intHeight - 2) / 2))
 
             End If
 
@@ -224,15 +235,18 @@ Public Class ProgressBarEx
 
         If blnShowProgressText Then
 
-            ' The percentage comes from the drawn fill width, not from Value, and is
-            ' truncated. For example, 100 * 49.5 / 98 = 50.5 shows as "50%".
-            Dim strProgress As String = (Math.Truncate(CType(100 * sngFillBarWidth / Me.ClientSize.Width, Single))).ToString() + "%"
+            ' The percentage comes from Value's place in the Minimum-to-Maximum range and is
+            ' truncated, so a full bar shows "100%" whatever the range. For example, 50.5 shows as "50%".
+            Dim strProgress As String = (Math.Truncate(If(Maximum > Minimum, 100.0 * (intValue - intMinimum) / (Maximum - Minimum), 0))).ToString() + "%"
 
             textSize = e.Graphics.MeasureString(strProgress, Font)
             ' The text is centred on the control, and the -1 raises it by one pixel.
-            e.Graphics.DrawString(strProgress, Font, New SolidBrush(clrProgressTextColor), intWidth / 2 - textSize.Width / 2, intHeight / 2 - textSize.Height / 2 - 1)
+            brsPaint.Color = clrProgressTextColor
+            e.Graphics.DrawString(strProgress, Font, brsPaint, intWidth / 2 - textSize.Width / 2, intHeight / 2 - textSize.Height / 2 - 1)
 
         End If
+
+        brsPaint.Dispose()
 
     End Sub
 
