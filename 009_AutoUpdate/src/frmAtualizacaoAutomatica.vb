@@ -76,7 +76,7 @@ Public Class frmAtualizacaoAutomatica
                         intQtdArquivos += 1
                     End If
                 Else
-                    If arqInfo(1) > modPrincipal.GetFileVersion(My.Application.Info.DirectoryPath & "\" & filePermission) Then
+                    If VersaoMaior(arqInfo(1), modPrincipal.GetFileVersion(My.Application.Info.DirectoryPath & "\" & filePermission)) Then
                         intQtdArquivos += 1
                     End If
                 End If
@@ -129,7 +129,7 @@ Public Class frmAtualizacaoAutomatica
                         End If
                     End If
                 Else
-                    If arqInfo(1) > modPrincipal.GetFileVersion(My.Application.Info.DirectoryPath & "\" & filePermission) Or filePermission = "AutoUpdateBatch.dll" Then
+                    If VersaoMaior(arqInfo(1), modPrincipal.GetFileVersion(My.Application.Info.DirectoryPath & "\" & filePermission)) Or filePermission = "AutoUpdateBatch.dll" Then
                         Select Case mTipoUpdate
                             Case TipoUpdate.Internet
                                 strRetorno = DownloadFile(strRemotePath & strAssemblyName & "/" & Replace(filePermission, "\", "/"), My.Application.Info.DirectoryPath & "\" & "UPDATE" & "\" & filePermission, pbArquivo, Label2, Label3, GetProxyStatus(strNomeSistema), GetProxyHost(strNomeSistema) & ":" & GetProxyPort(strNomeSistema), GetProxyUser(strNomeSistema), GetProxyPass(strNomeSistema))
@@ -202,6 +202,7 @@ Public Class frmAtualizacaoAutomatica
             IO.File.WriteAllText(My.Application.Info.DirectoryPath & "\update.bat", strParam, System.Text.Encoding.Default)
 
             Shell(My.Application.Info.DirectoryPath & "\update.bat", AppWinStyle.NormalFocus)
+            Return True
         End If
     End Function
 
@@ -223,6 +224,14 @@ Public Class frmAtualizacaoAutomatica
             Return ""
         End If
         Return valor.Replace("%", "%%")
+    End Function
+
+    Private Shared Function VersaoMaior(ByVal versaoRemota As String, ByVal versaoLocal As String) As Boolean
+        Try
+            Return New Version(versaoRemota).CompareTo(New Version(versaoLocal)) > 0
+        Catch
+            Return versaoRemota > versaoLocal
+        End Try
     End Function
 
     Private Sub frmAtualizacaoAutomatica_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
