@@ -72,14 +72,21 @@ Public Class modPrincipal
 					mProxy.Credentials = mCredentials
 					mRequest.Proxy = mProxy
 			End Select
-			' Cria um HttpWebResponse com base no HttpWebRequest
-			Dim mResponse As Net.HttpWebResponse = mRequest.GetResponse
 			' Limpa o cache
 			mRequest.Headers.Set("pragma", "no-cache")
 			mRequest.Headers.Add("cache-control", "no-cache")
+			' Cria um HttpWebResponse com base no HttpWebRequest
+			Using mResponse As Net.HttpWebResponse = mRequest.GetResponse
 			' Cria e ajusta um Stream para ler a resposta do websever
 			Dim mResponseStream As System.IO.Stream = mResponse.GetResponseStream
 			mResponseStream.ReadTimeout = 10000
+			' Sem tamanho informado pelo servidor, lê a resposta inteira para a memória
+			If mResponse.ContentLength < 0 Then
+				Dim mMemoryStream As New System.IO.MemoryStream
+				mResponseStream.CopyTo(mMemoryStream)
+				mMemoryStream.Position = 0
+				Return mMemoryStream
+			End If
 			' Cria um vetor de bytes para receber os bytes de dados do arquivo
 			Dim buffer As Byte() = New Byte(mResponse.ContentLength) {}
 			' Configura as variáveis de leitura e download
@@ -95,7 +102,8 @@ Public Class modPrincipal
 				System.Windows.Forms.Application.DoEvents()
 			End While
 			' Retorna um MemoryStream contendo os dados baixados do arquivo
-			Return New System.IO.MemoryStream(buffer)
+			Return New System.IO.MemoryStream(buffer, 0, read)
+			End Using
 		Catch ex As Exception
 			Return Nothing
 		End Try
@@ -124,16 +132,23 @@ Public Class modPrincipal
 					mProxy.Credentials = mCredentials
 					mRequest.Proxy = mProxy
 			End Select
-			' Cria um HttpWebResponse com base no HttpWebRequest
-			Dim mResponse As Net.HttpWebResponse = mRequest.GetResponse
 			' Limpa o cache
 			mRequest.Headers.Set("pragma", "no-cache")
 			mRequest.Headers.Add("cache-control", "no-cache")
+			' Cria um HttpWebResponse com base no HttpWebRequest
+			Using mResponse As Net.HttpWebResponse = mRequest.GetResponse
 			' Cria e ajusta um Stream para ler a resposta do websever
 			Dim mResponseStream As System.IO.Stream = mResponse.GetResponseStream
 			mResponseStream.ReadTimeout = 10000
+			' Sem tamanho informado pelo servidor, lê a resposta inteira para a memória
+			If mResponse.ContentLength < 0 Then
+				Dim mMemoryStream As New System.IO.MemoryStream
+				mResponseStream.CopyTo(mMemoryStream)
+				mMemoryStream.Position = 0
+				mResponseStream = mMemoryStream
+			End If
 			' Cria um vetor de bytes para receber os bytes de dados do arquivo
-			Dim buffer As Byte() = New Byte(mResponse.ContentLength) {}
+			Dim buffer As Byte() = New Byte(If(mResponse.ContentLength < 0, mResponseStream.Length, mResponse.ContentLength)) {}
 			' Configura as variáveis de leitura e download
 			Dim count As Integer = buffer.Length
 			Dim read As Integer = 0
@@ -173,13 +188,15 @@ Public Class modPrincipal
 			End While
 			' Salva o arquivo
 			CriarPastas(pArquivoDestino)
-			Dim mFileStream As New System.IO.FileStream(pArquivoDestino, IO.FileMode.Create, IO.FileAccess.Write)
-			mFileStream.Write(buffer, 0, read)
-			' Fecha os streams
-			mResponseStream.Close()
-			mFileStream.Close()
+			Using mFileStream As New System.IO.FileStream(pArquivoDestino, IO.FileMode.Create, IO.FileAccess.Write)
+				mFileStream.Write(buffer, 0, read)
+				' Fecha os streams
+				mResponseStream.Close()
+				mFileStream.Close()
+			End Using
 			' Retorna string vazio para informar que o download foi realizado com sucesso
 			Return ""
+			End Using
 		Catch ex As Exception
 			' Retorna o erro que aconteceu durante o download
 			Return ex.Message
@@ -189,7 +206,7 @@ Public Class modPrincipal
 	Public Shared Function DownloadFileFromLan(ByVal pArquivoOrigem As String, ByVal pArquivoDestino As String, Optional ByRef pProgressBar As ProgressBarEx = Nothing, Optional ByRef pLabelArquivo As System.Windows.Forms.Label = Nothing, Optional ByRef pLabelProgresso As System.Windows.Forms.Label = Nothing) As String
 		Try
 			Dim mRequest As Net.FileWebRequest = Net.WebRequest.Create(pArquivoOrigem)
-			Dim mResponse As Net.FileWebResponse = mRequest.GetResponse
+			Using mResponse As Net.FileWebResponse = mRequest.GetResponse
 			' Cria um Stream para ler o arquivo
 			Dim mResponseStream As System.IO.Stream = mResponse.GetResponseStream
 			' Cria um vetor de bytes para receber os bytes de dados do arquivo
@@ -233,13 +250,15 @@ Public Class modPrincipal
 			End While
 			' Salva o arquivo
 			CriarPastas(pArquivoDestino)
-			Dim mFileStream As New System.IO.FileStream(pArquivoDestino, IO.FileMode.Create, IO.FileAccess.Write)
-			mFileStream.Write(buffer, 0, read)
-			' Fecha os streams
-			mResponseStream.Close()
-			mFileStream.Close()
+			Using mFileStream As New System.IO.FileStream(pArquivoDestino, IO.FileMode.Create, IO.FileAccess.Write)
+				mFileStream.Write(buffer, 0, read)
+				' Fecha os streams
+				mResponseStream.Close()
+				mFileStream.Close()
+			End Using
 			' Retorna string vazio para informar que o download foi realizado com sucesso
 			Return ""
+			End Using
 		Catch ex As Exception
 			' Retorna o erro que aconteceu durante o download
 			Return ex.Message
@@ -258,12 +277,12 @@ Public Class modPrincipal
 			Request.Timeout = 60000
 
 			' Cria um HttpWebResponse com base no HttpWebRequest
-			Dim Response As Net.HttpWebResponse = Request.GetResponse
+			Using Response As Net.HttpWebResponse = Request.GetResponse
 			If Response.StatusCode = Net.HttpStatusCode.OK Then
 				Dim receiveStream As IO.StreamReader = New IO.StreamReader(Response.GetResponseStream)
 				result = receiveStream.ReadToEnd
 			End If
-			Response.Close()
+			End Using
 		Catch ex As Exception
 			Return ""
 		End Try
