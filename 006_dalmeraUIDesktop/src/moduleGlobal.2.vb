@@ -74,7 +74,7 @@ Partial Public Module moduleGlobal
                 DataArquivo = CDate(versao(2))
                 If File.Exists(My.Application.Info.DirectoryPath & "\" & arquivo) Then
                     If partesVersao(0) = "0" And partesVersao(1) = "0" And partesVersao(2) = "0" And partesVersao(3) = "0" Then
-                        If Not DataArquivo < File.GetLastWriteTimeUtc(My.Application.Info.DirectoryPath & "\" & arquivo) Then
+                        If DataArquivo > File.GetLastWriteTimeUtc(My.Application.Info.DirectoryPath & "\" & arquivo) Then
                             hasUpdate = True
                         End If
                     Else

@@ -72,7 +72,7 @@ Public Class frmAtualizacaoAutomatica
 
             If IO.File.Exists(My.Application.Info.DirectoryPath & "\" & filePermission) Then
                 If strPermissoes(0) = "0" And strPermissoes(1) = "0" And strPermissoes(2) = "0" And strPermissoes(3) = "0" Then
-                    If strFileDate >= IO.File.GetLastWriteTimeUtc(My.Application.Info.DirectoryPath & "\" & filePermission) Or filePermission = strAssemblyName & ".exe.Config" Then
+                    If strFileDate > IO.File.GetLastWriteTimeUtc(My.Application.Info.DirectoryPath & "\" & filePermission) Or filePermission = strAssemblyName & ".exe.Config" Then
                         intQtdArquivos += 1
                     End If
                 Else
@@ -111,7 +111,7 @@ Public Class frmAtualizacaoAutomatica
 
             If IO.File.Exists(My.Application.Info.DirectoryPath & "\" & filePermission) Then
                 If strPermissoes(0) = "0" And strPermissoes(1) = "0" And strPermissoes(2) = "0" And strPermissoes(3) = "0" Then
-                    If strFileDate >= IO.File.GetLastWriteTimeUtc(My.Application.Info.DirectoryPath & "\" & filePermission) Or filePermission = strAssemblyName & ".exe.Config" Then
+                    If strFileDate > IO.File.GetLastWriteTimeUtc(My.Application.Info.DirectoryPath & "\" & filePermission) Or filePermission = strAssemblyName & ".exe.Config" Then
                         Select Case mTipoUpdate
                             Case TipoUpdate.Internet
                                 strRetorno = DownloadFile(strRemotePath & strAssemblyName & "/" & Replace(filePermission, "\", "/"), My.Application.Info.DirectoryPath & "\" & "UPDATE" & "\" & filePermission, pbArquivo, Label2, Label3, GetProxyStatus(strNomeSistema), GetProxyHost(strNomeSistema) & ":" & GetProxyPort(strNomeSistema), GetProxyUser(strNomeSistema), GetProxyPass(strNomeSistema))

@@ -173,7 +173,7 @@ Public Class modUpdate
 				If System.IO.File.Exists(My.Application.Info.DirectoryPath & "\" & strSingle) Then
 					If versionSplit(0) = "0" And versionSplit(1) = "0" And versionSplit(2) = "0" And versionSplit(3) = "0" Then
 						' Compara a data de modificação dos arquivos
-						If Not DateTime.Compare(LastModified, System.IO.File.GetLastWriteTimeUtc(My.Application.Info.DirectoryPath & "\" & strSingle)) < 0 Then
+						If DateTime.Compare(LastModified, System.IO.File.GetLastWriteTimeUtc(My.Application.Info.DirectoryPath & "\" & strSingle)) > 0 Then
 							' Se a data de modificação do arquivo for menor que a data de modificação do arquivo de update, configura para indicar uma atualização
 							boleanoFileFound = True
 						End If
