@@ -316,12 +316,12 @@ Public Class Frm_Cadastro_Bairro
 
         Try
 
-            dbConnection.Execute("START TRANSACTION")
-
             ' The default flag is cleared within the UF, city and district shown on screen, not
             ' those stored for Id, so the record on screen must be the one being marked. Clearing
             ' runs before setting, so a record that was already the default still ends with 1.
             str_SQL = "UPDATE `dorvolia`.`bairro` SET `padrao` = 0 WHERE `padrao` = 1 AND `id_uf` = " & CDbl(Txt_Id_Uf.Text) & " AND `id_cidade` = " & CDbl(Txt_Id_Cidade.Text) & " AND `id_distrito` = " & CDbl(Txt_Id_Distrito.Text)
+
+            dbConnection.Execute("START TRANSACTION")
             dbConnection.Execute(str_SQL)
 
             str_SQL = "UPDATE `dorvolia`.`bairro` SET `padrao` = 1 WHERE `id` = " & Id
@@ -527,9 +527,9 @@ Public Class Frm_Cadastro_Bairro
                             ' Txt_Id from reloading the record just shown.
                             idbl_Ctrl_Ids = Convert.ToDouble(IIf(IsNumeric(Txt_Id.Text), Txt_Id.Text, 0))
                         Else
-                            ' When no record matches, the code box is reset to 0 and focused, but
-                            ' only if it is enabled.
-                            If Txt_Id.Enabled Then
+                            ' When no record matches a "Geral" search, the code box is reset to 0
+                            ' and focused, but only if it is enabled.
+                            If Txt_Id.Enabled AndAlso Navigate_Type = "Geral" Then
                                 Txt_Id.Text = 0
                                 Txt_Id.Focus()
                             End If
@@ -555,6 +555,7 @@ Public Class Frm_Cadastro_Bairro
             MessageBox.Show("Erro: " & ex.Message, strTituloMensagem, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
+            ibln_Control_Search = True
             rst_Local = Nothing
             frmAguarde.Close()
             frmAguarde = Nothing
