@@ -359,10 +359,10 @@ Public Class Frm_Cadastro_Cidade
         Dim str_Execute As String = String.Empty
 
         Try
-            'Inicia transação manual.
-            dbConnection.Execute("START TRANSACTION")
             'Tira o 'setado' Padrão de todos da ala.
             str_Execute = "UPDATE `dorvolia`.`cidade` SET `padrao` = 0 WHERE `padrao` = 1 AND `id_uf` = " & CDbl(Txt_Id_Uf.Text)
+            'Inicia transação manual.
+            dbConnection.Execute("START TRANSACTION")
             dbConnection.Execute(str_Execute)
             'Seta no registro desejado, o recém escolhido como padrão.
             str_Execute = "UPDATE `dorvolia`.`cidade` SET `padrao` = 1 WHERE `id` = " & Id
@@ -524,7 +524,7 @@ Public Class Frm_Cadastro_Cidade
                             ' query the same row again.
                             idbl_Ctrl_Ids = Convert.ToDouble(IIf(IsNumeric(Txt_Id.Text), Txt_Id.Text, 0))
                         Else
-                            If Txt_Id.Enabled Then
+                            If Txt_Id.Enabled AndAlso Navigate_Type = "Geral" Then
                                 Txt_Id.Text = 0
                                 Txt_Id.Focus()
                             End If
@@ -544,6 +544,7 @@ Public Class Frm_Cadastro_Cidade
         Catch ex As Exception
             MessageBox.Show("Erro: " & ex.Message, Modulos.classPrincipal.strTituloMensagem, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
+            ibln_Control_Search = True
             rst_Consulta = Nothing
             Frm_Aguarde_Tmp.Close()
             Frm_Aguarde_Tmp = Nothing
@@ -564,12 +565,15 @@ Public Class Frm_Cadastro_Cidade
                 With rst_Consulta
                     If .State = 1 Then
                         ' When no row is found, the typed id stays, and the sigla and description
-                        ' keep their previous values.
+                        ' are cleared.
                         If .RecordCount > 0 Then
                             'Procedimentos para exibição dos dados do banco de dados.
                             Txt_Id_Uf.Text = IIf(IsDBNull(.Fields("id").Value), 0, .Fields("id").Value)
                             Txt_Sg_Uf.Text = IIf(IsDBNull(.Fields("sigla").Value), "", .Fields("sigla").Value)
                             Txt_Ds_Uf.Text = IIf(IsDBNull(.Fields("descricao").Value), "", .Fields("descricao").Value)
+                        Else
+                            Txt_Sg_Uf.Text = ""
+                            Txt_Ds_Uf.Text = ""
                         End If
                         .Close()
                     End If
