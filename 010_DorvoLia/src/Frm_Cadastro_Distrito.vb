@@ -628,9 +628,6 @@ Public Class Frm_Cadastro_Distrito
 
         Try
 
-            'Iniciando transação com o MySql
-            dbConnection.Execute("START TRANSACTION")
-
             'Atualziando as informações para regras do padrão.
             'Verificarei qual código é PADRÃO, então coloco como sendo 0.
             'Assumindo o controle para esse ID na UF, e subtabela.
@@ -639,6 +636,9 @@ Public Class Frm_Cadastro_Distrito
                         "SET `padrao` = 0 " & _
                             "WHERE `padrao` = 1 AND `id_uf` = " & CDbl(Txt_Id_Uf.Text) & _
                             " AND `id_cidade` = " & CDbl(Txt_Id_Cidade.Text)
+
+            'Iniciando transação com o MySql
+            dbConnection.Execute("START TRANSACTION")
             dbConnection.Execute(str_Sql)
 
             'Agora coloco o código do registro em questão como padrão
@@ -922,9 +922,9 @@ Public Class Frm_Cadastro_Distrito
 
                         Else
 
-                            ' No matching row: the code box is set back to 0 so it never stays
-                            ' empty.
-                            If Txt_Id.Enabled Then
+                            ' No matching row on a "Geral" search: the code box is set back to 0
+                            ' so it never stays empty.
+                            If Txt_Id.Enabled AndAlso Navigate_Type = "Geral" Then
                                 Txt_Id.Text = 0 'Set para que não deixe nenhuma valor em nulo.
                                 Txt_Id.Focus() 'Foco
                             End If
@@ -951,6 +951,9 @@ Public Class Frm_Cadastro_Distrito
             MessageBox.Show("Erro: " & ex.Message, strTituloMensagem, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             rst_Tabela = Nothing 'Liberando recursos
+
+            'controlando status da tabela
+            ibln_Control_Search = True
 
             'Fechando formulário
             objLoad.Close()
