@@ -276,8 +276,6 @@ Public Class Frm_Cadastro_Logradouro
         Dim strSql As String = String.Empty
 
         Try
-            classMySQL.dbConnection.Execute("START TRANSACTION")
-
             ' This step must run before the next UPDATE. In the other order, the same WHERE would
             ' clear the flag that was just set on Id.
             strSql = "UPDATE `dorvolia`.`logradouro` " & _
@@ -287,6 +285,7 @@ Public Class Frm_Cadastro_Logradouro
             "`id_distrito` = " & CDbl(Me.Txt_Id_Distrito.Text) & " AND " & _
             "`id_bairro` = " & CDbl(Me.Txt_Id_Bairro.Text)
 
+            classMySQL.dbConnection.Execute("START TRANSACTION")
             classMySQL.dbConnection.Execute(strSql)
 
             strSql = "UPDATE `dorvolia`.`logradouro` SET `padrao` = 1 WHERE `id` = " & Id
@@ -403,7 +402,7 @@ Public Class Frm_Cadastro_Logradouro
                       ", `id_tplogra` = " & IIf(IsNumeric(Me.Txt_Id_Tplogra.Text), Me.Txt_Id_Tplogra.Text, "NULL") & _
                       ", `sg_tplogra` = '" & classPrincipal.SetStringMySql(Me.Txt_Sg_Tplogra.Text, False) & "'" & _
                       ", `ds_tplogra` = '" & classPrincipal.SetStringMySql(Me.Txt_Ds_Tplogra.Text, False) & "'" & _
-                      ", `cep` = '" & IIf(IsNumeric(Me.Txt_Cep.Text), Me.Txt_Cep.Text, "NULL") & "'" & _
+                      ", `cep` = " & IIf(Me.Txt_Cep.Text.Trim.Length > 0, "'" & classPrincipal.SetStringMySql(Me.Txt_Cep.Text, False) & "'", "NULL") & _
                       ", `ativo` = 1" & _
                       IIf(Id > 0, " WHERE `id` = " & Id, ""))
 
@@ -539,9 +538,9 @@ Public Class Frm_Cadastro_Logradouro
                             ' load the record again.
                             idbl_Ctrl_Ids = Convert.ToDouble(IIf(IsNumeric(Txt_Id.Text), Txt_Id.Text, 0))
                         Else
-                            ' With no row found, the id box is reset to 0 and focused, but only
-                            ' when the user can edit it.
-                            If Me.Txt_Id.Enabled Then
+                            ' With no row found on a "Geral" search, the id box is reset to 0 and
+                            ' focused, but only when the user can edit it.
+                            If Me.Txt_Id.Enabled And Navigate_Type = "Geral" Then
                                 Me.Txt_Id.Text = 0
                                 Me.Txt_Id.Focus()
                             End If
@@ -566,6 +565,7 @@ Public Class Frm_Cadastro_Logradouro
                             MessageBoxButtons.OK, _
                             MessageBoxIcon.Error)
         Finally
+            Me.ibln_Control_Search = True
             adoRs = Nothing
             Frm_Aguarde.Close()
             Frm_Aguarde = Nothing
