@@ -272,8 +272,8 @@ Public Class Frm_Cadastro_Tplogra
         Frm_Waiting.Show(Me)
         Try
             ' Turns off the Txt_Id focus handlers, so filling the fields or calling Focus here
-            ' cannot start a nested Localizar. They are turned back on only after a successful
-            ' load; after an exception this stays False.
+            ' cannot start a nested Localizar. They are turned back on after the load, or after an
+            ' exception once the message is shown.
             ibln_Control_Search = False
             strsql = "SELECT * FROM `dorvolia`.`tplogra` " & IIf(istr_Criterion_Owner.Trim.Length > 0, " WHERE " & istr_Criterion_Owner, "")
             ' Example: with criterion "ativo = 1", "Next" and Id 5, this gives "... WHERE ativo =
@@ -313,7 +313,7 @@ Public Class Frm_Cadastro_Tplogra
                             End If
                             idbl_Ctrl_Ids = Convert.ToDouble(IIf(IsNumeric(Txt_Id.Text), Txt_Id.Text, 0))
                         Else
-                            If Txt_Id.Enabled Then
+                            If Txt_Id.Enabled AndAlso Navigate_Type = "Geral" Then
                                 Txt_Id.Text = 0
                                 Txt_Id.Focus()
                             End If
@@ -329,6 +329,7 @@ Public Class Frm_Cadastro_Tplogra
             ibln_Control_Search = True
         Catch obj_excecao As Exception
             MessageBox.Show("Erro: " & obj_excecao.Message, classPrincipal.strTituloMensagem, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            ibln_Control_Search = True
         Finally
             rst = Nothing
             ' Closed in Finally so the wait window goes away even on error.
