@@ -286,11 +286,11 @@ Partial Class Frm_Cadastro_Uf
         '
         Me.Txt_Cep_Ini.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Txt_Cep_Ini.Location = New System.Drawing.Point(492, 22)
-        Me.Txt_Cep_Ini.MaxLength = 5
+        Me.Txt_Cep_Ini.MaxLength = 11
         Me.Txt_Cep_Ini.Name = "Txt_Cep_Ini"
         Me.Txt_Cep_Ini.Size = New System.Drawing.Size(54, 23)
         Me.Txt_Cep_Ini.TabIndex = 7
-        Me.Txt_Cep_Ini.Text = "88888"
+        Me.Txt_Cep_Ini.Text = "0"
         Me.Txt_Cep_Ini.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'Lbl_Cep_Ini
