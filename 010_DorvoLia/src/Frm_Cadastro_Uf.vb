@@ -393,7 +393,7 @@ Public Class Frm_Cadastro_Uf
                             ' search for the same record again.
                             idbl_Ctrl_Ids = IIf(IsNumeric(Txt_Id.Text), Txt_Id.Text, 0)
                         Else
-                            If Txt_Id.Enabled Then
+                            If Txt_Id.Enabled AndAlso Navigate_Type = "Geral" Then
                                 Txt_Id.Text = 0
                                 Txt_Id.Focus()
                             End If
@@ -411,6 +411,7 @@ Public Class Frm_Cadastro_Uf
         Catch excecao As Exception
             MessageBox.Show("Erro: " & excecao.Message, strTituloMensagem, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
+            ibln_Control_Search = True
             lRst_Recordset = Nothing
             ' Closed in Finally, so the wait window goes away even when the query fails.
             Frm_Aguarde.Close()
