@@ -106,10 +106,10 @@ Public Class Frm_Pesquisa_Simples
         If Me.Dwg_Dados.SelectedRows.Count = 1 And Me.pbln_Result_Return Then
             If Me.pint_Quantity_Of_Return > 0 Then
                 ' Sobrecarga de Parametros Para o Retorno da Pesquisa
-                Dim arr_Return_Parameters() As String = {Dwg_Dados.SelectedRows(0).Cells(0).Value}
+                Dim arr_Return_Parameters() As String = {Convert.ToString(Dwg_Dados.SelectedRows(0).Cells(0).Value)}
                 ReDim arr_Return_Parameters(0 To (pint_Quantity_Of_Return - 1))
                 For intIndex As Integer = 0 To Me.pint_Quantity_Of_Return - 1
-                    arr_Return_Parameters(intIndex) = Dwg_Dados.SelectedRows(0).Cells(intIndex).Value
+                    arr_Return_Parameters(intIndex) = Convert.ToString(Dwg_Dados.SelectedRows(0).Cells(intIndex).Value)
                 Next
                 CallByName(pFrm_Owner, pstr_Method_Owner, CallType.Method, arr_Return_Parameters)
             Else
@@ -134,7 +134,7 @@ Public Class Frm_Pesquisa_Simples
                 Me.Txt_Criterios.Text &= LCase(Chr(e.KeyCode))
                 ' Posição Cursor Digitador no Fim da Caixa de Texto de Filtros
                 If Me.Txt_Criterios.Text.Trim.Length > 0 Then
-                    Me.Txt_Criterios.SelectionStart = Me.Txt_Criterios.Text.Trim.Length
+                    Me.Txt_Criterios.SelectionStart = Me.Txt_Criterios.Text.Length
                 End If
             Case Keys.NumPad0 To Keys.NumPad9
                 'Joga foco no TextBox da Pesquisa 
@@ -164,7 +164,7 @@ Public Class Frm_Pesquisa_Simples
                 End Select
                 ' Posição Cursor Digitador no Fim da Caixa de Texto de Filtros
                 If Me.Txt_Criterios.Text.Trim.Length > 0 Then
-                    Me.Txt_Criterios.SelectionStart = Me.Txt_Criterios.Text.Trim.Length
+                    Me.Txt_Criterios.SelectionStart = Me.Txt_Criterios.Text.Length
                 End If
             Case Keys.Space
                 'Joga foco no TextBox da Pesquisa 
@@ -173,25 +173,25 @@ Public Class Frm_Pesquisa_Simples
                 Me.Txt_Criterios.Text &= " "
                 ' Posição Cursor Digitador no Fim da Caixa de Texto de Filtros
                 If Me.Txt_Criterios.Text.Trim.Length > 0 Then
-                    Me.Txt_Criterios.SelectionStart = Me.Txt_Criterios.Text.Trim.Length
+                    Me.Txt_Criterios.SelectionStart = Me.Txt_Criterios.Text.Length
                 End If
             Case Keys.Back
                 'Joga foco no TextBox da Pesquisa 
                 Me.Txt_Criterios.Select()
                 'Executa Ação
-                If Me.Txt_Criterios.Text.Trim.Length > 0 Then
-                    Me.Txt_Criterios.Text = Microsoft.VisualBasic.Left(Me.Txt_Criterios.Text, Me.Txt_Criterios.Text.Trim.Length - 1)
+                If Me.Txt_Criterios.Text.Length > 0 Then
+                    Me.Txt_Criterios.Text = Microsoft.VisualBasic.Left(Me.Txt_Criterios.Text, Me.Txt_Criterios.Text.Length - 1)
                     ' Posição Cursor Digitador no Fim da Caixa de Texto de Filtros
-                    Me.Txt_Criterios.SelectionStart = Me.Txt_Criterios.Text.Trim.Length
+                    Me.Txt_Criterios.SelectionStart = Me.Txt_Criterios.Text.Length
                 End If
             Case Keys.Enter
                 If Me.Dwg_Dados.SelectedRows.Count = 1 And Me.pbln_Result_Return Then
                     If Me.pint_Quantity_Of_Return > 0 Then
                         ' Sobrecarga de Parametros Para o Retorno da Pesquisa
-                        Dim arr_Return_Parameters() As String = {Dwg_Dados.SelectedRows(0).Cells(0).Value}
+                        Dim arr_Return_Parameters() As String = {Convert.ToString(Dwg_Dados.SelectedRows(0).Cells(0).Value)}
                         ReDim arr_Return_Parameters(0 To (pint_Quantity_Of_Return - 1))
                         For intIndex As Integer = 0 To Me.pint_Quantity_Of_Return - 1
-                            arr_Return_Parameters(intIndex) = Dwg_Dados.SelectedRows(0).Cells(intIndex).Value
+                            arr_Return_Parameters(intIndex) = Convert.ToString(Dwg_Dados.SelectedRows(0).Cells(intIndex).Value)
                         Next
                         CallByName(pFrm_Owner, pstr_Method_Owner, CallType.Method, arr_Return_Parameters)
                     Else
@@ -271,6 +271,7 @@ Public Class Frm_Pesquisa_Simples
                 Me.Dwg_Dados.Select()
             End If
         Catch ex As System.Exception
+            Frm_Aguarde.Close()
             MessageBox.Show("Erro: " & ex.Message, strTituloMensagem, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
