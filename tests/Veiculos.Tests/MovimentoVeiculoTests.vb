@@ -161,4 +161,18 @@ Public Class MovimentoVeiculoTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Viagem_nova_com_ordem_grava_o_vinculo()
+        Using caixas As New Caixas
+            Using frm = NovaViagem(Today)
+                Texto(frm, "txtCodigoOrdem", "1")
+                Tecla(frm, "txtCodigoOrdem_KeyDown", Ctl(Of TextBox)(frm, "txtCodigoOrdem"), Keys.Enter)
+                Assert.Equal("2026.001", Texto(frm, "txtOrdem"))
+                Clicar(frm, "btSalvar")
+                Dim id As Integer = CInt(Texto(frm, "txtCodigoPrincipal"))
+                Assert.Equal("1|2026.001|ODI", Banco.Valor("SELECT CONCAT_WS('|', `id_ordem`, `ordem`, `tipo`) FROM `bd_veiculos`.`movto_veiculo_ordem` WHERE `id_movto_veiculo` = " & id))
+            End Using
+        End Using
+    End Sub
+
 End Class
