@@ -175,4 +175,18 @@ Public Class MovimentoVeiculoTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Km_de_chegada_sem_km_de_saida_e_salva()
+        Using caixas As New Caixas
+            Using frm = NovaViagem(Today)
+                Texto(frm, "txtKmSaida", "")
+                caixas.Resposta = DialogResult.Yes
+                Clicar(frm, "btSalvar")
+                Assert.Contains("Registro salvo com sucesso.", caixas.Textos)
+                Dim id As Integer = CInt(Texto(frm, "txtCodigoPrincipal"))
+                Assert.Equal(1, CInt(Banco.Valor("SELECT COUNT(*) FROM `bd_veiculos`.`movto_veiculo` WHERE `km_saida` IS NULL AND `km_chegada` IS NOT NULL AND `id` = " & id)))
+            End Using
+        End Using
+    End Sub
+
 End Class
