@@ -189,4 +189,20 @@ Public Class MovimentoVeiculoTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Colaborador_digitado_sem_Enter_nao_e_incluido()
+        Using caixas As New Caixas
+            Using frm = NovaViagem(Today)
+                Clicar(frm, "btSalvar")
+                Dim id As Integer = CInt(Texto(frm, "txtCodigoPrincipal"))
+                Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                Texto(frm, "txtCodigoColaborador", "2")
+                Clicar(frm, "btAdd")
+                Assert.Contains("Colaborador não localizado.", caixas.Textos)
+                Assert.Equal(0, Ctl(Of ListView)(frm, "lvColaboradores").Items.Count)
+                Assert.Equal(0, CInt(Banco.Valor("SELECT COUNT(*) FROM `bd_veiculos`.`movto_veiculo_historico` WHERE `historico` LIKE 'INCLUSÃO DE COLABORADOR%' AND `id_movto_veiculo` = " & id)))
+            End Using
+        End Using
+    End Sub
+
 End Class
