@@ -205,4 +205,14 @@ Public Class MovimentoVeiculoTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Impressao_de_viagem_nao_salva_nada_imprime()
+        Using caixas As New Caixas
+            Using frm = NovaViagem(Today)
+                Clicar(frm, "btImprimir")
+                Assert.DoesNotContain(Application.OpenForms.Cast(Of Form)(), Function(f) f IsNot frm AndAlso f.Text = "Movimentação de Veículos")
+            End Using
+        End Using
+    End Sub
+
 End Class
