@@ -215,4 +215,26 @@ Public Class MovimentoVeiculoTests
         End Using
     End Sub
 
+    ' The times of OS 5001 and 5003; 5003 is taken off the list by a double click before saving.
+    <Fact>
+    Public Sub Horarios_nao_vao_para_a_OS_tirada_da_lista()
+        Using caixas As New Caixas
+            Dim antes = Banco.Valor("SELECT COALESCE(CAST(`data_atend_chegada` AS CHAR), '-') FROM `bd_fatd`.`os` WHERE `id` = 5003")
+            Using info = Abrir(New Veiculos.UI.frmMovtoVeiculoInfo(5001, 1, classPrincipal.strBD_Veiculos, classPrincipal.strBD_FatD, False, "5001,5003"))
+                Dim lista = Ctl(Of ListView)(info, "lvOS")
+                Assert.Equal(2, lista.Items.Count)
+                lista.Items.Cast(Of ListViewItem)().Single(Function(i) i.SubItems(1).Text = "5003").Selected = True
+                Tecla(info, "lvOS_DoubleClick", lista, Keys.None)
+                Assert.Equal(1, lista.Items.Count)
+                Dim chegada = Ctl(Of DateTimePicker)(info, "dtpChegada")
+                chegada.Value = Today.AddHours(9.25)
+                chegada.Checked = True
+                Clicar(info, "btSalvar")
+                Assert.Contains("Informações salvas com sucesso.", caixas.Textos)
+            End Using
+            Assert.Equal(Format(Today, "yyyy-MM-dd") & " 09:15:00", Banco.Valor("SELECT CAST(`data_atend_chegada` AS CHAR) FROM `bd_fatd`.`os` WHERE `id` = 5001"))
+            Assert.Equal(antes, Banco.Valor("SELECT COALESCE(CAST(`data_atend_chegada` AS CHAR), '-') FROM `bd_fatd`.`os` WHERE `id` = 5003"))
+        End Using
+    End Sub
+
 End Class
