@@ -79,6 +79,23 @@ Public Class UpdateCheckTests
         Assert.True(Directory.Exists(Path.Combine(pastaLocal, "UPDATE")))
         Assert.False(File.Exists(Path.Combine(pastaLocal, "fora.dll")))
     End Sub
+
+    <Fact>
+    Public Sub PastaDeRedeComArquivoDeMesmaData_NaoIndicaAtualizacao()
+        ' A local file whose write time is the very second update.dat lists is current.
+        Dim nome As String = "local_" & Guid.NewGuid().ToString("N") & ".txt"
+        Dim agora As Date = Date.UtcNow
+        Dim data As New Date(agora.Year, agora.Month, agora.Day, agora.Hour, agora.Minute, agora.Second, DateTimeKind.Utc)
+        File.WriteAllText(Path.Combine(pastaLocal, nome), "atual")
+        File.SetLastWriteTimeUtc(Path.Combine(pastaLocal, nome), data)
+        Try
+            modPrincipal.strRemotePath = origem & "/"
+            EscreverUpdateDat(nome, data)
+            Assert.Equal("N", Verificar(modPrincipal.TipoUpdate.RedeLocal))
+        Finally
+            File.Delete(Path.Combine(pastaLocal, nome))
+        End Try
+    End Sub
 End Class
 
 ' A folder served over loopback HTTP, as the update server serves update.dat and the files.
