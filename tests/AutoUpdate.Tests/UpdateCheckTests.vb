@@ -96,6 +96,16 @@ Public Class UpdateCheckTests
             File.Delete(Path.Combine(pastaLocal, nome))
         End Try
     End Sub
+
+    <Fact>
+    Public Sub HttpSemTamanhoComArquivoNovo_IndicaAtualizacao()
+        ' update.dat sent with no Content-Length is read whole, so the new file it lists is found.
+        EscreverUpdateDat("novo_" & Guid.NewGuid().ToString("N") & ".dll", Date.UtcNow)
+        Using servidor As New ServidorArquivos(origem, True)
+            modPrincipal.strRemotePath = servidor.Url
+            Assert.Equal("S", Verificar(modPrincipal.TipoUpdate.Internet))
+        End Using
+    End Sub
 End Class
 
 ' A folder served over loopback HTTP, as the update server serves update.dat and the files.
@@ -103,10 +113,13 @@ Public Class ServidorArquivos
     Implements IDisposable
     Private ReadOnly listener As New HttpListener()
     Private ReadOnly pasta As String
+    Private ReadOnly semTamanho As Boolean
     Public ReadOnly Url As String
 
-    Public Sub New(pasta As String)
+    ' semTamanho: the files go chunked, with no Content-Length, as some servers and proxies send them.
+    Public Sub New(pasta As String, Optional semTamanho As Boolean = False)
         Me.pasta = pasta
+        Me.semTamanho = semTamanho
         Dim porta As Integer = New Random().Next(20000, 40000)
         Url = "http://127.0.0.1:" & porta & "/"
         listener.Prefixes.Add(Url)
@@ -121,7 +134,7 @@ Public Class ServidorArquivos
                 Dim arquivo = Path.Combine(pasta, ctx.Request.Url.AbsolutePath.TrimStart("/"c))
                 If File.Exists(arquivo) Then
                     Dim bytes = File.ReadAllBytes(arquivo)
-                    ctx.Response.ContentLength64 = bytes.Length
+                    If semTamanho Then ctx.Response.SendChunked = True Else ctx.Response.ContentLength64 = bytes.Length
                     ctx.Response.OutputStream.Write(bytes, 0, bytes.Length)
                 Else
                     ctx.Response.StatusCode = 404
