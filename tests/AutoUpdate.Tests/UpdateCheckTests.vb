@@ -106,6 +106,28 @@ Public Class UpdateCheckTests
             Assert.Equal("S", Verificar(modPrincipal.TipoUpdate.Internet))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ExecutarAtualizacao_ContaVersaoComParteDeDoisDigitosComoMaisNova()
+        ' A local 2.9.3.0 against a listed 10.0.0.0: the apply step counts the file among those to update.
+        Dim nome As String = "versao_" & Guid.NewGuid().ToString("N") & ".dll"
+        File.Copy(GetType(Assert).Assembly.Location, Path.Combine(pastaLocal, nome))
+        Try
+            File.WriteAllText(Path.Combine(origem, "sistema", "update.dat"), nome & ";10.0.0.0;" & Date.UtcNow & vbCrLf & vbCrLf)
+            Using servidor As New ServidorArquivos(origem)
+                modPrincipal.strRemotePath = servidor.Url
+                modPrincipal.mTipoUpdate = modPrincipal.TipoUpdate.Internet
+                Using caixas As New Caixas(), dono As New Form(), frm As New frmAtualizacaoAutomatica()
+                    frm.Owner = dono
+                    Dim geral = DirectCast(frm.Controls.Find("pbGeral", True)(0), ProgressBarEx)
+                    frm.ExecutarAtualizacao()
+                    Assert.Equal(1, geral.Maximum)
+                End Using
+            End Using
+        Finally
+            File.Delete(Path.Combine(pastaLocal, nome))
+        End Try
+    End Sub
 End Class
 
 ' A folder served over loopback HTTP, as the update server serves update.dat and the files.
