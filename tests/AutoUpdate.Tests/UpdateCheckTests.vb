@@ -108,6 +108,17 @@ Public Class UpdateCheckTests
     End Sub
 
     <Fact>
+    Public Sub Http_PedeUpdateDatSemCache()
+        ' update.dat is asked for with no-cache, so a cache on the way does not answer with an old list.
+        EscreverUpdateDat("novo_" & Guid.NewGuid().ToString("N") & ".dll", Date.UtcNow)
+        Using servidor As New ServidorArquivos(origem)
+            modPrincipal.strRemotePath = servidor.Url
+            Verificar(modPrincipal.TipoUpdate.Internet)
+            Assert.Equal({"no-cache"}, servidor.CacheControl)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ExecutarAtualizacao_ContaVersaoComParteDeDoisDigitosComoMaisNova()
         ' A local 2.9.3.0 against a listed 10.0.0.0: the apply step counts the file among those to update.
         Dim nome As String = "versao_" & Guid.NewGuid().ToString("N") & ".dll"
@@ -137,6 +148,8 @@ Public Class ServidorArquivos
     Private ReadOnly pasta As String
     Private ReadOnly semTamanho As Boolean
     Public ReadOnly Url As String
+    ' The Cache-Control header of each request, in order.
+    Public ReadOnly CacheControl As New List(Of String)
 
     ' semTamanho: the files go chunked, with no Content-Length, as some servers and proxies send them.
     Public Sub New(pasta As String, Optional semTamanho As Boolean = False)
@@ -153,6 +166,9 @@ Public Class ServidorArquivos
         While listener.IsListening
             Try
                 Dim ctx = listener.GetContext()
+                SyncLock CacheControl
+                    CacheControl.Add(ctx.Request.Headers("Cache-Control"))
+                End SyncLock
                 Dim arquivo = Path.Combine(pasta, ctx.Request.Url.AbsolutePath.TrimStart("/"c))
                 If File.Exists(arquivo) Then
                     Dim bytes = File.ReadAllBytes(arquivo)
