@@ -124,4 +124,20 @@ Public Class CadastroTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Proximo_na_ultima_cidade_fica_nela_e_salvar_nao_duplica()
+        Using caixas As New Caixas, cidade = Abrir(New DorvoLia.Frm_Cadastro_Cidade())
+            Clicar(cidade, "Tsp_Barra_Opcoes_Tsb_Ultimo")
+            Dim ultimo As String = Texto(cidade, "Txt_Id")
+            Dim nome As String = Texto(cidade, "Txt_Descricao")
+            Dim antes As Integer = CInt(Banco.Valor("SELECT COUNT(*) FROM `dorvolia`.`cidade`"))
+            ' Next on the last city finds no row: the last city stays, with its own id.
+            Clicar(cidade, "Tsp_Barra_Opcoes_Tsb_Proximo")
+            Assert.Equal(ultimo, Texto(cidade, "Txt_Id"))
+            Assert.Equal(nome, Texto(cidade, "Txt_Descricao"))
+            Tecla(cidade, "Frm_Cadastro_Cidade_KeyDown", cidade, Keys.Control Or Keys.S)
+            Assert.Equal(antes, CInt(Banco.Valor("SELECT COUNT(*) FROM `dorvolia`.`cidade`")))
+        End Using
+    End Sub
+
 End Class
