@@ -140,4 +140,15 @@ Public Class CadastroTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Padrao_com_a_uf_vazia_nao_deixa_transacao_aberta()
+        Using caixas As New Caixas, cidade = Abrir(New DorvoLia.Frm_Cadastro_Cidade())
+            cidade.Localizar(1)
+            Texto(cidade, "Txt_Id_Uf", "")
+            Tecla(cidade, "Frm_Cadastro_Cidade_KeyDown", cidade, Keys.Control Or Keys.P)
+            Assert.Contains(caixas.Textos, Function(t) t.StartsWith("Erro:"))
+            Assert.Equal(0, CInt(Banco.Valor("SELECT @@in_transaction")))
+        End Using
+    End Sub
+
 End Class
