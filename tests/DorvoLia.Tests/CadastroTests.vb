@@ -151,4 +151,23 @@ Public Class CadastroTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Logradouro_sem_cep_grava_nulo_e_com_cep_grava_o_digitado()
+        Using caixas As New Caixas, logradouro = Abrir(New DorvoLia.Frm_Cadastro_Logradouro())
+            Clicar(logradouro, "Tsp_Barra_Opcoes_Tsb_Novo")
+            Texto(logradouro, "Txt_Descricao", "RUA DAS PALMEIRAS")
+            Texto(logradouro, "Txt_Cep", "")
+            Clicar(logradouro, "Tsp_Barra_Opcoes_Tsb_Salvar")
+            Dim id As Integer = CInt(Texto(logradouro, "Txt_Id"))
+            Assert.True(id > 0)
+            Assert.Equal(1, CInt(Banco.Valor("SELECT COUNT(*) FROM `dorvolia`.`logradouro` WHERE `cep` IS NULL AND `id` = " & id)))
+            logradouro.Localizar(id)
+            Assert.Equal("", Texto(logradouro, "Txt_Cep"))
+
+            Texto(logradouro, "Txt_Cep", "13010000")
+            Clicar(logradouro, "Tsp_Barra_Opcoes_Tsb_Salvar")
+            Assert.Equal("13010000", Banco.Valor("SELECT `cep` FROM `dorvolia`.`logradouro` WHERE `id` = " & id))
+        End Using
+    End Sub
+
 End Class
