@@ -170,4 +170,23 @@ Public Class CadastroTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Backspace_na_grade_apaga_so_o_ultimo_caractere()
+        Using caixas As New Caixas, cidade = Abrir(New DorvoLia.Frm_Cadastro_Cidade())
+            Tecla(cidade, "Txt_Id_KeyDown", Ctl(Of TextBox)(cidade, "Txt_Id"), Keys.F3)
+            Dim pesquisa = Aberta(Of DorvoLia.Frm_Pesquisa_Simples)()
+            Dim grade = Ctl(Of DataGridView)(pesquisa, "Dwg_Dados")
+            ' A space typed in the grid goes to the search text; Backspace there takes it back off.
+            Texto(pesquisa, "Txt_Criterios", "campinas")
+            Tecla(pesquisa, "Dwg_Dados_KeyDown", grade, Keys.Space)
+            Dim comEspaco As String = Texto(pesquisa, "Txt_Criterios")
+            Tecla(pesquisa, "Dwg_Dados_KeyDown", grade, Keys.Back)
+            Dim depois As String = Texto(pesquisa, "Txt_Criterios")
+            pesquisa.Close()
+            Application.DoEvents()
+            Assert.Equal("campinas ", comEspaco)
+            Assert.Equal("campinas", depois)
+        End Using
+    End Sub
+
 End Class
