@@ -100,4 +100,11 @@ Public Class FuncoesBancoTests
             repositorioBase.Executar($"DELETE FROM `{gstrBDCMelreLia}`.`uc` WHERE `unid_id_fatwin` = 710001")
         End Try
     End Sub
+
+    ' BuscaValorItem, as the reports call it on an invoice's items: the entries whose code starts with the search
+    ' are summed, and the excluded code 0302080099 adds nothing, also when it follows another entry.
+    <Fact>
+    Public Sub BuscaValorItem_CodigoExcluidoNaoSomaOValorDaEntradaAnterior()
+        Assert.Equal(5.0, BuscaValorItem("0302080090?5$;0302080099?3$;", "030208"))
+    End Sub
 End Class
