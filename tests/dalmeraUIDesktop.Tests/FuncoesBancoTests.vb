@@ -107,4 +107,10 @@ Public Class FuncoesBancoTests
     Public Sub BuscaValorItem_CodigoExcluidoNaoSomaOValorDaEntradaAnterior()
         Assert.Equal(5.0, BuscaValorItem("0302080090?5$;0302080099?3$;", "030208"))
     End Sub
+
+    ' CalcConsumoLido, as Leitura Manual calls it: a meter of two digits that turned past 99 (95, then 5) consumed 10.
+    <Fact>
+    Public Sub CalcConsumoLido_MedidorDeDoisDigitosQueVirou()
+        Assert.Equal(10.0, CalcConsumoLido(95, 5, 1, 0, 0, 0))
+    End Sub
 End Class
