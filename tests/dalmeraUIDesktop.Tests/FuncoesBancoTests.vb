@@ -113,4 +113,21 @@ Public Class FuncoesBancoTests
     Public Sub CalcConsumoLido_MedidorDeDoisDigitosQueVirou()
         Assert.Equal(10.0, CalcConsumoLido(95, 5, 1, 0, 0, 0))
     End Sub
+
+    ' The start's database update (db_update.txt in the program's folder): a block whose statement ends with "/"
+    ' stores its number at "--- END", so the next start does not run it again.
+    <Fact>
+    Public Sub AtualizaBancoDeDados_GuardaONumeroDoBlocoTerminadoEmBarra()
+        Dim app = GetType(frmLogin).Assembly.GetType("dalmera.UI.Desktop.My.MyProject").GetProperty("Application", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(Nothing)
+        Dim pasta = CType(app.GetType().GetProperty("Info").GetValue(app), ApplicationServices.AssemblyInfo).DirectoryPath
+        Dim arquivo = IO.Path.Combine(pasta, "db_update.txt")
+        IO.File.WriteAllLines(arquivo, {"--- BEG # 0001", "UPDATE `configuracoes` SET `valor_padrao` = '0' WHERE `nome` = 'sistema.versaoBancoDados'", "/", "--- END"})
+        Try
+            p.Ui(Sub() AtualizaBancoDeDados())
+            Assert.Equal("1", CStr(GetConfig("sistema.versaoBancoDados")))
+        Finally
+            IO.File.Delete(arquivo)
+            repositorioBase.Executar("UPDATE `configuracoes` SET `valor` = '0' WHERE `nome` = 'sistema.versaoBancoDados'")
+        End Try
+    End Sub
 End Class
