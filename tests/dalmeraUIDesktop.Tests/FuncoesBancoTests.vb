@@ -130,4 +130,30 @@ Public Class FuncoesBancoTests
             repositorioBase.Executar("UPDATE `configuracoes` SET `valor` = '0' WHERE `nome` = 'sistema.versaoBancoDados'")
         End Try
     End Sub
+
+    ' DownloadFile, as the update at the start calls it: a server that sends the file in chunks (no length) gives
+    ' the whole file.
+    <Fact>
+    Public Sub DownloadFile_RespostaEmPartesGravaOArquivoInteiro()
+        Dim conteudo = Text.Encoding.ASCII.GetBytes(New String("x"c, 20000))
+        Dim ouvinte As New Net.HttpListener()
+        Dim porta = 18000 + New Random().Next(1000)
+        ouvinte.Prefixes.Add($"http://127.0.0.1:{porta}/")
+        ouvinte.Start()
+        Dim servidor = Threading.Tasks.Task.Run(Sub()
+                                                    Dim contexto = ouvinte.GetContext()
+                                                    contexto.Response.SendChunked = True
+                                                    contexto.Response.OutputStream.Write(conteudo, 0, conteudo.Length)
+                                                    contexto.Response.Close()
+                                                End Sub)
+        Dim destino = IO.Path.Combine(IO.Path.GetTempPath(), "download_teste_" & Date.Now.Ticks)
+        Try
+            Dim retorno = p.Ui(Function() DownloadFile($"http://127.0.0.1:{porta}/update.dat", destino))
+            Assert.Equal("", retorno)
+            Assert.Equal(conteudo, IO.File.ReadAllBytes(destino))
+        Finally
+            ouvinte.Close()
+            IO.File.Delete(destino)
+        End Try
+    End Sub
 End Class
