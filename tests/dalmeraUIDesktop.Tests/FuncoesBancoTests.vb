@@ -156,4 +156,25 @@ Public Class FuncoesBancoTests
             IO.File.Delete(destino)
         End Try
     End Sub
+
+    ' ValidaBandeira, as the start and Faturamento Grupo A call it: the flag in force here (AMARELA 1,5) is the central
+    ' table's low-income flag of the same date (VERDE 1,0, low income AMARELA 1,5), so the two agree.
+    <Fact>
+    Public Sub ValidaBandeira_BandeiraIgualABaixaRendaDaCentral()
+        Dim central = repositorioBase.NomeTabela("selteza", "bandeiras")
+        Dim limpar = Sub()
+                         repositorioBase.Executar("DELETE FROM `bandeiras` WHERE `id` = 99701")
+                         repositorioBase.Executar($"DELETE FROM {central} WHERE `id` = 99701")
+                         repositorioBase.Executar("DELETE FROM `tipo_bandeira` WHERE `id` IN (99701, 99702)")
+                     End Sub
+        limpar()
+        repositorioBase.Executar("INSERT INTO `tipo_bandeira` (`id`, `descricao`) VALUES (99701, 'VERDE'), (99702, 'AMARELA')")
+        repositorioBase.Executar("INSERT INTO `bandeiras` (`id`, `idtipo_bandeira`, `vigencia`, `valor`, `aprovacao`) VALUES (99701, 99702, '2026-12-01', 1.5, 1)")
+        repositorioBase.Executar($"INSERT INTO {central} (`id`, `idtipo_bandeira`, `valor`, `idtipo_bandeira_bx`, `valor_bx`, `vigencia`, `aprovacao`) VALUES (99701, 99701, 1.0, 99702, 1.5, '2026-12-01', 1)")
+        Try
+            Assert.True(p.Ui(Function() ValidaBandeira()))
+        Finally
+            limpar()
+        End Try
+    End Sub
 End Class
