@@ -177,4 +177,22 @@ Public Class FuncoesBancoTests
             limpar()
         End Try
     End Sub
+
+    ' PegaCargaInstalada, as Cadastro de Unidades Consumidoras shows it: quantity times the equipment's load, summed;
+    ' an equipment no longer in the list of loads adds nothing (3 x 100 W, then 2 of a removed one: 300).
+    <Fact>
+    Public Sub PegaCargaInstalada_EquipamentoSemCargaNaoRepeteOAnterior()
+        Dim limpar = Sub()
+                         repositorioBase.Executar("DELETE FROM `cargaunid` WHERE `unid_id` = 998001")
+                         repositorioBase.Executar("DELETE FROM `cargaequip` WHERE `cod_equipamento` IN (99801, 99802)")
+                     End Sub
+        limpar()
+        repositorioBase.Executar("INSERT INTO `cargaequip` (`cod_equipamento`, `equipamento`, `carga`) VALUES (99801, 'GELADEIRA', 100)")
+        repositorioBase.Executar("INSERT INTO `cargaunid` (`unid_id`, `grupo`, `cod_equipamento`, `qtd`) VALUES (998001, 'B', 99801, 3), (998001, 'B', 99802, 2)")
+        Try
+            Assert.Equal(300.0, PegaCargaInstalada(998001, "B"))
+        Finally
+            limpar()
+        End Try
+    End Sub
 End Class
