@@ -195,4 +195,27 @@ Public Class FuncoesBancoTests
             limpar()
         End Try
     End Sub
+
+    ' GetMsgBaixaRenda, as the invoices call it with the month (yyyyMM): the low-income notice of the unit's group in
+    ' the month's schedule, its %AAAA% the year and %DD/MM/AAAA% the schedule's update deadline.
+    <Fact>
+    Public Sub GetMsgBaixaRenda_AnoDoAvisoComQuatroDigitos()
+        Dim limpar = Sub()
+                         repositorioBase.Executar("DELETE FROM `caduni_dados` WHERE `ano_mes` = 203203 AND `id_caduni_grupos` = 99901")
+                         repositorioBase.Executar("DELETE FROM `caduni_cronograma` WHERE `ano` = 2032 AND `id_caduni_grupos` = 99901")
+                         repositorioBase.Executar("DELETE FROM `caduni_grupos_mensagens` WHERE `ano` = 2032 AND `id_caduni_grupos` = 99901")
+                     End Sub
+        limpar()
+        repositorioBase.Executar("INSERT INTO `caduni_dados` (`ano_mes`, `zona`, `livro`, `conta`, `id_caduni_grupos`, `data_inicio_mensagem`, `data_limite_atualizacao`) " &
+                                 "VALUES (203203, '071', '01', '000001', 99901, '2032-03-01', '2032-04-30')")
+        repositorioBase.Executar("INSERT INTO `caduni_cronograma` (`ano`, `id_caduni_grupos`, `id_caduni_processos`, `dt_anomes_inicio_mensagem`, `dt_limite_atualizacao`, `dt_anomes_cancelamento`) " &
+                                 "VALUES (2032, 99901, 99902, '2032-03-01', '2032-04-30', '2032-06-01')")
+        repositorioBase.Executar("INSERT INTO `caduni_grupos_mensagens` (`ano`, `id_caduni_grupos`, `id_caduni_processos`, `id_caduni_tipos_mensagens`, `descricao_caduni_mensagens`) " &
+                                 "VALUES (2032, 99901, 99902, 1, 'Atualize o cadastro de %AAAA% até %DD/MM/AAAA%.')")
+        Try
+            Assert.Equal("Atualize o cadastro de 2032 até 30/04/2032.", GetMsgBaixaRenda(203203, "071", "01", "000001", #3/15/2032#))
+        Finally
+            limpar()
+        End Try
+    End Sub
 End Class
