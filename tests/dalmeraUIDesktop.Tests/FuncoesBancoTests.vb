@@ -218,4 +218,11 @@ Public Class FuncoesBancoTests
             limpar()
         End Try
     End Sub
+
+    ' FormataData, as Devoluções formats its date field (day, month and year typed without separators): a day past
+    ' the month's end becomes the last day of that month in the year typed (31022024: 29/02/2024, a leap year).
+    <Fact>
+    Public Sub FormataData_UltimoDiaDoMesNoAnoDigitado()
+        Assert.Equal("29/02/2024", p.Ui(Function() FormataData(New TextBox With {.Text = "31022024"}, 2)))
+    End Sub
 End Class
