@@ -190,4 +190,30 @@ Public Class FormulariosMenuTests
         Assert.True(falhas.Count = 0, String.Join(Environment.NewLine, falhas))
     End Sub
 
+    ' Sorteio: a month chosen after the screen opened names the file generated, in the folder given.
+    <Fact>
+    Public Sub Sorteio_ArquivoComONomeDoMesEscolhido()
+        Dim destino = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "FormulariosMenuTests", "sorteio")).FullName
+        Dim mes = Date.Today.AddMonths(-1)
+        Dim arquivo = Function(m As Date) IO.Path.Combine(destino, "SORTEIO_" & m.ToString("yyyyMM") & ".TXT")
+        IO.File.Delete(arquivo(mes))
+        IO.File.Delete(arquivo(Date.Today))
+        Using p As New Programa()
+            p.Menu("mnuMovimentacaoArquivos_SorteioUnidadesConsumidoras")
+            Dim tela = p.Tela("frmSortConsum")
+            p.Ui(Sub()
+                     Using tela
+                         ' The folder as the folder dialog puts it, before the name built on load.
+                         Dim caminho = Programa.Controle(tela, "txtDir")
+                         caminho.Text = destino & caminho.Text.Substring(caminho.Text.LastIndexOf("\"c))
+                         CType(Programa.Controle(tela, "DTPMesAno"), DateTimePicker).Value = mes
+                         CType(Programa.Controle(tela, "cmdGerar"), Button).PerformClick()
+                     End Using
+                 End Sub)
+            Assert.DoesNotContain(p.Caixas.Textos, Function(t) t.StartsWith("Ocorreu"))
+        End Using
+        Assert.True(IO.File.Exists(arquivo(mes)))
+        Assert.False(IO.File.Exists(arquivo(Date.Today)))
+    End Sub
+
 End Class
