@@ -216,4 +216,57 @@ Public Class FormulariosMenuTests
         Assert.False(IO.File.Exists(arquivo(Date.Today)))
     End Sub
 
+    ' Solicitação de Serviço from Faturamentos (frmArrec) of the group A unit 085.01.000001 (route 0850), whose one neighbour
+    ' is on the next route: registering a request prints the order of service with that neighbour as the next one, its other
+    ' columns in their places and the company's logo. The service, its executor and the neighbour go in by SQL.
+    <Fact>
+    Public Sub SolicitacaoServico_OrdemDeServicoComOVizinhoPosteriorEOLogo()
+        Const apagar As String = "DELETE FROM `uc_faturamento` WHERE `id` = 990091; DELETE FROM `codigos` WHERE `num` = '9040000091'; " &
+                                 "DELETE FROM `executor` WHERE `cod` = 9901; DELETE FROM `solserv` WHERE `nomesol` = 'SOLICITANTE TESTE'"
+        dalmera.BLL.Repositorio.repositorioBase.Executar(apagar)
+        dalmera.BLL.Repositorio.repositorioBase.Executar(
+            "INSERT INTO `codigos` (`num`, `descri`, `valor`, `situacao`, `flgproc`) VALUES ('9040000091', 'VISTORIA TESTE', '10', 'A', 'O'); " &
+            "INSERT INTO `executor` (`cod`, `descricao`) VALUES (9901, 'EXECUTOR TESTE'); " &
+            "INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `conta`, `rota`, `sequencia`, `grupo`, `nome`, `eletr`) " &
+            "VALUES (990091, 990091, 5, '991', '01', '000091', '0851', 1, 'A', 'VIZINHO POSTERIOR', 'M991')")
+        Try
+            Using p As New Programa()
+                p.Menu("mnuAtendimentoComercialUC_Faturamentos")
+                Dim arrec = p.Tela("frmArrec")
+                p.Ui(Sub() CType(Programa.Controle(arrec, "cmdLocalizar"), Button).PerformClick())
+                Dim busca = p.Tela("frmLocalizaUnidade")
+                p.Ui(Sub()
+                         CType(Programa.Controle(busca, "cmbOpcoes"), ComboBox).SelectedIndex = 1
+                         Programa.Controle(busca, "txtZona").Text = "085"
+                         Programa.Controle(busca, "txtLivro").Text = "01"
+                         Programa.Controle(busca, "txtConta").Text = "000001"
+                         CType(Programa.Controle(busca, "cmdLocalizar"), Button).PerformClick()
+                         Dim lista = CType(Programa.Controle(busca, "lvwLocalizaUnidades"), ListView)
+                         lista.FocusedItem = lista.Items(0)
+                         GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lista, {EventArgs.Empty})
+                     End Sub)
+                ' The button's click as the user's (Mono's PerformClick does nothing here: the button cannot take the focus).
+                p.Post(Sub() GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Programa.Controle(arrec, "cmdServicos"), {EventArgs.Empty}))
+                Dim tela = p.Tela("frmSolServ")
+                p.Ui(Sub() Programa.Controle(tela, "txtNomeSol").Text = "SOLICITANTE TESTE")
+                ' No to "Deseja cadastrar a carga instalada...?": the order of service is printed at once.
+                p.Caixas.Resposta = DialogResult.No
+                Dim tabelas = p.Relatorio(CType(Programa.Controle(tela, "cbtReg"), Button))
+                p.Caixas.Resposta = DialogResult.None
+                p.Fechar()
+                ' Modal screens are not disposed by their Close (see Abrir).
+                p.Ui(Sub()
+                         tela.Dispose()
+                         arrec.Dispose()
+                     End Sub)
+                Dim os = tabelas.Single(Function(t) t.TableName = "REL_OS_ARREC").Rows(0)
+                Assert.Equal({"", "VIZINHO POSTERIOR", "M991", "A"}, {"NOMEANT", "NOMEPOS", "MEDPOS", "TP_LIGACAO"}.Select(Function(c) os(c).ToString()))
+                Assert.NotEmpty(CType(os("IMAGEM"), Byte()))
+                Assert.DoesNotContain(p.Caixas.Textos, Function(t) t.StartsWith("Ocorreu"))
+            End Using
+        Finally
+            dalmera.BLL.Repositorio.repositorioBase.Executar(apagar)
+        End Try
+    End Sub
+
 End Class
