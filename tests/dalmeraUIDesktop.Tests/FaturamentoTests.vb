@@ -588,4 +588,32 @@ Public Class FaturamentoTests
             repositorioBase.Executar("DELETE FROM `uc_faturamento` WHERE `id` IN (830004, 830005)")
         End Try
     End Sub
+
+    ' Imprimir of Processamento de Faturas after the route's Analisar, the unit read as 0 this month (which the report
+    ' lists) and with its consumption history (consumos, months 11 to 6: 110 to 60 kWh): the unit's row of the report
+    ' shows that history in its last-months column.
+    <Fact>
+    Public Sub ProcessamentoFaturas_RelatorioMostraOsUltimosConsumos()
+        Ler()
+        repositorioBase.Executar("UPDATE `leitmensal` SET `leit_atual` = 0, `consumo` = 0, `consumofat` = 0 WHERE `unid_id` = 830001")
+        repositorioBase.Executar("INSERT INTO `consumos` (`zona`, `livro`, `conta`, `cons_id`, `unid_id`, `consumo11`, `consumo10`, `consumo9`, `consumo8`, `consumo7`, `consumo6`) " &
+                                 "VALUES ('083', '01', '000001', 830001, 830001, '110', '100', '90', '80', '70', '60')")
+        p.Menu("mnuLeiturasFaturamento_GrupoB_AnalizeProcessamentoFaturas")
+        Dim tela = p.Tela("frmVerifContaGBNovo")
+        Try
+            p.Ui(Sub()
+                     Programa.Controle(tela, "cbx_Faturamento_Normal_Por_Faixa_Rotas_Inicio").Text = "830"
+                     Programa.Controle(tela, "cbx_Faturamento_Normal_Por_Faixa_Rotas_Termino").Text = "830"
+                 End Sub)
+            Clicar(tela, "btn_Faturamento_Normal_Por_Faixa_Rotas_Buscar")
+            Clicar(tela, "btn_Faturamento_Normal_Analizar")
+            Dim linhas = p.Relatorio(p.Ui(Function() CType(Programa.Controle(tela, "btn_Faturamento_Normal_Imprimir"), Button))).First().Rows
+            Dim linha = linhas.Cast(Of DataRow)().Single(Function(r) CStr(r("NOME")) = "TESTE FATURAMENTO")
+            Assert.Equal({"110", "100", "90", "80", "70", "60"}, CStr(linha("ULTIMO6CONSUMO")).Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries))
+        Finally
+            p.Ui(Sub() tela.Close())
+            repositorioBase.Executar("DELETE FROM `consumos` WHERE `unid_id` = 830001")
+        End Try
+        Limpar()
+    End Sub
 End Class
