@@ -638,4 +638,24 @@ Public Class FaturamentoTests
         End Try
         Limpar()
     End Sub
+
+    ' Exporta/Imprime Dados de Medição of a meter (83009), exported to a file in a folder that does not exist: the screen
+    ' says it failed, and its buttons, Fechar among them, work again.
+    <Fact>
+    Public Sub DadosMedicao_ExportacaoQueFalhaDevolveOsBotoes()
+        repositorioBase.Executar("INSERT INTO `medidores` (`id`, `fabricacao`, `numero`, `const_kwh`, `idsituacao`) VALUES (83009, '2020-01-01', '83009', 1, 7)")
+        p.Menu("mnuCadastros_Medicao_ExportaImprimeDadosMedicao")
+        Dim tela = p.Tela("frmVisualizaDadosMedicao")
+        Try
+            Clicar(tela, "cmdLocalizar")
+            Preencher(tela, "txtArquivo=" & IO.Path.Combine(IO.Path.GetTempPath(), "medicao_nao_existe", "medicao.csv"))
+            Dim avisos = p.Caixas.Textos.Count
+            Clicar(tela, "cmdExporta")
+            Assert.Contains("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", p.Caixas.Textos.Skip(avisos))
+            Assert.True(p.Ui(Function() Programa.Controle(tela, "cmdFechar").Enabled))
+        Finally
+            p.Ui(Sub() tela.Close())
+            repositorioBase.Executar("DELETE FROM `medidores` WHERE `id` = 83009")
+        End Try
+    End Sub
 End Class
