@@ -61,4 +61,45 @@ Public Class TesteFuncoesTests
         End Using
     End Sub
 
+    ' Button1 (multa e juros) on a late payment of the consumer and unit the form works on (19594, 6873): the invoice of
+    ' 09/2025, due 10/09/2025 (R$ 100,00), paid 20/10/2026 in the window of the billing month 11/2026, so that its
+    ' months September and October come twice. On a machine whose week starts on Monday (pt-BR otherwise), with the
+    ' holidays 15/11/2025 (a Saturday) and 25/12/2025 saved as Cadastro de Feriados saves them: 405 days less the
+    ' weekday holidays, and 12% a year of interest over 20/30 + 12 + 20/31 months (R$ 13,31).
+    <Fact>
+    Public Sub MultaJurosDeUmPagamentoComMaisDeUmAnoDeAtraso()
+        Dim limpar As Action = Sub() repositorioBase.Executar("DELETE FROM `nf` WHERE `numnf` = 7200002; DELETE FROM `multajuros` WHERE `cons_id` = 19594; " &
+                                                             "DELETE FROM `feriados` WHERE `descricao` = 'Teste multa e juros'")
+        limpar()
+        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `itensserv`, `valortot`, " &
+                                 "`flgst`, `datavenc`, `datapag`) VALUES (7200002, '09/2025', 202509, '072', '01', '000002', 6873, 19594, '0302010009?100$;', 100, " &
+                                 "'P', '2025-09-10', '2026-10-20')")
+        Dim feriados As New repositorioFeriado
+        feriados.Insert(New dalmera.ENTIDADE.entidadeFeriado With {.TIPO = "F", .DATA = #11/15/2025#, .DESCRICAO = "Teste multa e juros"})
+        feriados.Insert(New dalmera.ENTIDADE.entidadeFeriado With {.TIPO = "F", .DATA = #12/25/2025#, .DESCRICAO = "Teste multa e juros"})
+        Dim feriadosUteis = CInt(repositorioBase.ConsultarTabela("SELECT COUNT(DISTINCT DATE(`data`)) FROM `feriados` WHERE `data` BETWEEN '2025-09-10' AND '2026-10-20' " &
+                                                                 "AND DAYOFWEEK(`data`) NOT IN (1, 7)").Rows(0)(0))
+        p.Menu("TestesToolStripMenuItem")
+        Dim tela = p.Tela("frmTeste_Funcoes")
+        Dim cultura = p.Ui(Function() Threading.Thread.CurrentThread.CurrentCulture)
+        Try
+            p.Ui(Sub()
+                     Dim segunda = CType(cultura.Clone(), Globalization.CultureInfo)
+                     segunda.DateTimeFormat.FirstDayOfWeek = DayOfWeek.Monday
+                     Threading.Thread.CurrentThread.CurrentCulture = segunda
+                     CType(Programa.Controle(tela, "Button1"), Button).PerformClick()
+                 End Sub)
+            Dim multa = repositorioBase.ConsultarTabela("SELECT `diasatraso`, `vlrjuros`, `vlrmulta` FROM `multajuros` WHERE `numnf` = 7200002").Rows.Cast(Of DataRow)().Single()
+            Assert.Equal(405 - feriadosUteis, CInt(multa("diasatraso")))
+            Assert.Equal(13.31D, CDec(multa("vlrjuros")))
+            Assert.Equal(2D, CDec(multa("vlrmulta")))
+        Finally
+            p.Ui(Sub()
+                     Threading.Thread.CurrentThread.CurrentCulture = cultura
+                     tela.Close()
+                 End Sub)
+            limpar()
+        End Try
+    End Sub
+
 End Class
