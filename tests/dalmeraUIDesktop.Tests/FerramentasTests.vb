@@ -162,4 +162,82 @@ Partial Public Class EventosTelasTests
             End Try
         End Sub
     End Class
+
+    ' Reports whose rows the shared routines of moduleGlobal build, opened from their menu item.
+    <Collection("Programa")>
+    Public Class RelatoriosModuloGlobalPeloMenu
+        Implements IDisposable
+        Private ReadOnly p As Programa
+
+        Public Sub New(p As Programa)
+            Me.p = p
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            p.Fechar()
+        End Sub
+
+        ' The tables of the report the viewer shows next (as Programa.Relatorio reads them), closing it.
+        Private Function ProximoRelatorio() As List(Of DataTable)
+            Dim visor = p.Tela("frmViewRelatorios")
+            Return p.Ui(Function()
+                            Dim rpt = visor.GetType().GetField("rpt").GetValue(visor)
+                            Dim tabelas = rpt.GetType().BaseType.BaseType.GetProperty("Tabelas", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                            visor.Close()
+                            Return CType(tabelas.GetValue(rpt), IEnumerable(Of DataTable)).ToList()
+                        End Function)
+        End Function
+
+        ' Recebimentos 9.8 (Antigo): a paid group A payment of 40 kWh peak and 100 kWh off-peak is counted 140 kWh
+        ' billed on the Industrial line, each period once.
+        <Fact>
+        Public Sub Recebimentos98_GrupoAContaOKwhDaPontaUmaVez()
+            Const limpa As String = "DELETE FROM `nf` WHERE `numnf` = 939101"
+            repositorioBase.Executar(limpa)
+            repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, `grupo`, `ta`, " &
+                                     "`codclas`, `itensserv`, `valortot`, `valorliq`, `flgst`, `datavenc`, `datapag`, `banarrec`) " &
+                                     "SELECT 939101, '05/2031', 203105, 203105, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, `grupo`, `ta`, '2100', " &
+                                     "'0302010010?40$;0302010011?100$;0302020010?30$;0302020011?50$;', 80, 80, 'P', '2031-06-10', '2031-06-05', 756 FROM `nf` WHERE `numnf` = 850001")
+            Try
+                p.Menu("mnuRelatorio_Arrecadacao_Recebimentos")
+                Dim tela = p.Tela("FrmRecebimentos")
+                Dim imprimir = p.Ui(Function()
+                                        Item(Of DateTimePicker)(tela, "dtpIni").Value = #6/1/2031#
+                                        Item(Of DateTimePicker)(tela, "dtpFim").Value = #6/30/2031#
+                                        Item(Of RadioButton)(tela, "opbGrupoAB").Checked = True
+                                        Return Item(Of Button)(tela, "cmdImprimir")
+                                    End Function)
+                ' The payment's item codes are not in Codigos: their list comes first, then the report.
+                Assert.Equal("REL_CODIGOS_ITENSSERV", p.Relatorio(imprimir)(0).TableName)
+                Dim tabelas = ProximoRelatorio()
+                p.Ui(Sub() tela.Close())
+                Dim linhas = tabelas.First(Function(t) t.Columns.Contains("GRUPO101")).Rows.Cast(Of DataRow)().Select(Function(r) $"{r("GRUPO101")} {r("GRUPO102")} {r("GRUPO103")}").ToList()
+                Assert.Contains("Industrial 1 140,00", linhas)
+            Finally
+                repositorioBase.Executar(limpa)
+            End Try
+        End Sub
+
+        ' UC's sem Leituras ou Faturas: a connected unit with neither a reading nor an invoice of the month (its
+        ' neighbour on the route read on 01/12) is listed among the units without a reading.
+        <Fact>
+        Public Sub UCSemFatura_UnidadeSemLeituraNemFaturaEListadaSemLeitura()
+            Const limpa As String = "DELETE FROM `uc_faturamento` WHERE `id` = 939201; DELETE FROM `leitmensal` WHERE `unid_id` = 939202"
+            repositorioBase.Executar(limpa)
+            repositorioBase.Executar("INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `conta`, `grupo`, `nome`, `rota`, `sequencia`, `situacao`, `data_ligacao`) " &
+                                     "VALUES (939201, 939201, 939201, '939', '01', '000001', 'B', 'UNIDADE SEM LEITURA', '0939', '020', 'L', '2026-11-10'); " &
+                                     "INSERT INTO `leitmensal` (`zona`, `livro`, `conta`, `rota`, `seq`, `unid_id`, `dt_leit`, `dt_leitant`) " &
+                                     "VALUES ('939', '01', '000002', '0939', '010', 939202, '2026-12-01', '2026-11-01')")
+            Try
+                p.Menu("mnuRelatorio_UC_Sem_Fatura")
+                Dim tela = p.Tela("frmRelUCSemFatura")
+                Dim tabelas = p.Relatorio(p.Ui(Function() Item(Of Button)(tela, "cmdImprimir")))
+                p.Ui(Sub() tela.Close())
+                Dim linha = tabelas(0).Rows.Cast(Of DataRow)().Single(Function(r) CStr(r("ZLC")) = "939.01.000001")
+                Assert.Equal("Unidades Consumidoras sem Leitura", CStr(linha("GRUPO")))
+            Finally
+                repositorioBase.Executar(limpa)
+            End Try
+        End Sub
+    End Class
 End Class
