@@ -239,5 +239,29 @@ Partial Public Class EventosTelasTests
                 repositorioBase.Executar(limpa)
             End Try
         End Sub
+
+        ' Unidades Consumidoras with the voltage setting not stored yet: the first opening lists the default voltages,
+        ' and the next one (the setting now stored, ending in ';') lists the same, with no blank entry.
+        <Fact>
+        Public Sub UnidadesConsumidoras_TensoesListadasDesdeAPrimeiraAberturaSemEntradaEmBranco()
+            Dim antes = repositorioBase.ConsultarTabela("SELECT * FROM `configuracoes` WHERE `nome` = 'tensao.fornec'").Rows(0)
+            repositorioBase.Executar("DELETE FROM `configuracoes` WHERE `nome` = 'tensao.fornec'")
+            Try
+                Dim esperadas = {"Selecione", "127", "220", "380", "11.400", "12.600", "13.200", "13.800", "34.500", "69.000", "88.000", "138.000"}
+                For vez = 1 To 2
+                    p.Menu("mnuCadastros_UnidadesConsumidoras")
+                    Dim tela = p.Tela("frmCadastroConsumidor")
+                    Dim tensoes = p.Ui(Function()
+                                           Using tela
+                                               Return Item(Of ComboBox)(tela, "cmbTensao").Items.Cast(Of Object)().Select(Function(i) CStr(i)).ToArray()
+                                           End Using
+                                       End Function)
+                    Assert.Equal(esperadas, tensoes)
+                Next
+            Finally
+                repositorioBase.Executar("REPLACE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `descricao`, `acesso`) VALUES ('tensao.fornec', @tipo, @valor, @padrao, @descricao, @acesso)",
+                                         New With {.tipo = antes("tipo"), .valor = antes("valor"), .padrao = antes("valor_padrao"), .descricao = antes("descricao"), .acesso = antes("acesso")})
+            End Try
+        End Sub
     End Class
 End Class
