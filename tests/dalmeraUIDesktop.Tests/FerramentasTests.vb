@@ -263,5 +263,37 @@ Partial Public Class EventosTelasTests
                                          New With {.tipo = antes("tipo"), .valor = antes("valor"), .padrao = antes("valor_padrao"), .descricao = antes("descricao"), .acesso = antes("acesso")})
             End Try
         End Sub
+
+        ' Recebimentos 9.8 (Antigo), daily: a payment with a taxed item of 12,50 and an indicator refund of 5,00. The
+        ' refund's group closes on its own amount as its detail shows it (-5,00), not on the taxed group's 12,50 too.
+        <Fact>
+        Public Sub Recebimentos98Diario_TotalDoGrupoComOSinalDoDetalheSemOGrupoAnterior()
+            Const limpa As String = "DELETE FROM `nf` WHERE `numnf` = 939102"
+            repositorioBase.Executar(limpa)
+            repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, `grupo`, `ta`, " &
+                                     "`codclas`, `itensserv`, `valortot`, `valorliq`, `flgst`, `datavenc`, `datapag`, `banarrec`) " &
+                                     "SELECT 939102, '06/2031', 203106, 203106, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, `grupo`, `ta`, '9100', " &
+                                     "'030201009?100$;030202009?80$;9040000001?12.5$;9070000010?5$;', 87.5, 87.5, 'P', '2031-07-10', '2031-07-07', 756 FROM `nf` WHERE `numnf` = 710002")
+            Try
+                p.Menu("mnuRelatorio_Arrecadacao_Recebimentos")
+                Dim tela = p.Tela("FrmRecebimentos")
+                Dim imprimir = p.Ui(Function()
+                                        Item(Of DateTimePicker)(tela, "dtpIni").Value = #7/7/2031#
+                                        Item(Of DateTimePicker)(tela, "dtpFim").Value = #7/7/2031#
+                                        Item(Of RadioButton)(tela, "opbGrupoAB").Checked = True
+                                        Item(Of ComboBox)(tela, "cmbOpcao").SelectedIndex = 1
+                                        Return Item(Of Button)(tela, "cmdImprimir")
+                                    End Function)
+                Dim tabelas = p.Relatorio(imprimir)
+                If tabelas(0).TableName = "REL_CODIGOS_ITENSSERV" Then tabelas = ProximoRelatorio()
+                p.Ui(Sub() tela.Close())
+                Dim totais = tabelas.Single(Function(t) t.TableName = "REL_ARRECADACAO_RECEBIMENTO_2").Rows.Cast(Of DataRow)().
+                             Where(Function(r) CStr(r("DESCRICAO")) = "Total").Select(Function(r) $"{r("GRUPO")}: {r("VALOR")}").ToList()
+                Assert.Contains("Detalhamento dos Taxados: 12,50", totais)
+                Assert.Contains("Detalhamento dos Indenização Indicadores: -5,00", totais)
+            Finally
+                repositorioBase.Executar(limpa)
+            End Try
+        End Sub
     End Class
 End Class
