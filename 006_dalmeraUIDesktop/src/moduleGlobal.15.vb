@@ -409,8 +409,8 @@ Partial Public Module moduleGlobal
                 Dim tarray As String() = Tipo.Split(CType(";", Char))
                 vLista.Items.Add("Selecione")
                 For Each itemp As String In tarray
-                    ' Unlike the other setting lists, empty pieces are skipped, so a trailing ';'
-                    ' adds no blank entry.
+                    ' As in most of the other setting lists, empty pieces are skipped, so a
+                    ' trailing ';' adds no blank entry.
                     If itemp <> "" Then
                         vLista.Items.Add(itemp)
                     End If
