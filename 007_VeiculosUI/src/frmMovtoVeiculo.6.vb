@@ -81,18 +81,15 @@ Partial Public Class frmMovtoVeiculo
                 End If
             End If
         Next
-        sql = ""
 
-        If txtCodigoPrincipalColaborador.Text.Length > 0 Then
-            sql = "insert " & strBD_Veiculos & ".movto_veiculo_det set "
-            sql &= "id_movto_veiculo=" & txtCodigoPrincipal.Text & ", "
-            sql &= "id_colaborador='" & SetStringMySql(txtCodigoColaborador.Text, False) & "', "
-            sql &= "nome_colaborador='" & SetStringMySql(txtNomeColaborador.Text, False) & "', "
-            sql &= "id_usuario=" & usuario.id & ", "
-            sql &= "nome_usuario='" & SetStringMySql(usuario.nome, False) & "', "
-            sql &= "data_usuario = CURRENT_TIMESTAMP() "
-            Call Executar(sql, True, True, 0)
-        End If
+        sql = "insert " & strBD_Veiculos & ".movto_veiculo_det set "
+        sql &= "id_movto_veiculo=" & txtCodigoPrincipal.Text & ", "
+        sql &= "id_colaborador='" & SetStringMySql(txtCodigoColaborador.Text, False) & "', "
+        sql &= "nome_colaborador='" & SetStringMySql(txtNomeColaborador.Text, False) & "', "
+        sql &= "id_usuario=" & usuario.id & ", "
+        sql &= "nome_usuario='" & SetStringMySql(usuario.nome, False) & "', "
+        sql &= "data_usuario = CURRENT_TIMESTAMP() "
+        Call Executar(sql, True, True, 0)
         AddHistorico(CDbl(txtCodigoPrincipal.Text), "INCLUSÃO DE COLABORADOR (" & txtNomeColaborador.Text & ")")
         lvColaboradores.Items.Add(Format(Convert.ToInt32(txtCodigoPrincipalColaborador.Text), "00000"))
         lvColaboradores.Items.Item(lvColaboradores.Items.Count - 1).SubItems.Add(txtNomeColaborador.Text)

@@ -235,21 +235,15 @@ Partial Public Class frmMovtoVeiculo_old
             End If
         Next
 
-        strSQL = ""
+        strSQL = "insert into " & bd_veiculos & ".movto_veiculo_det set "
+        strSQL &= "id_movto_veiculo=" & txtCodigoPrincipal.Text & ", "
+        strSQL &= "id_colaborador=" & txtCodigoColaborador.Text & ", "
+        strSQL &= "nome_colaborador='" & TextoSql(txtNomeColaborador.Text) & "', "
+        strSQL &= "id_usuario=" & usuario.id & ", "
+        strSQL &= "nome_usuario='" & TextoSql(usuario.nome) & "', "
+        strSQL &= "data_usuario='" & Format(Now, "yyyy-MM-dd HH:mm:ss") & "' "
 
-        If txtCodigoPrincipalColaborador.Text.Length > 0 Then
-
-            strSQL = "insert into " & bd_veiculos & ".movto_veiculo_det set "
-            strSQL &= "id_movto_veiculo=" & txtCodigoPrincipal.Text & ", "
-            strSQL &= "id_colaborador=" & txtCodigoColaborador.Text & ", "
-            strSQL &= "nome_colaborador='" & TextoSql(txtNomeColaborador.Text) & "', "
-            strSQL &= "id_usuario=" & usuario.id & ", "
-            strSQL &= "nome_usuario='" & TextoSql(usuario.nome) & "', "
-            strSQL &= "data_usuario='" & Format(Now, "yyyy-MM-dd HH:mm:ss") & "' "
-
-            Executar(strSQL, True, True, 0)
-
-        End If
+        Executar(strSQL, True, True, 0)
 
         AddHistorico(txtCodigoPrincipal.Text, "INCLUSÃO DE COLABORADOR (" & txtNomeColaborador.Text & ")")
         lvColaboradores.Items.Add(Format(CInt(txtCodigoPrincipalColaborador.Text), "00000"))
