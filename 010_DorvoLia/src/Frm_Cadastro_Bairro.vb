@@ -548,8 +548,6 @@ Public Class Frm_Cadastro_Bairro
                 Txt_Id.Enabled = False
             End If
 
-            ibln_Control_Search = True
-
         Catch ex As Exception
 
             MessageBox.Show("Erro: " & ex.Message, strTituloMensagem, MessageBoxButtons.OK, MessageBoxIcon.Error)

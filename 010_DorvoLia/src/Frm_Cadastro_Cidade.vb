@@ -540,7 +540,6 @@ Public Class Frm_Cadastro_Cidade
             ' With an owner criterion the Id field is disabled, so no id outside that filter can
             ' be typed in.
             If Me.istr_Criterion_Owner.Trim.Length > 0 Then Me.Txt_Id.Enabled = False
-            ibln_Control_Search = True
         Catch ex As Exception
             MessageBox.Show("Erro: " & ex.Message, Modulos.classPrincipal.strTituloMensagem, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally

@@ -944,9 +944,6 @@ Public Class Frm_Cadastro_Distrito
             'Validando carga inicial de uma consulta e se pode continuar o cadastro
             If istr_Criterion_Owner.Trim.Length > 0 Then Txt_Id.Enabled = False
 
-            'controlando status da tabela
-            ibln_Control_Search = True
-
         Catch ex As Exception
             MessageBox.Show("Erro: " & ex.Message, strTituloMensagem, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally

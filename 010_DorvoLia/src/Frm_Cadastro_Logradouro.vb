@@ -558,7 +558,6 @@ Public Class Frm_Cadastro_Logradouro
             ' Under an owner criterion the id box stays locked, so the user cannot type an id from
             ' outside the filtered set.
             If Me.istr_Criterion_Owner.Trim.Length > 0 Then Me.Txt_Id.Enabled = False
-            Me.ibln_Control_Search = True
         Catch ex As Exception
             MessageBox.Show("Erro: " & ex.Message, _
                             classPrincipal.strTituloMensagem, _

@@ -326,11 +326,10 @@ Public Class Frm_Cadastro_Tplogra
             ' With an owner criterion the id box stays locked, so a typed id cannot leave the
             ' filtered set.
             If istr_Criterion_Owner.Trim.Length > 0 Then Txt_Id.Enabled = False
-            ibln_Control_Search = True
         Catch obj_excecao As Exception
             MessageBox.Show("Erro: " & obj_excecao.Message, classPrincipal.strTituloMensagem, MessageBoxButtons.OK, MessageBoxIcon.Error)
-            ibln_Control_Search = True
         Finally
+            ibln_Control_Search = True
             rst = Nothing
             ' Closed in Finally so the wait window goes away even on error.
             Frm_Waiting.Close()

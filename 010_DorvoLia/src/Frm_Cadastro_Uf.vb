@@ -341,7 +341,7 @@ Public Class Frm_Cadastro_Uf
         Try
             ' Turns off the GotFocus and LostFocus handlers of Txt_Id while fields are being
             ' filled. Without it, moving focus during the load would start another search. It is
-            ' set back on at the end of the Try block.
+            ' set back on in Finally.
             ibln_Control_Search = False
 
             ' The owner criterion is inserted as raw SQL after WHERE, so it must be a complete
@@ -407,7 +407,6 @@ Public Class Frm_Cadastro_Uf
             If istr_Criterion_Owner.Trim.Length > 0 Then
                 Txt_Id.Enabled = False
             End If
-            ibln_Control_Search = True
         Catch excecao As Exception
             MessageBox.Show("Erro: " & excecao.Message, strTituloMensagem, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
