@@ -510,13 +510,9 @@ Friend Class frmRelGtf
                 .Col = 6
                 .Sort = 1
             End With
-            cmdProcessar.Enabled = True
-            cmdImprimir.Enabled = True
-            cmdFechar.Enabled = True
-            cmdExportar.Enabled = True
-            Me.Cursor = Cursors.Default
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdProcessar_Click" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
             cmdProcessar.Enabled = True
             cmdImprimir.Enabled = True
             cmdFechar.Enabled = True
