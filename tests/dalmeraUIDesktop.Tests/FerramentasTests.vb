@@ -177,17 +177,6 @@ Partial Public Class EventosTelasTests
             p.Fechar()
         End Sub
 
-        ' The tables of the report the viewer shows next (as Programa.Relatorio reads them), closing it.
-        Private Function ProximoRelatorio() As List(Of DataTable)
-            Dim visor = p.Tela("frmViewRelatorios")
-            Return p.Ui(Function()
-                            Dim rpt = visor.GetType().GetField("rpt").GetValue(visor)
-                            Dim tabelas = rpt.GetType().BaseType.BaseType.GetProperty("Tabelas", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                            visor.Close()
-                            Return CType(tabelas.GetValue(rpt), IEnumerable(Of DataTable)).ToList()
-                        End Function)
-        End Function
-
         ' Recebimentos 9.8 (Antigo): a paid group A payment of 40 kWh peak and 100 kWh off-peak is counted 140 kWh
         ' billed on the Industrial line, each period once.
         <Fact>
@@ -209,7 +198,7 @@ Partial Public Class EventosTelasTests
                                     End Function)
                 ' The payment's item codes are not in Codigos: their list comes first, then the report.
                 Assert.Equal("REL_CODIGOS_ITENSSERV", p.Relatorio(imprimir)(0).TableName)
-                Dim tabelas = ProximoRelatorio()
+                Dim tabelas = p.ProximoRelatorio()
                 p.Ui(Sub() tela.Close())
                 Dim linhas = tabelas.First(Function(t) t.Columns.Contains("GRUPO101")).Rows.Cast(Of DataRow)().Select(Function(r) $"{r("GRUPO101")} {r("GRUPO102")} {r("GRUPO103")}").ToList()
                 Assert.Contains("Industrial 1 140,00", linhas)
@@ -285,7 +274,7 @@ Partial Public Class EventosTelasTests
                                         Return Item(Of Button)(tela, "cmdImprimir")
                                     End Function)
                 Dim tabelas = p.Relatorio(imprimir)
-                If tabelas(0).TableName = "REL_CODIGOS_ITENSSERV" Then tabelas = ProximoRelatorio()
+                If tabelas(0).TableName = "REL_CODIGOS_ITENSSERV" Then tabelas = p.ProximoRelatorio()
                 p.Ui(Sub() tela.Close())
                 Dim totais = tabelas.Single(Function(t) t.TableName = "REL_ARRECADACAO_RECEBIMENTO_2").Rows.Cast(Of DataRow)().
                              Where(Function(r) CStr(r("DESCRICAO")) = "Total").Select(Function(r) $"{r("GRUPO")}: {r("VALOR")}").ToList()

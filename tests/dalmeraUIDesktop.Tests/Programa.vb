@@ -213,10 +213,14 @@ Public Class Programa
         Return Ui(Function() Aberta("frmPrincipal"))
     End Function
 
-    ' Clicks the button (the report viewer is modal) and returns the tables of the report the viewer shows (the
-    ' Crystal stand-in keeps a copy of its data source), closing it.
+    ' Clicks the button (the report viewer is modal) and returns the tables of the report the viewer shows, closing it.
     Public Function Relatorio(botao As Button) As List(Of DataTable)
         Post(AddressOf botao.PerformClick)
+        Return ProximoRelatorio()
+    End Function
+
+    ' The tables of the report the viewer shows next (the Crystal stand-in keeps a copy of its data source), closing it.
+    Public Function ProximoRelatorio() As List(Of DataTable)
         Dim visor = Tela("frmViewRelatorios")
         Return Ui(Function()
                       Dim rpt = visor.GetType().GetField("rpt").GetValue(visor)
