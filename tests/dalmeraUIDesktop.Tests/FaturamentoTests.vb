@@ -601,10 +601,7 @@ Public Class FaturamentoTests
         p.Menu("mnuLeiturasFaturamento_GrupoB_AnalizeProcessamentoFaturas")
         Dim tela = p.Tela("frmVerifContaGBNovo")
         Try
-            p.Ui(Sub()
-                     Programa.Controle(tela, "cbx_Faturamento_Normal_Por_Faixa_Rotas_Inicio").Text = "830"
-                     Programa.Controle(tela, "cbx_Faturamento_Normal_Por_Faixa_Rotas_Termino").Text = "830"
-                 End Sub)
+            Preencher(tela, "cbx_Faturamento_Normal_Por_Faixa_Rotas_Inicio=830", "cbx_Faturamento_Normal_Por_Faixa_Rotas_Termino=830")
             Clicar(tela, "btn_Faturamento_Normal_Por_Faixa_Rotas_Buscar")
             Clicar(tela, "btn_Faturamento_Normal_Analizar")
             Dim linhas = p.Relatorio(p.Ui(Function() CType(Programa.Controle(tela, "btn_Faturamento_Normal_Imprimir"), Button))).First().Rows
