@@ -212,26 +212,17 @@ Partial Public Class frmSubstituirNF3e
             ' Reset so the summary reflects only this run. The generators set it to 1 when rows
             ' are found.
             faturalocalizada = 0
+            If txtDiretorio.Text = String.Empty Then
+                MsgBox("Favor escolha o local do arquivo!")
+                Cursor = Cursors.Default
+                lblInfo.Text = " "
+                lblInfo.Refresh()
+                Exit Sub
+            End If
             If opbGrupoA.Checked = True Then
-                If txtDiretorio.Text <> String.Empty Then
-                    GerarXMLNF3eGrupoA(txtDiretorio.Text)
-                Else
-                    MsgBox("Favor escolha o local do arquivo!")
-                    Cursor = Cursors.Default
-                    lblInfo.Text = " "
-                    lblInfo.Refresh()
-                    Exit Sub
-                End If
+                GerarXMLNF3eGrupoA(txtDiretorio.Text)
             Else
-                If txtDiretorio.Text <> String.Empty Then
-                    GerarXMLNF3eGrupoB(txtDiretorio.Text)
-                Else
-                    MsgBox("Favor escolha o local do arquivo!")
-                    Cursor = Cursors.Default
-                    lblInfo.Text = " "
-                    lblInfo.Refresh()
-                    Exit Sub
-                End If
+                GerarXMLNF3eGrupoB(txtDiretorio.Text)
             End If
 
             If faturalocalizada = 0 Then
