@@ -115,8 +115,6 @@ Partial Friend Class frmVisAuditoriaTabelas
             Next
             lvwDados.AutoResizeColumns(ColumnHeaderAutoResizeStyle.ColumnContent)
             lvwDados.AutoResizeColumns(ColumnHeaderAutoResizeStyle.HeaderSize)
-        Catch ex As Exception
-            Throw
         Finally
             lvwDados.EndUpdate()
         End Try
