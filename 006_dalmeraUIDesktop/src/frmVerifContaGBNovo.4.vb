@@ -343,12 +343,9 @@ Partial Public Class frmVerifContaGBNovo
                 MessageBox.Show("Não foi encontrado registro!", "Aviso do sistema", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
 
-            Call LigDesBotoes(True, True, True, True, True, True, True)
-            Call LigDesCampo(True, True)
-            Me.Cursor = Cursors.Default
-
         Catch ex As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: " & "cmdImprimir_Click" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
             Call LigDesBotoes(True, True, True, True, True, True, True)
             Call LigDesCampo(True, True)
             Me.Cursor = Cursors.Default
