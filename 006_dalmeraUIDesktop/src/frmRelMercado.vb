@@ -195,12 +195,10 @@ Friend Class frmRelMercado
         Dim objRepositorioEmpresa As New dalmera.BLL.Repositorio.repositorioEmpresa
 
         Dim valor As Object
-        Dim rpt As ReportDocument
+        Dim rpt As ReportDocument = Nothing
         Dim dr As DataRow
         Dim arquivoImagem As Byte()
         Try
-            rpt = New ReportDocument
-
             ' Only this report name is handled. Any other name does nothing beyond resetting the
             ' cursor.
             If vNomeRPT = "rptConsumidorAVencer" Then
@@ -273,8 +271,6 @@ Friend Class frmRelMercado
                     MessageBox.Show("Não há registros para o relatório escolhido! ", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Exit Sub
                 End If
-                rpt.Close()
-                rpt.Dispose()
                 rpt = New rptConsumidorAVencerc_MuniC
 
                 rpt.SetDataSource(dsRelatorio)
