@@ -66,9 +66,8 @@ Public Class frmRelQuantidadesConsumidores
     End Sub
 
     Private Sub lPrint(ByVal vNomeRPT As String)
-        Dim crpt As CrystalDecisions.CrystalReports.Engine.ReportDocument
+        Dim crpt As CrystalDecisions.CrystalReports.Engine.ReportDocument = Nothing
         Try
-            crpt = New CrystalDecisions.CrystalReports.Engine.ReportDocument
             Dim dt As DataTable
             Dim drRegistro As DataRow
             Dim SQLCMD As String
