@@ -200,6 +200,9 @@ Partial Public Class EventosTelasTests
                 Assert.Equal("REL_CODIGOS_ITENSSERV", p.Relatorio(imprimir)(0).TableName)
                 Dim tabelas = p.ProximoRelatorio()
                 p.Ui(Sub() tela.Close())
+                ' A modal screen is not disposed by its Close (see FormulariosMenuTests' Abrir).
+                p.Esperar(Function() Not tela.Visible)
+                p.Ui(Sub() tela.Dispose())
                 Dim linhas = tabelas.First(Function(t) t.Columns.Contains("GRUPO101")).Rows.Cast(Of DataRow)().Select(Function(r) $"{r("GRUPO101")} {r("GRUPO102")} {r("GRUPO103")}").ToList()
                 Assert.Contains("Industrial 1 140,00", linhas)
             Finally
@@ -276,6 +279,9 @@ Partial Public Class EventosTelasTests
                 Dim tabelas = p.Relatorio(imprimir)
                 If tabelas(0).TableName = "REL_CODIGOS_ITENSSERV" Then tabelas = p.ProximoRelatorio()
                 p.Ui(Sub() tela.Close())
+                ' A modal screen is not disposed by its Close (see FormulariosMenuTests' Abrir).
+                p.Esperar(Function() Not tela.Visible)
+                p.Ui(Sub() tela.Dispose())
                 Dim totais = tabelas.Single(Function(t) t.TableName = "REL_ARRECADACAO_RECEBIMENTO_2").Rows.Cast(Of DataRow)().
                              Where(Function(r) CStr(r("DESCRICAO")) = "Total").Select(Function(r) $"{r("GRUPO")}: {r("VALOR")}").ToList()
                 Assert.Contains("Detalhamento dos Taxados: 12,50", totais)

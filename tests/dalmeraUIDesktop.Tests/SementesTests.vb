@@ -69,6 +69,9 @@ Public Class SementesTests
             ' One residential payment: 100 kWh billed, R$ 80,00.
             Assert.Contains(tabelas(0).Rows.Cast(Of DataRow)(), Function(r) $"{r("GRUPO101")} {r("GRUPO102")} {r("GRUPO103")} {r("GRUPO120")}" = "Residencial 1 100,00 80,00")
             p.Ui(Sub() tela.Close())
+            ' A modal screen is not disposed by its Close (see FormulariosMenuTests' Abrir).
+            p.Esperar(Function() Not tela.Visible)
+            p.Ui(Sub() tela.Dispose())
         Finally
             repositorioBase.Executar(limpa)
         End Try
