@@ -76,8 +76,8 @@ CREATE TABLE IF NOT EXISTS `declaracao_debito` (
  `tensao`        VARCHAR(10)  DEFAULT NULL,
  `medidor`       VARCHAR(18)  DEFAULT NULL,
  `agrupa`        VARCHAR(5)  DEFAULT NULL,
- -- first and last due date of the declared invoices: written by frmDeclaracaoQuitacao.4.vb
- -- AjustaDeclaracaoDebito, read by the bills of frmEnvioGrafica.3.vb:520 (1900-01-01 as its "none")
+ -- first and last due date of the declared invoices: written by frmDeclaracaoQuitacao.Impressao.vb
+ -- AjustaDeclaracaoDebito, read by the bills of frmEnvioGrafica.BuscaFiltros.vb:520 (1900-01-01 as its "none")
  `datavenc_menor` DATE        DEFAULT '1900-01-01',
  `datavenc_maior` DATE        DEFAULT '1900-01-01',
   PRIMARY KEY  (`ano`,`cons_id`,`zona`,`livro`,`conta`)

@@ -1,5 +1,5 @@
 -- 600: the consumer units as billing sees them (uc_faturamento), read and written by repositorioUCFaturamento.
--- The unit's flags that the register compares with 'S' or 1 (frmCadastroConsumidor.11.vb) are 'N' or 0 when not written.
+-- The unit's flags that the register compares with 'S' or 1 (frmCadastroConsumidor.CarregaUnidade.vb) are 'N' or 0 when not written.
 USE `fatf_pritavex`;
 DROP TABLE IF EXISTS `uc_faturamento`;
 CREATE TABLE `uc_faturamento` (

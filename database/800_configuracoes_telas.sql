@@ -21,7 +21,7 @@ INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `de
   ('sistema.versaoExecutavel', 'String', '0.0.0.0', '0', 'Versão do Executável', 1),
   ('sistema.versaoBancoDados', 'Número Inteiro', '0', '0', 'Última atualização do banco de dados', 1),
   ('sistema.versaoBancoDados.View', 'Número Inteiro', '0', '0', 'Última atualização do banco de dados', 1),
--- The company's data on invoices, files and the ANEEL files (frmImpFaturas, classAPIGerarFaturas, moduleGlobal.14,
+-- The company's data on invoices, files and the ANEEL files (frmImpFaturas, classAPIGerarFaturas, moduleGlobal.BuscaNomes,
 -- frmEnviarNis, frmEmissaoTseeDmr_v2, frmIndicadorContinuidade: the ANEEL sigla becomes the company's sigla).
   ('empresa.cep', 'String', '13000-000', '13000-000', 'CEP da empresa.', 1),
   ('empresa.fax', 'String', '', '', 'Fax da empresa.', 1),
@@ -33,7 +33,7 @@ INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `de
   ('aneel.sigla_distribuidora', 'String', 'PRITAVEX', 'PRITAVEX', 'Sigla da distribuidora na ANEEL.', 1),
 -- The registers (frmCadastroContasContabilizacao and the other account masks: digits and '.', which the screens
 -- count and turn from ',' back to '.'; frmCadastroConsumidor: "C" lets the user create and save; the lists of
--- moduleGlobal.15, as the code writes them when empty, with the seeded unit's due day 10).
+-- moduleGlobal.PreencherCombos, as the code writes them when empty, with the seeded unit's due day 10).
   ('conta.Mascara', 'String', '0.0.0.00.000', '0.0.0.00.000', 'Máscara das contas contábeis.', 1),
   ('cep.mascara', 'String', '00000-000', '00000-000', 'Máscara do CEP.', 1),
   ('modo.alteracao.cad.consumidor', 'String', 'C', 'C', 'Modo de alteração do cadastro de consumidores (C = completo).', 1),
@@ -48,7 +48,7 @@ INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `de
   ('leitura.confirma.foramedia', 'String', 'N', 'N', 'Confirma leituras fora da média (S/N).', 1),
   ('atualiza.data.leitura.aplicativo', 'String', 'S', 'S', 'Grava a data da leitura do aplicativo (S/N).', 1),
 -- The group B calculation (classAPIAnalizeProcessamentoFaturas: the values the code writes when the row is empty;
--- moduleGlobal.4: no D+1 in the flag periods, the São Paulo discount date past, so the plain average applies).
+-- moduleGlobal.TarifaProporcional: no D+1 in the flag periods, the São Paulo discount date past, so the plain average applies).
   ('calcula.pis.cofins', 'String', 'N', 'N', 'Calcula Pis Cofins Com ICMS', 1),
   ('calcula.pis.cofins.nao.socio', 'String', 'N', 'N', 'Calcula Pis Cofins Não Associado', 1),
   ('baixa.renda.insento.cip', 'String', 'S', 'S', 'Insenta iluminação pública baixa renda (S/N).', 1),
@@ -74,12 +74,12 @@ INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `de
   ('grupoa.percentual.kw.ultrap', 'String', '10', '10', 'Percentual de Demanda Ultrapassagem', 1),
   ('resolucao.414.art.93', 'String', 'N', 'N', 'Aplicar a regra da resolução 414 artigo 93.', 1),
   ('resolucao.414.art.104', 'String', 'N', 'N', 'Aplicar a regra da resolução 414 artigo 104.', 1),
--- Fines, interest and monetary correction on late invoices (ModuloGlobal.4, frmFaturamentoGrupoA, ModuloGlobal.5):
+-- Fines, interest and monetary correction on late invoices (ModuloGlobal.MultaJuros, frmFaturamentoGrupoA, ModuloGlobal.Buscas):
 -- 2 % fine, 12 % a year.
   ('multa', 'Número Real', '2', '2', 'Percentual de multa.', 1),
   ('percentual.juros', 'Número Real', '12', '12', 'Percentual de juros ao ano.', 1),
   ('indice.correcao.monetaria', 'String', 'IPCA', 'IPCA', 'Indice a ser usado no calculo de Correção Monetária (IPCA/IGP-M/INPC)', 1),
--- Bank slips and bar codes (classAPIGerarFaturas, ModuloGlobal.9, moduloGlobal.12, moduleGlobal.4, FrmEnviarBcos,
+-- Bank slips and bar codes (classAPIGerarFaturas, ModuloGlobal.CodBarras, ModuloGlobal.CodBarrasBancos, moduleGlobal.TarifaProporcional, FrmEnviarBcos,
 -- frmEnviaBcosCanceladas, frmArquivoDevec): the slip of the seeded bank, Sicoob 756 (its row in bancos and its
 -- settings in 100_bancos.sql), not the utility's bar code; the Itaú and Caixa (SIGCB) counterparts.
   ('codigo.barras.consumo', 'Boolean', 'False', 'False', 'Código de barras de consumo (FEBRABAN) em vez do boleto.', 1),
@@ -142,7 +142,7 @@ INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `de
   ('finalizar.mes.pulando.validacao', 'Boolean', 'False', 'False', 'Finaliza o mês ignorando unidades sem leitura.', 1),
   ('nf3e.trava', 'Número Inteiro', '0', '0', 'Trava o fechamento do mês sem NF3e (1/0).', 1),
   ('reiniciar.nr.fiscal', 'String', 'N', 'N', 'Reinicia o número fiscal ao finalizar o mês (S/N).', 1),
--- Collection (frmRecArq, frmRecMan, ModuloGlobal.14): write-offs by unit and invoice, no term after the due date,
+-- Collection (frmRecArq, frmRecMan, ModuloGlobal.MensagensFatura): write-offs by unit and invoice, no term after the due date,
 -- the last day closed the end of the billing month, no manual reprint dialog.
   ('baixapornumnf', 'String', 'N', 'N', 'Baixa só pelo número da fatura (S/N).', 1),
   ('mes.inicio.fatwin', 'String', '11/2026', '11/2026', 'Mês de início do faturamento neste sistema.', 1),

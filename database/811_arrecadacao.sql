@@ -116,7 +116,7 @@ CREATE TABLE IF NOT EXISTS `scs` (
   KEY (`tpoperacao`, `tpacao`, `identificador`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Declaração de Quitação: the report's work tables, which the screen rebuilds on opening (frmDeclaracaoQuitacao.5),
+-- Declaração de Quitação: the report's work tables, which the screen rebuilds on opening (frmDeclaracaoQuitacao.TabelaAuxiliar),
 -- in the same shape.
 CREATE TABLE IF NOT EXISTS `aux_rel_declaracao_debito` (
   `nm_usuario` VARCHAR(20)  NULL,

@@ -31,8 +31,8 @@ REPLACE INTO `uf` (`codnum`, `uf`, `cod`, `descr`) VALUES
   (52, 'GO', '52', 'Goiás'),
   (53, 'DF', '53', 'Distrito Federal');
 
--- The meters' situations the code names by number (a new meter starts in 7, frmCadastroMedidores.5.vb; the
--- import maps S, V and R to 6, 7 and 8, frmImportaMelreLia.6.vb).
+-- The meters' situations the code names by number (a new meter starts in 7, frmCadastroMedidores.SalvarLimpar.vb; the
+-- import maps S, V and R to 6, 7 and 8, frmImportaMelreLia.NovosMedidores.vb).
 REPLACE INTO `situacao` (`id`, `descricao`, `situacao`) VALUES (6, 'SUCATEADO', 'Ativo'), (7, 'DEVOLVIDO', 'Ativo'), (8, 'RESERVA', 'Ativo');
 
 -- The electrical sets (conjuntos) a unit belongs to (Unidades Consumidoras lists them).

@@ -2,7 +2,7 @@ Imports dalmera.BLL.Repositorio
 Imports dalmera.ENTIDADE
 Imports Xunit
 
-' The configuration rows as SetConfig writes them and GetConfig reads them (006 moduleGlobal.2).
+' The configuration rows as SetConfig writes them and GetConfig reads them (006 moduleGlobal.GlobalApi).
 Public Class ConfiguracoesTests
     Implements IDisposable
 

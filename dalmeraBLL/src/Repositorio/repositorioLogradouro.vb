@@ -2,7 +2,7 @@ Imports dalmera.ENTIDADE
 
 Namespace Repositorio
     ''' <summary>
-    ''' The table `logra`: streets, coded UF (2) city (4) district (2) neighbourhood (3) street (4): 15 digits, as the unit register keeps an address code (frmCadastroConsumidor.15.vb).
+    ''' The table `logra`: streets, coded UF (2) city (4) district (2) neighbourhood (3) street (4): 15 digits, as the unit register keeps an address code (frmCadastroConsumidor.GravaUnidade.vb).
     ''' </summary>
     Public Class repositorioLogradouro
         Inherits repositorioBase
