@@ -35,12 +35,12 @@ Public Class NF3eTests
     ' The 44-digit key as 006's "ide" query makes it: cUF, yyMM, CNPJ, mod, serie, nNF, tpEmis, nSiteAutoriz, cNF
     ' and the modulo-11 check digit.
     Private Shared Function Chave(nNF As String, cNF As String) As String
-        Dim c43 As String = "35" & "2612" & CNPJ & "66" & "001" & nNF.PadLeft(9, "0"c) & "2" & "0" & cNF.PadLeft(7, "0"c)
+        Dim semDv As String = "35" & "2612" & CNPJ & "66" & "001" & nNF.PadLeft(9, "0"c) & "2" & "0" & cNF.PadLeft(7, "0"c)
         Dim soma As Integer = 0
         For i As Integer = 0 To 42
-            soma += CInt(c43(42 - i).ToString()) * (2 + i Mod 8)
+            soma += CInt(semDv(42 - i).ToString()) * (2 + i Mod 8)
         Next
-        Return c43 & If(soma Mod 11 < 2, 0, 11 - soma Mod 11).ToString()
+        Return semDv & If(soma Mod 11 < 2, 0, 11 - soma Mod 11).ToString()
     End Function
 
     ' A TNF3e built as frmExportaNF3E builds it: the groups filled from its queries' columns (enum codes through
