@@ -347,8 +347,8 @@ Partial Public Class EventosTelasTests
         ' asks first, and answered No keeps its rows; saved as shown and answered Yes, it keeps them too.
         <Fact>
         Public Sub Tarifas_DataGuardadaSalvaDeNovoMantemAsTarifas()
-            Const b1 As String = "SELECT `num`, `descri`, `limitkwh`, `valor`, `valor_base_economica` FROM `tarifa` WHERE `num` LIKE '01B101%' AND `referencia` = '2026-01-01' ORDER BY `num`"
-            Dim antes = Linhas(b1)
+            Const tarifasB1 As String = "SELECT `num`, `descri`, `limitkwh`, `valor`, `valor_base_economica` FROM `tarifa` WHERE `num` LIKE '01B101%' AND `referencia` = '2026-01-01' ORDER BY `num`"
+            Dim antes = Linhas(tarifasB1)
             p.Menu("mnuCadastros_Auxiliares_NovaTarifas")
             Dim tela = p.Tela("frmCadastroNovaTarifas")
             p.Caixas.Resposta = DialogResult.No
@@ -361,7 +361,7 @@ Partial Public Class EventosTelasTests
                                          Dim mostrado = grade.get_TextMatrix(3, 3)
                                          grade.set_TextMatrix(3, 6, "520,00")
                                          Clicar(tela, "cmdSalvar")
-                                         Dim recusado = Linhas(b1)
+                                         Dim recusado = Linhas(tarifasB1)
                                          p.Caixas.Resposta = DialogResult.Yes
                                          grade.set_TextMatrix(3, 6, "500,00")
                                          Clicar(tela, "cmdSalvar")
@@ -370,7 +370,7 @@ Partial Public Class EventosTelasTests
                                  End Function)
                 Assert.Equal({"800,00", antes}, total)
                 Assert.Contains("Já existe tarifas cadastrada em 01/01/2026! Deseja continuar mesmo assim?", p.Caixas.Textos)
-                Assert.Equal(antes, Linhas(b1))
+                Assert.Equal(antes, Linhas(tarifasB1))
             Finally
                 p.Caixas.Resposta = DialogResult.None
             End Try
