@@ -161,7 +161,7 @@ Public Class ArquivosArrecadacaoTests
                      C(Of Button)(tela, "cmdReceber").PerformClick()
                      Dim motivo = C(Of TextBox)(tela, "txtMotivo")
                      motivo.Text = "pago no caixa"
-                     GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(motivo, {New KeyPressEventArgs(ChrW(13))})
+                     GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(motivo, {New KeyPressEventArgs(ControlChars.Cr)})
                  End Sub)
             Dim antes = p.Caixas.Textos.Skip(avisos).ToList()
             p.Post(Sub() C(Of Button)(tela, "cmdSalvar").PerformClick())
@@ -219,7 +219,7 @@ Public Class ArquivosArrecadacaoTests
                      C(Of Button)(tela, "cmdReceber").PerformClick()
                      Dim motivo = C(Of TextBox)(tela, "txtMotivo")
                      motivo.Text = "pago no caixa"
-                     GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(motivo, {New KeyPressEventArgs(ChrW(13))})
+                     GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(motivo, {New KeyPressEventArgs(ControlChars.Cr)})
                  End Sub)
             Dim avisos = p.Caixas.Textos.Count
             p.Post(Sub() C(Of Button)(tela, "cmdSalvar").PerformClick())
