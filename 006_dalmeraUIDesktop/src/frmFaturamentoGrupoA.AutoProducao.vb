@@ -10,7 +10,7 @@ Partial Public Class frmFaturamentoGrupoA
         Dim ldblQuantidade As Double = If(IsDBNull(row("quantidade")), 0, CDbl(row("quantidade")))
         Dim item As New OutroMesApe
         item.Referencia = Convert.ToString(row("referencia"))
-        item.QtdPontaaaaa = ldblQuantidade * adblPercPonta
+        item.QtdPonta = ldblQuantidade * adblPercPonta
         item.QtdForaPonta = ldblQuantidade * adblPercForaPonta
         Return item
     End Function

@@ -11,20 +11,20 @@ Partial Public Class frmFaturamentoGrupoA
         'CALCULO DE SALDO ANTERIOR DE CRÉDITOS DA GERAÇÃO INJETADA
         Dim dat_referencia As String = DateTime.ParseExact(strAnomesFat, "yyyyMM", Nothing).AddMonths(-1).ToString("yyyyMM")
 
-        Dim cons_pt_nao_comp As Double = CDbl(entidade.kWhPontaaaaa.ConsumoLidoCativo)
+        Dim cons_pt_nao_comp As Double = CDbl(entidade.kWhPonta.ConsumoLidoCativo)
         Dim cons_fp_nao_comp As Double = CDbl(entidade.kWhForaPonta.ConsumoLidoCativo)
 
         'CALCULA O SALDO DOS POSTOS TARIFÁRIOS ANTES DE COMPENSAR TUDO
-        entidade.kWhInjPontaaaaa.SaldoAnteriorGD1 = If(entidade.kWhInjPontaaaaa.PercentualGD1 <> 0, CDec(GetValorTabela("", "", "", 0, "", "SELECT `saldo_atual_ponta` FROM `gd_compensacao` WHERE `cons_id` = '" & lngConsId & "' AND `unid_id` = '" & lngUnidId & "' AND `anomes_fat` = '" & dat_referencia & "'")), 0)
-        entidade.kWhInjPontaaaaa.SaldoAnteriorGD2 = If(entidade.kWhInjPontaaaaa.PercentualGD2 <> 0, CDec(GetValorTabela("", "", "", 0, "", "SELECT `saldo_atual_ponta` FROM `gd_compensacao` WHERE `cons_id` = '" & lngConsId & "' AND `unid_id` = '" & lngUnidId & "' AND `anomes_fat` = '" & dat_referencia & "'")), 0)
-        entidade.kWhInjPontaaaaa.SaldoAnteriorGD3 = If(entidade.kWhInjPontaaaaa.PercentualGD3 <> 0, CDec(GetValorTabela("", "", "", 0, "", "SELECT `saldo_atual_ponta` FROM `gd_compensacao` WHERE `cons_id` = '" & lngConsId & "' AND `unid_id` = '" & lngUnidId & "' AND `anomes_fat` = '" & dat_referencia & "'")), 0)
-        entidade.kWhInjForaPonta.SaldoAnteriorGD1 = If(entidade.kWhInjPontaaaaa.PercentualGD1 <> 0, CDec(GetValorTabela("", "", "", 0, "", "SELECT `saldo_atual_fora_ponta` FROM `gd_compensacao` WHERE `cons_id` = '" & lngConsId & "' AND `unid_id` = '" & lngUnidId & "' AND `anomes_fat` = '" & dat_referencia & "'")), 0)
-        entidade.kWhInjForaPonta.SaldoAnteriorGD2 = If(entidade.kWhInjPontaaaaa.PercentualGD2 <> 0, CDec(GetValorTabela("", "", "", 0, "", "SELECT `saldo_atual_fora_ponta` FROM `gd_compensacao` WHERE `cons_id` = '" & lngConsId & "' AND `unid_id` = '" & lngUnidId & "' AND `anomes_fat` = '" & dat_referencia & "'")), 0)
-        entidade.kWhInjForaPonta.SaldoAnteriorGD3 = If(entidade.kWhInjPontaaaaa.PercentualGD3 <> 0, CDec(GetValorTabela("", "", "", 0, "", "SELECT `saldo_atual_fora_ponta` FROM `gd_compensacao` WHERE `cons_id` = '" & lngConsId & "' AND `unid_id` = '" & lngUnidId & "' AND `anomes_fat` = '" & dat_referencia & "'")), 0)
+        entidade.kWhInjPonta.SaldoAnteriorGD1 = If(entidade.kWhInjPonta.PercentualGD1 <> 0, CDec(GetValorTabela("", "", "", 0, "", "SELECT `saldo_atual_ponta` FROM `gd_compensacao` WHERE `cons_id` = '" & lngConsId & "' AND `unid_id` = '" & lngUnidId & "' AND `anomes_fat` = '" & dat_referencia & "'")), 0)
+        entidade.kWhInjPonta.SaldoAnteriorGD2 = If(entidade.kWhInjPonta.PercentualGD2 <> 0, CDec(GetValorTabela("", "", "", 0, "", "SELECT `saldo_atual_ponta` FROM `gd_compensacao` WHERE `cons_id` = '" & lngConsId & "' AND `unid_id` = '" & lngUnidId & "' AND `anomes_fat` = '" & dat_referencia & "'")), 0)
+        entidade.kWhInjPonta.SaldoAnteriorGD3 = If(entidade.kWhInjPonta.PercentualGD3 <> 0, CDec(GetValorTabela("", "", "", 0, "", "SELECT `saldo_atual_ponta` FROM `gd_compensacao` WHERE `cons_id` = '" & lngConsId & "' AND `unid_id` = '" & lngUnidId & "' AND `anomes_fat` = '" & dat_referencia & "'")), 0)
+        entidade.kWhInjForaPonta.SaldoAnteriorGD1 = If(entidade.kWhInjPonta.PercentualGD1 <> 0, CDec(GetValorTabela("", "", "", 0, "", "SELECT `saldo_atual_fora_ponta` FROM `gd_compensacao` WHERE `cons_id` = '" & lngConsId & "' AND `unid_id` = '" & lngUnidId & "' AND `anomes_fat` = '" & dat_referencia & "'")), 0)
+        entidade.kWhInjForaPonta.SaldoAnteriorGD2 = If(entidade.kWhInjPonta.PercentualGD2 <> 0, CDec(GetValorTabela("", "", "", 0, "", "SELECT `saldo_atual_fora_ponta` FROM `gd_compensacao` WHERE `cons_id` = '" & lngConsId & "' AND `unid_id` = '" & lngUnidId & "' AND `anomes_fat` = '" & dat_referencia & "'")), 0)
+        entidade.kWhInjForaPonta.SaldoAnteriorGD3 = If(entidade.kWhInjPonta.PercentualGD3 <> 0, CDec(GetValorTabela("", "", "", 0, "", "SELECT `saldo_atual_fora_ponta` FROM `gd_compensacao` WHERE `cons_id` = '" & lngConsId & "' AND `unid_id` = '" & lngUnidId & "' AND `anomes_fat` = '" & dat_referencia & "'")), 0)
 
-        Dim gera_pt_gd1_nao_comp As Double = CDbl(entidade.kWhInjPontaaaaa.SaldoTotalGD1)
-        Dim gera_pt_gd2_nao_comp As Double = CDbl(entidade.kWhInjPontaaaaa.SaldoTotalGD2)
-        Dim gera_pt_gd3_nao_comp As Double = CDbl(entidade.kWhInjPontaaaaa.SaldoTotalGD3)
+        Dim gera_pt_gd1_nao_comp As Double = CDbl(entidade.kWhInjPonta.SaldoTotalGD1)
+        Dim gera_pt_gd2_nao_comp As Double = CDbl(entidade.kWhInjPonta.SaldoTotalGD2)
+        Dim gera_pt_gd3_nao_comp As Double = CDbl(entidade.kWhInjPonta.SaldoTotalGD3)
         Dim gera_fp_gd1_nao_comp As Double = CDbl(entidade.kWhInjForaPonta.SaldoTotalGD1)
         Dim gera_fp_gd2_nao_comp As Double = CDbl(entidade.kWhInjForaPonta.SaldoTotalGD2)
         Dim gera_fp_gd3_nao_comp As Double = CDbl(entidade.kWhInjForaPonta.SaldoTotalGD3)
@@ -40,7 +40,7 @@ Partial Public Class frmFaturamentoGrupoA
         Dim fp_consumo_gd3_utilizado As Decimal = 0
 
 
-        Dim pt_consumo_lido As Decimal = entidade.kWPontaaaaa.ConsumoLido
+        Dim pt_consumo_lido As Decimal = entidade.kWPonta.ConsumoLido
         Dim pt_demanda_contratada_atual As Decimal = entidade.demanda_contratada_ponta
         Dim pt_demanda_contratada_anterior As Decimal = entidade.demanda_contratada_anterior_ponta
         Dim pt_demanda_acrescimo As Decimal = pt_demanda_contratada_atual - pt_demanda_contratada_anterior
@@ -58,17 +58,17 @@ Partial Public Class frmFaturamentoGrupoA
 
         Dim percdemUlf As Double = entidade.percentual_kw_ultrapassada_fora_ponta
 
-        Dim tarifa_energia_pt_cativo As Double = entidade.TarifaConsumoPontaaaaa.total
+        Dim tarifa_energia_pt_cativo As Double = entidade.TarifaConsumoPonta.total
         Dim tarifa_energia_fp_cativo As Double = entidade.TarifaConsumoForaPonta.total
 
-        Dim tarifa_demanda_pt_cativo As Double = entidade.TarifaDemandaPontaaaaa.contratadaaa
-        Dim tarifa_demanda_fp_cativo As Double = entidade.TarifaDemandaForaPonta.contratadaaa
+        Dim tarifa_demanda_pt_cativo As Double = entidade.TarifaDemandaPonta.contratada
+        Dim tarifa_demanda_fp_cativo As Double = entidade.TarifaDemandaForaPonta.contratada
 
         'REATIVO
-        Dim pt_reativo_consumo_lido As Object = entidade.kVarhPontaaaaa.ConsumoLido
+        Dim pt_reativo_consumo_lido As Object = entidade.kVarhPonta.ConsumoLido
         Dim fp_reativo_consumo_lido As Object = entidade.kVarhForaPonta.ConsumoLido
 
-        Dim pt_reativo_demanda_lida As Object = entidade.kVarPontaaaaa.ConsumoLido
+        Dim pt_reativo_demanda_lida As Object = entidade.kVarPonta.ConsumoLido
         Dim fp_reativo_demanda_lida As Object = entidade.kVarForaPonta.ConsumoLido
 
         'FATOR DE POTENCIA MEDIO
@@ -80,24 +80,24 @@ Partial Public Class frmFaturamentoGrupoA
         Dim pt_reativo_demanda_reativa_faturada As Object = 0
         ' These starting tariffs survive only on the CalculaDemandaReativa path.
         ' CalculaReativoFatorPotenciaMedio resets them to 0 or to the surcharge factor.
-        Dim pt_reativo_tarifa_energia_reativa As Object = entidade.TarifaEnergiaReativaPontaaaaa.teB1
-        Dim pt_reativo_tarifa_demanda_reativa As Object = entidade.TarifaDemandaPontaaaaa.contratadaaa
+        Dim pt_reativo_tarifa_energia_reativa As Object = entidade.TarifaEnergiaReativaPonta.teB1
+        Dim pt_reativo_tarifa_demanda_reativa As Object = entidade.TarifaDemandaPonta.contratada
         Dim fp_reativo_fator_potencia_medio As Object = 0
         Dim fp_reativo_energia_reativa_faturada As Object = fp_reativo_consumo_lido
         Dim fp_reativo_demanda_reativa_faturada As Object = 0
         Dim fp_reativo_tarifa_energia_reativa As Object = entidade.TarifaEnergiaReativaForaPonta.teB1
-        Dim fp_reativo_tarifa_demanda_reativa As Object = entidade.TarifaDemandaForaPonta.contratadaaa
+        Dim fp_reativo_tarifa_demanda_reativa As Object = entidade.TarifaDemandaForaPonta.contratada
 
-        Dim tarifa_energia_pt_cativo_antiga As Double = entidade.TarifaConsumoPontaaaaa.total_antiga
+        Dim tarifa_energia_pt_cativo_antiga As Double = entidade.TarifaConsumoPonta.total_antiga
         Dim tarifa_energia_fp_cativo_antiga As Double = entidade.TarifaConsumoForaPonta.total_antiga
 
-        Dim tarifa_demanda_pt_cativo_antiga As Double = entidade.TarifaDemandaPontaaaaa.contratadaaa_antiga
-        Dim tarifa_demanda_fp_cativo_antiga As Double = entidade.TarifaDemandaForaPonta.contratadaaa_antiga
+        Dim tarifa_demanda_pt_cativo_antiga As Double = entidade.TarifaDemandaPonta.contratada_antiga
+        Dim tarifa_demanda_fp_cativo_antiga As Double = entidade.TarifaDemandaForaPonta.contratada_antiga
 
-        Dim pt_reativo_tarifa_energia_reativa_antiga As Object = entidade.TarifaEnergiaReativaPontaaaaa.teB1_antiga
-        Dim pt_reativo_tarifa_demanda_reativa_antiga As Object = entidade.TarifaDemandaPontaaaaa.contratadaaa_antiga
+        Dim pt_reativo_tarifa_energia_reativa_antiga As Object = entidade.TarifaEnergiaReativaPonta.teB1_antiga
+        Dim pt_reativo_tarifa_demanda_reativa_antiga As Object = entidade.TarifaDemandaPonta.contratada_antiga
         Dim fp_reativo_tarifa_energia_reativa_antiga As Object = entidade.TarifaEnergiaReativaForaPonta.teB1_antiga
-        Dim fp_reativo_tarifa_demanda_reativa_antiga As Object = entidade.TarifaDemandaForaPonta.contratadaaa_antiga
+        Dim fp_reativo_tarifa_demanda_reativa_antiga As Object = entidade.TarifaDemandaForaPonta.contratada_antiga
 
         'VERIFICAÇÃO DA ISONOMIA TARIFARIA ENTRE O CATIVO E GERACAO
         SubtraiCreditos(remanescente_pt, gera_pt_gd1_nao_comp, pt_consumo_gd1_utilizado)
@@ -109,15 +109,15 @@ Partial Public Class frmFaturamentoGrupoA
 
         'VERIFICAÇÃO DA ISONOMIA TARIFÁRIA ENTRE POSTOS
         If (remanescente_pt > 0) Then
-            SubtraiCreditosEntrePostos(remanescente_pt, gera_fp_gd1_nao_comp, pt_consumo_gd1_utilizado, entidade.TarifaConsumoPontaaaaa.te, entidade.TarifaConsumoForaPonta.te)
-            SubtraiCreditosEntrePostos(remanescente_pt, gera_fp_gd2_nao_comp, pt_consumo_gd2_utilizado, entidade.TarifaConsumoPontaaaaa.te, entidade.TarifaConsumoForaPonta.te)
-            SubtraiCreditosEntrePostos(remanescente_pt, gera_fp_gd3_nao_comp, pt_consumo_gd3_utilizado, entidade.TarifaConsumoPontaaaaa.te, entidade.TarifaConsumoForaPonta.te)
+            SubtraiCreditosEntrePostos(remanescente_pt, gera_fp_gd1_nao_comp, pt_consumo_gd1_utilizado, entidade.TarifaConsumoPonta.te, entidade.TarifaConsumoForaPonta.te)
+            SubtraiCreditosEntrePostos(remanescente_pt, gera_fp_gd2_nao_comp, pt_consumo_gd2_utilizado, entidade.TarifaConsumoPonta.te, entidade.TarifaConsumoForaPonta.te)
+            SubtraiCreditosEntrePostos(remanescente_pt, gera_fp_gd3_nao_comp, pt_consumo_gd3_utilizado, entidade.TarifaConsumoPonta.te, entidade.TarifaConsumoForaPonta.te)
         End If
 
         If (remanescente_fp > 0) Then
-            SubtraiCreditosEntrePostos(remanescente_fp, gera_pt_gd1_nao_comp, fp_consumo_gd1_utilizado, entidade.TarifaConsumoForaPonta.te, entidade.TarifaConsumoPontaaaaa.te)
-            SubtraiCreditosEntrePostos(remanescente_fp, gera_pt_gd2_nao_comp, fp_consumo_gd2_utilizado, entidade.TarifaConsumoForaPonta.te, entidade.TarifaConsumoPontaaaaa.te)
-            SubtraiCreditosEntrePostos(remanescente_fp, gera_pt_gd3_nao_comp, fp_consumo_gd3_utilizado, entidade.TarifaConsumoForaPonta.te, entidade.TarifaConsumoPontaaaaa.te)
+            SubtraiCreditosEntrePostos(remanescente_fp, gera_pt_gd1_nao_comp, fp_consumo_gd1_utilizado, entidade.TarifaConsumoForaPonta.te, entidade.TarifaConsumoPonta.te)
+            SubtraiCreditosEntrePostos(remanescente_fp, gera_pt_gd2_nao_comp, fp_consumo_gd2_utilizado, entidade.TarifaConsumoForaPonta.te, entidade.TarifaConsumoPonta.te)
+            SubtraiCreditosEntrePostos(remanescente_fp, gera_pt_gd3_nao_comp, fp_consumo_gd3_utilizado, entidade.TarifaConsumoForaPonta.te, entidade.TarifaConsumoPonta.te)
         End If
 
         'CALCULO USADO NA PONTA
@@ -140,13 +140,13 @@ Partial Public Class frmFaturamentoGrupoA
             CalculaDemandaReativa(fp_consumo_lido, fp_demanda_contratada_atual, fp_reativo_demanda_lida, fp_reativo_demanda_reativa_faturada)
         End If
 
-        entidade.kWhPontaaaaa.ConsumoFaturadoCativo = remanescente_pt
+        entidade.kWhPonta.ConsumoFaturadoCativo = remanescente_pt
         entidade.kWhForaPonta.ConsumoFaturadoCativo = remanescente_fp
 
         'KWHS A SEREM FATURADOS DA GERAÇÃO PONTA
-        entidade.kWhInjPontaaaaa.ConsumoFaturadoGD1 = pt_consumo_gd1_utilizado
-        entidade.kWhInjPontaaaaa.ConsumoFaturadoGD2 = pt_consumo_gd2_utilizado
-        entidade.kWhInjPontaaaaa.ConsumoFaturadoGD3 = pt_consumo_gd3_utilizado
+        entidade.kWhInjPonta.ConsumoFaturadoGD1 = pt_consumo_gd1_utilizado
+        entidade.kWhInjPonta.ConsumoFaturadoGD2 = pt_consumo_gd2_utilizado
+        entidade.kWhInjPonta.ConsumoFaturadoGD3 = pt_consumo_gd3_utilizado
 
         'KWHS A SEREM FATURADOS DA GERAÇÃO FORA DE PONTA
         entidade.kWhInjForaPonta.ConsumoFaturadoGD1 = fp_consumo_gd1_utilizado
@@ -154,12 +154,12 @@ Partial Public Class frmFaturamentoGrupoA
         entidade.kWhInjForaPonta.ConsumoFaturadoGD3 = fp_consumo_gd3_utilizado
 
         'KW PONTA
-        entidade.kWPontaaaaa.ConsumoDiferencaaaa = pt_demanda_dif
-        entidade.kWPontaaaaa.ConsumoFaturadoTot = pt_consumo_faturado
-        entidade.kWPontaaaaa.ConsumoUltrapassado = pt_demanda_ultrapassada
+        entidade.kWPonta.ConsumoDiferenca = pt_demanda_dif
+        entidade.kWPonta.ConsumoFaturadoTot = pt_consumo_faturado
+        entidade.kWPonta.ConsumoUltrapassado = pt_demanda_ultrapassada
 
         'KW FORA PONTA
-        entidade.kWForaPonta.ConsumoDiferencaaaa = fp_demanda_dif
+        entidade.kWForaPonta.ConsumoDiferenca = fp_demanda_dif
         entidade.kWForaPonta.ConsumoFaturadoTot = fp_consumo_faturado
         entidade.kWForaPonta.ConsumoUltrapassado = fp_demanda_ultrapassada
 
@@ -167,41 +167,41 @@ Partial Public Class frmFaturamentoGrupoA
         entidade.kWGeracao.DemandaFaturadaForaPonta = fp_consumo_faturado
 
         'REATIVO
-        entidade.kVarhPontaaaaa.ConsumoFaturado = pt_reativo_energia_reativa_faturada
+        entidade.kVarhPonta.ConsumoFaturado = pt_reativo_energia_reativa_faturada
         entidade.kVarhForaPonta.ConsumoFaturado = fp_reativo_energia_reativa_faturada
-        entidade.kVarPontaaaaa.ConsumoFaturado = pt_reativo_demanda_reativa_faturada
+        entidade.kVarPonta.ConsumoFaturado = pt_reativo_demanda_reativa_faturada
         entidade.kVarForaPonta.ConsumoFaturado = fp_reativo_demanda_reativa_faturada
 
         ' Reativo NAO cobrado no periodo de testes
-        entidade.TarifaEnergiaReativaPontaaaaa.teB1 = If(entidade.periodo_teste, 0, pt_reativo_tarifa_energia_reativa)
+        entidade.TarifaEnergiaReativaPonta.teB1 = If(entidade.periodo_teste, 0, pt_reativo_tarifa_energia_reativa)
         entidade.TarifaEnergiaReativaForaPonta.teB1 = If(entidade.periodo_teste, 0, fp_reativo_tarifa_energia_reativa)
-        entidade.TarifaDemandaReativaPontaaaaa.aplicacao = If(entidade.periodo_teste, 0, pt_reativo_tarifa_demanda_reativa)
+        entidade.TarifaDemandaReativaPonta.aplicacao = If(entidade.periodo_teste, 0, pt_reativo_tarifa_demanda_reativa)
         entidade.TarifaDemandaReativaForaPonta.aplicacao = If(entidade.periodo_teste, 0, fp_reativo_tarifa_demanda_reativa)
 
-        entidade.TarifaEnergiaReativaPontaaaaa.teB1_antiga = If(entidade.periodo_teste, 0, pt_reativo_tarifa_energia_reativa_antiga)
+        entidade.TarifaEnergiaReativaPonta.teB1_antiga = If(entidade.periodo_teste, 0, pt_reativo_tarifa_energia_reativa_antiga)
         entidade.TarifaEnergiaReativaForaPonta.teB1_antiga = If(entidade.periodo_teste, 0, fp_reativo_tarifa_energia_reativa_antiga)
-        entidade.TarifaDemandaReativaPontaaaaa.aplicacao_antiga = If(entidade.periodo_teste, 0, pt_reativo_tarifa_demanda_reativa_antiga)
+        entidade.TarifaDemandaReativaPonta.aplicacao_antiga = If(entidade.periodo_teste, 0, pt_reativo_tarifa_demanda_reativa_antiga)
         entidade.TarifaDemandaReativaForaPonta.aplicacao_antiga = If(entidade.periodo_teste, 0, fp_reativo_tarifa_demanda_reativa_antiga)
 
-        entidade.DescProvkWhPontaaaa.qtd = (entidade.kWhPontaaaaa.ConsumoFaturadoLivree - entidade.kWhPontaaaaa.AlocacaoAutoProdutor) * (entidade.TarifaConsumoPontaaaaa.tusd - entidade.TarifaConsumoForaPonta.tusd)
+        entidade.DescProvkWhPonta.qtd = (entidade.kWhPonta.ConsumoFaturadoLivre - entidade.kWhPonta.AlocacaoAutoProdutor) * (entidade.TarifaConsumoPonta.tusd - entidade.TarifaConsumoForaPonta.tusd)
         ' Reads the billed demand stored above, so it must follow the demand assignments. It is
         ' nonzero only for livre consumers.
-        entidade.DescProvkWPontaaaaa.qtd = (If(entidade.livre, entidade.kWPontaaaaa.ConsumoFaturadoTot, 0)) * entidade.TarifaDemandaPontaaaaa.contratadaaa
-        entidade.DescProvkWForaPonta.qtd = (If(entidade.livre, entidade.kWForaPonta.ConsumoFaturadoTot, 0)) * entidade.TarifaDemandaForaPonta.contratadaaa
-        entidade.DescProvkWhPontaApe.qtd = (entidade.kWhPontaaaaa.AlocacaoAutoProdutor) * (entidade.TarifaConsumoPontaaaaaApe.tusd_ape_atual - entidade.TarifaConsumoForaPontaApe.tusd_ape_atual)
+        entidade.DescProvkWPonta.qtd = (If(entidade.livre, entidade.kWPonta.ConsumoFaturadoTot, 0)) * entidade.TarifaDemandaPonta.contratada
+        entidade.DescProvkWForaPonta.qtd = (If(entidade.livre, entidade.kWForaPonta.ConsumoFaturadoTot, 0)) * entidade.TarifaDemandaForaPonta.contratada
+        entidade.DescProvkWhPontaApe.qtd = (entidade.kWhPonta.AlocacaoAutoProdutor) * (entidade.TarifaConsumoPontaApe.tusd_ape_atual - entidade.TarifaConsumoForaPontaApe.tusd_ape_atual)
 
         ' The credit left after compensation is carried to next month. Cross-posto leftovers have
         ' already been converted back into their own posto units.
-        entidade.kWhInjPontaaaaa.SaldoProxMesGD1 = CDec(gera_pt_gd1_nao_comp)
-        entidade.kWhInjPontaaaaa.SaldoProxMesGD2 = CDec(gera_pt_gd2_nao_comp)
-        entidade.kWhInjPontaaaaa.SaldoProxMesGD3 = CDec(gera_pt_gd3_nao_comp)
+        entidade.kWhInjPonta.SaldoProxMesGD1 = CDec(gera_pt_gd1_nao_comp)
+        entidade.kWhInjPonta.SaldoProxMesGD2 = CDec(gera_pt_gd2_nao_comp)
+        entidade.kWhInjPonta.SaldoProxMesGD3 = CDec(gera_pt_gd3_nao_comp)
         entidade.kWhInjForaPonta.SaldoProxMesGD1 = CDec(gera_fp_gd1_nao_comp)
         entidade.kWhInjForaPonta.SaldoProxMesGD2 = CDec(gera_fp_gd2_nao_comp)
         entidade.kWhInjForaPonta.SaldoProxMesGD3 = CDec(gera_fp_gd3_nao_comp)
 
         ' Flag charges use captive kWh after credits, so this must follow the assignments of
         ' ConsumoFaturadoCativo.
-        entidade.Bandeiras.cons_pt_band = entidade.kWhPontaaaaa.ConsumoFaturadoCativo
+        entidade.Bandeiras.cons_pt_band = entidade.kWhPonta.ConsumoFaturadoCativo
         entidade.Bandeiras.cons_fp_band = entidade.kWhForaPonta.ConsumoFaturadoCativo
 
     End Sub

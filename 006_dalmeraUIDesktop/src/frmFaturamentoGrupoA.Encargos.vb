@@ -165,7 +165,7 @@ Partial Public Class frmFaturamentoGrupoA
     Private Sub IluminacaoPublica(ByRef entidade As entidadeFaturaNova)
         Dim strQuery1 As String = ""
         Dim dt1 As DataTable
-        Dim dblTotalConsumo As Decimal = entidade.kWhPontaaaaa.ConsumoLido + entidade.kWhForaPonta.ConsumoLido
+        Dim dblTotalConsumo As Decimal = entidade.kWhPonta.ConsumoLido + entidade.kWhForaPonta.ConsumoLido
         Dim decValorCip As Decimal = 0
 
         Dim strTipoValor As String = ""
@@ -216,10 +216,10 @@ Partial Public Class frmFaturamentoGrupoA
 
                         ElseIf CBool(GetConfig("calcular.cip.pela.tarifa.consumo", False, Nothing, "")) Then
                             dblTotalConsumo = 0
-                            dblTotalConsumo += entidade.kWhPontaaaaa.ConsumoFaturadoCativo * entidade.TarifaConsumoPontaaaaa.total
-                            dblTotalConsumo += entidade.kWhPontaaaaa.ConsumoFaturadoLivree * entidade.TarifaConsumoPontaaaaa.tusd
+                            dblTotalConsumo += entidade.kWhPonta.ConsumoFaturadoCativo * entidade.TarifaConsumoPonta.total
+                            dblTotalConsumo += entidade.kWhPonta.ConsumoFaturadoLivre * entidade.TarifaConsumoPonta.tusd
                             dblTotalConsumo += entidade.kWhForaPonta.ConsumoFaturadoCativo * entidade.TarifaConsumoForaPonta.total
-                            dblTotalConsumo += entidade.kWhForaPonta.ConsumoFaturadoLivree * entidade.TarifaConsumoForaPonta.tusd
+                            dblTotalConsumo += entidade.kWhForaPonta.ConsumoFaturadoLivre * entidade.TarifaConsumoForaPonta.tusd
                             decValorCip = Math.Round(dblTotalConsumo * (dblValor / 100), 2)
 
                         Else
@@ -243,10 +243,10 @@ Partial Public Class frmFaturamentoGrupoA
                             dblValor = 0
                         Else
                             dblTotalConsumo = 0
-                            dblTotalConsumo += entidade.kWhPontaaaaa.ConsumoFaturadoCativo * entidade.TarifaConsumoPontaaaaa.total
-                            dblTotalConsumo += entidade.kWhPontaaaaa.ConsumoFaturadoLivree * entidade.TarifaConsumoPontaaaaa.tusd
+                            dblTotalConsumo += entidade.kWhPonta.ConsumoFaturadoCativo * entidade.TarifaConsumoPonta.total
+                            dblTotalConsumo += entidade.kWhPonta.ConsumoFaturadoLivre * entidade.TarifaConsumoPonta.tusd
                             dblTotalConsumo += entidade.kWhForaPonta.ConsumoFaturadoCativo * entidade.TarifaConsumoForaPonta.total
-                            dblTotalConsumo += entidade.kWhForaPonta.ConsumoFaturadoLivree * entidade.TarifaConsumoForaPonta.tusd
+                            dblTotalConsumo += entidade.kWhForaPonta.ConsumoFaturadoLivre * entidade.TarifaConsumoForaPonta.tusd
                             dblValor = Math.Round(dblTotalConsumo * (dblValor / 100), 2)
 
                         End If
@@ -259,19 +259,19 @@ Partial Public Class frmFaturamentoGrupoA
         End If
 
         ' Stays 0 when no rule matches or the type is neither "P" nor "F".
-        entidade.valor_cipppp = decValorCip
+        entidade.valor_cip = decValorCip
 
     End Sub
 
     Private Sub EncargoCovid(ByRef entidade As entidadeFaturaNova)
         ' Charged on free-market kWh only. For 1000 peak and 3000 off-peak kWh at 0.01 it is
         ' 40.00.
-        entidade.encargo_cde_coviddd = Math.Round((entidade.kWhPontaaaaa.ConsumoFaturadoLivree + entidade.kWhForaPonta.ConsumoFaturadoLivree) * entidade.TarifaContaCovid, 2)
+        entidade.encargo_cde_covid = Math.Round((entidade.kWhPonta.ConsumoFaturadoLivre + entidade.kWhForaPonta.ConsumoFaturadoLivre) * entidade.TarifaContaCovid, 2)
     End Sub
 
     Private Sub EncargoEscassezHidrica(ByRef entidade As entidadeFaturaNova)
         ' Same base as the pandemic charge, free-market kWh only, rounded to cents.
-        entidade.encargo_cde_esc_hid = Math.Round((entidade.kWhPontaaaaa.ConsumoFaturadoLivree + entidade.kWhForaPonta.ConsumoFaturadoLivree) * entidade.TarifaContaEscas, 2)
+        entidade.encargo_cde_esc_hid = Math.Round((entidade.kWhPonta.ConsumoFaturadoLivre + entidade.kWhForaPonta.ConsumoFaturadoLivre) * entidade.TarifaContaEscas, 2)
     End Sub
 
 

@@ -73,20 +73,20 @@ Partial Public Class frmFaturamentoGrupoA
         ' read these codes. It only touches the peak and off-peak consumption tariffs, not the
         ' demand or Ape tariffs. It is idempotent, because AL is left unchanged. The codes must
         ' not be Nothing for free-market customers, or Replace throws.
-        entidade.TarifaConsumoPontaaaaa.codigo_tusd = If(entidade.livre, entidade.TarifaConsumoPontaaaaa.codigo_tusd.Replace("AV", "AL").Replace("AA", "AL").Replace("A3", "AL"), entidade.TarifaConsumoPontaaaaa.codigo_tusd)
-        entidade.TarifaConsumoPontaaaaa.codigo_te = If(entidade.livre, entidade.TarifaConsumoPontaaaaa.codigo_te.Replace("AV", "AL").Replace("AA", "AL").Replace("A3", "AL"), entidade.TarifaConsumoPontaaaaa.codigo_te)
-        entidade.TarifaConsumoPontaaaaa.codigo_total = If(entidade.livre, entidade.TarifaConsumoPontaaaaa.codigo_total.Replace("AV", "AL").Replace("AA", "AL").Replace("A3", "AL"), entidade.TarifaConsumoPontaaaaa.codigo_total)
+        entidade.TarifaConsumoPonta.codigo_tusd = If(entidade.livre, entidade.TarifaConsumoPonta.codigo_tusd.Replace("AV", "AL").Replace("AA", "AL").Replace("A3", "AL"), entidade.TarifaConsumoPonta.codigo_tusd)
+        entidade.TarifaConsumoPonta.codigo_te = If(entidade.livre, entidade.TarifaConsumoPonta.codigo_te.Replace("AV", "AL").Replace("AA", "AL").Replace("A3", "AL"), entidade.TarifaConsumoPonta.codigo_te)
+        entidade.TarifaConsumoPonta.codigo_total = If(entidade.livre, entidade.TarifaConsumoPonta.codigo_total.Replace("AV", "AL").Replace("AA", "AL").Replace("A3", "AL"), entidade.TarifaConsumoPonta.codigo_total)
         entidade.TarifaConsumoForaPonta.codigo_tusd = If(entidade.livre, entidade.TarifaConsumoForaPonta.codigo_tusd.Replace("AV", "AL").Replace("AA", "AL").Replace("A3", "AL"), entidade.TarifaConsumoForaPonta.codigo_tusd)
         entidade.TarifaConsumoForaPonta.codigo_te = If(entidade.livre, entidade.TarifaConsumoForaPonta.codigo_te.Replace("AV", "AL").Replace("AA", "AL").Replace("A3", "AL"), entidade.TarifaConsumoForaPonta.codigo_te)
         entidade.TarifaConsumoForaPonta.codigo_total = If(entidade.livre, entidade.TarifaConsumoForaPonta.codigo_total.Replace("AV", "AL").Replace("AA", "AL").Replace("A3", "AL"), entidade.TarifaConsumoForaPonta.codigo_total)
 
         ' Tariff entries are added only when the amount is above zero, so zero and negative
         ' tariffs produce no entry.
-        If entidade.TarifaConsumoPontaaaaa.tusd > 0 Then ListaItensServ.Add((entidade.TarifaConsumoPontaaaaa.codigo_tusd, Convert.ToDouble(entidade.TarifaConsumoPontaaaaa.tusd), "", True))
+        If entidade.TarifaConsumoPonta.tusd > 0 Then ListaItensServ.Add((entidade.TarifaConsumoPonta.codigo_tusd, Convert.ToDouble(entidade.TarifaConsumoPonta.tusd), "", True))
 
-        If entidade.TarifaConsumoPontaaaaa.te > 0 Then ListaItensServ.Add((entidade.TarifaConsumoPontaaaaa.codigo_te, Convert.ToDouble(entidade.TarifaConsumoPontaaaaa.te), "", True))
+        If entidade.TarifaConsumoPonta.te > 0 Then ListaItensServ.Add((entidade.TarifaConsumoPonta.codigo_te, Convert.ToDouble(entidade.TarifaConsumoPonta.te), "", True))
 
-        If entidade.TarifaConsumoPontaaaaa.total > 0 Then ListaItensServ.Add((entidade.TarifaConsumoPontaaaaa.codigo_total, Convert.ToDouble(entidade.TarifaConsumoPontaaaaa.total), "", True))
+        If entidade.TarifaConsumoPonta.total > 0 Then ListaItensServ.Add((entidade.TarifaConsumoPonta.codigo_total, Convert.ToDouble(entidade.TarifaConsumoPonta.total), "", True))
 
         If entidade.TarifaConsumoForaPonta.tusd > 0 Then ListaItensServ.Add((entidade.TarifaConsumoForaPonta.codigo_tusd, Convert.ToDouble(entidade.TarifaConsumoForaPonta.tusd), "", True))
 
@@ -94,19 +94,19 @@ Partial Public Class frmFaturamentoGrupoA
 
         If entidade.TarifaConsumoForaPonta.total > 0 Then ListaItensServ.Add((entidade.TarifaConsumoForaPonta.codigo_total, Convert.ToDouble(entidade.TarifaConsumoForaPonta.total), "", True))
 
-        If entidade.TarifaDemandaPontaaaaa.contratadaaa > 0 Then ListaItensServ.Add((entidade.TarifaDemandaPontaaaaa.codigo_contratada, Convert.ToDouble(entidade.TarifaDemandaPontaaaaa.contratadaaa), "", True))
+        If entidade.TarifaDemandaPonta.contratada > 0 Then ListaItensServ.Add((entidade.TarifaDemandaPonta.codigo_contratada, Convert.ToDouble(entidade.TarifaDemandaPonta.contratada), "", True))
 
-        If entidade.TarifaDemandaPontaaaaa.ultrapassada > 0 Then ListaItensServ.Add((entidade.TarifaDemandaPontaaaaa.codigo_ultrapassada, Convert.ToDouble(entidade.TarifaDemandaPontaaaaa.ultrapassada), "", True))
+        If entidade.TarifaDemandaPonta.ultrapassada > 0 Then ListaItensServ.Add((entidade.TarifaDemandaPonta.codigo_ultrapassada, Convert.ToDouble(entidade.TarifaDemandaPonta.ultrapassada), "", True))
 
-        If entidade.TarifaDemandaForaPonta.contratadaaa > 0 Then ListaItensServ.Add((entidade.TarifaDemandaForaPonta.codigo_contratada, Convert.ToDouble(entidade.TarifaDemandaForaPonta.contratadaaa), "", True))
+        If entidade.TarifaDemandaForaPonta.contratada > 0 Then ListaItensServ.Add((entidade.TarifaDemandaForaPonta.codigo_contratada, Convert.ToDouble(entidade.TarifaDemandaForaPonta.contratada), "", True))
 
         If entidade.TarifaDemandaForaPonta.ultrapassada > 0 Then ListaItensServ.Add((entidade.TarifaDemandaForaPonta.codigo_ultrapassada, Convert.ToDouble(entidade.TarifaDemandaForaPonta.ultrapassada), "", True))
 
-        If entidade.TarifaConsumoPontaaaaaApe.tusd > 0 Then ListaItensServ.Add((entidade.TarifaConsumoPontaaaaaApe.codigo_tusd, Convert.ToDouble(entidade.TarifaConsumoPontaaaaaApe.tusd), "", True))
+        If entidade.TarifaConsumoPontaApe.tusd > 0 Then ListaItensServ.Add((entidade.TarifaConsumoPontaApe.codigo_tusd, Convert.ToDouble(entidade.TarifaConsumoPontaApe.tusd), "", True))
 
-        If entidade.TarifaConsumoPontaaaaaApe.te > 0 Then ListaItensServ.Add((entidade.TarifaConsumoPontaaaaaApe.codigo_te, Convert.ToDouble(entidade.TarifaConsumoPontaaaaaApe.te), "", True))
+        If entidade.TarifaConsumoPontaApe.te > 0 Then ListaItensServ.Add((entidade.TarifaConsumoPontaApe.codigo_te, Convert.ToDouble(entidade.TarifaConsumoPontaApe.te), "", True))
 
-        If entidade.TarifaConsumoPontaaaaaApe.total > 0 Then ListaItensServ.Add((entidade.TarifaConsumoPontaaaaaApe.codigo_total, Convert.ToDouble(entidade.TarifaConsumoPontaaaaaApe.total), "", True))
+        If entidade.TarifaConsumoPontaApe.total > 0 Then ListaItensServ.Add((entidade.TarifaConsumoPontaApe.codigo_total, Convert.ToDouble(entidade.TarifaConsumoPontaApe.total), "", True))
 
         If entidade.TarifaConsumoForaPontaApe.tusd > 0 Then ListaItensServ.Add((entidade.TarifaConsumoForaPontaApe.codigo_tusd, Convert.ToDouble(entidade.TarifaConsumoForaPontaApe.tusd), "", True))
 
@@ -116,35 +116,35 @@ Partial Public Class frmFaturamentoGrupoA
 
         ' Meter readings, residues and constants are always added, zeros included, for peak and
         ' off-peak kWh, kW, kVArh and kVAr.
-        ListaItensServ.Add(("0302040007", Convert.ToDouble(entidade.kWhPontaaaaa.LeituraAnterior), "", False))
-        ListaItensServ.Add(("0302040008", Convert.ToDouble(entidade.kWhPontaaaaa.LeituraAtual), "", False))
-        ListaItensServ.Add(("RES_KWH_PO", Convert.ToDouble(entidade.kWhPontaaaaa.Residuo), "", False))
-        ListaItensServ.Add(("CON_KWH_PO", Convert.ToDouble(entidade.kWhPontaaaaa.Constante), "", False))
+        ListaItensServ.Add(("0302040007", Convert.ToDouble(entidade.kWhPonta.LeituraAnterior), "", False))
+        ListaItensServ.Add(("0302040008", Convert.ToDouble(entidade.kWhPonta.LeituraAtual), "", False))
+        ListaItensServ.Add(("RES_KWH_PO", Convert.ToDouble(entidade.kWhPonta.Residuo), "", False))
+        ListaItensServ.Add(("CON_KWH_PO", Convert.ToDouble(entidade.kWhPonta.Constante), "", False))
         ListaItensServ.Add(("0302040009", Convert.ToDouble(entidade.kWhForaPonta.LeituraAnterior), "", False))
         ListaItensServ.Add(("0302040010", Convert.ToDouble(entidade.kWhForaPonta.LeituraAtual), "", False))
         ListaItensServ.Add(("RES_KWH_FP", Convert.ToDouble(entidade.kWhForaPonta.Residuo), "", False))
         ListaItensServ.Add(("CON_KWH_FP", Convert.ToDouble(entidade.kWhForaPonta.Constante), "", False))
-        ListaItensServ.Add(("0302040011", Convert.ToDouble(entidade.kWPontaaaaa.LeituraAnterior), "", False))
-        ListaItensServ.Add(("0302040012", Convert.ToDouble(entidade.kWPontaaaaa.LeituraAtual), "", False))
-        ListaItensServ.Add(("CON_KW_PON", Convert.ToDouble(entidade.kWPontaaaaa.Constante), "", False))
+        ListaItensServ.Add(("0302040011", Convert.ToDouble(entidade.kWPonta.LeituraAnterior), "", False))
+        ListaItensServ.Add(("0302040012", Convert.ToDouble(entidade.kWPonta.LeituraAtual), "", False))
+        ListaItensServ.Add(("CON_KW_PON", Convert.ToDouble(entidade.kWPonta.Constante), "", False))
         ListaItensServ.Add(("0302040013", Convert.ToDouble(entidade.kWForaPonta.LeituraAnterior), "", False))
         ListaItensServ.Add(("0302040014", Convert.ToDouble(entidade.kWForaPonta.LeituraAtual), "", False))
         ListaItensServ.Add(("CON_KW_FPT", Convert.ToDouble(entidade.kWForaPonta.Constante), "", False))
-        ListaItensServ.Add(("0302040015", Convert.ToDouble(entidade.kVarhPontaaaaa.LeituraAnterior), "", False))
-        ListaItensServ.Add(("0302040016", Convert.ToDouble(entidade.kVarhPontaaaaa.LeituraAtual), "", False))
-        ListaItensServ.Add(("R_KVARH_PO", Convert.ToDouble(entidade.kVarhPontaaaaa.Residuo), "", False))
-        ListaItensServ.Add(("C_KVARH_PO", Convert.ToDouble(entidade.kVarhPontaaaaa.Constante), "", False))
-        ListaItensServ.Add(("L_KVARH_PO", Convert.ToDouble(entidade.kVarhPontaaaaa.ConsumoLido), "", False))
+        ListaItensServ.Add(("0302040015", Convert.ToDouble(entidade.kVarhPonta.LeituraAnterior), "", False))
+        ListaItensServ.Add(("0302040016", Convert.ToDouble(entidade.kVarhPonta.LeituraAtual), "", False))
+        ListaItensServ.Add(("R_KVARH_PO", Convert.ToDouble(entidade.kVarhPonta.Residuo), "", False))
+        ListaItensServ.Add(("C_KVARH_PO", Convert.ToDouble(entidade.kVarhPonta.Constante), "", False))
+        ListaItensServ.Add(("L_KVARH_PO", Convert.ToDouble(entidade.kVarhPonta.ConsumoLido), "", False))
         ListaItensServ.Add(("0302040017", Convert.ToDouble(entidade.kVarhForaPonta.LeituraAnterior), "", False))
         ListaItensServ.Add(("0302040018", Convert.ToDouble(entidade.kVarhForaPonta.LeituraAtual), "", False))
         ListaItensServ.Add(("R_KVARH_FP", Convert.ToDouble(entidade.kVarhForaPonta.Residuo), "", False))
         ListaItensServ.Add(("C_KVARH_FP", Convert.ToDouble(entidade.kVarhForaPonta.Constante), "", False))
         ListaItensServ.Add(("L_KVARH_FP", Convert.ToDouble(entidade.kVarhForaPonta.ConsumoLido), "", False))
-        ListaItensServ.Add(("AN_KVAR_PO", Convert.ToDouble(entidade.kVarPontaaaaa.LeituraAnterior), "", False))
-        ListaItensServ.Add(("AT_KVAR_PO", Convert.ToDouble(entidade.kVarPontaaaaa.LeituraAtual), "", False))
-        ListaItensServ.Add(("RE_KVAR_PO", Convert.ToDouble(entidade.kVarPontaaaaa.Residuo), "", False))
-        ListaItensServ.Add(("CO_KVAR_PO", Convert.ToDouble(entidade.kVarPontaaaaa.Constante), "", False))
-        ListaItensServ.Add(("LE_KVAR_PO", Convert.ToDouble(entidade.kVarPontaaaaa.ConsumoLido), "", False))
+        ListaItensServ.Add(("AN_KVAR_PO", Convert.ToDouble(entidade.kVarPonta.LeituraAnterior), "", False))
+        ListaItensServ.Add(("AT_KVAR_PO", Convert.ToDouble(entidade.kVarPonta.LeituraAtual), "", False))
+        ListaItensServ.Add(("RE_KVAR_PO", Convert.ToDouble(entidade.kVarPonta.Residuo), "", False))
+        ListaItensServ.Add(("CO_KVAR_PO", Convert.ToDouble(entidade.kVarPonta.Constante), "", False))
+        ListaItensServ.Add(("LE_KVAR_PO", Convert.ToDouble(entidade.kVarPonta.ConsumoLido), "", False))
         ListaItensServ.Add(("AN_KVAR_FP", Convert.ToDouble(entidade.kVarForaPonta.LeituraAnterior), "", False))
         ListaItensServ.Add(("AT_KVAR_FP", Convert.ToDouble(entidade.kVarForaPonta.LeituraAtual), "", False))
         ListaItensServ.Add(("RE_KVAR_FP", Convert.ToDouble(entidade.kVarForaPonta.Residuo), "", False))
@@ -154,12 +154,12 @@ Partial Public Class frmFaturamentoGrupoA
         ListaItensServ.Add(("0302040031", Convert.ToDouble(entidade.mwh_horas), "", False))
         ' These are the current month's self-production allocations. Allocations for other months
         ' reuse the same two codes and differ only by their reference month.
-        ListaItensServ.Add(("0302010068", Convert.ToDouble(entidade.kWhPontaaaaa.AlocacaoAutoProdutor), "", False))
+        ListaItensServ.Add(("0302010068", Convert.ToDouble(entidade.kWhPonta.AlocacaoAutoProdutor), "", False))
         ListaItensServ.Add(("0302010069", Convert.ToDouble(entidade.kWhForaPonta.AlocacaoAutoProdutor), "", False))
 
         ' Each element adds one peak and one off-peak entry. An empty collection adds nothing.
         For Each el In entidade.AutoProducaoOutrosMeses
-            ListaItensServ.Add(("0302010068", Convert.ToDouble(el.QtdPontaaaaa), el.Referencia, False))
+            ListaItensServ.Add(("0302010068", Convert.ToDouble(el.QtdPonta), el.Referencia, False))
             ListaItensServ.Add(("0302010069", Convert.ToDouble(el.QtdForaPonta), el.Referencia, False))
         Next
 
@@ -169,46 +169,46 @@ Partial Public Class frmFaturamentoGrupoA
         ' 0302010061 carry only the free part. For example, 800 captive plus 200 free gives 1000
         ' and 200.
         If entidade.parcialmente_cativo Then
-            ListaItensServ.Add(("0302010010", Convert.ToDouble(entidade.kWhPontaaaaa.ConsumoFaturadoCativo + entidade.kWhPontaaaaa.ConsumoFaturadoLivree), "", False))
-            ListaItensServ.Add(("0302010011", Convert.ToDouble(entidade.kWhForaPonta.ConsumoFaturadoCativo + entidade.kWhForaPonta.ConsumoFaturadoLivree), "", False))
-            ListaItensServ.Add(("0302010060", Convert.ToDouble(entidade.kWhPontaaaaa.ConsumoFaturadoLivree), "", False))
-            ListaItensServ.Add(("0302010061", Convert.ToDouble(entidade.kWhForaPonta.ConsumoFaturadoLivree), "", False))
+            ListaItensServ.Add(("0302010010", Convert.ToDouble(entidade.kWhPonta.ConsumoFaturadoCativo + entidade.kWhPonta.ConsumoFaturadoLivre), "", False))
+            ListaItensServ.Add(("0302010011", Convert.ToDouble(entidade.kWhForaPonta.ConsumoFaturadoCativo + entidade.kWhForaPonta.ConsumoFaturadoLivre), "", False))
+            ListaItensServ.Add(("0302010060", Convert.ToDouble(entidade.kWhPonta.ConsumoFaturadoLivre), "", False))
+            ListaItensServ.Add(("0302010061", Convert.ToDouble(entidade.kWhForaPonta.ConsumoFaturadoLivre), "", False))
         ElseIf entidade.micro_geracao Then
-            ListaItensServ.Add(("0302010010", Convert.ToDouble(entidade.kWhPontaaaaa.ConsumoLidoCativo), "", False))
+            ListaItensServ.Add(("0302010010", Convert.ToDouble(entidade.kWhPonta.ConsumoLidoCativo), "", False))
             ListaItensServ.Add(("0302010011", Convert.ToDouble(entidade.kWhForaPonta.ConsumoLidoCativo), "", False))
         Else
-            ListaItensServ.Add(("0302010010", Convert.ToDouble(entidade.kWhPontaaaaa.ConsumoFaturado), "", False))
+            ListaItensServ.Add(("0302010010", Convert.ToDouble(entidade.kWhPonta.ConsumoFaturado), "", False))
             ListaItensServ.Add(("0302010011", Convert.ToDouble(entidade.kWhForaPonta.ConsumoFaturado), "", False))
         End If
 
-        ListaItensServ.Add(("0302010019", Convert.ToDouble(entidade.kWPontaaaaa.ConsumoLido), "", False))
+        ListaItensServ.Add(("0302010019", Convert.ToDouble(entidade.kWPonta.ConsumoLido), "", False))
         ListaItensServ.Add(("0302010020", Convert.ToDouble(entidade.demanda_contratada_ponta), "", False))
-        ListaItensServ.Add(("0302010021", Convert.ToDouble(entidade.kWPontaaaaa.ConsumoFaturadooooo), "", False))
-        ListaItensServ.Add(("0302010121", Convert.ToDouble(entidade.kWPontaaaaa.ConsumoDiferencaaaa), "", False))
-        ListaItensServ.Add(("0302010022", Convert.ToDouble(entidade.kWPontaaaaa.ConsumoUltrapassado), "", False))
+        ListaItensServ.Add(("0302010021", Convert.ToDouble(entidade.kWPonta.ConsumoFaturado), "", False))
+        ListaItensServ.Add(("0302010121", Convert.ToDouble(entidade.kWPonta.ConsumoDiferenca), "", False))
+        ListaItensServ.Add(("0302010022", Convert.ToDouble(entidade.kWPonta.ConsumoUltrapassado), "", False))
         ListaItensServ.Add(("0302010030", Convert.ToDouble(entidade.demanda_contratada_anterior_ponta), "", False))
         ListaItensServ.Add(("0302010023", Convert.ToDouble(entidade.kWForaPonta.ConsumoLido), "", False))
         ListaItensServ.Add(("0302010024", Convert.ToDouble(entidade.demanda_contratada_fora_ponta), "", False))
-        ListaItensServ.Add(("0302010025", Convert.ToDouble(entidade.kWForaPonta.ConsumoFaturadooooo), "", False))
-        ListaItensServ.Add(("0302010123", Convert.ToDouble(entidade.kWForaPonta.ConsumoDiferencaaaa), "", False))
+        ListaItensServ.Add(("0302010025", Convert.ToDouble(entidade.kWForaPonta.ConsumoFaturado), "", False))
+        ListaItensServ.Add(("0302010123", Convert.ToDouble(entidade.kWForaPonta.ConsumoDiferenca), "", False))
         ListaItensServ.Add(("0302010026", Convert.ToDouble(entidade.kWForaPonta.ConsumoUltrapassado), "", False))
         ListaItensServ.Add(("0302010034", Convert.ToDouble(entidade.demanda_contratada_anterior_fora_ponta), "", False))
         ListaItensServ.Add(("0302010070", Convert.ToDouble(entidade.kWGeracao.DemandaGeracaoFaturado), "", False))
-        ListaItensServ.Add(("0302010013", Convert.ToDouble(entidade.kVarhPontaaaaa.ConsumoFaturado), "", False))
+        ListaItensServ.Add(("0302010013", Convert.ToDouble(entidade.kVarhPonta.ConsumoFaturado), "", False))
         ListaItensServ.Add(("0302010014", Convert.ToDouble(entidade.kVarhForaPonta.ConsumoFaturado), "", False))
-        ListaItensServ.Add(("0302010027", Convert.ToDouble(entidade.kVarPontaaaaa.ConsumoFaturado), "", False))
+        ListaItensServ.Add(("0302010027", Convert.ToDouble(entidade.kVarPonta.ConsumoFaturado), "", False))
         ListaItensServ.Add(("0302010028", Convert.ToDouble(entidade.kVarForaPonta.ConsumoFaturado), "", False))
-        ListaItensServ.Add(("0302040021", Convert.ToDouble(entidade.kWhInjPontaaaaa.LeituraAnterior), "", False))
-        ListaItensServ.Add(("0302040022", Convert.ToDouble(entidade.kWhInjPontaaaaa.LeituraAtual), "", False))
-        ListaItensServ.Add(("RES_INJ_PO", Convert.ToDouble(entidade.kWhInjPontaaaaa.Residuo), "", False))
-        ListaItensServ.Add(("0302012010", Convert.ToDouble(entidade.kWhInjPontaaaaa.ConsumoLido), "", False))
-        ListaItensServ.Add(("0302012020", Convert.ToDouble(entidade.kWhInjPontaaaaa.ConsumoFaturado), "", False))
-        ListaItensServ.Add(("0302012021", Convert.ToDouble(entidade.kWhInjPontaaaaa.ConsumoLidoGD1), "", False))
-        ListaItensServ.Add(("0302012022", Convert.ToDouble(entidade.kWhInjPontaaaaa.ConsumoFaturadoGD1), "", False))
-        ListaItensServ.Add(("0302012023", Convert.ToDouble(entidade.kWhInjPontaaaaa.ConsumoLidoGD2), "", False))
-        ListaItensServ.Add(("0302012024", Convert.ToDouble(entidade.kWhInjPontaaaaa.ConsumoFaturadoGD2), "", False))
-        ListaItensServ.Add(("0302012025", Convert.ToDouble(entidade.kWhInjPontaaaaa.ConsumoLidoGD3), "", False))
-        ListaItensServ.Add(("0302012026", Convert.ToDouble(entidade.kWhInjPontaaaaa.ConsumoFaturadoGD3), "", False))
+        ListaItensServ.Add(("0302040021", Convert.ToDouble(entidade.kWhInjPonta.LeituraAnterior), "", False))
+        ListaItensServ.Add(("0302040022", Convert.ToDouble(entidade.kWhInjPonta.LeituraAtual), "", False))
+        ListaItensServ.Add(("RES_INJ_PO", Convert.ToDouble(entidade.kWhInjPonta.Residuo), "", False))
+        ListaItensServ.Add(("0302012010", Convert.ToDouble(entidade.kWhInjPonta.ConsumoLido), "", False))
+        ListaItensServ.Add(("0302012020", Convert.ToDouble(entidade.kWhInjPonta.ConsumoFaturado), "", False))
+        ListaItensServ.Add(("0302012021", Convert.ToDouble(entidade.kWhInjPonta.ConsumoLidoGD1), "", False))
+        ListaItensServ.Add(("0302012022", Convert.ToDouble(entidade.kWhInjPonta.ConsumoFaturadoGD1), "", False))
+        ListaItensServ.Add(("0302012023", Convert.ToDouble(entidade.kWhInjPonta.ConsumoLidoGD2), "", False))
+        ListaItensServ.Add(("0302012024", Convert.ToDouble(entidade.kWhInjPonta.ConsumoFaturadoGD2), "", False))
+        ListaItensServ.Add(("0302012025", Convert.ToDouble(entidade.kWhInjPonta.ConsumoLidoGD3), "", False))
+        ListaItensServ.Add(("0302012026", Convert.ToDouble(entidade.kWhInjPonta.ConsumoFaturadoGD3), "", False))
         ListaItensServ.Add(("0302040023", Convert.ToDouble(entidade.kWhInjForaPonta.LeituraAnterior), "", False))
         ListaItensServ.Add(("0302040024", Convert.ToDouble(entidade.kWhInjForaPonta.LeituraAtual), "", False))
         ListaItensServ.Add(("RES_INJ_FP", Convert.ToDouble(entidade.kWhInjForaPonta.Residuo), "", False))
@@ -224,20 +224,20 @@ Partial Public Class frmFaturamentoGrupoA
         ' tariff component, rounded to two places half-to-even. For example, 1500 kWh at 0.25
         ' gives 375.00. The reference text records both factors and is formatted with the current
         ' culture.
-        ListaItensServ.Add(("0302022021", Convert.ToDouble(Math.Round(entidade.kWhInjPontaaaaa.ConsumoFaturadoGD1 * entidade.TarifaCompensacaoPontaGD1.tusd, 2)), $"({entidade.kWhInjPontaaaaa.ConsumoFaturadoGD1} x {entidade.TarifaCompensacaoPontaGD1.tusd})", True))
-        ListaItensServ.Add(("0302022022", Convert.ToDouble(Math.Round(entidade.kWhInjPontaaaaa.ConsumoFaturadoGD1 * entidade.TarifaCompensacaoPontaGD1.te, 2)), $"({entidade.kWhInjPontaaaaa.ConsumoFaturadoGD1} x {entidade.TarifaCompensacaoPontaGD1.te})", True))
+        ListaItensServ.Add(("0302022021", Convert.ToDouble(Math.Round(entidade.kWhInjPonta.ConsumoFaturadoGD1 * entidade.TarifaCompensacaoPontaGD1.tusd, 2)), $"({entidade.kWhInjPonta.ConsumoFaturadoGD1} x {entidade.TarifaCompensacaoPontaGD1.tusd})", True))
+        ListaItensServ.Add(("0302022022", Convert.ToDouble(Math.Round(entidade.kWhInjPonta.ConsumoFaturadoGD1 * entidade.TarifaCompensacaoPontaGD1.te, 2)), $"({entidade.kWhInjPonta.ConsumoFaturadoGD1} x {entidade.TarifaCompensacaoPontaGD1.te})", True))
         ' The negative TUSD and TE components are multiplied the same way, so their result carries
         ' the sign of the tariff.
-        ListaItensServ.Add(("0302022023", Convert.ToDouble(Math.Round(entidade.kWhInjPontaaaaa.ConsumoFaturadoGD1 * entidade.TarifaCompensacaoPontaGD1.tusd_negativa, 2)), $"({entidade.kWhInjPontaaaaa.ConsumoFaturadoGD1} x {entidade.TarifaCompensacaoPontaGD1.tusd_negativa})", True))
-        ListaItensServ.Add(("0302022024", Convert.ToDouble(Math.Round(entidade.kWhInjPontaaaaa.ConsumoFaturadoGD1 * entidade.TarifaCompensacaoPontaGD1.te_negativa, 2)), $"({entidade.kWhInjPontaaaaa.ConsumoFaturadoGD1} x {entidade.TarifaCompensacaoPontaGD1.te_negativa})", True))
-        ListaItensServ.Add(("0302022031", Convert.ToDouble(Math.Round(entidade.kWhInjPontaaaaa.ConsumoFaturadoGD2 * entidade.TarifaCompensacaoPontaGD2.tusd, 2)), $"({entidade.kWhInjPontaaaaa.ConsumoFaturadoGD2} x {entidade.TarifaCompensacaoPontaGD2.tusd})", True))
-        ListaItensServ.Add(("0302022032", Convert.ToDouble(Math.Round(entidade.kWhInjPontaaaaa.ConsumoFaturadoGD2 * entidade.TarifaCompensacaoPontaGD2.te, 2)), $"({entidade.kWhInjPontaaaaa.ConsumoFaturadoGD2} x {entidade.TarifaCompensacaoPontaGD2.te})", True))
-        ListaItensServ.Add(("0302022033", Convert.ToDouble(Math.Round(entidade.kWhInjPontaaaaa.ConsumoFaturadoGD2 * entidade.TarifaCompensacaoPontaGD2.tusd_negativa, 2)), $"({entidade.kWhInjPontaaaaa.ConsumoFaturadoGD2} x {entidade.TarifaCompensacaoPontaGD2.tusd_negativa})", True))
-        ListaItensServ.Add(("0302022034", Convert.ToDouble(Math.Round(entidade.kWhInjPontaaaaa.ConsumoFaturadoGD2 * entidade.TarifaCompensacaoPontaGD2.te_negativa, 2)), $"({entidade.kWhInjPontaaaaa.ConsumoFaturadoGD2} x {entidade.TarifaCompensacaoPontaGD2.te_negativa})", True))
-        ListaItensServ.Add(("0302022041", Convert.ToDouble(Math.Round(entidade.kWhInjPontaaaaa.ConsumoFaturadoGD3 * entidade.TarifaCompensacaoPontaGD3.tusd, 2)), $"({entidade.kWhInjPontaaaaa.ConsumoFaturadoGD3} x {entidade.TarifaCompensacaoPontaGD3.tusd})", True))
-        ListaItensServ.Add(("0302022042", Convert.ToDouble(Math.Round(entidade.kWhInjPontaaaaa.ConsumoFaturadoGD3 * entidade.TarifaCompensacaoPontaGD3.te, 2)), $"({entidade.kWhInjPontaaaaa.ConsumoFaturadoGD3} x {entidade.TarifaCompensacaoPontaGD3.te})", True))
-        ListaItensServ.Add(("0302022043", Convert.ToDouble(Math.Round(entidade.kWhInjPontaaaaa.ConsumoFaturadoGD3 * entidade.TarifaCompensacaoPontaGD3.tusd_negativa, 2)), $"({entidade.kWhInjPontaaaaa.ConsumoFaturadoGD3} x {entidade.TarifaCompensacaoPontaGD3.tusd_negativa})", True))
-        ListaItensServ.Add(("0302022044", Convert.ToDouble(Math.Round(entidade.kWhInjPontaaaaa.ConsumoFaturadoGD3 * entidade.TarifaCompensacaoPontaGD3.te_negativa, 2)), $"({entidade.kWhInjPontaaaaa.ConsumoFaturadoGD3} x {entidade.TarifaCompensacaoPontaGD3.te_negativa})", True))
+        ListaItensServ.Add(("0302022023", Convert.ToDouble(Math.Round(entidade.kWhInjPonta.ConsumoFaturadoGD1 * entidade.TarifaCompensacaoPontaGD1.tusd_negativa, 2)), $"({entidade.kWhInjPonta.ConsumoFaturadoGD1} x {entidade.TarifaCompensacaoPontaGD1.tusd_negativa})", True))
+        ListaItensServ.Add(("0302022024", Convert.ToDouble(Math.Round(entidade.kWhInjPonta.ConsumoFaturadoGD1 * entidade.TarifaCompensacaoPontaGD1.te_negativa, 2)), $"({entidade.kWhInjPonta.ConsumoFaturadoGD1} x {entidade.TarifaCompensacaoPontaGD1.te_negativa})", True))
+        ListaItensServ.Add(("0302022031", Convert.ToDouble(Math.Round(entidade.kWhInjPonta.ConsumoFaturadoGD2 * entidade.TarifaCompensacaoPontaGD2.tusd, 2)), $"({entidade.kWhInjPonta.ConsumoFaturadoGD2} x {entidade.TarifaCompensacaoPontaGD2.tusd})", True))
+        ListaItensServ.Add(("0302022032", Convert.ToDouble(Math.Round(entidade.kWhInjPonta.ConsumoFaturadoGD2 * entidade.TarifaCompensacaoPontaGD2.te, 2)), $"({entidade.kWhInjPonta.ConsumoFaturadoGD2} x {entidade.TarifaCompensacaoPontaGD2.te})", True))
+        ListaItensServ.Add(("0302022033", Convert.ToDouble(Math.Round(entidade.kWhInjPonta.ConsumoFaturadoGD2 * entidade.TarifaCompensacaoPontaGD2.tusd_negativa, 2)), $"({entidade.kWhInjPonta.ConsumoFaturadoGD2} x {entidade.TarifaCompensacaoPontaGD2.tusd_negativa})", True))
+        ListaItensServ.Add(("0302022034", Convert.ToDouble(Math.Round(entidade.kWhInjPonta.ConsumoFaturadoGD2 * entidade.TarifaCompensacaoPontaGD2.te_negativa, 2)), $"({entidade.kWhInjPonta.ConsumoFaturadoGD2} x {entidade.TarifaCompensacaoPontaGD2.te_negativa})", True))
+        ListaItensServ.Add(("0302022041", Convert.ToDouble(Math.Round(entidade.kWhInjPonta.ConsumoFaturadoGD3 * entidade.TarifaCompensacaoPontaGD3.tusd, 2)), $"({entidade.kWhInjPonta.ConsumoFaturadoGD3} x {entidade.TarifaCompensacaoPontaGD3.tusd})", True))
+        ListaItensServ.Add(("0302022042", Convert.ToDouble(Math.Round(entidade.kWhInjPonta.ConsumoFaturadoGD3 * entidade.TarifaCompensacaoPontaGD3.te, 2)), $"({entidade.kWhInjPonta.ConsumoFaturadoGD3} x {entidade.TarifaCompensacaoPontaGD3.te})", True))
+        ListaItensServ.Add(("0302022043", Convert.ToDouble(Math.Round(entidade.kWhInjPonta.ConsumoFaturadoGD3 * entidade.TarifaCompensacaoPontaGD3.tusd_negativa, 2)), $"({entidade.kWhInjPonta.ConsumoFaturadoGD3} x {entidade.TarifaCompensacaoPontaGD3.tusd_negativa})", True))
+        ListaItensServ.Add(("0302022044", Convert.ToDouble(Math.Round(entidade.kWhInjPonta.ConsumoFaturadoGD3 * entidade.TarifaCompensacaoPontaGD3.te_negativa, 2)), $"({entidade.kWhInjPonta.ConsumoFaturadoGD3} x {entidade.TarifaCompensacaoPontaGD3.te_negativa})", True))
         ' Off-peak compensation reuses the peak codes, so every compensation code appears twice,
         ' once for peak and once for off-peak.
         ListaItensServ.Add(("0302022021", Convert.ToDouble(Math.Round(entidade.kWhInjForaPonta.ConsumoFaturadoGD1 * entidade.TarifaCompensacaoForaPontaGD1.tusd, 2)), $"({entidade.kWhInjForaPonta.ConsumoFaturadoGD1} x {entidade.TarifaCompensacaoForaPontaGD1.tusd})", True))
@@ -268,12 +268,12 @@ Partial Public Class frmFaturamentoGrupoA
         ListaItensServ.Add(("0802020038", Convert.ToDouble(entidade.aliquota_cbs), "", False))
         ListaItensServ.Add(("0802020039", Convert.ToDouble(entidade.base_cbs), "", False))
         ListaItensServ.Add(("0802020040", Convert.ToDouble(entidade.valor_cbs), "", False))
-        ListaItensServ.Add(("0302010055", Convert.ToDouble(entidade.DescProvkWhPontaaaa.percentual), "", False))
-        ListaItensServ.Add(("0302010051", Convert.ToDouble(entidade.DescProvkWPontaaaaa.percentual), "", False))
+        ListaItensServ.Add(("0302010055", Convert.ToDouble(entidade.DescProvkWhPonta.percentual), "", False))
+        ListaItensServ.Add(("0302010051", Convert.ToDouble(entidade.DescProvkWPonta.percentual), "", False))
         ' The provisional demand discount is the quantity times the percentage over 100, rounded
         ' to two places. For example, 300 at 15 gives 45.00. Peak and off-peak both use code
         ' 0302020051, and the reference text shows the quantity, the percentage and the reference.
-        ListaItensServ.Add(("0302020051", Convert.ToDouble(Math.Round(entidade.DescProvkWPontaaaaa.qtd * (entidade.DescProvkWPontaaaaa.percentual / 100), 2)), $"({entidade.DescProvkWPontaaaaa.qtd} x {entidade.DescProvkWPontaaaaa.percentual} - {entidade.DescProvkWPontaaaaa.referencia})", True))
+        ListaItensServ.Add(("0302020051", Convert.ToDouble(Math.Round(entidade.DescProvkWPonta.qtd * (entidade.DescProvkWPonta.percentual / 100), 2)), $"({entidade.DescProvkWPonta.qtd} x {entidade.DescProvkWPonta.percentual} - {entidade.DescProvkWPonta.referencia})", True))
         ListaItensServ.Add(("0302020051", Convert.ToDouble(Math.Round(entidade.DescProvkWForaPonta.qtd * (entidade.DescProvkWForaPonta.percentual / 100), 2)), $"({entidade.DescProvkWForaPonta.qtd} x {entidade.DescProvkWForaPonta.percentual} - {entidade.DescProvkWForaPonta.referencia})", True))
 
         If entidade.DescontosRetroativos.Count > 0 Then
@@ -297,11 +297,11 @@ Partial Public Class frmFaturamentoGrupoA
         ' off-peak. In the negative branch both products are multiplied by -1. For example, a
         ' quantity of 200 at -10 gives 20.00 under 0302020053. A zero percentage takes the Else
         ' branch and adds 0.00 entries under 0302020054.
-        If entidade.DescRealkWPontaaaaa.percentual_aplicacao < 0 Then
-            ListaItensServ.Add(("0302020053", Convert.ToDouble(Math.Round(entidade.DescRealkWPontaaaaa.qtd * (entidade.DescRealkWPontaaaaa.percentual_aplicacao / 100) * -1, 2)), "", True))
+        If entidade.DescRealkWPonta.percentual_aplicacao < 0 Then
+            ListaItensServ.Add(("0302020053", Convert.ToDouble(Math.Round(entidade.DescRealkWPonta.qtd * (entidade.DescRealkWPonta.percentual_aplicacao / 100) * -1, 2)), "", True))
             ListaItensServ.Add(("0302020053", Convert.ToDouble(Math.Round(entidade.DescRealkWForaPonta.qtd * (entidade.DescRealkWForaPonta.percentual_aplicacao / 100) * -1, 2)), "", True))
         Else
-            ListaItensServ.Add(("0302020054", Convert.ToDouble(Math.Round(entidade.DescRealkWPontaaaaa.qtd * (entidade.DescRealkWPontaaaaa.percentual_aplicacao / 100), 2)), "", True))
+            ListaItensServ.Add(("0302020054", Convert.ToDouble(Math.Round(entidade.DescRealkWPonta.qtd * (entidade.DescRealkWPonta.percentual_aplicacao / 100), 2)), "", True))
             ListaItensServ.Add(("0302020054", Convert.ToDouble(Math.Round(entidade.DescRealkWForaPonta.qtd * (entidade.DescRealkWForaPonta.percentual_aplicacao / 100), 2)), "", True))
         End If
 

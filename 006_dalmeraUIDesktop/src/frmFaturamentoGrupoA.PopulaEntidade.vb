@@ -94,14 +94,14 @@ Partial Public Class frmFaturamentoGrupoA
             ' Each grid month is priced on its own reading window from nf. The Tusd fields use the
             ' "01" prefix and the TusdApe fields the "11" prefix, and the class digit selects peak
             ' or off-peak.
-            AutoProducao.TusdPontaaaaa = TarifaProporcional(lngUnidId, dteDataLeituraAtual_Apresentacao, dteDataLeituraAnterior_Apresentacao, strModalidadeTusdP & "120" & strCodClasseP, "tarifa", 1000, "", "")
+            AutoProducao.TusdPonta = TarifaProporcional(lngUnidId, dteDataLeituraAtual_Apresentacao, dteDataLeituraAnterior_Apresentacao, strModalidadeTusdP & "120" & strCodClasseP, "tarifa", 1000, "", "")
             AutoProducao.TusdForaPonta = TarifaProporcional(lngUnidId, dteDataLeituraAtual_Apresentacao, dteDataLeituraAnterior_Apresentacao, strModalidadeTusdP & "120" & strCodClasseFP, "tarifa", 1000, "", "")
-            AutoProducao.TusdApePontaaaaa = TarifaProporcional(lngUnidId, dteDataLeituraAtual_Apresentacao, dteDataLeituraAnterior_Apresentacao, strModalidadeTusdFP & "120" & strCodClasseP, "tarifa", 1000, "", "")
+            AutoProducao.TusdApePonta = TarifaProporcional(lngUnidId, dteDataLeituraAtual_Apresentacao, dteDataLeituraAnterior_Apresentacao, strModalidadeTusdFP & "120" & strCodClasseP, "tarifa", 1000, "", "")
             AutoProducao.TusdApeForaPonta = TarifaProporcional(lngUnidId, dteDataLeituraAtual_Apresentacao, dteDataLeituraAnterior_Apresentacao, strModalidadeTusdFP & "120" & strCodClasseFP, "tarifa", 1000, "", "")
 
-            AutoProducao.TusdPontaaaaaAntiga = TarifaProporcional(lngUnidId, dteDataLeituraAtual_Apresentacao, dteDataLeituraAnterior_Apresentacao, strModalidadeTusdP & "120" & strCodClasseP, "tarifa_antiga", 1000, "", "")
+            AutoProducao.TusdPontaAntiga = TarifaProporcional(lngUnidId, dteDataLeituraAtual_Apresentacao, dteDataLeituraAnterior_Apresentacao, strModalidadeTusdP & "120" & strCodClasseP, "tarifa_antiga", 1000, "", "")
             AutoProducao.TusdForaPontaAntiga = TarifaProporcional(lngUnidId, dteDataLeituraAtual_Apresentacao, dteDataLeituraAnterior_Apresentacao, strModalidadeTusdP & "120" & strCodClasseFP, "tarifa_antiga", 1000, "", "")
-            AutoProducao.TusdApePontaaaaaAntiga = TarifaProporcional(lngUnidId, dteDataLeituraAtual_Apresentacao, dteDataLeituraAnterior_Apresentacao, strModalidadeTusdFP & "120" & strCodClasseP, "tarifa_antiga", 1000, "", "")
+            AutoProducao.TusdApePontaAntiga = TarifaProporcional(lngUnidId, dteDataLeituraAtual_Apresentacao, dteDataLeituraAnterior_Apresentacao, strModalidadeTusdFP & "120" & strCodClasseP, "tarifa_antiga", 1000, "", "")
             AutoProducao.TusdApeForaPontaAntiga = TarifaProporcional(lngUnidId, dteDataLeituraAtual_Apresentacao, dteDataLeituraAnterior_Apresentacao, strModalidadeTusdFP & "120" & strCodClasseFP, "tarifa_antiga", 1000, "", "")
         Next
 
@@ -162,7 +162,7 @@ Partial Public Class frmFaturamentoGrupoA
 
             .demanda_contratada_geracao = CDbl(Me.txtkWContratadaGeracao.Text)
 
-            .kWhPontaaaaa = New Consumo_kWh(CDbl(Me.txtLeituraAnteriorP.Text),
+            .kWhPonta = New Consumo_kWh(CDbl(Me.txtLeituraAnteriorP.Text),
                                                 CDbl(Me.txtLeituraAtualP.Text),
                                                 CDbl(Me.txtResiduoP.Text),
                                                 CDbl(Me.txtConstantekWhP.Text),
@@ -185,7 +185,7 @@ Partial Public Class frmFaturamentoGrupoA
             .AutoProducaoOutrosMeses = lstAutoProducao
             ' Injected energy uses the same kWh multiplier constants as consumption for the same
             ' period; there is no separate constant box for injection.
-            .kWhInjPontaaaaa = New Consumo_Inj(CDbl(Me.txtInjetadoAnteriorP.Text),
+            .kWhInjPonta = New Consumo_Inj(CDbl(Me.txtInjetadoAnteriorP.Text),
                                                     CDbl(Me.txtInjetadoAtualP.Text),
                                                     CDbl(Me.txtResiduoInjetadoP.Text),
                                                     CDbl(Me.txtConstantekWhP.Text),
@@ -198,7 +198,7 @@ Partial Public Class frmFaturamentoGrupoA
                                                     CDbl(Me.txtInjetadoFP.Text),
                                                     consumoMedidor, consumoMedidorScee, consumoMedidorGeracao)
 
-            .kWPontaaaaa = New Consumo_kW(CDbl(Me.txtDemandaAnteriorP.Text),
+            .kWPonta = New Consumo_kW(CDbl(Me.txtDemandaAnteriorP.Text),
                                               CDbl(Me.txtDemandaAtualP.Text),
                                               CDbl(Me.txtResiduoDemandaP.Text),
                                               CDbl(Me.txtConstantekWP.Text),
@@ -211,7 +211,7 @@ Partial Public Class frmFaturamentoGrupoA
             ' Built from demanda_contratada_geracao, so it must follow the line that sets it.
             .kWGeracao = New Consumo_kW_Geracao(.demanda_contratada_geracao, 0, 0)
 
-            .kVarhPontaaaaa = New Consumo_kVArh(CDbl(Me.txtConsumoReativoAnteriorP.Text),
+            .kVarhPonta = New Consumo_kVArh(CDbl(Me.txtConsumoReativoAnteriorP.Text),
                                                   CDbl(Me.txtConsumoReativoAtualP.Text),
                                                   CDbl(Me.txtResiduoConsumoReativoP.Text),
                                                   CDbl(Me.txtConstanteKVArhP.Text),
@@ -223,7 +223,7 @@ Partial Public Class frmFaturamentoGrupoA
                                                   CDbl(Me.txtConsumoReativoFP.Text))
 
             ' Reactive demand is multiplied by the kVArh constants that reactive energy also uses.
-            .kVarPontaaaaa = New Consumo_kVAr(CDbl(Me.txtDemandaReativaAnteriorP.Text),
+            .kVarPonta = New Consumo_kVAr(CDbl(Me.txtDemandaReativaAnteriorP.Text),
                                                   CDbl(Me.txtDemandaReativaAtualP.Text),
                                                   CDbl(Me.txtResiduoDemandaReativaP.Text),
                                                   CDbl(Me.txtConstanteKVArhP.Text),
@@ -239,7 +239,7 @@ Partial Public Class frmFaturamentoGrupoA
             .TarifaBandeira = ModuloGlobal.TarifaProporcionalBandeiraNova(.data_leitura_anterior, .data_leitura_atual, 0, .data_emissao, "", 6401, 0, dtBandeiras) / 1000
             .Bandeiras = New Bandeira() With {.dtBandeira = dtBandeiras}
             'Se fatura da concessionária
-            .TarifaConsumoPontaaaaa = New Tarifas_kWh With {
+            .TarifaConsumoPonta = New Tarifas_kWh With {
                 .tusd = TarifaProporcional(lngUnidId, dteLeituraAnterior, dteLeituraAtual, strModalidadeTusdP & "120" & strCodClasseP, "tarifa", 1000, "", ""),
                 .te = TarifaProporcional(lngUnidId, dteLeituraAnterior, dteLeituraAtual, strModalidadeTusdP & "130" & strCodClasseP, "tarifa", 1000, "", ""),
                 .total = TarifaProporcional(lngUnidId, dteLeituraAnterior, dteLeituraAtual, strModalidadeTusdP & "110" & strCodClasseP, "tarifa", 1000, "", ""),
@@ -357,18 +357,18 @@ Partial Public Class frmFaturamentoGrupoA
             ' Codes 2101 and 2103 are peak contracted and exceeded, 2102 and 2104 off-peak, all on
             ' the "01" prefix. They are looked up with 1 where kWh tariffs use 1000. Example:
             ' modality "AA" gives "01AA012101".
-            .TarifaDemandaPontaaaaa = New Tarifas_kW With {
-                .contratadaaa = TarifaProporcional(lngUnidId, dteLeituraAnterior, dteLeituraAtual, "" & strModalidadeTusdP & "2101", "tarifa", 1, "", ""),
+            .TarifaDemandaPonta = New Tarifas_kW With {
+                .contratada = TarifaProporcional(lngUnidId, dteLeituraAnterior, dteLeituraAtual, "" & strModalidadeTusdP & "2101", "tarifa", 1, "", ""),
                 .ultrapassada = TarifaProporcional(lngUnidId, dteLeituraAnterior, dteLeituraAtual, "" & strModalidadeTusdP & "2103", "tarifa", 1, "", ""),
-                .contratadaaa_antiga = TarifaProporcional(lngUnidId, dteLeituraAnterior, dteLeituraAtual, "" & strModalidadeTusdP & "2101", "tarifa_antiga", 1, "", ""),
+                .contratada_antiga = TarifaProporcional(lngUnidId, dteLeituraAnterior, dteLeituraAtual, "" & strModalidadeTusdP & "2101", "tarifa_antiga", 1, "", ""),
                 .ultrapassada_antiga = TarifaProporcional(lngUnidId, dteLeituraAnterior, dteLeituraAtual, "" & strModalidadeTusdP & "2103", "tarifa_antiga", 1, "", ""),
                 .codigo_contratada = "" & strModalidadeTusdP & "2101",
                 .codigo_ultrapassada = "" & strModalidadeTusdP & "2103"
             }
             .TarifaDemandaForaPonta = New Tarifas_kW With {
-                .contratadaaa = TarifaProporcional(lngUnidId, dteLeituraAnterior, dteLeituraAtual, "" & strModalidadeTusdP & "2102", "tarifa", 1, "", ""),
+                .contratada = TarifaProporcional(lngUnidId, dteLeituraAnterior, dteLeituraAtual, "" & strModalidadeTusdP & "2102", "tarifa", 1, "", ""),
                 .ultrapassada = TarifaProporcional(lngUnidId, dteLeituraAnterior, dteLeituraAtual, "" & strModalidadeTusdP & "2104", "tarifa", 1, "", ""),
-                .contratadaaa_antiga = TarifaProporcional(lngUnidId, dteLeituraAnterior, dteLeituraAtual, "" & strModalidadeTusdP & "2102", "tarifa_antiga", 1, "", ""),
+                .contratada_antiga = TarifaProporcional(lngUnidId, dteLeituraAnterior, dteLeituraAtual, "" & strModalidadeTusdP & "2102", "tarifa_antiga", 1, "", ""),
                 .ultrapassada_antiga = TarifaProporcional(lngUnidId, dteLeituraAnterior, dteLeituraAtual, "" & strModalidadeTusdP & "2104", "tarifa_antiga", 1, "", ""),
                 .codigo_contratada = "" & strModalidadeTusdP & "2102",
                 .codigo_ultrapassada = "" & strModalidadeTusdP & "2104"
@@ -377,7 +377,7 @@ Partial Public Class frmFaturamentoGrupoA
 
             ' During the test period consumo and consumo_antiga are 0, while teB1 is still looked
             ' up with a fixed code. The peak and off-peak reactive blocks are built identically.
-            .TarifaEnergiaReativaPontaaaaa = New Tarifas_kVArh With {
+            .TarifaEnergiaReativaPonta = New Tarifas_kVArh With {
                 .teB1 = TarifaProporcional(lngUnidId, dteLeituraAnterior, dteLeituraAtual, "01B1011301", "tarifa", 1000, "", ""),
                 .consumo = If(blnPeriodoTeste, 0, TarifaProporcional(lngUnidId, dteLeituraAnterior, dteLeituraAtual, "" & strModalidadeTusdP & "2104", "tarifa", 1000, "", "")),
                 .teB1_antiga = TarifaProporcional(lngUnidId, dteLeituraAnterior, dteLeituraAtual, "01B1011301", "tarifa_antiga", 1000, "", ""),
@@ -396,7 +396,7 @@ Partial Public Class frmFaturamentoGrupoA
 
 
             ' Reactive demand tariffs are fixed at zero for both periods.
-            .TarifaDemandaReativaPontaaaaa = New Tarifas_kVAr With {
+            .TarifaDemandaReativaPonta = New Tarifas_kVAr With {
                 .aplicacao = 0,
                 .aplicacao_antiga = 0
             }
@@ -405,7 +405,7 @@ Partial Public Class frmFaturamentoGrupoA
                 .aplicacao_antiga = 0
             }
             'Se fatura do autoprodutor
-            .TarifaConsumoPontaaaaaApe = New Tarifas_kWh With {
+            .TarifaConsumoPontaApe = New Tarifas_kWh With {
                 .tusd = TarifaProporcional(lngUnidId, dteDataLeituraAtual_Apresentacao, dteDataLeituraAnterior_Apresentacao, strModalidadeTusdFP & "120" & strCodClasseP, "tarifa", 1000, "", ""),
                 .te = TarifaProporcional(lngUnidId, dteDataLeituraAtual_Apresentacao, dteDataLeituraAnterior_Apresentacao, strModalidadeTusdFP & "130" & strCodClasseP, "tarifa", 1000, "", ""),
                 .total = TarifaProporcional(lngUnidId, dteDataLeituraAtual_Apresentacao, dteDataLeituraAnterior_Apresentacao, strModalidadeTusdFP & "110" & strCodClasseP, "tarifa", 1000, "", ""),
@@ -447,18 +447,18 @@ Partial Public Class frmFaturamentoGrupoA
 
 
             'Descontos
-            .DescProvkWhPontaaaa = New Desconto_Provisorio() With {.qtd = 0, .percentual = CDbl(txtDescontoProvisorioEnergia.Text.Replace("%", "")), .referencia = txtReferenciaDescontoProvisorioEnergia.Text}
+            .DescProvkWhPonta = New Desconto_Provisorio() With {.qtd = 0, .percentual = CDbl(txtDescontoProvisorioEnergia.Text.Replace("%", "")), .referencia = txtReferenciaDescontoProvisorioEnergia.Text}
             ' One demand percentage serves both peak and off-peak, and the energy percentage
             ' serves both the peak and Ape entries. "%" is stripped before CDbl, so "12%" becomes
             ' 12, while empty or non-numeric text throws InvalidCastException.
-            .DescProvkWPontaaaaa = New Desconto_Provisorio() With {.qtd = 0, .percentual = CDbl(txtDescontoProvisorioDemanda.Text.Replace("%", "")), .referencia = txtReferenciaDescontoProvisorioDemanda.Text}
+            .DescProvkWPonta = New Desconto_Provisorio() With {.qtd = 0, .percentual = CDbl(txtDescontoProvisorioDemanda.Text.Replace("%", "")), .referencia = txtReferenciaDescontoProvisorioDemanda.Text}
             .DescProvkWForaPonta = New Desconto_Provisorio() With {.qtd = 0, .percentual = CDbl(txtDescontoProvisorioDemanda.Text.Replace("%", "")), .referencia = txtReferenciaDescontoProvisorioDemanda.Text}
             .DescProvkWhPontaApe = New Desconto_Provisorio() With {.qtd = 0, .percentual = CDbl(txtDescontoProvisorioEnergia.Text.Replace("%", "")), .referencia = txtReferenciaDescontoProvisorioEnergia.Text}
             ' percentual_anterior comes from the previous-provisional box and percentual_atual
             ' from the real-discount box. For demand, peak and off-peak share both percentages and
             ' differ only in qtd.
-            .DescRealkWhPontaaaa = New Desconto_Real() With {.qtd = CDbl(txtQtdEnergiaDescontoReal.Text), .percentual_anterior = CDbl(txtPercentualDescontoProvisorioEnergiaAnterior.Text.Replace("%", "")), .percentual_atual = CDbl(txtDescontoRealEnergia.Text.Replace("%", "")), .referencia = txtReferenciaDescontoRealEnergia.Text}
-            .DescRealkWPontaaaaa = New Desconto_Real() With {.qtd = CDbl(txtQtdDemandaDescontoRealPonta.Text), .percentual_anterior = CDbl(txtPercentualDescontoProvisorioDemandaAnterior.Text.Replace("%", "")), .percentual_atual = CDbl(txtDescontoRealDemanda.Text.Replace("%", "")), .referencia = txtReferenciaDescontoRealDemanda.Text}
+            .DescRealkWhPonta = New Desconto_Real() With {.qtd = CDbl(txtQtdEnergiaDescontoReal.Text), .percentual_anterior = CDbl(txtPercentualDescontoProvisorioEnergiaAnterior.Text.Replace("%", "")), .percentual_atual = CDbl(txtDescontoRealEnergia.Text.Replace("%", "")), .referencia = txtReferenciaDescontoRealEnergia.Text}
+            .DescRealkWPonta = New Desconto_Real() With {.qtd = CDbl(txtQtdDemandaDescontoRealPonta.Text), .percentual_anterior = CDbl(txtPercentualDescontoProvisorioDemandaAnterior.Text.Replace("%", "")), .percentual_atual = CDbl(txtDescontoRealDemanda.Text.Replace("%", "")), .referencia = txtReferenciaDescontoRealDemanda.Text}
             .DescRealkWForaPonta = New Desconto_Real() With {.qtd = CDbl(txtQtdDemandaDescontoRealForaPonta.Text), .percentual_anterior = CDbl(txtPercentualDescontoProvisorioDemandaAnterior.Text.Replace("%", "")), .percentual_atual = CDbl(txtDescontoRealDemanda.Text.Replace("%", "")), .referencia = txtReferenciaDescontoRealDemanda.Text}
 
             ' The generation demand tariff uses a fixed code that does not depend on modality and
@@ -508,9 +508,9 @@ Partial Public Class frmFaturamentoGrupoA
             ' off-peak, so the total allocated stays the same. Example: allocation 120 and billed
             ' 100 give peak 100, and off-peak gains 20. Only peak is capped; an off-peak surplus
             ' is left as is. This must run after both kWh objects exist.
-            If .kWhPontaaaaa.AlocacaoAutoProdutor > .kWhPontaaaaa.ConsumoFaturadoLivree Then
-                Dim dblResto As Decimal = .kWhPontaaaaa.AlocacaoAutoProdutor - .kWhPontaaaaa.ConsumoFaturadoLivree
-                .kWhPontaaaaa.AlocacaoAutoProdutor = .kWhPontaaaaa.ConsumoFaturadoLivree
+            If .kWhPonta.AlocacaoAutoProdutor > .kWhPonta.ConsumoFaturadoLivre Then
+                Dim dblResto As Decimal = .kWhPonta.AlocacaoAutoProdutor - .kWhPonta.ConsumoFaturadoLivre
+                .kWhPonta.AlocacaoAutoProdutor = .kWhPonta.ConsumoFaturadoLivre
                 .kWhForaPonta.AlocacaoAutoProdutor += dblResto
             End If
         End With

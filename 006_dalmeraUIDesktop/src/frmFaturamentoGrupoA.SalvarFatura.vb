@@ -360,15 +360,15 @@ Partial Public Class frmFaturamentoGrupoA
                 strQuery += $"     `anomes_fat`                = '{strAnomesFat}', " & vbNewLine
                 strQuery += $"     `data_leitura`              = '{entidadeCalculada.data_leitura_atual.ToString("yyyy-MM-dd")}', " & vbNewLine
                 strQuery += $"     `data_faturamento`          = '{entidadeCalculada.data_emissao.ToString("yyyy-MM-dd")}', " & vbNewLine
-                strQuery += $"     `saldo_anterior_ponta`      = '{entidadeCalculada.kWhInjPontaaaaa.SaldoAnterior.ToString().Replace(",", ".")}', " & vbNewLine
+                strQuery += $"     `saldo_anterior_ponta`      = '{entidadeCalculada.kWhInjPonta.SaldoAnterior.ToString().Replace(",", ".")}', " & vbNewLine
                 strQuery += $"     `saldo_anterior_fora_ponta` = '{entidadeCalculada.kWhInjForaPonta.SaldoAnterior.ToString().Replace(",", ".")}', " & vbNewLine
-                strQuery += $"     `consumo_ponta`             = '{entidadeCalculada.kWhPontaaaaa.ConsumoLido.ToString().Replace(",", ".")}', " & vbNewLine
+                strQuery += $"     `consumo_ponta`             = '{entidadeCalculada.kWhPonta.ConsumoLido.ToString().Replace(",", ".")}', " & vbNewLine
                 strQuery += $"     `consumo_foraponta`        = '{entidadeCalculada.kWhForaPonta.ConsumoLido.ToString().Replace(",", ".")}', " & vbNewLine
-                strQuery += $"     `injetado_ponta`            = '{entidadeCalculada.kWhInjPontaaaaa.ConsumoLido.ToString().Replace(",", ".")}', " & vbNewLine
+                strQuery += $"     `injetado_ponta`            = '{entidadeCalculada.kWhInjPonta.ConsumoLido.ToString().Replace(",", ".")}', " & vbNewLine
                 strQuery += $"     `injetado_foraponta`       = '{entidadeCalculada.kWhInjForaPonta.ConsumoLido.ToString().Replace(",", ".")}', " & vbNewLine
-                strQuery += $"     `compensacao_mes_ponta`     = '{entidadeCalculada.kWhInjPontaaaaa.ConsumoFaturado.ToString().Replace(",", ".")}', " & vbNewLine
+                strQuery += $"     `compensacao_mes_ponta`     = '{entidadeCalculada.kWhInjPonta.ConsumoFaturado.ToString().Replace(",", ".")}', " & vbNewLine
                 strQuery += $"     `compensacao_mes_foraponta` = '{entidadeCalculada.kWhInjForaPonta.ConsumoFaturado.ToString().Replace(",", ".")}', " & vbNewLine
-                strQuery += $"     `saldo_atual_ponta`         = '{entidadeCalculada.kWhInjPontaaaaa.SaldoProxMes.ToString().Replace(",", ".")}', " & vbNewLine
+                strQuery += $"     `saldo_atual_ponta`         = '{entidadeCalculada.kWhInjPonta.SaldoProxMes.ToString().Replace(",", ".")}', " & vbNewLine
                 strQuery += $"     `saldo_atual_fora_ponta`    = '{entidadeCalculada.kWhInjForaPonta.SaldoProxMes.ToString().Replace(",", ".")}' " & vbNewLine
                 strQuery += $" ON DUPLICATE KEY " & vbNewLine
                 strQuery += $" UPDATE `saldo_anterior_ponta`      = VALUES(`saldo_anterior_ponta`), " & vbNewLine

@@ -9,7 +9,7 @@ Public Class Consumo_kWh
     Inherits Consumo_Medido
 
     Public Property ConsumoFaturado As Double
-    Public Property ConsumoFaturadoLivree As Double
+    Public Property ConsumoFaturadoLivre As Double
     Public Property ConsumoLidoCativo As Double
     Public Property ConsumoFaturadoCativo As Double
     Public Property AlocacaoAutoProdutor As Double
@@ -18,8 +18,8 @@ Public Class Consumo_kWh
                    energiaContratada As Decimal, percentualPosto As Decimal, livre As Boolean, qtdGeracao As Double, percentualAlocacao As Decimal)
         MyBase.New(leituraAnterior, leituraAtual, residuo, constante, consumo)
         ConsumoFaturado = consumo
-        ConsumoFaturadoLivree = If(livre, consumo, Math.Max(0, Math.Min(consumo, CDbl(energiaContratada * percentualPosto))))
-        ConsumoLidoCativo = consumo - ConsumoFaturadoLivree
+        ConsumoFaturadoLivre = If(livre, consumo, Math.Max(0, Math.Min(consumo, CDbl(energiaContratada * percentualPosto))))
+        ConsumoLidoCativo = consumo - ConsumoFaturadoLivre
         ConsumoFaturadoCativo = ConsumoLidoCativo
         AlocacaoAutoProdutor = qtdGeracao * CDbl(percentualAlocacao)
     End Sub

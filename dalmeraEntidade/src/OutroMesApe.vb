@@ -5,14 +5,14 @@
 ''' </summary>
 Public Class OutroMesApe
     Public Property Referencia As String
-    Public Property QtdPontaaaaa As Double
+    Public Property QtdPonta As Double
     Public Property QtdForaPonta As Double
-    Public Property TusdPontaaaaa As Double
+    Public Property TusdPonta As Double
     Public Property TusdForaPonta As Double
-    Public Property TusdApePontaaaaa As Double
+    Public Property TusdApePonta As Double
     Public Property TusdApeForaPonta As Double
-    Public Property TusdPontaaaaaAntiga As Double
+    Public Property TusdPontaAntiga As Double
     Public Property TusdForaPontaAntiga As Double
-    Public Property TusdApePontaaaaaAntiga As Double
+    Public Property TusdApePontaAntiga As Double
     Public Property TusdApeForaPontaAntiga As Double
 End Class

@@ -3,12 +3,12 @@
 ''' The *_subvencao tariffs are the subsidy (CDE) parts the group A billing shows apart; no code sets them, so they stay 0.
 ''' </summary>
 Public Class Tarifas_kW
-    Public Property contratadaaa As Double
-    Public Property contratadaaa_antiga As Double
+    Public Property contratada As Double
+    Public Property contratada_antiga As Double
     Public Property ultrapassada As Double
     Public Property ultrapassada_antiga As Double
     Public Property codigo_contratada As String
     Public Property codigo_ultrapassada As String
-    Public Property contratadaaa_subvencao As Double
+    Public Property contratada_subvencao As Double
     Public Property ultrapassada_subvencao As Double
 End Class

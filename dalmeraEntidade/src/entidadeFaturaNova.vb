@@ -89,25 +89,25 @@ Public Class entidadeFaturaNova
     Public Property valor_icm_st As Double
 
     ' readings
-    Public Property kWhPontaaaaa As Consumo_kWh
+    Public Property kWhPonta As Consumo_kWh
     Public Property kWhForaPonta As Consumo_kWh
-    Public Property kWhInjPontaaaaa As Consumo_Inj
+    Public Property kWhInjPonta As Consumo_Inj
     Public Property kWhInjForaPonta As Consumo_Inj
-    Public Property kWPontaaaaa As Consumo_kW
+    Public Property kWPonta As Consumo_kW
     Public Property kWForaPonta As Consumo_kW
     Public Property kWGeracao As Consumo_kW_Geracao
-    Public Property kVarhPontaaaaa As Consumo_kVArh
+    Public Property kVarhPonta As Consumo_kVArh
     Public Property kVarhForaPonta As Consumo_kVArh
-    Public Property kVarPontaaaaa As Consumo_kVAr
+    Public Property kVarPonta As Consumo_kVAr
     Public Property kVarForaPonta As Consumo_kVAr
     Public Property AutoProducaoOutrosMeses As New List(Of OutroMesApe)
     Public Property Bandeiras As Bandeira
 
     ' tariffs
     Public Property TarifaBandeira As Double
-    Public Property TarifaConsumoPontaaaaa As Tarifas_kWh
+    Public Property TarifaConsumoPonta As Tarifas_kWh
     Public Property TarifaConsumoForaPonta As Tarifas_kWh
-    Public Property TarifaConsumoPontaaaaaApe As Tarifas_kWh
+    Public Property TarifaConsumoPontaApe As Tarifas_kWh
     Public Property TarifaConsumoForaPontaApe As Tarifas_kWh
     Public Property TarifaCompensacaoPontaGD1 As Tarifas_Injetado
     Public Property TarifaCompensacaoPontaGD2 As Tarifas_Injetado
@@ -115,23 +115,23 @@ Public Class entidadeFaturaNova
     Public Property TarifaCompensacaoForaPontaGD1 As Tarifas_Injetado
     Public Property TarifaCompensacaoForaPontaGD2 As Tarifas_Injetado
     Public Property TarifaCompensacaoForaPontaGD3 As Tarifas_Injetado
-    Public Property TarifaDemandaPontaaaaa As Tarifas_kW
+    Public Property TarifaDemandaPonta As Tarifas_kW
     Public Property TarifaDemandaForaPonta As Tarifas_kW
-    Public Property TarifaEnergiaReativaPontaaaaa As Tarifas_kVArh
+    Public Property TarifaEnergiaReativaPonta As Tarifas_kVArh
     Public Property TarifaEnergiaReativaForaPonta As Tarifas_kVArh
-    Public Property TarifaDemandaReativaPontaaaaa As Tarifas_kVAr
+    Public Property TarifaDemandaReativaPonta As Tarifas_kVAr
     Public Property TarifaDemandaReativaForaPonta As Tarifas_kVAr
     Public Property TarifaDemandaGeracao As Tarifas_kVAr
     Public Property TarifaContaCovid As Double
     Public Property TarifaContaEscas As Double
 
     ' discounts of the free consumer
-    Public Property DescProvkWhPontaaaa As Desconto_Provisorio
+    Public Property DescProvkWhPonta As Desconto_Provisorio
     Public Property DescProvkWhPontaApe As Desconto_Provisorio
-    Public Property DescProvkWPontaaaaa As Desconto_Provisorio
+    Public Property DescProvkWPonta As Desconto_Provisorio
     Public Property DescProvkWForaPonta As Desconto_Provisorio
-    Public Property DescRealkWhPontaaaa As Desconto_Real
-    Public Property DescRealkWPontaaaaa As Desconto_Real
+    Public Property DescRealkWhPonta As Desconto_Real
+    Public Property DescRealkWPonta As Desconto_Real
     Public Property DescRealkWForaPonta As Desconto_Real
 
     ' charges and credits read for the invoice
@@ -141,9 +141,9 @@ Public Class entidadeFaturaNova
     Public Property Taxas As New List(Of entidadeTaxas)
     Public Property Parcelamento As New List(Of entidadeParcelamento)
     Public Property MultaJurosCorrecao As New List(Of entidadeMultaJuros)
-    Public Property valor_cipppp As Decimal
+    Public Property valor_cip As Decimal
     Public Property encargo_conexao As Decimal
-    Public Property encargo_cde_coviddd As Decimal
+    Public Property encargo_cde_covid As Decimal
     Public Property encargo_cde_esc_hid As Decimal
     Public Property subvencao As Decimal
 
