@@ -63,7 +63,7 @@ INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `de
   ('calcular.baixarenda', 'String', 'S', 'S', 'Calcular Baixa Renda (S/N).', 1),
   ('percentual.retencao.consumo', 'Número Real', '0', '0', 'Percentual de retenção sobre o consumo.', 1),
   ('ultimo.nrnsu', 'Número Inteiro', '0', '0', 'Último NSU.', 1),
--- Group A (Grupo A Cálculo frmFaturamentoGrupoA: the bank of the seeded invoices, Sicoob 756; frmFatGrupoAaaa:
+-- Group A (Grupo A Cálculo frmFaturamentoGrupoA: the bank of the seeded invoices, Sicoob 756; frmFatGrupoA:
 -- the values the code writes when the row is empty).
   ('aliq.icms.st.padrao', 'Número Real', '0', '0', 'Alíquota padrão do ICMS ST.', 1),
   ('calcular.cip.pela.tarifa.consumo', 'Boolean', 'False', 'False', 'Calcula a iluminação pública pela tarifa de consumo.', 1),

@@ -376,11 +376,11 @@ Partial Public Class classAPIGerarFaturas
                     ' With FORM, frmImpFaturas must be set. If it is Nothing, the Catch runs and
                     ' lDeleteTempAll is called.
                     If Not String.IsNullOrEmpty(frmImpFaturas.strForm) Then
-                        If frmImpFaturas.strForm = "frmFatGrupoAaaa" Then
+                        If frmImpFaturas.strForm = "frmFatGrupoA" Then
                             enti.NUMNF = CInt(adblNumNf)
                             enti.MESANO = astrMesAnoRef
                             enti.ANOMES_FAT = aintAnoMes_Fat
-                            ' The existence check runs only for the frmFatGrupoAaaa form, and it
+                            ' The existence check runs only for the frmFatGrupoA form, and it
                             ' always counts the temp item table. When istrTabela is "nf" the write
                             ' goes to repoNf instead. Every other path calls Execute with no
                             ' check.
@@ -442,7 +442,7 @@ Partial Public Class classAPIGerarFaturas
                     End If
                 ElseIf (strLocalProjeto.ToUpper = "FORM") Then
                     If Not String.IsNullOrEmpty(frmImpFaturas.strForm) Then
-                        If frmImpFaturas.strForm = "frmFatGrupoAaaa" Then
+                        If frmImpFaturas.strForm = "frmFatGrupoA" Then
                             entiB.NUMNF = CInt(adblNumNf)
                             entiB.MESANO = astrMesAnoRef
                             entiB.ANOMES_FAT = aintAnoMes_Fat

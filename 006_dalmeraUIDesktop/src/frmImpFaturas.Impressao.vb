@@ -205,7 +205,7 @@ Partial Public Class frmImpFaturas
                             ' invoice, and all invoices' items accumulate in vTabela3.
                             If IsDBNull(linha2.Item("DESCR")) = False Then
                                 If String.IsNullOrEmpty(strForm) = False Then
-                                    If strForm = "frmFatGrupoAaaa" Then
+                                    If strForm = "frmFatGrupoA" Then
                                         ' The argument order must follow the column order of
                                         ' vTabela3. A null REF becomes "" here, while other
                                         ' null fields are stored as DBNull.
@@ -384,7 +384,7 @@ Partial Public Class frmImpFaturas
                         For Each linha2 As DataRow In vTabela2.Rows
                             If IsDBNull(linha2.Item("DESCR")) = False Then
                                 If String.IsNullOrEmpty(strForm) = False Then
-                                    If strForm = "frmFatGrupoAaaa" Then
+                                    If strForm = "frmFatGrupoA" Then
                                         vTabela3.Rows.Add(linha2.Item("COD"), linha2.Item("NUMNF"), linha2.Item("DESCR"), linha2.Item("VALOR_ITEM"), linha2.Item("CODITEM"), linha2.Item("TA"), IIf(IsDBNull(linha2.Item("REF")) = True, "", linha2.Item("REF")), linha2.Item("MESANO"), linha2.Item("CLASSE"), linha2.Item("ANOMES_FAT"))
                                     Else
                                         vTabela3.Rows.Add(linha2.Item("COD"), linha2.Item("NUMNF"), linha2.Item("DESCR"), linha2.Item("VALOR_ITEM"), linha2.Item("CODITEM"), linha2.Item("TA"), IIf(IsDBNull(linha2.Item("REF")) = True, "", linha2.Item("REF")), linha2.Item("MESANO"), linha2.Item("CLASSE"), linha2.Item("ANOMES_FAT"))
@@ -568,7 +568,7 @@ Partial Public Class frmImpFaturas
                         For Each linha2 As DataRow In vTabela2.Rows
                             If IsDBNull(linha2.Item("DESCR")) = False Then
                                 If String.IsNullOrEmpty(strForm) = False Then
-                                    If strForm = "frmFatGrupoAaaa" Then
+                                    If strForm = "frmFatGrupoA" Then
                                         vTabela3.Rows.Add(linha2.Item("COD"), linha2.Item("NUMNF"), linha2.Item("DESCR"), linha2.Item("VALOR_ITEM"), linha2.Item("CODITEM"), linha2.Item("TA"), IIf(IsDBNull(linha2.Item("REF")) = True, "", linha2.Item("REF")), linha2.Item("MESANO"), linha2.Item("CLASSE"), linha2.Item("ANOMES_FAT"))
                                     Else
                                         vTabela3.Rows.Add(linha2.Item("COD"), linha2.Item("NUMNF"), linha2.Item("DESCR"), linha2.Item("VALOR_ITEM"), linha2.Item("CODITEM"), linha2.Item("TA"), IIf(IsDBNull(linha2.Item("REF")) = True, "", linha2.Item("REF")), linha2.Item("MESANO"), linha2.Item("CLASSE"), linha2.Item("ANOMES_FAT"))
@@ -726,7 +726,7 @@ Partial Public Class frmImpFaturas
                         For Each linha2 As DataRow In vTabela2.Rows
                             If IsDBNull(linha2.Item("DESCR")) = False Then
                                 If String.IsNullOrEmpty(strForm) = False Then
-                                    If strForm = "frmFatGrupoAaaa" Then
+                                    If strForm = "frmFatGrupoA" Then
                                         vTabela3.Rows.Add(linha2.Item("COD"), linha2.Item("NUMNF"), linha2.Item("DESCR"), linha2.Item("VALOR_ITEM"), linha2.Item("CODITEM"), linha2.Item("TA"), IIf(IsDBNull(linha2.Item("REF")) = True, "", linha2.Item("REF")), linha2.Item("MESANO"), linha2.Item("CLASSE"), linha2.Item("ANOMES_FAT"))
                                     Else
                                         vTabela3.Rows.Add(linha2.Item("COD"), linha2.Item("NUMNF"), linha2.Item("DESCR"), linha2.Item("VALOR_ITEM"), linha2.Item("CODITEM"), linha2.Item("TA"), IIf(IsDBNull(linha2.Item("REF")) = True, "", linha2.Item("REF")), linha2.Item("MESANO"), linha2.Item("CLASSE"), linha2.Item("ANOMES_FAT"))
@@ -891,7 +891,7 @@ Partial Public Class frmImpFaturas
                         For Each linha2 As DataRow In vTabela2.Rows
                             If IsDBNull(linha2.Item("DESCR")) = False Then
                                 If String.IsNullOrEmpty(strForm) = False Then
-                                    If strForm = "frmFatGrupoAaaa" Then
+                                    If strForm = "frmFatGrupoA" Then
                                         vTabela3.Rows.Add(linha2.Item("COD"), linha2.Item("NUMNF"), linha2.Item("DESCR"), linha2.Item("VALOR_ITEM"), linha2.Item("CODITEM"), linha2.Item("TA"), IIf(IsDBNull(linha2.Item("REF")) = True, "", linha2.Item("REF")), linha2.Item("MESANO"), linha2.Item("CLASSE"), linha2.Item("ANOMES_FAT"))
                                     Else
                                         vTabela3.Rows.Add(linha2.Item("COD"), linha2.Item("NUMNF"), linha2.Item("DESCR"), linha2.Item("VALOR_ITEM"), linha2.Item("CODITEM"), linha2.Item("TA"), IIf(IsDBNull(linha2.Item("REF")) = True, "", linha2.Item("REF")), linha2.Item("MESANO"), linha2.Item("CLASSE"), linha2.Item("ANOMES_FAT"))
@@ -1049,7 +1049,7 @@ Partial Public Class frmImpFaturas
                         For Each linha2 As DataRow In vTabela2.Rows
                             If IsDBNull(linha2.Item("DESCR")) = False Then
                                 If String.IsNullOrEmpty(strForm) = False Then
-                                    If strForm = "frmFatGrupoAaaa" Then
+                                    If strForm = "frmFatGrupoA" Then
                                         vTabela3.Rows.Add(linha2.Item("COD"), linha2.Item("NUMNF"), linha2.Item("DESCR"), linha2.Item("VALOR_ITEM"), linha2.Item("CODITEM"), linha2.Item("TA"), IIf(IsDBNull(linha2.Item("REF")) = True, "", linha2.Item("REF")), linha2.Item("MESANO"), linha2.Item("CLASSE"), linha2.Item("ANOMES_FAT"))
                                     Else
                                         vTabela3.Rows.Add(linha2.Item("COD"), linha2.Item("NUMNF"), linha2.Item("DESCR"), linha2.Item("VALOR_ITEM"), linha2.Item("CODITEM"), linha2.Item("TA"), IIf(IsDBNull(linha2.Item("REF")) = True, "", linha2.Item("REF")), linha2.Item("MESANO"), linha2.Item("CLASSE"), linha2.Item("ANOMES_FAT"))
@@ -1213,7 +1213,7 @@ Partial Public Class frmImpFaturas
                         For Each linha2 As DataRow In vTabela2.Rows
                             If IsDBNull(linha2.Item("DESCR")) = False Then
                                 If String.IsNullOrEmpty(strForm) = False Then
-                                    If strForm = "frmFatGrupoAaaa" Then
+                                    If strForm = "frmFatGrupoA" Then
                                         vTabela3.Rows.Add(linha2.Item("COD"), linha2.Item("NUMNF"), linha2.Item("DESCR"), linha2.Item("VALOR_ITEM"), linha2.Item("CODITEM"), linha2.Item("TA"), IIf(IsDBNull(linha2.Item("REF")) = True, "", linha2.Item("REF")), linha2.Item("MESANO"), linha2.Item("CLASSE"), linha2.Item("ANOMES_FAT"))
                                     Else
                                         vTabela3.Rows.Add(linha2.Item("COD"), linha2.Item("NUMNF"), linha2.Item("DESCR"), linha2.Item("VALOR_ITEM"), linha2.Item("CODITEM"), linha2.Item("TA"), IIf(IsDBNull(linha2.Item("REF")) = True, "", linha2.Item("REF")), linha2.Item("MESANO"), linha2.Item("CLASSE"), linha2.Item("ANOMES_FAT"))
@@ -1374,7 +1374,7 @@ Partial Public Class frmImpFaturas
                         For Each linha2 As DataRow In vTabela2.Rows
                             If IsDBNull(linha2.Item("DESCR")) = False Then
                                 If String.IsNullOrEmpty(strForm) = False Then
-                                    If strForm = "frmFatGrupoAaaa" Then
+                                    If strForm = "frmFatGrupoA" Then
                                         vTabela3.Rows.Add(linha2.Item("COD"), linha2.Item("NUMNF"), linha2.Item("DESCR"), linha2.Item("VALOR_ITEM"), linha2.Item("CODITEM"), linha2.Item("TA"), IIf(IsDBNull(linha2.Item("REF")) = True, "", linha2.Item("REF")), linha2.Item("MESANO"), linha2.Item("CLASSE"), linha2.Item("ANOMES_FAT"))
                                     Else
                                         vTabela3.Rows.Add(linha2.Item("COD"), linha2.Item("NUMNF"), linha2.Item("DESCR"), linha2.Item("VALOR_ITEM"), linha2.Item("CODITEM"), linha2.Item("TA"), IIf(IsDBNull(linha2.Item("REF")) = True, "", linha2.Item("REF")), linha2.Item("MESANO"), linha2.Item("CLASSE"), linha2.Item("ANOMES_FAT"))
@@ -1548,7 +1548,7 @@ Partial Public Class frmImpFaturas
                         For Each linha2 As DataRow In vTabela2.Rows
                             If IsDBNull(linha2.Item("DESCR")) = False Then
                                 If String.IsNullOrEmpty(strForm) = False Then
-                                    If strForm = "frmFatGrupoAaaa" Then
+                                    If strForm = "frmFatGrupoA" Then
                                         vTabela3.Rows.Add(linha2.Item("COD"), linha2.Item("NUMNF"), linha2.Item("DESCR"), linha2.Item("VALOR_ITEM"), linha2.Item("CODITEM"), linha2.Item("TA"), IIf(IsDBNull(linha2.Item("REF")) = True, "", linha2.Item("REF")), linha2.Item("MESANO"), linha2.Item("CLASSE"), linha2.Item("ANOMES_FAT"))
                                     Else
                                         vTabela3.Rows.Add(linha2.Item("COD"), linha2.Item("NUMNF"), linha2.Item("DESCR"), linha2.Item("VALOR_ITEM"), linha2.Item("CODITEM"), linha2.Item("TA"), IIf(IsDBNull(linha2.Item("REF")) = True, "", linha2.Item("REF")), linha2.Item("MESANO"), linha2.Item("CLASSE"), linha2.Item("ANOMES_FAT"))
@@ -1706,7 +1706,7 @@ Partial Public Class frmImpFaturas
                         For Each linha2 As DataRow In vTabela2.Rows
                             If IsDBNull(linha2.Item("DESCR")) = False Then
                                 If String.IsNullOrEmpty(strForm) = False Then
-                                    If strForm = "frmFatGrupoAaaa" Then
+                                    If strForm = "frmFatGrupoA" Then
                                         vTabela3.Rows.Add(linha2.Item("COD"), linha2.Item("NUMNF"), linha2.Item("DESCR"), linha2.Item("VALOR_ITEM"), linha2.Item("CODITEM"), linha2.Item("TA"), IIf(IsDBNull(linha2.Item("REF")) = True, "", linha2.Item("REF")), linha2.Item("MESANO"), linha2.Item("CLASSE"), linha2.Item("ANOMES_FAT"))
                                     Else
                                         vTabela3.Rows.Add(linha2.Item("COD"), linha2.Item("NUMNF"), linha2.Item("DESCR"), linha2.Item("VALOR_ITEM"), linha2.Item("CODITEM"), linha2.Item("TA"), IIf(IsDBNull(linha2.Item("REF")) = True, "", linha2.Item("REF")), linha2.Item("MESANO"), linha2.Item("CLASSE"), linha2.Item("ANOMES_FAT"))
@@ -1869,7 +1869,7 @@ Partial Public Class frmImpFaturas
                         For Each linha2 As DataRow In vTabela2.Rows
                             If IsDBNull(linha2.Item("DESCR")) = False Then
                                 If String.IsNullOrEmpty(strForm) = False Then
-                                    If strForm = "frmFatGrupoAaaa" Then
+                                    If strForm = "frmFatGrupoA" Then
                                         vTabela3.Rows.Add(linha2.Item("COD"), linha2.Item("NUMNF"), linha2.Item("DESCR"), linha2.Item("VALOR_ITEM"), linha2.Item("CODITEM"), linha2.Item("TA"), IIf(IsDBNull(linha2.Item("REF")) = True, "", linha2.Item("REF")), linha2.Item("MESANO"), linha2.Item("CLASSE"), linha2.Item("ANOMES_FAT"))
                                     Else
                                         vTabela3.Rows.Add(linha2.Item("COD"), linha2.Item("NUMNF"), linha2.Item("DESCR"), linha2.Item("VALOR_ITEM"), linha2.Item("CODITEM"), linha2.Item("TA"), IIf(IsDBNull(linha2.Item("REF")) = True, "", linha2.Item("REF")), linha2.Item("MESANO"), linha2.Item("CLASSE"), linha2.Item("ANOMES_FAT"))
@@ -2026,7 +2026,7 @@ Partial Public Class frmImpFaturas
                         For Each linha2 As DataRow In vTabela2.Rows
                             If IsDBNull(linha2.Item("DESCR")) = False Then
                                 If String.IsNullOrEmpty(strForm) = False Then
-                                    If strForm = "frmFatGrupoAaaa" Then
+                                    If strForm = "frmFatGrupoA" Then
                                         vTabela3.Rows.Add(linha2.Item("COD"), linha2.Item("NUMNF"), linha2.Item("DESCR"), linha2.Item("VALOR_ITEM"), linha2.Item("CODITEM"), linha2.Item("TA"), IIf(IsDBNull(linha2.Item("REF")) = True, "", linha2.Item("REF")), linha2.Item("MESANO"), linha2.Item("CLASSE"), linha2.Item("ANOMES_FAT"))
                                     Else
                                         vTabela3.Rows.Add(linha2.Item("COD"), linha2.Item("NUMNF"), linha2.Item("DESCR"), linha2.Item("VALOR_ITEM"), linha2.Item("CODITEM"), linha2.Item("TA"), IIf(IsDBNull(linha2.Item("REF")) = True, "", linha2.Item("REF")), linha2.Item("MESANO"), linha2.Item("CLASSE"), linha2.Item("ANOMES_FAT"))

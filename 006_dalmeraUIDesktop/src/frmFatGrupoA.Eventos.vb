@@ -1,4 +1,4 @@
-Partial Public Class frmFatGrupoAaaa
+Partial Public Class frmFatGrupoA
     Inherits System.Windows.Forms.Form
 
 #Region "Metodos de Eventos"

@@ -3,7 +3,7 @@ Imports dalmera.BLL
 Imports Microsoft.VisualBasic.Compatibility
 Imports dalmera.UI.Desktop.moduleGlobal
 
-Partial Public Class frmFatGrupoAaaa
+Partial Public Class frmFatGrupoA
     Inherits System.Windows.Forms.Form
 
     Private Sub cmdCCEEEnergiaComprada_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCCEEEnergiaComprada.Click

@@ -1,6 +1,6 @@
 Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 
-Partial Public Class frmFatGrupoAaaa
+Partial Public Class frmFatGrupoA
     Inherits System.Windows.Forms.Form
 
 #Region "Legacy (generated) code"

@@ -5,7 +5,7 @@ Imports System.Drawing.Printing
 Imports MetroFramework
 Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 
-Partial Public Class frmFatGrupoAaaa
+Partial Public Class frmFatGrupoA
     Inherits System.Windows.Forms.Form
 
     ''' <summary>

@@ -1,6 +1,6 @@
 Imports dalmera.ENTIDADE
 Imports dalmera.BLL
-Partial Public Class frmFatGrupoAaaa
+Partial Public Class frmFatGrupoA
     Inherits System.Windows.Forms.Form
 
     ''' <summary>

@@ -1,7 +1,7 @@
 Imports dalmera.bll.Arquivo
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
-Partial Public Class frmFatGrupoAaaa
+Partial Public Class frmFatGrupoA
     Inherits System.Windows.Forms.Form
 
 #Region "Windows Form Designer generated code "

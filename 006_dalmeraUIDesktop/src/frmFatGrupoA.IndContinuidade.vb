@@ -17,7 +17,7 @@ Imports MimeKit
 Imports dalmera.ENTIDADE
 Imports dalmera.BLL.Repositorio
 
-Partial Public Class frmFatGrupoAaaa
+Partial Public Class frmFatGrupoA
     Inherits System.Windows.Forms.Form
 
     ' Auxiliar - Valor de ICMS - Proporcionalidade de fornecimento

@@ -1,7 +1,7 @@
 Imports VB = Microsoft.VisualBasic
 Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 
-Partial Public Class frmFatGrupoAaaa
+Partial Public Class frmFatGrupoA
     Inherits System.Windows.Forms.Form
 
     Private Sub Grava_Leitura(Optional ByVal ablnRegrava As Boolean = False)

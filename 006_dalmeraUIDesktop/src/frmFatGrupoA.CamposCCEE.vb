@@ -7,7 +7,7 @@ Imports dalmera.BLL
 Imports dalmera.Util
 Imports dalmera.Facade
 
-Partial Public Class frmFatGrupoAaaa
+Partial Public Class frmFatGrupoA
     Inherits System.Windows.Forms.Form
 
     ''' <summary>

@@ -3,7 +3,7 @@ Imports dalmera.ENTIDADE
 Imports dalmera.BLL.Repositorio
 Imports dalmera.SuiteClient
 Imports CrystalDecisions.CrystalReports.Engine
-Partial Public Class frmFatGrupoAaaa
+Partial Public Class frmFatGrupoA
     Inherits System.Windows.Forms.Form
 #Region "Classe Convenciona"
 

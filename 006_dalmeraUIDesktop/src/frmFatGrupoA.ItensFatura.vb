@@ -6,7 +6,7 @@ Imports PdfSharp.Fonts
 Imports dalmera.UI.Desktop.Padrao_industrial.util.fileUtil
 Imports System.Security.Cryptography
 
-Partial Public Class frmFatGrupoAaaa
+Partial Public Class frmFatGrupoA
     Inherits System.Windows.Forms.Form
 
     '--- dados de tarifa convencional ----------------

@@ -5,7 +5,7 @@ Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.Shared
 Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 
-Partial Public Class frmFatGrupoAaaa
+Partial Public Class frmFatGrupoA
     Inherits Form
 
     '---------------------------------------------------------------------------------------

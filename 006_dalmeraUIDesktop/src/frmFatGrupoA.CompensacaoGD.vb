@@ -1,7 +1,7 @@
 Imports dalmera.UI.Util
 Imports dalmera.ENTIDADE
 Imports dalmera.BLL
-Partial Public Class frmFatGrupoAaaa
+Partial Public Class frmFatGrupoA
     Inherits System.Windows.Forms.Form
 
     '****************************************************

@@ -1,4 +1,4 @@
-Partial Class frmFatGrupoAaaa
+Partial Class frmFatGrupoA
     Inherits System.Windows.Forms.Form
 
     'Descartar substituições de formulário para limpar a lista de componentes.

@@ -7,7 +7,7 @@ Imports System.Data.SqlClient
 Imports System.Data.OleDb
 
 
-Partial Public Class frmFatGrupoAaaa
+Partial Public Class frmFatGrupoA
     Inherits System.Windows.Forms.Form
 
 #Region "Procedimentos e Funções"

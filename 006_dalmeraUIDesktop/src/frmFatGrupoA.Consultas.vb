@@ -3,7 +3,7 @@ Imports dalmera.ENTIDADE
 Imports dalmera.Util
 Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 
-Partial Public Class frmFatGrupoAaaa
+Partial Public Class frmFatGrupoA
     Inherits System.Windows.Forms.Form
 
 #Region "declarações"

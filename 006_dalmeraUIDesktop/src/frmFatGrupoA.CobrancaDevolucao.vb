@@ -3,7 +3,7 @@ Imports Microsoft.VisualBasic.Compatibility
 Imports dalmera.ENTIDADE
 Imports dalmera.BLL.Repositorio
 
-Partial Public Class frmFatGrupoAaaa
+Partial Public Class frmFatGrupoA
     Inherits System.Windows.Forms.Form
 
 #Region "Rotinas internas"

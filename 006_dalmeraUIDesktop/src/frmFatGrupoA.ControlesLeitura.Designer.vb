@@ -1,4 +1,4 @@
-Partial Class frmFatGrupoAaaa
+Partial Class frmFatGrupoA
     Inherits System.Windows.Forms.Form
 
     Public WithEvents txtReverso_Residuo_fp As TextBox

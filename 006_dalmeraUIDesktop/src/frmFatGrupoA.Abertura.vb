@@ -3,7 +3,7 @@ Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Imports Microsoft.VisualBasic.Compatibility
 
-Partial Public Class frmFatGrupoAaaa
+Partial Public Class frmFatGrupoA
 	Inherits System.Windows.Forms.Form
 
 #Region "Variáveis"

@@ -1,4 +1,4 @@
-Partial Class frmFatGrupoAaaa
+Partial Class frmFatGrupoA
     Inherits System.Windows.Forms.Form
 
     'OBSERVAÇĂO: o procedimento a seguir é exigido pelo Windows Form Designer
@@ -7,7 +7,7 @@ Partial Class frmFatGrupoAaaa
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmFatGrupoAaaa))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmFatGrupoA))
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me._fmeAux_11 = New System.Windows.Forms.GroupBox()
         Me.txtFmKwhP = New System.Windows.Forms.TextBox()
@@ -2531,7 +2531,7 @@ Partial Class frmFatGrupoAaaa
         Me.lblStatus.TabIndex = 6
         Me.lblStatus.TextAlign = System.Drawing.ContentAlignment.TopCenter
         '
-        'frmFatGrupoAaaa
+        'frmFatGrupoA
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 17.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -2562,7 +2562,7 @@ Partial Class frmFatGrupoAaaa
         Me.MaximizeBox = False
         Me.MaximumSize = New System.Drawing.Size(982, 680)
         Me.MinimumSize = New System.Drawing.Size(982, 662)
-        Me.Name = "frmFatGrupoAaaa"
+        Me.Name = "frmFatGrupoA"
         Me.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen

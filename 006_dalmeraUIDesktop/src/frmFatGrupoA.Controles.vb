@@ -21,7 +21,7 @@ Imports GemBox.Spreadsheet
 Imports Microsoft.VisualBasic.Compatibility
 Imports System.Runtime.Remoting
 
-Partial Public Class frmFatGrupoAaaa
+Partial Public Class frmFatGrupoA
    Inherits System.Windows.Forms.Form
    ''' <summary>
    ''' Every field is Public and WithEvents, so handlers can attach through Handles clauses and

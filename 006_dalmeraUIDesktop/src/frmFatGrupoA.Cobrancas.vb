@@ -10,7 +10,7 @@ Imports System.Data.SqlClient
 Imports dalmera.BLL.DalmeRa_DBDataSetTableAdapters
 Imports Microsoft.VisualBasic.Compatibility.VB6
 
-Partial Public Class frmFatGrupoAaaa
+Partial Public Class frmFatGrupoA
     Inherits System.Windows.Forms.Form
 
     ' Procura as demandas em nota ja processada

@@ -4,7 +4,7 @@ Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 
 Imports SC = dalmera.SuiteClient
 
-Partial Public Class frmFatGrupoAaaa
+Partial Public Class frmFatGrupoA
     Inherits System.Windows.Forms.Form
 
 

@@ -4,7 +4,7 @@ Imports dalmera.Domain
 Imports dalmera.BLL.Faturamento
 Imports System.Windows.Forms
 Imports Microsoft.VisualBasic.Compatibility
-Partial Public Class frmFatGrupoAaaa
+Partial Public Class frmFatGrupoA
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
