@@ -236,14 +236,14 @@ Namespace Repositorio
         Public Function Select_9(obj As entidadeNf) As List(Of entidadeNf)
             Return Consultar(Of entidadeNf)("SELECT * FROM `nf` WHERE `zona` = @ZONA AND `livro` = @LIVRO AND `conta` = @CONTA AND `unid_id` = @UNID_ID" &
                                             " AND `cons_id` = @CONS_ID AND IFNULL(`flgst`, '') <> 'C' AND `anomes_fat` < @ANOMES_FAT" &
-                                            " ORDER BY `mesano_ref` DESC LIMIT " & CInt(If(obj.MESANO_REF, 12)),
+                                            " ORDER BY `mesano_ref` DESC LIMIT " & If(obj.MESANO_REF, 12),
                                             New With {obj.ZONA, obj.LIVRO, obj.CONTA, obj.UNID_ID, obj.CONS_ID, obj.ANOMES_FAT})
         End Function
 
         ''' <summary>The unit's last MESANO_REF invoices of the group not in FLGST; ITENSSERV comes back as the value of the item code given in it.</summary>
         Public Function Select_10(obj As entidadeNf) As List(Of entidadeNf)
             Dim lista = Consultar(Of entidadeNf)("SELECT * FROM `nf` WHERE `grupo` = @GRUPO AND `unid_id` = @UNID_ID AND IFNULL(`flgst`, '') <> @FLGST" &
-                                                 " ORDER BY `mesano_ref` DESC LIMIT " & CInt(If(obj.MESANO_REF, 3)), New With {obj.GRUPO, obj.UNID_ID, obj.FLGST})
+                                                 " ORDER BY `mesano_ref` DESC LIMIT " & If(obj.MESANO_REF, 3), New With {obj.GRUPO, obj.UNID_ID, obj.FLGST})
             For Each nf In lista
                 nf.ITENSSERV = ValorItem(nf.ITENSSERV, obj.ITENSSERV)
             Next
