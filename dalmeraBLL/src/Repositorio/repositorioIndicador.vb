@@ -15,7 +15,7 @@ Namespace Repositorio
         Public Function [Select](obj As entidadeIndicador) As List(Of entidadeIndicador)
             Return Consultar(Of entidadeIndicador)("SELECT * FROM `indicador` WHERE `zona` = @ZONA AND `livro` = @LIVRO AND `conta` = @CONTA AND `tipo` = @TIPO " &
                                                    "AND CAST(`mesano` AS UNSIGNED) BETWEEN CAST(@MESANOREF AS UNSIGNED) AND CAST(@MESANO AS UNSIGNED) ORDER BY `mesano`",
-                                                   New With {obj.ZONA, obj.LIVRO, obj.CONTA, obj.TIPO, .MESANOREF = CStr(obj.MESANOREF), .MESANO = CStr(obj.MESANO)})
+                                                   New With {obj.ZONA, obj.LIVRO, obj.CONTA, obj.TIPO, obj.MESANOREF, obj.MESANO})
         End Function
 
         ''' <summary>The indicators of the group and region of the month MESANO for the reference MESANOREF (the fields set).</summary>
