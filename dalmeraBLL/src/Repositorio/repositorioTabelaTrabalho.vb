@@ -21,9 +21,9 @@ Namespace Repositorio
             Return ConsultarTabela(Texto(obj), Nothing, 0)
         End Function
 
-        ''' <summary>Creates the table named in TABLE with the columns given: those in texto as text, the others as numbers.</summary>
-        Protected Shared Sub Criar(obj As T, colunas As String(), Optional texto As String() = Nothing)
-            Dim ehTexto = Function(c As String) texto IsNot Nothing AndAlso texto.Contains(c, StringComparer.OrdinalIgnoreCase)
+        ''' <summary>Creates the table named in TABLE with the columns given: those in colunasTexto as text, the others as numbers.</summary>
+        Protected Shared Sub Criar(obj As T, colunas As String(), Optional colunasTexto As String() = Nothing)
+            Dim ehTexto = Function(c As String) colunasTexto IsNot Nothing AndAlso colunasTexto.Contains(c, StringComparer.OrdinalIgnoreCase)
             Executar("CREATE TABLE `" & CStr(CallByName(obj, "TABLE", CallType.Get)) & "` (`id_linha` INT NOT NULL AUTO_INCREMENT, " &
                      String.Join(", ", colunas.Select(Function(c) "`" & c & "` " & If(ehTexto(c), "VARCHAR(255) NULL", "DECIMAL(18,4) NULL"))) &
                      ", PRIMARY KEY (`id_linha`)) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4")
