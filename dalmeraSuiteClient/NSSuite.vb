@@ -47,7 +47,7 @@ Public Class NSSuite
 
                 Dim proc As New XElement(NS + "nf3eProc", New XAttribute("versao", "1.00"), nf3e, prot)
                 ret.xml = proc.ToString(SaveOptions.DisableFormatting)
-                If Convert.ToString(tpDown).ToUpper().Contains("X") Then
+                If tpDown.ToUpper().Contains("X") Then
                     Salvar(caminho, ret.chNF3e & "-procNF3e.xml", ret.xml)
                 End If
             End If
@@ -134,7 +134,7 @@ Public Class NSSuite
         End If
 
         Dim xml As String = procEvento.ToString(SaveOptions.DisableFormatting)
-        If Convert.ToString(req.tpDown).ToUpper().Contains("X") Then
+        If req.tpDown.ToUpper().Contains("X") Then
             arquivo = Salvar(caminho, tpEvento & req.chNF3e & CInt(req.nSeqEvento).ToString("00") & "-procEventoNF3e.xml", xml)
         End If
         Return xml
@@ -162,7 +162,7 @@ Public Class NSSuite
     End Function
 
     Private Shared Function SoDigitos(texto As String) As String
-        Return New String(Convert.ToString(texto).Where(AddressOf Char.IsDigit).ToArray())
+        Return New String(texto.Where(AddressOf Char.IsDigit).ToArray())
     End Function
 
 End Class
