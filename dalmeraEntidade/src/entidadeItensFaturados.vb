@@ -49,7 +49,7 @@ Public Class entidadeItensFaturados
 
     ''' <summary>The toll items of compensated energy, by their description ("ENERGIA COMPENSADA ... (PEDAGIO)", and its subsidy).</summary>
     Private Shared Function TipoGd(descricao As String) As tipoItemGd
-        Dim texto = Convert.ToString(descricao).ToUpperInvariant()
+        Dim texto = descricao.ToUpperInvariant()
         If Not (texto.Contains("ENERGIA COMPENSADA") AndAlso texto.Contains("(PEDAGIO)")) Then Return tipoItemGd.GD_NENHUM
         If texto.StartsWith("SUBVEN") Then Return tipoItemGd.GD_SUBVENCAO_ENERGIA_COMPENSADA_PEDAGIO
         Return tipoItemGd.GD_ENERGIA_COMPENSADA_PEDAGIO
