@@ -24,7 +24,7 @@ Namespace Repositorio
         ''' <summary>Creates the table named in TABLE with the columns given: those in colunasTexto as text, the others as numbers.</summary>
         Protected Shared Sub Criar(obj As T, colunas As String(), Optional colunasTexto As String() = Nothing)
             Dim ehTexto = Function(c As String) colunasTexto IsNot Nothing AndAlso colunasTexto.Contains(c, StringComparer.OrdinalIgnoreCase)
-            Executar("CREATE TABLE `" & CStr(CallByName(obj, "TABLE", CallType.Get)) & "` (`id_linha` INT NOT NULL AUTO_INCREMENT, " &
+            Executar("CREATE TABLE `" & Texto(obj) & "` (`id_linha` INT NOT NULL AUTO_INCREMENT, " &
                      String.Join(", ", colunas.Select(Function(c) "`" & c & "` " & If(ehTexto(c), "VARCHAR(255) NULL", "DECIMAL(18,4) NULL"))) &
                      ", PRIMARY KEY (`id_linha`)) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4")
         End Sub
