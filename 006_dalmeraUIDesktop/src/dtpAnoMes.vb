@@ -7,7 +7,7 @@ Public Class dtpAnoMes
 
     Public WithEvents MaskedTextBox1 As System.Windows.Forms.MaskedTextBox
     Public WithEvents NumericUpDown1 As System.Windows.Forms.NumericUpDown
-    Private passo As Decimal
+    Private valorAnterior As Decimal
 
     Public Sub New()
         MaskedTextBox1 = New System.Windows.Forms.MaskedTextBox With {.Name = "MaskedTextBox1", .Mask = "00/0000",
@@ -41,9 +41,9 @@ Public Class dtpAnoMes
     Private Sub NumericUpDown1_ValueChanged(sender As Object, e As EventArgs) Handles NumericUpDown1.ValueChanged
         Dim mes As Date
         If Date.TryParseExact(MaskedTextBox1.Text, "MM/yyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, mes) Then
-            MaskedTextBox1.Text = mes.AddMonths(CInt(NumericUpDown1.Value - passo)).ToString("MM/yyyy")
+            MaskedTextBox1.Text = mes.AddMonths(CInt(NumericUpDown1.Value - valorAnterior)).ToString("MM/yyyy")
         End If
-        passo = NumericUpDown1.Value
+        valorAnterior = NumericUpDown1.Value
     End Sub
 
 End Class
