@@ -3,7 +3,7 @@ Imports dalmera.BLL.Repositorio
 Partial Public Class frmExportaNF3E
     Inherits System.Windows.Forms.Form
 
-    ' No piece called InitializeComponent, so the screen opened empty.
+    ' Builds the screen's controls (InitializeComponent, in the designer piece).
     Public Sub New()
         InitializeComponent()
     End Sub
