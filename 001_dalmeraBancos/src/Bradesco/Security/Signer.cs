@@ -21,8 +21,7 @@ namespace dalmera.Bancos.Bradesco.Security
 
             using (RSA rsa = certificate.GetRSAPrivateKey())
             {
-                byte[] assinatura = rsa.SignData(Encoding.UTF8.GetBytes(texto), HashAlgorithmName.SHA256, RSASignaturePadding.Pkcs1);
-                return Convert.ToBase64String(assinatura);
+                return Convert.ToBase64String(rsa.SignData(Encoding.UTF8.GetBytes(texto), HashAlgorithmName.SHA256, RSASignaturePadding.Pkcs1));
             }
         }
     }
