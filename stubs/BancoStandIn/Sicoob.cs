@@ -56,8 +56,7 @@ namespace BancoStandIn
                 };
                 boleto.Codificar("756", local + "/sicoob/pix/qr/");
                 boletosSicoob[boleto.NossoNumero] = boleto;
-                JObject resultado = BoletoSicoobJson(boleto, corpo);
-                return new Resposta(200, new JObject { ["resultado"] = resultado });
+                return new Resposta(200, new JObject { ["resultado"] = BoletoSicoobJson(boleto, corpo) });
             }
             if (rota == cobranca && p.Metodo == "GET")
             {
