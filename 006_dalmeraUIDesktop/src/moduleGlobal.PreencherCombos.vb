@@ -268,14 +268,8 @@ Partial Public Module moduleGlobal
             ' SelectedItem sees "NÃO LIGADO", not "Não Ligado".
             Tipo = UCase(GetConfig("tipo.situacao", Nothing, Nothing, ""))
             If Tipo <> String.Empty Then
-                ' A value ending in ';' yields a trailing empty string, which is skipped here.
-                Dim tarray As String() = Tipo.Split(CType(";", Char))
-                vLista.Items.Add("Selecione")
-                For Each itemp As String In tarray
-                    If itemp <> "" Then
-                        vLista.Items.Add(itemp)
-                    End If
-                Next
+                ' A value ending in ';' yields a trailing empty string, which is skipped.
+                PreencherItensConfig(vLista, Tipo)
                 contador += 1
             Else
                 SetConfig("tipo.situacao", "String", "Ligado;Desligado;Inativado;Cortado;Não Ligado;",
@@ -406,15 +400,9 @@ Partial Public Module moduleGlobal
             Dim Tipo As String
             Tipo = UCase(GetConfig("datas.vencimento", Nothing, Nothing, ""))
             If Tipo <> String.Empty Then
-                Dim tarray As String() = Tipo.Split(CType(";", Char))
-                vLista.Items.Add("Selecione")
-                For Each itemp As String In tarray
-                    ' As in most of the other setting lists, empty pieces are skipped, so a
-                    ' trailing ';' adds no blank entry.
-                    If itemp <> "" Then
-                        vLista.Items.Add(itemp)
-                    End If
-                Next
+                ' As in most of the other setting lists, empty pieces are skipped, so a
+                ' trailing ';' adds no blank entry.
+                PreencherItensConfig(vLista, Tipo)
                 contador += 1
             Else
                 SetConfig("datas.vencimento", "String", "7;12;14;20;25;30;", "7;12;14;20;25;30;", " ", 0)
@@ -436,13 +424,7 @@ Partial Public Module moduleGlobal
             Tipo = UCase(GetConfig("tensao.fornec", Nothing, Nothing, ""))
             If Tipo <> String.Empty Then
                 ' The stored value ends in ';'; the empty last piece is skipped.
-                Dim tarray As String() = Tipo.Split(CType(";", Char))
-                vLista.Items.Add("Selecione")
-                For Each itemp As String In tarray
-                    If itemp <> "" Then
-                        vLista.Items.Add(itemp)
-                    End If
-                Next
+                PreencherItensConfig(vLista, Tipo)
                 contador += 1
             Else
                 SetConfig("tensao.fornec", "String", "127;220;380;11.400;12.600;13.200;13.800;34.500;69.000;88.000;138.000;",
@@ -509,6 +491,7 @@ Partial Public Module moduleGlobal
         Catch ex As Exception
         End Try
     End Sub
+    ''' <summary>"Selecione", then each non-empty piece of the ';'-separated list Tipo.</summary>
     Private Sub PreencherItensConfig(vLista As ComboBox, Tipo As String)
         vLista.Items.Add("Selecione")
         For Each itemp As String In Tipo.Split(CType(";", Char))
