@@ -331,12 +331,7 @@ Partial Public Module moduleGlobal
 
     Private Function LerParaMemoria(ByVal pStream As Stream) As MemoryStream
         Dim mMemoria As New MemoryStream
-        Dim mParte(8191) As Byte
-        Dim mLidos As Integer = pStream.Read(mParte, 0, mParte.Length)
-        While mLidos > 0
-            mMemoria.Write(mParte, 0, mLidos)
-            mLidos = pStream.Read(mParte, 0, mParte.Length)
-        End While
+        pStream.CopyTo(mMemoria)
         mMemoria.Position = 0
         Return mMemoria
     End Function
