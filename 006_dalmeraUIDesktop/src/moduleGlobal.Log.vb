@@ -12,8 +12,6 @@ Partial Public Module moduleGlobal
 
     Public Sub SetLogLeimensal(ByVal obj_Old_Leitmensal As dalmera.ENTIDADE.entidadeLeitmensal, ByVal obj_New_Leitmensal As dalmera.ENTIDADE.entidadeLeitmensal)
         Dim SQL_Query_Name As String = ""
-        Dim objEntidadeAtualizaBancoDados As New entidadeAtualizaBancoDados
-        Dim objRepositorioAtualizaBancoDados As New repositorioAtualizaBancoDados
         Dim strListaCampos As Object = ""
 
         strListaCampos = strListaCampos + "VERIFICADO, MEDIA_CRITICA, MEDIDOR, LEIT_ANT, LEIT_ATUAL, MEDKVARH, KVARH, KVARHATUAL, OCORRENC, RESIDUO, "
@@ -42,113 +40,163 @@ Partial Public Module moduleGlobal
                     SQL_Query_Name += " INSERT INTO `log_leitmensal` " & vbNewLine
                     SQL_Query_Name += " SET " & vbNewLine
 
-                    SQL_Query_Name += " `zona` = '" & obj_New_Leitmensal.ZONA & "', " & vbNewLine
-                    SQL_Query_Name += " `livro` = '" & obj_New_Leitmensal.LIVRO & "', " & vbNewLine
-                    SQL_Query_Name += " `conta` = '" & obj_New_Leitmensal.CONTA & "', " & vbNewLine
-                    SQL_Query_Name += " `rota` = '" & obj_New_Leitmensal.ROTA & "', " & vbNewLine
-                    SQL_Query_Name += " `seq` = '" & obj_New_Leitmensal.SEQ & "', " & vbNewLine
-                    SQL_Query_Name += " `unid_id` = '" & obj_New_Leitmensal.UNID_ID & "', " & vbNewLine
-                    SQL_Query_Name += " `cons_id` = '" & obj_New_Leitmensal.CONS_ID & "', " & vbNewLine
-                    SQL_Query_Name += " `ano_mes` = '" & GetConfig("mes.ano.faturamento", Nothing, Nothing, "") & "', " & vbNewLine
+                    SQL_Query_Name += " `zona` = @zona, " & vbNewLine
+                    SQL_Query_Name += " `livro` = @livro, " & vbNewLine
+                    SQL_Query_Name += " `conta` = @conta, " & vbNewLine
+                    SQL_Query_Name += " `rota` = @rota, " & vbNewLine
+                    SQL_Query_Name += " `seq` = @seq, " & vbNewLine
+                    SQL_Query_Name += " `unid_id` = @unid_id, " & vbNewLine
+                    SQL_Query_Name += " `cons_id` = @cons_id, " & vbNewLine
+                    SQL_Query_Name += " `ano_mes` = @ano_mes, " & vbNewLine
 
-                    SQL_Query_Name += " `usuario_alteracao` = '" & vUsuario.LOGIN & "', " & vbNewLine
+                    SQL_Query_Name += " `usuario_alteracao` = @usuario_alteracao, " & vbNewLine
                     SQL_Query_Name += " `data_alteracao` = NOW(), " & vbNewLine
 
                     SQL_Query_Name += " `verificado_antigo`                  = b'" & If(obj_Old_Leitmensal.VERIFICADO, 1, 0) & "', " & vbNewLine
                     SQL_Query_Name += " `verificado_novo`                    = b'" & If(obj_New_Leitmensal.VERIFICADO, 1, 0) & "', " & vbNewLine
                     SQL_Query_Name += " `media_critica_antigo`               = b'" & If(obj_Old_Leitmensal.MEDIA_CRITICA, 1, 0) & "', " & vbNewLine
                     SQL_Query_Name += " `media_critica_novo`                 = b'" & If(obj_New_Leitmensal.MEDIA_CRITICA, 1, 0) & "', " & vbNewLine
-                    SQL_Query_Name += " `medidor_antigo`                     = '" & obj_Old_Leitmensal.MEDIDOR & "', " & vbNewLine
-                    SQL_Query_Name += " `medidor_novo`                       = '" & obj_New_Leitmensal.MEDIDOR & "', " & vbNewLine
-                    SQL_Query_Name += " `leit_ant_antigo`                    = '" & obj_Old_Leitmensal.LEIT_ANT & "', " & vbNewLine
-                    SQL_Query_Name += " `leit_ant_novo`                      = '" & obj_New_Leitmensal.LEIT_ANT & "', " & vbNewLine
-                    SQL_Query_Name += " `leit_atual_antigo`                  = '" & obj_Old_Leitmensal.LEIT_ATUAL & "', " & vbNewLine
-                    SQL_Query_Name += " `leit_atual_novo`                    = '" & obj_New_Leitmensal.LEIT_ATUAL & "', " & vbNewLine
-                    SQL_Query_Name += " `medkvarh_antigo`                    = '" & obj_Old_Leitmensal.MEDKVARH & "', " & vbNewLine
-                    SQL_Query_Name += " `medkvarh_novo`                      = '" & obj_New_Leitmensal.MEDKVARH & "', " & vbNewLine
-                    SQL_Query_Name += " `kvarh_antigo`                       = '" & obj_Old_Leitmensal.KVARH & "', " & vbNewLine
-                    SQL_Query_Name += " `kvarh_novo`                         = '" & obj_New_Leitmensal.KVARH & "', " & vbNewLine
-                    SQL_Query_Name += " `kvarhatual_antigo`                  = '" & obj_Old_Leitmensal.KVARHATUAL & "', " & vbNewLine
-                    SQL_Query_Name += " `kvarhatual_novo`                    = '" & obj_New_Leitmensal.KVARHATUAL & "', " & vbNewLine
-                    SQL_Query_Name += " `ocorrenc_antigo`                    = '" & obj_Old_Leitmensal.OCORRENC & "', " & vbNewLine
-                    SQL_Query_Name += " `ocorrenc_novo`                      = '" & obj_New_Leitmensal.OCORRENC & "', " & vbNewLine
-                    SQL_Query_Name += " `residuo_antigo`                     = '" & obj_Old_Leitmensal.RESIDUO & "', " & vbNewLine
-                    SQL_Query_Name += " `residuo_novo`                       = '" & obj_New_Leitmensal.RESIDUO & "', " & vbNewLine
-                    SQL_Query_Name += " `dt_leit_antigo`                     = '" & Format(obj_Old_Leitmensal.DT_LEIT, "yyyy-MM-dd") & "', " & vbNewLine
-                    SQL_Query_Name += " `dt_leit_novo`                       = '" & Format(obj_New_Leitmensal.DT_LEIT, "yyyy-MM-dd") & "', " & vbNewLine
-                    SQL_Query_Name += " `dt_leitant_antigo`                  = '" & Format(obj_Old_Leitmensal.DT_LEITANT, "yyyy-MM-dd") & "', " & vbNewLine
-                    SQL_Query_Name += " `dt_leitant_novo`                    = '" & Format(obj_New_Leitmensal.DT_LEITANT, "yyyy-MM-dd") & "', " & vbNewLine
-                    SQL_Query_Name += " `leit_reverso_ant_antigo`            = '" & obj_Old_Leitmensal.LEIT_REVERSO_ANT & "', " & vbNewLine
-                    SQL_Query_Name += " `leit_reverso_ant_novo`              = '" & obj_New_Leitmensal.LEIT_REVERSO_ANT & "', " & vbNewLine
-                    SQL_Query_Name += " `leit_reverso_atual_antigo`          = '" & obj_Old_Leitmensal.LEIT_REVERSO_ATUAL & "', " & vbNewLine
-                    SQL_Query_Name += " `leit_reverso_atual_novo`            = '" & obj_New_Leitmensal.LEIT_REVERSO_ATUAL & "', " & vbNewLine
-                    SQL_Query_Name += " `kwh_reverso_antigo`                 = '" & obj_Old_Leitmensal.KWH_REVERSO & " ', " & vbNewLine
-                    SQL_Query_Name += " `kwh_reverso_novo`                   = '" & obj_New_Leitmensal.KWH_REVERSO & " ', " & vbNewLine
-                    SQL_Query_Name += " `kwh_reverso_res_antigo`             = '" & obj_Old_Leitmensal.KWH_REVERSO_RES & "', " & vbNewLine
-                    SQL_Query_Name += " `kwh_reverso_res_novo`               = '" & obj_New_Leitmensal.KWH_REVERSO_RES & "', " & vbNewLine
-                    SQL_Query_Name += " `leit_irrigante_ant_antigo`          = '" & obj_Old_Leitmensal.LEIT_IRRIGANTE_ANT & "', " & vbNewLine
-                    SQL_Query_Name += " `leit_irrigante_ant_novo`            = '" & obj_New_Leitmensal.LEIT_IRRIGANTE_ANT & "', " & vbNewLine
-                    SQL_Query_Name += " `leit_irrigante_atual_antigo`        = '" & obj_Old_Leitmensal.LEIT_IRRIGANTE_ATUAL & "', " & vbNewLine
-                    SQL_Query_Name += " `leit_irrigante_atual_novo`          = '" & obj_New_Leitmensal.LEIT_IRRIGANTE_ATUAL & "', " & vbNewLine
-                    SQL_Query_Name += " `kwh_irrigante_antigo`               = '" & obj_Old_Leitmensal.KWH_IRRIGANTE & "', " & vbNewLine
-                    SQL_Query_Name += " `kwh_irrigante_novo`                 = '" & obj_New_Leitmensal.KWH_IRRIGANTE & "', " & vbNewLine
-                    SQL_Query_Name += " `kwh_irrigante_res_antigo`           = '" & obj_Old_Leitmensal.KWH_IRRIGANTE_RES & "', " & vbNewLine
-                    SQL_Query_Name += " `kwh_irrigante_res_novo`             = '" & obj_New_Leitmensal.KWH_IRRIGANTE_RES & "', " & vbNewLine
-                    SQL_Query_Name += " `leitura_ant_ponta_antigo`           = '" & obj_Old_Leitmensal.LEITURA_ANT_PONTA & " ', " & vbNewLine
-                    SQL_Query_Name += " `leitura_ant_ponta_novo`             = '" & obj_New_Leitmensal.LEITURA_ANT_PONTA & " ', " & vbNewLine
-                    SQL_Query_Name += " `leitura_atual_ponta_antigo`         = '" & obj_Old_Leitmensal.LEITURA_ATUAL_PONTA & "', " & vbNewLine
-                    SQL_Query_Name += " `leitura_atual_ponta_novo`           = '" & obj_New_Leitmensal.LEITURA_ATUAL_PONTA & " ', " & vbNewLine
-                    SQL_Query_Name += " `leitura_ant_intermediario_antigo`   = '" & obj_Old_Leitmensal.LEITURA_ANT_INTERMEDIARIO & "', " & vbNewLine
-                    SQL_Query_Name += " `leitura_ant_intermediario_novo`     = '" & obj_New_Leitmensal.LEITURA_ANT_INTERMEDIARIO & "', " & vbNewLine
-                    SQL_Query_Name += " `leitura_atual_intermediario_antigo` = '" & obj_Old_Leitmensal.LEITURA_ATUAL_INTERMEDIARIO & "', " & vbNewLine
-                    SQL_Query_Name += " `leitura_atual_intermediario_novo`   = '" & obj_New_Leitmensal.LEITURA_ATUAL_INTERMEDIARIO & "', " & vbNewLine
-                    SQL_Query_Name += " `leitura_ant_fora_ponta_antigo`      = '" & obj_Old_Leitmensal.LEITURA_ANT_FORA_PONTA & "', " & vbNewLine
-                    SQL_Query_Name += " `leitura_ant_fora_ponta_novo`        = '" & obj_New_Leitmensal.LEITURA_ANT_FORA_PONTA & " ', " & vbNewLine
-                    SQL_Query_Name += " `leitura_atual_fora_ponta_antigo`    = '" & obj_Old_Leitmensal.LEITURA_ATUAL_FORA_PONTA & "', " & vbNewLine
-                    SQL_Query_Name += " `leitura_atual_fora_ponta_novo`      = '" & obj_New_Leitmensal.LEITURA_ATUAL_FORA_PONTA & "', " & vbNewLine
-                    SQL_Query_Name += " `kwh_ponta_antigo`                   = '" & obj_Old_Leitmensal.KWH_PONTA & " ', " & vbNewLine
-                    SQL_Query_Name += " `kwh_ponta_novo`                     = '" & obj_New_Leitmensal.KWH_PONTA & " ', " & vbNewLine
-                    SQL_Query_Name += " `kwh_intermediario_antigo`           = '" & obj_Old_Leitmensal.KWH_INTERMEDIARIO & "', " & vbNewLine
-                    SQL_Query_Name += " `kwh_intermediario_novo`             = '" & obj_New_Leitmensal.KWH_INTERMEDIARIO & " ', " & vbNewLine
-                    SQL_Query_Name += " `kwh_fora_ponta_antigo`              = '" & obj_Old_Leitmensal.KWH_FORA_PONTA & " ', " & vbNewLine
-                    SQL_Query_Name += " `kwh_fora_ponta_novo`                = '" & obj_New_Leitmensal.KWH_FORA_PONTA & " ', " & vbNewLine
-                    SQL_Query_Name += " `residuo_ponta_antigo`               = '" & obj_Old_Leitmensal.RESIDUO_PONTA & " ', " & vbNewLine
-                    SQL_Query_Name += " `residuo_ponta_novo`                 = '" & obj_New_Leitmensal.RESIDUO_PONTA & " ', " & vbNewLine
-                    SQL_Query_Name += " `residuo_intermediario_antigo`       = '" & obj_Old_Leitmensal.RESIDUO_INTERMEDIARIO & "', " & vbNewLine
-                    SQL_Query_Name += " `residuo_intermediario_novo`         = '" & obj_New_Leitmensal.RESIDUO_INTERMEDIARIO & "', " & vbNewLine
-                    SQL_Query_Name += " `residuo_fora_ponta_antigo`          = '" & obj_Old_Leitmensal.RESIDUO_FORA_PONTA & "', " & vbNewLine
-                    SQL_Query_Name += " `residuo_fora_ponta_novo`            = '" & obj_New_Leitmensal.RESIDUO_FORA_PONTA & "', " & vbNewLine
-                    SQL_Query_Name += " `media_antigo`                       = '" & obj_Old_Leitmensal.MEDIA & "', " & vbNewLine
-                    SQL_Query_Name += " `media_novo`                         = '" & obj_New_Leitmensal.MEDIA & "', " & vbNewLine
-                    SQL_Query_Name += " `int_micro_geracao_antigo`           = '" & obj_Old_Leitmensal.INT_MICRO_GERACAO & "', " & vbNewLine
-                    SQL_Query_Name += " `int_micro_geracao_novo`             = '" & obj_New_Leitmensal.INT_MICRO_GERACAO & "', " & vbNewLine
-                    SQL_Query_Name += " `leit_anterior_reverso_ponta_antigo` = '" & obj_Old_Leitmensal.LEIT_ANTERIOR_REVERSO_PONTA & "', " & vbNewLine
-                    SQL_Query_Name += " `leit_anterior_reverso_ponta_novo`   = '" & obj_New_Leitmensal.LEIT_ANTERIOR_REVERSO_PONTA & "', " & vbNewLine
-                    SQL_Query_Name += " `leit_atual_reverso_ponta_antigo`    = '" & obj_Old_Leitmensal.LEIT_ATUAL_REVERSO_PONTA & "', " & vbNewLine
-                    SQL_Query_Name += " `leit_atual_reverso_ponta_novo`      = '" & obj_New_Leitmensal.LEIT_ATUAL_REVERSO_PONTA & "', " & vbNewLine
-                    SQL_Query_Name += " `residuo_reverso_ponta_antigo`       = '" & obj_Old_Leitmensal.RESIDUO_REVERSO_PONTA & "', " & vbNewLine
-                    SQL_Query_Name += " `residuo_reverso_ponta_novo`         = '" & obj_New_Leitmensal.RESIDUO_REVERSO_PONTA & "', " & vbNewLine
-                    SQL_Query_Name += " `kwh_reverso_ponta_antigo`           = '" & obj_Old_Leitmensal.KWH_REVERSO_PONTA & "', " & vbNewLine
-                    SQL_Query_Name += " `kwh_reverso_ponta_novo`             = '" & obj_New_Leitmensal.KWH_REVERSO_PONTA & "', " & vbNewLine
-                    SQL_Query_Name += " `leit_anterior_reverso_intermediario_antigo` = '" & obj_Old_Leitmensal.LEIT_ANTERIOR_REVERSO_INTERMEDIARIO & "', " & vbNewLine
-                    SQL_Query_Name += " `leit_anterior_reverso_intermediario_novo`   = '" & obj_New_Leitmensal.LEIT_ANTERIOR_REVERSO_INTERMEDIARIO & "', " & vbNewLine
-                    SQL_Query_Name += " `leit_atual_reverso_intermediario_antigo`    = '" & obj_Old_Leitmensal.LEIT_ATUAL_REVERSO_INTERMEDIARIO & "', " & vbNewLine
-                    SQL_Query_Name += " `leit_atual_reverso_intermediario_novo`      = '" & obj_New_Leitmensal.LEIT_ATUAL_REVERSO_INTERMEDIARIO & "', " & vbNewLine
-                    SQL_Query_Name += " `residuo_reverso_intermediario_antigo`       = '" & obj_Old_Leitmensal.RESIDUO_REVERSO_INTERMEDIARIO & "', " & vbNewLine
-                    SQL_Query_Name += " `residuo_reverso_intermediario_novo`         = '" & obj_New_Leitmensal.RESIDUO_REVERSO_INTERMEDIARIO & "', " & vbNewLine
-                    SQL_Query_Name += " `kwh_reverso_intermediario_antigo`           = '" & obj_Old_Leitmensal.KWH_REVERSO_INTERMEDIARIO & "', " & vbNewLine
-                    SQL_Query_Name += " `kwh_reverso_intermediario_novo`             = '" & obj_New_Leitmensal.KWH_REVERSO_INTERMEDIARIO & "', " & vbNewLine
-                    SQL_Query_Name += " `leit_anterior_reverso_fora_ponta_antigo` = '" & obj_Old_Leitmensal.LEIT_ANTERIOR_REVERSO_FORA_PONTA & "', " & vbNewLine
-                    SQL_Query_Name += " `leit_anterior_reverso_fora_ponta_novo`   = '" & obj_New_Leitmensal.LEIT_ANTERIOR_REVERSO_FORA_PONTA & "', " & vbNewLine
-                    SQL_Query_Name += " `leit_atual_reverso_fora_ponta_antigo`    = '" & obj_Old_Leitmensal.LEIT_ATUAL_REVERSO_FORA_PONTA & "', " & vbNewLine
-                    SQL_Query_Name += " `leit_atual_reverso_fora_ponta_novo`      = '" & obj_New_Leitmensal.LEIT_ATUAL_REVERSO_FORA_PONTA & "', " & vbNewLine
-                    SQL_Query_Name += " `residuo_reverso_fora_ponta_antigo`       = '" & obj_Old_Leitmensal.RESIDUO_REVERSO_FORA_PONTA & "', " & vbNewLine
-                    SQL_Query_Name += " `residuo_reverso_fora_ponta_novo`         = '" & obj_New_Leitmensal.RESIDUO_REVERSO_FORA_PONTA & "', " & vbNewLine
-                    SQL_Query_Name += " `kwh_reverso_fora_ponta_antigo`           = '" & obj_Old_Leitmensal.KWH_REVERSO_FORA_PONTA & "', " & vbNewLine
-                    SQL_Query_Name += " `kwh_reverso_fora_ponta_novo`             = '" & obj_New_Leitmensal.KWH_REVERSO_FORA_PONTA & "'; " & vbNewLine
+                    SQL_Query_Name += " `medidor_antigo`                     = @medidor_antigo, " & vbNewLine
+                    SQL_Query_Name += " `medidor_novo`                       = @medidor_novo, " & vbNewLine
+                    SQL_Query_Name += " `leit_ant_antigo`                    = @leit_ant_antigo, " & vbNewLine
+                    SQL_Query_Name += " `leit_ant_novo`                      = @leit_ant_novo, " & vbNewLine
+                    SQL_Query_Name += " `leit_atual_antigo`                  = @leit_atual_antigo, " & vbNewLine
+                    SQL_Query_Name += " `leit_atual_novo`                    = @leit_atual_novo, " & vbNewLine
+                    SQL_Query_Name += " `medkvarh_antigo`                    = @medkvarh_antigo, " & vbNewLine
+                    SQL_Query_Name += " `medkvarh_novo`                      = @medkvarh_novo, " & vbNewLine
+                    SQL_Query_Name += " `kvarh_antigo`                       = @kvarh_antigo, " & vbNewLine
+                    SQL_Query_Name += " `kvarh_novo`                         = @kvarh_novo, " & vbNewLine
+                    SQL_Query_Name += " `kvarhatual_antigo`                  = @kvarhatual_antigo, " & vbNewLine
+                    SQL_Query_Name += " `kvarhatual_novo`                    = @kvarhatual_novo, " & vbNewLine
+                    SQL_Query_Name += " `ocorrenc_antigo`                    = @ocorrenc_antigo, " & vbNewLine
+                    SQL_Query_Name += " `ocorrenc_novo`                      = @ocorrenc_novo, " & vbNewLine
+                    SQL_Query_Name += " `residuo_antigo`                     = @residuo_antigo, " & vbNewLine
+                    SQL_Query_Name += " `residuo_novo`                       = @residuo_novo, " & vbNewLine
+                    SQL_Query_Name += " `dt_leit_antigo`                     = @dt_leit_antigo, " & vbNewLine
+                    SQL_Query_Name += " `dt_leit_novo`                       = @dt_leit_novo, " & vbNewLine
+                    SQL_Query_Name += " `dt_leitant_antigo`                  = @dt_leitant_antigo, " & vbNewLine
+                    SQL_Query_Name += " `dt_leitant_novo`                    = @dt_leitant_novo, " & vbNewLine
+                    SQL_Query_Name += " `leit_reverso_ant_antigo`            = @leit_reverso_ant_antigo, " & vbNewLine
+                    SQL_Query_Name += " `leit_reverso_ant_novo`              = @leit_reverso_ant_novo, " & vbNewLine
+                    SQL_Query_Name += " `leit_reverso_atual_antigo`          = @leit_reverso_atual_antigo, " & vbNewLine
+                    SQL_Query_Name += " `leit_reverso_atual_novo`            = @leit_reverso_atual_novo, " & vbNewLine
+                    SQL_Query_Name += " `kwh_reverso_antigo`                 = @kwh_reverso_antigo, " & vbNewLine
+                    SQL_Query_Name += " `kwh_reverso_novo`                   = @kwh_reverso_novo, " & vbNewLine
+                    SQL_Query_Name += " `kwh_reverso_res_antigo`             = @kwh_reverso_res_antigo, " & vbNewLine
+                    SQL_Query_Name += " `kwh_reverso_res_novo`               = @kwh_reverso_res_novo, " & vbNewLine
+                    SQL_Query_Name += " `leit_irrigante_ant_antigo`          = @leit_irrigante_ant_antigo, " & vbNewLine
+                    SQL_Query_Name += " `leit_irrigante_ant_novo`            = @leit_irrigante_ant_novo, " & vbNewLine
+                    SQL_Query_Name += " `leit_irrigante_atual_antigo`        = @leit_irrigante_atual_antigo, " & vbNewLine
+                    SQL_Query_Name += " `leit_irrigante_atual_novo`          = @leit_irrigante_atual_novo, " & vbNewLine
+                    SQL_Query_Name += " `kwh_irrigante_antigo`               = @kwh_irrigante_antigo, " & vbNewLine
+                    SQL_Query_Name += " `kwh_irrigante_novo`                 = @kwh_irrigante_novo, " & vbNewLine
+                    SQL_Query_Name += " `kwh_irrigante_res_antigo`           = @kwh_irrigante_res_antigo, " & vbNewLine
+                    SQL_Query_Name += " `kwh_irrigante_res_novo`             = @kwh_irrigante_res_novo, " & vbNewLine
+                    SQL_Query_Name += " `leitura_ant_ponta_antigo`           = @leitura_ant_ponta_antigo, " & vbNewLine
+                    SQL_Query_Name += " `leitura_ant_ponta_novo`             = @leitura_ant_ponta_novo, " & vbNewLine
+                    SQL_Query_Name += " `leitura_atual_ponta_antigo`         = @leitura_atual_ponta_antigo, " & vbNewLine
+                    SQL_Query_Name += " `leitura_atual_ponta_novo`           = @leitura_atual_ponta_novo, " & vbNewLine
+                    SQL_Query_Name += " `leitura_ant_intermediario_antigo`   = @leitura_ant_intermediario_antigo, " & vbNewLine
+                    SQL_Query_Name += " `leitura_ant_intermediario_novo`     = @leitura_ant_intermediario_novo, " & vbNewLine
+                    SQL_Query_Name += " `leitura_atual_intermediario_antigo` = @leitura_atual_intermediario_antigo, " & vbNewLine
+                    SQL_Query_Name += " `leitura_atual_intermediario_novo`   = @leitura_atual_intermediario_novo, " & vbNewLine
+                    SQL_Query_Name += " `leitura_ant_fora_ponta_antigo`      = @leitura_ant_fora_ponta_antigo, " & vbNewLine
+                    SQL_Query_Name += " `leitura_ant_fora_ponta_novo`        = @leitura_ant_fora_ponta_novo, " & vbNewLine
+                    SQL_Query_Name += " `leitura_atual_fora_ponta_antigo`    = @leitura_atual_fora_ponta_antigo, " & vbNewLine
+                    SQL_Query_Name += " `leitura_atual_fora_ponta_novo`      = @leitura_atual_fora_ponta_novo, " & vbNewLine
+                    SQL_Query_Name += " `kwh_ponta_antigo`                   = @kwh_ponta_antigo, " & vbNewLine
+                    SQL_Query_Name += " `kwh_ponta_novo`                     = @kwh_ponta_novo, " & vbNewLine
+                    SQL_Query_Name += " `kwh_intermediario_antigo`           = @kwh_intermediario_antigo, " & vbNewLine
+                    SQL_Query_Name += " `kwh_intermediario_novo`             = @kwh_intermediario_novo, " & vbNewLine
+                    SQL_Query_Name += " `kwh_fora_ponta_antigo`              = @kwh_fora_ponta_antigo, " & vbNewLine
+                    SQL_Query_Name += " `kwh_fora_ponta_novo`                = @kwh_fora_ponta_novo, " & vbNewLine
+                    SQL_Query_Name += " `residuo_ponta_antigo`               = @residuo_ponta_antigo, " & vbNewLine
+                    SQL_Query_Name += " `residuo_ponta_novo`                 = @residuo_ponta_novo, " & vbNewLine
+                    SQL_Query_Name += " `residuo_intermediario_antigo`       = @residuo_intermediario_antigo, " & vbNewLine
+                    SQL_Query_Name += " `residuo_intermediario_novo`         = @residuo_intermediario_novo, " & vbNewLine
+                    SQL_Query_Name += " `residuo_fora_ponta_antigo`          = @residuo_fora_ponta_antigo, " & vbNewLine
+                    SQL_Query_Name += " `residuo_fora_ponta_novo`            = @residuo_fora_ponta_novo, " & vbNewLine
+                    SQL_Query_Name += " `media_antigo`                       = @media_antigo, " & vbNewLine
+                    SQL_Query_Name += " `media_novo`                         = @media_novo, " & vbNewLine
+                    SQL_Query_Name += " `int_micro_geracao_antigo`           = @int_micro_geracao_antigo, " & vbNewLine
+                    SQL_Query_Name += " `int_micro_geracao_novo`             = @int_micro_geracao_novo, " & vbNewLine
+                    SQL_Query_Name += " `leit_anterior_reverso_ponta_antigo` = @leit_anterior_reverso_ponta_antigo, " & vbNewLine
+                    SQL_Query_Name += " `leit_anterior_reverso_ponta_novo`   = @leit_anterior_reverso_ponta_novo, " & vbNewLine
+                    SQL_Query_Name += " `leit_atual_reverso_ponta_antigo`    = @leit_atual_reverso_ponta_antigo, " & vbNewLine
+                    SQL_Query_Name += " `leit_atual_reverso_ponta_novo`      = @leit_atual_reverso_ponta_novo, " & vbNewLine
+                    SQL_Query_Name += " `residuo_reverso_ponta_antigo`       = @residuo_reverso_ponta_antigo, " & vbNewLine
+                    SQL_Query_Name += " `residuo_reverso_ponta_novo`         = @residuo_reverso_ponta_novo, " & vbNewLine
+                    SQL_Query_Name += " `kwh_reverso_ponta_antigo`           = @kwh_reverso_ponta_antigo, " & vbNewLine
+                    SQL_Query_Name += " `kwh_reverso_ponta_novo`             = @kwh_reverso_ponta_novo, " & vbNewLine
+                    SQL_Query_Name += " `leit_anterior_reverso_intermediario_antigo` = @leit_anterior_reverso_intermediario_antigo, " & vbNewLine
+                    SQL_Query_Name += " `leit_anterior_reverso_intermediario_novo`   = @leit_anterior_reverso_intermediario_novo, " & vbNewLine
+                    SQL_Query_Name += " `leit_atual_reverso_intermediario_antigo`    = @leit_atual_reverso_intermediario_antigo, " & vbNewLine
+                    SQL_Query_Name += " `leit_atual_reverso_intermediario_novo`      = @leit_atual_reverso_intermediario_novo, " & vbNewLine
+                    SQL_Query_Name += " `residuo_reverso_intermediario_antigo`       = @residuo_reverso_intermediario_antigo, " & vbNewLine
+                    SQL_Query_Name += " `residuo_reverso_intermediario_novo`         = @residuo_reverso_intermediario_novo, " & vbNewLine
+                    SQL_Query_Name += " `kwh_reverso_intermediario_antigo`           = @kwh_reverso_intermediario_antigo, " & vbNewLine
+                    SQL_Query_Name += " `kwh_reverso_intermediario_novo`             = @kwh_reverso_intermediario_novo, " & vbNewLine
+                    SQL_Query_Name += " `leit_anterior_reverso_fora_ponta_antigo` = @leit_anterior_reverso_fora_ponta_antigo, " & vbNewLine
+                    SQL_Query_Name += " `leit_anterior_reverso_fora_ponta_novo`   = @leit_anterior_reverso_fora_ponta_novo, " & vbNewLine
+                    SQL_Query_Name += " `leit_atual_reverso_fora_ponta_antigo`    = @leit_atual_reverso_fora_ponta_antigo, " & vbNewLine
+                    SQL_Query_Name += " `leit_atual_reverso_fora_ponta_novo`      = @leit_atual_reverso_fora_ponta_novo, " & vbNewLine
+                    SQL_Query_Name += " `residuo_reverso_fora_ponta_antigo`       = @residuo_reverso_fora_ponta_antigo, " & vbNewLine
+                    SQL_Query_Name += " `residuo_reverso_fora_ponta_novo`         = @residuo_reverso_fora_ponta_novo, " & vbNewLine
+                    SQL_Query_Name += " `kwh_reverso_fora_ponta_antigo`           = @kwh_reverso_fora_ponta_antigo, " & vbNewLine
+                    SQL_Query_Name += " `kwh_reverso_fora_ponta_novo`             = @kwh_reverso_fora_ponta_novo; " & vbNewLine
 
-                    objEntidadeAtualizaBancoDados.QUERY_NAME = SQL_Query_Name
-                    objRepositorioAtualizaBancoDados.Execute(objEntidadeAtualizaBancoDados)
+                    Dim parametros As New Dictionary(Of String, Object) From {
+                        {"zona", obj_New_Leitmensal.ZONA}, {"livro", obj_New_Leitmensal.LIVRO},
+                        {"conta", obj_New_Leitmensal.CONTA}, {"rota", obj_New_Leitmensal.ROTA},
+                        {"seq", obj_New_Leitmensal.SEQ}, {"unid_id", obj_New_Leitmensal.UNID_ID},
+                        {"cons_id", obj_New_Leitmensal.CONS_ID}, {"ano_mes", GetConfig("mes.ano.faturamento", Nothing, Nothing, "")},
+                        {"usuario_alteracao", vUsuario.LOGIN},
+                        {"medidor_antigo", obj_Old_Leitmensal.MEDIDOR}, {"medidor_novo", obj_New_Leitmensal.MEDIDOR},
+                        {"leit_ant_antigo", obj_Old_Leitmensal.LEIT_ANT}, {"leit_ant_novo", obj_New_Leitmensal.LEIT_ANT},
+                        {"leit_atual_antigo", obj_Old_Leitmensal.LEIT_ATUAL}, {"leit_atual_novo", obj_New_Leitmensal.LEIT_ATUAL},
+                        {"medkvarh_antigo", obj_Old_Leitmensal.MEDKVARH}, {"medkvarh_novo", obj_New_Leitmensal.MEDKVARH},
+                        {"kvarh_antigo", obj_Old_Leitmensal.KVARH}, {"kvarh_novo", obj_New_Leitmensal.KVARH},
+                        {"kvarhatual_antigo", obj_Old_Leitmensal.KVARHATUAL}, {"kvarhatual_novo", obj_New_Leitmensal.KVARHATUAL},
+                        {"ocorrenc_antigo", obj_Old_Leitmensal.OCORRENC}, {"ocorrenc_novo", obj_New_Leitmensal.OCORRENC},
+                        {"residuo_antigo", obj_Old_Leitmensal.RESIDUO}, {"residuo_novo", obj_New_Leitmensal.RESIDUO},
+                        {"dt_leit_antigo", Format(obj_Old_Leitmensal.DT_LEIT, "yyyy-MM-dd")}, {"dt_leit_novo", Format(obj_New_Leitmensal.DT_LEIT, "yyyy-MM-dd")},
+                        {"dt_leitant_antigo", Format(obj_Old_Leitmensal.DT_LEITANT, "yyyy-MM-dd")}, {"dt_leitant_novo", Format(obj_New_Leitmensal.DT_LEITANT, "yyyy-MM-dd")},
+                        {"leit_reverso_ant_antigo", obj_Old_Leitmensal.LEIT_REVERSO_ANT}, {"leit_reverso_ant_novo", obj_New_Leitmensal.LEIT_REVERSO_ANT},
+                        {"leit_reverso_atual_antigo", obj_Old_Leitmensal.LEIT_REVERSO_ATUAL}, {"leit_reverso_atual_novo", obj_New_Leitmensal.LEIT_REVERSO_ATUAL},
+                        {"kwh_reverso_antigo", obj_Old_Leitmensal.KWH_REVERSO}, {"kwh_reverso_novo", obj_New_Leitmensal.KWH_REVERSO},
+                        {"kwh_reverso_res_antigo", obj_Old_Leitmensal.KWH_REVERSO_RES}, {"kwh_reverso_res_novo", obj_New_Leitmensal.KWH_REVERSO_RES},
+                        {"leit_irrigante_ant_antigo", obj_Old_Leitmensal.LEIT_IRRIGANTE_ANT}, {"leit_irrigante_ant_novo", obj_New_Leitmensal.LEIT_IRRIGANTE_ANT},
+                        {"leit_irrigante_atual_antigo", obj_Old_Leitmensal.LEIT_IRRIGANTE_ATUAL}, {"leit_irrigante_atual_novo", obj_New_Leitmensal.LEIT_IRRIGANTE_ATUAL},
+                        {"kwh_irrigante_antigo", obj_Old_Leitmensal.KWH_IRRIGANTE}, {"kwh_irrigante_novo", obj_New_Leitmensal.KWH_IRRIGANTE},
+                        {"kwh_irrigante_res_antigo", obj_Old_Leitmensal.KWH_IRRIGANTE_RES}, {"kwh_irrigante_res_novo", obj_New_Leitmensal.KWH_IRRIGANTE_RES},
+                        {"leitura_ant_ponta_antigo", obj_Old_Leitmensal.LEITURA_ANT_PONTA}, {"leitura_ant_ponta_novo", obj_New_Leitmensal.LEITURA_ANT_PONTA},
+                        {"leitura_atual_ponta_antigo", obj_Old_Leitmensal.LEITURA_ATUAL_PONTA}, {"leitura_atual_ponta_novo", obj_New_Leitmensal.LEITURA_ATUAL_PONTA},
+                        {"leitura_ant_intermediario_antigo", obj_Old_Leitmensal.LEITURA_ANT_INTERMEDIARIO}, {"leitura_ant_intermediario_novo", obj_New_Leitmensal.LEITURA_ANT_INTERMEDIARIO},
+                        {"leitura_atual_intermediario_antigo", obj_Old_Leitmensal.LEITURA_ATUAL_INTERMEDIARIO}, {"leitura_atual_intermediario_novo", obj_New_Leitmensal.LEITURA_ATUAL_INTERMEDIARIO},
+                        {"leitura_ant_fora_ponta_antigo", obj_Old_Leitmensal.LEITURA_ANT_FORA_PONTA}, {"leitura_ant_fora_ponta_novo", obj_New_Leitmensal.LEITURA_ANT_FORA_PONTA},
+                        {"leitura_atual_fora_ponta_antigo", obj_Old_Leitmensal.LEITURA_ATUAL_FORA_PONTA}, {"leitura_atual_fora_ponta_novo", obj_New_Leitmensal.LEITURA_ATUAL_FORA_PONTA},
+                        {"kwh_ponta_antigo", obj_Old_Leitmensal.KWH_PONTA}, {"kwh_ponta_novo", obj_New_Leitmensal.KWH_PONTA},
+                        {"kwh_intermediario_antigo", obj_Old_Leitmensal.KWH_INTERMEDIARIO}, {"kwh_intermediario_novo", obj_New_Leitmensal.KWH_INTERMEDIARIO},
+                        {"kwh_fora_ponta_antigo", obj_Old_Leitmensal.KWH_FORA_PONTA}, {"kwh_fora_ponta_novo", obj_New_Leitmensal.KWH_FORA_PONTA},
+                        {"residuo_ponta_antigo", obj_Old_Leitmensal.RESIDUO_PONTA}, {"residuo_ponta_novo", obj_New_Leitmensal.RESIDUO_PONTA},
+                        {"residuo_intermediario_antigo", obj_Old_Leitmensal.RESIDUO_INTERMEDIARIO}, {"residuo_intermediario_novo", obj_New_Leitmensal.RESIDUO_INTERMEDIARIO},
+                        {"residuo_fora_ponta_antigo", obj_Old_Leitmensal.RESIDUO_FORA_PONTA}, {"residuo_fora_ponta_novo", obj_New_Leitmensal.RESIDUO_FORA_PONTA},
+                        {"media_antigo", obj_Old_Leitmensal.MEDIA}, {"media_novo", obj_New_Leitmensal.MEDIA},
+                        {"int_micro_geracao_antigo", obj_Old_Leitmensal.INT_MICRO_GERACAO}, {"int_micro_geracao_novo", obj_New_Leitmensal.INT_MICRO_GERACAO},
+                        {"leit_anterior_reverso_ponta_antigo", obj_Old_Leitmensal.LEIT_ANTERIOR_REVERSO_PONTA}, {"leit_anterior_reverso_ponta_novo", obj_New_Leitmensal.LEIT_ANTERIOR_REVERSO_PONTA},
+                        {"leit_atual_reverso_ponta_antigo", obj_Old_Leitmensal.LEIT_ATUAL_REVERSO_PONTA}, {"leit_atual_reverso_ponta_novo", obj_New_Leitmensal.LEIT_ATUAL_REVERSO_PONTA},
+                        {"residuo_reverso_ponta_antigo", obj_Old_Leitmensal.RESIDUO_REVERSO_PONTA}, {"residuo_reverso_ponta_novo", obj_New_Leitmensal.RESIDUO_REVERSO_PONTA},
+                        {"kwh_reverso_ponta_antigo", obj_Old_Leitmensal.KWH_REVERSO_PONTA}, {"kwh_reverso_ponta_novo", obj_New_Leitmensal.KWH_REVERSO_PONTA},
+                        {"leit_anterior_reverso_intermediario_antigo", obj_Old_Leitmensal.LEIT_ANTERIOR_REVERSO_INTERMEDIARIO}, {"leit_anterior_reverso_intermediario_novo", obj_New_Leitmensal.LEIT_ANTERIOR_REVERSO_INTERMEDIARIO},
+                        {"leit_atual_reverso_intermediario_antigo", obj_Old_Leitmensal.LEIT_ATUAL_REVERSO_INTERMEDIARIO}, {"leit_atual_reverso_intermediario_novo", obj_New_Leitmensal.LEIT_ATUAL_REVERSO_INTERMEDIARIO},
+                        {"residuo_reverso_intermediario_antigo", obj_Old_Leitmensal.RESIDUO_REVERSO_INTERMEDIARIO}, {"residuo_reverso_intermediario_novo", obj_New_Leitmensal.RESIDUO_REVERSO_INTERMEDIARIO},
+                        {"kwh_reverso_intermediario_antigo", obj_Old_Leitmensal.KWH_REVERSO_INTERMEDIARIO}, {"kwh_reverso_intermediario_novo", obj_New_Leitmensal.KWH_REVERSO_INTERMEDIARIO},
+                        {"leit_anterior_reverso_fora_ponta_antigo", obj_Old_Leitmensal.LEIT_ANTERIOR_REVERSO_FORA_PONTA}, {"leit_anterior_reverso_fora_ponta_novo", obj_New_Leitmensal.LEIT_ANTERIOR_REVERSO_FORA_PONTA},
+                        {"leit_atual_reverso_fora_ponta_antigo", obj_Old_Leitmensal.LEIT_ATUAL_REVERSO_FORA_PONTA}, {"leit_atual_reverso_fora_ponta_novo", obj_New_Leitmensal.LEIT_ATUAL_REVERSO_FORA_PONTA},
+                        {"residuo_reverso_fora_ponta_antigo", obj_Old_Leitmensal.RESIDUO_REVERSO_FORA_PONTA}, {"residuo_reverso_fora_ponta_novo", obj_New_Leitmensal.RESIDUO_REVERSO_FORA_PONTA},
+                        {"kwh_reverso_fora_ponta_antigo", obj_Old_Leitmensal.KWH_REVERSO_FORA_PONTA}, {"kwh_reverso_fora_ponta_novo", obj_New_Leitmensal.KWH_REVERSO_FORA_PONTA}
+                    }
+                    repositorioBase.Executar(SQL_Query_Name, parametros)
                     Exit Sub
                 End If
             End If

@@ -502,6 +502,38 @@ Public Class EventosTelasTests
             Assert.Equal({"071", "01", "000001", "MARIA DAS DORES"}, linha.Take(4))
             Assert.Equal("150", linha(10))
         End Sub
+
+        ' Caderno de Leitura, the seeded reading changed and saved: the change is logged under the user's login as it
+        ' is, an apostrophe included (the row of 710001 is put back afterwards).
+        <Fact>
+        Public Sub CadernoLeitura_GravaOLogDaLeituraAlterada()
+            Dim login = vUsuario.LOGIN
+            repositorioBase.Executar("CREATE TEMPORARY TABLE `t_leitura` AS SELECT * FROM `leitmensal` WHERE `unid_id` = 710001")
+            Try
+                vUsuario.LOGIN = "JOANA.D'AVILA"
+                p.Caixas.Resposta = DialogResult.Yes
+                p.Menu("mnuLeiturasFaturamento_GrupoB_CadernoLeitura")
+                Dim tela = p.Tela("frmLeituraManual")
+                p.Ui(Sub()
+                         Using tela
+                             Dim rota = Item(Of ComboBox)(tela, "cmbRota")
+                             rota.SelectedIndex = rota.FindStringExact("0710")
+                             Clicar(tela, "cmdBusca")
+                             Item(Of AxMSFlexGridLib.AxMSFlexGrid)(tela, "mfgLeitura").set_TextMatrix(1, 9, "1180")
+                             Clicar(tela, "cmdGravar")
+                         End Using
+                     End Sub)
+                Dim log = repositorioBase.ConsultarTabela("SELECT `usuario_alteracao`, `leit_atual_antigo`, `leit_atual_novo` FROM `log_leitmensal` WHERE `unid_id` = 710001")
+                Assert.Equal(1, log.Rows.Count)
+                Assert.Equal("JOANA.D'AVILA", CStr(log.Rows(0)("usuario_alteracao")))
+                Assert.Equal({1150D, 1180D}, {CDec(log.Rows(0)("leit_atual_antigo")), CDec(log.Rows(0)("leit_atual_novo"))})
+            Finally
+                p.Caixas.Resposta = DialogResult.None
+                vUsuario.LOGIN = login
+                repositorioBase.Executar("DELETE FROM `log_leitmensal` WHERE `unid_id` = 710001; DELETE FROM `leitmensal` WHERE `unid_id` = 710001; " &
+                                         "INSERT INTO `leitmensal` SELECT * FROM `t_leitura`; DROP TEMPORARY TABLE `t_leitura`")
+            End Try
+        End Sub
     End Class
 
 End Class
