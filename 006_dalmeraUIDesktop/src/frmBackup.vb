@@ -117,9 +117,12 @@ Friend Class frmBackup
 			stNomeArq_local = Trim(lblArquivo.Text)
 			
 			' The result file path is quoted so folders with spaces stay one argument. -R also
-			' dumps stored routines.
-			stBanco = My.Application.Info.DirectoryPath & "\mysqldump.exe --host=" & System.Configuration.ConfigurationManager.AppSettings("server_fat") & " --user=backup_user --password=DB_PASSWORD_PLACEHOLDER -R --skip-lock-tables " & System.Configuration.ConfigurationManager.AppSettings("table_fat") & " --result-file=""" & stDir_local & stNomeArq_local & ".sql"" "
+			' dumps stored routines. The password (setting p_backup) goes to mysqldump through
+			' MYSQL_PWD, which the started process inherits, not on its command line.
+			Environment.SetEnvironmentVariable("MYSQL_PWD", System.Configuration.ConfigurationManager.AppSettings("p_backup"))
+			stBanco = My.Application.Info.DirectoryPath & "\mysqldump.exe --host=" & System.Configuration.ConfigurationManager.AppSettings("server_fat") & " --user=backup_user -R --skip-lock-tables " & System.Configuration.ConfigurationManager.AppSettings("table_fat") & " --result-file=""" & stDir_local & stNomeArq_local & ".sql"" "
 			ExecuteCmd(stBanco)
+			Environment.SetEnvironmentVariable("MYSQL_PWD", Nothing)
 			' Doubled to match the form the setting is stored in, as in Load.
 			stDir_local = Replace(stDir_local, "\", "\\")
 			SetConfig("dir.backup", "String", stDir_local, stDir_local, "Diretório para guardar os backups realizados antes do fechamento mensal", 0)
