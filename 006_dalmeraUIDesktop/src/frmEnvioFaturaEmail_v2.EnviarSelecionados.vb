@@ -193,7 +193,7 @@ Partial Public Class frmEnvioFaturaEmail_v2
         Dim jsonBase64 As String = Convert.ToBase64String(Encoding.UTF8.GetBytes(json))
 
         ' -> gerar SHA256(json + chave)
-        Dim chaveHash As String = "CHAVE_HASH_PLACEHOLDER"
+        Dim chaveHash As String = System.Configuration.ConfigurationManager.AppSettings("email.pixcopiacola.chave.hash")
         Dim hash As String = GerarSHA256(json & chaveHash)
 
         ' -> montar URL
