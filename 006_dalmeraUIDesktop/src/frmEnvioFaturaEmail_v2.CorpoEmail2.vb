@@ -276,8 +276,8 @@ Partial Public Class frmEnvioFaturaEmail_v2
 
         Dim dadosBase64 = Convert.ToBase64String(Encoding.UTF8.GetBytes(json))
 
-        ' Chave secreta (guanda no programa, por exemplo no executável ou config)
-        Dim chaveSecreta = "CHAVE_SECRETA_AQUI"
+        ' Chave secreta (guardada no config)
+        Dim chaveSecreta = System.Configuration.ConfigurationManager.AppSettings("email.pixcopiacola.chave.secreta")
 
         ' Gera hash 
         Dim hash = GerarSHA256(json & chaveSecreta)
