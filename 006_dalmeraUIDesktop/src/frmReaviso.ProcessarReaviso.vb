@@ -69,6 +69,7 @@ Partial Class frmReaviso
                     prazoreav = Date.FromOADate(datareav.ToOADate + 15)
                     sequencia = .TextMatrix(i, 19)
                     strSQL = ""
+                    Dim valores = New With {zona, livro, conta, rota, codclas, nome, mesano, endereco, deb_aut, situacao, sit_cli, sequencia}
 
                     If Not ExisteReaviso(valor, mesano, Date.MinValue, "") Then
                         strSQL = strSQL & "INSERT INTO `concorte`("
@@ -93,31 +94,23 @@ Partial Class frmReaviso
                         strSQL = strSQL & "`valor`, "
                         strSQL = strSQL & "`ap_saude`, "
                         strSQL = strSQL & "`ordimp`, `dataprazo`) VALUES("
-                        strSQL = strSQL & "'" & zona & "', "
-                        strSQL = strSQL & "'" & livro & "', "
-                        strSQL = strSQL & "'" & conta & "', "
-                        strSQL = strSQL & "'" & rota & "', "
-                        strSQL = strSQL & "'" & codclas & "', "
-                        If nome.Contains(Chr(39)) Then
-                            strSQL = strSQL & Chr(34) & nome & Chr(34) & ", "
-                        Else
-                            strSQL = strSQL & "'" & nome & "', "
-                        End If
+                        strSQL = strSQL & "@zona, "
+                        strSQL = strSQL & "@livro, "
+                        strSQL = strSQL & "@conta, "
+                        strSQL = strSQL & "@rota, "
+                        strSQL = strSQL & "@codclas, "
+                        strSQL = strSQL & "@nome, "
                         strSQL = strSQL & " " & valor & ", "
-                        strSQL = strSQL & "'" & mesano & "', "
+                        strSQL = strSQL & "@mesano, "
                         strSQL = strSQL & "'" & VB6.Format(datareav, "yyyy-MM-dd") & "', "
                         strSQL = strSQL & "'" & VB6.Format(prazoreav, "yyyy-MM-dd") & "', "
                         strSQL = strSQL & "'R', "
                         strSQL = strSQL & " " & medidor & ", "
                         strSQL = strSQL & " " & unidade & ", "
-                        strSQL = strSQL & "'" & endereco & "', "
-                        strSQL = strSQL & "'" & deb_aut & "', "
-                        If situacao.Contains(Chr(34)) Then
-                            strSQL = strSQL & "'" & situacao & "', "
-                        Else
-                            strSQL = strSQL & Chr(34) & situacao & Chr(34) & ", "
-                        End If
-                        strSQL = strSQL & "'" & sit_cli & "', "
+                        strSQL = strSQL & "@endereco, "
+                        strSQL = strSQL & "@deb_aut, "
+                        strSQL = strSQL & "@situacao, "
+                        strSQL = strSQL & "@sit_cli, "
                         strSQL = strSQL & "'" & VB6.Format(datavenc, "yyyy-MM-dd") & "', "
                         strSQL = strSQL & " " & Replace(ta, ",", ".") & ", "
                         strSQL = strSQL & " " & IIf(da = "N", 0, 1) & ", "
@@ -132,18 +125,17 @@ Partial Class frmReaviso
                         strSQL = strSQL & "       `concorte`.`datareav`  = '" & VB6.Format(datareav, "yyyy-MM-dd") & "', "
                         strSQL = strSQL & "       `concorte`.`dataprazo`  = '" & VB6.Format(dataprazo, "yyyy-MM-dd") & "', "
                         strSQL = strSQL & "       `concorte`.`ordimp`  = " & ordimp & " "
-                        strSQL = strSQL & " WHERE `concorte`.`zona`  = '" & zona & "' "
-                        strSQL = strSQL & "   AND `concorte`.`livro` = '" & livro & "' "
-                        strSQL = strSQL & "   AND `concorte`.`conta` = '" & conta & "' "
+                        strSQL = strSQL & " WHERE `concorte`.`zona`  = @zona "
+                        strSQL = strSQL & "   AND `concorte`.`livro` = @livro "
+                        strSQL = strSQL & "   AND `concorte`.`conta` = @conta "
                         strSQL = strSQL & "   AND `concorte`.`numnf` = " & valor & " "
-                        strSQL = strSQL & "   AND `concorte`.`mesano` = '" & mesano & "' "
+                        strSQL = strSQL & "   AND `concorte`.`mesano` = @mesano "
 
                         Call AtualizaHistoricoUnidade(unidade, Mid(endereco, 3, 1), "REEMITIDO REAVISO DA FATURA: " & valor & " " & mesano & " EM: " & Format(datareav, "dd/MM/yyyy"))
 
                     End If
 
-                    objAtualizaBancoDados.QUERY_NAME = strSQL
-                    repositorioAtualizaBancoDados.Execute(objAtualizaBancoDados)
+                    repositorioBase.Executar(strSQL, valores)
 
                     strSQL = ""
                     strSQL = strSQL & "INSERT INTO `AUX_REL_REAVISO`("
@@ -170,42 +162,33 @@ Partial Class frmReaviso
                     strSQL = strSQL & "`codclas`,"
                     strSQL = strSQL & "`dias`) VALUES("
                     strSQL = strSQL & "'" & My.Computer.Name & "', "
-                    strSQL = strSQL & "'" & zona & "', "
-                    strSQL = strSQL & "'" & livro & "', "
-                    strSQL = strSQL & "'" & conta & "', "
-                    strSQL = strSQL & "'" & rota & "', "
-                    strSQL = strSQL & "'" & sequencia & "', "
-                    If nome.Contains(Chr(39)) Then
-                        strSQL = strSQL & Chr(34) & nome & Chr(34) & ", "
-                    Else
-                        strSQL = strSQL & "'" & nome & "', "
-                    End If
+                    strSQL = strSQL & "@zona, "
+                    strSQL = strSQL & "@livro, "
+                    strSQL = strSQL & "@conta, "
+                    strSQL = strSQL & "@rota, "
+                    strSQL = strSQL & "@sequencia, "
+                    strSQL = strSQL & "@nome, "
                     strSQL = strSQL & " " & valor & ", "
-                    strSQL = strSQL & "'" & mesano & "', "
+                    strSQL = strSQL & "@mesano, "
                     strSQL = strSQL & "'" & VB6.Format(datareav, "dd/MM/yyyy") & "', "
                     strSQL = strSQL & "'R', "
                     strSQL = strSQL & " " & medidor & ", "
                     strSQL = strSQL & " " & unidade & ", "
-                    strSQL = strSQL & "'" & endereco & "', "
-                    strSQL = strSQL & "'" & deb_aut & "', "
-                    If situacao.Contains(Chr(34)) Then
-                        strSQL = strSQL & "'" & situacao & "', "
-                    Else
-                        strSQL = strSQL & Chr(34) & situacao & Chr(34) & ", "
-                    End If
-                    strSQL = strSQL & "'" & sit_cli & "', "
+                    strSQL = strSQL & "@endereco, "
+                    strSQL = strSQL & "@deb_aut, "
+                    strSQL = strSQL & "@situacao, "
+                    strSQL = strSQL & "@sit_cli, "
                     strSQL = strSQL & "'" & VB6.Format(datavenc, "dd/MM/yyyy") & "', "
                     strSQL = strSQL & " " & Replace(ta, ",", ".") & ", "
                     strSQL = strSQL & " " & ordimp & ", "
-                    strSQL = strSQL & "'" & codclas & "', "
+                    strSQL = strSQL & "@codclas, "
                     If codclas = "9102" Or codclas = "9104" Or codclas = "9105" Or codclas = "9106" Then
                         strSQL = strSQL & " " & p1Tsee & ") "
                     Else
                         strSQL = strSQL & " " & p1Normal & ") "
                     End If
 
-                    objAtualizaBancoDados.QUERY_NAME = strSQL
-                    repositorioAtualizaBancoDados.Execute(objAtualizaBancoDados)
+                    repositorioBase.Executar(strSQL, valores)
 
                     Call BarraProgresso(ProgressBar, lblPerc, lblInfo, 1, 0, "")
                     i = i + 1

@@ -16,7 +16,7 @@ Public Class ArquivosArrecadacaoTests
     ' records; the audit of the unit's changes), by their key, and the unit as it was.
     Private Shared ReadOnly Novas As String() = {"concorte regnum", "scs id", "reimpressaobaixamanual id", "auditoria id"}
     Private ReadOnly ultimos As New List(Of Object)
-    Private Shared ReadOnly Colunas As String() = {"historico", "situacao", "data_corte", "jul2010", "bx0402"}
+    Private Shared ReadOnly Colunas As String() = {"historico", "situacao", "data_corte", "jul2010", "bx0402", "end", "complement"}
     Private ReadOnly unidade As DataRow
 
     Public Sub New(p As Programa)
@@ -291,6 +291,28 @@ Public Class ArquivosArrecadacaoTests
         Dim reaviso = repositorioBase.ConsultarTabela("SELECT `sit`, `datareav`, `prazoreav`, `dataprazo` FROM `concorte` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)
         Assert.Equal({"R", "01/07/2026", "16/07/2026", "01/01/1900"}, {reaviso("sit"), CDate(reaviso("datareav")).ToString("dd/MM/yyyy"),
                      CDate(reaviso("prazoreav")).ToString("dd/MM/yyyy"), CDate(reaviso("dataprazo")).ToString("dd/MM/yyyy")})
+    End Sub
+
+    ' A unit whose address holds an apostrophe and quotes (Rua D'Ávila, Casa "B") gets the notices of both its overdue
+    ' invoices, the address written as it reads.
+    <Fact>
+    Public Sub Reaviso_GravaOEnderecoComApostrofoEAspas()
+        Dim numnf = Fatura("06/2026", #6/15/2026#, 77.7D)
+        repositorioBase.Executar("UPDATE `uc_faturamento` SET `end` = 'RUA D''ÁVILA', `complement` = 'CASA ""B""' WHERE `id` = 710001")
+        p.Menu("mnuAtendimentoComercial_ReavisoCorte_Reaviso")
+        Dim tela = p.Tela("frmReaviso")
+        p.Ui(Sub()
+                 Using tela
+                     C(Of RadioButton)(tela, "opbIndividual").Checked = True
+                     C(Of TextBox)(tela, "txtZona").Text = "071"
+                     C(Of TextBox)(tela, "txtLivro").Text = "01"
+                     C(Of TextBox)(tela, "txtConta").Text = "000001"
+                     C(Of DateTimePicker)(tela, "dtpVecto").Value = #6/30/2026#
+                     C(Of Button)(tela, "cmdFiltrar").PerformClick()
+                     C(Of Button)(tela, "cmdProcessar").PerformClick()
+                 End Using
+             End Sub)
+        Assert.Equal("RUA D'ÁVILA, 71 - CASA ""B"" - CENTRO - PRITAVEX", repositorioBase.ConsultarTabela("SELECT `endereco` FROM `concorte` WHERE `numnf` = @numnf", New With {numnf}).Rows.Cast(Of DataRow)().Single()(0))
     End Sub
 
     ' Filtrar over every route, Nome Consumidor Provisorio ticked: the consumers' names replace the units'. A unit whose
