@@ -95,7 +95,7 @@ Public Class frmPesquisaSimples
 
             entidadeLocalizadorGeral.QUERY_NAME = vQuery
             entidadeLocalizadorGeral.TABLE_NAME = vTabela
-            mRows = repositorioLocalizadorGeral.Select_1(entidadeLocalizadorGeral)
+            mRows = repositorioLocalizadorGeral.Select_1(entidadeLocalizadorGeral, New With {.criterio = txtCriterios.Text})
 
             vTimerI = Now()
 
@@ -178,7 +178,7 @@ Public Class frmPesquisaSimples
 
             entidadeLocalizadorGeral.QUERY_NAME = vQuery
             entidadeLocalizadorGeral.TABLE_NAME = vTabela
-            vTableColumns = repositorioLocalizadorGeral.Select_1(entidadeLocalizadorGeral)
+            vTableColumns = repositorioLocalizadorGeral.Select_1(entidadeLocalizadorGeral, New With {.criterio = txtCriterios.Text})
 
             lvwDados.BeginUpdate()
 
@@ -322,8 +322,9 @@ Public Class frmPesquisaSimples
 
             vQuery = vQuery & " WHERE 1 = 1 "
 
+            ' The criteria text is looked for, as a parameter, within any of the listed columns (the text between SELECT and the line break).
             If Not txtCriterios.Text = "" Then
-                vQuery = vQuery & " AND " & txtCriterios.Text
+                vQuery = vQuery & " AND CONCAT_WS(' ', " & Mid(vQuery, 8, InStr(vQuery, vbNewLine) - 8) & ") LIKE CONCAT('%', @criterio, '%')"
             Else
                 vQuery = vQuery & " "
             End If

@@ -65,4 +65,30 @@ Public Class ContaCodigoClasseTests
             repositorioBase.Executar(apagar)
         End Try
     End Sub
+
+    ' Pesquisar in the codes' search (the button beside the code) with a word of a description, apostrophe and all: the
+    ' codes whose columns hold it are listed.
+    <Fact>
+    Public Sub Pesquisa_ListaOsCodigosQueTemOTextoDigitado()
+        Const apagar As String = "DELETE FROM `codigos` WHERE `num` = '9040000003'"
+        repositorioBase.Executar(apagar)
+        repositorioBase.Executar("INSERT INTO `codigos` (`num`, `descri`) VALUES ('9040000003', 'TAXA DA CAIXA D''AGUA')")
+        Try
+            p.Menu("mnuCadastros_Auxiliares_CadastroClasseCodigos")
+            Dim tela = p.Tela("frmCadastroCodigoClasse")
+            p.Ui(Sub() CType(Programa.Controle(tela, "cmdLocCod"), Button).PerformClick())
+            Dim pesquisa = p.Tela("frmPesquisaSimples")
+            Dim achados = p.Ui(Function()
+                                   Programa.Controle(pesquisa, "txtCriterios").Text = "caixa d'agua"
+                                   CType(Programa.Controle(pesquisa, "btPesquisar"), Button).PerformClick()
+                                   Dim linhas = CType(Programa.Controle(pesquisa, "lvwDados"), ListView).Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text).ToList()
+                                   CType(Programa.Controle(pesquisa, "btFechar"), Button).PerformClick()
+                                   tela.Close()
+                                   Return linhas
+                               End Function)
+            Assert.Equal({"9040000003"}, achados)
+        Finally
+            repositorioBase.Executar(apagar)
+        End Try
+    End Sub
 End Class

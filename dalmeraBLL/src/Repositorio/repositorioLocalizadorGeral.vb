@@ -14,9 +14,9 @@ Namespace Repositorio
                                                           New Dictionary(Of String, Object) From {{"TABLE_SCHEMA", obj.TABLE_SCHEMA}, {"TABLE_NAME", obj.TABLE_NAME}})
         End Function
 
-        ''' <summary>Runs the caller's SQL text QUERY_NAME; its first result as a DataTable.</summary>
-        Public Function Select_1(obj As entidadeLocalizadorGeral) As DataTable
-            Return ConsultarTabela(obj.QUERY_NAME)
+        ''' <summary>Runs the caller's SQL text QUERY_NAME, with the caller's @parameters when given; its first result as a DataTable.</summary>
+        Public Function Select_1(obj As entidadeLocalizadorGeral, Optional parametros As Object = Nothing) As DataTable
+            Return ConsultarTabela(obj.QUERY_NAME, parametros)
         End Function
     End Class
 End Namespace
