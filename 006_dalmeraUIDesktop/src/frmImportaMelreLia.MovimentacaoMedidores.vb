@@ -51,16 +51,14 @@ Partial Friend Class frmImportaMelreLia
             SQL &= "                FROM " & gstrBDCMelreLia & ".`os` `lc_o` " & vbCrLf
             SQL &= "               WHERE `lc_o`.`id_uc` = `lc_uc`.`id` " & vbCrLf
             If MontaListaSql(txtSequenciasOs.Text) <> "" Then
-                SQL &= "                 AND `lc_o`.`sequencia_os` in(" & txtSequenciasOs.Text & ") " & vbCrLf
+                SQL &= "                 AND FIND_IN_SET(`lc_o`.`sequencia_os`, @sequencias) " & vbCrLf
             Else
 
                 SQL &= "                 AND (DATE(`lc_o`.`data_conclusao`) BETWEEN '" & VB6.Format(idteIni, "yyyy-MM-dd") & "' AND '" & VB6.Format(idteFim, "yyyy-MM-dd") & "')" & vbCrLf
             End If
             SQL &= " )"
 
-            objAtualizaBancoDados.QUERY_NAME = SQL
-
-            dt = repositorioAtualizaBancoDados.Consultar(objAtualizaBancoDados)
+            dt = repositorioBase.ConsultarTabela(SQL, New With {.sequencias = Replace(txtSequenciasOs.Text, " ", "")})
 
             If dt.Rows.Count > 0 Then
 
@@ -169,14 +167,13 @@ Partial Friend Class frmImportaMelreLia
             SQL &= "                FROM " & gstrBDCMelreLia & ".`os` `lc_o` " & vbCrLf
             SQL &= "               WHERE `lc_o`.`id_uc` = `lc_uc`.`id` " & vbCrLf
             If MontaListaSql(txtSequenciasOs.Text) <> "" Then
-                SQL &= "                 AND `lc_o`.`sequencia_os` in(" & txtSequenciasOs.Text & ") " & vbCrLf
+                SQL &= "                 AND FIND_IN_SET(`lc_o`.`sequencia_os`, @sequencias) " & vbCrLf
             Else
                 SQL &= "                 AND (DATE(`lc_o`.`data_conclusao`) BETWEEN '" & VB6.Format(idteIni, "yyyy-MM-dd") & "' AND '" & VB6.Format(idteFim, "yyyy-MM-dd") & "')" & vbCrLf
             End If
             SQL &= "             )"
-            objAtualizaBancoDados.QUERY_NAME = SQL
 
-            dt2 = repositorioAtualizaBancoDados.Consultar(objAtualizaBancoDados)
+            dt2 = repositorioBase.ConsultarTabela(SQL, New With {.sequencias = Replace(txtSequenciasOs.Text, " ", "")})
 
             If dt2.Rows.Count > 0 Then
 

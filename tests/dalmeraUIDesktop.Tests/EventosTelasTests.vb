@@ -209,6 +209,25 @@ Public Class EventosTelasTests
         End Try
     End Sub
 
+    ' Importar MelreLia's meter moves (stage 007) for the work orders typed "30, 31," (a comma left at the end): the
+    ' Link Center's unit with order 30 is read (one on the progress bar).
+    <Fact>
+    Public Sub ImportaMelreLia_MovimentacaoLeAsOrdensDigitadas()
+        gstrBDCMelreLia = "solvilio_pritavex"
+        Const apagar As String = "DELETE FROM `solvilio_pritavex`.`os` WHERE `id` = 990001; DELETE FROM `solvilio_pritavex`.`uc` WHERE `id` = 990001"
+        repositorioBase.Executar(apagar & "; INSERT INTO `solvilio_pritavex`.`uc` (`id`, `unid_id_fatwin`, `situacao`) VALUES (990001, 99990001, 'I'); " &
+                                 "INSERT INTO `solvilio_pritavex`.`os` (`id`, `id_uc`, `sequencia_os`) VALUES (990001, 990001, 30)")
+        Try
+            Using caixas As New Caixas, tela = Criar("frmImportaMelreLia")
+                Item(Of TextBox)(tela, "txtSequenciasOs").Text = "30, 31,"
+                Chamar(tela, "Etapa007")
+                Assert.Equal(1, Item(Of ProgressBar)(tela, "ProgressBar").Maximum)
+            End Using
+        Finally
+            repositorioBase.Executar(apagar)
+        End Try
+    End Sub
+
     ' Screens opened from their menu item in the running program (Programa), as a user opens them.
     <Collection("Programa")>
     Public Class PeloMenu
