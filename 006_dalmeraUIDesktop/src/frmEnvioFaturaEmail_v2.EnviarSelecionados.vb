@@ -6,7 +6,7 @@ Imports dalmera.ENTIDADE
 Partial Public Class frmEnvioFaturaEmail_v2
     Inherits System.Windows.Forms.Form
 
-    Private Const CHAVE As String = "CHAVE-AES-PLACEHOLDER-0000000000"
+    Private Shared ReadOnly CHAVE As String = System.Configuration.ConfigurationManager.AppSettings("email.criptografia.chave")
     Private Const IV As String = "IV-PLACEHOLDER00"
 
     Private Function RetornaCorpoEmail3(linhaGrid As DataGridViewRow) As String
