@@ -523,7 +523,7 @@ Public Class EventosTelasTests
         End Sub
 
         ' Caderno de Leitura, the seeded reading changed and saved: the change is logged under the user's login as it
-        ' is, an apostrophe included (the row of 710001 is put back afterwards).
+        ' is, an apostrophe included, with the reading period saved (the row of 710001 is put back afterwards).
         <Fact>
         Public Sub CadernoLeitura_GravaOLogDaLeituraAlterada()
             Dim login = vUsuario.LOGIN
@@ -537,15 +537,18 @@ Public Class EventosTelasTests
                          Using tela
                              Dim rota = Item(Of ComboBox)(tela, "cmbRota")
                              rota.SelectedIndex = rota.FindStringExact("0710")
+                             Item(Of DateTimePicker)(tela, "dtpLeituraAnt").Value = #10/31/2026#
+                             Item(Of DateTimePicker)(tela, "dtpLeitura").Value = #11/30/2026#
                              Clicar(tela, "cmdBusca")
                              Item(Of AxMSFlexGridLib.AxMSFlexGrid)(tela, "mfgLeitura").set_TextMatrix(1, 9, "1180")
                              Clicar(tela, "cmdGravar")
                          End Using
                      End Sub)
-                Dim log = repositorioBase.ConsultarTabela("SELECT `usuario_alteracao`, `leit_atual_antigo`, `leit_atual_novo` FROM `log_leitmensal` WHERE `unid_id` = 710001")
+                Dim log = repositorioBase.ConsultarTabela("SELECT `usuario_alteracao`, `leit_atual_antigo`, `leit_atual_novo`, `dt_leitant_novo`, `dt_leit_novo` FROM `log_leitmensal` WHERE `unid_id` = 710001")
                 Assert.Equal(1, log.Rows.Count)
                 Assert.Equal("JOANA.D'AVILA", CStr(log.Rows(0)("usuario_alteracao")))
                 Assert.Equal({1150D, 1180D}, {CDec(log.Rows(0)("leit_atual_antigo")), CDec(log.Rows(0)("leit_atual_novo"))})
+                Assert.Equal({#10/31/2026#, #11/30/2026#}, {CDate(log.Rows(0)("dt_leitant_novo")), CDate(log.Rows(0)("dt_leit_novo"))})
             Finally
                 p.Caixas.Resposta = DialogResult.None
                 vUsuario.LOGIN = login
