@@ -139,6 +139,8 @@ namespace dalmeraBancos.Tests
             Assert.Equal(12345678000190L, (long)dados["cnpj"]);
             Assert.Equal("AVENIDAHISTORIADORRUBENSDEMENDONCA", (string)dados["pagador"]["endereco"]["logradouro"]);
             Assert.Equal("JOSÉ DA SILVA", (string)dados["pagador"]["pessoa_fisica"]["nome"]);
+            // The consult's dados_cadastrais read into the slip body: the bank's 17-digit number fits.
+            Assert.Equal<long?>(nossoNumero, dados.ToObject<dalmera.Bancos.Caixa.Entidade.IBDadosCadastrais>().nosso_numero);
         }
 
         [Fact]

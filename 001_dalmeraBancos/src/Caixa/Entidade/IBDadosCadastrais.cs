@@ -23,7 +23,7 @@ namespace dalmera.Bancos.Caixa.Entidade
 		/// Left null when registering so the bank assigns the number.
 		/// </summary>
 		[JsonProperty(NullValueHandling = NullValueHandling.Ignore)]
-		public Int32? nosso_numero { get; set; }
+		public Int64? nosso_numero { get; set; }
 
 		public string numero_documento { get; set; }
 		/// <summary>
