@@ -602,6 +602,8 @@ Partial Friend Class FrmEnviarBcos
                     entidAtualizaBD.QUERY_NAME = strSql
 
                     repoAtualizaBD.Execute(entidAtualizaBD)
+                    ' The next file gets the next number, as Buscadados would load it.
+                    txtSequencial.Text = Val(str_SeqTxtF) + 1
                 End If
             Else
                 MsgBox("Nao foram encontrados registros para sua seleção", MsgBoxStyle.Information, "Mensagem do Sistema")
@@ -621,6 +623,8 @@ Partial Friend Class FrmEnviarBcos
                 FileClose(iFileNum)
             Catch
             End Try
+            ' lngSequencial held the lot number 1 here; the sequence shown goes back into it.
+            lngSequencial = Val(txtSequencial.Text)
         End Try
 
     End Sub

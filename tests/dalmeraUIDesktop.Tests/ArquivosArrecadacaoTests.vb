@@ -728,6 +728,38 @@ Public Class ArquivosArrecadacaoTests
         End Using
     End Sub
 
+    ' Remessa Boleto (Sicoob, CNAB240), two files in one session: the second's header carries the next sequence (43
+    ' after 42), and the bank keeps the last one sent.
+    <Fact>
+    Public Sub RemessaBoleto_SegundoArquivoLevaASequenciaSeguinte()
+        Dim numnf = Fatura("04/2027", #4/20/2027#, 66.6D)
+        repositorioBase.Executar("UPDATE `nf` SET `banco_fatur` = '756' WHERE `numnf` = @numnf", New With {numnf})
+        Dim banco = repositorioBase.ConsultarTabela("SELECT `tpmovto`, `sequencialboleto` FROM `bancos` WHERE `ban_id` = 756").Rows(0)
+        repositorioBase.Executar("UPDATE `bancos` SET `tpmovto` = 'D', `sequencialboleto` = 41 WHERE `ban_id` = 756")
+        Dim destino = Path.Combine(Pasta("remboleto"), "rem")
+        Try
+            p.Menu("mnuMovimentacaoArquivos_Bancos_Boleto")
+            Dim tela = p.Tela("FrmEnviarBcos")
+            Dim sequencias = p.Ui(Function()
+                                      Using tela
+                                          C(Of TextBox)(tela, "txtMesAno").Text = "04/2027"
+                                          C(Of ComboBox)(tela, "cmbDiaVenc").SelectedIndex = 0
+                                          Return {1, 2}.Select(Function(i)
+                                                                   C(Of TextBox)(tela, "txtDir").Text = destino & i
+                                                                   C(Of Button)(tela, "cmdGerar").PerformClick()
+                                                                   ' The file header's sequence, positions 158-163.
+                                                                   Return File.ReadLines(destino & i & ".rem").First().Substring(157, 6)
+                                                               End Function).ToArray()
+                                      End Using
+                                  End Function)
+            Assert.Equal({"000042", "000043"}, sequencias)
+            Assert.Equal(43, CInt(repositorioBase.ConsultarTabela("SELECT `sequencialboleto` FROM `bancos` WHERE `ban_id` = 756").Rows(0)(0)))
+        Finally
+            repositorioBase.Executar("UPDATE `bancos` SET `tpmovto` = @tpmovto, `sequencialboleto` = @seq WHERE `ban_id` = 756",
+                                     New With {.tpmovto = banco("tpmovto"), .seq = banco("sequencialboleto")})
+        End Try
+    End Sub
+
     ' Ressarcimento de Indicadores: a value of a thousand or more is written as a plain number with a decimal point,
     ' with no digit grouping ("1234.50", not "1.234.50").
     <Fact>
