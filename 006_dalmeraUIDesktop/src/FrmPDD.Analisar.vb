@@ -105,9 +105,9 @@ Partial Friend Class FrmPDD
 
                 For Each objRowDt In dt.Rows
 
-                    ' Null becomes "0000", whose first digit sends the row to the plain
-                    ' residential branch. A code of 102 becomes "0102": first digit "0", last two
-                    ' "02", so it is treated as low-income residential.
+                    ' Null becomes "0000", whose first digit sends the row to the industrial
+                    ' branch, as codes below 4000 go. A code of 9102 has first digit "9" and last
+                    ' two "02", so it is treated as low-income residential.
                     strCod_clas = VB6.Format(Trim(IIf(IsDBNull(objRowDt("codclas")) = True, "0", objRowDt("codclas"))), "0000")
                     ' A null invoice number becomes 0 and goes unquoted into the reserve lookup.
                     dqdf = IIf(IsDBNull(objRowDt("numnf")) = True, 0, objRowDt("numnf"))
@@ -153,7 +153,7 @@ Partial Friend Class FrmPDD
                     blnReservaNE = IIf(dt1.Rows.Count > 0, True, False)
 
                     Select Case Strings.Left(strCod_clas, 1)
-                        Case "0"
+                        Case "9"
                             If Strings.Right(strCod_clas, 2) = "02" Or Strings.Right(strCod_clas, 2) = "04" Or Strings.Right(strCod_clas, 2) = "05" Or Strings.Right(strCod_clas, 2) = "06" Then  ' * ,portanto, A, B3, B4(baixa renda), RESIDENCIAL GERACAO COLETIVA, RESIDENCIAL MICRO, AUTOCONSUMO REMOTO E IP-MICRO - ESTADO
                                 dLCN = IIf(IsNumeric(txtLimiteResidencialBxRenda.Text) = True, txtLimiteResidencialBxRenda.Text, 0)
                                 strCS = "01"
@@ -189,25 +189,25 @@ Partial Friend Class FrmPDD
                             strCD = "Industrial"
                             If IIf(IsNumeric(txtResTol.Text) = True, txtResTol.Text, 0) <> 0 Then dLCN = dLCN + IIf(IsNumeric(txtResTol.Text) = True, txtResTol.Text, 0)
                             blnAtendeFiltro = IIf(chkIndustrial.CheckState = CheckState.Checked And iDifDiasVencto > dLCN, True, False)
-                        Case "4"
+                        Case "0"
                             dLCN = IIf(IsNumeric(txtLimiteIndustrial.Text) = True, txtLimiteIndustrial.Text, 0)
                             strCS = "03"
                             strCD = "Industrial"
                             If IIf(IsNumeric(txtResTol.Text) = True, txtResTol.Text, 0) <> 0 Then dLCN = dLCN + IIf(IsNumeric(txtResTol.Text) = True, txtResTol.Text, 0)
                             blnAtendeFiltro = IIf(chkIndustrial.CheckState = CheckState.Checked And iDifDiasVencto > dLCN, True, False)
-                        Case "5"
+                        Case "4"
                             dLCN = IIf(IsNumeric(txtLimiteComercial.Text) = True, txtLimiteComercial.Text, 0)
                             strCS = "04"
                             strCD = "Comercial"
                             If IIf(IsNumeric(txtResTol.Text) = True, txtResTol.Text, 0) <> 0 Then dLCN = dLCN + IIf(IsNumeric(txtResTol.Text) = True, txtResTol.Text, 0)
                             blnAtendeFiltro = IIf(chkComercial.CheckState = CheckState.Checked And iDifDiasVencto > dLCN, True, False)
-                        Case "6"
+                        Case "5"
                             dLCN = IIf(IsNumeric(txtLimiteRural.Text) = True, txtLimiteRural.Text, 0)
                             strCS = "05"
                             strCD = "Rural"
                             If IIf(IsNumeric(txtResTol.Text) = True, txtResTol.Text, 0) <> 0 Then dLCN = dLCN + IIf(IsNumeric(txtResTol.Text) = True, txtResTol.Text, 0)
                             blnAtendeFiltro = IIf(chkRural.CheckState = CheckState.Checked And iDifDiasVencto > dLCN, True, False)
-                        Case "7"
+                        Case "6"
                             If Strings.Left(strCod_clas, 2) = "61" Then
                                 dLCN = IIf(IsNumeric(txtLimitePoderPublico.Text) = True, txtLimitePoderPublico.Text, 0)
                                 strCS = "06"
@@ -233,13 +233,13 @@ Partial Friend Class FrmPDD
                                 If IIf(IsNumeric(txtResTol.Text) = True, txtResTol.Text, 0) <> 0 Then dLCN = dLCN + IIf(IsNumeric(txtResTol.Text) = True, txtResTol.Text, 0)
                                 blnAtendeFiltro = IIf(chkIluminacaoPublica.CheckState = CheckState.Checked And iDifDiasVencto > dLCN, True, False)
                             End If
-                        Case "8"
+                        Case "7"
                             dLCN = IIf(IsNumeric(txtLimiteServicoPublico.Text) = True, txtLimiteServicoPublico.Text, 0)
                             strCS = "10"
                             strCD = "Serviço Público"
                             If IIf(IsNumeric(txtResTol.Text) = True, txtResTol.Text, 0) <> 0 Then dLCN = dLCN + IIf(IsNumeric(txtResTol.Text) = True, txtResTol.Text, 0)
                             blnAtendeFiltro = IIf(chkServicoPublico.CheckState = CheckState.Checked And iDifDiasVencto > dLCN, True, False)
-                        Case "9"
+                        Case "8"
                             dLCN = IIf(IsNumeric(txtLimiteConsumoProprio.Text) = True, txtLimiteConsumoProprio.Text, 0)
                             strCS = "12"
                             strCD = "Consumo Próprio"

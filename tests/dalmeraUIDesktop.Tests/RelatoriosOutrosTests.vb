@@ -463,6 +463,40 @@ Public Class RelatoriosOutrosTests
             repositorioBase.Executar(limpa)
         End Try
     End Sub
+
+    ' Reserva PDD: each overdue invoice goes to its class by the first digit of its code, as the other screens read
+    ' the codes (6101 municipal public power, 6401 public lighting, 7100 public service, 9101 residential, 5100 rural,
+    ' 4100 commercial).
+    <Fact>
+    Public Sub ReservaPDD_ClassePeloPrimeiroDigitoDoCodigo()
+        Const Minhas As String = "DELETE FROM `nf` WHERE `numnf` BETWEEN 996101 AND 996106"
+        Dim codigos = {"6101", "6401", "7100", "9101", "5100", "4100"}
+        repositorioBase.Executar(Minhas)
+        For i = 0 To codigos.Length - 1
+            repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `grupo`, `ta`, `codclas`, `flgst`, `datavenc`, `datapag`, `valortot`) " &
+                                     "VALUES (@numnf, '01/2025', '071', '01', '000001', 710001, 710001, 'B', '01B300', @codclas, '', '2025-01-10', '0000-00-00', 10)",
+                                     New With {.numnf = 996101 + i, .codclas = codigos(i)})
+        Next
+        Try
+            p.Menu("mnuRelatorio_Outros_ReservaPDD")
+            Dim tela = p.Tela("FrmPDD")
+            Dim classes = p.Ui(Function()
+                                   ' The button's click as the user's (the modal screen's button cannot take the focus under Mono).
+                                   Dim analisar = Programa.Controle(tela, "cmdAnalisar")
+                                   analisar.GetType().GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(analisar, {EventArgs.Empty})
+                                   Dim grade As Object = Programa.Controle(tela, "mfgDados")
+                                   ' Column 3 the invoice, column 2 its class.
+                                   Return codigos.Select(Function(c, i) Enumerable.Range(1, grade.Rows - 1).Where(Function(l) grade.get_TextMatrix(l, 3) = CStr(996101 + i)).
+                                                             Select(Function(l) CStr(grade.get_TextMatrix(l, 2))).Single()).ToArray()
+                               End Function)
+            ' Modal: disposed once closed.
+            p.Fechar()
+            p.Ui(Sub() tela.Dispose())
+            Assert.Equal({"P. Púb. Municipal", "Iluminação Púb.", "Serviço Público", "Residencial", "Rural", "Comercial"}, classes)
+        Finally
+            repositorioBase.Executar(Minhas)
+        End Try
+    End Sub
 End Class
 
 ' Transferência Tusd (Novo) adds its DECIMAL columns through SafeDecimal for the totals under the grid.
