@@ -300,6 +300,7 @@ Partial Module ModuloGlobal
 
             iAno = fnMod(Year(dteData), 4)
             intUltimoDiaMes = IIf(iAno = 0, 366, 365)
+            dteCorte = DateAdd(DateInterval.Day, -intUltimoDiaMes, dteData)
 
             lngQtde = 0
             strRef = ""

@@ -760,6 +760,35 @@ Public Class ArquivosArrecadacaoTests
         End Try
     End Sub
 
+    ' Faturamentos (frmArrec): a unit is marked "+Inadimplente" for three or more cuts of the last year; older cuts
+    ' don't count (three in 2024 and two last month: no mark).
+    <Fact>
+    Public Sub Faturamentos_InadimplentePelosCortesDoUltimoAno()
+        For Each corte In {#2/10/2024#, #6/12/2024#, #11/14/2024#, Date.Today.AddMonths(-1), Date.Today.AddMonths(-1).AddDays(-3)}
+            repositorioBase.Executar("INSERT INTO `concorte` (`cons_id`, `unid_id`, `zona`, `livro`, `conta`, `numnf`, `mesano`, `datacorte`, `sit`) " &
+                                     "VALUES (710001, 710001, '071', '01', '000001', 0, '', @corte, 'C')", New With {corte})
+        Next
+        p.Menu("mnuAtendimentoComercialUC_Faturamentos")
+        Dim tela = p.Tela("frmArrec")
+        p.Ui(Sub() C(Of Button)(tela, "cmdLocalizar").PerformClick())
+        Dim busca = p.Tela("frmLocalizaUnidade")
+        Dim aviso = p.Ui(Function()
+                             C(Of ComboBox)(busca, "cmbOpcoes").SelectedIndex = 1
+                             C(Of TextBox)(busca, "txtZona").Text = "071"
+                             C(Of TextBox)(busca, "txtLivro").Text = "01"
+                             C(Of TextBox)(busca, "txtConta").Text = "000001"
+                             C(Of Button)(busca, "cmdLocalizar").PerformClick()
+                             Dim lista = C(Of ListView)(busca, "lvwLocalizaUnidades")
+                             lista.FocusedItem = lista.Items(0)
+                             GetType(Control).GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lista, {EventArgs.Empty})
+                             Return C(Of TextBox)(tela, "txtIdent").Text & " " & C(Of TextBox)(tela, "txtAviso").Text
+                         End Function)
+        p.Fechar()
+        p.Ui(Sub() tela.Dispose())
+        Assert.StartsWith("071.01.000001", aviso)
+        Assert.DoesNotContain("Inadimplente", aviso)
+    End Sub
+
     ' Ressarcimento de Indicadores: a value of a thousand or more is written as a plain number with a decimal point,
     ' with no digit grouping ("1234.50", not "1.234.50").
     <Fact>
