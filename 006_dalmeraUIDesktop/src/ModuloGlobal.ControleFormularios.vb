@@ -42,8 +42,19 @@ Partial Module ModuloGlobal
 
             strSQL = ""
             strSQL = strSQL & "UPDATE " & gstrBDCMelreLia & ".`uc` "
-            strSQL = strSQL & "   SET situacao = 'C' "
-            strSQL = strSQL & ", data_corte = '" & Format(adteAuxiliar, "yyyy-MM-dd") & "' "
+            strSQL = strSQL & "   SET situacao = '" & EscapaTextoSQL(astrSituacao) & "' "
+            ' The dates and the meter follow the situation and type as AtualizaSituacaoUnidade writes
+            ' them on uc_faturamento; uc keeps one meter number for both groups.
+            If astrTipo = "NO" Then
+                strSQL = strSQL & ", data_ligacao = '" & Format(adteAuxiliar, "yyyy-MM-dd") & "' "
+            ElseIf astrSituacao = "L" Then
+                strSQL = strSQL & ", data_religacao = '" & Format(adteAuxiliar, "yyyy-MM-dd") & "', data_corte = NULL "
+            ElseIf astrSituacao = "D" Or astrSituacao = "I" Then
+                strSQL = strSQL & ", data_desligamento = '" & Format(adteAuxiliar, "yyyy-MM-dd") & "' "
+                If astrRetiraMedidor = "S" Then strSQL = strSQL & ", numero_medidor = '' "
+            ElseIf astrSituacao = "C" Then
+                strSQL = strSQL & ", data_corte = '" & Format(adteAuxiliar, "yyyy-MM-dd") & "' "
+            End If
             strSQL = strSQL & " WHERE unid_id_fatwin = " & alngUnidId & " "
             strSQL = strSQL & "   AND grupo = '" & EscapaTextoSQL(astrGrupo) & "' "
 

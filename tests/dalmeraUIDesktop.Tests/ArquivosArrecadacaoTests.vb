@@ -581,6 +581,28 @@ Public Class ArquivosArrecadacaoTests
         Assert.Equal({"E", "C"}, {sit.Single(Function(r) CLng(r("numnf")) = antiga)("sit"), sit.Single(Function(r) CLng(r("numnf")) = nova)("sit")})
     End Sub
 
+    ' The unit's Link Center row (AtualizaSituacaoUnidadeLC, as the cut calls it) takes the situation it is given, with
+    ' its date: a reconnection clears the cut date; a disconnection that removes the meter clears the meter's number.
+    <Fact>
+    Public Sub SituacaoUnidadeLinkCenter_GravaASituacaoDada()
+        Const Lc As String = "`solvilio_pritavex`.`uc`"
+        repositorioBase.Executar("DELETE FROM " & Lc & " WHERE `unid_id_fatwin` = 710001; INSERT INTO " & Lc & " (`unid_id_fatwin`, `grupo`, `situacao`, " &
+                                 "`data_corte`, `numero_medidor`) VALUES (710001, 'B', 'C', '2026-04-08', 'M71001')")
+        Dim atualiza = GetType(dalmera.UI.Desktop.frmLogin).Assembly.GetType("dalmera.UI.Desktop.ModuloGlobal").GetMethod("AtualizaSituacaoUnidadeLC")
+        Dim gravar As Func(Of Object(), String) =
+            Function(args)
+                p.Ui(Sub() atualiza.Invoke(Nothing, args))
+                Return CStr(repositorioBase.ConsultarTabela("SELECT CONCAT_WS('|', `situacao`, IFNULL(DATE(`data_corte`), '-'), IFNULL(DATE(`data_religacao`), '-'), " &
+                                                            "IFNULL(DATE(`data_desligamento`), '-'), `numero_medidor`) FROM " & Lc & " WHERE `unid_id_fatwin` = 710001").Rows(0)(0))
+            End Function
+        Try
+            Assert.Equal("L|-|2026-05-02|-|M71001", gravar({710001L, "B", "L", #5/2/2026#, "OS", "N"}))
+            Assert.Equal("D|-|2026-05-02|2026-06-01|", gravar({710001L, "B", "D", #6/1/2026#, "OS", "S"}))
+        Finally
+            repositorioBase.Executar("DELETE FROM " & Lc & " WHERE `unid_id_fatwin` = 710001")
+        End Try
+    End Sub
+
     ' A low-income (TSEE, class 9105) notice delivered gets the TSEE deadline (30 days), not the normal one (15).
     <Fact>
     Public Sub RegistroEntrega_PrazoDoReavisoTsee()
