@@ -46,7 +46,8 @@ Partial Module ModuloGlobal
                         KeyAscii = 0
                     End If
                 Else
-                    If InStr(1, Controle.Text, ",") > 0 Then
+                    ' Tag 14 (VariantType.Decimal, as ctrl_form_TextBoxEvent reads it) marks a decimal box.
+                    If Controle.Tag = CStr(VariantType.Decimal) Then
                         If KeyAscii <> 8 And (KeyAscii < 48 Or KeyAscii > 57) Then
                             If KeyAscii = 46 Then
                                 KeyAscii = 44

@@ -48,4 +48,20 @@ Public Class CadUniCronogramaTests
         End Try
     End Sub
 
+
+    ' The registers' key filter (ctrl_form_FormControlKeyPress): a decimal box (tag 14, VariantType.Decimal) takes digits
+    ' and one comma, a dot typed becoming it, and refuses letters; a text box takes letters even after a comma.
+    <Fact>
+    Public Sub FiltroDeTeclas_CaixaDecimalSoNumerosEUmaVirgula()
+        Dim filtro = GetType(frmLogin).Assembly.GetType("dalmera.UI.Desktop.ModuloGlobal").GetMethod("ctrl_form_FormControlKeyPress")
+        Dim tecla As Func(Of String, String, Char, Short) =
+            Function(tag, texto, c) p.Ui(Function()
+                                            Dim args As Object() = {New TextBox With {.Tag = tag, .Text = texto}, CShort(AscW(c))}
+                                            filtro.Invoke(Nothing, args)
+                                            Return CShort(args(1))
+                                        End Function)
+        Assert.Equal({0S, 44S, 53S, 0S, 97S}, {tecla("14", "12", "a"c), tecla("14", "12", "."c), tecla("14", "12", "5"c), tecla("14", "12,5", ","c),
+                                                tecla("8", "Rua D'Ávila, 10", "a"c)})
+    End Sub
+
 End Class
