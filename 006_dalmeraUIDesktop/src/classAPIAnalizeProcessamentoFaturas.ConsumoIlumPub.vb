@@ -287,7 +287,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
     End Sub
 
     ''' <summary>
-    ''' Sums the parsed column-1 values of rows whose column-1 code is in the list. With no
+    ''' Sums the parsed column-1 values of rows whose column-0 code is in the list. With no
     ''' match the base is 0. "." is stripped as a thousands separator and "," becomes "."
     ''' because Val always reads a dot decimal. Example: "1.234,56" gives 1234.56.
     ''' </summary>
@@ -297,18 +297,18 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
 
         ' Verificar se o código "030202009" está presente na grade
         Dim codigoEstaPresente = Enumerable.Range(0, grid.Rows).
-        Any(Function(i) grid.TextMatrix(i, 1) = "030202009")
+        Any(Function(i) grid.TextMatrix(i, 0) = "030202009")
 
         ' Filtrar as linhas que contêm os códigos especificados
         Dim linhas = Enumerable.Range(0, grid.Rows).
-                    Where(Function(i) CodigosParaBuscar.Contains(grid.TextMatrix(i, 1)))
+                    Where(Function(i) CodigosParaBuscar.Contains(grid.TextMatrix(i, 0)))
 
         ' Somar os valores de ValorBaseCIP das linhas filtradas
         Dim totalValorBaseCIP As Decimal = 0
 
         For Each i As Integer In linhas
-            Dim codigo = grid.TextMatrix(i, 1)
-            Dim value As Decimal = Val(Replace(Replace(codigo, ".", ""), ",", "."))
+            Dim valorItem = grid.TextMatrix(i, 1)
+            Dim value As Decimal = Val(Replace(Replace(valorItem, ".", ""), ",", "."))
 
             totalValorBaseCIP += value
         Next

@@ -655,4 +655,23 @@ Public Class FaturamentoTests
             repositorioBase.Executar("DELETE FROM `medidores` WHERE `id` = 83009")
         End Try
     End Sub
+
+    ' The public-lighting base of Tanguá sums the values (column 1) of the items of the invoice's grid whose code (column 0,
+    ' as AdicionaGridItem writes them) is a white-tariff energy item: 12,34 + 5,66; the rounding item does not count.
+    <Fact>
+    Public Sub BaseCipTangua_SomaOsValoresDosItensDaTarifaBranca()
+        Dim base = p.Ui(Function()
+                            Using grade As New AxMSFlexGridLib.AxMSFlexGrid()
+                                grade.Cols = 7
+                                grade.Rows = 3
+                                For Each item In {"0|0302020190|12,34", "1|0302020290|5,66", "2|0302990041|0,99"}.Select(Function(x) x.Split("|"c))
+                                    grade.TextMatrix(CInt(item(0)), 0) = item(1)
+                                    grade.TextMatrix(CInt(item(0)), 1) = item(2)
+                                Next
+                                Return GetType(classAPIAnalizeProcessamentoFaturas).GetMethod("Calcular_Base_CIP_Tangua", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                                    Invoke(New classAPIAnalizeProcessamentoFaturas(), {grade})
+                            End Using
+                        End Function)
+        Assert.Equal(18D, CDec(base))
+    End Sub
 End Class
