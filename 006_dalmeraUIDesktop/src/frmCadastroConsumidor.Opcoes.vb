@@ -297,24 +297,23 @@ Partial Friend Class frmCadastroConsumidor
     End Sub
 
     Private Sub cmdAbreMicroGeracaoDistribuida_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdAbreMicroGeracaoDistribuida.Click
-        ' These reads happen before the Try, so a class and a tariff must be selected before
-        ' clicking. Formatting with "0000" and assigning to Integer drops the padding again:
-        ' 512 becomes "0512", then 512.
-        Dim nCodClassCons As Integer = VB6.Format(VB6.GetItemData(cmbClasseU, cmbClasseU.SelectedIndex), "0000")
-        Dim cClassCons As String = VB6.GetItemString(cmbClasseU, cmbClasseU.SelectedIndex)
-
-        Dim cGrupoTarifa As String = IIf(opbGrupoA.Checked = True, "A", "B")
-        Dim cTarifa As String
-
-        If cGrupoTarifa = "B" Then
-            ' Only the first two characters of the tariff text are passed on as the tariff
-            ' code.
-            cTarifa = Microsoft.VisualBasic.Left(VB6.GetItemString(cmbTarifaGrBU, cmbTarifaGrBU.SelectedIndex), 2)
-        Else
-            cTarifa = Microsoft.VisualBasic.Left(VB6.GetItemString(cmbTarifaGrAU, cmbTarifaGrAU.SelectedIndex), 2)
-        End If
-
         Try
+
+            ' With no class selected the read below fails into the Catch. Formatting with "0000" and
+            ' assigning to Integer drops the padding again: 512 becomes "0512", then 512.
+            Dim nCodClassCons As Integer = VB6.Format(VB6.GetItemData(cmbClasseU, cmbClasseU.SelectedIndex), "0000")
+            Dim cClassCons As String = VB6.GetItemString(cmbClasseU, cmbClasseU.SelectedIndex)
+
+            Dim cGrupoTarifa As String = IIf(opbGrupoA.Checked = True, "A", "B")
+            Dim cTarifa As String
+
+            If cGrupoTarifa = "B" Then
+                ' Only the first two characters of the tariff text are passed on as the tariff
+                ' code.
+                cTarifa = Microsoft.VisualBasic.Left(VB6.GetItemString(cmbTarifaGrBU, cmbTarifaGrBU.SelectedIndex), 2)
+            Else
+                cTarifa = Microsoft.VisualBasic.Left(VB6.GetItemString(cmbTarifaGrAU, cmbTarifaGrAU.SelectedIndex), 2)
+            End If
 
             ' The configuration values and field names from vCamposParametros are passed along
             ' with the unit and class data.
@@ -369,21 +368,21 @@ Partial Friend Class frmCadastroConsumidor
     End Sub
 
     Private Sub cmdControleDatas_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdControleDatas.Click
-        ' The same precondition applies here: these reads happen outside the Try, so a class
-        ' and a tariff must already be selected.
-        Dim nCodClassCons As Integer = VB6.Format(VB6.GetItemData(cmbClasseU, cmbClasseU.SelectedIndex), "0000")
-        Dim cClassCons As String = VB6.GetItemString(cmbClasseU, cmbClasseU.SelectedIndex)
-
-        Dim cGrupoTarifa As String = IIf(opbGrupoA.Checked = True, "A", "B")
-        Dim cTarifa As String
-
-        If cGrupoTarifa = "B" Then
-            cTarifa = Microsoft.VisualBasic.Left(VB6.GetItemString(cmbTarifaGrBU, cmbTarifaGrBU.SelectedIndex), 2)
-        Else
-            cTarifa = Microsoft.VisualBasic.Left(VB6.GetItemString(cmbTarifaGrAU, cmbTarifaGrAU.SelectedIndex), 2)
-        End If
-
         Try
+
+            ' As in cmdAbreMicroGeracaoDistribuida_Click, with no class selected the read below fails
+            ' into the Catch.
+            Dim nCodClassCons As Integer = VB6.Format(VB6.GetItemData(cmbClasseU, cmbClasseU.SelectedIndex), "0000")
+            Dim cClassCons As String = VB6.GetItemString(cmbClasseU, cmbClasseU.SelectedIndex)
+
+            Dim cGrupoTarifa As String = IIf(opbGrupoA.Checked = True, "A", "B")
+            Dim cTarifa As String
+
+            If cGrupoTarifa = "B" Then
+                cTarifa = Microsoft.VisualBasic.Left(VB6.GetItemString(cmbTarifaGrBU, cmbTarifaGrBU.SelectedIndex), 2)
+            Else
+                cTarifa = Microsoft.VisualBasic.Left(VB6.GetItemString(cmbTarifaGrAU, cmbTarifaGrAU.SelectedIndex), 2)
+            End If
 
             frmCadastroConsumidorDataControle.SetaParametros(Me, Trim(txtConsRegC.Text), Trim(txtUnidIDU.Text), Trim(txtZonaU.Text), Trim(txtLivroU.Text), Trim(txtContaU.Text), Trim(txtNomeC.Text), nCodClassCons, cClassCons, cGrupoTarifa, cTarifa)
 

@@ -258,6 +258,23 @@ Partial Public Class EventosTelasTests
                  End Sub)
         End Sub
 
+        ' Mic.Ger.Dis. and Controle Datas clicked with no unit loaded (no class chosen) tell of the error in a box and open
+        ' nothing; the screen stays open.
+        <Fact>
+        Public Sub UnidadesConsumidoras_MicroGeracaoEDatasSemClasseAvisamOErro()
+            p.Menu("mnuCadastros_UnidadesConsumidoras")
+            Dim tela = p.Tela("frmCadastroConsumidor")
+            p.Ui(Sub()
+                     Using tela
+                         For Each b In {"cmdAbreMicroGeracaoDistribuida|frmCadastroMicroGeracaoDistribuida", "cmdControleDatas|frmCadastroConsumidorDataControle"}.Select(Function(x) x.Split("|"c))
+                             Disparar(Item(Of Button)(tela, b(0)), "OnClick", EventArgs.Empty)
+                             Assert.Contains(p.Caixas.Textos, Function(t) t.EndsWith("Rotina: " & b(0) & "_Click"))
+                             Assert.Null(Programa.Aberta(b(1)))
+                         Next
+                     End Using
+                 End Sub)
+        End Sub
+
         ' A zone of a city passes its check and the checks after it still run: a unit without a name is not saved.
         <Fact>
         Public Sub UnidadesConsumidoras_SemNomeNaZonaDeUmMunicipioNaoEGravada()
