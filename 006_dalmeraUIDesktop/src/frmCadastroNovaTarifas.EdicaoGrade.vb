@@ -292,10 +292,11 @@ Partial Friend Class frmCadastroNovaTarifas
                     Call txtValorGrupoA.SetBounds(VB6.TwipsToPixelsX(.CellLeft + 100), VB6.TwipsToPixelsY(.CellTop + 1480), VB6.TwipsToPixelsX(.CellWidth), VB6.TwipsToPixelsY(.CellHeight))
                     txtValorGrupoA.Visible = True
                     Call txtValorGrupoA.Focus()
+                    ' The box's text is replaced before the selection is set, so the first key
+                    ' typed replaces the whole value.
+                    txtValorGrupoA.Text = .TextMatrix(.Row, .Col)
                     txtValorGrupoA.SelectionStart = 0
                     txtValorGrupoA.SelectionLength = txtValorGrupoA.Text.Length
-                    ' The box's text is replaced after the selection is set.
-                    txtValorGrupoA.Text = .TextMatrix(.Row, .Col)
                 End With
             End If
         Catch ex As Exception
@@ -340,9 +341,9 @@ Partial Friend Class frmCadastroNovaTarifas
                     Call txtValorGrupoBBr.SetBounds(VB6.TwipsToPixelsX(.CellLeft + 160), VB6.TwipsToPixelsY(.CellTop + 1640), VB6.TwipsToPixelsX(.CellWidth), VB6.TwipsToPixelsY(.CellHeight))
                     txtValorGrupoBBr.Visible = True
                     Call txtValorGrupoBBr.Focus()
+                    txtValorGrupoBBr.Text = .TextMatrix(.Row, .Col)
                     txtValorGrupoBBr.SelectionStart = 0
                     txtValorGrupoBBr.SelectionLength = txtValorGrupoBBr.Text.Length
-                    txtValorGrupoBBr.Text = .TextMatrix(.Row, .Col)
                 End With
             End If
         Catch ex As Exception
@@ -381,9 +382,9 @@ Partial Friend Class frmCadastroNovaTarifas
                     Call txtValorGrupoBBx.SetBounds(VB6.TwipsToPixelsX(.CellLeft + 160), VB6.TwipsToPixelsY(.CellTop + 1640), VB6.TwipsToPixelsX(.CellWidth), VB6.TwipsToPixelsY(.CellHeight))
                     txtValorGrupoBBx.Visible = True
                     Call txtValorGrupoBBx.Focus()
+                    txtValorGrupoBBx.Text = .TextMatrix(.Row, .Col)
                     txtValorGrupoBBx.SelectionStart = 0
                     txtValorGrupoBBx.SelectionLength = txtValorGrupoBBx.Text.Length
-                    txtValorGrupoBBx.Text = .TextMatrix(.Row, .Col)
                 End With
             End If
         Catch ex As Exception
@@ -424,9 +425,9 @@ Partial Friend Class frmCadastroNovaTarifas
                     txtValorGrupoBCn.Visible = True
                     Call txtValorGrupoBCn.Focus()
                     Call txtValorGrupoBCn.Focus()
+                    txtValorGrupoBCn.Text = .TextMatrix(.Row, .Col)
                     txtValorGrupoBCn.SelectionStart = 0
                     txtValorGrupoBCn.SelectionLength = txtValorGrupoBCn.Text.Length
-                    txtValorGrupoBCn.Text = .TextMatrix(.Row, .Col)
                 End With
             End If
         Catch ex As Exception

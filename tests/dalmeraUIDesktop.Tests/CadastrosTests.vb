@@ -232,6 +232,29 @@ Partial Public Class EventosTelasTests
             End Try
         End Sub
 
+        ' Tarifas (new screen): a value typed in a cell of grid A and Enter: the next cell opens with its value selected, so
+        ' the key typed there replaces the value it showed.
+        <Fact>
+        Public Sub NovaTarifas_TeclaNaCelulaSeguinteSubstituiOValorMostrado()
+            p.Menu("mnuCadastros_Auxiliares_NovaTarifas")
+            Dim tela = p.Tela("frmCadastroNovaTarifas")
+            p.Ui(Sub()
+                     Using tela
+                         Item(Of ComboBox)(tela, "cmbData").Text = "01/01/2026"
+                         Clicar(tela, "cmdLocalizar")
+                         Dim grade = Item(Of AxMSFlexGridLib.AxMSFlexGrid)(tela, "mfgGrupoA")
+                         Dim caixa = Item(Of TextBox)(tela, "txtValorGrupoA")
+                         grade.set_TextMatrix(3, 6, "123,45")
+                         grade.Focus() : grade.Row = 3 : grade.Col = 5
+                         Disparar(grade, "OnClick", EventArgs.Empty)
+                         caixa.SelectedText = "7"
+                         Disparar(caixa, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+                         caixa.SelectedText = "9"
+                         Assert.Equal("9", caixa.Text)
+                     End Using
+                 End Sub)
+        End Sub
+
         <Fact>
         Public Sub UnidadesConsumidoras_LocalizaPelaZLCECarregaAUnidade()
             p.Menu("mnuCadastros_UnidadesConsumidoras")
