@@ -211,10 +211,15 @@ Partial Friend Class frmCadastroConsumidor
 
 		Try
 
+			' The setting is created with a blank value, which Val reads as 0.
+			liBanco = Val(GetConfig("cod.banco.principal", 0, Nothing, ""))
 			If liBanco = 0 Then
 				moduleGlobal.SetConfig("cod.banco.principal", "Numero Real", " ", " ", "Código do banco que sempre irá aparacer como default nos cadastros do consumidor", 0)
 			Else
-				cmbBancoU.SelectedIndex = liBanco
+				' The setting holds the bank's code, the list's item data, not its position.
+				For liIndice As Integer = 0 To cmbBancoU.Items.Count - 1
+					If Compatibility.VB6.GetItemData(cmbBancoU, liIndice) = liBanco Then cmbBancoU.SelectedIndex = liIndice
+				Next
 			End If
 		Catch ex As Exception
 			MessageBox.Show("Ocorreu o Erro: " & Information.Err.Description & " - Rotina: SelecionaBancoPrincipal", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -330,6 +330,26 @@ Partial Public Class EventosTelasTests
             End Try
         End Sub
 
+        ' The main bank of the settings (its code) is the one the unit's bank list shows when the screen opens, and the
+        ' setting keeps its value.
+        <Fact>
+        Public Sub UnidadesConsumidoras_AbreComOBancoPrincipalDaConfiguracao()
+            repositorioBase.Executar("REPLACE INTO `bancos` (`ban_id`, `nrbco`, `nmbco`, `tpmovto`, `ativo`) VALUES (9961, '961', 'BANCO DEBITO UM', 'D', 'S'), (9962, '962', 'BANCO DEBITO DOIS', 'D', 'S'); " &
+                                     "REPLACE INTO `configuracoes` (`nome`, `tipo`, `valor`) VALUES ('cod.banco.principal', 'Numero Real', '9962')")
+            Try
+                p.Menu("mnuCadastros_UnidadesConsumidoras")
+                Dim tela = p.Tela("frmCadastroConsumidor")
+                p.Ui(Sub()
+                         Using tela
+                             Assert.Equal("962 - BANCO DEBITO DOIS", Item(Of ComboBox)(tela, "cmbBancoU").Text)
+                         End Using
+                     End Sub)
+                Assert.Equal("9962", CStr(Valor("SELECT `valor` FROM `configuracoes` WHERE `nome` = 'cod.banco.principal'")))
+            Finally
+                repositorioBase.Executar("DELETE FROM `bancos` WHERE `ban_id` IN (9961, 9962); DELETE FROM `configuracoes` WHERE `nome` = 'cod.banco.principal'")
+            End Try
+        End Sub
+
         ' Classificação de Tipos: a type that is not its group's last, with a deadline of 12,5 hours, loaded, edited and
         ' saved: the screen keeps that type and the stored hours stay as they were.
         <Fact>
