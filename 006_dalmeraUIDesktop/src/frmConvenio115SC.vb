@@ -392,7 +392,7 @@ Partial Friend Class frmConvenio115SC
                                 strCodigo = Trim(IIf(IsDBNull(DTR_1.Item("codigovlr")) = True, "", DTR_1.Item("codigovlr")))
                                 If Len(strCodigo) > 0 Then
                                     dblArray = buscaValoresItem(itens_nf, strCodigo)
-                                    For idlin = 0 To UBound(dblArray) - 1
+                                    For idlin = 0 To UBound(dblArray)
                                         dblCod = dblArray(idlin)
                                         If strCodigo = "0302020009" Then
                                             If tarifa_fornecimento = "05" Then
@@ -1135,6 +1135,9 @@ Partial Friend Class frmConvenio115SC
             ' single element "0".
             If astrCod = "0502020001" Or astrCod = "0502020002" Then
                 buscaValoresItem = Split(0, "$")
+            ElseIf ret = "" Then
+                ' No item of the code gives no value (Split of "" would give one empty element).
+                buscaValoresItem = New String() {}
             Else
                 buscaValoresItem = Split(ret, "$")
             End If

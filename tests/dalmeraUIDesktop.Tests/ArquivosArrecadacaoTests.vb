@@ -380,6 +380,31 @@ Public Class ArquivosArrecadacaoTests
         Assert.Matches("^[^;]*;jul2010;07101000001;1;6;MARIA DAS DORES;RUA DAS PALMEIRAS, 71.*;PRITAVEX;SP;$", Assert.Single(File.ReadAllLines(arquivo)))
     End Sub
 
+    ' Convênio 115, Mestre: each record carries the count of items before its invoice; the first invoice's one item of
+    ' the code list counts, so the second record's count is 2.
+    <Fact>
+    Public Sub Convenio115_MestreContaOItemUnicoDaFatura()
+        Fatura("05/2031", #5/20/2031#, 10D, itens:="030202009?10$;")
+        Fatura("05/2031", #5/20/2031#, 20D, itens:="030202009?20$;")
+        Dim arquivo = Path.Combine(Pasta("conv115"), "mestre.txt")
+        repositorioBase.Executar("INSERT INTO `conv115` (`codigovlr`, `codigoqtde`, `descri`, `bxrenda`) VALUES ('030202009', '', 'TESTE', 'S')")
+        Try
+            p.Menu("mnuMovimentacaoArquivos_Convenio115")
+            Dim tela = p.Tela("frmConvenio115SC")
+            p.Ui(Sub()
+                     Using tela
+                         C(Of DateTimePicker)(tela, "dtpMesAno").Value = #5/1/2031#
+                         C(Of TextBox)(tela, "txtMestre").Text = arquivo
+                         C(Of Button)(tela, "cmdGerarMestre").PerformClick()
+                     End Using
+                 End Sub)
+            ' The count: 9 digits, then 13 blanks and the 32-character hash.
+            Assert.Equal({"000000001", "000000002"}, File.ReadAllLines(arquivo).Select(Function(l) l.Substring(l.Length - 54, 9)))
+        Finally
+            repositorioBase.Executar("DELETE FROM `conv115` WHERE `descri` = 'TESTE'")
+        End Try
+    End Sub
+
     ' Importar Dados Cons. Livres SEF: a file of two customers that consum doesn't know (no customer, no unit) keeps a row
     ' for each CNPJ of the period, the average price half the file's value.
     <Fact>
