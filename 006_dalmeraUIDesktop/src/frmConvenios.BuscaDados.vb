@@ -408,6 +408,7 @@ Partial Friend Class frmConvenios
             ilngQtdCov = msfConv.Rows
             ilngQtdDiv = msfDiv.Rows
             ilngQtdTax = msftax.Rows
+            istrGrades = TextoGrades()
 
             Me.Cursor = System.Windows.Forms.Cursors.Default
 

@@ -9,9 +9,9 @@ Partial Friend Class frmConvenios
 	
 	Private Sub cmdFechar_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdFechar.Click
 		Try
-			' Only a change in row count counts as unsaved work. Editing, cancelling or removing a
-			' stored row changes only cells, so the form closes without this prompt.
-			If msfConv.Rows <> ilngQtdCov Or msfDiv.Rows <> ilngQtdDiv Or msftax.Rows <> ilngQtdTax Then
+			' A change in row count, or in the cells of a stored row edited, cancelled or removed since
+			' BuscaDados, counts as unsaved work.
+			If msfConv.Rows <> ilngQtdCov Or msfDiv.Rows <> ilngQtdDiv Or msftax.Rows <> ilngQtdTax Or TextoGrades() <> istrGrades Then
 				If MsgBox("Existem alterações que não foram salvas." & vbCrLf & vbCrLf & "Deseja salvá-las agora?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Mensagem do Sistema") = MsgBoxResult.Yes Then
 					' The form closes below whatever the answer; Yes only adds the save first.
 					cmdSalvar_Click(cmdSalvar, New System.EventArgs())
@@ -22,6 +22,22 @@ Partial Friend Class frmConvenios
 			MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdFechar_Click", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
 		End Try
 	End Sub
+
+	''' <summary>
+	''' The text of every cell of msfConv, msfDiv and msftax, row by row.
+	''' </summary>
+	Private Function TextoGrades() As String
+		Dim strTexto As String = ""
+		For Each grade As AxMSFlexGridLib.AxMSFlexGrid In {msfConv, msfDiv, msftax}
+			For lngLinha As Integer = 0 To grade.Rows - 1
+				For intCol As Integer = 0 To grade.Cols - 1
+					strTexto &= grade.TextMatrix(lngLinha, intCol) & vbTab
+				Next
+				strTexto &= vbLf
+			Next
+		Next
+		Return strTexto
+	End Function
 
 	''' <summary>
 	''' Writes the three grids of the unit: rows added on the screen (code 0) are inserted, stored

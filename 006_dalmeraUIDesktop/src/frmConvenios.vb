@@ -65,6 +65,8 @@ Partial Friend Class frmConvenios
     Dim ilngQtdCov As Integer
     Dim ilngQtdDiv As Integer
     Dim ilngQtdTax As Integer
+    ' The grids' cells as BuscaDados left them (TextoGrades), compared on closing.
+    Dim istrGrades As String
     Dim ilngConsId As Integer
     Dim ilngUnidId As Integer
     ''' <summary>

@@ -178,6 +178,28 @@ Public Class EventosTelasTests
         repositorioBase.Executar("DELETE FROM `convenios` WHERE `zona` = '991'")
     End Sub
 
+    ' A stored agreement removed on the screen: closing asks to save it, and Yes stores the removal.
+    <Fact>
+    Public Sub Convenios_FecharComLinhaGravadaRemovidaPerguntaESalva()
+        repositorioBase.Executar("DELETE FROM `convenios` WHERE `zona` = '991'")
+        repositorioBase.Executar("INSERT INTO `convenios` (`zona`, `livro`, `conta`, `cons_id`, `unid_id`, `convenio`, `valor`, `dt_ini`, `dt_fim`, `sit`) " &
+                                 "VALUES ('991', '01', '000001', 5, 6, '9030000001', 10.5, '2026-11-01', '2026-11-30', 'Novo')")
+        Using caixas As New Caixas With {.Resposta = DialogResult.Yes}, tela = Abrir(Criar("frmConvenios"))
+            Item(Of TextBox)(tela, "txtZona").Text = "991"
+            Item(Of TextBox)(tela, "txtLivro").Text = "01"
+            Item(Of TextBox)(tela, "txtConta").Text = "000001"
+            Definir(tela, "ilngConsId", 5)
+            Definir(tela, "ilngUnidId", 6)
+            Chamar(tela, "BuscaDados")
+            Item(Of AxMSFlexGridLib.AxMSFlexGrid)(tela, "msfConv").RowSel = 1
+            Clicar(tela, "cmdDel")
+            Clicar(tela, "cmdFechar")
+            Assert.Contains(caixas.Textos, Function(t) t.StartsWith("Existem alterações que não foram salvas."))
+        End Using
+        Assert.Equal("Removido", CStr(repositorioBase.ConsultarTabela("SELECT `sit` FROM `convenios` WHERE `zona` = '991'").Rows(0)(0)))
+        repositorioBase.Executar("DELETE FROM `convenios` WHERE `zona` = '991'")
+    End Sub
+
     ' Two units of a route of their own (990001 and 990002), due day 18; route 0001 comes first in route order.
     Private Shared Sub Unidades(Optional criar As Boolean = True)
         repositorioBase.Executar("DELETE FROM `uc_faturamento` WHERE `id` IN (990001, 990002)")
