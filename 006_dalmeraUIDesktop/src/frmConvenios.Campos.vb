@@ -223,11 +223,11 @@ Partial Friend Class frmConvenios
                             End If
                         End If
                     ElseIf cmdAlt.Text = "&Salvar" Then
-                        ' Commas are swapped for dots only for this check, so "1500,50" and
-                        ' "1500.50" both pass. The text actually stored below is the original,
-                        ' passed through the "Standard" format (thousands separator and two
-                        ' decimals in the current culture).
-                        If IsNumeric(Replace(txtValor(ind).Text, ",", ".")) Then
+                        ' The check and the value stored below read the text alike (TextoValor),
+                        ' so "1500,50" and "1500.50" both pass as 1500,50, stored in the
+                        ' "Standard" format (thousands separator and two decimals in the current
+                        ' culture).
+                        If IsNumeric(TextoValor(txtValor(ind).Text)) Then
                             'VERIFICA QUE SE O REGISTRO JÁ ESTA CADASTRADO
                             'TextMatrix 8 = CODIGO
                             frmMotivoConvenios.ShowDialog()
@@ -252,7 +252,7 @@ Partial Friend Class frmConvenios
                             ' lines up when the code is exactly 10 characters long.
                             .set_TextMatrix(.RowSel, 1, Mid(cmbCodigos(ind).Text, 1, 10))
                             .set_TextMatrix(.RowSel, 2, Mid(cmbCodigos(ind).Text, 14))
-                            .set_TextMatrix(.RowSel, 3, VB6.Format(txtValor(ind).Text, "Standard"))
+                            .set_TextMatrix(.RowSel, 3, VB6.Format(TextoValor(txtValor(ind).Text), "Standard"))
                             .set_TextMatrix(.RowSel, 4, VB6.Format(dtConvIni.Value, "dd/mm/yyyy"))
                             .set_TextMatrix(.RowSel, 5, VB6.Format(dtConvFim.Value, "dd/mm/yyyy"))
                             ' Saved rows get status "Alterado" (a cancelled or removed row keeps its
@@ -315,7 +315,7 @@ Partial Friend Class frmConvenios
                     ElseIf cmdAlt.Text = "&Salvar" Then
                         ' Same value check as the first tab: a comma decimal passes, and a failure
                         ' keeps edit mode.
-                        If IsNumeric(Replace(txtValor(ind).Text, ",", ".")) Then
+                        If IsNumeric(TextoValor(txtValor(ind).Text)) Then
                             'VERIFICA QUE SE O REGISTRO JÁ ESTA CADASTRADO
                             'TextMatrix 8 = CODIGO
                             frmMotivoConvenios.ShowDialog()
@@ -335,7 +335,7 @@ Partial Friend Class frmConvenios
                             ' from position 14.
                             .set_TextMatrix(.RowSel, 1, Mid(cmbCodigos(ind).Text, 1, 10))
                             .set_TextMatrix(.RowSel, 2, Mid(cmbCodigos(ind).Text, 14))
-                            .set_TextMatrix(.RowSel, 3, VB6.Format(txtValor(ind).Text, "Standard"))
+                            .set_TextMatrix(.RowSel, 3, VB6.Format(TextoValor(txtValor(ind).Text), "Standard"))
                             .set_TextMatrix(.RowSel, 4, VB6.Format(dtDivIni.Value, "dd/mm/yyyy"))
                             .set_TextMatrix(.RowSel, 5, VB6.Format(dtDivFim.Value, "dd/mm/yyyy"))
                             ' Saved rows store the reason in column 17. New rows only get "Novo"
@@ -391,7 +391,7 @@ Partial Friend Class frmConvenios
                     ElseIf cmdAlt.Text = "&Salvar" Then
                         ' Same value check as the first tab: a comma decimal passes, and a failure
                         ' keeps edit mode.
-                        If IsNumeric(Replace(txtValor(ind).Text, ",", ".")) Then
+                        If IsNumeric(TextoValor(txtValor(ind).Text)) Then
                             'VERIFICA QUE SE O REGISTRO JÁ ESTA CADASTRADO
                             'TextMatrix 8 = CODIGO
                             frmMotivoConvenios.ShowDialog()
@@ -411,7 +411,7 @@ Partial Friend Class frmConvenios
                             ' from position 14.
                             .set_TextMatrix(.RowSel, 1, Mid(cmbCodigos(ind).Text, 1, 10))
                             .set_TextMatrix(.RowSel, 2, Mid(cmbCodigos(ind).Text, 14))
-                            .set_TextMatrix(.RowSel, 3, VB6.Format(txtValor(ind).Text, "Standard"))
+                            .set_TextMatrix(.RowSel, 3, VB6.Format(TextoValor(txtValor(ind).Text), "Standard"))
                             .set_TextMatrix(.RowSel, 4, VB6.Format(dtTaxIni.Value, "dd/mm/yyyy"))
                             .set_TextMatrix(.RowSel, 5, VB6.Format(dtTaxFim.Value, "dd/mm/yyyy"))
                             ' Saved rows store the reason in column 17. New rows only get "Novo"

@@ -197,14 +197,14 @@ Partial Friend Class frmConvenios
 			ElseIf cmdAlt.Text = "&Salvar" Then  'Salvar
 				If iInd = 0 Then 
 					With msfConv
-						If IsNumeric(Replace(txtValor(iInd).Text, ",", ".")) Then 
+						If IsNumeric(TextoValor(txtValor(iInd).Text)) Then 
 							' Splits the combo text by position: characters 1–10 are the code and
 							' 14 onward the description, skipping the " - " at 11–13. "ABCDEFGHIJ
 							' - Rent" gives "ABCDEFGHIJ" and "Rent", so the code in column 1 must
 							' be exactly 10 characters.
 							.TextMatrix(.RowSel, 1) = Mid(cmbCodigos(iInd).Text, 1, 10)
 							.TextMatrix(.RowSel, 2) = Mid(cmbCodigos(iInd).Text, 14)
-							.TextMatrix(.RowSel, 3) = VB6.Format(txtValor(iInd).Text, "Standard")
+							.TextMatrix(.RowSel, 3) = VB6.Format(TextoValor(txtValor(iInd).Text), "Standard")
 							.TextMatrix(.RowSel, 4) = VB6.Format(dtConvIni.Value, "dd/mm/yyyy")
 							.TextMatrix(.RowSel, 5) = VB6.Format(dtConvFim.Value, "dd/mm/yyyy")
 							' Column 8 holds the stored record id. Above zero means the row
@@ -234,10 +234,10 @@ Partial Friend Class frmConvenios
 					
 				ElseIf iInd = 1 Then 
 					With msfDiv
-						If IsNumeric(Replace(txtValor(iInd).Text, ",", ".")) Then 
+						If IsNumeric(TextoValor(txtValor(iInd).Text)) Then 
 							.TextMatrix(.RowSel, 1) = Mid(cmbCodigos(iInd).Text, 1, 10)
 							.TextMatrix(.RowSel, 2) = Mid(cmbCodigos(iInd).Text, 14)
-							.TextMatrix(.RowSel, 3) = VB6.Format(txtValor(iInd).Text, "Standard")
+							.TextMatrix(.RowSel, 3) = VB6.Format(TextoValor(txtValor(iInd).Text), "Standard")
 							.TextMatrix(.RowSel, 4) = VB6.Format(dtDivIni.Value, "dd/mm/yyyy")
 							.TextMatrix(.RowSel, 5) = VB6.Format(dtDivFim.Value, "dd/mm/yyyy")
 							
@@ -261,10 +261,10 @@ Partial Friend Class frmConvenios
 					
 				ElseIf iInd = 2 Then 
 					With msftax
-						If IsNumeric(Replace(txtValor(iInd).Text, ",", ".")) Then 
+						If IsNumeric(TextoValor(txtValor(iInd).Text)) Then 
 							.TextMatrix(.RowSel, 1) = Mid(cmbCodigos(iInd).Text, 1, 10)
 							.TextMatrix(.RowSel, 2) = Mid(cmbCodigos(iInd).Text, 14)
-							.TextMatrix(.RowSel, 3) = VB6.Format(txtValor(iInd).Text, "Standard")
+							.TextMatrix(.RowSel, 3) = VB6.Format(TextoValor(txtValor(iInd).Text), "Standard")
 							.TextMatrix(.RowSel, 4) = VB6.Format(dtTaxIni.Value, "dd/mm/yyyy")
 							.TextMatrix(.RowSel, 5) = VB6.Format(dtTaxFim.Value, "dd/mm/yyyy")
 							

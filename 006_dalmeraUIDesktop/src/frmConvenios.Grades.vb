@@ -157,6 +157,15 @@ Partial Friend Class frmConvenios
 
     End Sub
 
+    ''' <summary>
+    ''' The value box's text under the comma decimal the grids are summed with: a point typed as the
+    ''' decimal mark of a value with no comma ("150.50") is read as the comma ("150,50"); a value with a
+    ''' comma ("1.500,50") is kept as it is.
+    ''' </summary>
+    Private Function TextoValor(ByVal astrValor As String) As String
+        Return IIf(InStr(astrValor, ",") = 0, Replace(astrValor, ".", ","), astrValor)
+    End Function
+
     Private Sub cmdIns_Click_1(sender As System.Object, e As System.EventArgs) Handles cmdIns.Click
 
         Dim intx As Short
@@ -179,9 +188,9 @@ Partial Friend Class frmConvenios
             If intx = 0 Then ' CONVENIOS
 
                 With msfConv
-                    ' A comma is read as a decimal point only for this check. The cell receives
-                    ' the text exactly as typed.
-                    If IsNumeric(Replace(txtValor(intx).Text, ",", ".")) Then
+                    ' The check and the cell read the text alike (TextoValor), so "150.50" is
+                    ' 150,50 in both.
+                    If IsNumeric(TextoValor(txtValor(intx).Text)) Then
                         blnAchei = VerificaCodigoGrid(cmbCodigos(intx).Text, intx)
                         If blnAchei = True Then
                             ' blnAchar stays False unless a duplicate was found and the user
@@ -198,7 +207,7 @@ Partial Friend Class frmConvenios
                             ' 11–13.
                             .TextMatrix(.Rows - 1, 1) = Mid(cmbCodigos(intx).Text, 1, 10)
                             .TextMatrix(.Rows - 1, 2) = Mid(cmbCodigos(intx).Text, 14)
-                            .TextMatrix(.Rows - 1, 3) = txtValor(intx).Text
+                            .TextMatrix(.Rows - 1, 3) = TextoValor(txtValor(intx).Text)
                             .TextMatrix(.Rows - 1, 4) = VB6.Format(dtConvIni.Value, "dd/mm/yyyy")
                             .TextMatrix(.Rows - 1, 5) = VB6.Format(dtConvFim.Value, "dd/mm/yyyy")
                             ' A "Novo" status and an ID of "0" mark the row as added on this
@@ -223,7 +232,7 @@ Partial Friend Class frmConvenios
             ElseIf intx = 1 Then ' DIVIDAS
 
                 With msfDiv
-                    If IsNumeric(Replace(txtValor(intx).Text, ",", ".")) Then
+                    If IsNumeric(TextoValor(txtValor(intx).Text)) Then
                         blnAchei = VerificaCodigoGrid(cmbCodigos(intx).Text, intx)
                         If blnAchei = True Then
                             blnAchar = (MsgBox("Este convênio já foi solicitado! Deseja incluí-lo mesmo assim?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Mensagem do Sistema") = MsgBoxResult.Yes)
@@ -232,7 +241,7 @@ Partial Friend Class frmConvenios
                             .Rows = .Rows + 1
                             .TextMatrix(.Rows - 1, 1) = Mid(cmbCodigos(intx).Text, 1, 10)
                             .TextMatrix(.Rows - 1, 2) = Mid(cmbCodigos(intx).Text, 14)
-                            .TextMatrix(.Rows - 1, 3) = txtValor(intx).Text
+                            .TextMatrix(.Rows - 1, 3) = TextoValor(txtValor(intx).Text)
                             .TextMatrix(.Rows - 1, 4) = VB6.Format(dtDivIni.Value, "dd/mm/yyyy")
                             .TextMatrix(.Rows - 1, 5) = VB6.Format(dtDivFim.Value, "dd/mm/yyyy")
                             .TextMatrix(.Rows - 1, 6) = "Novo"
@@ -251,7 +260,7 @@ Partial Friend Class frmConvenios
             ElseIf intx = 2 Then  'TAX
 
                 With msftax
-                    If IsNumeric(Replace(txtValor(intx).Text, ",", ".")) Then
+                    If IsNumeric(TextoValor(txtValor(intx).Text)) Then
                         blnAchei = VerificaCodigoGrid(cmbCodigos(intx).Text, intx)
                         If blnAchei = True Then
                             blnAchar = (MsgBox("Este convênio já foi solicitado! Deseja incluí-lo mesmo assim?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Mensagem do Sistema") = MsgBoxResult.Yes)
@@ -260,7 +269,7 @@ Partial Friend Class frmConvenios
                             .Rows = .Rows + 1
                             .TextMatrix(.Rows - 1, 1) = Mid(cmbCodigos(intx).Text, 1, 10)
                             .TextMatrix(.Rows - 1, 2) = Mid(cmbCodigos(intx).Text, 14)
-                            .TextMatrix(.Rows - 1, 3) = txtValor(intx).Text
+                            .TextMatrix(.Rows - 1, 3) = TextoValor(txtValor(intx).Text)
                             .TextMatrix(.Rows - 1, 4) = VB6.Format(dtTaxIni.Value, "dd/mm/yyyy")
                             .TextMatrix(.Rows - 1, 5) = VB6.Format(dtTaxFim.Value, "dd/mm/yyyy")
                             .TextMatrix(.Rows - 1, 6) = "Novo"

@@ -309,8 +309,8 @@ Partial Friend Class frmConvenios
         Dim ctlText As TextBox
         Try
             ctlText = txtValor(Index)
-            If IsNumeric(Replace(ctlText.Text, ",", ".")) Then
-                ctlText.Text = VB6.Format(ctlText.Text, "Standard")
+            If IsNumeric(TextoValor(ctlText.Text)) Then
+                ctlText.Text = VB6.Format(TextoValor(ctlText.Text), "Standard")
             Else
                 ctlText.Text = "0,00"
                 ' Calling Focus from Leave sends the user back into the box after invalid input

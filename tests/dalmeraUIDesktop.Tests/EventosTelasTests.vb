@@ -178,6 +178,20 @@ Public Class EventosTelasTests
         repositorioBase.Executar("DELETE FROM `convenios` WHERE `zona` = '991'")
     End Sub
 
+    ' A value typed with a point as its decimal mark is the value with the comma, in the box left, the row and the total.
+    <Fact>
+    Public Sub Convenios_ValorComPontoDecimal()
+        Using caixas As New Caixas, tela = Abrir(Criar("frmConvenios"))
+            Definir(tela, "ilngConsId", 5)
+            Definir(tela, "ilngUnidId", 6)
+            Chamar(tela, "MontaGridConV")
+            Item(Of TabControl)(tela, "sstConvDivTaxas").SelectedIndex = 0
+            Sair(tela, "_txtValor_0", "150.50")
+            Clicar(tela, "cmdIns")
+            Assert.Equal({"150,50", "150,50"}, {Item(Of AxMSFlexGridLib.AxMSFlexGrid)(tela, "msfConv").get_TextMatrix(1, 3), Item(Of TextBox)(tela, "txtVlrTotalConv").Text})
+        End Using
+    End Sub
+
     ' A stored agreement removed on the screen: closing asks to save it, and Yes stores the removal.
     <Fact>
     Public Sub Convenios_FecharComLinhaGravadaRemovidaPerguntaESalva()
