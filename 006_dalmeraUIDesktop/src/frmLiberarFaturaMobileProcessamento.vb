@@ -5,7 +5,7 @@ Imports dalmera.Util
 
 ''' <summary>
 ''' Finds an invoice held for mobile reading, then clears its mobile flags and cancels its pending
-''' bank Pix charges.
+''' bank Pix charges when the bank's automatic-collection setting is "S".
 ''' </summary>
 Public Class frmLiberarFaturaMobileProcessamento
 
@@ -251,6 +251,7 @@ Public Class frmLiberarFaturaMobileProcessamento
         Dim ativo = IIf(qrConfig.Count <> 0, True, False)
         '
         Dim responseBaixaPix = IIf(ativo = True, Trim(GetConfig(configNome)), "N")
+        If responseBaixaPix <> "S" Then Exit Sub
 
         ' Faz BAIXA PIX automaticamente
         Dim objPix As New entidadePix

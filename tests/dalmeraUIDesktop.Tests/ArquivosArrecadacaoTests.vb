@@ -775,6 +775,38 @@ Public Class ArquivosArrecadacaoTests
         End Using
     End Sub
 
+    ' Liberar Fatura Mobile with the Sicoob automatic collection off ("N"): the invoice held for the mobile reading is
+    ' released and its PIX charge is kept, not cancelled at the bank.
+    <Fact>
+    Public Sub LiberarFaturaMobile_SemBaixaAutomaticaMantemOPix()
+        Dim numnf = CLng(repositorioBase.ConsultarTabela("SELECT IFNULL(MAX(`numnf`), 0) + 1 FROM `nftransicao`").Rows(0)(0))
+        Dim baixa = repositorioBase.ConsultarTabela("SELECT `valor` FROM `configuracoes` WHERE `nome` = 'arrecadacao.automatico.sicoob'").Rows(0)(0)
+        repositorioBase.Executar("INSERT INTO `nftransicao` (`numnf`, `mesano`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `mobile`, `mobile_retorno`) " &
+                                 "VALUES (@numnf, '11/2026', 202611, '071', '01', '000001', 710001, 710001, 1, 1); " &
+                                 "INSERT INTO `nftransicaopix` (`numnf`, `mesano`, `grupo`, `nossonumero`, `banident`, `banarrec`, `typescope`) " &
+                                 "VALUES (@numnf, '11/2026', 'B', 'TXIDLIBERARMOBILE', 'SICOOB', 756, 'pix'); " &
+                                 "UPDATE `configuracoes` SET `valor` = 'N' WHERE `nome` = 'arrecadacao.automatico.sicoob'", New With {numnf})
+        Try
+            p.Menu("mnuMovimentacaoArquivos_Bancos_Liberar_Fatura_Mobile")
+            Dim tela = p.Tela("frmLiberarFaturaMobileProcessamento")
+            Dim avisos = p.Ui(Function() p.Caixas.Textos.Count)
+            p.Caixas.Resposta = DialogResult.Yes
+            p.Ui(Sub()
+                     Using tela
+                         C(Of TextBox)(tela, "txtNumeroFatura").Text = CStr(numnf)
+                         C(Of Button)(tela, "btnBuscar").PerformClick()
+                         C(Of Button)(tela, "btnProcessar").PerformClick()
+                     End Using
+                 End Sub)
+            Assert.Contains("Fatura Mobile Liberada!", p.Caixas.Textos.Skip(avisos))
+            Assert.Equal(0, CInt(repositorioBase.ConsultarTabela("SELECT `mobile` FROM `nftransicao` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)(0)))
+            Assert.Equal(1, repositorioBase.ConsultarTabela("SELECT 1 FROM `nftransicaopix` WHERE `numnf` = @numnf", New With {numnf}).Rows.Count)
+        Finally
+            repositorioBase.Executar("DELETE FROM `nftransicao` WHERE `numnf` = @numnf; DELETE FROM `nftransicaopix` WHERE `numnf` = @numnf; " &
+                                     "UPDATE `configuracoes` SET `valor` = @baixa WHERE `nome` = 'arrecadacao.automatico.sicoob'", New With {numnf, baixa})
+        End Try
+    End Sub
+
     ' Remessa Boleto (Sicoob, CNAB240), two files in one session: the second's header carries the next sequence (43
     ' after 42), and the bank keeps the last one sent.
     <Fact>
