@@ -216,6 +216,13 @@ Friend Class frmEmissaoBxRJul2010
 
                         trstTabela1 = rdtb_AtualizaBancoDados.Consultar(idtb_AtualizaBancoDados)
 
+                        ' A unit with no July 2010 bill gets what null fields give (phase M, no
+                        ' class, consumer or name), not the previous unit's values.
+                        lngCdConsumidor = 0
+                        strTpBaixa = "M"
+                        strCodclas = ""
+                        strNomeCli = ""
+
                         If trstTabela1.Rows.Count > 0 Then
 
                             ' When several July 2010 bills match, the phase, class and consumer id

@@ -368,7 +368,12 @@ Public Class ArquivosArrecadacaoTests
     Public Sub BxRendaJul2010_GravaAUnicaUnidade()
         Fatura("07/2010", #7/20/2010#, 33.3D, "01B104", "9104")
         repositorioBase.Executar("UPDATE `uc_faturamento` SET `jul2010` = 'S', `bx0402` = 'S' WHERE `id` = 710001")
-        Dim arquivo = Path.Combine(Pasta("bxrenda"), "BR_414_7_2010.TXT")
+        Assert.Matches("^[^;]*;jul2010;07101000001;1;6;MARIA DAS DORES;RUA DAS PALMEIRAS, 71.*;PRITAVEX;SP;$", Assert.Single(BxRendaJul2010("BR_414_7_2010.TXT")))
+    End Sub
+
+    ' Enviar Baixa Renda Jul/2010 into a file of that name: its lines.
+    Private Function BxRendaJul2010(nome As String) As String()
+        Dim arquivo = Path.Combine(Pasta("bxrenda"), nome)
         p.Menu("mnuMovimentacaoArquivos_EnviarBxRendaJul2010")
         Dim tela = p.Tela("frmEmissaoBxRJul2010")
         p.Ui(Sub()
@@ -377,7 +382,19 @@ Public Class ArquivosArrecadacaoTests
                      C(Of Button)(tela, "cmdExporta").PerformClick()
                  End Using
              End Sub)
-        Assert.Matches("^[^;]*;jul2010;07101000001;1;6;MARIA DAS DORES;RUA DAS PALMEIRAS, 71.*;PRITAVEX;SP;$", Assert.Single(File.ReadAllLines(arquivo)))
+        Return File.ReadAllLines(arquivo)
+    End Function
+
+    ' A flagged unit without a 07/2010 invoice, listed after one with it, takes none of its phase, class or name.
+    <Fact>
+    Public Sub BxRendaJul2010_UnidadeSemFaturaNaoTomaADaAnterior()
+        Fatura("07/2010", #7/20/2010#, 33.3D, "01B104", "9104")
+        repositorioBase.Executar("UPDATE `uc_faturamento` SET `jul2010` = 'S', `bx0402` = 'S' WHERE `id` IN (710001, 850002)")
+        Try
+            Assert.Matches("^[^;]*;jul2010;08501000002;1;9;;", BxRendaJul2010("BR_414_7_2010_2.TXT")(1))
+        Finally
+            repositorioBase.Executar("UPDATE `uc_faturamento` SET `jul2010` = NULL, `bx0402` = NULL WHERE `id` = 850002")
+        End Try
     End Sub
 
     ' Convênio 115, Mestre: each record carries the count of items before its invoice; the first invoice's one item of
