@@ -102,9 +102,9 @@ Friend Class frmEntregaReaviso
                 End If
                 itens = Nothing
                 If Len(Trim(strTemp)) > 0 Then
-                    ' Adding 0 makes MySQL compare the route numerically against the quoted list
-                    ' values.
-                    strWhereRota = " AND `concorte`.`rota`+0 IN ( " & Microsoft.VisualBasic.Left(strTemp, Len(strTemp) - 1) & ") "
+                    ' A group is the route's first four characters, as CarregaRotas lists it.
+                    ' Adding 0 makes MySQL compare them numerically against the quoted list values.
+                    strWhereRota = " AND MID(`concorte`.`rota`,1,4)+0 IN ( " & Microsoft.VisualBasic.Left(strTemp, Len(strTemp) - 1) & ") "
                 End If
             Else
                 ' This branch always yields a non-empty filter, so the "select a route" message

@@ -422,6 +422,34 @@ Public Class ArquivosArrecadacaoTests
         End Try
     End Sub
 
+    ' Registro Entrega as a company other than PRITAVEX opens it (frmEntregaReaviso): the route group ticked, the first
+    ' four digits of the notice's route 07100001, lists the notice.
+    <Fact>
+    Public Sub EntregaReaviso_GrupoDaRotaListaOReaviso()
+        Dim numnf = Fatura("11/2026", #11/20/2026#, 45.6D)
+        repositorioBase.Executar("INSERT INTO `concorte` (`zona`, `livro`, `conta`, `numnf`, `mesano`, `datareav`, `sit`, `impressao`, `rota`) " &
+                                 "VALUES ('071', '01', '000001', @numnf, '11/2026', '2026-12-05', 'R', 1, '07100001')", New With {numnf})
+        Dim sigla = p.Ui(Function() dalmera.UI.Desktop.moduleGlobal.gstrEmpresa_Sigla)
+        Dim tela As Form
+        Try
+            p.Ui(Sub() dalmera.UI.Desktop.moduleGlobal.gstrEmpresa_Sigla = "OUTRA")
+            p.Menu("mnuAtendimentoComercial_ReavisoCorte_RegistroEntrega")
+            tela = p.Tela("frmEntregaReaviso")
+        Finally
+            p.Ui(Sub() dalmera.UI.Desktop.moduleGlobal.gstrEmpresa_Sigla = sigla)
+        End Try
+        Dim reavisos = p.Ui(Function()
+                                Using tela
+                                    For Each grupo As ListViewItem In C(Of ListView)(tela, "lsvRotas").Items
+                                        grupo.Checked = grupo.Text = "710"
+                                    Next
+                                    C(Of Button)(tela, "cmdBuscar").PerformClick()
+                                    Return C(Of ListView)(tela, "lvsReaviso").Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(4).Text).ToList()
+                                End Using
+                            End Function)
+        Assert.Contains(CStr(numnf), reavisos)
+    End Sub
+
     ' Importar Dados Cons. Livres SEF: a file of two customers that consum doesn't know (no customer, no unit) keeps a row
     ' for each CNPJ of the period, the average price half the file's value.
     <Fact>
