@@ -535,7 +535,7 @@ TrataErro:
             ' takes every notice's value, and the others take it only when the matching flag is 1.
             .set_TextMatrix(lngAuxLin, 14, FormatNumber(IIf(IsNumeric(.get_TextMatrix(lngAuxLin, 14)), .get_TextMatrix(lngAuxLin, 14), 0) + adblValor, 2))
             .set_TextMatrix(lngAuxLin, 15, FormatNumber(IIf(IsNumeric(.get_TextMatrix(lngAuxLin, 15)), .get_TextMatrix(lngAuxLin, 15), 0) + IIf(alngEntregues = 1, adblValor, 0), 2))
-            .set_TextMatrix(lngAuxLin, 16, FormatNumber(IIf(IsNumeric(.get_TextMatrix(lngAuxLin, 16)), .get_TextMatrix(lngAuxLin, 16), 0) + alngNaoEntregues, 2))
+            .set_TextMatrix(lngAuxLin, 16, FormatNumber(IIf(IsNumeric(.get_TextMatrix(lngAuxLin, 16)), .get_TextMatrix(lngAuxLin, 16), 0) + IIf(alngNaoEntregues = 1, adblValor, 0), 2))
             .set_TextMatrix(lngAuxLin, 17, FormatNumber(IIf(IsNumeric(.get_TextMatrix(lngAuxLin, 17)), .get_TextMatrix(lngAuxLin, 17), 0) + IIf(alngSuspensos = 1, adblValor, 0), 2))
             .set_TextMatrix(lngAuxLin, 18, FormatNumber(IIf(IsNumeric(.get_TextMatrix(lngAuxLin, 18)), .get_TextMatrix(lngAuxLin, 18), 0) + IIf(alngPagosNoPrazo = 1, adblValor, 0), 2))
             .set_TextMatrix(lngAuxLin, 19, FormatNumber(IIf(IsNumeric(.get_TextMatrix(lngAuxLin, 19)), .get_TextMatrix(lngAuxLin, 19), 0) + IIf(alngPagosForaPrazo = 1, adblValor, 0), 2))

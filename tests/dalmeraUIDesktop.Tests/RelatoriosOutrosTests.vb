@@ -119,6 +119,30 @@ Public Class RelatoriosOutrosTests
         End Try
     End Sub
 
+    ' Relatório Reavisos Estatístico: the value of a notice with no delivery date is added to the not-delivered values.
+    <Fact>
+    Public Sub ReavisosEstatistico_ValorDoReavisoNaoEntregue()
+        Const limpa As String = "DELETE FROM `concorte` WHERE `numnf` IN (9071, 9072)"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `concorte` (`unid_id`, `zona`, `livro`, `conta`, `numnf`, `mesano`, `valor`, `dataentrega`, `sit`, `ta`) VALUES " &
+            "(710001, '071', '01', '000001', 9071, '06/2031', 10, '2031-07-03', 'E', '01B100'), (710001, '071', '01', '000001', 9072, '06/2031', 25.5, NULL, 'R', '01B100')")
+        Try
+            p.Menu("mnuAtendimentoComercial_ReavisoCorte_RelatorioReavisosEstatistico")
+            Dim tela = p.Tela("frmRelReavisosEstatistico")
+            Dim imprimir = p.Ui(Function()
+                                    CType(Programa.Controle(tela, "dtpMesAno"), DateTimePicker).Value = #6/1/2031#
+                                    Return CType(Programa.Controle(tela, "cmdImprimir"), Button)
+                                End Function)
+            p.Relatorio(imprimir)
+            Dim linha = p.ProximoRelatorio().Single().Rows.Cast(Of DataRow)().Single()
+            p.ProximoRelatorio()
+            Assert.Equal("35,50 10,00 25,50", $"{linha("REAVISO")} {linha("ENTREGUES")} {linha("NENTREGUES")}")
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
+
     ' Outros > Medidores lists only the meters of the chosen routes and groups.
     <Fact>
     Public Sub Medidores_SoAsRotasEOsGruposEscolhidos()
