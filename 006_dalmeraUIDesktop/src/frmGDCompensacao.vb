@@ -161,27 +161,26 @@ Public Class frmGDCompensacao
             Dim usuarioID As String = vUsuario.ID
 
 
-            ' Only the balance is converted from "." thousands and "," decimals. Example:
-            ' "1.234,56" becomes "1234.56". The other amounts are written as they stand in their
-            ' boxes.
+            ' Every amount is converted from "." thousands and "," decimals, as the grid shows them.
+            ' Example: "1.234,56" becomes "1234.56".
             Dim txtSaldoAtual As String = txtEditSaldoAtual.Text.Replace(".", "").Replace(",", ".")
 
 
             campos.Clear()
             campos.Add("saldo_atual='" & EscaparLiteral(txtSaldoAtual) & "'")
-            campos.Add("transferencia_outro='" & EscaparLiteral(txtEditTransferenciaOutro.Text) & "'")
-            campos.Add("transferencia_supridora='" & EscaparLiteral(txtEditTransferenciaSupridora.Text) & "'")
-            campos.Add("recebido_transferencia='" & EscaparLiteral(txtEditRecebidoTransferencia.Text) & "'")
+            campos.Add("transferencia_outro='" & EscaparLiteral(txtEditTransferenciaOutro.Text.Replace(".", "").Replace(",", ".")) & "'")
+            campos.Add("transferencia_supridora='" & EscaparLiteral(txtEditTransferenciaSupridora.Text.Replace(".", "").Replace(",", ".")) & "'")
+            campos.Add("recebido_transferencia='" & EscaparLiteral(txtEditRecebidoTransferencia.Text.Replace(".", "").Replace(",", ".")) & "'")
             campos.Add("usuario_id='" & EscaparLiteral(usuarioID) & "'")
             ' Not passed through EscaparLiteral because the format yields only digits and
             ' separators.
             campos.Add("data_alteracao='" & dataFormatada & "'")
-            campos.Add("injetado='" & EscaparLiteral(txtEditInjetado.Text) & "'")
-            campos.Add("injetado_ponta='" & EscaparLiteral(txtEditInjetadoPonta.Text) & "'")
-            campos.Add("injetado_foraponta='" & EscaparLiteral(txtEditInjetadoForaPonta.Text) & "'")
-            campos.Add("compensacao_mes='" & EscaparLiteral(txtEditCompMes.Text) & "'")
-            campos.Add("compensacao_mes_ponta='" & EscaparLiteral(txtEditCompMesPonta.Text) & "'")
-            campos.Add("compensacao_mes_foraponta='" & EscaparLiteral(txtEditCompMesForaPonta.Text) & "'")
+            campos.Add("injetado='" & EscaparLiteral(txtEditInjetado.Text.Replace(".", "").Replace(",", ".")) & "'")
+            campos.Add("injetado_ponta='" & EscaparLiteral(txtEditInjetadoPonta.Text.Replace(".", "").Replace(",", ".")) & "'")
+            campos.Add("injetado_foraponta='" & EscaparLiteral(txtEditInjetadoForaPonta.Text.Replace(".", "").Replace(",", ".")) & "'")
+            campos.Add("compensacao_mes='" & EscaparLiteral(txtEditCompMes.Text.Replace(".", "").Replace(",", ".")) & "'")
+            campos.Add("compensacao_mes_ponta='" & EscaparLiteral(txtEditCompMesPonta.Text.Replace(".", "").Replace(",", ".")) & "'")
+            campos.Add("compensacao_mes_foraponta='" & EscaparLiteral(txtEditCompMesForaPonta.Text.Replace(".", "").Replace(",", ".")) & "'")
 
             repositorioGDCompensacao.UpdateBase(objGDCompensacao, campos, regras)
 

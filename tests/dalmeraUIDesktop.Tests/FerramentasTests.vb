@@ -135,6 +135,32 @@ Partial Public Class EventosTelasTests
             End Try
         End Sub
 
+        ' Micro Geração > Saldo Movimentação: a row whose amounts have decimals, double-clicked and saved as it stands,
+        ' keeps them.
+        <Fact>
+        Public Sub SaldoMovimentacao_SalvarMantemAsCasasDecimais()
+            Const limpa As String = "DELETE FROM `gd_compensacao` WHERE `zona` = '939'"
+            repositorioBase.Executar(limpa)
+            repositorioBase.Executar("INSERT INTO `gd_compensacao` (`zona`, `livro`, `conta`, `anomes_fat`, `injetado`, `compensacao_mes`) VALUES ('939', '01', '000001', '203105', 300.5, 33.75)")
+            Try
+                p.Menu("SaldoMovimentaçãoToolStripMenuItem")
+                Dim tela = p.Tela("frmGDCompensacao")
+                p.Ui(Sub()
+                         Using tela
+                             Item(Of TextBox)(tela, "txtZona").Text = "939"
+                             Clicar(tela, "cmdBusca")
+                             Disparar(Item(Of DataGridView)(tela, "dgvListaBuscaGDCompensacao"), "OnCellMouseDoubleClick",
+                                      New DataGridViewCellMouseEventArgs(0, 0, 0, 0, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0)))
+                             Clicar(tela, "btnEditar")
+                         End Using
+                     End Sub)
+                Dim linha = repositorioBase.ConsultarTabela("SELECT `injetado`, `compensacao_mes` FROM `gd_compensacao` WHERE `zona` = '939'").Rows(0)
+                Assert.Equal({300.5D, 33.75D}, {CDec(linha(0)), CDec(linha(1))})
+            Finally
+                repositorioBase.Executar(limpa)
+            End Try
+        End Sub
+
         ' Meta de Redução Mensal of 11/2025 and then, the unit's 10/2021 invoice changed to 120 kWh, of 12/2025: the row of
         ' 11/2025 keeps the consumption its run measured (150 kWh); only the row of 12/2025 takes the 120.
         <Fact>
