@@ -213,7 +213,9 @@ Friend Class frmExportaMaioresDevedores
                     ' hidden Condição column, such as 'A4'.
                     lstrGrupoTar = " AND MID(`nf`.`ta`, 3, 2) IN("
                     For iloop = 2 To .Items.Count - 1 Step 1
-                        lstrGrupoTar = lstrGrupoTar & .Items(iloop).SubItems(1).Text & ","
+                        If .Items(iloop).Checked Then
+                            lstrGrupoTar = lstrGrupoTar & .Items(iloop).SubItems(1).Text & ","
+                        End If
                     Next iloop
                     ' Drops the trailing comma before closing the IN list, so "IN('A4','AS',"
                     ' becomes "IN('A4','AS')".

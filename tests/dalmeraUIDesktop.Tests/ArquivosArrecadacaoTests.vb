@@ -86,6 +86,28 @@ Public Class ArquivosArrecadacaoTests
         Assert.Contains(numnf.ToString("000000000") & " de 10/2026 - Vencimento: 15/10/2026 - R$ 321,09", texto)
     End Sub
 
+    ' With AS and B1 unticked, only the groups left ticked are listed: the unit's B3 invoice, not its B1 one.
+    <Fact>
+    Public Sub ExportaMaioresDevedores_SoOsGruposMarcados()
+        Dim b1 = Fatura("10/2026", #10/15/2026#, 111.11D)
+        Dim b3 = Fatura("10/2026", #10/15/2026#, 222.22D, "01B300")
+        p.Menu("mnuMovimentacaoArquivos_ExportaMaioresDevedores")
+        Dim tela = p.Tela("frmExportaMaioresDevedores")
+        Dim texto = p.Ui(Function()
+                             Using tela
+                                 C(Of DateTimePicker)(tela, "dtpBase").Value = #12/1/2026#
+                                 C(Of ListView)(tela, "lvsClasses").Items(1).Checked = True
+                                 C(Of ListView)(tela, "lvsGrupoTar").Items(1).Checked = False
+                                 C(Of ListView)(tela, "lvsGrupoTar").Items(6).Checked = False
+                                 C(Of Button)(tela, "cmdProcessar").PerformClick()
+                                 Dim grade As Object = Programa.Controle(tela, "mfgDados")
+                                 Return String.Join(vbNewLine, Enumerable.Range(1, grade.Rows - 1).Select(Function(r) CStr(grade.get_TextMatrix(r, 4))))
+                             End Using
+                         End Function)
+        Assert.Contains(b3.ToString("000000000"), texto)
+        Assert.DoesNotContain(b1.ToString("000000000"), texto)
+    End Sub
+
     ' The file is named with the company's CNPJ as digits, in the folder chosen.
     <Fact>
     Public Sub ExportarDevec_LinhaDoConsumidorLivre()
