@@ -810,6 +810,9 @@ proximo:
                         ' Characters 3 and 4 of TA become strUf; the default "01B1" gives "B1".
                         strUf = Mid(IIf(IsDBNull(row("TA")), "01B1", row("TA")), 3, 2)
                         If Tpauxst = "C" Then
+                            ' A cancellation up to the last day of the "até" month (where the 911
+                            ' filter takes them) is subtracted; a later one still counts as billed.
+                            DtAux = CDate(UltimoDiaMes(CInt(Strings.Left(dtpMesAnoAte.Text, 2)), CInt(Strings.Right(dtpMesAnoAte.Text, 4))) & "/" & dtpMesAnoAte.Text)
                             If dataOrig <= DtAux Then
                                 intSinal = -1
                             Else

@@ -95,6 +95,36 @@ Public Class RelatoriosFechamentoTests
         End Try
     End Sub
 
+    ' Exporta Relatórios de Fechamento, Diversos 911 for 03/2031: an invoice of 01/2031 cancelled in March is taken
+    ' off (its item negative), one of March cancelled in May still counts.
+    <Fact>
+    Public Sub ExportaDiversos911_CanceladaNoMesSubtrai()
+        Const limpa As String = "DELETE FROM `nf` WHERE `numnf` IN (939001, 939002)"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `grupo`, `ta`, `codclas`, `flgst`, `datast`, `itensserv`) VALUES " &
+            "(939001, '01/2031', 203101, 203101, '939', '01', '000001', 'B', '01B100', '9100', 'C', '2031-03-10', '9040000001?50,00$01/2031;'), " &
+            "(939002, '03/2031', 203103, 203103, '939', '01', '000002', 'B', '01B100', '9100', 'C', '2031-05-02', '9040000001?30,00$03/2031;')")
+        Dim arquivo = IO.Path.Combine(IO.Path.GetTempPath(), "diversos911_939.csv")
+        Try
+            IO.File.Delete(arquivo)
+            p.Menu("mnuMovimentacaoArquivos_ExportaRelatorios")
+            Dim tela = p.Tela("frmExportaRelatorios")
+            p.Ui(Sub()
+                     CType(Programa.Controle(tela, "optDiversos911"), RadioButton).Checked = True
+                     Programa.Controle(tela, "dtpMesAnoDe").Text = "03/2031"
+                     Programa.Controle(tela, "dtpMesAnoAte").Text = "03/2031"
+                     Programa.Controle(tela, "txtArquivo").Text = arquivo
+                     CType(Programa.Controle(tela, "cmd_exportar"), Button).PerformClick()
+                 End Sub)
+            Dim linhas = IO.File.ReadAllLines(arquivo)
+            Assert.Contains(linhas, Function(l) l.Contains(";9040000001;-50,0000;") AndAlso l.Contains(";939;01;000001;"))
+            Assert.Contains(linhas, Function(l) l.Contains(";9040000001;30,0000;") AndAlso l.Contains(";939;01;000002;"))
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
+
     ' Icms/Speed Fiscal: an invoice at 17 % with a deferred amount counts once, its deferral once, whatever the six
     ' types it is repeated for.
     <Fact>
