@@ -422,14 +422,14 @@ Partial Friend Class frmImpFat
                 For ilngConta = 1 To LvClasses.Items.Count - 1
                     If LvClasses.Items(ilngConta).Checked = True Then
                         If CDbl(LvClasses.Tag) = 0 Then
-                            strAux = strAux & " and tipouc='" & Val(LvClasses.Items(ilngConta).Text) & "'"
+                            strAux = strAux & " and (tipouc='" & Val(LvClasses.Items(ilngConta).Text) & "'"
                         Else
                             strAux = strAux & " or tipouc='" & Val(LvClasses.Items(ilngConta).Text) & "'"
-                            strAux = strAux & strAuxTot
                         End If
                         LvClasses.Tag = CStr(1)
                     End If
                 Next
+                If CDbl(LvClasses.Tag) = 1 Then strAux = strAux & ")"
             End If
 
             'monta grupamento banco

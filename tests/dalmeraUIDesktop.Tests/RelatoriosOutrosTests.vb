@@ -42,13 +42,16 @@ Public Class RelatoriosOutrosTests
         End Try
     End Sub
 
+    ' The class 99 alone: its paid invoice; with 98 ticked too, both classes' and, for both, the report's own condition
+    ' (none flagged X).
     <Fact>
     Public Sub ServicosTaxados_SoAClasseMarcada()
-        Const limpa As String = "DELETE FROM `nf` WHERE `numnf` IN (9041, 9042); DELETE FROM `codigos` WHERE `num` IN ('0301000098', '0301000099', '9040000098')"
+        Const limpa As String = "DELETE FROM `nf` WHERE `numnf` IN (9041, 9042, 9043); DELETE FROM `codigos` WHERE `num` IN ('0301000098', '0301000099', '9040000098')"
         repositorioBase.Executar(limpa)
         repositorioBase.Executar("INSERT INTO `codigos` (`num`, `descri`) VALUES ('0301000098', 'CLASSE A'), ('0301000099', 'CLASSE B'), ('9040000098', 'VISTORIA'); " &
             "INSERT INTO `nf` (`numnf`, `mesano`, `flgst`, `datapag`, `tipouc`, `codclas`, `ta`, `itensserv`) VALUES " &
-            "(9041, '07/2031', 'P', '2031-07-10', '98', '9100', '01B100', '9040000098?25.00$;'), (9042, '07/2031', 'P', '2031-07-11', '99', '9100', '01B100', '9040000098?40.00$;')")
+            "(9041, '07/2031', 'P', '2031-07-10', '98', '9100', '01B100', '9040000098?25.00$;'), (9042, '07/2031', 'P', '2031-07-11', '99', '9100', '01B100', '9040000098?40.00$;'), " &
+            "(9043, '07/2031', 'X', '2031-07-12', '99', '9100', '01B100', '9040000098?70.00$;')")
         Try
             p.Menu("mnuRelatorio_Servicos_ServicosTaxados")
             Dim tela = p.Tela("frmImpFat")
@@ -63,6 +66,9 @@ Public Class RelatoriosOutrosTests
                                   End Function)
             Dim linha = Relatorio(visualizar).Rows.Cast(Of DataRow)().Single()
             Assert.Equal("9040000098 VISTORIA 40", $"{linha("CODIGO")} {linha("DESCRICAO")} {linha("VALOR")}")
+            p.Ui(Sub() CType(Programa.Controle(tela, "LvClasses"), ListView).Items.Cast(Of ListViewItem)().First(Function(c) c.Text = "98").Checked = True)
+            linha = Relatorio(visualizar).Rows.Cast(Of DataRow)().Single()
+            Assert.Equal("9040000098 VISTORIA 65", $"{linha("CODIGO")} {linha("DESCRICAO")} {linha("VALOR")}")
             p.Ui(Sub() tela.Close())
         Finally
             repositorioBase.Executar(limpa)
