@@ -391,6 +391,10 @@ Partial Friend Class frmIndicadorContinuidade
 
                                         wIdRegiao = BuscaIdRegiao(wRegiao)
 
+                                        ' The unit's charge of the month (CalcCM with divisor and
+                                        ' factor 1) is the tariff that prices the compensation below.
+                                        wTarifa = CalcCM(wReferencia, wZona, wLivro, wConta, grupo, 1, vintMesIniPerSeco, vintMesFimPerSeco, 1, 0, wUnidId)
+
                                         'Buscar o DEC e o FEC
                                         Call BuscaTabDecFec(wReferencia, wIdTensao, wIdRegiao, wFatNrKw, wTabDic_Kei, wTabFic_Kei, wDec, wFec, wTabDmic_Kei, wTabDicri_Kei)
 

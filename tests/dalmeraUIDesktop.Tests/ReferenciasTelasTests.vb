@@ -310,6 +310,42 @@ Partial Public Class EventosTelasTests
             End Try
         End Sub
 
+        ' Importar Indicadores of 2026 (the Kei import) with the refund setting on: a residential unit 001.93.000074 of
+        ' 127 V, urban, with a DIC of 400 in the file, and a public-lighting unit 001.93.000075 (class 6401); their
+        ' invoices of the month (10 and 1000 kWh) and the energy tariffs of their classes (800 and 500 R$/MWh) are rows
+        ' no screen writes here. Returns the two units' indicators (rdic, vdic, vcm) and surcharges.
+        Private Function ImportarComCobranca() As String()
+            Const limpa As String = "DELETE FROM `indicador` WHERE `zona` = '001' AND `livro` = '93' AND `conta` IN ('000074', '000075'); DELETE FROM `sobretaxa` WHERE `zona` = '001' AND `livro` = '93' AND `conta` IN ('000074', '000075'); " &
+                                    "DELETE FROM `uc_faturamento` WHERE `id` IN (990074, 990075); DELETE FROM `nf` WHERE `numnf` IN (990074, 990075); DELETE FROM `tarifa` WHERE `num` IN ('01B10112', '01B40112')"
+            Dim ressarcimento = repositorioBase.ConsultarTabela("SELECT `valor` FROM `configuracoes` WHERE `nome` = 'calcula.ressarcimento.decfec'").Rows(0)(0)
+            repositorioBase.Executar(limpa)
+            repositorioBase.Executar("INSERT INTO `uc_faturamento` (`id`, `unid_id`, `cons_id`, `zona`, `livro`, `conta`, `grupo`, `clas`, `nome`, `situacao`, `tensao`, `regiao`) " &
+                                     "VALUES (990074, 990074, 710001, '001', '93', '000074', 'B', '9101', 'INDICADOR COBRANCA', 'L', '127', 'U'), (990075, 990075, 710001, '001', '93', '000075', 'B', '6401', 'INDICADOR IP', 'L', '220', 'U'); " &
+                                     "INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `unid_id`, `grupo`, `ta`, `codclas`, `itensserv`, `dataleit`, `dataleitant`) " &
+                                     "VALUES (990074, '11/2026', 202611, 990074, 'B', '01B100', '9101', '030201009?10$;', '2026-11-20', '2026-10-21'), (990075, '11/2026', 202611, 990075, 'B', '01B400', '6401', '030201009?1000$;', '2026-11-20', '2026-10-21'); " &
+                                     "INSERT INTO `tarifa` (`num`, `referencia`, `limitkwh`, `valor`, `datanova`) VALUES ('01B10112', '2026-01-01', '999999', 800, '01/01/2026'), ('01B40112', '2026-01-01', '999999', 500, '01/01/2026'); " &
+                                     "UPDATE `configuracoes` SET `valor` = 'S' WHERE `nome` = 'calcula.ressarcimento.decfec'")
+            Dim arquivo = Path.Combine(Path.GetTempPath(), "indicadores_cobranca.csv")
+            File.WriteAllText(arquivo, "ENTIDADE;DIC;FIC;DMIC;LOCALIZACAO;GRUPO;TENSAO;MES_REF;RESULTADO" & vbCrLf & "930074;400;6;10;U;B;;11/2026;NORMAL" & vbCrLf)
+            Try
+                ImportarIndicadores(arquivo, "11/2026", "GrupoB")
+                Return (Linhas("SELECT `conta`, `rdic`, `vdic`, `vcm` FROM `indicador` WHERE `zona` = '001' AND `livro` = '93' AND `conta` IN ('000074', '000075')") & ";" &
+                        Linhas("SELECT `conta`, `codigo`, `valor` FROM `sobretaxa` WHERE `zona` = '001' AND `livro` = '93' AND `conta` IN ('000074', '000075')")).Replace(",", ".").Split(";"c)
+            Finally
+                repositorioBase.Executar(limpa & "; UPDATE `configuracoes` SET `valor` = @ressarcimento WHERE `nome` = 'calcula.ressarcimento.decfec'", New With {ressarcimento})
+                File.Delete(arquivo)
+            End Try
+        End Function
+
+        ' The unit's DIC over its limit is compensated at its month's charge (10 kWh at 0,80: 8,00), stored as VCM:
+        ' 400 × 8,00 / 730 × 15 (its voltage's factor) = 65,75, the largest, also its surcharge.
+        <Fact>
+        Public Sub ImportarIndicadores_CompensaPelaCobrancaDoMes()
+            Dim linhas = ImportarComCobranca()
+            Assert.Contains("000074|400.0000|65.7500|8.0000", linhas)
+            Assert.Contains("000074|9070000031|65.75", linhas)
+        End Sub
+
         ' Iluminação Pública: a band saved, then opened again and saved with only its value changed.
         <Fact>
         Public Sub IluminacaoPublica_FaixaAlteradaSoNoValor()
