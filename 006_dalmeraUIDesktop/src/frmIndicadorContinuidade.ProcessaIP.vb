@@ -74,10 +74,10 @@ Partial Friend Class frmIndicadorContinuidade
                     ' Format pads to three digits, Convert.ToInt64 drops the zeros again, and
                     ' Right keeps the last two. Book 5 becomes "05", book 123 becomes "23", and
                     ' DBNull gives "00".
-                    vstrLivro = Microsoft.VisualBasic.Right("00" & Convert.ToInt64(IIf(IsDBNull(item.LIVRO), 0, Format(item.LIVRO, "000"))), 2)
+                    vstrLivro = Microsoft.VisualBasic.Right("00" & Convert.ToInt64(IIf(IsDBNull(item.LIVRO), 0, Format(CLng(item.LIVRO), "000"))), 2)
                     ' Same padding to six digits: account 42 becomes "000042", and DBNull gives
                     ' "000000".
-                    vstrConta = Microsoft.VisualBasic.Right("000000" & Convert.ToInt64(IIf(IsDBNull(item.CONTA), 0, Format(item.CONTA, "000000"))), 6)
+                    vstrConta = Microsoft.VisualBasic.Right("000000" & Convert.ToInt64(IIf(IsDBNull(item.CONTA), 0, Format(CLng(item.CONTA), "000000"))), 6)
                     vlngConstIdRef = Convert.ToInt64(IIf(IsDBNull(item.CONS_ID), 0, item.CONS_ID))
                     vlngUnIdRef = Convert.ToInt64(IIf(IsDBNull(item.UNID_ID), 0, item.UNID_ID))
                     ' Only the first letter of the group is kept, with DBNull defaulting to "B".
@@ -322,8 +322,8 @@ Partial Friend Class frmIndicadorContinuidade
                 For Each item As entidadeUCFaturamento In vRegistro
 
                     vstrZona = Microsoft.VisualBasic.Right("000" & Convert.ToInt64(IIf(IsDBNull(item.ZONA), 0, item.ZONA)), 3)
-                    vstrLivro = Microsoft.VisualBasic.Right("00" & Convert.ToInt64(IIf(IsDBNull(item.LIVRO), 0, Format(item.LIVRO, "000"))), 2)
-                    vstrConta = Microsoft.VisualBasic.Right("000000" & Convert.ToInt64(IIf(IsDBNull(item.CONTA), 0, Format(item.CONTA, "000000"))), 6)
+                    vstrLivro = Microsoft.VisualBasic.Right("00" & Convert.ToInt64(IIf(IsDBNull(item.LIVRO), 0, Format(CLng(item.LIVRO), "000"))), 2)
+                    vstrConta = Microsoft.VisualBasic.Right("000000" & Convert.ToInt64(IIf(IsDBNull(item.CONTA), 0, Format(CLng(item.CONTA), "000000"))), 6)
                     vlngConstIdRef = Convert.ToInt64(IIf(IsDBNull(item.CONS_ID), 0, item.CONS_ID))
                     vlngUnIdRef = Convert.ToInt64(IIf(IsDBNull(item.UNID_ID), 0, item.UNID_ID))
                     vstrGrupo = Microsoft.VisualBasic.Left(IIf(IsDBNull(item.GRUPO), "B", item.GRUPO), 1)

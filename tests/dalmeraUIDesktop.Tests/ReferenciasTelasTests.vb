@@ -346,6 +346,13 @@ Partial Public Class EventosTelasTests
             Assert.Contains("000074|9070000031|65.75", linhas)
         End Sub
 
+        ' A public-lighting unit's indicators are stored under its own account, with the urban units' DIC (400 over the
+        ' charge 8,00: 50).
+        <Fact>
+        Public Sub ImportarIndicadores_IluminacaoPublicaNaSuaConta()
+            Assert.Contains(ImportarComCobranca(), Function(l) l.StartsWith("000075|50.0000|"))
+        End Sub
+
         ' Iluminação Pública: a band saved, then opened again and saved with only its value changed.
         <Fact>
         Public Sub IluminacaoPublica_FaixaAlteradaSoNoValor()
