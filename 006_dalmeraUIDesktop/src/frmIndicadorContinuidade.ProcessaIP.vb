@@ -344,6 +344,11 @@ Partial Friend Class frmIndicadorContinuidade
                     vdblIdFicri = BuscaFic_Maior2(4, vdblIdFicri, "M")
                     vdblIdDmicri = BuscaDmic_Maior2(4, vdblIdDmicri, "M")
 
+                    ' The unit's charge of the month (CalcCM with divisor and factor 1) prices the
+                    ' amounts below and is stored as VCM, as GravaViaArquivo2 stores its tariff.
+                    vdblValorCM = CalcCM(vstrMesAnoRef, vstrZona, vstrLivro, vstrConta, vstrGrupo, 1, vintMesIniPerSeco, vintMesFimPerSeco, 1, 0, vlngUnIdRef)
+                    vdblVCM = vdblValorCM
+
                     If chkDicri.CheckState = System.Windows.Forms.CheckState.Unchecked Then
                         If vdblICmDic > vdblIdDicri Then
                             ' The whole measured value is priced, not only the excess over the

@@ -346,11 +346,12 @@ Partial Public Class EventosTelasTests
             Assert.Contains("000074|9070000031|65.75", linhas)
         End Sub
 
-        ' A public-lighting unit's indicators are stored under its own account, with the urban units' DIC (400 over the
-        ' charge 8,00: 50).
+        ' The public-lighting unit is stored under its own account, with the urban units' DIC (400 over the charge 8,00:
+        ' 50) compensated at its own month's charge (1000 kWh at 0,50: 500,00, stored as VCM): 50 × 500,00 / 730 × 15 =
+        ' 513,70.
         <Fact>
-        Public Sub ImportarIndicadores_IluminacaoPublicaNaSuaConta()
-            Assert.Contains(ImportarComCobranca(), Function(l) l.StartsWith("000075|50.0000|"))
+        Public Sub ImportarIndicadores_IluminacaoPublicaNaSuaContaPelaCobrancaDoMes()
+            Assert.Contains("000075|50.0000|513.7000|500.0000", ImportarComCobranca())
         End Sub
 
         ' Iluminação Pública: a band saved, then opened again and saved with only its value changed.
