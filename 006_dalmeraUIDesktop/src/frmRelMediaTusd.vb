@@ -109,7 +109,8 @@ Partial Public Class frmRelMediaTusd
             MontaGrade()
 
 
-            ' Creates the print table only if it is absent. It is dropped again in FormClosed.
+            ' Creates the print table only if it is absent, TEMPORARY so that each workstation's session
+            ' has its own. It is dropped again in FormClosed.
             sCriaTabelaAuxiliar()
 
         Catch ex As Exception
@@ -1042,7 +1043,7 @@ Partial Public Class frmRelMediaTusd
     ''' </summary>
     Private Sub frmRelMediaTusd_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
         Try
-            objExecAtualizacaoBancoDados.QUERY_NAME = "drop table if exists AUX_MEDIA_TUSD"
+            objExecAtualizacaoBancoDados.QUERY_NAME = "drop temporary table if exists AUX_MEDIA_TUSD"
             repositorioExecAtualizaBancoDados.Execute(objExecAtualizacaoBancoDados)
         Catch ex As Exception
 
@@ -1101,7 +1102,7 @@ Partial Public Class frmRelMediaTusd
     Private Sub sCriaTabelaAuxiliar()
         Try
             Dim strsql2 As String = ""
-            strsql2 = strsql2 + "CREATE TABLE IF NOT EXISTS `AUX_MEDIA_TUSD`(" & vbCrLf
+            strsql2 = strsql2 + "CREATE TEMPORARY TABLE IF NOT EXISTS `AUX_MEDIA_TUSD`(" & vbCrLf
             strsql2 = strsql2 + "  `ORDEM`             varchar(50)  default '',           " & vbCrLf
             strsql2 = strsql2 + "  `CLASSE`            varchar(50)  default '',           " & vbCrLf
             strsql2 = strsql2 + "  `KWH`               varchar(50)  default '',           " & vbCrLf

@@ -230,6 +230,18 @@ Public Class Programa
                   End Function)
     End Function
 
+    ' Runs the statement in a session of its own, as another workstation's screen does; one that this session refuses
+    ' (a table it has none of) changes nothing and is let go.
+    Public Shared Sub OutraEstacao(sql As String)
+        Using outra As New MySql.Data.MySqlClient.MySqlConnection(dalmera.BLL.Repositorio.repositorioGlobal.StringConexao())
+            outra.Open()
+            Try
+                Call New MySql.Data.MySqlClient.MySqlCommand(sql, outra).ExecuteNonQuery()
+            Catch ex As MySql.Data.MySqlClient.MySqlException
+            End Try
+        End Using
+    End Sub
+
     ' Clicks the main menu's item of that name, as a user does (a disabled item does nothing).
     Public Sub Menu(nome As String)
         Dim principal = Tela("frmPrincipal")

@@ -362,6 +362,33 @@ Public Class RelatoriosOutrosTests
         End Try
     End Sub
 
+    ' Outros > Média TUSD of July 2031 processed, then another workstation's session empties the report's print table
+    ' (its own Processar; a session that has none is refused): the print still has this one's class row.
+    <Fact>
+    Public Sub MediaTusd_OutraEstacaoNaoEsvaziaAImpressao()
+        Const limpa As String = "DELETE FROM `nf` WHERE `numnf` = 9091"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `grupo`, `ta`, `codclas`, `flgst`, `dataleitant`, `dataleit`, `itensserv`) VALUES " &
+            "(9091, '07/2031', 'B', '01B100', '9100', 'P', '2031-06-15', '2031-07-15', '030201009?100$;030202009?80$;')")
+        Try
+            p.Menu("mnuRelatorio_Outros_MediaTusd")
+            Dim tela = p.Tela("frmRelMediaTusd")
+            Dim imprimir = p.Ui(Function()
+                                    Programa.Controle(tela, "txtAno").Text = "2031"
+                                    CType(Programa.Controle(tela, "cmbMesIni"), ComboBox).SelectedIndex = 6
+                                    CType(Programa.Controle(tela, "cmbMesFim"), ComboBox).SelectedIndex = 6
+                                    CType(Programa.Controle(tela, "cmdProcessar"), Button).PerformClick()
+                                    Return CType(Programa.Controle(tela, "cmdImprimir"), Button)
+                                End Function)
+            Programa.OutraEstacao("DELETE FROM AUX_MEDIA_TUSD")
+            Dim linha = Relatorio(imprimir).Rows(0)
+            Assert.Equal("Residencial Normal 100", $"{linha("CLASSE")} {linha("KWH")}")
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
+
     ' Outros > Média de Consumos over a period that crosses the year divides by its months (November to February: 4).
     <Fact>
     Public Sub MediaConsumos_PeriodoQuePassaDoAno()
