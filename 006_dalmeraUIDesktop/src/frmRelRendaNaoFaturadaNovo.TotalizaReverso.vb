@@ -165,10 +165,9 @@ Partial Friend Class frmRelRendaNaoFaturadaNovo
                     .Columns.Add("", "Condição1", CInt(VB6.TwipsToPixelsX(0)))
                 End If
 
-                ' MontaFiltroClasse reads the item at index 1 and SubItems(1) of every item, so
-                ' the order of the entries and the second column must be kept. Codes are compared
-                ' as text and must be four characters with leading zeros: '500' sorts between
-                ' '4999' and '5000' and would fall in Comercial.
+                ' MontaFiltroClasse reads SubItems(1) of every item, so the second column must
+                ' be kept. Codes are compared as text and must be four characters with leading
+                ' zeros: '500' sorts between '4999' and '5000' and would fall in Comercial.
                 .Items.Add("Residencial")
                 .Items(.Items.Count - 1).SubItems.Add(" = '9101'")
                 .Items.Add("Baixa Renda")
@@ -310,9 +309,9 @@ Partial Friend Class frmRelRendaNaoFaturadaNovo
             Dim lstrClasses As String = ""
 
             With lsvClasses
-                ' When the item at index 1 is checked, no condition is built and an empty string
-                ' is returned, so no class filter applies.
-                If .Items(1).Checked = False Then
+                ' When every item is checked, no condition is built and an empty string is
+                ' returned, so no class filter applies.
+                If .CheckedItems.Count < .Items.Count Then
                     For iint = 0 To .Items.Count - 1
                         If .Items(iint).Checked Then
                             ' Conditions of the checked items are joined with OR. For example,

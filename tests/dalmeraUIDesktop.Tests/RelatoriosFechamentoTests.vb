@@ -235,6 +235,23 @@ Public Class RelatoriosFechamentoTests
                     End Function)
     End Function
 
+    ' Fechamento > Renda Não Faturada opened for May 2031 and the non-associates, with the classes that marca picks
+    ' ticked, to the spreadsheet arquivo when one is given (else Processar prints): the screen.
+    Private Function RendaNaoFaturada(marca As Func(Of String, Boolean), Optional arquivo As String = Nothing) As Form
+        p.Menu("mnuRelatorio_Fechamento_RendaNaoFaturada")
+        Dim tela = p.Tela("frmRelRendaNaoFaturadaNovo")
+        p.Ui(Sub()
+                 For Each classe As ListViewItem In CType(Programa.Controle(tela, "lsvClasses"), ListView).Items
+                     classe.Checked = marca(classe.Text)
+                 Next
+                 CType(Programa.Controle(tela, "optNaoAssociado"), RadioButton).Checked = True
+                 CType(Programa.Controle(tela, "dtpMesAno"), DateTimePicker).Value = #5/1/2031#
+                 CType(Programa.Controle(tela, "chkPlanilha"), CheckBox).Checked = arquivo IsNot Nothing
+                 Programa.Controle(tela, "txtArquivo").Text = arquivo
+             End Sub)
+        Return tela
+    End Function
+
     ' Fechamento > Renda Não Faturada to a spreadsheet: the month's unbilled revenue is booked on its last day and
     ' reversed on the first day of the next month.
     <Fact>
@@ -247,24 +264,39 @@ Public Class RelatoriosFechamentoTests
         Dim arquivo = IO.Path.Combine(IO.Path.GetTempPath(), "renda_nao_faturada_9071.xlsx")
         Try
             IO.File.Delete(arquivo)
-            p.Menu("mnuRelatorio_Fechamento_RendaNaoFaturada")
-            Dim tela = p.Tela("frmRelRendaNaoFaturadaNovo")
-            p.Ui(Sub()
-                     For Each classe As ListViewItem In CType(Programa.Controle(tela, "lsvClasses"), ListView).Items
-                         classe.Checked = True
-                     Next
-                     CType(Programa.Controle(tela, "optNaoAssociado"), RadioButton).Checked = True
-                     CType(Programa.Controle(tela, "dtpMesAno"), DateTimePicker).Value = #5/1/2031#
-                     CType(Programa.Controle(tela, "chkPlanilha"), CheckBox).Checked = True
-                     Programa.Controle(tela, "txtArquivo").Text = arquivo
-                     CType(Programa.Controle(tela, "cmdProcessar"), Button).PerformClick()
-                 End Sub)
+            Dim tela = RendaNaoFaturada(Function(classe) True, arquivo)
+            p.Ui(Sub() CType(Programa.Controle(tela, "cmdProcessar"), Button).PerformClick())
             Using planilha As New ClosedXML.Excel.XLWorkbook(arquivo)
                 ' Date and lot of each booked line: month end twice (debit, credit), then the reversal twice.
                 Dim datas = planilha.Worksheet("Plan2").RowsUsed().Where(Function(r) r.Cell(3).GetString().StartsWith("RNF")).
                             Select(Function(r) r.Cell(2).GetString() & " " & r.Cell(3).GetString())
                 Assert.Equal({"2031-05-31 RNF 05/2031", "2031-05-31 RNF 05/2031", "2031-06-01 RNF REV 06/2031", "2031-06-01 RNF REV 06/2031"}, datas)
             End Using
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar(limpa)
+            IO.File.Delete(arquivo)
+        End Try
+    End Sub
+
+    ' Renda Não Faturada with only Baixa Renda ticked: the month's table takes the low-income invoice, not the
+    ' residential one.
+    <Fact>
+    Public Sub RendaNaoFaturada_SoAClasseMarcada()
+        Const limpa As String = "DELETE FROM `nf` WHERE `numnf` IN (9072, 9073); DELETE FROM `consum` WHERE `consreg` IN (9072, 9073)"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `consum` (`consreg`, `matricula`, `nome`) VALUES (9072, 0, 'RENDA 9072'), (9073, 0, 'RENDA 9073'); " &
+            "INSERT INTO `nf` (`numnf`, `mesano`, `flgst`, `grupo`, `zona`, `livro`, `conta`, `cons_id`, `unid_id`, `codclas`, `ta`, `itensserv`, `dataleit`, `dataleitant`) VALUES " &
+            "(9072, '05/2031', 'P', 'B', '072', '01', '000072', 9072, 0, '9102', '01B100', '030201009?100$;030202009?40.50$;', '2031-05-20', '2031-04-20'), " &
+            "(9073, '05/2031', 'P', 'B', '073', '01', '000073', 9073, 0, '9101', '01B100', '030201009?100$;030202009?80.50$;', '2031-05-20', '2031-04-20')")
+        Dim arquivo = IO.Path.Combine(IO.Path.GetTempPath(), "renda_nao_faturada_9072.xlsx")
+        Try
+            Dim tela = RendaNaoFaturada(Function(classe) classe = "Baixa Renda", arquivo)
+            Dim notas = p.Ui(Function()
+                                 CType(Programa.Controle(tela, "cmdProcessar"), Button).PerformClick()
+                                 Return repositorioBase.ConsultarTabela("SELECT `numnf` FROM `temp_relrendnaofaturnovo` WHERE `anomes` = 203105 AND `numnf` IN (9072, 9073)").Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))).ToArray()
+                             End Function)
+            Assert.Equal({"9072"}, notas)
             p.Ui(Sub() tela.Close())
         Finally
             repositorioBase.Executar(limpa)
