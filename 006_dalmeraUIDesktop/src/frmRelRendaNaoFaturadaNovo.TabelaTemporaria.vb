@@ -84,12 +84,13 @@ Partial Friend Class frmRelRendaNaoFaturadaNovo
             Dim r_Ok As Boolean = True
 
             ' Every statement uses IF NOT EXISTS, so a table left by an earlier run with the same
-            ' name is kept with its old columns and rows. Nothing in this routine empties it.
+            ' name is kept with its old columns and rows. Nothing in this routine empties it. The
+            ' eight work tables are TEMPORARY, so each workstation's session keeps its own.
             Dim strCriaTabelaTemp As String = ""
 
             '/////// CONTABILIZACAO NORMAL
 
-            strCriaTabelaTemp = "CREATE TABLE IF NOT EXISTS `" & istrTabela & "` ("
+            strCriaTabelaTemp = "CREATE TEMPORARY TABLE IF NOT EXISTS `" & istrTabela & "` ("
 
             strCriaTabelaTemp = strCriaTabelaTemp & " `anomes`            int(6)  NOT NULL default '0',"
             strCriaTabelaTemp = strCriaTabelaTemp & " `nome`              varchar(255)  NOT NULL default '',"
@@ -128,7 +129,7 @@ Partial Friend Class frmRelRendaNaoFaturadaNovo
 
             strCriaTabelaTemp = ""
 
-            strCriaTabelaTemp = "CREATE TABLE IF NOT EXISTS `" & istrTabela_REVERSO & "` ("
+            strCriaTabelaTemp = "CREATE TEMPORARY TABLE IF NOT EXISTS `" & istrTabela_REVERSO & "` ("
 
             strCriaTabelaTemp = strCriaTabelaTemp & " `anomes`            int(6)  NOT NULL default '0',"
             strCriaTabelaTemp = strCriaTabelaTemp & " `nome`              varchar(255)  NOT NULL default '',"
@@ -162,7 +163,7 @@ Partial Friend Class frmRelRendaNaoFaturadaNovo
 
             strCriaTabelaTemp = ""
 
-            strCriaTabelaTemp = "CREATE TABLE IF NOT EXISTS `" & istrTabelaAUX & "` ("
+            strCriaTabelaTemp = "CREATE TEMPORARY TABLE IF NOT EXISTS `" & istrTabelaAUX & "` ("
 
             ' The AUX tables repeat the detail columns as varchar with no defaults and no indexes,
             ' so an insert has to supply every column.
@@ -194,7 +195,7 @@ Partial Friend Class frmRelRendaNaoFaturadaNovo
             '/////// AUX REVERSO
             strCriaTabelaTemp = ""
 
-            strCriaTabelaTemp = "CREATE TABLE IF NOT EXISTS `" & istrTabelaAUX_REVERSO & "` ("
+            strCriaTabelaTemp = "CREATE TEMPORARY TABLE IF NOT EXISTS `" & istrTabelaAUX_REVERSO & "` ("
 
             strCriaTabelaTemp = strCriaTabelaTemp & " `anomes`            varchar(10)  NOT NULL ,"
             strCriaTabelaTemp = strCriaTabelaTemp & " `nome`              varchar(255)  NOT NULL ,"
@@ -228,7 +229,7 @@ Partial Friend Class frmRelRendaNaoFaturadaNovo
             ' The totals tables take the base name plus "_total". Changing istrTabela also changes
             ' this table's name. They drop nome, numnf, zlc, classe and the reading-day columns
             ' and add codclasse.
-            strCriaTabelaTemp = "CREATE TABLE IF NOT EXISTS `" & istrTabela & "_total` ("
+            strCriaTabelaTemp = "CREATE TEMPORARY TABLE IF NOT EXISTS `" & istrTabela & "_total` ("
 
             strCriaTabelaTemp = strCriaTabelaTemp & " `anomes`            int(6)  NOT NULL default '0',"
             strCriaTabelaTemp = strCriaTabelaTemp & " `qtd_kwh`           double(14,2)  NOT NULL default '0.00',"
@@ -256,7 +257,7 @@ Partial Friend Class frmRelRendaNaoFaturadaNovo
 
             strCriaTabelaTemp = ""
 
-            strCriaTabelaTemp = "CREATE TABLE IF NOT EXISTS `" & istrTabela_REVERSO & "_total` ("
+            strCriaTabelaTemp = "CREATE TEMPORARY TABLE IF NOT EXISTS `" & istrTabela_REVERSO & "_total` ("
 
             strCriaTabelaTemp = strCriaTabelaTemp & " `anomes`            int(6)  NOT NULL default '0',"
             strCriaTabelaTemp = strCriaTabelaTemp & " `qtd_kwh`           double(14,2)  NOT NULL default '0.00',"
@@ -285,7 +286,7 @@ Partial Friend Class frmRelRendaNaoFaturadaNovo
             strCriaTabelaTemp = ""
 
             ' Text copy of the totals layout, again with no defaults and no indexes.
-            strCriaTabelaTemp = "CREATE TABLE IF NOT EXISTS `" & istrTabelaAUX & "_total` ("
+            strCriaTabelaTemp = "CREATE TEMPORARY TABLE IF NOT EXISTS `" & istrTabelaAUX & "_total` ("
 
             strCriaTabelaTemp = strCriaTabelaTemp & " `anomes`            varchar(10)  NOT NULL ,"
             strCriaTabelaTemp = strCriaTabelaTemp & " `qtd_kwh`           varchar(20)  NOT NULL ,"
@@ -310,7 +311,7 @@ Partial Friend Class frmRelRendaNaoFaturadaNovo
             '/////// AUX TOTAL REVERSO
             strCriaTabelaTemp = ""
 
-            strCriaTabelaTemp = "CREATE TABLE IF NOT EXISTS `" & istrTabelaAUX_REVERSO & "_total` ("
+            strCriaTabelaTemp = "CREATE TEMPORARY TABLE IF NOT EXISTS `" & istrTabelaAUX_REVERSO & "_total` ("
 
             strCriaTabelaTemp = strCriaTabelaTemp & " `anomes`            varchar(10)  NOT NULL ,"
             strCriaTabelaTemp = strCriaTabelaTemp & " `qtd_kwh`           varchar(20)  NOT NULL ,"

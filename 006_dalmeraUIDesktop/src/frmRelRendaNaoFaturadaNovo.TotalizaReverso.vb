@@ -210,43 +210,43 @@ Partial Friend Class frmRelRendaNaoFaturadaNovo
             ' IF EXISTS stops closing the form from failing when a table was never created. Each
             ' work table is dropped together with its _total companion, for both the plain and the
             ' _REVERSO names.
-            Instrucao = "DROP TABLE IF EXISTS " & istrTabela
+            Instrucao = "DROP TEMPORARY TABLE IF EXISTS " & istrTabela
             objAtualizaBancoDados.QUERY_NAME = Instrucao
             repositorioAtualizaBancoDados.Execute(objAtualizaBancoDados)
 
             Instrucao = ""
-            Instrucao = "DROP TABLE IF EXISTS " & istrTabela & "_total"
+            Instrucao = "DROP TEMPORARY TABLE IF EXISTS " & istrTabela & "_total"
             objAtualizaBancoDados.QUERY_NAME = Instrucao
             repositorioAtualizaBancoDados.Execute(objAtualizaBancoDados)
 
             Instrucao = ""
-            Instrucao = "DROP TABLE IF EXISTS " & istrTabelaAUX
+            Instrucao = "DROP TEMPORARY TABLE IF EXISTS " & istrTabelaAUX
             objAtualizaBancoDados.QUERY_NAME = Instrucao
             repositorioAtualizaBancoDados.Execute(objAtualizaBancoDados)
 
             Instrucao = ""
-            Instrucao = "DROP TABLE IF EXISTS " & istrTabelaAUX & "_total"
+            Instrucao = "DROP TEMPORARY TABLE IF EXISTS " & istrTabelaAUX & "_total"
             objAtualizaBancoDados.QUERY_NAME = Instrucao
             repositorioAtualizaBancoDados.Execute(objAtualizaBancoDados)
 
             '---------REVERSO
             Instrucao = ""
-            Instrucao = "DROP TABLE IF EXISTS " & istrTabela_REVERSO
+            Instrucao = "DROP TEMPORARY TABLE IF EXISTS " & istrTabela_REVERSO
             objAtualizaBancoDados.QUERY_NAME = Instrucao
             repositorioAtualizaBancoDados.Execute(objAtualizaBancoDados)
 
             Instrucao = ""
-            Instrucao = "DROP TABLE IF EXISTS " & istrTabela_REVERSO & "_total"
+            Instrucao = "DROP TEMPORARY TABLE IF EXISTS " & istrTabela_REVERSO & "_total"
             objAtualizaBancoDados.QUERY_NAME = Instrucao
             repositorioAtualizaBancoDados.Execute(objAtualizaBancoDados)
 
             Instrucao = ""
-            Instrucao = "DROP TABLE IF EXISTS " & istrTabelaAUX_REVERSO
+            Instrucao = "DROP TEMPORARY TABLE IF EXISTS " & istrTabelaAUX_REVERSO
             objAtualizaBancoDados.QUERY_NAME = Instrucao
             repositorioAtualizaBancoDados.Execute(objAtualizaBancoDados)
 
             Instrucao = ""
-            Instrucao = "DROP TABLE IF EXISTS " & istrTabelaAUX_REVERSO & "_total"
+            Instrucao = "DROP TEMPORARY TABLE IF EXISTS " & istrTabelaAUX_REVERSO & "_total"
             objAtualizaBancoDados.QUERY_NAME = Instrucao
             repositorioAtualizaBancoDados.Execute(objAtualizaBancoDados)
         Catch ex As Exception

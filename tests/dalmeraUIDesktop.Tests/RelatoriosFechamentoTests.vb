@@ -304,6 +304,27 @@ Public Class RelatoriosFechamentoTests
         End Try
     End Sub
 
+    ' Renda Não Faturada processed and printed, then another workstation's session empties the month in the work table
+    ' (its own Processar; a session that has none is refused): printed again, the invoice is still listed.
+    <Fact>
+    Public Sub RendaNaoFaturada_OutraEstacaoNaoEsvaziaOMes()
+        Const limpa As String = "DELETE FROM `nf` WHERE `numnf` = 9074; DELETE FROM `consum` WHERE `consreg` = 9074"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `consum` (`consreg`, `matricula`, `nome`) VALUES (9074, 0, 'RENDA 9074'); " &
+            "INSERT INTO `nf` (`numnf`, `mesano`, `flgst`, `grupo`, `zona`, `livro`, `conta`, `cons_id`, `unid_id`, `codclas`, `ta`, `itensserv`, `dataleit`, `dataleitant`) VALUES " &
+            "(9074, '05/2031', 'P', 'B', '074', '01', '000074', 9074, 0, '9101', '01B100', '030201009?100$;030202009?80.50$;', '2031-05-20', '2031-04-20')")
+        Try
+            Dim tela = RendaNaoFaturada(Function(classe) True)
+            p.Relatorio(CType(Programa.Controle(tela, "cmdProcessar"), Button))
+            Programa.OutraEstacao("DELETE FROM `temp_relrendnaofaturnovo` WHERE `anomes` = 203105")
+            Dim notas = p.Relatorio(CType(Programa.Controle(tela, "cmdImprimir"), Button))(0).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("NUMNF")))
+            Assert.Contains("9074", notas)
+            p.Ui(Sub() tela.Close())
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
+
     ' Samp of 01/2031, one report checked: its data, for a residential unit (class 10) and the invoices given.
     Private Function Samp(relatorio As String, ParamArray faturas As String()) As DataTable
         Const limpa As String = "DELETE FROM `nf` WHERE `numnf` BETWEEN 914000 AND 914099; " &
