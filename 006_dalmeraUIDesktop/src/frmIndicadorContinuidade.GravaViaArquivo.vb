@@ -76,8 +76,9 @@ Partial Friend Class frmIndicadorContinuidade
                 Do While Not EOF(FileNum)
 
                     ' These are reset per line so compensation values from the previous unit
-                    ' cannot reach this unit's writes.
+                    ' cannot reach this unit's writes, nor its ids a unit that is not registered.
                     Resto = 0 : RestoFIC = 0 : RestoDMIC = 0
+                    CONS_ID = 0 : UNID_ID_FATWIN = 0
 
                     LinhaTexto = LineInput(FileNum)
 

@@ -111,10 +111,12 @@ Partial Friend Class frmIndicadorContinuidade
                 Do While Not EOF(i)
 
                     ' Reset per line so values from the previous unit do not carry into the
-                    ' surcharge choice.
+                    ' surcharge choice, and its ids into a unit that is not registered.
                     wDicAssociado = 0
                     wFicAssociado = 0
                     wDmicAssociado = 0
+                    wConsId = 0
+                    wUnidId = 0
 
                     strLinha = LineInput(i)
                     strLinha = Trim(strLinha)

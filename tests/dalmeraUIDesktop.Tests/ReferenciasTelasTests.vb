@@ -313,9 +313,10 @@ Partial Public Class EventosTelasTests
         ' Importar Indicadores of 2026 (the Kei import) with the refund setting on: a residential unit 001.93.000074 of
         ' 127 V, urban, with a DIC of 400 in the file, and a public-lighting unit 001.93.000075 (class 6401); their
         ' invoices of the month (10 and 1000 kWh) and the energy tariffs of their classes (800 and 500 R$/MWh) are rows
-        ' no screen writes here. Returns the two units' indicators (rdic, vdic, vcm) and surcharges.
+        ' no screen writes here. The file's next line is 001.93.000076, a unit that is not registered. Returns the
+        ' units' indicators (rdic, vdic, vcm) and surcharges.
         Private Function ImportarComCobranca() As String()
-            Const limpa As String = "DELETE FROM `indicador` WHERE `zona` = '001' AND `livro` = '93' AND `conta` IN ('000074', '000075'); DELETE FROM `sobretaxa` WHERE `zona` = '001' AND `livro` = '93' AND `conta` IN ('000074', '000075'); " &
+            Const limpa As String = "DELETE FROM `indicador` WHERE `zona` = '001' AND `livro` = '93' AND `conta` IN ('000074', '000075', '000076'); DELETE FROM `sobretaxa` WHERE `zona` = '001' AND `livro` = '93' AND `conta` IN ('000074', '000075', '000076'); " &
                                     "DELETE FROM `uc_faturamento` WHERE `id` IN (990074, 990075); DELETE FROM `nf` WHERE `numnf` IN (990074, 990075); DELETE FROM `tarifa` WHERE `num` IN ('01B10112', '01B40112')"
             Dim ressarcimento = repositorioBase.ConsultarTabela("SELECT `valor` FROM `configuracoes` WHERE `nome` = 'calcula.ressarcimento.decfec'").Rows(0)(0)
             repositorioBase.Executar(limpa)
@@ -326,11 +327,11 @@ Partial Public Class EventosTelasTests
                                      "INSERT INTO `tarifa` (`num`, `referencia`, `limitkwh`, `valor`, `datanova`) VALUES ('01B10112', '2026-01-01', '999999', 800, '01/01/2026'), ('01B40112', '2026-01-01', '999999', 500, '01/01/2026'); " &
                                      "UPDATE `configuracoes` SET `valor` = 'S' WHERE `nome` = 'calcula.ressarcimento.decfec'")
             Dim arquivo = Path.Combine(Path.GetTempPath(), "indicadores_cobranca.csv")
-            File.WriteAllText(arquivo, "ENTIDADE;DIC;FIC;DMIC;LOCALIZACAO;GRUPO;TENSAO;MES_REF;RESULTADO" & vbCrLf & "930074;400;6;10;U;B;;11/2026;NORMAL" & vbCrLf)
+            File.WriteAllText(arquivo, "ENTIDADE;DIC;FIC;DMIC;LOCALIZACAO;GRUPO;TENSAO;MES_REF;RESULTADO" & vbCrLf & "930074;400;6;10;U;B;;11/2026;NORMAL" & vbCrLf & "930076;400;6;10;R;B;;11/2026;NORMAL" & vbCrLf)
             Try
                 ImportarIndicadores(arquivo, "11/2026", "GrupoB")
-                Return (Linhas("SELECT `conta`, `rdic`, `vdic`, `vcm` FROM `indicador` WHERE `zona` = '001' AND `livro` = '93' AND `conta` IN ('000074', '000075')") & ";" &
-                        Linhas("SELECT `conta`, `codigo`, `valor` FROM `sobretaxa` WHERE `zona` = '001' AND `livro` = '93' AND `conta` IN ('000074', '000075')")).Replace(",", ".").Split(";"c)
+                Return (Linhas("SELECT `conta`, `rdic`, `vdic`, `vcm` FROM `indicador` WHERE `zona` = '001' AND `livro` = '93' AND `conta` IN ('000074', '000075', '000076')") & ";" &
+                        Linhas("SELECT `conta`, `codigo`, `valor` FROM `sobretaxa` WHERE `zona` = '001' AND `livro` = '93' AND `conta` IN ('000074', '000075', '000076')")).Replace(",", ".").Split(";"c)
             Finally
                 repositorioBase.Executar(limpa & "; UPDATE `configuracoes` SET `valor` = @ressarcimento WHERE `nome` = 'calcula.ressarcimento.decfec'", New With {ressarcimento})
                 File.Delete(arquivo)
@@ -344,6 +345,14 @@ Partial Public Class EventosTelasTests
             Dim linhas = ImportarComCobranca()
             Assert.Contains("000074|400.0000|65.7500|8.0000", linhas)
             Assert.Contains("000074|9070000031|65.75", linhas)
+        End Sub
+
+        ' A line of a unit that is not registered takes no charge nor ids of the unit before it: nothing to compensate.
+        <Fact>
+        Public Sub ImportarIndicadores_UnidadeSemCadastroNaoTomaADaLinhaAnterior()
+            Dim linhas = ImportarComCobranca()
+            Assert.Contains("000076|400.0000|0.0000|0.0000", linhas)
+            Assert.DoesNotContain(linhas, Function(l) l.StartsWith("000076|9070"))
         End Sub
 
         ' The public-lighting unit is stored under its own account, with the urban units' DIC (400 over the charge 8,00:
