@@ -700,19 +700,19 @@ TrataErro:
         Try
             Dim lstrSQL As String = ""
 
-            lstrSQL = "DROP TABLE IF EXISTS `AUX_REL_REAVISO_ESTATISTICO_QTDE`"
+            lstrSQL = "DROP TEMPORARY TABLE IF EXISTS `AUX_REL_REAVISO_ESTATISTICO_QTDE`"
             objExecAtualizaBancoDados.QUERY_NAME = lstrSQL
             repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
             lstrSQL = ""
 
-            lstrSQL = "DROP TABLE IF EXISTS `AUX_REL_REAVISO_ESTATISTICO_VLR`"
+            lstrSQL = "DROP TEMPORARY TABLE IF EXISTS `AUX_REL_REAVISO_ESTATISTICO_VLR`"
             objExecAtualizaBancoDados.QUERY_NAME = lstrSQL
             repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
             lstrSQL = ""
 
-            lstrSQL = "DROP TABLE IF EXISTS `AUX_REL_REAVISO_ESTATISTICO_QTDE_VLR`"
+            lstrSQL = "DROP TEMPORARY TABLE IF EXISTS `AUX_REL_REAVISO_ESTATISTICO_QTDE_VLR`"
             objExecAtualizaBancoDados.QUERY_NAME = lstrSQL
             repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
@@ -764,19 +764,19 @@ TrataErro:
 	
 	''' <summary>
 	''' Dropping before creating makes IF NOT EXISTS always build these columns. An old table with
-	''' another layout never survives.
+	''' another layout never survives. They are TEMPORARY, so that each workstation's session has its own.
 	''' </summary>
 	Private Sub sCriaTabelaAuxiliares()
         Try
             Dim lstrSQL As String = ""
 
-            lstrSQL = "DROP TABLE IF EXISTS `AUX_REL_REAVISO_ESTATISTICO_QTDE`"
+            lstrSQL = "DROP TEMPORARY TABLE IF EXISTS `AUX_REL_REAVISO_ESTATISTICO_QTDE`"
             objExecAtualizaBancoDados.QUERY_NAME = lstrSQL
             repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
             lstrSQL = ""
 
-            lstrSQL = lstrSQL & "CREATE TABLE IF NOT EXISTS `AUX_REL_REAVISO_ESTATISTICO_QTDE` (" & vbNewLine
+            lstrSQL = lstrSQL & "CREATE TEMPORARY TABLE IF NOT EXISTS `AUX_REL_REAVISO_ESTATISTICO_QTDE` (" & vbNewLine
             lstrSQL = lstrSQL & "  `BAIRRO`            varchar(50) DEFAULT NULL, " & vbNewLine
             lstrSQL = lstrSQL & "  `REAVISO`           varchar(20) DEFAULT NULL, " & vbNewLine
             lstrSQL = lstrSQL & "  `ENTREGUES`         varchar(10) DEFAULT NULL,  " & vbNewLine
@@ -797,13 +797,13 @@ TrataErro:
 
             lstrSQL = ""
 
-            lstrSQL = "DROP TABLE IF EXISTS `AUX_REL_REAVISO_ESTATISTICO_VLR`"
+            lstrSQL = "DROP TEMPORARY TABLE IF EXISTS `AUX_REL_REAVISO_ESTATISTICO_VLR`"
             objExecAtualizaBancoDados.QUERY_NAME = lstrSQL
             repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
             lstrSQL = ""
 
-            lstrSQL = lstrSQL & "CREATE TABLE IF NOT EXISTS `AUX_REL_REAVISO_ESTATISTICO_VLR` (" & vbNewLine
+            lstrSQL = lstrSQL & "CREATE TEMPORARY TABLE IF NOT EXISTS `AUX_REL_REAVISO_ESTATISTICO_VLR` (" & vbNewLine
             lstrSQL = lstrSQL & "  `BAIRRO`             varchar(50) DEFAULT NULL, " & vbNewLine
             lstrSQL = lstrSQL & "  `REAVISO`            varchar(20) DEFAULT NULL, " & vbNewLine
             lstrSQL = lstrSQL & "  `ENTREGUES`          varchar(20) DEFAULT NULL,  " & vbNewLine
@@ -824,13 +824,13 @@ TrataErro:
 
             lstrSQL = ""
 
-            lstrSQL = "DROP TABLE IF EXISTS `AUX_REL_REAVISO_ESTATISTICO_QTDE_VLR`"
+            lstrSQL = "DROP TEMPORARY TABLE IF EXISTS `AUX_REL_REAVISO_ESTATISTICO_QTDE_VLR`"
             objExecAtualizaBancoDados.QUERY_NAME = lstrSQL
             repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
             lstrSQL = ""
 
-            lstrSQL = lstrSQL & "CREATE TABLE IF NOT EXISTS `AUX_REL_REAVISO_ESTATISTICO_QTDE_VLR` (" & vbNewLine
+            lstrSQL = lstrSQL & "CREATE TEMPORARY TABLE IF NOT EXISTS `AUX_REL_REAVISO_ESTATISTICO_QTDE_VLR` (" & vbNewLine
             lstrSQL = lstrSQL & "  `BAIRRO`           varchar(50) DEFAULT NULL, " & vbNewLine
             lstrSQL = lstrSQL & "  `QTDEGRUPOA`       varchar(20) DEFAULT NULL, " & vbNewLine
             lstrSQL = lstrSQL & "  `QTDEGRUPOB`       varchar(20) DEFAULT NULL,  " & vbNewLine
