@@ -133,8 +133,8 @@ Partial Public Class frmFaturamentoGrupoA
                 strSQL += String.Format("     `med_v_med_atu`          = {0}, ", SetDecimalMySql(item.v_med_atu)) & vbCrLf
                 strSQL += String.Format("     `med_v_const`            = {0}, ", SetDecimalMySql(item.v_med_const)) & vbCrLf
                 strSQL += String.Format("     `med_v_med`              = {0}, ", SetDecimalMySql(item.v_med)) & vbCrLf
-                ' The loss percentage is the invoice's transformation loss (a fraction, as txtPerdas shows it), written
-                ' only beside a loss measurement.
+                ' The loss percentage is the invoice's transformation loss (a fraction, as txtPerdas shows it) x 100,
+                ' written only beside a loss measurement.
                 strSQL += String.Format("     `med_p_perda_tran`       = {0}, ", SetDecimalMySql(If(item.v_med_perda_tran.HasValue, CDec(entidade.perdas_consumo * 100), CType(Nothing, Decimal?)))) & vbCrLf
                 ' This is the last column in the SET list, so it has no trailing comma. A column
                 ' added after it must move the comma to this line.
