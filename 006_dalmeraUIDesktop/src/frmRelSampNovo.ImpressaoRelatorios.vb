@@ -101,9 +101,9 @@ Partial Friend Class frmRelSampNovo
                     Next
                 End If
 
-                ' A DataTable can belong to only one DataSet at a time, so Add throws if TbRel is
+                ' A DataTable can belong to only one DataSet at a time, so Add throws if tbImg is
                 ' already held by another one.
-                ds.Tables.Add(TbRel)
+                ds.Tables.Add(tbImg)
                 ' Crystal matches the data to the report by table name, so this must equal the
                 ' table name the report was designed against.
                 ds.Tables(0).TableName = "REL_SAMP_NOVO_BAIXA_RENDA"
@@ -180,7 +180,7 @@ Partial Friend Class frmRelSampNovo
                     Next
                 End If
 
-                ds.Tables.Add(TbRel)
+                ds.Tables.Add(tbImg)
                 ' Must match the table name the group B report was designed with.
                 ds.Tables(0).TableName = "REL_SAMP_NOVO_IMPRESSAOB"
 
@@ -248,7 +248,7 @@ Partial Friend Class frmRelSampNovo
                     Next
                 End If
 
-                ds.Tables.Add(TbRel)
+                ds.Tables.Add(tbImg)
                 ds.Tables(0).TableName = "REL_SAMP_NOVO_IMPRESSAOB_MG"
 
                 If ds.Tables(0).Rows.Count() = 0 Then
@@ -316,7 +316,7 @@ Partial Friend Class frmRelSampNovo
                     Next
                 End If
 
-                ds.Tables.Add(TbRel)
+                ds.Tables.Add(tbImg)
                 ds.Tables(0).TableName = "REL_SAMP_NOVO_IMPRESSAOB_IA"
 
                 If ds.Tables(0).Rows.Count() = 0 Then
@@ -390,7 +390,7 @@ Partial Friend Class frmRelSampNovo
                     Next
                 End If
 
-                ds.Tables.Add(TbRel)
+                ds.Tables.Add(tbImg)
                 ds.Tables(0).TableName = "REL_SAMP_NOVO_IMPRESSAOB_TB"
 
                 If ds.Tables(0).Rows.Count() = 0 Then
@@ -449,7 +449,7 @@ Partial Friend Class frmRelSampNovo
                     Next
                 End If
 
-                ds.Tables.Add(TbRel)
+                ds.Tables.Add(tbImg)
                 ds.Tables(0).TableName = "REL_SAMP_NOVO_IMPRESSAO_USINAS"
 
                 If ds.Tables(0).Rows.Count() = 0 Then
@@ -516,7 +516,7 @@ Partial Friend Class frmRelSampNovo
                     Next
                 End If
 
-                ds.Tables.Add(TbRel)
+                ds.Tables.Add(tbImg)
                 ds.Tables(0).TableName = "REL_SAMP_NOVO_IMPRESSAOA_CONVENCIONAL"
 
                 If ds.Tables(0).Rows.Count() = 0 Then
@@ -589,7 +589,7 @@ Partial Friend Class frmRelSampNovo
                     Next
                 End If
 
-                ds.Tables.Add(TbRel)
+                ds.Tables.Add(tbImg)
                 ds.Tables(0).TableName = "REL_SAMP_NOVO_IMPRESSAOA_HOROSSAZONAL"
 
                 If ds.Tables(0).Rows.Count() = 0 Then
@@ -677,7 +677,7 @@ Partial Friend Class frmRelSampNovo
                     Next
                 End If
 
-                ds.Tables.Add(TbRel)
+                ds.Tables.Add(tbImg)
                 ds.Tables(0).TableName = "REL_SAMP_NOVO_IMPRESSAOA_LIVRE"
 
                 If ds.Tables(0).Rows.Count() = 0 Then

@@ -363,6 +363,13 @@ Public Class RelatoriosFechamentoTests
         Assert.Equal("200", CStr(tabela.Rows(3)("KWH")))
     End Sub
 
+    ' Samp, Grupo B: the report's class rows carry the company's logo (IMAGEM).
+    <Fact>
+    Public Sub SampGrupoB_LinhasLevamOLogotipo()
+        Dim tabela = Samp("chkGrupoB", "(914041, '01/2031', 203101, 203101, 914041, 'B', '01B100', '9101', '', 'M', 0, '030201009?150$;030202009?120.00$;')")
+        Assert.NotEmpty(CType(tabela.Rows(0)("IMAGEM"), Byte()))
+    End Sub
+
     ' Samp, Micro Geração: a class's row has its read kWh, billed kWh, value and revenue in their own columns.
     <Fact>
     Public Sub SampMicroGeracao_ColunasDaClasse()
