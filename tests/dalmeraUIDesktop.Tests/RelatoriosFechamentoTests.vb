@@ -370,6 +370,14 @@ Public Class RelatoriosFechamentoTests
         Assert.NotEmpty(CType(tabela.Rows(0)("IMAGEM"), Byte()))
     End Sub
 
+    ' Samp, Grupo A Livre: the reactive consumption and demand values, peak and off-peak, fill the four ENCARGO columns.
+    <Fact>
+    Public Sub SampGrupoALivre_EncargosReativos()
+        Dim linha = Samp("chkGrupoALivre", "(914061, '01/2031', 203101, 203101, 914061, 'A', '01AL00', '4101', '', 'T', 0, " &
+                                           "'0302020013?11$;0302020014?22$;0302020027?33$;0302020028?44$;0302020026?5$;')").Rows(0)
+        Assert.Equal("Livre 11 22 33 44", $"{linha("CLASSE")} {linha("ENCARGOPONTA")} {linha("ENCARGOFORAP")} {linha("ENCARGORSPONTA")} {linha("ENCARGORSFORAP")}")
+    End Sub
+
     ' Samp, Micro Geração: a class's row has its read kWh, billed kWh, value and revenue in their own columns.
     <Fact>
     Public Sub SampMicroGeracao_ColunasDaClasse()
