@@ -114,55 +114,55 @@ Partial Friend Class frmRelSampNovo
         Try
             Dim strSQL As String
             strSQL = ""
-            strSQL = strSQL + "DROP TABLE IF EXISTS AUX_SAMP_NOVO_BAIXA_RENDA"
+            strSQL = strSQL + "DROP TEMPORARY TABLE IF EXISTS AUX_SAMP_NOVO_BAIXA_RENDA"
             objExecAtualizaBancoDados.QUERY_NAME = strSQL
             Call repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
 
             strSQL = ""
-            strSQL = strSQL + "DROP TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAOB"
+            strSQL = strSQL + "DROP TEMPORARY TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAOB"
             objExecAtualizaBancoDados.QUERY_NAME = strSQL
             Call repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
 
             strSQL = ""
-            strSQL = strSQL + "DROP TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAOB_MG"
+            strSQL = strSQL + "DROP TEMPORARY TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAOB_MG"
             objExecAtualizaBancoDados.QUERY_NAME = strSQL
             Call repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
 
             strSQL = ""
-            strSQL = strSQL + "DROP TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAOB_IA"
+            strSQL = strSQL + "DROP TEMPORARY TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAOB_IA"
             objExecAtualizaBancoDados.QUERY_NAME = strSQL
             Call repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
 
             strSQL = ""
-            strSQL = strSQL + "DROP TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAOB_TB"
+            strSQL = strSQL + "DROP TEMPORARY TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAOB_TB"
             objExecAtualizaBancoDados.QUERY_NAME = strSQL
             Call repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
 
             strSQL = ""
-            strSQL = strSQL + "DROP TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAO_USINAS"
+            strSQL = strSQL + "DROP TEMPORARY TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAO_USINAS"
             objExecAtualizaBancoDados.QUERY_NAME = strSQL
             Call repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
 
             strSQL = ""
-            strSQL = strSQL + "DROP TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAOA_CONVENCIONAL"
+            strSQL = strSQL + "DROP TEMPORARY TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAOA_CONVENCIONAL"
             objExecAtualizaBancoDados.QUERY_NAME = strSQL
             Call repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
 
             strSQL = ""
-            strSQL = strSQL + "DROP TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAOA_HOROSSAZONAL"
+            strSQL = strSQL + "DROP TEMPORARY TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAOA_HOROSSAZONAL"
             objExecAtualizaBancoDados.QUERY_NAME = strSQL
             Call repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
 
             strSQL = ""
-            strSQL = strSQL + "DROP TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAOA_LIVRE"
+            strSQL = strSQL + "DROP TEMPORARY TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAOA_LIVRE"
             objExecAtualizaBancoDados.QUERY_NAME = strSQL
             Call repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 

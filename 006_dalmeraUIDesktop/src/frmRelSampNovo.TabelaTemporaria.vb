@@ -9,8 +9,8 @@ Partial Friend Class frmRelSampNovo
     Private Sub frmRelSampNovo_Load(eventSender As Object, eventArgs As EventArgs) Handles MyBase.Load
         Try
             ifrmDir = New frmDir()
-            ' These are ordinary tables, not MySQL TEMPORARY tables. They outlive the connection
-            ' and are shared by name with every other session on the same database.
+            ' These are MySQL TEMPORARY tables, so that each workstation's session has its own;
+            ' they go with the connection.
             istrTabela = "tmp_samp"
             istrTab945 = "tmp_samp_945"
 
@@ -81,14 +81,14 @@ Partial Friend Class frmRelSampNovo
         Try
             Dim strSql As String
             ''Apaga as tabelas, caso existam
-            strSql = "DROP TABLE IF EXISTS " & istrTabela
+            strSql = "DROP TEMPORARY TABLE IF EXISTS " & istrTabela
             objExecAtualizaBancoDados.QUERY_NAME = strSql
             repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
             ''Cria as tabelas, caso não existam
             strSql = ""
             ' Because the drop runs just before, IF NOT EXISTS always finds the name free and
             ' creates a fresh, empty table.
-            strSql += "CREATE TABLE IF NOT EXISTS " & istrTabela & "("
+            strSql += "CREATE TEMPORARY TABLE IF NOT EXISTS " & istrTabela & "("
             strSql += "refaturado            BIT DEFAULT 0,"
             strSql += "grupo                 VARCHAR(3)   DEFAULT NULL, "
             strSql += "classe                VARCHAR(4)   DEFAULT NULL, "
@@ -245,12 +245,12 @@ Partial Friend Class frmRelSampNovo
             ''########################################################################################################
 
 
-            strSql = "DROP TABLE IF EXISTS " & istrTab945
+            strSql = "DROP TEMPORARY TABLE IF EXISTS " & istrTab945
             objExecAtualizaBancoDados.QUERY_NAME = strSql
             repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
             ''Cria as tabelas, caso não existam
             strSql = ""
-            strSql += " CREATE TABLE IF NOT EXISTS " & istrTab945 & "("
+            strSql += " CREATE TEMPORARY TABLE IF NOT EXISTS " & istrTab945 & "("
             ' refaturado here is TINYINT(1), while the main table uses BIT. Both hold 0 or 1, but
             ' joins or comparisons across the two tables compare different column types.
             strSql += " refaturado              TINYINT(1)   DEFAULT 0,"

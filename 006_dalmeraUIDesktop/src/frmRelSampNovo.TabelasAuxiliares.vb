@@ -12,7 +12,8 @@ Partial Class frmRelSampNovo
 #Region "Cria/Deleta tabelas auxiliares"
     ''' <summary>
     ''' Drops and rebuilds all nine scratch tables, so every run gets exactly the column layout
-    ''' written here, and any rows left from an earlier run are lost. Both form-level fields must be
+    ''' written here, and any rows left from an earlier run are lost. They are TEMPORARY, so that each
+    ''' workstation's session has its own. Both form-level fields must be
     ''' assigned before this runs. If either is Nothing, the first Execute throws, and the Catch
     ''' below only shows a message.
     ''' </summary>
@@ -22,7 +23,7 @@ Partial Class frmRelSampNovo
 
             Dim strDropTable As String = ""
 
-            strDropTable = "DROP TABLE IF EXISTS AUX_SAMP_NOVO_BAIXA_RENDA"
+            strDropTable = "DROP TEMPORARY TABLE IF EXISTS AUX_SAMP_NOVO_BAIXA_RENDA"
 
             objExecAtualizaBancoDados.QUERY_NAME = strDropTable
 
@@ -31,7 +32,7 @@ Partial Class frmRelSampNovo
             strDropTable = ""
             ' The table was dropped just above, so IF NOT EXISTS never skips this create. The drop
             ' must stay before the create, or an existing table would keep its old columns.
-            strDropTable = strDropTable + "create table IF NOT EXISTS AUX_SAMP_NOVO_BAIXA_RENDA("
+            strDropTable = strDropTable + "create temporary table IF NOT EXISTS AUX_SAMP_NOVO_BAIXA_RENDA("
             ' Every amount column is text of at most 20 characters, so code reading these tables
             ' has to convert the values back to numbers. A longer formatted value will not fit.
             strDropTable = strDropTable + "CLASSE VARCHAR(50),"
@@ -54,7 +55,7 @@ Partial Class frmRelSampNovo
 
             strDropTable = ""
 
-            strDropTable = "DROP TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAOB"
+            strDropTable = "DROP TEMPORARY TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAOB"
 
             objExecAtualizaBancoDados.QUERY_NAME = strDropTable
 
@@ -62,7 +63,7 @@ Partial Class frmRelSampNovo
 
             strDropTable = ""
             ' Same columns, in the same order, as AUX_SAMP_NOVO_BAIXA_RENDA.
-            strDropTable = strDropTable + "create table IF NOT EXISTS AUX_SAMP_NOVO_IMPRESSAOB("
+            strDropTable = strDropTable + "create temporary table IF NOT EXISTS AUX_SAMP_NOVO_IMPRESSAOB("
             strDropTable = strDropTable + "CLASSE VARCHAR(50),"
             strDropTable = strDropTable + "NCONS  VARCHAR(20),"
             strDropTable = strDropTable + "KWH    VARCHAR(20),"
@@ -82,7 +83,7 @@ Partial Class frmRelSampNovo
 
             strDropTable = ""
 
-            strDropTable = "DROP TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAOB_MG"
+            strDropTable = "DROP TEMPORARY TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAOB_MG"
 
             objExecAtualizaBancoDados.QUERY_NAME = strDropTable
 
@@ -91,7 +92,7 @@ Partial Class frmRelSampNovo
             strDropTable = ""
             ' Unlike AUX_SAMP_NOVO_IMPRESSAOB, this layout has KWHLIDO and KWHFAT in place of KWH.
             ' It also adds REVERSOKWH and RECEITAREV after REVERSO, and has no REVRS.
-            strDropTable = strDropTable + "create table IF NOT EXISTS AUX_SAMP_NOVO_IMPRESSAOB_MG("
+            strDropTable = strDropTable + "create temporary table IF NOT EXISTS AUX_SAMP_NOVO_IMPRESSAOB_MG("
             strDropTable = strDropTable + "CLASSE     VARCHAR(50), "
             strDropTable = strDropTable + "NCONS      VARCHAR(20), "
             strDropTable = strDropTable + "KWHLIDO    VARCHAR(20), "
@@ -113,14 +114,14 @@ Partial Class frmRelSampNovo
 
             strDropTable = ""
 
-            strDropTable = "DROP TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAOB_IA"
+            strDropTable = "DROP TEMPORARY TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAOB_IA"
 
             objExecAtualizaBancoDados.QUERY_NAME = strDropTable
 
             repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
             strDropTable = ""
-            strDropTable = strDropTable + "create table IF NOT EXISTS AUX_SAMP_NOVO_IMPRESSAOB_IA("
+            strDropTable = strDropTable + "create temporary table IF NOT EXISTS AUX_SAMP_NOVO_IMPRESSAOB_IA("
             strDropTable = strDropTable + "CLASSE VARCHAR(50), "
             strDropTable = strDropTable + "NCONS  VARCHAR(20), "
             strDropTable = strDropTable + "KWHFAT   VARCHAR(20), "
@@ -148,14 +149,14 @@ Partial Class frmRelSampNovo
 
             strDropTable = ""
 
-            strDropTable = "DROP TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAOB_TB"
+            strDropTable = "DROP TEMPORARY TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAOB_TB"
 
             objExecAtualizaBancoDados.QUERY_NAME = strDropTable
 
             repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
             strDropTable = ""
-            strDropTable = strDropTable + "create table IF NOT EXISTS AUX_SAMP_NOVO_IMPRESSAOB_TB("
+            strDropTable = strDropTable + "create temporary table IF NOT EXISTS AUX_SAMP_NOVO_IMPRESSAOB_TB("
             strDropTable = strDropTable + "CLASSE VARCHAR(50),"
             strDropTable = strDropTable + "NCONS  VARCHAR(20),"
             strDropTable = strDropTable + "KWHFAT    VARCHAR(20),"
@@ -184,7 +185,7 @@ Partial Class frmRelSampNovo
 
             strDropTable = ""
 
-            strDropTable = "DROP TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAO_USINAS"
+            strDropTable = "DROP TEMPORARY TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAO_USINAS"
 
             objExecAtualizaBancoDados.QUERY_NAME = strDropTable
 
@@ -193,7 +194,7 @@ Partial Class frmRelSampNovo
             strDropTable = ""
             ' This is the only table without KWH or tax columns. Its amounts are CONTRATADO and
             ' the RS values.
-            strDropTable = strDropTable + "create table IF NOT EXISTS AUX_SAMP_NOVO_IMPRESSAO_USINAS("
+            strDropTable = strDropTable + "create temporary table IF NOT EXISTS AUX_SAMP_NOVO_IMPRESSAO_USINAS("
             strDropTable = strDropTable + "CLASSE VARCHAR(50), "
             strDropTable = strDropTable + "NCONS  VARCHAR(20), "
             strDropTable = strDropTable + "CONTRATADO    VARCHAR(20), "
@@ -209,14 +210,14 @@ Partial Class frmRelSampNovo
 
             strDropTable = ""
 
-            strDropTable = "DROP TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAOA_CONVENCIONAL"
+            strDropTable = "DROP TEMPORARY TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAOA_CONVENCIONAL"
 
             objExecAtualizaBancoDados.QUERY_NAME = strDropTable
 
             repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
             strDropTable = ""
-            strDropTable = strDropTable + "create table IF NOT EXISTS AUX_SAMP_NOVO_IMPRESSAOA_CONVENCIONAL("
+            strDropTable = strDropTable + "create temporary table IF NOT EXISTS AUX_SAMP_NOVO_IMPRESSAOA_CONVENCIONAL("
             strDropTable = strDropTable + "CLASSE  VARCHAR(50), "
             strDropTable = strDropTable + "NCONS   VARCHAR(20), "
             strDropTable = strDropTable + "KWH     VARCHAR(20), "
@@ -238,14 +239,14 @@ Partial Class frmRelSampNovo
 
             strDropTable = ""
 
-            strDropTable = "DROP TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAOA_HOROSSAZONAL"
+            strDropTable = "DROP TEMPORARY TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAOA_HOROSSAZONAL"
 
             objExecAtualizaBancoDados.QUERY_NAME = strDropTable
 
             repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
 
             strDropTable = ""
-            strDropTable = strDropTable + "create table IF NOT EXISTS AUX_SAMP_NOVO_IMPRESSAOA_HOROSSAZONAL("
+            strDropTable = strDropTable + "create temporary table IF NOT EXISTS AUX_SAMP_NOVO_IMPRESSAOA_HOROSSAZONAL("
             strDropTable = strDropTable + "CLASSE VARCHAR(50),"
             strDropTable = strDropTable + "NCONS  VARCHAR(20),"
             strDropTable = strDropTable + "KWHPONTA    VARCHAR(20),"
@@ -278,7 +279,7 @@ Partial Class frmRelSampNovo
 
             strDropTable = ""
 
-            strDropTable = "DROP TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAOA_LIVRE"
+            strDropTable = "DROP TEMPORARY TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAOA_LIVRE"
 
             objExecAtualizaBancoDados.QUERY_NAME = strDropTable
 
@@ -288,7 +289,7 @@ Partial Class frmRelSampNovo
             ' Starts with DESC/DEV/COB columns, each in a value form and a _KWH form. Then it
             ' repeats the AUX_SAMP_NOVO_IMPRESSAOA_HOROSSAZONAL columns in the same order, and
             ' adds four ENCARGO columns before the taxes.
-            strDropTable = strDropTable + "create table IF NOT EXISTS AUX_SAMP_NOVO_IMPRESSAOA_LIVRE("
+            strDropTable = strDropTable + "create temporary table IF NOT EXISTS AUX_SAMP_NOVO_IMPRESSAOA_LIVRE("
             strDropTable = strDropTable + "CLASSE VARCHAR(50),"
             strDropTable = strDropTable + "NCONS  VARCHAR(20),"
             strDropTable = strDropTable + "DESCPROV  VARCHAR(20),"

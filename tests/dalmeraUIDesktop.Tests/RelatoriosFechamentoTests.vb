@@ -325,6 +325,9 @@ Public Class RelatoriosFechamentoTests
         End Try
     End Sub
 
+    ' What another workstation's session runs once the Samp screen is open (Nothing: none).
+    Private outraEstacao As String
+
     ' Samp of 01/2031, one report checked: its data, for a residential unit (class 10) and the invoices given.
     Private Function Samp(relatorio As String, ParamArray faturas As String()) As DataTable
         Const limpa As String = "DELETE FROM `nf` WHERE `numnf` BETWEEN 914000 AND 914099; " &
@@ -335,6 +338,7 @@ Public Class RelatoriosFechamentoTests
         Try
             p.Menu("mnuRelatorio_Fechamento_Samp945")
             Dim tela = p.Tela("frmRelSampNovo")
+            If outraEstacao IsNot Nothing Then Programa.OutraEstacao(outraEstacao)
             Dim imprimir = p.Ui(Function()
                                     CType(Programa.Controle(tela, "dtpMesAno"), DateTimePicker).Value = #1/1/2031#
                                     Programa.Controle(tela, "txt_Energ_Inj_Enel").Text = "0"
@@ -368,6 +372,15 @@ Public Class RelatoriosFechamentoTests
     Public Sub SampGrupoB_LinhasLevamOLogotipo()
         Dim tabela = Samp("chkGrupoB", "(914041, '01/2031', 203101, 203101, 914041, 'B', '01B100', '9101', '', 'M', 0, '030201009?150$;030202009?120.00$;')")
         Assert.NotEmpty(CType(tabela.Rows(0)("IMAGEM"), Byte()))
+    End Sub
+
+    ' Samp, Grupo B, after another workstation's session closed its own Samp screen (dropping its work tables): this
+    ' screen's report still has its class row.
+    <Fact>
+    Public Sub SampGrupoB_OutraEstacaoNaoApagaAsTabelas()
+        outraEstacao = "DROP TABLE IF EXISTS AUX_SAMP_NOVO_IMPRESSAOB"
+        Dim tabela = Samp("chkGrupoB", "(914051, '01/2031', 203101, 203101, 914051, 'B', '01B100', '9101', '', 'M', 0, '030201009?150$;030202009?120.00$;')")
+        Assert.Equal("Residencial Normal 150", $"{tabela.Rows(0)("CLASSE")} {tabela.Rows(0)("KWH")}")
     End Sub
 
     ' Samp, Grupo A Livre: the reactive consumption and demand values, peak and off-peak, fill the four ENCARGO columns.
