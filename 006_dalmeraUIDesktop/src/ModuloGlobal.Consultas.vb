@@ -168,7 +168,7 @@ Partial Module ModuloGlobal
                 For Each row As DataRow In dt.Rows
 
                     sDescricao = Trim(IIf(IsDBNull(row.Item("Descricao")), "indefinido", row.Item("Descricao")))
-                    sCodigo = CShort(IIf(IsDBNull(row.Item("Codigo")), 0, row.Item("Codigo")))
+                    sCodigo = CLng(IIf(IsDBNull(row.Item("Codigo")), 0, row.Item("Codigo")))
 
                     oCombo.Items.Add(sDescricao)
                     Call VB6.SetItemData(oCombo, oCombo.Items.Count - 1, CInt(sCodigo))

@@ -350,6 +350,25 @@ Partial Public Class EventosTelasTests
             End Try
         End Sub
 
+        ' A feeder whose id is past 32767 is listed with the one before it, and no error box is shown.
+        <Fact>
+        Public Sub UnidadesConsumidoras_ListaOAlimentadorDeIdAlto()
+            repositorioBase.Executar("REPLACE INTO `alimentador` (`id`, `descricao`) VALUES (100, 'ALIM CEM'), (40000, 'ALIM QUARENTA MIL')")
+            Try
+                p.Menu("mnuCadastros_UnidadesConsumidoras")
+                Dim tela = p.Tela("frmCadastroConsumidor")
+                Dim itens = p.Ui(Function()
+                                     Using tela
+                                         Return Item(Of ComboBox)(tela, "cmbAlimentador").Items.Cast(Of Object)().Select(Function(i) CStr(i)).ToArray()
+                                     End Using
+                                 End Function)
+                Assert.Equal({"Selecione", "100 - ALIM CEM", "40000 - ALIM QUARENTA MIL"}, itens)
+                Assert.DoesNotContain(p.Caixas.Textos, Function(t) t.EndsWith("Rotina: sCarregaComboConsumidor"))
+            Finally
+                repositorioBase.Executar("DELETE FROM `alimentador` WHERE `id` IN (100, 40000)")
+            End Try
+        End Sub
+
         ' Classificação de Tipos: a type that is not its group's last, with a deadline of 12,5 hours, loaded, edited and
         ' saved: the screen keeps that type and the stored hours stay as they were.
         <Fact>
