@@ -268,8 +268,8 @@ Partial Public Module moduleGlobal
     End Function
 
     ''' <summary>
-    ''' Turns a result row into pipe-separated text. DBNull numbers print as 0. The field order must
-    ''' follow the column order of the landscape report.
+    ''' Turns each result row into a line of pipe-separated text, the lines joined by vbCrLf. DBNull
+    ''' numbers print as 0. The field order must follow the column order of the landscape report.
     ''' </summary>
     Public Function RelatorioPaisagemMontaTemp(ByVal dt As DataTable, _
                                     Optional ByVal aintSomenteMicroGeradora As Int16 = 0, _
@@ -282,7 +282,7 @@ Partial Public Module moduleGlobal
 
         Try
             For Each drow As DataRow In dt.Rows
-                strExportacao = ""
+                If strExportacao <> "" Then strExportacao = strExportacao & vbCrLf
                 ' VB6.Format uses the current culture's separators. For example, 1234567 prints as
                 ' "1.234.567" under pt-BR and "1,234,567" under en-US.
                 strExportacao = strExportacao & VB6.Format(IIf(IsDBNull(drow("ncons")) = True, 0, drow("ncons")), "#,##0") & "|"

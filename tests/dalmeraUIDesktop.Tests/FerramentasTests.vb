@@ -203,6 +203,21 @@ Partial Public Class EventosTelasTests
             p.Fechar()
         End Sub
 
+        ' The landscape lines of a table of two banks' rows: a line a row, each with its own count and bank.
+        <Fact>
+        Public Sub Paisagem_UmaLinhaPorLinhaDaTabela()
+            Dim dt As New DataTable
+            For Each c In "ncons kwhf consumo bandeira icms pis cofins reativo importe tip eletrobras taxados diversos convenios ece reverso retencao icms_st pis_st cofins_st total somatoria banco".Split(" "c)
+                dt.Columns.Add(c, GetType(Decimal))
+            Next
+            dt.Columns.Add("nmbanco")
+            dt.Rows.Add(3D, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, 756D, "SICOOB")
+            dt.Rows.Add(5D, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, 1D, "BRASIL")
+            For Each linhas In {dalmera.UI.Desktop.moduleGlobal.RelatorioPaisagemMontaTemp(dt, 0, 1)}
+                Assert.Equal({"3|SICOOB|756", "5|BRASIL|1"}, linhas.Split({vbCrLf}, StringSplitOptions.None).Select(Function(l) l.Split("|"c)).Select(Function(f) $"{f(0)}|{f(f.Length - 2)}|{f(f.Length - 1)}"))
+            Next
+        End Sub
+
         ' Recebimentos 9.8 (Antigo): a paid group A payment of 40 kWh peak and 100 kWh off-peak is counted 140 kWh
         ' billed on the Industrial line, each period once.
         <Fact>
