@@ -22,9 +22,9 @@ Partial Public Module moduleGlobal
 
 
             For Each itens As DataRow In dt.Rows
-                ' The line is reset for each row, so the returned string holds only the last row.
-                ' An empty table never assigns it, and the function then returns Nothing.
-                strMontadoC = ""
+                ' Each row's line follows the previous one after a vbCrLf. An empty table never
+                ' assigns it, and the function then returns Nothing.
+                If strMontadoC <> "" Then strMontadoC = strMontadoC & vbCrLf
 
 
                 'ncons

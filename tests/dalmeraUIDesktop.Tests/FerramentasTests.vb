@@ -213,7 +213,7 @@ Partial Public Class EventosTelasTests
             dt.Columns.Add("nmbanco")
             dt.Rows.Add(3D, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, 756D, "SICOOB")
             dt.Rows.Add(5D, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, 1D, "BRASIL")
-            For Each linhas In {dalmera.UI.Desktop.moduleGlobal.RelatorioPaisagemMontaTemp(dt, 0, 1)}
+            For Each linhas In {dalmera.UI.Desktop.moduleGlobal.RelatorioPaisagemMontaTemp(dt, 0, 1), dalmera.UI.Desktop.moduleGlobal.RelatorioPaisagemMontaTempDiario(dt)}
                 Assert.Equal({"3|SICOOB|756", "5|BRASIL|1"}, linhas.Split({vbCrLf}, StringSplitOptions.None).Select(Function(l) l.Split("|"c)).Select(Function(f) $"{f(0)}|{f(f.Length - 2)}|{f(f.Length - 1)}"))
             Next
         End Sub
