@@ -177,7 +177,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                 Me.doubleValorICMS = ldblICMSTotal
             End If
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
