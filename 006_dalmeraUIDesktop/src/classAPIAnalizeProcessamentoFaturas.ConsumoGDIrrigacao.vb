@@ -1268,7 +1268,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
             End If
 
         Catch excProc As Exception
-
+            Throw
         End Try
     End Sub
 
