@@ -561,7 +561,7 @@ Public Class Frm_Cadastro_Bairro
 
     End Sub
 
-    Private Sub Localizar_Distrito(ByVal Id As Double)
+    Public Sub Localizar_Distrito(ByVal Id As Double)
 
         Dim str_SQL As String = String.Empty
         Dim rst_Local As New ADODB.Recordset

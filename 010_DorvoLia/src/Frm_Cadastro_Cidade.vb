@@ -550,7 +550,7 @@ Public Class Frm_Cadastro_Cidade
         End Try
     End Sub
 
-    Private Sub Localizar_Uf(ByVal Id As Double)
+    Public Sub Localizar_Uf(ByVal Id As Double)
 
         Dim str_Execute As String = String.Empty
         Dim rst_Consulta As Recordset = New Recordset

@@ -963,7 +963,7 @@ Public Class Frm_Cadastro_Distrito
     ''' Fills the city and its UF fields from the `cidade` row with this Id. If no row is found,
     ''' the fields keep their values. The city search form calls this method by name.
     ''' </summary>
-    Private Sub Localizar_Cidade(ByVal Id As Double)
+    Public Sub Localizar_Cidade(ByVal Id As Double)
         '**************************************************************************
         'Objetivo: Irá consultar um determinado registro de cidade
         'Parametros: Id     <Double>   (IN)

@@ -124,6 +124,39 @@ Public Class CadastroTests
         End Using
     End Sub
 
+    ' The search form hands the chosen row back by calling the screen's method by name: the district's city, then
+    ' that district in the neighbourhood, and the city's UF fill their fields.
+    <Fact>
+    Public Sub Pesquisa_devolve_cidade_distrito_e_uf_as_telas()
+        Using caixas As New Caixas, distrito = Abrir(New DorvoLia.Frm_Cadastro_Distrito())
+            Clicar(distrito, "Tsp_Barra_Opcoes_Tsb_Novo")
+            Escolher(distrito, "Btn_Localiza_Cep_Cidade", "campinas")
+            Assert.Equal({"1", "CAMPINAS", "SP"}, {Texto(distrito, "Txt_Id_Cidade"), Texto(distrito, "Txt_Ds_Cidade"), Texto(distrito, "Txt_Sg_Uf")})
+            Texto(distrito, "Txt_Descricao", "BARAO GERALDO")
+            Clicar(distrito, "Tsp_Barra_Opcoes_Tsb_Salvar")
+            Assert.Equal("1", CStr(Banco.Valor("SELECT `id_cidade` FROM `dorvolia`.`distrito` WHERE `descricao` = 'BARAO GERALDO'")))
+        End Using
+        Using caixas As New Caixas, bairro = Abrir(New DorvoLia.Frm_Cadastro_Bairro())
+            Escolher(bairro, "Btn_Localiza_Cep_Distrito", "barao")
+            Assert.Equal({"BARAO GERALDO", "CAMPINAS"}, {Texto(bairro, "Txt_Ds_Distrito"), Texto(bairro, "Txt_Ds_Cidade")})
+        End Using
+        Using caixas As New Caixas, cidade = Abrir(New DorvoLia.Frm_Cadastro_Cidade())
+            Escolher(cidade, "Btn_Localiza_Cep_Uf", "mg")
+            Assert.Equal({"2", "MINAS GERAIS"}, {Texto(cidade, "Txt_Id_Uf"), Texto(cidade, "Txt_Ds_Uf")})
+        End Using
+    End Sub
+
+    ' Opens the screen's search by its button, searches and presses Enter on the first row.
+    Private Sub Escolher(ByVal tela As Form, ByVal botao As String, ByVal criterio As String)
+        Clicar(tela, botao)
+        Dim pesquisa = Aberta(Of DorvoLia.Frm_Pesquisa_Simples)()
+        Texto(pesquisa, "Txt_Criterios", criterio)
+        Clicar(pesquisa, "Btn_Pesquisar")
+        Dim grade = Ctl(Of DataGridView)(pesquisa, "Dwg_Dados")
+        grade.Rows(0).Selected = True
+        Tecla(pesquisa, "Dwg_Dados_KeyDown", grade, Keys.Enter)
+    End Sub
+
     <Fact>
     Public Sub Proximo_na_ultima_cidade_fica_nela_e_salvar_nao_duplica()
         Using caixas As New Caixas, cidade = Abrir(New DorvoLia.Frm_Cadastro_Cidade())
