@@ -183,6 +183,22 @@ Public Class FaturamentoTests
         Limpar()
     End Sub
 
+    ' Grupo A Importar Leitura with no file chosen (the file dialog cancelled): the error is shown and the period, file,
+    ' import and close controls come back.
+    <Fact>
+    Public Sub ImportarLeituraGrupoA_SemArquivoMostraOErroEDevolveOsBotoes()
+        p.Menu("mnuLeiturasFaturamento_GrupoA_ImportarLeituras")
+        Dim tela = p.Tela("FrmImportaLeiturasGrupoA")
+        Try
+            Dim antes = p.Ui(Function() p.Caixas.Textos.Count)
+            Clicar(tela, "cmdImporta")
+            Assert.True(p.Ui(Function() {"dtpPeriodo", "cmdArquivo", "cmdImporta", "cmdFechar"}.All(Function(n) Programa.Controle(tela, n).Enabled)))
+            Assert.Contains(p.Ui(Function() p.Caixas.Textos.Skip(antes).ToList()), Function(t) t.EndsWith(" - Rotina: cmdImporta_Click"))
+        Finally
+            p.Ui(Sub() tela.Close())
+        End Try
+    End Sub
+
     ' Fatura Avulsa of the unit, of the seeded units' class 9100, with its readings typed (3000 to 3250), the low-income
     ' setting left empty: the invoice bills the 250 kWh at the tariff its class-9 rule reads (01B1021101, R$ 800,00 a MWh),
     ' and the setting's default is written under the name it is read by.
