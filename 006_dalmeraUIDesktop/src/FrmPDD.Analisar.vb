@@ -364,6 +364,9 @@ Partial Friend Class FrmPDD
         Catch ex As Exception
 
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: cmdAnalisar_Click" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            mfgDados.Redraw = True
+            Cursor = Cursors.Default
+            DesLigBotoes(True)
 
         End Try
 

@@ -554,6 +554,34 @@ Public Class RelatoriosOutrosTests
             repositorioBase.Executar(Minhas)
         End Try
     End Sub
+
+    ' Reserva PDD: a database error while Analisar reads (here the reserve table missing) is shown, and the buttons, the
+    ' cursor and the grid's repainting come back.
+    <Fact>
+    Public Sub ReservaPDD_ErroNaAnaliseDevolveBotoesCursorEGrade()
+        Const Minha As String = "DELETE FROM `nf` WHERE `numnf` = 996107"
+        repositorioBase.Executar(Minha)
+        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `grupo`, `ta`, `codclas`, `flgst`, `datavenc`, `datapag`, `valortot`) " &
+                                 "VALUES (996107, '01/2025', '071', '01', '000001', 710001, 710001, 'B', '01B300', '9101', '', '2025-01-10', '0000-00-00', 10)")
+        repositorioBase.Executar("RENAME TABLE `reserva` TO `reserva_fora`")
+        Try
+            p.Menu("mnuRelatorio_Outros_ReservaPDD")
+            Dim tela = p.Tela("FrmPDD")
+            Dim estado = p.Ui(Function()
+                                  Dim analisar = Programa.Controle(tela, "cmdAnalisar")
+                                  analisar.GetType().GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(analisar, {EventArgs.Empty})
+                                  Dim grade As Object = Programa.Controle(tela, "mfgDados")
+                                  Return {analisar.Enabled, Programa.Controle(tela, "cmdFechar").Enabled, tela.Cursor Is Cursors.Default, CBool(grade.Redraw)}
+                              End Function)
+            p.Fechar()
+            p.Ui(Sub() tela.Dispose())
+            Assert.Equal({True, True, True, True}, estado)
+            Assert.Contains(p.Ui(Function() p.Caixas.Textos.ToList()), Function(t) t.Contains("reserva") AndAlso t.EndsWith(" - Rotina: cmdAnalisar_Click"))
+        Finally
+            repositorioBase.Executar("RENAME TABLE `reserva_fora` TO `reserva`")
+            repositorioBase.Executar(Minha)
+        End Try
+    End Sub
 End Class
 
 ' Transferência Tusd (Novo) adds its DECIMAL columns through SafeDecimal for the totals under the grid.
