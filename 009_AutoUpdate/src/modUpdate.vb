@@ -68,7 +68,7 @@ Public Class modUpdate
 			arquivo = New IO.FileInfo(strItem)
 
 			If Not IgnorarArquivo(arquivo.Name, Split(pIgnorarArquivos, ";"), Split(pIgnorarExtensoes, ";")) Then
-				strXML &= Replace(arquivo.FullName, My.Application.Info.DirectoryPath & "\", "") & ";" & modPrincipal.GetFileVersion(arquivo.FullName) & ";" & arquivo.LastWriteTimeUtc & vbCrLf
+				strXML &= Replace(arquivo.FullName, My.Application.Info.DirectoryPath & "\", "") & ";" & modPrincipal.GetFileVersion(arquivo.FullName) & ";" & arquivo.LastWriteTimeUtc.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & vbCrLf
 			End If
 
 		Next strItem
@@ -168,7 +168,7 @@ Public Class modUpdate
 				strSingle = extraSplit(0)
 
 				Dim versionSplit() As String = extraSplit(1).Split(".")
-				LastModified = extraSplit(2)
+				LastModified = Date.ParseExact(extraSplit(2), "yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
 
 				If System.IO.File.Exists(My.Application.Info.DirectoryPath & "\" & strSingle) Then
 					If versionSplit(0) = "0" And versionSplit(1) = "0" And versionSplit(2) = "0" And versionSplit(3) = "0" Then

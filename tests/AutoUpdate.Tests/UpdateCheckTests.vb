@@ -23,7 +23,7 @@ Public Class UpdateCheckTests
 
     ' update.dat lists one file with version 0.0.0.0 and the given date (UTC), as MontaUpdateDat writes it.
     Private Sub EscreverUpdateDat(arquivo As String, data As Date)
-        File.WriteAllText(Path.Combine(origem, "sistema", "update.dat"), arquivo & ";0.0.0.0;" & data & vbCrLf & vbCrLf & "DD" & vbCrLf)
+        File.WriteAllText(Path.Combine(origem, "sistema", "update.dat"), arquivo & ";0.0.0.0;" & data.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & vbCrLf & vbCrLf & "DD" & vbCrLf)
         File.WriteAllText(Path.Combine(origem, "sistema", arquivo), "conteudo novo")
     End Sub
 
@@ -66,7 +66,7 @@ Public Class UpdateCheckTests
     <Fact>
     Public Sub ExecutarAtualizacao_RecusaArquivoForaDaPastaUpdate()
         ' The apply step downloads update.dat, then refuses a listed name that leaves UPDATE\ before any download.
-        File.WriteAllText(Path.Combine(origem, "sistema", "update.dat"), "..\fora.dll;0.0.0.0;" & Date.UtcNow & vbCrLf & vbCrLf)
+        File.WriteAllText(Path.Combine(origem, "sistema", "update.dat"), "..\fora.dll;0.0.0.0;" & Date.UtcNow.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & vbCrLf & vbCrLf)
         Using servidor As New ServidorArquivos(origem)
             modPrincipal.strRemotePath = servidor.Url
             modPrincipal.mTipoUpdate = modPrincipal.TipoUpdate.Internet
@@ -98,6 +98,31 @@ Public Class UpdateCheckTests
     End Sub
 
     <Fact>
+    Public Sub ListaGeradaEmOutraCultura_LeADataDoArquivo()
+        ' MontaUpdateDat run on a machine in en-US lists a file of 3 Feb; the check, on a pt-BR machine, finds it current.
+        Dim nome As String = "local_" & Guid.NewGuid().ToString("N") & ".txt"
+        Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+        File.WriteAllText(Path.Combine(pastaLocal, nome), "atual")
+        File.SetLastWriteTimeUtc(Path.Combine(pastaLocal, nome), New Date(2026, 2, 3, 10, 0, 0, DateTimeKind.Utc))
+        Try
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+            Using caixas As New Caixas()
+                modUpdate.MontaUpdateDat("update.dat;version.dat", "")
+            End Using
+            Dim linha As String = File.ReadAllLines(Path.Combine(pastaLocal, "update.dat")).First(Function(l) l.Contains(nome & ";"))
+            ' The line's version and date, under the name relative to the program folder.
+            File.WriteAllText(Path.Combine(origem, "sistema", "update.dat"), nome & linha.Substring(linha.IndexOf(nome & ";") + nome.Length) & vbCrLf & vbCrLf)
+            ' The check's thread takes the culture of the thread that starts it.
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("pt-BR")
+            modPrincipal.strRemotePath = origem & "/"
+            Assert.Equal("N", Verificar(modPrincipal.TipoUpdate.RedeLocal))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultura
+            File.Delete(Path.Combine(pastaLocal, nome))
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub HttpSemTamanhoComArquivoNovo_IndicaAtualizacao()
         ' update.dat sent with no Content-Length is read whole, so the new file it lists is found.
         EscreverUpdateDat("novo_" & Guid.NewGuid().ToString("N") & ".dll", Date.UtcNow)
@@ -124,7 +149,7 @@ Public Class UpdateCheckTests
         Dim nome As String = "versao_" & Guid.NewGuid().ToString("N") & ".dll"
         File.Copy(GetType(Assert).Assembly.Location, Path.Combine(pastaLocal, nome))
         Try
-            File.WriteAllText(Path.Combine(origem, "sistema", "update.dat"), nome & ";10.0.0.0;" & Date.UtcNow & vbCrLf & vbCrLf)
+            File.WriteAllText(Path.Combine(origem, "sistema", "update.dat"), nome & ";10.0.0.0;" & Date.UtcNow.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & vbCrLf & vbCrLf)
             Using servidor As New ServidorArquivos(origem)
                 modPrincipal.strRemotePath = servidor.Url
                 modPrincipal.mTipoUpdate = modPrincipal.TipoUpdate.Internet
