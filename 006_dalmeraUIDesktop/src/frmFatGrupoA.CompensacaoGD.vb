@@ -256,8 +256,8 @@ Partial Public Class frmFatGrupoA
             ' receives this same entity. The count therefore decides between insert and update for
             ' that key.
             lobjResult = lregraGD.SelectCount(lEntidadeGd)
-            ' This reads the first cell of the first row. An empty result throws, and the empty
-            ' Catch drops both the balance write and the movement write.
+            ' This reads the first cell of the first row. An empty result throws, and the Catch
+            ' passes it on, so the caller learns that the balance and movement were not saved.
             If Convert.ToInt32(lobjResult.Rows(0).ItemArray(0).ToString) = 0 Then
                 lEntidadeGd.CONSUMO_PONTA = adblconsumo_p
                 lEntidadeGd.CONSUMO_FORAPONTA = adblconsumo_fp
@@ -351,7 +351,7 @@ Partial Public Class frmFatGrupoA
                 lRegraGDMovimento.Update(lEntidadeGdMovimento)
             End If
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
     ''' <summary>
