@@ -12,8 +12,8 @@ Partial Friend Class frmFaturaAvulsa
   ''' <summary>
   ''' Splits billed consumption adblConsumoFat across the tariff bands for the class. Each band's
   ''' quantity, amount and unit price go into GradeItensTarifab, and the form-level totals (ICMS
-  ''' bases, PIS base, invoice total, CIP base) are increased. Any exception is caught and dropped,
-  ''' so rows and totals written before it stay in place.
+  ''' bases, PIS base, invoice total, CIP base) are increased. Any exception is passed on to the
+  ''' caller, so a band calculation that failed is not taken as done.
   ''' </summary>
   Private Sub CalcConsumoQuebrado(ByRef adblconsumoLid As Double, ByRef adblConsumoFat As Double, _
                                 ByRef aDtFaturamento As Date, ByRef adblaliqICMS As Double, ByRef astrClasse As String, _
@@ -668,6 +668,7 @@ Partial Friend Class frmFaturaAvulsa
 
       End If
     Catch ex As Exception
+      Throw
     End Try
   End Sub
 

@@ -283,6 +283,32 @@ Public Class FaturamentoTests
         Limpar()
     End Sub
 
+    ' Fatura Avulsa when a step of the calculation fails shows the error, not "Fatura Processada com Sucesso!": of the
+    ' class-9101 unit whose energy tariff has its band limit empty (the band can't be read).
+    <Fact>
+    Public Sub FaturaAvulsa_FaixaIlegivelMostraOErro()
+        repositorioBase.Executar("UPDATE `tarifa` SET `limitkwh` = '' WHERE `num` = '01B1011101'")
+        Try
+            FaturaAvulsaMostraOErro()
+        Finally
+            repositorioBase.Executar("UPDATE `tarifa` SET `limitkwh` = '999999' WHERE `num` = '01B1011101'")
+        End Try
+        Limpar()
+    End Sub
+
+    Private Sub FaturaAvulsaMostraOErro()
+        Dim avisos = p.Caixas.Textos.Count
+        p.Menu("mnuLeiturasFaturamento_GrupoB_FaturaAvulsa")
+        Dim tela = p.Tela("frmFaturaAvulsa")
+        Try
+            Preencher(tela, "txtZona=083", "txtLivro=01", "txtConta=000001", "txtMesano=11/2026", "txtLeitAnt=3000", "txtLeitAtu=3250", "txtConsumo=250")
+            Clicar(tela, "cmdProcessar")
+        Finally
+            p.Ui(Sub() tela.Close())
+        End Try
+        Assert.Equal({"Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! "}, p.Caixas.Textos.Skip(avisos))
+    End Sub
+
     ' Cálculo de Nível de Tensão, the unit found through its search: its service order is listed with the dates and
     ' verdict of the order's voltage report.
     <Fact>
