@@ -191,11 +191,11 @@ Partial Friend Class frmFaturaAvulsa
             Else
                 N = 0.0#
             End If
-            ' Both ends of the range are inclusive. Any exception leaves the result at its default
-            ' of False.
+            ' Both ends of the range are inclusive. Any exception is passed on to the caller, so
+            ' an average that could not be computed is not taken as out of range.
             checaMedia = (N >= adblFaixaMin) And (N <= adblFaixaMax)
         Catch ex As Exception
-
+            Throw
         End Try
 	End Function
 	Private Function checaNis(ByRef astrZona As String, ByRef astrLivro As String, ByRef astrConta As String) As Boolean

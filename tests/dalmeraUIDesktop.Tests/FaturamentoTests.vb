@@ -284,7 +284,8 @@ Public Class FaturamentoTests
     End Sub
 
     ' Fatura Avulsa when a step of the calculation fails shows the error, not "Fatura Processada com Sucesso!": of the
-    ' class-9101 unit whose energy tariff has its band limit empty (the band can't be read).
+    ' class-9101 unit whose energy tariff has its band limit empty (the band can't be read), and of a unit of class 9100
+    ' under resolution 694 whose history holds a reading that is not a number (its low-income average can't be taken).
     <Fact>
     Public Sub FaturaAvulsa_FaixaIlegivelMostraOErro()
         repositorioBase.Executar("UPDATE `tarifa` SET `limitkwh` = '' WHERE `num` = '01B1011101'")
@@ -292,6 +293,19 @@ Public Class FaturamentoTests
             FaturaAvulsaMostraOErro()
         Finally
             repositorioBase.Executar("UPDATE `tarifa` SET `limitkwh` = '999999' WHERE `num` = '01B1011101'")
+        End Try
+        Limpar()
+    End Sub
+
+    <Fact>
+    Public Sub FaturaAvulsa_HistoricoIlegivelMostraOErro()
+        repositorioBase.Executar("UPDATE `uc_faturamento` SET `clas` = '9100', `res694` = 'S' WHERE `id` = 830001")
+        repositorioBase.Executar("INSERT INTO `consumos` (`zona`, `livro`, `conta`, `cons_id`, `unid_id`, `consumo0`, `consumo1`, `consumo2`, `consumo3`) " &
+                                 "VALUES ('083', '01', '000001', 830001, 830001, '150', '140', 'N/L', '160')")
+        Try
+            FaturaAvulsaMostraOErro()
+        Finally
+            repositorioBase.Executar("DELETE FROM `consumos` WHERE `unid_id` = 830001")
         End Try
         Limpar()
     End Sub
