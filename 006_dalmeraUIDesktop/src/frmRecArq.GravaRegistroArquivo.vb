@@ -91,7 +91,12 @@ Partial Friend Class frmRecArq
             End If
 
             ' The header goes in first. Each item repeats its banid, datarquivo and seqarquivo, so
-            ' those three values must stay identical between the header and the items.
+            ' those three values must stay identical between the header and the items. The header
+            ' and items are written in one transaction: the COMMIT after the items, or the ROLLBACK
+            ' in the Catch, ends it.
+            objAtualizaBancoDados.QUERY_NAME = "START TRANSACTION"
+            repositorioAtualizaBancoDados.Execute(objAtualizaBancoDados)
+
             objAtualizaBancoDados.QUERY_NAME = strSQL
             repositorioAtualizaBancoDados.Execute(objAtualizaBancoDados)
 
@@ -236,16 +241,22 @@ Partial Friend Class frmRecArq
                         strSQL = strSQL & "  `unid_id`    =  " & CInt(.get_TextMatrix(intReg, _REC_unid_Id)) & " "
                     End If
 
-                    ' Each item is executed on its own. A failure part way through leaves the
-                    ' header and earlier items in place, because nothing here undoes them.
+                    ' Each item is executed on its own. A failure part way through is undone,
+                    ' header and earlier items with it, by the ROLLBACK in the Catch.
                     objAtualizaBancoDados.QUERY_NAME = strSQL
                     repositorioAtualizaBancoDados.Execute(objAtualizaBancoDados)
                     BarraProgresso(ProgressBar, lblPerc, lblInfo, 1, 0, "")
                 Next
             End With
 
+            objAtualizaBancoDados.QUERY_NAME = "COMMIT"
+            repositorioAtualizaBancoDados.Execute(objAtualizaBancoDados)
+
         Catch ex As Exception
-            ' The error is only shown. The caller gets no sign that the save stopped.
+            ' Nothing of the file is kept (header and items roll back together) and the error is
+            ' shown. The caller gets no sign that the save stopped.
+            objAtualizaBancoDados.QUERY_NAME = "ROLLBACK"
+            repositorioAtualizaBancoDados.Execute(objAtualizaBancoDados)
             MessageBox.Show(("Ocorreu o Erro: " & Err.Description & " - Rotina: GravaRegistroArquivo"), "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
