@@ -966,9 +966,9 @@ Partial Public Class clsImportadorMelreLia
                     sqlQueryUpdate &= " UPDATE `" & gstrDBFatwin & "`.`uc_faturamento` " & vbCrLf
                     sqlQueryUpdate &= " LEFT JOIN `" & gstrDBFatwin & "`.`leitmensal` ON `uc_faturamento`.`id` = `leitmensal`.`unid_id` "
                     sqlQueryUpdate &= " SET " & vbCrLf
-                    sqlQueryUpdate &= " `uc_faturamento`.`ultleit` = " & UltimaLeituraTrnsfTitularidadeSalvar.ToString & ", " & vbCrLf
-                    sqlQueryUpdate &= " `uc_faturamento`.`ult_leit_kwh_fp`= " & UltimaLeituraTrnsfTitularidadeSalvar.ToString & ", " & vbCrLf
-                    sqlQueryUpdate &= " `leitmensal`.`leit_ant`= " & UltimaLeituraTrnsfTitularidadeSalvar.ToString & vbCrLf
+                    sqlQueryUpdate &= " `uc_faturamento`.`ultleit` = " & UltimaLeituraTrnsfTitularidadeSalvar.ToString.Replace(",", ".") & ", " & vbCrLf
+                    sqlQueryUpdate &= " `uc_faturamento`.`ult_leit_kwh_fp`= " & UltimaLeituraTrnsfTitularidadeSalvar.ToString.Replace(",", ".") & ", " & vbCrLf
+                    sqlQueryUpdate &= " `leitmensal`.`leit_ant`= " & UltimaLeituraTrnsfTitularidadeSalvar.ToString.Replace(",", ".") & vbCrLf
                     sqlQueryUpdate += " WHERE `uc_faturamento`.`id` = " + e_fatf.properties("id_fatwin") + ";"
 
                     'Atualiza Auditoria
@@ -979,8 +979,8 @@ Partial Public Class clsImportadorMelreLia
                     sqlQueryAuditoria += " `livro` = " + e_fatf.properties("livro") + ", " + vbCrLf
                     sqlQueryAuditoria += " `conta` = " + e_fatf.properties("conta") + ", " + vbCrLf
                     sqlQueryAuditoria &= " `acao` = 'Transf. Titularidade', " & vbCrLf
-                    sqlQueryAuditoria &= " `ultima_leitura_antes` = " & UltimaLeituraArrecadacao.ToString & ", " & vbCrLf
-                    sqlQueryAuditoria &= " `ultima_leitura_depois` = " & UltimaLeituraTrnsfTitularidadeSalvar.ToString & ", " & vbCrLf
+                    sqlQueryAuditoria &= " `ultima_leitura_antes` = " & UltimaLeituraArrecadacao.ToString.Replace(",", ".") & ", " & vbCrLf
+                    sqlQueryAuditoria &= " `ultima_leitura_depois` = " & UltimaLeituraTrnsfTitularidadeSalvar.ToString.Replace(",", ".") & ", " & vbCrLf
                     sqlQueryAuditoria &= " `id_usuario` = " & moduleGlobal.vUsuario.ID.ToString & ", " & vbCrLf
                     sqlQueryAuditoria &= " `data_hora` = NOW(); "
 

@@ -1,5 +1,6 @@
 Imports System.Windows.Forms
 Imports dalmera.BLL.Repositorio
+Imports dalmera.UI.Desktop
 Imports Xunit
 
 ' The tools of Ferramentas opened from their menu item in the running program.
@@ -183,6 +184,34 @@ Partial Public Class EventosTelasTests
                 Next
                 Dim apurados = repositorioBase.ConsultarTabela("SELECT `consumo_apurado` FROM `meta_desconto` WHERE `unid_id` = 710001 AND `mesano` IN (202511, 202512) ORDER BY `mesano`").Rows
                 Assert.Equal({150D, 120D}, apurados.Cast(Of DataRow)().Select(Function(r) CDec(r(0))).ToArray())
+            Finally
+                repositorioBase.Executar(Limpar)
+            End Try
+        End Sub
+
+        ' Importar MelreLia, a change of holder approved in the Link Center with the reading 1234,50 (the program's pt-BR
+        ' culture): the unit's last reading becomes 1234.5, and the audit row keeps it.
+        <Fact>
+        Public Sub ImportaMelreLia_TrocaDeTitularGravaALeituraFracionaria()
+            Const Limpar As String = "DELETE FROM `solvilio_pritavex`.`os` WHERE `id` = 990101; DELETE FROM `solvilio_pritavex`.`uc` WHERE `id` = 990101; " &
+                                     "DELETE FROM `solvilio_pritavex`.`consumidor` WHERE `id` = 990101; DELETE FROM `uc_faturamento` WHERE `id` = 990101; " &
+                                     "DELETE FROM `auditoria_importador_gerenciador_leituras` WHERE `unid_id` = 990101"
+            repositorioBase.Executar(Limpar)
+            repositorioBase.Executar("INSERT INTO `uc_faturamento` (`id`, `cons_id`, `zona`, `livro`, `conta`, `ultleit`) VALUES (990101, 990101, '099', '01', '000101', 1000); " &
+                                     "INSERT INTO `solvilio_pritavex`.`consumidor` (`id`, `consreg_fatwin`, `nome`) VALUES (990101, 990101, 'TITULAR ANTIGO'); " &
+                                     "INSERT INTO `solvilio_pritavex`.`uc` (`id`, `unid_id_fatwin`, `nome`) VALUES (990101, 990101, 'TITULAR NOVO'); " &
+                                     "INSERT INTO `solvilio_pritavex`.`os` (`id`, `id_uc`, `id_consumidor`, `nome`, `id_class_comercial`, `status_sub`, `data_conclusao`, `medidor_leitura_kwh`) " &
+                                     "VALUES (990101, 990101, 990101, 'TITULAR NOVO', '30.12.01', 'Aprovada', NOW(), 1234.50)")
+            Try
+                Dim faturamento As New clsImportadorMelreLia.DynamicEntity
+                For Each campo In {"id_fatwin|990101", "cons_id|990101", "id_melreLia|990101", "idmedidor|", "zona|099", "livro|01", "conta|000101"}.Select(Function(x) x.Split("|"c))
+                    faturamento.AddProperty(campo(0), campo(1))
+                Next
+                Dim linkCenter As New clsImportadorMelreLia.DynamicEntity
+                linkCenter.AddProperty("idmedidor", "")
+                p.Ui(Sub() Call New clsImportadorMelreLia().AtualizaLeituras(True, False, faturamento, linkCenter))
+                Assert.Equal(1234.5D, CDec(repositorioBase.ConsultarTabela("SELECT `ultleit` FROM `uc_faturamento` WHERE `id` = 990101").Rows(0)(0)))
+                Assert.Equal(1234.5D, CDec(repositorioBase.ConsultarTabela("SELECT `ultima_leitura_depois` FROM `auditoria_importador_gerenciador_leituras` WHERE `unid_id` = 990101").Rows(0)(0)))
             Finally
                 repositorioBase.Executar(Limpar)
             End Try
