@@ -729,8 +729,8 @@ Partial Public Class clsImportadorMelreLia
             sqlInsert = sqlInsert & vbCrLf
 
             If param = "unidades consumidoras" Then
-                sqlInsert = sqlInsert.Replace(";", ",") & " `ultleit` = '" & BuscarValorLeituraInicial(e.properties("id_melreLia")) & "';"
-                sqlInsert = sqlInsert.Replace(";", ",") & " `ult_leit_kwh_fp` = '" & BuscarValorLeituraInicial(e.properties("id_melreLia")) & "';"
+                sqlInsert = sqlInsert.Replace(";", ",") & " `ultleit` = '" & BuscarValorLeituraInicial(e.properties("id_melreLia")).ToString.Replace(",", ".") & "';"
+                sqlInsert = sqlInsert.Replace(";", ",") & " `ult_leit_kwh_fp` = '" & BuscarValorLeituraInicial(e.properties("id_melreLia")).ToString.Replace(",", ".") & "';"
                 sqlInsert = sqlInsert.Replace(";", ",") & " `const` = '" & BuscarValorConstanteInicial(e.properties("id_melreLia")).ToString.Replace(",", ".") & "';"
                 sqlInsert = sqlInsert.Replace(";", ",") & " `constfp` = '" & BuscarValorConstanteInicial(e.properties("id_melreLia")).ToString.Replace(",", ".") & "';"
                 sqlInsert = sqlInsert.Replace(";", ",") & " `const_kwh_fp` = '" & BuscarValorConstanteInicial(e.properties("id_melreLia")).ToString.Replace(",", ".") & "';"

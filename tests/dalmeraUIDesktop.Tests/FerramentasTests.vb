@@ -216,6 +216,23 @@ Partial Public Class EventosTelasTests
                 repositorioBase.Executar(Limpar)
             End Try
         End Sub
+
+        ' Importar MelreLia, a new unit whose connection order read 100,75: the unit is created with that last reading.
+        <Fact>
+        Public Sub ImportaMelreLia_UnidadeNovaGravaALeituraInicialFracionaria()
+            Const Limpar As String = "DELETE FROM `solvilio_pritavex`.`os` WHERE `id` = 990102; DELETE FROM `solvilio_pritavex`.`os_conclusao` WHERE `id` = 990102; " &
+                                     "DELETE FROM `solvilio_pritavex`.`uc` WHERE `id` = 990102; DELETE FROM `uc_faturamento` WHERE `zona` = '099' AND `conta` = '000102'"
+            repositorioBase.Executar(Limpar)
+            repositorioBase.Executar("INSERT INTO `solvilio_pritavex`.`uc` (`id`, `zlc`, `grupo`, `situacao`, `nome`) VALUES (990102, '09901000102', 'B', 'L', 'LIGACAO NOVA'); " &
+                                     "INSERT INTO `solvilio_pritavex`.`os` (`id`, `id_uc`, `id_class_comercial`, `uc_nova_ligacao`) VALUES (990102, 990102, '30.01', 0); " &
+                                     "INSERT INTO `solvilio_pritavex`.`os_conclusao` (`id`, `medidor_leitura_kwh`, `medidor_constante`) VALUES (990102, 100.75, 1)")
+            Try
+                p.Ui(Sub() Call New clsImportadorMelreLia().Insert_Update("unidades consumidoras", "990102"))
+                Assert.Equal(100.75D, CDec(repositorioBase.ConsultarTabela("SELECT `ultleit` FROM `uc_faturamento` WHERE `zona` = '099' AND `conta` = '000102'").Rows(0)(0)))
+            Finally
+                repositorioBase.Executar(Limpar)
+            End Try
+        End Sub
     End Class
 
     ' Reports whose rows the shared routines of moduleGlobal build, opened from their menu item.
