@@ -253,6 +253,8 @@ Friend Class frmCadastroComposicaoTarifa
     Private Sub cmdSalvar_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSalvar.Click
 
         Dim objTarifaComposicao As New entidadeTarifaComposicao
+        Dim objExecAtualizaBancoDados As New entidadeAtualizaBancoDados
+        Dim repositorioExecAtualizaBancoDados As New repositorioAtualizaBancoDados
 
         Dim i As Integer
         Dim vEnergiaReal
@@ -303,15 +305,24 @@ Friend Class frmCadastroComposicaoTarifa
 
 
                             ' Existing values for the date are deleted first, so saving replaces
-                            ' them. A failed delete stops before any insert.
+                            ' them. A failed delete stops before any insert; the delete and the
+                            ' insert are one transaction, so a failed insert keeps the old values.
+                            objExecAtualizaBancoDados.QUERY_NAME = "START TRANSACTION"
+                            repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
                             If Not lDelete(objTarifaComposicao) Then
+                                objExecAtualizaBancoDados.QUERY_NAME = "ROLLBACK"
+                                repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
                                 MessageBox.Show("Tarifa Composição não pode ser excluida!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                 Exit Sub
                             Else
 
                                 If lInsert(objTarifaComposicao) Then
+                                    objExecAtualizaBancoDados.QUERY_NAME = "COMMIT"
+                                    repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
                                     MessageBox.Show("Tarifa Composição criada com sucesso!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                 Else
+                                    objExecAtualizaBancoDados.QUERY_NAME = "ROLLBACK"
+                                    repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
                                     MessageBox.Show("Tarifa Composição não pode ser criada!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                     Exit Sub
                                 End If

@@ -255,6 +255,40 @@ Partial Public Class EventosTelasTests
                  End Sub)
         End Sub
 
+        ' Composição de Tarifa (from Tarifas): a date saved again while its insert fails keeps its stored composition, and
+        ' the screen says it could not be created.
+        <Fact>
+        Public Sub ComposicaoTarifa_SalvarQueFalhaMantemAComposicaoDaData()
+            Const Limpar As String = "DROP TRIGGER IF EXISTS `tc_teste_falha`; DELETE FROM `tarifas_composicao` WHERE `referencia` = '2026-10-01'"
+            Const Energias As String = "SELECT `energia` FROM `tarifas_composicao` WHERE `referencia` = '2026-10-01'"
+            repositorioBase.Executar(Limpar)
+            p.Menu("mnuCadastros_Auxiliares_NovaTarifas")
+            Dim tarifas = p.Tela("frmCadastroNovaTarifas")
+            p.Ui(Sub() Clicar(tarifas, "cmdComposicao"))
+            Dim tela = p.Tela("frmCadastroComposicaoTarifa")
+            Dim salvar = Sub(energia As String)
+                             p.Ui(Sub()
+                                      Item(Of ComboBox)(tela, "cmbData").Text = "01/10/2026"
+                                      Item(Of TextBox)(tela, "txtDescricao").Text = "COMPOSICAO TESTE"
+                                      Item(Of AxMSFlexGridLib.AxMSFlexGrid)(tela, "mfgDados").set_TextMatrix(1, 2, energia)
+                                      Clicar(tela, "cmdSalvar")
+                                  End Sub)
+                         End Sub
+            Try
+                salvar("10")
+                repositorioBase.Executar("CREATE TRIGGER `tc_teste_falha` BEFORE INSERT ON `tarifas_composicao` FOR EACH ROW SIGNAL SQLSTATE '45000' SET MESSAGE_TEXT = 'falha'")
+                salvar("10")
+                Assert.Contains("Tarifa Composição não pode ser criada!", p.Caixas.Textos)
+                Assert.Equal({10D}, repositorioBase.ConsultarTabela(Energias).Rows.Cast(Of DataRow)().Select(Function(r) CDec(r(0))).ToArray())
+            Finally
+                repositorioBase.Executar(Limpar)
+                p.Ui(Sub()
+                         tela.Close()
+                         tarifas.Close()
+                     End Sub)
+            End Try
+        End Sub
+
         <Fact>
         Public Sub UnidadesConsumidoras_LocalizaPelaZLCECarregaAUnidade()
             p.Menu("mnuCadastros_UnidadesConsumidoras")
