@@ -255,10 +255,10 @@ Partial Public Class EventosTelasTests
                  End Sub)
         End Sub
 
-        ' Composição de Tarifa (from Tarifas): a date saved again while its insert fails keeps its stored composition, and
-        ' the screen says it could not be created.
+        ' Composição de Tarifa (from Tarifas): a date saved again with another value keeps one composition, the new one; saved
+        ' again while its insert fails, it keeps its stored composition, and the screen says it could not be created.
         <Fact>
-        Public Sub ComposicaoTarifa_SalvarQueFalhaMantemAComposicaoDaData()
+        Public Sub ComposicaoTarifa_SalvarSubstituiAComposicaoEFalhandoAMantem()
             Const Limpar As String = "DROP TRIGGER IF EXISTS `tc_teste_falha`; DELETE FROM `tarifas_composicao` WHERE `referencia` = '2026-10-01'"
             Const Energias As String = "SELECT `energia` FROM `tarifas_composicao` WHERE `referencia` = '2026-10-01'"
             repositorioBase.Executar(Limpar)
@@ -276,10 +276,12 @@ Partial Public Class EventosTelasTests
                          End Sub
             Try
                 salvar("10")
+                salvar("11")
+                Assert.Equal({11D}, repositorioBase.ConsultarTabela(Energias).Rows.Cast(Of DataRow)().Select(Function(r) CDec(r(0))).ToArray())
                 repositorioBase.Executar("CREATE TRIGGER `tc_teste_falha` BEFORE INSERT ON `tarifas_composicao` FOR EACH ROW SIGNAL SQLSTATE '45000' SET MESSAGE_TEXT = 'falha'")
-                salvar("10")
+                salvar("12")
                 Assert.Contains("Tarifa Composição não pode ser criada!", p.Caixas.Textos)
-                Assert.Equal({10D}, repositorioBase.ConsultarTabela(Energias).Rows.Cast(Of DataRow)().Select(Function(r) CDec(r(0))).ToArray())
+                Assert.Equal({11D}, repositorioBase.ConsultarTabela(Energias).Rows.Cast(Of DataRow)().Select(Function(r) CDec(r(0))).ToArray())
             Finally
                 repositorioBase.Executar(Limpar)
                 p.Ui(Sub()

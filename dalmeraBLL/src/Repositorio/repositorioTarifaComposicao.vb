@@ -21,7 +21,7 @@ Namespace Repositorio
         End Sub
 
         Public Sub Delete(obj As entidadeTarifaComposicao)
-            Excluir("tarifas_composicao", obj)
+            Excluir("tarifas_composicao", New With {obj.REFERENCIA})
         End Sub
     End Class
 End Namespace
