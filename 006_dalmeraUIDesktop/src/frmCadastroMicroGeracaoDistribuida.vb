@@ -665,7 +665,8 @@ Partial Friend Class frmCadastroMicroGeracaoDistribuida
     ''' <summary>
     ''' Delete-then-insert: every stored row for this generator is removed first, and then each grid
     ''' row is inserted. The grid is therefore the complete distribution. An empty grid saves as a
-    ''' deletion only and still returns True.
+    ''' deletion only and still returns True. All of it is one transaction: a failure rolls it back,
+    ''' so the stored list stays as it was.
     ''' </summary>
     Private Function lInsert() As Boolean
         Dim lngRowAux As Integer
@@ -674,6 +675,8 @@ Partial Friend Class frmCadastroMicroGeracaoDistribuida
         Dim repMicrogeracaoDistribuida As New dalmera.BLL.Repositorio.repositorioMicrogeracaoDistribuida
         Dim reprepositorioGDTipo As New dalmera.BLL.Repositorio.repositorioGDTipo
         Dim objGDTipo As New dalmera.ENTIDADE.entidadeGDTipo
+        Dim objExecAtualizaBancoDados As New dalmera.ENTIDADE.entidadeAtualizaBancoDados
+        Dim repositorioExecAtualizaBancoDados As New dalmera.BLL.Repositorio.repositorioAtualizaBancoDados
 
         Try
             'Exclui registros anteriores
@@ -682,7 +685,11 @@ Partial Friend Class frmCadastroMicroGeracaoDistribuida
                 .UNID_ID = vUnidIdM
             End With
 
+            objExecAtualizaBancoDados.QUERY_NAME = "START TRANSACTION"
+            repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
             If Not lDelete(objMicrogeracaoDistribuida) Then
+                objExecAtualizaBancoDados.QUERY_NAME = "ROLLBACK"
+                repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
                 MessageBox.Show("Micro Geração Distribuida não pode ser excluído!", "Confirmação de Exclusão", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Function
             End If
@@ -766,9 +773,13 @@ Partial Friend Class frmCadastroMicroGeracaoDistribuida
 
                 Next lngRowAux
             End With
+            objExecAtualizaBancoDados.QUERY_NAME = "COMMIT"
+            repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
             lInsert = True
 
         Catch excCatch As Exception
+            objExecAtualizaBancoDados.QUERY_NAME = "ROLLBACK"
+            repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
             lInsert = False
         End Try
     End Function

@@ -334,6 +334,33 @@ Partial Public Class EventosTelasTests
                  End Sub)
         End Sub
 
+        ' Mic.Ger.Dis. of unit 710001 with two beneficiaries stored, saved when the save fails after its first row (the screen
+        ' given no GD flags): the stored list stays whole and the screen says it could not be created.
+        <Fact>
+        Public Sub UnidadesConsumidoras_MicroGeracaoQueFalhaAoSalvarMantemALista()
+            Const Limpar As String = "DELETE FROM `microgeracao_distribuida` WHERE `unid_id` = 710001"
+            Const Lista As String = "SELECT `conta_d` FROM `microgeracao_distribuida` WHERE `unid_id` = 710001 ORDER BY `sequencia_d`"
+            repositorioBase.Executar(Limpar & "; INSERT INTO `microgeracao_distribuida` (`cons_id`, `unid_id`, `sequencia_d`, `zona_d`, `livro_d`, `conta_d`, `valor`, `cons_id_d`, `unid_id_d`, `grupo_d`) VALUES " &
+                                     "(710001, 710001, 1, '071', '01', '000091', 30, 710001, 710091, 'B'), (710001, 710001, 2, '071', '01', '000092', 20, 710001, 710092, 'B')")
+            p.Menu("mnuCadastros_UnidadesConsumidoras")
+            Dim unidades = p.Tela("frmCadastroConsumidor")
+            Try
+                p.Ui(Sub()
+                         Using unidades
+                             Using tela = Criar("frmCadastroMicroGeracaoDistribuida")
+                                 CObj(tela).SetaParametros(unidades, 710001, 710001, "071", "01", "000001")
+                                 tela.Show()
+                                 Clicar(tela, "cmdSalvar")
+                             End Using
+                         End Using
+                     End Sub)
+                Assert.Contains("Micro Geração Distribuida não pode ser criada!", p.Caixas.Textos)
+                Assert.Equal({"000091", "000092"}, repositorioBase.ConsultarTabela(Lista).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))))
+            Finally
+                repositorioBase.Executar(Limpar)
+            End Try
+        End Sub
+
         ' A zone of a city passes its check and the checks after it still run: a unit without a name is not saved.
         <Fact>
         Public Sub UnidadesConsumidoras_SemNomeNaZonaDeUmMunicipioNaoEGravada()
