@@ -670,8 +670,9 @@ Public Class FaturamentoTests
         Limpar()
     End Sub
 
-    ' Refaturamento de Canceladas of the unit's cancelled invoice 830101 (3000 to 3250), its residue box emptied and left:
-    ' leaving the current reading typed as 3230 gives the consumption, 230 kWh.
+    ' Refaturamento de Canceladas of the unit's cancelled invoice 830101 (3000 to 3250), its residue box emptied and left
+    ' and its reverse-energy boxes (Reverso Medido, Reverso Saldo) empty, as for a unit without reverse energy: leaving
+    ' the current reading typed as 3230 gives the consumption and the billed consumption, 230 kWh.
     <Fact>
     Public Sub Refaturamento_ResiduoVazioDaOConsumoDaLeitura()
         repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, `grupo`, `ta`, `codclas`, " &
@@ -684,29 +685,9 @@ Public Class FaturamentoTests
             Preencher(tela, "txt_Refaturamento_Numero_Nota_Fiscal=830101", "txt_Refaturamento_Mes_Ano_Nota_Fiscal=11/2026")
             Clicar(tela, "btn_Refaturamento_Busca_Nota_Fiscal")
             Sair(tela, "txtResiduo", "")
-            Sair(tela, "txt_Refaturamento_Fatura_Final_Leitura_Atual", "3230")
-            Assert.Equal("230", p.Ui(Function() Programa.Controle(tela, "txt_Refaturamento_Fatura_Final_Consumo").Text))
-        Finally
-            p.Ui(Sub() tela.Close())
-        End Try
-        Limpar()
-    End Sub
-
-    ' The same invoice with its reverse-energy boxes (Reverso Medido, Reverso Saldo) empty, as for a unit without reverse
-    ' energy: leaving the current reading typed as 3230 gives the billed consumption too, 230 kWh.
-    <Fact>
-    Public Sub Refaturamento_ReversoVazioDaOFaturadoDaLeitura()
-        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `rota`, `grupo`, `ta`, `codclas`, " &
-                                 "`fase`, `uf`, `const_med`, `flgst`, `valortot`, `dataleit`, `dataleitant`, `datavenc`, `dataem`, `itensserv`) VALUES (830101, '11/2026', " &
-                                 "202611, '083', '01', '000001', 830001, 830001, '0830', 'B', '01B100', '9101', 'M', 'SP', 1, 'C', 200, '2026-11-30', '2026-10-30', " &
-                                 "'2026-12-10', '2026-12-01', '0302010080?250;0302010090?250;0302990039?3250;0302990040?3000;')")
-        p.Menu("mnuLeiturasFaturamento_GrupoB_RefaturamentoCanceladas")
-        Dim tela = p.Tela("frmVerifContaGBNovo")
-        Try
-            Preencher(tela, "txt_Refaturamento_Numero_Nota_Fiscal=830101", "txt_Refaturamento_Mes_Ano_Nota_Fiscal=11/2026")
-            Clicar(tela, "btn_Refaturamento_Busca_Nota_Fiscal")
             Preencher(tela, "txtReverso=", "txtReversoRes=")
             Sair(tela, "txt_Refaturamento_Fatura_Final_Leitura_Atual", "3230")
+            Assert.Equal("230", p.Ui(Function() Programa.Controle(tela, "txt_Refaturamento_Fatura_Final_Consumo").Text))
             Assert.Equal("230", p.Ui(Function() Programa.Controle(tela, "txt_Refaturamento_Fatura_Final_Faturado").Text))
         Finally
             p.Ui(Sub() tela.Close())
