@@ -330,7 +330,7 @@ Partial Module moduleGlobal
                 If Not IgnorarArquivo(fi.Name, Split(pIgnorarArquivos, ";"), Split(pIgnorarExtensoes, ";")) Then
                     ' Each line holds the path relative to the program folder, the file version
                     ' and the last write time in UTC (yyyy-MM-dd HH:mm:ss, whatever the culture), separated by ";".
-                    strArquivos &= Replace(fi.FullName, My.Application.Info.DirectoryPath & "\", "") & ";" & GetFileVersion(fi.FullName) & ";" & fi.LastWriteTimeUtc.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & vbCrLf
+                    strArquivos &= Replace(fi.FullName, My.Application.Info.DirectoryPath & "\", "") & ";" & GetFileVersion(fi.FullName) & ";" & fi.LastWriteTimeUtc.ToString(AutoUpdate.modUpdate.FormatoDataArquivo, Globalization.CultureInfo.InvariantCulture) & vbCrLf
                 End If
             Next
 

@@ -71,7 +71,7 @@ Partial Public Module moduleGlobal
                 versao = linha.Split(";")
                 arquivo = versao(0)
                 partesVersao = versao(1).Split(".")
-                DataArquivo = Date.ParseExact(versao(2), "yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
+                DataArquivo = Date.ParseExact(versao(2), AutoUpdate.modUpdate.FormatoDataArquivo, Globalization.CultureInfo.InvariantCulture)
                 If File.Exists(My.Application.Info.DirectoryPath & "\" & arquivo) Then
                     If partesVersao(0) = "0" And partesVersao(1) = "0" And partesVersao(2) = "0" And partesVersao(3) = "0" Then
                         If DataArquivo > File.GetLastWriteTimeUtc(My.Application.Info.DirectoryPath & "\" & arquivo) Then

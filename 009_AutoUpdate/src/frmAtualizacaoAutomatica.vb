@@ -68,7 +68,7 @@ Public Class frmAtualizacaoAutomatica
             filePermission = arqInfo(0)
 
             strPermissoes = arqInfo(1).Split(".")
-            strFileDate = Date.ParseExact(arqInfo(2), "yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
+            strFileDate = Date.ParseExact(arqInfo(2), modUpdate.FormatoDataArquivo, Globalization.CultureInfo.InvariantCulture)
 
             If IO.File.Exists(My.Application.Info.DirectoryPath & "\" & filePermission) Then
                 If strPermissoes(0) = "0" And strPermissoes(1) = "0" And strPermissoes(2) = "0" And strPermissoes(3) = "0" Then
@@ -107,7 +107,7 @@ Public Class frmAtualizacaoAutomatica
             End If
 
             strPermissoes = arqInfo(1).Split(".")
-            strFileDate = Date.ParseExact(arqInfo(2), "yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
+            strFileDate = Date.ParseExact(arqInfo(2), modUpdate.FormatoDataArquivo, Globalization.CultureInfo.InvariantCulture)
 
             If IO.File.Exists(My.Application.Info.DirectoryPath & "\" & filePermission) Then
                 If strPermissoes(0) = "0" And strPermissoes(1) = "0" And strPermissoes(2) = "0" And strPermissoes(3) = "0" Then

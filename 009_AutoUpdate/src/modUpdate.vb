@@ -6,6 +6,8 @@ Public Class modUpdate
 	Public Shared strAtualizacaoDisponivel As String = ""
 	Public Shared strMensagemErro As String = ""
 	Public Shared bolVerificacaoInicial As Boolean = True
+	' The file date of each update.dat line, written and read in the invariant culture.
+	Public Const FormatoDataArquivo As String = "yyyy-MM-dd HH:mm:ss"
 #End Region
 
 	Private Shared Function IgnorarArquivo(ByVal pArquivo As String, ByVal pIgnorarArquivos As String(), ByVal pIgnorarExtensoes As String()) As Boolean
@@ -68,7 +70,7 @@ Public Class modUpdate
 			arquivo = New IO.FileInfo(strItem)
 
 			If Not IgnorarArquivo(arquivo.Name, Split(pIgnorarArquivos, ";"), Split(pIgnorarExtensoes, ";")) Then
-				strXML &= Replace(arquivo.FullName, My.Application.Info.DirectoryPath & "\", "") & ";" & modPrincipal.GetFileVersion(arquivo.FullName) & ";" & arquivo.LastWriteTimeUtc.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & vbCrLf
+				strXML &= Replace(arquivo.FullName, My.Application.Info.DirectoryPath & "\", "") & ";" & modPrincipal.GetFileVersion(arquivo.FullName) & ";" & arquivo.LastWriteTimeUtc.ToString(modUpdate.FormatoDataArquivo, Globalization.CultureInfo.InvariantCulture) & vbCrLf
 			End If
 
 		Next strItem
@@ -168,7 +170,7 @@ Public Class modUpdate
 				strSingle = extraSplit(0)
 
 				Dim versionSplit() As String = extraSplit(1).Split(".")
-				LastModified = Date.ParseExact(extraSplit(2), "yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
+				LastModified = Date.ParseExact(extraSplit(2), modUpdate.FormatoDataArquivo, Globalization.CultureInfo.InvariantCulture)
 
 				If System.IO.File.Exists(My.Application.Info.DirectoryPath & "\" & strSingle) Then
 					If versionSplit(0) = "0" And versionSplit(1) = "0" And versionSplit(2) = "0" And versionSplit(3) = "0" Then
