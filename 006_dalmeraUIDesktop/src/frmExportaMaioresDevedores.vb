@@ -785,13 +785,14 @@ Friend Class frmExportaMaioresDevedores
             Dim lItem As Short
             With lvsClasses
                 ' The "Marcar Todas" item copies the state of Items(1) to every item from index 1.
-                ' Unchecking any other item unchecks Items(1).
+                ' Unchecking any other item unchecks Items(1). ItemCheck comes before the change, so
+                ' the new state is read from NewValue.
                 If litmAux.Text = "Marcar Todas" Then
                     For lItem = 1 To .Items.Count - 1
                         .Items(lItem).Checked = .Items(1).Checked
                     Next
                 Else
-                    If Not litmAux.Checked Then
+                    If eventArgs.NewValue = CheckState.Unchecked And eventArgs.Index <> 1 Then
                         .Items(1).Checked = False
                     End If
                 End If
@@ -811,7 +812,7 @@ Friend Class frmExportaMaioresDevedores
                         .Items(lItem).Checked = .Items(1).Checked
                     Next
                 Else
-                    If Not litmAux.Checked Then
+                    If eventArgs.NewValue = CheckState.Unchecked And eventArgs.Index <> 1 Then
                         .Items(1).Checked = False
                     End If
                 End If

@@ -108,6 +108,28 @@ Public Class ArquivosArrecadacaoTests
         Assert.DoesNotContain(b1.ToString("000000000"), texto)
     End Sub
 
+    ' Item 1 ticked (all classes), then Comercial unticked: the tick taken off item 1 brings in the class filter, so the
+    ' unit's rural invoice is listed and its commercial one is not.
+    <Fact>
+    Public Sub ExportaMaioresDevedores_ClasseDesmarcadaFicaDeFora()
+        Dim comercial = Fatura("10/2026", #10/15/2026#, 111.11D, "01B300", "4100")
+        Dim rural = Fatura("10/2026", #10/15/2026#, 222.22D, "01B200", "5100")
+        p.Menu("mnuMovimentacaoArquivos_ExportaMaioresDevedores")
+        Dim tela = p.Tela("frmExportaMaioresDevedores")
+        Dim texto = p.Ui(Function()
+                             Using tela
+                                 C(Of DateTimePicker)(tela, "dtpBase").Value = #12/1/2026#
+                                 C(Of ListView)(tela, "lvsClasses").Items(1).Checked = True
+                                 C(Of ListView)(tela, "lvsClasses").Items(2).Checked = False
+                                 C(Of Button)(tela, "cmdProcessar").PerformClick()
+                                 Dim grade As Object = Programa.Controle(tela, "mfgDados")
+                                 Return String.Join(vbNewLine, Enumerable.Range(1, grade.Rows - 1).Select(Function(r) CStr(grade.get_TextMatrix(r, 4))))
+                             End Using
+                         End Function)
+        Assert.Contains(rural.ToString("000000000"), texto)
+        Assert.DoesNotContain(comercial.ToString("000000000"), texto)
+    End Sub
+
     ' The file is named with the company's CNPJ as digits, in the folder chosen.
     <Fact>
     Public Sub ExportarDevec_LinhaDoConsumidorLivre()
