@@ -804,7 +804,7 @@ Friend Class frmEntregaReaviso
 
     ''' <summary>
     ''' Returns the presentation date of the linked invoice, or the 1900 sentinel when no row is
-    ''' found or the date is null. The caller skips notices that get the sentinel.
+    ''' found, the date is null or the query fails. The caller skips notices that get the sentinel.
     ''' </summary>
     Private Function PegaApresentacaoFatura(ByVal adblNumNf As Double, ByVal astrMesAno As String, ByVal astrZona As String, ByVal astrLivro As String, ByVal astrConta As String, ByVal adteReaviso As Date) As Date
         Dim retorno As Date
@@ -871,6 +871,7 @@ Friend Class frmEntregaReaviso
 
         Catch excecao As Exception
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: PegaApresentacaoFatura", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return CDate("01/01/1900")
         End Try
     End Function
 

@@ -494,6 +494,52 @@ Public Class ArquivosArrecadacaoTests
         Assert.Contains(CStr(numnf), reavisos)
     End Sub
 
+    ' Registrar while another workstation holds nf (LOCK TABLES ... WRITE): the linked invoice's presentation date can't
+    ' be read within the wait (30 s), the error is shown and the notice stays pending, with no delivery date.
+    <Fact>
+    Public Sub EntregaReaviso_DataDeApresentacaoNaoLidaDeixaOReavisoPendente()
+        Dim numnf = Fatura("11/2026", #11/20/2026#, 45.6D)
+        Dim vinculada = Fatura("12/2026", #12/20/2026#, 50D)
+        repositorioBase.Executar("UPDATE `nf` SET `dataapr` = '2026-12-03' WHERE `numnf` = @vinculada", New With {vinculada})
+        repositorioBase.Executar("INSERT INTO `concorte` (`zona`, `livro`, `conta`, `numnf`, `mesano`, `datareav`, `sit`, `impressao`, `rota`, `fat_numnf`, `fat_anomes_fat`) " &
+                                 "VALUES ('071', '01', '000001', @numnf, '11/2026', '2026-12-05', 'R', 1, '07100001', @vinculada, 202612)", New With {numnf, vinculada})
+        Dim sigla = p.Ui(Function() dalmera.UI.Desktop.moduleGlobal.gstrEmpresa_Sigla)
+        Dim tela As Form
+        Try
+            p.Ui(Sub() dalmera.UI.Desktop.moduleGlobal.gstrEmpresa_Sigla = "OUTRA")
+            p.Menu("mnuAtendimentoComercial_ReavisoCorte_RegistroEntrega")
+            tela = p.Tela("frmEntregaReaviso")
+        Finally
+            p.Ui(Sub() dalmera.UI.Desktop.moduleGlobal.gstrEmpresa_Sigla = sigla)
+        End Try
+        p.Ui(Sub()
+                 For Each grupo As ListViewItem In C(Of ListView)(tela, "lsvRotas").Items
+                     grupo.Checked = grupo.Text = "710"
+                 Next
+                 C(Of Button)(tela, "cmdBuscar").PerformClick()
+                 For Each reaviso As ListViewItem In C(Of ListView)(tela, "lvsReaviso").Items
+                     reaviso.Checked = reaviso.SubItems(4).Text = CStr(numnf)
+                 Next
+             End Sub)
+        Dim avisos = p.Caixas.Textos.Count
+        Using outra As New MySql.Data.MySqlClient.MySqlConnection(repositorioGlobal.StringConexao())
+            outra.Open()
+            Call New MySql.Data.MySqlClient.MySqlCommand("LOCK TABLES `nf` WRITE", outra).ExecuteNonQuery()
+            Try
+                p.Caixas.Resposta = DialogResult.Yes
+                p.Ui(Sub() C(Of Button)(tela, "cmdRegistrar").PerformClick())
+                p.Caixas.Resposta = DialogResult.None
+                p.Ui(Sub() tela.Close())
+            Finally
+                Call New MySql.Data.MySqlClient.MySqlCommand("UNLOCK TABLES", outra).ExecuteNonQuery()
+            End Try
+        End Using
+        Assert.Contains(p.Caixas.Textos.Skip(avisos), Function(t) t.StartsWith("Ocorreu o Erro: ") AndAlso t.EndsWith(" - Rotina: PegaApresentacaoFatura"))
+        Dim reav = repositorioBase.ConsultarTabela("SELECT `sit`, `dataentrega` FROM `concorte` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)
+        Assert.Equal("R", reav("sit"))
+        Assert.True(IsDBNull(reav("dataentrega")))
+    End Sub
+
     ' Importar Dados Cons. Livres SEF: a file of two customers that consum doesn't know (no customer, no unit) keeps a row
     ' for each CNPJ of the period, the average price half the file's value.
     <Fact>
