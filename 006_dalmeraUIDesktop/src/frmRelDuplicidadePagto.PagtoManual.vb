@@ -14,8 +14,8 @@ Partial Class frmRelDuplicidadePagto
             ' Row 0 is skipped, so data rows are read from row 1 to the last row.
             For llngColuna = 1 To mfgPagtoManualDados.Rows - 1
                 ' Column 15 holds the id of an existing record; a blank or non-numeric id becomes
-                ' 0 and the row is inserted. Rows added by the Novo button never fill column 15,
-                ' so they are always inserted.
+                ' 0 and the row is inserted. Rows added by the Novo button get their id there once
+                ' inserted, so a later save updates them.
                 llngIdDevolucao = IIf(IsNumeric(mfgPagtoManualDados.TextMatrix(llngColuna, 15)), mfgPagtoManualDados.TextMatrix(llngColuna, 15), 0)
                 SQLPagtoManual = ""
                 If llngIdDevolucao > 0 Then
@@ -69,6 +69,10 @@ Partial Class frmRelDuplicidadePagto
 
                 objExecAtualizaBancoDados.QUERY_NAME = SQLPagtoManual
                 repositorioExecAtualizaBancoDados.Execute(objExecAtualizaBancoDados)
+                If llngIdDevolucao = 0 Then
+                    objAtualizaBancoDados.QUERY_NAME = "SELECT LAST_INSERT_ID()"
+                    mfgPagtoManualDados.TextMatrix(llngColuna, 15) = CStr(repositorioAtualizaBancoDados.Consultar(objAtualizaBancoDados).Rows(0)(0))
+                End If
             Next
 
             If Not fl_Erro Then

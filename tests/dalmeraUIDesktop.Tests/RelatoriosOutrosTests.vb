@@ -521,6 +521,33 @@ Public Class RelatoriosOutrosTests
         End Try
     End Sub
 
+    ' Arrecadação > Duplicidade de Pagamento: a manual refund added and saved twice is stored once (the second save
+    ' updates the row the first inserted).
+    <Fact>
+    Public Sub DuplicidadePagamento_DevolucaoManualGravadaDuasVezesFicaUma()
+        Const limpa As String = "DELETE FROM `nf` WHERE `numnf` = 9062; DELETE FROM `devolucao_manual` WHERE `numnf` = 9062"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `flgst`, `grupo`, `zona`, `livro`, `conta`, `valorliq`) VALUES (9062, '06/2031', 'P', 'B', '071', '01', '000062', 100)")
+        Try
+            p.Menu("mnuRelatorio_Arrecadacao_DuplicidadePagamento")
+            Dim tela = p.Tela("frmRelDuplicidadePagto")
+            p.Ui(Sub()
+                     CType(Programa.Controle(tela, "cmdLocalizaReferencia"), Button).PerformClick()
+                     Programa.Controle(tela, "txtPagtoManualFatura").Text = "9062"
+                     Programa.Controle(tela, "txtPagtoManualMesAno").Text = "06/2031"
+                     CType(Programa.Controle(tela, "cmdPagtoManualBusca"), Button).PerformClick()
+                     Programa.Controle(tela, "txtPagtoManualDevolvido").Text = "10,00"
+                     CType(Programa.Controle(tela, "cmdPagtoManualNovo"), Button).PerformClick()
+                     CType(Programa.Controle(tela, "cmdPagtoManualGrava"), Button).PerformClick()
+                     CType(Programa.Controle(tela, "cmdPagtoManualGrava"), Button).PerformClick()
+                     tela.Close()
+                 End Sub)
+            Assert.Equal(1, CInt(repositorioBase.ConsultarTabela("SELECT COUNT(*) FROM `devolucao_manual` WHERE `numnf` = 9062").Rows(0)(0)))
+        Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
+
     ' Reserva PDD: each overdue invoice goes to its class by the first digit of its code, as the other screens read
     ' the codes (6101 municipal public power, 6401 public lighting, 7100 public service, 9101 residential, 5100 rural,
     ' 4100 commercial).
