@@ -1277,6 +1277,7 @@ Friend Class frmRelGtf
                     MessageBox.Show("Não há registros para o relatório escolhido! ", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Exit Sub
                 End If
+                rpt = New rptRelGTF
                 rpt.SetDataSource(ds)
                 ' The parameter names must match the ones defined in the report.
                 rpt.SetParameterValue("nomeempresa", sNomeEmpresa)

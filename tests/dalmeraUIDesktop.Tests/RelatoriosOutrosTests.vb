@@ -1,5 +1,6 @@
 Imports System.Windows.Forms
 Imports dalmera.BLL.Repositorio
+Imports dalmera.UI.Desktop
 Imports Xunit
 
 ' Relatórios > Outros (and one of Arrecadação) opened from their menu items in the running program, reading what a report was handed:
@@ -71,6 +72,33 @@ Public Class RelatoriosOutrosTests
             Assert.Equal("9040000098 VISTORIA 65", $"{linha("CODIGO")} {linha("DESCRICAO")} {linha("VALOR")}")
             p.Ui(Sub() tela.Close())
         Finally
+            repositorioBase.Executar(limpa)
+        End Try
+    End Sub
+
+    ' Outros > G.T.F. printed after Processar shows its own report, the month's residential line in it.
+    <Fact>
+    Public Sub Gtf_ImprimeORelatorioGtf()
+        Const limpa As String = "DELETE FROM `nf` WHERE `numnf` = 940401"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `flgst`, `zona`, `livro`, `conta`, `grupo`, `ta`, `codclas`, `itensserv`, `dataleit`) VALUES " &
+            "(940401, '07/2031', 203107, 'P', '940', '01', '000401', 'B', '01B100', '9101', '0302010090?150$;0302020090?120.00$;', '2031-07-05')")
+        Try
+            p.Menu("mnuRelatorio_Outros_Gtf")
+            Dim tela = p.Tela("frmRelGtf")
+            Dim imprimir = p.Ui(Function()
+                                    CType(Programa.Controle(tela, "dtpInicio"), DateTimePicker).Value = #7/1/2031#
+                                    CType(Programa.Controle(tela, "dtpFim"), DateTimePicker).Value = #7/1/2031#
+                                    CType(Programa.Controle(tela, "cmdProcessar"), Button).PerformClick()
+                                    Return CType(Programa.Controle(tela, "cmdImprimir"), Button)
+                                End Function)
+            p.Post(AddressOf imprimir.PerformClick)
+            Dim visor = p.Tela("frmViewRelatorios")
+            Assert.IsType(Of rptRelGTF)(p.Ui(Function() visor.GetType().GetField("rpt").GetValue(visor)))
+            Dim linha = p.ProximoRelatorio().Single(Function(t) t.TableName = "REL_GTFB").Rows.Cast(Of DataRow)().Single()
+            Assert.Equal("07/2031 0,150 Residencial Normal(200)", $"{linha("REF")} {linha("MWH")} {linha("SUBCLASSE")}")
+        Finally
+            p.Fechar()
             repositorioBase.Executar(limpa)
         End Try
     End Sub
