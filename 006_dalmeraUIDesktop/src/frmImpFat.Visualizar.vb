@@ -236,11 +236,17 @@ Partial Friend Class frmImpFat
                             booLandCab = False
                             strTamCab = "3"
                         Case "Reserva"
-
+                            ' Reserva has no query of its own yet: it is told to be under analysis, as
+                            ' a service not listed is, and nothing is run.
+                            MsgBox("Em análise", MsgBoxStyle.Exclamation, "SELTEZA-Construção")
+                            cmdVisual.Enabled = True
+                            Exit Sub
                     End Select
 
                 Case Else
                     MsgBox("Em análise", MsgBoxStyle.Exclamation, "SELTEZA-Construção")
+                    cmdVisual.Enabled = True
+                    Exit Sub
             End Select
 
             ' Skips the two-character class code and the separator after it. Example: "12

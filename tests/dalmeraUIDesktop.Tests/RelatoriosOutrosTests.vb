@@ -76,6 +76,25 @@ Public Class RelatoriosOutrosTests
         End Try
     End Sub
 
+    ' The same report screen for the service Reserva, which has no query yet: Visualizar tells it is under analysis, runs
+    ' nothing and can be pressed again.
+    <Fact>
+    Public Sub ImpFat_ReservaEmAnalise()
+        Dim caixas = p.Caixas.Textos.Count
+        p.Post(Sub()
+                   Dim tela = CType(Activator.CreateInstance(GetType(frmLogin).Assembly.GetType("dalmera.UI.Desktop.frmImpFat"), True), Form)
+                   tela.GetType().GetField("impServ").SetValue(tela, "Reserva")
+                   tela.Show()
+               End Sub)
+        Dim reserva = p.Tela("frmImpFat")
+        Dim visualizar = p.Ui(Function() CType(Programa.Controle(reserva, "cmdVisual"), Button))
+        p.Ui(Sub() visualizar.PerformClick())
+        p.Esperar(Function() p.Caixas.Textos.Count > caixas)
+        Assert.Equal({"Em análise"}, p.Caixas.Textos.Skip(caixas))
+        Assert.True(p.Ui(Function() visualizar.Enabled))
+        p.Ui(Sub() reserva.Close())
+    End Sub
+
     ' Outros > G.T.F. printed after Processar shows its own report, the month's residential line in it.
     <Fact>
     Public Sub Gtf_ImprimeORelatorioGtf()
