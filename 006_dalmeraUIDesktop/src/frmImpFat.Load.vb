@@ -246,7 +246,8 @@ Partial Friend Class frmImpFat
 			Dim item As ListViewItem
 			item = LvClasses.Items.Item(eventArgs.Index)
 
-            If LvClasses.Items(7).Checked = True Then
+            ' ItemCheck fires before the check changes: item 7 itself is read by its new state.
+            If (eventArgs.Index = 7 And eventArgs.NewValue = CheckState.Checked) Or (eventArgs.Index <> 7 And LvClasses.Items(7).Checked = True) Then
                 inibeFrame(FrameKWh.Name, True)
             Else
                 inibeFrame(FrameKWh.Name, False)

@@ -76,6 +76,20 @@ Public Class RelatoriosOutrosTests
         End Try
     End Sub
 
+    ' Serviços Taxados: unchecking the residential class (the eighth) turns its kWh band frame off, checking it turns it on.
+    <Fact>
+    Public Sub ServicosTaxados_FaixasDeKWhSeguemAClasseResidencial()
+        p.Menu("mnuRelatorio_Servicos_ServicosTaxados")
+        Dim tela = p.Tela("frmImpFat")
+        Dim residencial = p.Ui(Function() CType(Programa.Controle(tela, "LvClasses"), ListView).Items(7))
+        Dim faixas = p.Ui(Function() Programa.Controle(tela, "FrameKWh"))
+        p.Ui(Sub() residencial.Checked = False)
+        Assert.False(p.Ui(Function() faixas.Enabled))
+        p.Ui(Sub() residencial.Checked = True)
+        Assert.True(p.Ui(Function() faixas.Enabled))
+        p.Ui(Sub() tela.Close())
+    End Sub
+
     ' The same report screen for the service Reserva, which has no query yet: Visualizar tells it is under analysis, runs
     ' nothing and can be pressed again.
     <Fact>
