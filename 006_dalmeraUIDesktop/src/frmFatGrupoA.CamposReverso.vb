@@ -477,11 +477,11 @@ Partial Public Class frmFatGrupoA
             ' start a second save on top of it.
             Call LigDesBotoes(False)
             Call Grava_Leitura(False)
-            ' The buttons only come back on when Grava_Leitura returns normally.
             Call LigDesBotoes(True)
 
             Exit Try
         Catch ex As Exception
+            LigDesBotoes(True)
             MessageBox.Show("Ocorreu um Erro Inesperado. Favor, Contate o Administrador do Sistema ou a Equipe de Suporte de sua localidade! ", "Fatal - Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub

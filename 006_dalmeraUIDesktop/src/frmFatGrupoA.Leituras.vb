@@ -8,12 +8,17 @@ Partial Public Class frmFatGrupoA
         Dim stSql As String
         Dim myEntidade = New dalmera.ENTIDADE.entidadeAtualizaBancoDados
         Dim myQuery = New dalmera.BLL.Repositorio.repositorioAtualizaBancoDados
+        Dim lblnTransacao As Boolean = False
 
         Try
             ' A re-save of an existing reading deletes the row matched by consumer, unit, billing
-            ' date and month, then inserts it again. The flag is cleared so that no WHERE clause
-            ' is added to the INSERT.
+            ' date and month, then inserts it again, both in one transaction: a failed insert rolls
+            ' the delete back. The flag is cleared so that no WHERE clause is added to the INSERT.
             If (ablnRegrava And iblnExisteLeitura) Then
+                myEntidade.QUERY_NAME = "START TRANSACTION"
+                myQuery.Execute(myEntidade)
+                lblnTransacao = True
+
                 stSql = ""
                 stSql = stSql & "DELETE FROM `leitura` "
                 stSql = stSql & "      WHERE `id_consumidor` = " & idblConsId & " "
@@ -93,11 +98,21 @@ Partial Public Class frmFatGrupoA
             End If
             myEntidade.QUERY_NAME = stSql
             myQuery.Consultar(myEntidade)
+            If lblnTransacao Then
+                myEntidade.QUERY_NAME = "COMMIT"
+                myQuery.Execute(myEntidade)
+            End If
             ' The flag is set only after the statement runs without an exception, so the next save
-            ' becomes an UPDATE. Any failure is swallowed, and the flag keeps its earlier value.
+            ' becomes an UPDATE. A failure is passed on to the caller; a rolled-back re-save keeps
+            ' the stored reading, so the flag is set back.
             iblnExisteLeitura = True
         Catch ex As Exception
-
+            If lblnTransacao Then
+                myEntidade.QUERY_NAME = "ROLLBACK"
+                myQuery.Execute(myEntidade)
+                iblnExisteLeitura = True
+            End If
+            Throw
         End Try
     End Sub
     Private Sub Carr_Leit_Anterior(Optional ByVal adteContratoDemanda As Date = Nothing, Optional ByVal adblDemandaContratadaPonta As Double = 0, Optional ByVal adblDemandaContratadaForaPonta As Double = 0)
