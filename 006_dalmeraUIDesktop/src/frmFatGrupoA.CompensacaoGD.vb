@@ -113,10 +113,16 @@ Partial Public Class frmFatGrupoA
                 'verifica se houve virada
                 ldblValor_Campo_Anterior = ldblValor_Campo - adbl_Valor_Anterior
                 If ldblValor_Campo_Anterior < 0 Then 'virada
-                    ' The rollover ceiling comes from the digit count of the previous reading as
-                    ' text. Str puts a leading space on positive numbers, which Trim removes. A
-                    ' decimal point and fractional digits also count toward the length.
-                    Select Case Len(Trim(Str(adbl_Valor_Anterior)))
+                    ' The rollover ceiling comes from the digit count of the whole part of the
+                    ' previous reading as text. Str puts a leading space on positive numbers, which
+                    ' Trim removes.
+                    Select Case Len(Trim(Str(Int(adbl_Valor_Anterior))))
+                        Case 1 '      Pto 9
+                            ldblValor_Campo = 9 + ldblValor_Campo + 1
+                        Case 2 '      Pto 99
+                            ldblValor_Campo = 99 + ldblValor_Campo + 1
+                        Case 3 '      Pto 999
+                            ldblValor_Campo = 999 + ldblValor_Campo + 1
                         Case 4 'dif e Pto 9999
                             ldblValor_Campo = 9999 + ldblValor_Campo + 1
                         Case 5  '      Pto 99999
@@ -130,8 +136,8 @@ Partial Public Class frmFatGrupoA
                     End Select
 
                 End If
-                ' A length outside 4 to 8 matches no Case, so the current value is unchanged and
-                ' the result stays negative.
+                ' A length above 8 matches no Case, so the current value is unchanged and the
+                ' result stays negative.
                 ldblValor_Campo_Anterior = ldblValor_Campo - adbl_Valor_Anterior
             End If
             ldblvalor = ldblValor_Campo_Anterior
