@@ -264,7 +264,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
             End If
 
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub
@@ -488,7 +488,7 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
             End If
 
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub
