@@ -149,6 +149,7 @@ Partial Friend Class frmFaturaAvulsa
 
             SetLixo("Atualizado os Itens as " & TimeOfDay)
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 #End Region
