@@ -227,6 +227,10 @@ Partial Friend Class frmRecArq
                             ByVal astrBaixaPorFatura As String)
         Try
             Dim mstrSQL As String = ""
+            ' Both updates are one transaction: when either fails the ROLLBACK in the Catch undoes
+            ' the other, so the invoice is never left half settled.
+            Me.objAtualizaBancoDados.QUERY_NAME = "START TRANSACTION"
+            Me.repositorioAtualizaBancoDados.Execute(Me.objAtualizaBancoDados)
             mstrSQL += "UPDATE `nf` "
             mstrSQL += "   SET `flgst`      = 'P', "
             mstrSQL += "       `datapag`    = '" & VB6.Format(adtePgto, "yyyy-MM-dd") & "', "
@@ -266,10 +270,17 @@ Partial Friend Class frmRecArq
 
             Me.objAtualizaBancoDados.QUERY_NAME = (mstrSQL)
             Me.repositorioAtualizaBancoDados.Execute(Me.objAtualizaBancoDados)
+            Me.objAtualizaBancoDados.QUERY_NAME = "COMMIT"
+            Me.repositorioAtualizaBancoDados.Execute(Me.objAtualizaBancoDados)
 
         Catch ex As Exception
 
+            Me.objAtualizaBancoDados.QUERY_NAME = "ROLLBACK"
+            Me.repositorioAtualizaBancoDados.Execute(Me.objAtualizaBancoDados)
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: BaixaFatura", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            ' Passed on, so that cmdExec_Click stops the run instead of updating the consumption
+            ' and labelling the row Baixada as if the payment were recorded.
+            Throw
 
         End Try
     End Sub
