@@ -47,7 +47,10 @@ Partial Public Class frmFaturaporEmail
             lentCons.UNID_ID = alngUnidId
             ' The old consumption record is deleted before anything is read, and CONS_ID has not
             ' been assigned on lentCons at this point. A new record is written only by lInsert at
-            ' the end, so the delete and the insert are not one unit.
+            ' the end; the delete and the insert are one transaction, so an error between them
+            ' rolls the delete back in the Catch.
+            objExecABD.QUERY_NAME = "START TRANSACTION"
+            repExecABD.Execute(objExecABD)
             lDelete(lentCons)
 
 
@@ -881,12 +884,16 @@ Partial Public Class frmFaturaporEmail
                 Next lentNf
                 ' lInsert runs once, after every returned bill has been placed, so the saved
                 ' record holds all twelve slots together. An exception anywhere after lDelete
-                ' skips this call, so the record removed at the start stays removed. When Select_7
-                ' returns no rows, the Count check skips this call, and the account is left with
-                ' no consumption record at all.
+                ' skips this call and the COMMIT, and the Catch restores the record removed at the
+                ' start. When Select_7 returns no rows, the Count check skips this call, and the
+                ' account is left with no consumption record at all.
                 lInsert(lentCons)
             End If
+            objExecABD.QUERY_NAME = "COMMIT"
+            repExecABD.Execute(objExecABD)
         Catch ex As Exception
+            objExecABD.QUERY_NAME = "ROLLBACK"
+            repExecABD.Execute(objExecABD)
             ' VB fills Err on entry to a Catch block, so Err.Description carries the caught
             ' exception's message. Errors are only shown to the user and not rethrown, so the
             ' caller cannot tell that the rebuild failed.

@@ -264,6 +264,28 @@ Public Class EventosTelasTests
         End Try
     End Sub
 
+    ' Fatura por Email's RefazConsumos rebuilding the history of unit 990001 from its one bill, whose occurrence item was
+    ' written with a one-digit code (904100007, not 9041000007): the bill can't be placed, the error is shown and the
+    ' stored history stays as it was.
+    <Fact>
+    Public Sub FaturaporEmail_RefazConsumosComErroMantemOHistorico()
+        Const apagar As String = "DELETE FROM `consumos` WHERE `unid_id` = 990001; DELETE FROM `nf` WHERE `numnf` = 990101"
+        repositorioBase.Executar(apagar & "; INSERT INTO `consumos` (`zona`, `livro`, `conta`, `cons_id`, `unid_id`, `consumo11`, `mesano11`) VALUES " &
+                                 "('991', '01', '000001', 5, 990001, '150', '03/2026'); INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, " &
+                                 "`zona`, `livro`, `conta`, `unid_id`, `cons_id`, `itensserv`, `valortot`, `flgst`, `datavenc`) VALUES (990101, '04/2026', " &
+                                 "202604, 202604, '991', '01', '000001', 990001, 5, '030201008?160$0;904100007?1$0;', 56.78, '', '2026-04-20')")
+        Try
+            Using caixas As New Caixas, tela = Criar("frmFaturaporEmail")
+                Chamar(tela, "RefazConsumos", 5, 990001, "991", "01", "000001", "04/2026")
+                Assert.Contains(caixas.Textos, Function(t) t.EndsWith(" - rotina: RefazConsumos"))
+            End Using
+            Dim historico = repositorioBase.ConsultarTabela("SELECT `consumo11`, `mesano11` FROM `consumos` WHERE `unid_id` = 990001")
+            Assert.Equal({"150", "03/2026"}, historico.Rows.Cast(Of DataRow)().SelectMany(Function(r) {r(0).ToString(), r(1).ToString()}))
+        Finally
+            repositorioBase.Executar(apagar)
+        End Try
+    End Sub
+
     ' Screens opened from their menu item in the running program (Programa), as a user opens them.
     <Collection("Programa")>
     Public Class PeloMenu
