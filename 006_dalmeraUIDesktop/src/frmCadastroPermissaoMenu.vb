@@ -515,12 +515,16 @@ Public Class frmCadastroPermissaoMenu
                         objPermissaoMenuDet.ID_PERMISSAO = CInt(txtCodigo.Text)
                         Dim dtbrestricoes = repPermissaoMenuDet.Select(objPermissaoMenuDet)
 
-                        ' Rows are applied in the order returned. Each tick can cascade through
-                        ' AfterCheck, so a later row can change nodes set by an earlier one.
+                        ' Every node has its own row, so each tick is applied as saved: both flags
+                        ' are off meanwhile, so that AfterCheck does not cascade onto other nodes.
                         If dtbrestricoes.Count > 0 Then
+                            Me.bChildTrigger = False
+                            Me.bParentTrigger = False
                             For Each objRestricao As entidadePermissaoMenuDet In dtbrestricoes
                                 Call getTree(Me.tvPermissoes.Nodes, objRestricao.NAME, CBool(objRestricao.HABILITADO))
                             Next
+                            Me.bParentTrigger = True
+                            Me.bChildTrigger = True
                         End If
 
                     Next

@@ -42,6 +42,31 @@ Partial Public Class EventosTelasTests
             End Try
         End Sub
 
+        ' A new profile with Cadastros ticked and then one of its items unticked (which unticks Cadastros): the profile
+        ' read back after the save shows each item as saved, the other items of Cadastros still ticked.
+        <Fact>
+        Public Sub Permissoes_PerfilComParteDosItensRelidoComoSalvo()
+            p.Menu("mnuFerramentas_Controle_Permissoes")
+            Dim tela = p.Tela("frmCadastroPermissaoMenu")
+            Try
+                p.Ui(Sub()
+                         Using tela
+                             Item(Of ToolStripButton)(tela, "btNovo").PerformClick()
+                             Item(Of TextBox)(tela, "txtDescricao").Text = "PERFIL DE TESTE"
+                             Dim arvore = Item(Of TreeView)(tela, "tvPermissoes")
+                             arvore.Nodes.Find("mnuCadastros", False)(0).Checked = True
+                             arvore.Nodes.Find("mnuCadastros_UnidadesConsumidoras", True)(0).Checked = False
+                             Item(Of ToolStripButton)(tela, "btSalvar").PerformClick()
+                             Assert.False(arvore.Nodes.Find("mnuCadastros", False)(0).Checked)
+                             Assert.False(arvore.Nodes.Find("mnuCadastros_UnidadesConsumidoras", True)(0).Checked)
+                             Assert.True(arvore.Nodes.Find("mnuCadastros_Enderecos_Cidades", True)(0).Checked)
+                         End Using
+                     End Sub)
+            Finally
+                repositorioBase.Executar("DELETE `d`, `m` FROM `permissao_menu` `m` LEFT JOIN `permissao_menu_det` `d` USING (`id_permissao`) WHERE `m`.`descricao` = 'PERFIL DE TESTE'")
+            End Try
+        End Sub
+
         ' Saving a user rewrites only the companies the screen lists (the current one): a link to another company stays.
         <Fact>
         Public Sub Usuarios_SalvarMantemAsOutrasEmpresasDoUsuario()
