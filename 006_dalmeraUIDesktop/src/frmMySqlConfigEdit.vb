@@ -82,10 +82,13 @@ Public Class frmMySqlConfigEdit
         ' A missing key or a read error counts as no duplicate.
         Try
             If Not Key Is Nothing Then
-                ' The match is exact and case-sensitive against the raw box text, so an unchanged
-                ' name on rename also counts as a duplicate.
+                ' The match is against the trimmed box text, as the name is saved, and ignores case,
+                ' as registry value names do. An unchanged name on rename also counts as a
+                ' duplicate; the old name in other letter case does not, so a rename may change
+                ' only the case.
                 For Each value As String In Key.GetValueNames()
-                    If value = txtNome.Text Then
+                    If String.Equals(value, txtNome.Text.Trim, StringComparison.OrdinalIgnoreCase) AndAlso
+                        (vInserindo OrElse value <> vNomeAnterior OrElse value = txtNome.Text.Trim) Then
                         Return True
                     End If
                 Next

@@ -87,6 +87,36 @@ Partial Public Class EventosTelasTests
             End Try
         End Sub
 
+        ' Banco de Dados, Configurar, Nova: the name of a stored profile typed with a space after it is refused as taken,
+        ' and the stored profile keeps its host.
+        <Fact>
+        Public Sub ConfigurarBanco_NovaComONomeDeUmPerfilEEspacoERecusada()
+            Const Conexoes As String = "HKEY_CURRENT_USER\Software\CalvaBex\Fatf.net\conexoes"
+            Microsoft.Win32.Registry.SetValue(Conexoes, "LOJA TESTE", "")
+            Microsoft.Win32.Registry.SetValue(Conexoes & "\detalhes", "LOJA TESTE;Host", "10.0.0.5")
+            Try
+                p.Menu("mnuFerramentas_BancoDados_Configurar")
+                Dim tela = p.Tela("frmMySqlConfig")
+                p.Ui(Sub() Item(Of ToolStripButton)(tela, "btNova").PerformClick())
+                Dim nome = p.Tela("frmMySqlConfigEdit")
+                p.Ui(Sub()
+                         Item(Of TextBox)(nome, "txtNome").Text = "LOJA TESTE "
+                         Disparar(Item(Of Button)(nome, "btConfirmar"), "OnClick", EventArgs.Empty)
+                         nome.Close()
+                         tela.Close()
+                     End Sub)
+                Assert.Contains("Já existe um perfil com este nome! ", p.Caixas.Textos)
+                Assert.Equal("10.0.0.5", Microsoft.Win32.Registry.GetValue(Conexoes & "\detalhes", "LOJA TESTE;Host", ""))
+            Finally
+                Using chave = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\CalvaBex\Fatf.net\conexoes", True), detalhes = chave.OpenSubKey("detalhes", True)
+                    chave.DeleteValue("LOJA TESTE", False)
+                    For Each campo In {"Host", "User", "Pass", "Port"}
+                        detalhes.DeleteValue("LOJA TESTE;" & campo, False)
+                    Next
+                End Using
+            End Try
+        End Sub
+
         ' Exporta Contabilidade, Listar: a residential invoice of class 9100 of the month is posted on the Residencial
         ' Normal (9100) line.
         <Fact>
