@@ -1673,8 +1673,9 @@ Partial Friend Class frmLocalizaUnidade
         Item = lvwLocalizaUnidades.Columns.Item(vIndex)
 
         Try
-            ' vIndex is the opbOrdena index and is used unchanged as the column to sort on.
-            lvwLocalizaUnidades.ListViewItemSorter = New ListViewItemComparer(CInt(vIndex))
+            ' vIndex is the opbOrdena index and is used unchanged as the column to sort on;
+            ' chkOrdem ticked sorts ascending, unticked descending.
+            lvwLocalizaUnidades.ListViewItemSorter = New ListViewItemComparer(CInt(vIndex), If(chkOrdem.Checked, SortOrder.Ascending, SortOrder.Descending))
             lvwLocalizaUnidades.Sort()
 
         Catch ex As Exception

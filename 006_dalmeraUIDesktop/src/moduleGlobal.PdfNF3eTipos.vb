@@ -79,22 +79,25 @@ Partial Public Module moduleGlobal
     Public Class ListViewItemComparer : Implements IComparer
 
         Private col As Integer
+        Private ordem As System.Windows.Forms.SortOrder = System.Windows.Forms.SortOrder.Ascending
 
         Public Sub New()
             col = 0
         End Sub
 
-        Public Sub New(ByVal column As Integer)
+        Public Sub New(ByVal column As Integer, Optional ByVal order As System.Windows.Forms.SortOrder = System.Windows.Forms.SortOrder.Ascending)
             col = column
+            ordem = order
         End Sub
 
         Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer _
            Implements System.Collections.IComparer.Compare
             ' This is a text comparison that depends on culture and case, so "10" sorts before
-            ' "9". It throws if the column index is beyond an item's subitems.
+            ' "9". It throws if the column index is beyond an item's subitems. Descending turns
+            ' the result round.
             Return String.Compare(CType(x, ListViewItem) _
                    .SubItems(col).Text, CType(y, ListViewItem). _
-                   SubItems(col).Text)
+                   SubItems(col).Text) * If(ordem = System.Windows.Forms.SortOrder.Descending, -1, 1)
         End Function
     End Class
 

@@ -317,6 +317,34 @@ Partial Public Class EventosTelasTests
                  End Sub)
         End Sub
 
+        ' Localiza Unidade, the units of zone 085 sorted by Nome: Crescente/Decrescente unticked lists them the other way
+        ' round, ticked again as before.
+        <Fact>
+        Public Sub UnidadesConsumidoras_LocalizaInverteAOrdemPeloCrescenteDecrescente()
+            p.Menu("mnuCadastros_UnidadesConsumidoras")
+            Dim tela = p.Tela("frmCadastroConsumidor")
+            p.Ui(Sub() Clicar(tela, "cmdPesquisaUnidade"))
+            Dim busca = p.Tela("frmLocalizaUnidade")
+            p.Ui(Sub()
+                     Using tela
+                         Item(Of ComboBox)(busca, "cmbOpcoes").SelectedIndex = 1
+                         Item(Of TextBox)(busca, "txtZona").Text = "085"
+                         Clicar(busca, "cmdLocalizar")
+                         Dim lista = Item(Of ListView)(busca, "lvwLocalizaUnidades")
+                         Dim nomes = Function() lista.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(6).Text).ToArray()
+                         Item(Of RadioButton)(busca, "_opbOrdena_6").Checked = True
+                         Dim crescente = nomes()
+                         Assert.Contains("JOAO DA SILVA", crescente)
+                         Assert.True(String.Compare(crescente.First(), crescente.Last()) < 0)
+                         Disparar(Item(Of CheckBox)(busca, "chkOrdem"), "OnClick", EventArgs.Empty)
+                         Assert.Equal(crescente.Reverse(), nomes())
+                         Disparar(Item(Of CheckBox)(busca, "chkOrdem"), "OnClick", EventArgs.Empty)
+                         Assert.Equal(crescente, nomes())
+                         busca.Close()
+                     End Using
+                 End Sub)
+        End Sub
+
         ' Mic.Ger.Dis. and Controle Datas clicked with no unit loaded (no class chosen) tell of the error in a box and open
         ' nothing; the screen stays open.
         <Fact>
