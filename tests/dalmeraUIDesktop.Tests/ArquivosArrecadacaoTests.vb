@@ -1125,4 +1125,38 @@ Public Class ArquivosArrecadacaoTests
         Assert.Contains(File.ReadAllLines(Directory.GetFiles(destino, "LUZDOPOVO.csv", SearchOption.AllDirectories).Single()),
                         Function(l) l.Contains(";08501000002;") AndAlso l.Contains(";SEM BAIRRO CADASTRADO;"))
     End Sub
+
+    ' TSEE DMR, monthly XML (Mensal, the annual file unticked): a low-income unit's 70 kWh billed 45,30 at the B1 rate of
+    ' 700 per MWh (49,00) gives its subsidy, 3,70, in the month's DMR.
+    <Fact>
+    Public Sub EmissaoTseeDmr_XmlMensalComODmrDaBaixaRenda()
+        Dim numnf = CLng(repositorioBase.ConsultarTabela("SELECT IFNULL(MAX(`numnf`), 0) + 1 FROM `nf`").Rows(0)(0))
+        repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `grupo`, " &
+                                 "`ta`, `codclas`, `flgst`, `flgmedfat`, `fase`, `dataleitant`, `dataleit`, `itensserv`) VALUES " &
+                                 "(@numnf, '03/2018', 201803, 201803, '085', '01', '000002', 850002, 850002, 'B', '01B105', '9105', '', 'N', 'M', " &
+                                 "'2018-02-15', '2018-03-17', '030201009?70$;030202009?45.30$;')", New With {numnf})
+        faturas.Add(numnf)
+        Const tarifa As String = "DELETE FROM `tarifa` WHERE `num` = '01B1021104' AND `referencia` = '2017-01-01'"
+        repositorioBase.Executar(tarifa)
+        repositorioBase.Executar("INSERT INTO `tarifa` (`num`, `referencia`, `descri`, `valor`) VALUES ('01B1021104', '2017-01-01', 'B1 RESIDENCIAL', 700)")
+        Try
+            Dim destino = Pasta("dmrmensal" & numnf)
+            p.Menu("mnuMovimentacaoArquivos_EmissaoTseeDmr")
+            Dim tela = p.Tela("frmEmissaoTseeDmr_v2")
+            Dim avisos = p.Ui(Function() p.Caixas.Textos.Count)
+            p.Ui(Sub()
+                     C(Of RadioButton)(tela, "rdbMensal").Checked = True
+                     C(Of CheckBox)(tela, "chkMensalAnual").Checked = False
+                     C(Of DateTimePicker)(tela, "dtpMesAno").Value = #3/1/2018#
+                     C(Of TextBox)(tela, "txtArquivo").Text = destino
+                 End Sub)
+            p.Post(Sub() C(Of Button)(tela, "btnExportarXML").PerformClick())
+            p.Esperar(Function() p.Caixas.Textos.Count > avisos)
+            p.Ui(Sub() tela.Close())
+            Assert.Equal({"Arquivo DMR Gerado com Sucesso!"}, p.Caixas.Textos.Skip(avisos))
+            Assert.Contains("<vdmr_bxr>3,70</vdmr_bxr>", File.ReadAllText(Directory.GetFiles(destino, "scs_*_dmr_mensal_032018.xml", SearchOption.AllDirectories).Single()))
+        Finally
+            repositorioBase.Executar(tarifa)
+        End Try
+    End Sub
 End Class
