@@ -651,7 +651,7 @@ TrataErro:
 		
 		' This sets the 10th of the month after the reference month. The last day of the month
 		' plus one day gives the 1st of the next month, whose mm/yyyy is prefixed with "10/". For
-		' example, a March reference gives the 10th of April.
+		' example, a March reference gives the 10th of April. While that day is a holiday, it moves to the next day.
 		dtpBase.Value = "10/" & VB6.Format(Date.FromOADate(CDate(UltimoDiaMes(Month(dtpMesAno.Value), Year(dtpMesAno.Value)) & "/" & VB6.Format(dtpMesAno.Value, "mm/yyyy")).ToOADate + 1), "mm/yyyy")
 		
 		If Weekday(dtpBase.Value) = 1 Then
@@ -662,6 +662,7 @@ TrataErro:
 		While blnAux
 			blnAux = VerificaFeriado(dtpBase.Value)
 			If blnAux Then
+				dtpBase.Value = dtpBase.Value.AddDays(1)
 			End If
 		End While
 		Exit Sub

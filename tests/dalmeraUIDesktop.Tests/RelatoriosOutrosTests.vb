@@ -210,6 +210,28 @@ Public Class RelatoriosOutrosTests
         End Try
     End Sub
 
+    ' Relatório Reavisos Estatístico, reference 06/2031: the base date, the 10th of the next month, is a holiday, so it is
+    ' the 11th (the program keeps answering).
+    <Fact>
+    Public Sub ReavisosEstatistico_DataBaseEmFeriadoPassaAoDiaSeguinte()
+        Const limpa As String = "DELETE FROM `feriados` WHERE `descricao` = 'Teste reavisos estatistico'"
+        repositorioBase.Executar(limpa)
+        repositorioBase.Executar("INSERT INTO `feriados` (`tipo`, `data`, `descricao`) VALUES ('F', '2031-07-10', 'Teste reavisos estatistico')")
+        Dim tela As Form = Nothing
+        Try
+            p.Menu("mnuAtendimentoComercial_ReavisoCorte_RelatorioReavisosEstatistico")
+            tela = p.Tela("frmRelReavisosEstatistico")
+            p.Post(Sub() CType(Programa.Controle(tela, "dtpMesAno"), DateTimePicker).Value = #6/1/2031#)
+            Dim base = Threading.Tasks.Task.Run(Function() p.Ui(Function() CType(Programa.Controle(tela, "dtpBase"), DateTimePicker).Value.Date))
+            Assert.True(base.Wait(20000), "the program did not answer after 06/2031 was chosen")
+            Assert.Equal(#7/11/2031#, base.Result)
+        Finally
+            ' In a session of its own: a program's thread still looping holds the shared one nearly all the time.
+            Programa.OutraEstacao(limpa)
+            If tela IsNot Nothing Then p.Ui(Sub() tela.Close())
+        End Try
+    End Sub
+
     ' Outros > Medidores lists only the meters of the chosen routes and groups.
     <Fact>
     Public Sub Medidores_SoAsRotasEOsGruposEscolhidos()
