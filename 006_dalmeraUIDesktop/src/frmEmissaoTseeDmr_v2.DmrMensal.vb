@@ -189,7 +189,8 @@ Partial Friend Class frmEmissaoTseeDmr_v2
     End Sub
     ''' <summary>
     ''' Each property named "vdmr_..." is split on "_". Its second part is the tipo value whose rows
-    ''' are summed; with tipoFaturamento, only the rows of that vdmr_tipo (Quadro I has no vdmr_tipo).
+    ''' are summed, among the rows whose flgmedfat is flgMedFat; with tipoFaturamento, only the rows
+    ''' of that vdmr_tipo (Quadro I has no vdmr_tipo).
     ''' </summary>
     Public Sub PreencherObjetoDinamicamenteII(Of T)(ByRef objeto As T, dt As DataTable, agrupamento As String, flgMedFat As String, Optional tipoFaturamento As String = "")
         If dt.Rows.Count > 0 Then
@@ -208,7 +209,7 @@ Partial Friend Class frmEmissaoTseeDmr_v2
 
                     If Not String.IsNullOrEmpty(faixa_consumo) Then
                         Dim resultado = "0,00"
-                        Dim filtered_dt As IEnumerable(Of DataRow) = dt.AsEnumerable().Where(Function(row) row("tipo") = tipo And (tipoFaturamento = "" OrElse row("vdmr_tipo") = tipoFaturamento))
+                        Dim filtered_dt As IEnumerable(Of DataRow) = dt.AsEnumerable().Where(Function(row) row("tipo") = tipo And row("flgmedfat") = flgMedFat And (tipoFaturamento = "" OrElse row("vdmr_tipo") = tipoFaturamento))
                         If filtered_dt.Any() Then
                             Dim filtered_dt_a_enviar = filtered_dt.CopyToDataTable()
 

@@ -1127,15 +1127,18 @@ Public Class ArquivosArrecadacaoTests
     End Sub
 
     ' TSEE DMR, monthly XML (Mensal, the annual file unticked): a low-income unit's 70 kWh billed 45,30 at the B1 rate of
-    ' 700 per MWh (49,00) gives its subsidy, 3,70, in the month's DMR.
+    ' 700 per MWh (49,00) gives its subsidy, 3,70, in the month's DMR (Quadro I); another's 60 kWh billed 40,00 with
+    ' flgmedfat S gives 2,00, in Quadro III alone.
     <Fact>
     Public Sub EmissaoTseeDmr_XmlMensalComODmrDaBaixaRenda()
         Dim numnf = CLng(repositorioBase.ConsultarTabela("SELECT IFNULL(MAX(`numnf`), 0) + 1 FROM `nf`").Rows(0)(0))
         repositorioBase.Executar("INSERT INTO `nf` (`numnf`, `mesano`, `mesano_ref`, `anomes_fat`, `zona`, `livro`, `conta`, `unid_id`, `cons_id`, `grupo`, " &
                                  "`ta`, `codclas`, `flgst`, `flgmedfat`, `fase`, `dataleitant`, `dataleit`, `itensserv`) VALUES " &
                                  "(@numnf, '03/2018', 201803, 201803, '085', '01', '000002', 850002, 850002, 'B', '01B105', '9105', '', 'N', 'M', " &
-                                 "'2018-02-15', '2018-03-17', '030201009?70$;030202009?45.30$;')", New With {numnf})
-        faturas.Add(numnf)
+                                 "'2018-02-15', '2018-03-17', '030201009?70$;030202009?45.30$;'), " &
+                                 "(@numnf + 1, '03/2018', 201803, 201803, '071', '01', '000001', 710001, 710001, 'B', '01B105', '9105', '', 'S', 'M', " &
+                                 "'2018-02-15', '2018-03-17', '030201009?60$;030202009?40.00$;')", New With {numnf})
+        faturas.AddRange({numnf, numnf + 1})
         Const tarifa As String = "DELETE FROM `tarifa` WHERE `num` = '01B1021104' AND `referencia` = '2017-01-01'"
         repositorioBase.Executar(tarifa)
         repositorioBase.Executar("INSERT INTO `tarifa` (`num`, `referencia`, `descri`, `valor`) VALUES ('01B1021104', '2017-01-01', 'B1 RESIDENCIAL', 700)")
@@ -1154,7 +1157,8 @@ Public Class ArquivosArrecadacaoTests
             p.Esperar(Function() p.Caixas.Textos.Count > avisos)
             p.Ui(Sub() tela.Close())
             Assert.Equal({"Arquivo DMR Gerado com Sucesso!"}, p.Caixas.Textos.Skip(avisos))
-            Assert.Contains("<vdmr_bxr>3,70</vdmr_bxr>", File.ReadAllText(Directory.GetFiles(destino, "scs_*_dmr_mensal_032018.xml", SearchOption.AllDirectories).Single()))
+            Dim xml = XDocument.Load(Directory.GetFiles(destino, "scs_*_dmr_mensal_032018.xml", SearchOption.AllDirectories).Single())
+            Assert.Equal({"3,70", "2,00"}, {"Quadro_I", "Quadro_III_Outras_Faturas"}.Select(Function(q) xml.Root.Element(q).Element("dmr").Element("vdmr_bxr").Value))
         Finally
             repositorioBase.Executar(tarifa)
         End Try
