@@ -587,67 +587,53 @@ Public Class ArquivosArrecadacaoTests
     Public Sub RetornoContaDeConsumo_ItensNaoGravadosNaoDeixamOCabecalho()
         Dim numnf = Fatura("04/2026", #4/20/2026#, 56.78D)
         Dim seq = numnf Mod 1000000
-        Dim destino = Pasta("bloqueio" & numnf)
-        Directory.CreateDirectory(Path.Combine(destino, "baixados"))
-        Dim arquivo = Path.Combine(destino, "arr104.ret")
-        File.WriteAllLines(arquivo, {RegistroA(seq), RegistroG(numnf), ("Z000003" & "00000000000005678").PadRight(150)})
-        Dim avisos = p.Caixas.Textos.Count
         Try
-            Using outra As New MySql.Data.MySqlClient.MySqlConnection(repositorioGlobal.StringConexao())
-                outra.Open()
-                Call New MySql.Data.MySqlClient.MySqlCommand("LOCK TABLES `bxarqbco_arr_itens` WRITE", outra).ExecuteNonQuery()
-                Try
-                    Dim tela = AnalisarRetorno(arquivo)
-                    p.Caixas.Responder = Function(t) If(t.StartsWith("Deseja Imprimir"), DialogResult.No, DialogResult.Yes)
-                    p.Ui(Sub() C(Of Button)(tela, "cmdExec").PerformClick())
-                    p.Caixas.Responder = Nothing
-                    p.Ui(Sub() tela.Close())
-                Finally
-                    Call New MySql.Data.MySqlClient.MySqlCommand("UNLOCK TABLES", outra).ExecuteNonQuery()
-                End Try
-            End Using
-            Assert.Contains(p.Caixas.Textos.Skip(avisos), Function(t) t.StartsWith("Ocorreu o Erro: ") AndAlso t.EndsWith(" - Rotina: GravaRegistroArquivo"))
+            Assert.Contains(RetornoComTabelaPresa(numnf, "bxarqbco_arr_itens"), Function(t) t.StartsWith("Ocorreu o Erro: ") AndAlso t.EndsWith(" - Rotina: GravaRegistroArquivo"))
             Assert.Equal(0, CInt(repositorioBase.ConsultarTabela("SELECT COUNT(*) FROM `bxarqbco_arr` WHERE `banid` = 104 AND `seqarquivo` = @seq", New With {seq}).Rows(0)(0)))
         Finally
-            p.Caixas.Responder = Nothing
             repositorioBase.Executar("DELETE FROM `bxarqbco_arr_itens` WHERE `banid` = 104 AND `seqarquivo` = @seq", New With {seq})
             repositorioBase.Executar("DELETE FROM `bxarqbco_arr` WHERE `banid` = 104 AND `seqarquivo` = @seq", New With {seq})
         End Try
     End Sub
 
-    ' A counter file registered while another workstation holds the notices' table (LOCK TABLES ... WRITE): the notice
-    ' can't be settled within the wait (30 s), the error is shown and the invoice is not left settled without its notice.
+    ' The same while the notices' table is held: the notice can't be settled within the wait, the error is shown and
+    ' the invoice is not left settled without its notice.
     <Fact>
     Public Sub RetornoContaDeConsumo_AvisoNaoBaixadoNaoDeixaAFaturaPaga()
         Dim numnf = Fatura("04/2026", #4/20/2026#, 56.78D)
         Dim seq = numnf Mod 1000000
-        Dim destino = Pasta("aviso" & numnf)
-        Directory.CreateDirectory(Path.Combine(destino, "baixados"))
-        Dim arquivo = Path.Combine(destino, "arr104.ret")
-        File.WriteAllLines(arquivo, {RegistroA(seq), RegistroG(numnf), ("Z000003" & "00000000000005678").PadRight(150)})
-        Dim avisos = p.Caixas.Textos.Count
         Try
-            Using outra As New MySql.Data.MySqlClient.MySqlConnection(repositorioGlobal.StringConexao())
-                outra.Open()
-                Call New MySql.Data.MySqlClient.MySqlCommand("LOCK TABLES `concorte` WRITE", outra).ExecuteNonQuery()
-                Try
-                    Dim tela = AnalisarRetorno(arquivo)
-                    p.Caixas.Responder = Function(t) If(t.StartsWith("Deseja Imprimir"), DialogResult.No, DialogResult.Yes)
-                    p.Ui(Sub() C(Of Button)(tela, "cmdExec").PerformClick())
-                    p.Caixas.Responder = Nothing
-                    p.Ui(Sub() tela.Close())
-                Finally
-                    Call New MySql.Data.MySqlClient.MySqlCommand("UNLOCK TABLES", outra).ExecuteNonQuery()
-                End Try
-            End Using
-            Assert.Contains(p.Caixas.Textos.Skip(avisos), Function(t) t.StartsWith("Ocorreu o Erro: ") AndAlso t.EndsWith(" - Rotina: BaixaFatura"))
+            Assert.Contains(RetornoComTabelaPresa(numnf, "concorte"), Function(t) t.StartsWith("Ocorreu o Erro: ") AndAlso t.EndsWith(" - Rotina: BaixaFatura"))
             Assert.Equal("", repositorioBase.ConsultarTabela("SELECT `flgst` FROM `nf` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)("flgst").ToString())
         Finally
-            p.Caixas.Responder = Nothing
             repositorioBase.Executar("DELETE FROM `bxarqbco_arr_itens` WHERE `banid` = 104 AND `seqarquivo` = @seq", New With {seq})
             repositorioBase.Executar("DELETE FROM `bxarqbco_arr` WHERE `banid` = 104 AND `seqarquivo` = @seq", New With {seq})
         End Try
     End Sub
+
+    ' Runs a counter file that settles the invoice while another session holds the table, and returns the boxes shown.
+    Private Function RetornoComTabelaPresa(numnf As Long, tabela As String) As List(Of String)
+        Dim destino = Pasta(tabela & numnf)
+        Directory.CreateDirectory(Path.Combine(destino, "baixados"))
+        Dim arquivo = Path.Combine(destino, "arr104.ret")
+        File.WriteAllLines(arquivo, {RegistroA(numnf Mod 1000000), RegistroG(numnf), ("Z000003" & "00000000000005678").PadRight(150)})
+        Dim avisos = p.Caixas.Textos.Count
+        Using outra As New MySql.Data.MySqlClient.MySqlConnection(repositorioGlobal.StringConexao())
+            outra.Open()
+            Call New MySql.Data.MySqlClient.MySqlCommand("LOCK TABLES `" & tabela & "` WRITE", outra).ExecuteNonQuery()
+            Try
+                Dim tela = AnalisarRetorno(arquivo)
+                p.Caixas.Responder = Function(t) If(t.StartsWith("Deseja Imprimir"), DialogResult.No, DialogResult.Yes)
+                p.Ui(Sub() C(Of Button)(tela, "cmdExec").PerformClick())
+                p.Caixas.Responder = Nothing
+                p.Ui(Sub() tela.Close())
+            Finally
+                p.Caixas.Responder = Nothing
+                Call New MySql.Data.MySqlClient.MySqlCommand("UNLOCK TABLES", outra).ExecuteNonQuery()
+            End Try
+        End Using
+        Return p.Caixas.Textos.Skip(avisos).ToList()
+    End Function
 
     ' Caixa's (104) counter file: its header A, numbered seq, and a G record of 56,78 paid on 18/04/2026 whose bar code
     ' names the invoice (number, month mmyy, zone 071, book 01, account 1), with its fee field.

@@ -14,8 +14,9 @@ Partial Public Class EventosTelasTests
             Me.p = p
         End Sub
 
-        ' A new profile with Cadastros ticked: its rows carry the items' names in upper case, as the main menu compares
-        ' them, so the profile read back ticks the items it saved.
+        ' A new profile with Cadastros ticked and then one of its items unticked (which unticks Cadastros): its rows carry
+        ' the items' names in upper case, as the main menu compares them, and the profile read back after the save shows
+        ' each item as saved, the other items of Cadastros still ticked.
         <Fact>
         Public Sub Permissoes_NovoPerfilRelidoComOsItensMarcados()
             p.Menu("mnuFerramentas_Controle_Permissoes")
@@ -28,40 +29,18 @@ Partial Public Class EventosTelasTests
                              Item(Of TextBox)(tela, "txtDescricao").Text = "PERFIL DE TESTE"
                              Dim arvore = Item(Of TreeView)(tela, "tvPermissoes")
                              arvore.Nodes.Find("mnuCadastros", False)(0).Checked = True
+                             arvore.Nodes.Find("mnuCadastros_UnidadesConsumidoras", True)(0).Checked = False
                              Item(Of ToolStripButton)(tela, "btSalvar").PerformClick()
                              perfil = CInt(Item(Of TextBox)(tela, "txtCodigo").Text)
-                             Assert.True(arvore.Nodes.Find("mnuCadastros_UnidadesConsumidoras", True)(0).Checked)
+                             Assert.False(arvore.Nodes.Find("mnuCadastros", False)(0).Checked)
+                             Assert.False(arvore.Nodes.Find("mnuCadastros_UnidadesConsumidoras", True)(0).Checked)
+                             Assert.True(arvore.Nodes.Find("mnuCadastros_Enderecos_Cidades", True)(0).Checked)
                              Assert.False(arvore.Nodes.Find("mnuRelatorio", False)(0).Checked)
                          End Using
                      End Sub)
                 Dim linha = repositorioBase.ConsultarTabela("SELECT `habilitado` FROM `permissao_menu_det` WHERE `id_permissao` = " & perfil &
-                                                           " AND `name` = BINARY 'MNUCADASTROS_UNIDADESCONSUMIDORAS'").Rows
+                                                           " AND `name` = BINARY 'MNUCADASTROS_ENDERECOS_CIDADES'").Rows
                 Assert.Equal(-1, CInt(linha(0)(0)))
-            Finally
-                repositorioBase.Executar("DELETE `d`, `m` FROM `permissao_menu` `m` LEFT JOIN `permissao_menu_det` `d` USING (`id_permissao`) WHERE `m`.`descricao` = 'PERFIL DE TESTE'")
-            End Try
-        End Sub
-
-        ' A new profile with Cadastros ticked and then one of its items unticked (which unticks Cadastros): the profile
-        ' read back after the save shows each item as saved, the other items of Cadastros still ticked.
-        <Fact>
-        Public Sub Permissoes_PerfilComParteDosItensRelidoComoSalvo()
-            p.Menu("mnuFerramentas_Controle_Permissoes")
-            Dim tela = p.Tela("frmCadastroPermissaoMenu")
-            Try
-                p.Ui(Sub()
-                         Using tela
-                             Item(Of ToolStripButton)(tela, "btNovo").PerformClick()
-                             Item(Of TextBox)(tela, "txtDescricao").Text = "PERFIL DE TESTE"
-                             Dim arvore = Item(Of TreeView)(tela, "tvPermissoes")
-                             arvore.Nodes.Find("mnuCadastros", False)(0).Checked = True
-                             arvore.Nodes.Find("mnuCadastros_UnidadesConsumidoras", True)(0).Checked = False
-                             Item(Of ToolStripButton)(tela, "btSalvar").PerformClick()
-                             Assert.False(arvore.Nodes.Find("mnuCadastros", False)(0).Checked)
-                             Assert.False(arvore.Nodes.Find("mnuCadastros_UnidadesConsumidoras", True)(0).Checked)
-                             Assert.True(arvore.Nodes.Find("mnuCadastros_Enderecos_Cidades", True)(0).Checked)
-                         End Using
-                     End Sub)
             Finally
                 repositorioBase.Executar("DELETE `d`, `m` FROM `permissao_menu` `m` LEFT JOIN `permissao_menu_det` `d` USING (`id_permissao`) WHERE `m`.`descricao` = 'PERFIL DE TESTE'")
             End Try
