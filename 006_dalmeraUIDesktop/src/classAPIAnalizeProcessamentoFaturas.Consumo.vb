@@ -174,12 +174,12 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
                     If adblLeitAtual - adblLeiAnt < 0 Then
                         ' When the current reading is below the previous one, the meter is
                         ' taken to have rolled over, and its capacity is inferred from the
-                        ' digit count of the previous reading. For example, previous 9950 (4
-                        ' digits) and current 30 give 9999 + 30 + 1 = 10030, so 80 × constant
-                        ' is consumed. A previous reading of 1 to 3 digits is treated as a 999
-                        ' meter. With more than 9 characters, including decimals, no case
+                        ' digit count of the previous reading's whole part. For example,
+                        ' previous 9950 or 9950,5 (4 digits) and current 30 give 9999 + 30 + 1 =
+                        ' 10030, so 80 × constant is consumed. A previous reading of 1 to 3
+                        ' digits is treated as a 999 meter. With more than 9 digits no case
                         ' matches and dblLeitAtual stays 0.
-                        Select Case Len(CStr(adblLeiAnt))
+                        Select Case Len(CStr(Int(adblLeiAnt)))
                             Case 1, 2, 3 : dblLeitAtual = 999 + adblLeitAtual + 1 : blnRodou = 1
                             Case 4 : dblLeitAtual = 9999 + adblLeitAtual + 1 : blnRodou = 1
                             Case 5 : dblLeitAtual = 99999 + adblLeitAtual + 1 : blnRodou = 1
@@ -254,9 +254,9 @@ Partial Public Class classAPIAnalizeProcessamentoFaturas
         Try
 
             If adblLeitAtual - adblLeitAnt < 0 Then
-                ' As in CalConsumoN, a previous reading of 1 to 3 digits is treated as a 999
-                ' meter.
-                Select Case Len(CStr(adblLeitAnt))
+                ' As in CalConsumoN, the whole part's digit count gives the meter, and a
+                ' previous reading of 1 to 3 digits is treated as a 999 meter.
+                Select Case Len(CStr(Int(adblLeitAnt)))
                     Case 1, 2, 3 : dblLeitAtual = 999 + adblLeitAtual + 1
                     Case 4 : dblLeitAtual = 9999 + adblLeitAtual + 1
                     Case 5 : dblLeitAtual = 99999 + adblLeitAtual + 1

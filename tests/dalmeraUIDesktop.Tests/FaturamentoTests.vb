@@ -63,9 +63,10 @@ Public Class FaturamentoTests
     End Sub
 
     ' Processamento de Faturas of the route: the unit's reading of the month, 3000 to 3250 (250 kWh), billed at the
-    ' tariff; the invoice is left in nftransicao.
-    Private Sub Processar()
+    ' tariff, its other registers set as "registros" says; the invoice is left in nftransicao.
+    Private Sub Processar(Optional registros As String = Nothing)
         Ler()
+        If registros IsNot Nothing Then repositorioBase.Executar("UPDATE `leitmensal` SET " & registros & " WHERE `unid_id` = 830001")
         p.Menu("mnuLeiturasFaturamento_GrupoB_AnalizeProcessamentoFaturas")
         Dim tela = p.Tela("frmVerifContaGBNovo")
         p.Ui(Sub()
@@ -87,6 +88,18 @@ Public Class FaturamentoTests
         Assert.Equal(200D, CDec(fatura("valortot")))
         Assert.Contains("0302020090?200$ ( 250 x 0,80000 )", CStr(fatura("itensserv")))
         Assert.Equal("N", fatura("flgmedfat"))
+        Limpar()
+    End Sub
+
+    ' Processamento de Faturas of the unit on the white tariff (its registers' constants 1), its off-peak and kvarh
+    ' registers rolled over from 9950,5 to 30: each meter is read as one of four digits, 9999 + 30 + 1 - 9950,5 = 79,5,
+    ' so 80 kWh off-peak and 80 kvarh.
+    <Fact>
+    Public Sub ProcessamentoFaturas_RegistroQueVirouComLeituraFracionada()
+        repositorioBase.Executar("UPDATE `uc_faturamento` SET `tarifa_branca` = 1, `const_kwh_p` = 1, `const_kwh_i` = 1, `const_kwh_fp` = 1, `constfp` = 1 WHERE `unid_id` = 830001")
+        Processar("`leitura_ant_fora_ponta` = 9950.5, `leitura_atual_fora_ponta` = 30, `kvarh` = 9950.5, `kvarhatual` = 30")
+        Dim leitura = repositorioBase.ConsultarTabela("SELECT `kwh_fora_ponta`, `consumokvarh` FROM `leitmensal` WHERE `unid_id` = 830001").Rows(0)
+        Assert.Equal({80D, 80D}, {CDec(leitura(0)), CDec(leitura(1))})
         Limpar()
     End Sub
 
