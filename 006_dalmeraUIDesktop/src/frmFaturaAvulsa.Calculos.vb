@@ -402,11 +402,11 @@ Partial Friend Class frmFaturaAvulsa
             If aintGeraMedia <> 1 Then
                 If adblLeitAtual >= 0 Then
                     If adblLeitAtual - adblLeiAnt < 0 Then
-                        ' The number of digits in the previous reading sets the register size for
-                        ' rollover. Example: previous 9950 (4 digits), current 30 gives 9999 + 30
-                        ' + 1 = 10030, so consumption is 80 before residue and constant. Outside 3
-                        ' to 9 digits no case matches and the corrected reading stays 0.
-                        Select Case Len(CStr(adblLeiAnt))
+                        ' The number of digits in the previous reading's whole part sets the register
+                        ' size for rollover. Example: previous 9950 or 9950,5 (4 digits), current 30
+                        ' gives 9999 + 30 + 1 = 10030, so consumption is 80 before residue and constant.
+                        ' Outside 3 to 9 digits no case matches and the corrected reading stays 0.
+                        Select Case Len(CStr(Int(adblLeiAnt)))
                             Case 3
                                 leiatualCoerente = CDbl(999) + adblLeitAtual + 1
                             Case 4
@@ -455,7 +455,7 @@ Partial Friend Class frmFaturaAvulsa
             ' Same rollover rule as CalConsumoN, but with no residue, no rounding and no guard for
             ' a negative current reading.
             If adblLeitAtual - adblLeitAnt < 0 Then
-                Select Case Len(CStr(adblLeitAnt))
+                Select Case Len(CStr(Int(adblLeitAnt)))
                     Case 3
                         leiatualCoerente = CDbl(999) + adblLeitAtual + 1
                     Case 4
