@@ -161,26 +161,26 @@ Public Class frmGDCompensacao
             Dim usuarioID As String = vUsuario.ID
 
 
-            ' Every amount is converted from "." thousands and "," decimals, as the grid shows them.
-            ' Example: "1.234,56" becomes "1234.56".
-            Dim txtSaldoAtual As String = txtEditSaldoAtual.Text.Replace(".", "").Replace(",", ".")
+            ' Every amount is converted from "." thousands and "," decimals (ValorDecimal), as the grid
+            ' shows them.
+            Dim txtSaldoAtual As String = ValorDecimal(txtEditSaldoAtual.Text)
 
 
             campos.Clear()
             campos.Add("saldo_atual='" & EscaparLiteral(txtSaldoAtual) & "'")
-            campos.Add("transferencia_outro='" & EscaparLiteral(txtEditTransferenciaOutro.Text.Replace(".", "").Replace(",", ".")) & "'")
-            campos.Add("transferencia_supridora='" & EscaparLiteral(txtEditTransferenciaSupridora.Text.Replace(".", "").Replace(",", ".")) & "'")
-            campos.Add("recebido_transferencia='" & EscaparLiteral(txtEditRecebidoTransferencia.Text.Replace(".", "").Replace(",", ".")) & "'")
+            campos.Add("transferencia_outro='" & EscaparLiteral(ValorDecimal(txtEditTransferenciaOutro.Text)) & "'")
+            campos.Add("transferencia_supridora='" & EscaparLiteral(ValorDecimal(txtEditTransferenciaSupridora.Text)) & "'")
+            campos.Add("recebido_transferencia='" & EscaparLiteral(ValorDecimal(txtEditRecebidoTransferencia.Text)) & "'")
             campos.Add("usuario_id='" & EscaparLiteral(usuarioID) & "'")
             ' Not passed through EscaparLiteral because the format yields only digits and
             ' separators.
             campos.Add("data_alteracao='" & dataFormatada & "'")
-            campos.Add("injetado='" & EscaparLiteral(txtEditInjetado.Text.Replace(".", "").Replace(",", ".")) & "'")
-            campos.Add("injetado_ponta='" & EscaparLiteral(txtEditInjetadoPonta.Text.Replace(".", "").Replace(",", ".")) & "'")
-            campos.Add("injetado_foraponta='" & EscaparLiteral(txtEditInjetadoForaPonta.Text.Replace(".", "").Replace(",", ".")) & "'")
-            campos.Add("compensacao_mes='" & EscaparLiteral(txtEditCompMes.Text.Replace(".", "").Replace(",", ".")) & "'")
-            campos.Add("compensacao_mes_ponta='" & EscaparLiteral(txtEditCompMesPonta.Text.Replace(".", "").Replace(",", ".")) & "'")
-            campos.Add("compensacao_mes_foraponta='" & EscaparLiteral(txtEditCompMesForaPonta.Text.Replace(".", "").Replace(",", ".")) & "'")
+            campos.Add("injetado='" & EscaparLiteral(ValorDecimal(txtEditInjetado.Text)) & "'")
+            campos.Add("injetado_ponta='" & EscaparLiteral(ValorDecimal(txtEditInjetadoPonta.Text)) & "'")
+            campos.Add("injetado_foraponta='" & EscaparLiteral(ValorDecimal(txtEditInjetadoForaPonta.Text)) & "'")
+            campos.Add("compensacao_mes='" & EscaparLiteral(ValorDecimal(txtEditCompMes.Text)) & "'")
+            campos.Add("compensacao_mes_ponta='" & EscaparLiteral(ValorDecimal(txtEditCompMesPonta.Text)) & "'")
+            campos.Add("compensacao_mes_foraponta='" & EscaparLiteral(ValorDecimal(txtEditCompMesForaPonta.Text)) & "'")
 
             repositorioGDCompensacao.UpdateBase(objGDCompensacao, campos, regras)
 
@@ -279,6 +279,14 @@ Public Class frmGDCompensacao
             MessageBox.Show("Ocorreu o Erro: " & Err.Description & " - Rotina: " & "PrepararDataGridViewCarregarRegistros" & "", "Aviso de Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' An amount as the grid shows it ("." thousands, "," decimals) in MySQL's form: "1.234,56"
+    ''' becomes "1234.56".
+    ''' </summary>
+    Private Shared Function ValorDecimal(ByVal valor As String) As String
+        Return valor.Replace(".", "").Replace(",", ".")
+    End Function
 
     Private Shared Function EscaparLiteral(ByVal valor As String) As String
         If valor Is Nothing Then Return ""
