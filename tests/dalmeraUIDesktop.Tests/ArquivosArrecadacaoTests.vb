@@ -91,19 +91,10 @@ Public Class ArquivosArrecadacaoTests
     Public Sub ExportaMaioresDevedores_SoOsGruposMarcados()
         Dim b1 = Fatura("10/2026", #10/15/2026#, 111.11D)
         Dim b3 = Fatura("10/2026", #10/15/2026#, 222.22D, "01B300")
-        p.Menu("mnuMovimentacaoArquivos_ExportaMaioresDevedores")
-        Dim tela = p.Tela("frmExportaMaioresDevedores")
-        Dim texto = p.Ui(Function()
-                             Using tela
-                                 C(Of DateTimePicker)(tela, "dtpBase").Value = #12/1/2026#
-                                 C(Of ListView)(tela, "lvsClasses").Items(1).Checked = True
-                                 C(Of ListView)(tela, "lvsGrupoTar").Items(1).Checked = False
-                                 C(Of ListView)(tela, "lvsGrupoTar").Items(6).Checked = False
-                                 C(Of Button)(tela, "cmdProcessar").PerformClick()
-                                 Dim grade As Object = Programa.Controle(tela, "mfgDados")
-                                 Return String.Join(vbNewLine, Enumerable.Range(1, grade.Rows - 1).Select(Function(r) CStr(grade.get_TextMatrix(r, 4))))
-                             End Using
-                         End Function)
+        Dim texto = MaioresDevedores(Sub(tela)
+                                         C(Of ListView)(tela, "lvsGrupoTar").Items(1).Checked = False
+                                         C(Of ListView)(tela, "lvsGrupoTar").Items(6).Checked = False
+                                     End Sub)
         Assert.Contains(b3.ToString("000000000"), texto)
         Assert.DoesNotContain(b1.ToString("000000000"), texto)
     End Sub
@@ -114,21 +105,27 @@ Public Class ArquivosArrecadacaoTests
     Public Sub ExportaMaioresDevedores_ClasseDesmarcadaFicaDeFora()
         Dim comercial = Fatura("10/2026", #10/15/2026#, 111.11D, "01B300", "4100")
         Dim rural = Fatura("10/2026", #10/15/2026#, 222.22D, "01B200", "5100")
-        p.Menu("mnuMovimentacaoArquivos_ExportaMaioresDevedores")
-        Dim tela = p.Tela("frmExportaMaioresDevedores")
-        Dim texto = p.Ui(Function()
-                             Using tela
-                                 C(Of DateTimePicker)(tela, "dtpBase").Value = #12/1/2026#
-                                 C(Of ListView)(tela, "lvsClasses").Items(1).Checked = True
-                                 C(Of ListView)(tela, "lvsClasses").Items(2).Checked = False
-                                 C(Of Button)(tela, "cmdProcessar").PerformClick()
-                                 Dim grade As Object = Programa.Controle(tela, "mfgDados")
-                                 Return String.Join(vbNewLine, Enumerable.Range(1, grade.Rows - 1).Select(Function(r) CStr(grade.get_TextMatrix(r, 4))))
-                             End Using
-                         End Function)
+        Dim texto = MaioresDevedores(Sub(tela) C(Of ListView)(tela, "lvsClasses").Items(2).Checked = False)
         Assert.Contains(rural.ToString("000000000"), texto)
         Assert.DoesNotContain(comercial.ToString("000000000"), texto)
     End Sub
+
+    ' Exporta Maiores Devedores of 01/12/2026, item 1 of the classes ticked and then what marcar changes, processed: the
+    ' invoices listed (the grid's column 4), a line each.
+    Private Function MaioresDevedores(marcar As Action(Of Form)) As String
+        p.Menu("mnuMovimentacaoArquivos_ExportaMaioresDevedores")
+        Dim tela = p.Tela("frmExportaMaioresDevedores")
+        Return p.Ui(Function()
+                        Using tela
+                            C(Of DateTimePicker)(tela, "dtpBase").Value = #12/1/2026#
+                            C(Of ListView)(tela, "lvsClasses").Items(1).Checked = True
+                            marcar(tela)
+                            C(Of Button)(tela, "cmdProcessar").PerformClick()
+                            Dim grade As Object = Programa.Controle(tela, "mfgDados")
+                            Return String.Join(vbNewLine, Enumerable.Range(1, grade.Rows - 1).Select(Function(r) CStr(grade.get_TextMatrix(r, 4))))
+                        End Using
+                    End Function)
+    End Function
 
     ' The file is named with the company's CNPJ as digits, in the folder chosen.
     <Fact>
@@ -473,36 +470,18 @@ Public Class ArquivosArrecadacaoTests
         Dim numnf = Fatura("11/2026", #11/20/2026#, 45.6D)
         repositorioBase.Executar("INSERT INTO `concorte` (`zona`, `livro`, `conta`, `numnf`, `mesano`, `datareav`, `sit`, `impressao`, `rota`) " &
                                  "VALUES ('071', '01', '000001', @numnf, '11/2026', '2026-12-05', 'R', 1, '07100001')", New With {numnf})
-        Dim sigla = p.Ui(Function() dalmera.UI.Desktop.moduleGlobal.gstrEmpresa_Sigla)
-        Dim tela As Form
-        Try
-            p.Ui(Sub() dalmera.UI.Desktop.moduleGlobal.gstrEmpresa_Sigla = "OUTRA")
-            p.Menu("mnuAtendimentoComercial_ReavisoCorte_RegistroEntrega")
-            tela = p.Tela("frmEntregaReaviso")
-        Finally
-            p.Ui(Sub() dalmera.UI.Desktop.moduleGlobal.gstrEmpresa_Sigla = sigla)
-        End Try
+        Dim tela = EntregaReaviso()
         Dim reavisos = p.Ui(Function()
                                 Using tela
-                                    For Each grupo As ListViewItem In C(Of ListView)(tela, "lsvRotas").Items
-                                        grupo.Checked = grupo.Text = "710"
-                                    Next
-                                    C(Of Button)(tela, "cmdBuscar").PerformClick()
                                     Return C(Of ListView)(tela, "lvsReaviso").Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(4).Text).ToList()
                                 End Using
                             End Function)
         Assert.Contains(CStr(numnf), reavisos)
     End Sub
 
-    ' Registrar while another workstation holds nf (LOCK TABLES ... WRITE): the linked invoice's presentation date can't
-    ' be read within the wait (30 s), the error is shown and the notice stays pending, with no delivery date.
-    <Fact>
-    Public Sub EntregaReaviso_DataDeApresentacaoNaoLidaDeixaOReavisoPendente()
-        Dim numnf = Fatura("11/2026", #11/20/2026#, 45.6D)
-        Dim vinculada = Fatura("12/2026", #12/20/2026#, 50D)
-        repositorioBase.Executar("UPDATE `nf` SET `dataapr` = '2026-12-03' WHERE `numnf` = @vinculada", New With {vinculada})
-        repositorioBase.Executar("INSERT INTO `concorte` (`zona`, `livro`, `conta`, `numnf`, `mesano`, `datareav`, `sit`, `impressao`, `rota`, `fat_numnf`, `fat_anomes_fat`) " &
-                                 "VALUES ('071', '01', '000001', @numnf, '11/2026', '2026-12-05', 'R', 1, '07100001', @vinculada, 202612)", New With {numnf, vinculada})
+    ' Registro Entrega opened as a company other than PRITAVEX opens it (frmEntregaReaviso), the route group 710 ticked
+    ' and Buscar pressed: the screen.
+    Private Function EntregaReaviso() As Form
         Dim sigla = p.Ui(Function() dalmera.UI.Desktop.moduleGlobal.gstrEmpresa_Sigla)
         Dim tela As Form
         Try
@@ -517,23 +496,32 @@ Public Class ArquivosArrecadacaoTests
                      grupo.Checked = grupo.Text = "710"
                  Next
                  C(Of Button)(tela, "cmdBuscar").PerformClick()
+             End Sub)
+        Return tela
+    End Function
+
+    ' Registrar while another workstation holds nf (LOCK TABLES ... WRITE): the linked invoice's presentation date can't
+    ' be read within the wait (30 s), the error is shown and the notice stays pending, with no delivery date.
+    <Fact>
+    Public Sub EntregaReaviso_DataDeApresentacaoNaoLidaDeixaOReavisoPendente()
+        Dim numnf = Fatura("11/2026", #11/20/2026#, 45.6D)
+        Dim vinculada = Fatura("12/2026", #12/20/2026#, 50D)
+        repositorioBase.Executar("UPDATE `nf` SET `dataapr` = '2026-12-03' WHERE `numnf` = @vinculada", New With {vinculada})
+        repositorioBase.Executar("INSERT INTO `concorte` (`zona`, `livro`, `conta`, `numnf`, `mesano`, `datareav`, `sit`, `impressao`, `rota`, `fat_numnf`, `fat_anomes_fat`) " &
+                                 "VALUES ('071', '01', '000001', @numnf, '11/2026', '2026-12-05', 'R', 1, '07100001', @vinculada, 202612)", New With {numnf, vinculada})
+        Dim tela = EntregaReaviso()
+        p.Ui(Sub()
                  For Each reaviso As ListViewItem In C(Of ListView)(tela, "lvsReaviso").Items
                      reaviso.Checked = reaviso.SubItems(4).Text = CStr(numnf)
                  Next
              End Sub)
         Dim avisos = p.Caixas.Textos.Count
-        Using outra As New MySql.Data.MySqlClient.MySqlConnection(repositorioGlobal.StringConexao())
-            outra.Open()
-            Call New MySql.Data.MySqlClient.MySqlCommand("LOCK TABLES `nf` WRITE", outra).ExecuteNonQuery()
-            Try
-                p.Caixas.Resposta = DialogResult.Yes
-                p.Ui(Sub() C(Of Button)(tela, "cmdRegistrar").PerformClick())
-                p.Caixas.Resposta = DialogResult.None
-                p.Ui(Sub() tela.Close())
-            Finally
-                Call New MySql.Data.MySqlClient.MySqlCommand("UNLOCK TABLES", outra).ExecuteNonQuery()
-            End Try
-        End Using
+        ComTabelaPresa("nf", Sub()
+                                 p.Caixas.Resposta = DialogResult.Yes
+                                 p.Ui(Sub() C(Of Button)(tela, "cmdRegistrar").PerformClick())
+                                 p.Caixas.Resposta = DialogResult.None
+                                 p.Ui(Sub() tela.Close())
+                             End Sub)
         Assert.Contains(p.Caixas.Textos.Skip(avisos), Function(t) t.StartsWith("Ocorreu o Erro: ") AndAlso t.EndsWith(" - Rotina: PegaApresentacaoFatura"))
         Dim reav = repositorioBase.ConsultarTabela("SELECT `sit`, `dataentrega` FROM `concorte` WHERE `numnf` = @numnf", New With {numnf}).Rows(0)
         Assert.Equal("R", reav("sit"))
@@ -618,22 +606,33 @@ Public Class ArquivosArrecadacaoTests
         Dim arquivo = Path.Combine(destino, "arr104.ret")
         File.WriteAllLines(arquivo, {RegistroA(numnf Mod 1000000), RegistroG(numnf), ("Z000003" & "00000000000005678").PadRight(150)})
         Dim avisos = p.Caixas.Textos.Count
+        Try
+            ComTabelaPresa(tabela, Sub()
+                                       Dim tela = AnalisarRetorno(arquivo)
+                                       p.Caixas.Responder = Function(t) If(t.StartsWith("Deseja Imprimir"), DialogResult.No, DialogResult.Yes)
+                                       p.Ui(Sub() C(Of Button)(tela, "cmdExec").PerformClick())
+                                       p.Caixas.Responder = Nothing
+                                       p.Ui(Sub() tela.Close())
+                                   End Sub)
+        Finally
+            p.Caixas.Responder = Nothing
+        End Try
+        Return p.Caixas.Textos.Skip(avisos).ToList()
+    End Function
+
+    ' Runs acao while another workstation's session holds the table (LOCK TABLES ... WRITE), so that what the screen
+    ' writes to or reads from it waits out its 30 s.
+    Private Shared Sub ComTabelaPresa(tabela As String, acao As Action)
         Using outra As New MySql.Data.MySqlClient.MySqlConnection(repositorioGlobal.StringConexao())
             outra.Open()
             Call New MySql.Data.MySqlClient.MySqlCommand("LOCK TABLES `" & tabela & "` WRITE", outra).ExecuteNonQuery()
             Try
-                Dim tela = AnalisarRetorno(arquivo)
-                p.Caixas.Responder = Function(t) If(t.StartsWith("Deseja Imprimir"), DialogResult.No, DialogResult.Yes)
-                p.Ui(Sub() C(Of Button)(tela, "cmdExec").PerformClick())
-                p.Caixas.Responder = Nothing
-                p.Ui(Sub() tela.Close())
+                acao()
             Finally
-                p.Caixas.Responder = Nothing
                 Call New MySql.Data.MySqlClient.MySqlCommand("UNLOCK TABLES", outra).ExecuteNonQuery()
             End Try
         End Using
-        Return p.Caixas.Textos.Skip(avisos).ToList()
-    End Function
+    End Sub
 
     ' Caixa's (104) counter file: its header A, numbered seq, and a G record of 56,78 paid on 18/04/2026 whose bar code
     ' names the invoice (number, month mmyy, zone 071, book 01, account 1), with its fee field.
